@@ -1,0 +1,136 @@
+''' <summary>
+''' Delivery destination panel with a list view and add/delete buttons as well as text fields.
+''' </summary>
+Public Class MELRERA_Otodoke
+
+    ' 入力項目番号
+    Public Enum SyneLinIndex
+        ''' <summary>
+        ''' Consecutive from 0; GetUsedTextIndex converts each loop integer back to a field number.
+        ''' </summary>
+        Index_No = 0
+        Index_OtodokeID
+        Index_Memo
+        Index_UseKind
+        Index_LinkDataParentID
+        Index_DataInputLastDay
+        ''' <summary>
+        ''' Points at the last field, 5, so the panel has six fields; add new ones before this line
+        ''' and move it.
+        ''' </summary>
+        MaxIndex = Index_DataInputLastDay
+    End Enum
+    ' 取得コントロール
+    Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
+        Set(ByVal value As Label)
+            Dim a_temLbl As Label = Nothing
+        End Set
+        Get
+            Dim a_temLbl As Label = Nothing
+            Return (a_temLbl)
+        End Get
+    End Property
+    Public Property Ctrl_Txt(ByVal IntVal_Index As SyneLinIndex) As TextBox
+        Set(ByVal value As TextBox)
+            Dim a_temTxt As TextBox = Nothing
+        End Set
+        Get
+            Dim a_temTxt As TextBox = Nothing
+            Return (a_temTxt)
+        End Get
+
+    End Property
+    Public Property Ctrl_Cmb(ByVal IntVal_Index As SyneLinIndex) As ComboBox
+        Set(ByVal value As ComboBox)
+            Dim a_temCmb As ComboBox = Nothing
+            Select Case IntVal_Index
+                Case Else
+
+            End Select
+        End Set
+        Get
+            Dim a_temCmb As ComboBox = Nothing
+            Select Case IntVal_Index
+                Case Else
+
+            End Select
+            Return (a_temCmb)
+        End Get
+
+    End Property
+    ' 取得コントロール（ボタン）
+    Public Enum CYRIBEXButtonKind
+        ''' <summary>
+        ''' Button_Unknown is 0, so an unset CYRIBEXButtonKind variable reads as it.
+        ''' </summary>
+        Button_Unknown = 0
+        Button_Help
+        Button_Write
+        Button_Add
+        Button_Delete
+    End Enum
+    Public Property Ctrl_Button(ByVal IntVal_ButtonKind As CYRIBEXButtonKind, ByVal IntVal_Index As SyneLinIndex) As System.Windows.Forms.Button
+        Set(ByVal value As System.Windows.Forms.Button)
+            Dim a_temButton As System.Windows.Forms.Button = Nothing
+        End Set
+        Get
+            Dim a_temButton As System.Windows.Forms.Button = Nothing
+            Return (a_temButton)
+        End Get
+    End Property
+    ''' <summary>
+    ''' Indexed by the same field numbers as the text boxes.
+    ''' </summary>
+    Public Property Ctrl_ListView(ByVal IntVal_Index As SyneLinIndex) As System.Windows.Forms.ListView
+        Set(ByVal value As System.Windows.Forms.ListView)
+            Dim a_temListView As System.Windows.Forms.ListView = Nothing
+        End Set
+        Get
+            Dim a_temListView As System.Windows.Forms.ListView = Nothing
+            Return (a_temListView)
+        End Get
+    End Property
+    ' 方向指定
+    Public Enum CYRIBEXDirectionIndex
+        First_Last = 0
+        Last_First
+    End Enum
+
+    ''' <summary>
+    ''' Scans 0 to 5 for First_Last or 5 down to 0 for Last_First and returns the first enabled text
+    ''' box.
+    ''' </summary>
+    Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As SyneLinIndex
+        ' Falls back to Index_No when no enabled box is found or the loop throws, since errors are
+        ' dropped silently.
+        Dim a_temIndex As SyneLinIndex = SyneLinIndex.Index_No
+        Try
+            Dim a_temFor As Integer
+            Dim a_temIndex_No As Integer = 0
+            Dim a_temIndex_MAX As Integer = SyneLinIndex.MaxIndex
+            Dim a_temStep As Integer = 1
+            Select Case IntVal_Direction
+                Case CYRIBEXDirectionIndex.First_Last
+
+                Case CYRIBEXDirectionIndex.Last_First
+                    a_temIndex_No = SyneLinIndex.MaxIndex
+                    a_temIndex_MAX = 0
+                    a_temStep = -1
+            End Select
+            For a_temFor = a_temIndex_No To a_temIndex_MAX Step a_temStep
+                Dim a_temTxt As TextBox = Me.Ctrl_Txt(a_temFor)
+                ' Only Enabled counts; a hidden box that is enabled is still chosen.
+                If a_temTxt.Enabled = True Then
+                    a_temIndex = a_temFor
+                    Exit For
+                Else
+                    a_temTxt = Nothing
+                End If
+            Next
+        Catch ex As Exception
+        End Try
+
+        Return (a_temIndex)
+    End Function
+
+End Class

@@ -1,0 +1,923 @@
+Partial Public Class CYRIBEXUriageDenpyou
+    Implements System.ICloneable
+
+#Region "宣言領域"
+    Partial Public Class CYRIBEXUriage_Hyakaten02
+        Implements System.IDisposable
+
+        '*****************************************************************
+        '*  売上情報定数
+        '*
+        '*  履歴
+        '*  2011.01.17:作成
+        '*****************************************************************
+        '######### 売上データ　###########
+        '########  百貨店カウンター伝票
+        Public Enum CYRIBEX_DenpyouStyleNo
+            'カウンター伝票
+            D_Hyakaten_Type2
+        End Enum
+
+        '########売上データ
+        '*****************************************************************
+        '*  売上データ　印刷要項選択
+        '*
+        '*  履歴
+        '*  2011.01.17:作成
+        '*****************************************************************
+        Public Enum CYRIBEX_UriageDenpyou_Data_PrintState_Index
+            'ヘッダー情報
+            HeaderInfo = 0
+            Header_TokuisakiNo
+            Header_IDCode
+            Header_HyakatenCode
+            Header_MiseCode
+            Header_HyakatenName
+            Header_ShiireKeitai
+            Header_HinbetuBangou
+            Header_Field_A
+            Header_Nefuda
+            Header_TaxKind
+            Header_DenpyouNo
+            Header_NefudaHouhou
+            Header_TorihikisakiCode
+            Header_BR
+            Header_TorihikisakiName
+            Header_NouhinArea
+            Header_MisedashiArea
+            Header_UribaArea
+            Header_Tantousya
+            Header_NaisenTel
+            Header_OderDay
+            Header_NouhinyoteiDay
+            '明細情報
+            MeisaiInfo
+            Meisai_GoodsNo
+            Meisai_GoodsCode
+            Meisai_HinName
+            Meisai_OderSuu
+            Meisai_Unit
+            Meisai_TeiseiSuu
+            Meisai_Syougou
+            Meisai_GentaTanka
+            Meisai_TeiseiGenkaKin
+            Meisai_GenkaKin
+            Meisai_BaikaTanka
+            Meisai_TeiseiBaikaKin
+            Meisai_BaikaKin
+            Meisai_MeisaiBikou
+            'フッター情報
+            FooterInfo
+            Footer_Field_B
+            Footer_Field_C
+            Footer_TotalOderSuu
+            Footer_TeiseiTotalOderSuu
+            Footer_TotalGenkaKin
+            Footer_TotalTaxKin
+            Footer_TeiseiTotalGenkaKin
+            Footer_TotalBaikaKin
+            Footer_TotalNoTaxKin
+            Footer_TotalTeiseiBaikaKin
+            Footer_Field_D
+            'その他情報
+            OtherInfo
+            Other_JisyaDenpyouNo
+            Other_SeikyuDay
+
+            ''' <summary>
+            ''' StartIndex has the value 0, the same as HeaderInfo. VB allows duplicate enum values,
+            ''' so turning 0 back into a name may give either one.
+            ''' </summary>
+            StartIndex = 0
+            ''' <summary>
+            ''' MaxIndex must equal the last real entry. As listed, HeaderInfo is 0, MeisaiInfo 23,
+            ''' FooterInfo 38, OtherInfo 50 and Other_SeikyuDay 52. A member added anywhere shifts
+            ''' every later value, but MaxIndex is set by hand and does not follow.
+            ''' </summary>
+            MaxIndex = 52
+        End Enum
+
+        'ファイルデータ
+        Private Class CYRIBEX_DATA_VALUE_INFO
+
+            Friend Bln_Exit As Boolean                                              '終了フラグ
+            Friend Bln_NotDataSet As Boolean                                        'データ無しフラグ
+            ''' <summary>
+            ''' Int_ItemIndex starts at HeaderInfo (0), the first entry of the print-state list.
+            ''' </summary>
+            Friend Int_ItemIndex As CYRIBEX_UriageDenpyou_Data_PrintState_Index = 0     '明細データ
+            Friend Cls_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info    'ヘッダー情報
+            Friend Cls_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten02_Info  '明細情報
+            Friend Cls_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo                  'レイアウト情報
+            Friend Bln_SampleDataSet As Boolean = False                             'サンプルデータ設定済みフラグ
+            Friend Bln_Preview As Boolean = False                                   'プレビュー中フラグ
+            Friend Int_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE
+            Friend Cls_PrintInfo As CYRIBEXOneItemPrintInfo = Nothing                   '印字データ
+            Friend Int_MyIndex As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO 'カウンターインデックス
+            Friend Cls_CalcInfo As CYRIBEXSystemTable.CYRIBEXCalcPrintInfo                  '計算情報
+            Friend Str_TeiseiSuu() As String = Nothing                              '訂正数量
+            Friend Bln_Total_OderSuu_StrikethroughLine As Boolean                   '合計部数に取消し線を表示する
+            Friend Bln_Total_GenkaKin_StrikethroughLine As Boolean                  '合計原価金額に取消し線を表示する
+            Friend Bln_Total_BaikaKin_StrikethroughLine As Boolean                  '合計売価金額に取消し線を表示する
+            Friend Bln_Total_TaxKin_StrikethroughLine As Boolean                    '合計消費税金額に取消し線を表示する
+            Friend Bln_Total_NoTaxKin_StrikethroughLine As Boolean                  '合計消費税無し金額に取消し線を表示する
+            Friend OneDate As CYRIBEXDate = Nothing                                     '作業用NSD年月日
+        End Class
+
+    End Class
+#End Region
+
+    Partial Public Class CYRIBEXUriage_Hyakaten02
+
+        '*****************************************************************
+        '*  売上データ　レイアウト設定
+        '*
+        '*  引数:
+        '*       ClsRef_PPI: レイアウト情報
+        '*       IntVal_DenpyouStyle: 伝票区分
+        '*  戻値:
+        '*  機能:
+        '*  備考:
+        '*  履歴:
+        '                                          2009.05.06:作成
+        '*****************************************************************
+        Public Sub Init_Item(ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, _
+                             ByVal IntVal_DenpyouStyle As Integer)
+            ' Any exception is swallowed. The caller then gets back a layout filled only as far as
+            ' the entry that failed.
+            Try
+                'レイアウト情報作成
+                If ClsRef_PPI Is Nothing = True Then
+                    ' ClsRef_PPI is ByRef, so a layout created here is returned to the caller.
+                    ClsRef_PPI = New CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo
+                End If
+                'レイアウト番号セット
+                ClsRef_PPI.Int_LayoutNo = IntCls_StyleNo
+                Cls_Item.IntCls_DenpyouStyleNo = IntVal_DenpyouStyle
+
+                ' EntryItems gets MaxIndex + 1 slots, 53 here (0 through 52). Every slot is
+                ' Nothing until Set_Item fills it.
+                ReDim ClsRef_PPI.EntryItems(CYRIBEX_UriageDenpyou_Data_PrintState_Index.MaxIndex)
+
+                For I As Integer = 0 To ClsRef_PPI.EntryItems.Length - 1
+                    ' The loop stops at the first index Set_Item rejects. Every slot after that
+                    ' one stays Nothing.
+                    If Set_Item(I, ClsRef_PPI.EntryItems(I)) = False Then
+                        Exit For
+                    End If
+                Next
+
+            Catch ex As Exception
+
+            End Try
+        End Sub
+
+        '*****************************************************************
+        '*  インデックス初期化
+        '*  引数:IntVal_StyleNo:CYRIBEX_DenpyouStyleNo
+        '*  機能
+        '*
+        '*  履歴
+        '  2011.01.17  作成
+        '*****************************************************************
+        Private IntCls_StyleNo As Integer
+        ''' <summary>
+        ''' IntCls_StyleNo is stored on every call. The style folder is appended to the printer
+        ''' information folder only on the first call, guarded by BlnCls_InitDenpyouStyleNo, so
+        ''' later calls do not nest a second style folder. Example: base folder B with style 3
+        ''' becomes B, a separator, StrPub_DenpyouStyleFolderName and then "3".
+        ''' </summary>
+        Public Function Init_DenpyouStyleNo(ByVal IntVal_StyleNo As Integer) As Boolean
+            Dim BlnRtn As Boolean = True
+            Try
+
+                IntCls_StyleNo = IntVal_StyleNo '登録データインデックス
+                ' After the first call, only IntCls_StyleNo changes. The folder path and the
+                ' folder on disk are left as they are.
+                If Cls_Item.BlnCls_InitDenpyouStyleNo = True Then Exit Try
+                Cls_Item.Cls_PrinterInfo.InformationFolder = Cls_Item.Cls_PrinterInfo.InformationFolder & System.IO.Path.DirectorySeparatorChar & _
+                                                             Mdl_Common.StrPub_DenpyouStyleFolderName & IntVal_StyleNo.ToString
+                Using ClsFile As New CYRIBEXFile
+                    ClsFile.CreateFolder(Cls_Item.Cls_PrinterInfo.InformationFolder)
+                End Using
+                ' The flag is set only after CreateFolder returns without throwing.
+                Cls_Item.BlnCls_InitDenpyouStyleNo = True
+            Catch ex As Exception
+
+            End Try
+            ' BlnRtn is never changed, so the result is True on every path, including one where an
+            ' exception was caught.
+            Return BlnRtn
+        End Function
+
+        '*****************************************************************
+        '*  グループ№取得
+        '*  引数:
+        '*  機能
+        '*
+        '*  履歴
+        '*  2012.09.06  作成
+        '*****************************************************************
+        Public Function GetGroupNo(ByVal StrVal_CustomerLinkNo As String) As Boolean
+            ' The result stays False if Cls_Item.GetGroupNo throws.
+            Dim BlnRtn As Boolean = False
+            Try
+
+                ' This lookup is tied to Style_Hyakaten02Info. The Kagu class sets its group by
+                ' number through its GroupNo property instead.
+                BlnRtn = Cls_Item.GetGroupNo(StrVal_CustomerLinkNo, CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_Hyakaten02Info)
+            Catch ex As Exception
+            End Try
+            Return BlnRtn
+        End Function
+        '*****************************************************************
+        '*  グループインフォーセット
+        '*  引数:ClsVal_GroupInfo()
+        '*  機能
+        '*
+        '*  履歴
+        '  2011.01.17  作成
+        '*****************************************************************
+        Public Sub SetGroupInfo(ByVal ClsVal_GroupInfo As CYRIBEXSystemTable.CYRIBEXCustomerGroupItem_Info)
+            Try
+
+                Cls_Item.GroupItemInfo = ClsVal_GroupInfo    'グループ情報ポイント設定
+            Catch ex As Exception
+            End Try
+        End Sub
+        '*****************************************************************
+        '*  サンプルデータ取得
+        '*
+        '*  引数:
+        '*       IntVal_HeaderStyle:項目ヘッダースタイル
+        '*       IntVal_HeaderStyleCtrlIndex:項目ヘッダーコントロールリスト№
+        '*  戻値:サンプルデータ
+        '*  機能:
+        '*  備考:
+        '*
+        '*  履歴:
+        '*                                          2009.05.08:作成
+        '*****************************************************************
+        Public Function GetSampleData(ByVal IntVal_HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE, _
+                                      ByVal IntVal_HeaderStyleCtrlIndex As Integer) As String
+            Dim StrRet As String = Nothing
+            Try
+
+                Select Case IntVal_HeaderStyle
+                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+
+                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+
+                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+
+                End Select
+            Catch ex As Exception
+            Finally
+            End Try
+            Return StrRet
+        End Function
+
+
+    End Class
+
+
+    Partial Public Class CYRIBEXUriage_Kagu
+        Implements System.IDisposable
+
+        Private Const StrCstCls_MyName As String = "Kagu"
+
+#Region "宣言領域"
+        Private Cls_Item As CYRIBEXUriageDenpyou.CYRIBEXUriageItemInfo = Nothing   '掛け売上アイテム情報
+        Private Cls_UriageDenpyou As CYRIBEXUriageDenpyou = Nothing
+
+        '****************************************************************************************************
+        '*  家具売上情報
+        '*
+        '*  引数:
+        '*  戻値:
+        '*  機能:
+        '*  履歴:
+        '*  　   2017.02.02:修正
+        '****************************************************************************************************
+        Private IntCls_StyleNo As Integer = 0 '登録データインデックス
+#End Region
+
+#Region "処理領域"
+        Public Sub New()
+            ' If either constructor call throws, the error is swallowed and the field stays
+            ' Nothing. Dispose checks for Nothing, and Set_Item catches the error, but the
+            ' properties below read Cls_Item without a check.
+            Try
+                Cls_Item = New CYRIBEXUriageDenpyou.CYRIBEXUriageItemInfo(CYRIBEXUriageDenpyou.CYRIBEXUriage_D_Style.Style_D_Kagu, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kagu, StrCstCls_MyName)
+                Cls_UriageDenpyou = New CYRIBEXUriageDenpyou
+
+            Catch ex As Exception
+            Finally
+            End Try
+        End Sub
+        ''' <summary>
+        ''' Each field is checked for Nothing and then cleared, so a second call to Dispose does
+        ''' nothing. Cls_UriageDenpyou is only released here and is not disposed.
+        ''' </summary>
+        Public Overridable Sub Dispose() Implements System.IDisposable.Dispose
+            Try
+                If Cls_Item Is Nothing = False Then
+                    Cls_Item.Dispose()
+                    Cls_Item = Nothing
+                End If
+                If Cls_UriageDenpyou Is Nothing = False Then
+                    Cls_UriageDenpyou = Nothing
+                End If
+            Catch ex As Exception
+            Finally
+            End Try
+        End Sub
+        Public Property GroupNo() As Integer
+            Get
+                Return Cls_Item.IntCls_GroupNo
+            End Get
+            Set(ByVal value As Integer)
+                ' The number is stored before the lookup, and this setter has no Try. If the
+                ' lookup throws, the error reaches the caller with IntCls_GroupNo already changed
+                ' and Cls_GroupItem still holding the old entry.
+                Cls_Item.IntCls_GroupNo = value
+                ' This keeps Cls_GroupItem matched to the group number. Code that sets
+                ' IntCls_GroupNo directly leaves Cls_GroupItem unchanged.
+                Cls_Item.Cls_GroupItem = Mdl_Common.ClsPub_Table.MyCustomerGroupInfo.Cls_Item(value)   'グループ情報セット
+
+            End Set
+        End Property
+        Public Property PrinterInformationFolder As String
+            Get
+                Return Cls_Item.Cls_PrinterInfo.InformationFolder
+            End Get
+            Set(ByVal value As String)
+                Cls_Item.Cls_PrinterInfo.InformationFolder = value
+            End Set
+        End Property
+        Public Property DenpyoReadStructureInformationFolder As String
+            Get
+                Return Cls_Item.Cls_DenpyoReadStructureInfo.StdInformationFolder
+            End Get
+            Set(ByVal value As String)
+                Cls_Item.Cls_DenpyoReadStructureInfo.StdInformationFolder = value
+            End Set
+        End Property
+
+        Public ReadOnly Property PrintStateMaxIndex As Integer
+            Get
+                ' 39 is the highest index Set_Item accepts, so a layout for this slip needs 40
+                ' entries (0 through 39). Keep this value in step with the Select in Set_Item.
+                Return 39
+            End Get
+        End Property
+
+        '*****************************************************************
+        '*  レイアウト設定
+        '*
+        '*  VAL1:IntVal_Index As Integer	    :   設定レイアウト情報インデックス
+        '*  RET1:ClsRef_Item As NSDPPI_ItemInfo	:   設定レイアウト
+        '*  機能
+        '*
+        '*  履歴
+        '*                                          2009.03.04:作成
+        '*****************************************************************
+        Public Function Set_Item(ByVal IntVal_Index As Integer, _
+                                 ByRef ClsRef_Item As CYRIBEXPrinterPrintInfo.NSDPPI_ItemInfo) As Boolean
+            ' Fills one layout entry for the given index. It returns False for an unknown index
+            ' and True otherwise.
+            Dim BlnRet As Boolean = True
+            Dim BlnPrint As Boolean                                                 '印字する／しない
+            Dim StrItemName As String = Nothing                                     '項目名
+            Dim IntItemStyle As CYRIBEXClass.CYRIBEX_PrintOutItem_Style = Nothing           '項目構造
+            Dim SngPrintX As Single = 0.0!                                          'X位置
+            Dim SngPrintY As Single = 0.0!                                          'Y位置
+            Dim IntHorizontalSettingStyle As CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style = Nothing
+            Dim SngPrintWidthCount As Single = 0.0!                                 '幅（文字数） 
+            Dim IntPrintWidthAlign As CYRIBEXClass.CYRIBEX_HorizontalAlignment = Nothing    '印字文字列
+            Dim IntPrintFixCount As Integer = 0                                     '文字数
+            Dim IntPrintFixCountAlign As CYRIBEXClass.CYRIBEX_HorizontalAlignment = Nothing '文字数位置
+            Dim IntHorizontalMaxCount As Integer = 0                                '最大列数
+            Dim SngPrintWidthSpace As Single = 0.0!                                 '列間隔
+            Dim SngPrintRowCount As Single = 1.0!                                   '行数
+            Dim IntPrintRowAlign As CYRIBEXClass.CYRIBEX_VerticalAlignment = CYRIBEXClass.CYRIBEX_VerticalAlignment.Top       '行の整列
+            Dim IntVerticalMaxCount As Integer = 0                                  '最大行数
+            Dim SngPrintAddX As Single = 0.0!                                       'X軸追加
+            Dim SngPrintAddY As Single = 0.0!                                       'Y軸追加
+            Dim ClsPrnFont As CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo = Nothing           'フォント情報
+            Dim IntMaxPrintDataCount As Integer = 1                                 '最大印字データ件数
+            Dim IntMaxMeisaiCount As Integer                                        '最大明細件数
+            Dim StrSampleData As String = Nothing
+            Dim IntSamplePrint As CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal    'サンプルデータ設定
+            Dim SngPrintAddAfterX As Single = 0.0!                                  'X軸追加
+            Dim SngPrintAddAfterY As Single = 0.0!                                  'Y軸追加
+            Dim StrAddBeforeString As String = Nothing
+            Dim StrAddAfterString As String = Nothing
+            Dim BlnPrint_DayChange As Boolean = False                               '日付変換
+            Dim StrPrint_DayChangeFormat As Object = Nothing                        '日付変換書式
+            Try
+
+                ' Every setting is reset at the top, so each case only assigns what differs from
+                ' the defaults. The defaults are: printed, data style, width-based, one row, top
+                ' aligned and one data entry.
+                BlnPrint = True
+                StrItemName = Nothing
+                IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
+                SngPrintX = 0.0!
+                SngPrintY = 0.0!
+                IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                SngPrintWidthCount = 0.0!
+                IntPrintWidthAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                IntPrintFixCount = 0
+                IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                IntHorizontalMaxCount = 0
+                SngPrintWidthSpace = 0.0!
+                SngPrintRowCount = 1.0!
+                IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Top
+                IntVerticalMaxCount = 0
+                SngPrintAddX = 0.0!
+                SngPrintAddY = 0.0!
+                ClsPrnFont = Nothing
+                IntMaxPrintDataCount = 1
+                StrSampleData = Nothing
+                IntSamplePrint = CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal
+                SngPrintAddAfterX = 0.0!
+                SngPrintAddAfterY = 0.0!
+                StrAddBeforeString = Nothing
+                StrAddAfterString = Nothing
+                BlnPrint_DayChange = False                               '日付変換
+                StrPrint_DayChangeFormat = Nothing                        '日付変換書式
+                ' The detail row count normally comes from the item info.
+                IntMaxMeisaiCount = Cls_Item.IntCls_MaxMeisaiCount '最大明細件数
+                Select Case Cls_Item.IntCls_DenpyouStyleNo
+                    ' Style number 0 caps the detail rows at 6, whatever IntCls_MaxMeisaiCount
+                    ' holds.
+                    Case 0
+                        IntMaxMeisaiCount = 6
+                End Select
+
+                Select Case IntVal_Index
+                    ' Indices 0, 13, 27 and 37 are group titles (Style_Name, not printed). They
+                    ' split the list into header, detail, footer and other items.
+                    Case 0
+                        IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        BlnPrint = False
+                        StrItemName = "ヘッダー情報"
+
+                    Case 1
+                        StrItemName = "得意先№"
+                        SngPrintX = 12.0!
+                        SngPrintY = 4.0!
+                        StrSampleData = "99999"
+                        SngPrintWidthCount = 10.0!
+
+                    Case 2
+                        StrItemName = "得意先名"
+                        SngPrintX = 21.0!
+                        SngPrintY = 1.0!
+                        ' The sample has four comma-separated parts, one for each of the four rows
+                        ' set below.
+                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ----- 得意先名(1) ----- *,* ----- 得意先名(2) ----- *,* ----- 得意先名(3) ----- *,* ----- 得意先名(4) ----- *", vbNewLine)
+                        SngPrintRowCount = 4.0!
+                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        SngPrintWidthCount = 27.0!
+
+                    Case 3
+                        StrItemName = "営業所コード"
+                        SngPrintX = 12.0!
+                        SngPrintY = 6.0!
+                        StrSampleData = "99999"
+                        SngPrintWidthCount = 10.0!
+
+                    Case 4
+                        StrItemName = "営業所名"
+                        SngPrintX = 21.0!
+                        SngPrintY = 5.0!
+                        ' Two sample parts match the two rows.
+                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ----- 営業所名(1) ----- *,* ----- 営業所名(2) ----- *", vbNewLine)
+                        SngPrintRowCount = 2.0!
+                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        SngPrintWidthCount = 27.0!
+
+                    Case 5
+                        StrItemName = "取引区分"
+                        SngPrintX = 54.0!
+                        SngPrintY = 5.8!
+                        StrSampleData = "99999"
+                        SngPrintWidthCount = 5.0!
+
+                    Case 6
+                        StrItemName = "注文番号"
+                        SngPrintX = 59.5!
+                        SngPrintY = 5.8!
+                        StrSampleData = "9999999"
+                        SngPrintWidthCount = 7.0!
+
+                    Case 7
+                        StrItemName = "ご注文者"
+                        SngPrintX = 67.0!
+                        SngPrintY = 5.8!
+                        StrSampleData = "*--ご注文者--*"
+                        SngPrintWidthCount = 14.0!
+
+                    Case 8
+                        StrItemName = "取引先コード"
+                        SngPrintX = 80.5!
+                        SngPrintY = 5.8!
+                        StrSampleData = "*TCode*"
+                        SngPrintWidthCount = 7.0!
+
+                    Case 9
+                        StrItemName = "取引先名"
+                        SngPrintX = 74.0!
+                        SngPrintY = 1.0!
+                        ' Three sample parts match the three rows.
+                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ------- 取引先名(1) ------- *,* ------- 取引先名(2) ------- *,* ------- 取引先名(3) ------- *", vbNewLine)
+                        SngPrintRowCount = 3.0!
+                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        SngPrintWidthCount = 31.0!
+
+                    Case 10
+                        StrItemName = "明細備考名"
+                        SngPrintX = 75.0!
+                        SngPrintY = 10.0!
+                        StrSampleData = "*-明細備考名-*"
+                        SngPrintWidthCount = 14.0!
+
+                    Case 11
+                        StrItemName = "発行年月日"
+                        SngPrintX = 88.0!
+                        SngPrintY = 5.8!
+                        BlnPrint_DayChange = True
+                        ' "yyMMdd" produces 6 characters, matching the width of 6 and the 6-digit
+                        ' sample.
+                        StrPrint_DayChangeFormat = "yyMMdd"
+                        StrSampleData = "999999"
+                        SngPrintWidthCount = 6.0!
+                        ' A space of 1 is added between characters here, as for the fixed-count
+                        ' fields below.
+                        SngPrintWidthSpace = 1.0!
+
+                    Case 12
+                        StrItemName = "伝票番号"
+                        SngPrintX = 95.0!
+                        SngPrintY = 5.8!
+                        StrSampleData = "99999999999"
+                        SngPrintWidthCount = 11.0!
+
+                    Case 13
+                        IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        BlnPrint = False
+                        StrItemName = "明細情報"
+
+                    Case 14
+                        StrItemName = "商品№"
+                        SngPrintX = 12.0!
+                        SngPrintY = 11.0!
+                        StrSampleData = "99999"
+                        SngPrintWidthCount = 10.0!
+                        ' From here to index 26, each field repeats once per detail row, with
+                        ' Sng_Print_AddY of 2 between rows. With 6 rows, 商品№ is placed at Y 11,
+                        ' 13, 15, 17, 19 and 21, which stays above the footer items starting at Y
+                        ' 23.5.
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    Case 15
+                        StrItemName = "品名"
+                        SngPrintX = 21.0!
+                        SngPrintY = 11.0!
+                        StrSampleData = "* -------- 品名 --------- *"
+                        SngPrintWidthCount = 27.0!
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    Case 16
+                        StrItemName = "規格"
+                        SngPrintX = 12.0!
+                        ' 規格 takes the second line of each detail row, below 品名 and starting at
+                        ' the same X as 商品№.
+                        SngPrintY = 12.0!
+                        StrSampleData = "* ------------- 規格 ------------- *"
+                        SngPrintWidthCount = 36.0!
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    ' Each corrected value sits one line above its plain value in the same column.
+                    ' 訂正数量 is at Y 11 over 数量 at Y 12, both at X 48. Amounts at X 66 and sale
+                    ' amounts at X 97 follow the same pattern.
+                    Case 17
+                        StrItemName = "訂正数量"
+                        SngPrintX = 48.0!
+                        SngPrintY = 11.0!
+                        StrSampleData = "99999"
+                        ' In fixed-count style the field holds IntPrintFixCount characters, right
+                        ' aligned. The sample "99999" has the same 5 characters.
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntPrintFixCount = 5
+                        SngPrintWidthSpace = 1.0!
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    Case 18
+                        StrItemName = "数量"
+                        SngPrintX = 48.0!
+                        SngPrintY = 12.0!
+                        StrSampleData = "99999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntPrintFixCount = 5
+                        SngPrintWidthSpace = 1.0!
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    Case 19
+                        StrItemName = "引合"
+                        SngPrintX = 53.0!
+                        SngPrintY = 11.0!
+                        ' Two sample parts match the two rows of this field.
+                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1*,*2*", vbNewLine)
+                        SngPrintRowCount = 2.0!
+                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        SngPrintWidthCount = 3.0!
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    Case 20
+                        StrItemName = "単価"
+                        SngPrintX = 56.0!
+                        SngPrintY = 12.0!
+                        StrSampleData = "9999999999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        ' 10 characters, matching the sample "9999999999".
+                        IntPrintFixCount = 10
+                        SngPrintWidthSpace = 1.0!
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    Case 21
+                        StrItemName = "訂正金額"
+                        SngPrintX = 66.0!
+                        SngPrintY = 11.0!
+                        StrSampleData = "99999999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        ' 8 characters, matching the sample "99999999". The other amount fields
+                        ' use the same count.
+                        IntPrintFixCount = 8
+                        SngPrintWidthSpace = 1.0!
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    Case 22
+                        StrItemName = "金額"
+                        SngPrintX = 66.0!
+                        SngPrintY = 12.0!
+                        StrSampleData = "99999999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntPrintFixCount = 8
+                        SngPrintWidthSpace = 1.0!
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    Case 23
+                        StrItemName = "売単価"
+                        SngPrintX = 89.0!
+                        SngPrintY = 12.0!
+                        StrSampleData = "99999999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntPrintFixCount = 8
+                        SngPrintWidthSpace = 1.0!
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    Case 24
+                        StrItemName = "訂正売価金額"
+                        SngPrintX = 97.0!
+                        SngPrintY = 11.0!
+                        StrSampleData = "99999999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntPrintFixCount = 8
+                        SngPrintWidthSpace = 1.0!
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    Case 25
+                        StrItemName = "売価金額"
+                        SngPrintX = 97.0!
+                        SngPrintY = 12.0!
+                        StrSampleData = "99999999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntPrintFixCount = 8
+                        SngPrintWidthSpace = 1.0!
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    Case 26
+                        StrItemName = "明細備考"
+                        SngPrintX = 75.0!
+                        SngPrintY = 11.0!
+                        ' Two sample parts match the two rows. The field shares X 75 with 明細備考名 in
+                        ' the header.
+                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*明細備考(1)-*,*明細備考(2)-*", vbNewLine)
+                        SngPrintRowCount = 2.0!
+                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        SngPrintWidthCount = 14.0!
+                        IntMaxPrintDataCount = IntMaxMeisaiCount
+                        SngPrintAddY = 2.0!
+
+                    Case 27
+                        IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        BlnPrint = False
+                        StrItemName = "フッター情報"
+
+                    Case 28
+                        StrItemName = "摘要1"
+                        SngPrintX = 12.0!
+                        SngPrintY = 23.5!
+                        ' Two sample parts match the two rows. 摘要2 sits 3 lower, at Y 26.5.
+                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 摘要1(1) ---------- *,* ---------- 摘要1(2) ---------- *", vbNewLine)
+                        SngPrintRowCount = 2.0!
+                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        SngPrintWidthCount = 34.0!
+
+                    Case 29
+                        StrItemName = "摘要2"
+                        SngPrintX = 12.0!
+                        SngPrintY = 26.5!
+                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 摘要2(1) ---------- *,* ---------- 摘要2(2) ---------- *", vbNewLine)
+                        SngPrintRowCount = 2.0!
+                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        SngPrintWidthCount = 34.0!
+
+                    ' The totals use the same X positions and character counts as the detail
+                    ' columns: 5 at X 48, and 8 at X 66 and X 97. Plain totals are at Y 24.0 and
+                    ' corrected totals at Y 25.8.
+                    Case 30
+                        StrItemName = "数量合計"
+                        SngPrintX = 48.0!
+                        SngPrintY = 24.0!
+                        StrSampleData = "99999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntPrintFixCount = 5
+                        SngPrintWidthSpace = 1.0!
+
+                    Case 31
+                        StrItemName = "訂正数量合計"
+                        SngPrintX = 48.0!
+                        SngPrintY = 25.8!
+                        StrSampleData = "99999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntPrintFixCount = 5
+                        SngPrintWidthSpace = 1.0!
+
+                    Case 32
+                        StrItemName = "金額合計"
+                        SngPrintX = 66.0!
+                        SngPrintY = 24.0!
+                        StrSampleData = "99999999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntPrintFixCount = 8
+                        SngPrintWidthSpace = 1.0!
+
+                    Case 33
+                        StrItemName = "訂正金額合計"
+                        SngPrintX = 66.0!
+                        SngPrintY = 25.8!
+                        StrSampleData = "99999999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntPrintFixCount = 8
+                        SngPrintWidthSpace = 1.0!
+
+                    Case 34
+                        StrItemName = "売価金額合計"
+                        SngPrintX = 97.0!
+                        SngPrintY = 24.0!
+                        StrSampleData = "99999999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntPrintFixCount = 8
+                        SngPrintWidthSpace = 1.0!
+
+                    Case 35
+                        StrItemName = "訂正売価金額合計"
+                        SngPrintX = 97.0!
+                        SngPrintY = 25.8!
+                        StrSampleData = "99999999"
+                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntPrintFixCount = 8
+                        SngPrintWidthSpace = 1.0!
+
+                    Case 36
+                        StrItemName = "受領年月日"
+                        SngPrintX = 75.3!
+                        SngPrintY = 24.2!
+                        BlnPrint_DayChange = True
+                        ' "yy MM dd" produces 8 characters, the same as the sample "99 99 99".
+                        StrPrint_DayChangeFormat = "yy MM dd"
+                        StrSampleData = "99 99 99"
+                        IntPrintFixCount = 10
+                        SngPrintWidthSpace = 1.05!
+
+                    Case 37
+                        IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        BlnPrint = False
+                        StrItemName = "その他情報"
+
+                    ' The other items are not printed, but their entries still keep a position,
+                    ' row count and sample.
+                    Case 38
+                        StrItemName = "自社伝票№"
+                        BlnPrint = False
+                        SngPrintX = 6.0!
+                        SngPrintY = 1.0!
+                        ' Two lines for the two rows, aligned to the bottom.
+                        StrSampleData = "0000" & vbNewLine & "0001"
+                        SngPrintRowCount = 2.0!
+                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        SngPrintWidthCount = 5.0!
+
+                    Case 39
+                        StrItemName = "請求日"
+                        BlnPrint = False
+                        SngPrintX = 64.0!
+                        SngPrintY = 28.0!
+                        BlnPrint_DayChange = True
+                        ' "yyyy/MM/dd" produces 10 characters, matching the width and the sample.
+                        StrPrint_DayChangeFormat = "yyyy/MM/dd"
+                        StrSampleData = "9999/99/99"
+                        SngPrintWidthCount = 10.0!
+
+                    Case Else
+                        ' An unknown index returns False. The entry below is still created and
+                        ' filled with the default settings.
+                        BlnRet = False
+                End Select
+
+                If ClsRef_Item Is Nothing = True Then
+                    ' Slots made by ReDim start as Nothing. The entry created here is returned
+                    ' through ByRef.
+                    ClsRef_Item = New CYRIBEXPrinterPrintInfo.NSDPPI_ItemInfo
+                End If
+                With ClsRef_Item
+                    .Str_ItemName = StrItemName               '項目名
+                    .Int_ItemStyle = IntItemStyle             '項目構造
+                    .Bln_Print = BlnPrint                     '印字する／しない
+                    .Sng_Print_X = SngPrintX                  '印字Ｘ軸
+                    .Sng_Print_Y = SngPrintY                  '印字Ｙ軸
+                    .Sng_Print_Hosei_X = SngPrintAddAfterX    'Ｘ軸補正
+                    .Sng_Print_Hosei_Y = SngPrintAddAfterY    'Ｙ軸補正
+                    .Int_HorizontalSettingStyle = IntHorizontalSettingStyle
+                    .Sng_Print_Width_Count = SngPrintWidthCount      '設定幅（文字数）
+                    .Int_Print_Width_Align = IntPrintWidthAlign      '設定幅位置
+                    .Int_Print_FixCount = IntPrintFixCount      '設定文字数
+                    .Int_Print_FixCount_Align = IntPrintFixCountAlign      '設定文字数位置
+                    .Sng_Print_Width_Space = SngPrintWidthSpace             '幅間空白（文字数）
+                    .Int_HorizontalMaxCount = IntHorizontalMaxCount        '最大列数
+                    .Sng_Print_Row_Count = SngPrintRowCount               '行数
+                    .Int_Print_Row_Align = IntPrintRowAlign       '行の位置
+                    .Int_VerticalMaxCount = IntVerticalMaxCount                '最大行数
+                    .Sng_Print_AddX = SngPrintAddX                            'X軸追加
+                    .Sng_Print_AddY = SngPrintAddY                           'Y軸追加
+                    .Str_Add_BeforeString = StrAddBeforeString                       '前に追加する文字列
+                    .Str_Add_AfterString = StrAddAfterString                       '後に追加する文字列
+                    .Bln_DayChange = BlnPrint_DayChange                       '日付変換
+                    ' The format is held in an Object variable and converted to String only here.
+                    .Str_DayChangeFormat = CStr(StrPrint_DayChangeFormat)                       '日付変換書式
+                    If ClsPrnFont Is Nothing = True Then    'フォント設定
+                        .Cls_Font = Nothing
+                    Else
+                        ' Each entry gets its own clone of the font, so changing one item's font
+                        ' does not change another's.
+                        .Cls_Font = DirectCast(ClsPrnFont.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                    End If
+                    .Int_MaxPrintDataCount = IntMaxPrintDataCount             '最大印字データ件数
+                    ' ReDim discards any earlier print data. There is one slot per data entry: a
+                    ' count of 6 gives slots 0 to 5, and a count of 0 gives an empty array.
+                    ReDim .Str_PrintData(IntMaxPrintDataCount - 1)            '印字データ
+                    ' The strikethrough arrays are sized the same way, so index i in all three
+                    ' arrays refers to the same data entry.
+                    ReDim .Int_StrikethroughLineStyle(IntMaxPrintDataCount - 1)
+                    ReDim .Bln_StrikethroughLine(IntMaxPrintDataCount - 1)
+                    .Str_SampleData = StrSampleData
+                    .Int_SampleDataStyle = IntSamplePrint
+                End With
+            Catch ex As Exception
+            End Try
+            Return BlnRet
+        End Function
+#End Region
+
+    End Class
+End Class

@@ -1,0 +1,4 @@
+Partial Class Dialog_TankaWrite
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class SFrm_Tanka
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents TSMI_File As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_Write As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_New As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSMI_End As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_Visible As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_InputTxtSize As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_InputTxtSize_01 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_InputTxtSize_02 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_InputTxtSize_03 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_InputTxtSize_04 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_InputTxtSize_05 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_InputTxtSize_06 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_DispColor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSMI_DispSize As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_Size_Normal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_Size_Middle As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_Size_Large As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_ChangeNo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_HELP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMI_HELP_Contents As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSMI_HELP_HP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSMI_HELP_Version As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents P_SelectStd As System.Windows.Forms.Panel
+    Friend WithEvents Cmb_SelectStd As System.Windows.Forms.ComboBox
+    Friend WithEvents Lbl_SelectStd As System.Windows.Forms.Label
+    Friend WithEvents GB_Tanka As SyneLin.CYRIBEXGroupBox
+    Friend WithEvents Btn_OutPut As System.Windows.Forms.Button
+    Friend WithEvents Btn_Delete As System.Windows.Forms.Button
+    Friend WithEvents Btn_Edit As System.Windows.Forms.Button
+    Friend WithEvents LV_Data As System.Windows.Forms.ListView
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents GB_Search As SyneLin.CYRIBEXGroupBox
+    Friend WithEvents P_Search As System.Windows.Forms.Panel
+    Friend WithEvents P_NUD As System.Windows.Forms.Panel
+    Friend WithEvents NUD_DispData As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Btn_FirstData As System.Windows.Forms.Button
+    Friend WithEvents Btn_NextData As System.Windows.Forms.Button
+    Friend WithEvents Btn_BeforeData As System.Windows.Forms.Button
+    Friend WithEvents Lbl_MaxDataCount As System.Windows.Forms.Label
+    Friend WithEvents Btn_LastData As System.Windows.Forms.Button
+    Friend WithEvents Txt_Search05 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_Search04 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_Search03 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_Search02 As System.Windows.Forms.TextBox
+    Friend WithEvents Cmb_SearchKeyName As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,4 @@
+Partial Class SFrm_Main
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,140 @@
+Public Class NSDG_TypeC
+
+    ' Enum Define
+    Public Enum CYRIBEXDirectionIndex
+        ''' <summary>
+        ''' Only Last_First reverses the scan. First_Last, or any other value, scans upward from
+        ''' Index_No.
+        ''' </summary>
+        First_Last
+        Last_First
+    End Enum
+    Public Enum CYRIBEXButtonKind
+        ''' <summary>
+        ''' Button_Unknown is 0, the value an unassigned variable of this type holds.
+        ''' </summary>
+        Button_Unknown
+        Button_Help
+        Button_Write
+    End Enum
+    Public Enum SyneLinIndex
+        Index_No
+        Index_HinName
+        Index_Reference
+        Index_MeisaiBikou
+        Index_Bikou
+        Index_DGetCode
+        Index_Memo
+        Index_UseKind
+        Index_LinkDataParentID
+        Index_DataInputLastDay
+
+        ''' <summary>
+        ''' MaxIndex is the scan's upper bound, here 9 (members 0 to 9). A field added after
+        ''' Index_DataInputLastDay needs MaxIndex moved onto it.
+        ''' </summary>
+        MaxIndex = Index_DataInputLastDay
+    End Enum
+
+    ' Public Define
+    Public Sub New()
+
+        ' この呼び出しは、Windows フォーム デザイナで必要です。
+        InitializeComponent()
+
+        ' InitializeComponent() 呼び出しの後で初期化を追加します。
+
+    End Sub
+
+    ''' <summary>
+    ''' Default makes panel(index) shorthand for Ctrl_Label(index).
+    ''' </summary>
+    Default Public Property Ctrl_Label(ByVal IntVal_Index As NSDG_TypeC.SyneLinIndex) As System.Windows.Forms.Label
+        Get
+            Ctrl_Label = Nothing
+        End Get
+        Set(ByVal Value As System.Windows.Forms.Label)
+
+        End Set
+    End Property
+
+    Public Property Ctrl_Txt(ByVal IntVal_Index As NSDG_TypeC.SyneLinIndex) As System.Windows.Forms.TextBox
+
+        Get
+            Ctrl_Txt = Nothing
+        End Get
+        Set(ByVal Value As System.Windows.Forms.TextBox)
+
+        End Set
+
+    End Property
+
+    Public Property Ctrl_Cmb(ByVal IntVal_Index As NSDG_TypeC.SyneLinIndex) As System.Windows.Forms.ComboBox
+
+        Get
+            Ctrl_Cmb = Nothing
+            IntVal_Index = IntVal_Index
+        End Get
+        Set(ByVal Value As System.Windows.Forms.ComboBox)
+            IntVal_Index = IntVal_Index
+        End Set
+
+    End Property
+
+    Public Property Ctrl_Button(ByVal IntVal_ButtonKind As NSDG_TypeC.CYRIBEXButtonKind, ByVal IntVal_Index As NSDG_TypeC.SyneLinIndex) As System.Windows.Forms.Button
+
+        Get
+            Ctrl_Button = Nothing
+        End Get
+        Set(ByVal Value As System.Windows.Forms.Button)
+
+        End Set
+
+    End Property
+
+    ''' <summary>
+    ''' Returns the first enabled text field in the chosen direction. Index_No is the result both
+    ''' when no field is enabled and when the scan throws, because the exception is discarded.
+    ''' </summary>
+    Public Function GetUsedTextIndex(ByVal IntVal_Direction As NSDG_TypeC.CYRIBEXDirectionIndex) As NSDG_TypeC.SyneLinIndex
+
+        Dim Val_Result As NSDG_TypeC.SyneLinIndex = NSDG_TypeC.SyneLinIndex.Index_No
+
+        Try
+
+            Dim Val_Start As Integer = 0
+            Dim Val_End As Integer = SyneLinIndex.MaxIndex
+            Dim Val_Step As Integer = 1
+
+            Select Case IntVal_Direction
+                Case NSDG_TypeC.CYRIBEXDirectionIndex.Last_First
+                    ' Last_First walks 9 down to 0, so it yields the highest-numbered enabled
+                    ' field.
+                    Val_Start = SyneLinIndex.MaxIndex
+                    Val_End = NSDG_TypeC.SyneLinIndex.Index_No
+                    Val_Step = -1
+            End Select
+
+
+            Dim Val_Index As Integer
+            For Val_Index = Val_Start To Val_End Step Val_Step
+
+                With Ctrl_Txt(Val_Index)
+                    If .Enabled = True Then
+
+                        Val_Result = Val_Index
+
+                        Exit For
+
+                    End If
+                End With
+
+            Next
+        Catch ex As Exception
+
+        End Try
+
+        GetUsedTextIndex = Val_Result
+    End Function
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class SFrm_UriagesyuukeiMain
+    Inherits System.Windows.Forms.Form
+
+End Class
