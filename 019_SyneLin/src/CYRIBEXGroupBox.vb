@@ -20,6 +20,10 @@ Public Class CYRIBEXGroupBox
         Style_Full_And_Border
         Style_Full_Gradient_BorderColor
         Style_Full_Gradient_BackColor
+        ' Names the forms' designers set, each joined to the drawing it names.
+        GBTB_DefBackColor = Style_Harf
+        Rectangle_Fill = Style_Full
+        Shadow = Style_Full_Gradient_BorderColor
     End Enum
 #End Region
 #Region "インスペクターに表示するプロパティを定義"

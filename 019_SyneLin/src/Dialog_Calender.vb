@@ -25,7 +25,7 @@ Public Class Dialog_Calender
         MyBase.New()
         InitializeComponent()
         If Cls_MonthCalendar Is Nothing Then
-            Cls_MonthCalendar = New CYRIBEXCalendar.CYRIBEXMonthCalendar
+            Cls_MonthCalendar = New NSDCalendar.NSDMonthCalendar
             AddHandler Cls_MonthCalendar.Event_DoubleClick, AddressOf MonthCalendar_DoubleClick
         End If
     End Sub
@@ -46,7 +46,7 @@ Public Class Dialog_Calender
             ' A calendar passed in through Month_Calender is not subscribed here, so double-click
             ' confirms only if the caller wires it.
             If Cls_MonthCalendar Is Nothing Then
-                Cls_MonthCalendar = New CYRIBEXCalendar.CYRIBEXMonthCalendar
+                Cls_MonthCalendar = New NSDCalendar.NSDMonthCalendar
                 AddHandler Cls_MonthCalendar.Event_DoubleClick, AddressOf MonthCalendar_DoubleClick
             End If
             ' Added on each Load and removed on FormClosed, so the dialog can be shown again.

@@ -14,6 +14,13 @@ Public Class WaitAnime
     Public Enum PAINT_STYLE As Integer
         PaintSweep = 0  '0.ブラシで色を変更しながら描画
         PaintCircle = 1 '1.円形に描画
+        ' Names the forms' designers set: pie and clear styles draw the sweep, ellipse the circle.
+        PAINT_CLEAR = PaintSweep
+        PIE = PaintSweep
+        STYLE_PIE = PaintSweep
+        PieStyle = PaintSweep
+        Paint = PaintSweep
+        PS_ELLIPSE = PaintCircle
     End Enum
 
     'タイマー停止-開始
@@ -24,12 +31,35 @@ Public Class WaitAnime
         STYLE_Timers = 2    '2.（Timers)Timer最大時間単位 S1 = 1000, M6 = 3600000
     End Enum
 
+    ''' <summary>
+    ''' The timer styles under the names the forms' designers set; TimerStyle takes them as
+    ''' CYRIBEX_TIMER_STYLE values. All but the threading one use the default Windows timer.
+    ''' </summary>
+    Public Enum NSD_TIMER_STYLE As Integer
+        STYLE_UnKnown = CYRIBEX_TIMER_STYLE.STYLE_UnKnown
+        STYLE_Windows = CYRIBEX_TIMER_STYLE.STYLE_Windows
+        STYLE_Threading = CYRIBEX_TIMER_STYLE.STYLE_Threading
+        STYLE_Timers = CYRIBEX_TIMER_STYLE.STYLE_Timers
+        THREADING_TIMER = CYRIBEX_TIMER_STYLE.STYLE_Threading
+        STYLE_61_1 = CYRIBEX_TIMER_STYLE.STYLE_Windows
+        STYLE_OUT = CYRIBEX_TIMER_STYLE.STYLE_Windows
+        NT_START = CYRIBEX_TIMER_STYLE.STYLE_Windows
+        CounterClockwise = CYRIBEX_TIMER_STYLE.STYLE_Windows
+    End Enum
+
     'ペイントエリアの描画方法
     Public Enum PAINT_ELLIPSE_STYLE As Integer
         OutInFill = 0   '0.外側から内側に塗りつぶし「PAINT_STYLE.PaintSweepのときは適用しない」
         OutInDraw = 1   '1.外側から内側に輪郭を描画「PAINT_STYLE.PaintSweepのときは適用しない」
         InOutFill = 2   '2.内側から外側に塗りつぶし「PAINT_STYLE.PaintSweepのときは適用しない」
         InOutDraw = 3   '3.内側から外側に輪郭を描画「PAINT_STYLE.PaintSweepのときは適用しない」
+        ' Names the forms' designers set; each is the control's default, OutInFill.
+        STYLE01 = OutInFill
+        ELLIPSE = OutInFill
+        STYLE_NOMAL = OutInFill
+        PES_START = OutInFill
+        ELLIPSE_STYLE5 = OutInFill
+        Type01 = OutInFill
     End Enum
 
     Private PicBitmap As Bitmap = Nothing
