@@ -3,7 +3,7 @@ Option Explicit On
 ''' <summary>
 ''' CheckBoxのコントロールプロパティクラス
 ''' </summary>
-Public Class NSDCheckBox
+Public Class CYRIBEXCheckBox
     Implements IDisposable
     Dim Cls_CheckBox As System.Windows.Forms.CheckBox = Nothing '' 制御対象のCheckBoxコントロール 
     Dim Cls_Label As System.Windows.Forms.Label = Nothing '' 関連するラベルコントロール（オプション） 
@@ -354,6 +354,15 @@ Public Class NSDCheckBox
                 Return CType(Cls_LabelCtrl(IntVal_Index), Control)
             End If
             Return Nothing
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' 関連するLabelコントロール（LabelCtrl の別名）
+    ''' </summary>
+    Public ReadOnly Property Label(ByVal IntVal_Index As Integer) As Control
+        Get
+            Return LabelCtrl(IntVal_Index)
         End Get
     End Property
 
