@@ -367,6 +367,15 @@ Public Class CYRIBEXCheckBox
     End Property
 
     ''' <summary>
+    ''' 関連するLabelコントロール（LabelCtrl の別名）
+    ''' </summary>
+    Public ReadOnly Property Item(ByVal IntVal_Index As Integer) As Control
+        Get
+            Return LabelCtrl(IntVal_Index)
+        End Get
+    End Property
+
+    ''' <summary>
     ''' NSDCheckBoxに関連するLabelコントロールを設定する
     ''' </summary>
     ''' <value>Arraylist</value>

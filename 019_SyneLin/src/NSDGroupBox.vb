@@ -17,6 +17,7 @@ Public Class NSDGroupBox
         Style_Full_Gradient_BackColor = CYRIBEXGroupBox_TextBackStyle.Style_Full_Gradient_BackColor
         '文字の下半分だけ塗る（枠線を文字の後ろで切る）
         None = Style_Harf
+        直角 = Style_Harf
         STYLE01 = Style_Harf
         STYLE_GROUPBOXREAL = Style_Harf
         ToumeiTextBack = Style_Harf
@@ -25,7 +26,8 @@ Public Class NSDGroupBox
         BackColor_1 = Style_Full
         BackColor_Only = Style_Full
         Solid = Style_Full
-        '文字を枠で囲む
+        '文字を枠で囲む（枠の下辺は開けて、上部だけ角を付ける）
+        上部だけ角を付ける = Style_Full_And_Border
         LeftUpperCorner = Style_Full_And_Border
         TextBox_Solid = Style_Full_And_Border
         TBS_EXTEND = Style_Full_And_Border
