@@ -257,8 +257,8 @@ Public Class CYRIBEXTextBox
 
             SetText_LostFocus()
 
-            ''フォーカスを得た時から変わったか
-            If String.Equals(StrCls_GotFocusText, Cls_TextBox.Text) = False Then
+            ''フォーカスを得た時から変わったか（Nothing と "" は同じ）
+            If StrCls_GotFocusText <> Cls_TextBox.Text Then
                 BlnCls_GotLostTextChange = True
                 ChangeOtherText()
             Else
