@@ -107,6 +107,9 @@ Public Class SyneLinTests
             txt.Text = "20240105"
             box.SetText_LostFocus()
             Assert.Equal("2024/01/05", txt.Text)
+            txt.Text = ""
+            box.SetText_LostFocus()
+            Assert.Equal(Date.Today.ToString("yyyy/MM/dd"), txt.Text)
         End Using
     End Sub
 

@@ -151,6 +151,7 @@ Public Class CYRIBEXTextBox
     Dim IntCls_BeforeTextChangeGotFocusCount As Integer = 0
     Dim BlnCls_MoneySetKanma As Boolean = False
     Dim BlnCls_LostFocusDataChange As Boolean = False
+    Dim BlnCls_NullDayChangeNow As Boolean = True
     Dim BlnCls_LostFocusChangeDataCheck As Boolean = False
     Dim BlnCls_GotFocusSelectedText As Boolean = False
     Dim BlnCls_GotLostTextChange As Boolean = False
@@ -523,7 +524,14 @@ Public Class CYRIBEXTextBox
                 Case INPUT_STRING.Number_Null_Equal_Zero
                     If StrText.Trim.Length = 0 Then StrText = "0"
                 Case INPUT_STRING.DateNo
-                    If BlnCls_LostFocusDataChange Then StrText = FormatDate(StrText)
+                    If BlnCls_LostFocusDataChange Then
+                        If StrText.Trim.Length = 0 Then
+                            '未入力は今日の日付にする（NullDayChangeNow = False の時は空のまま）
+                            If BlnCls_NullDayChangeNow Then StrText = DateTime.Today.ToString("yyyy/MM/dd")
+                        Else
+                            StrText = FormatDate(StrText)
+                        End If
+                    End If
                 Case INPUT_STRING.ZipCode
                     If BlnCls_LostFocusDataChange Then
                         Dim StrNum As String = StrText.Replace("-", "").Trim
@@ -1196,6 +1204,16 @@ Public Class CYRIBEXTextBox
         End Set
         Get
             Return BlnCls_LostFocusDataChange
+        End Get
+    End Property
+
+    ''' <summary>日付が未入力でフォーカスを失った時に今日の日付を入れるか</summary>
+    Public Property NullDayChangeNow As Boolean
+        Set(ByVal value As Boolean)
+            BlnCls_NullDayChangeNow = value
+        End Set
+        Get
+            Return BlnCls_NullDayChangeNow
         End Get
     End Property
 
