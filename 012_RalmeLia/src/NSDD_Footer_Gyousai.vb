@@ -124,7 +124,7 @@ Public Class NSDD_Footer_Gyousai
     ''' Txt_JisyaDenpyouNo is returned when it is the hit, when none is enabled, and when a lookup
     ''' throws.
     ''' </summary>
-    Public Function GetUsedTextIndex(ByVal IntVal_Direction As RalmeLia.NSDDirectionIndex) As NSDD_Footer_Gyousai.SyneLinIndex
+    Public Function GetUsedTextIndex(ByVal IntVal_Direction As RalmeLia.CYRIBEXDirectionIndex) As NSDD_Footer_Gyousai.SyneLinIndex
         GetUsedTextIndex = NSDD_Footer_Gyousai.SyneLinIndex.Txt_JisyaDenpyouNo
 
         Try
@@ -134,9 +134,9 @@ Public Class NSDD_Footer_Gyousai
             Dim intStep As Integer = 1
 
             Select Case IntVal_Direction
-                Case RalmeLia.NSDDirectionIndex.First_Last
+                Case RalmeLia.CYRIBEXDirectionIndex.First_Last
                     '  正方向（先頭から最後）
-                Case RalmeLia.NSDDirectionIndex.Last_First
+                Case RalmeLia.CYRIBEXDirectionIndex.Last_First
                     '  逆方向（最後から先頭）
                     intStart = NSDD_Footer_Gyousai.SyneLinIndex.MaxIndex
                     intEnd = NSDD_Footer_Gyousai.SyneLinIndex.Txt_JisyaDenpyouNo

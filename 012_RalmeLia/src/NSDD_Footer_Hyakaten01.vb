@@ -124,7 +124,7 @@ Public Class NSDD_Footer_Hyakaten01
     ''' Txt_JisyaDenpyouNo is returned when it is the hit, when none is enabled, and when a lookup
     ''' throws.
     ''' </summary>
-    Public Function GetUsedTextIndex(ByVal IntVal_Direction As RalmeLia.NSDDirectionIndex) As SyneLinIndex
+    Public Function GetUsedTextIndex(ByVal IntVal_Direction As RalmeLia.CYRIBEXDirectionIndex) As SyneLinIndex
         GetUsedTextIndex = SyneLinIndex.Txt_JisyaDenpyouNo
 
         Try
@@ -134,9 +134,9 @@ Public Class NSDD_Footer_Hyakaten01
             Dim intStep As Integer = 1
 
             Select Case IntVal_Direction
-                Case RalmeLia.NSDDirectionIndex.First_Last
+                Case RalmeLia.CYRIBEXDirectionIndex.First_Last
                     '  正方向（先頭から最後）
-                Case RalmeLia.NSDDirectionIndex.Last_First
+                Case RalmeLia.CYRIBEXDirectionIndex.Last_First
                     '  逆方向（最後から先頭）
                     intStart = SyneLinIndex.MaxIndex
                     intEnd = SyneLinIndex.Txt_JisyaDenpyouNo
