@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class MELRERA_Kagu
+Partial Class NSDC_Kagu
     Inherits System.Windows.Forms.UserControl
 
     ' UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Furniture input panel. Each field is addressed by its SyneLinIndex number.
 ''' </summary>
-Public Class MELRERA_Kagu
+Public Class NSDC_Kagu
 
     ' 入力項目番号
     Public Enum SyneLinIndex

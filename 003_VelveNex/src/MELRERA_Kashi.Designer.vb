@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class MELRERA_Kashi
+Partial Class NSDC_Kashi
     Inherits System.Windows.Forms.UserControl
 
     ' UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。

@@ -2,7 +2,7 @@
 ''' Rental input panel. Fields, labels, help labels and buttons all share one SyneLinIndex
 ''' numbering.
 ''' </summary>
-Public Class MELRERA_Kashi
+Public Class NSDC_Kashi
 
     ' 入力項目番号
     Public Enum SyneLinIndex

@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-Partial Class MELRERA_Otodoke
+Partial Class NSDC_Otodoke
     Inherits System.Windows.Forms.UserControl
 
     ' UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。

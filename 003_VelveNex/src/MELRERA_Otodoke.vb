@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Delivery destination panel with a list view and add/delete buttons as well as text fields.
 ''' </summary>
-Public Class MELRERA_Otodoke
+Public Class NSDC_Otodoke
 
     ' 入力項目番号
     Public Enum SyneLinIndex

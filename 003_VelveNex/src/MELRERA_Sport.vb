@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Sports goods input panel. Fields are reached by SyneLinIndex number.
 ''' </summary>
-Public Class MELRERA_Sport
+Public Class NSDC_Sport
 
     ' 入力項目番号
     Public Enum SyneLinIndex

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Public Class MELRERA_Turnaround
+Partial Public Class NSDC_Turnaround
     Inherits System.Windows.Forms.UserControl
 
     'UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。

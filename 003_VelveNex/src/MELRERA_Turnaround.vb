@@ -5,7 +5,7 @@
 ''' <remarks>
 ''' </remarks>
 ''' ----------------------------------------------------------------------------
-Public Class MELRERA_Turnaround 'Do Not Change Class Name
+Public Class NSDC_Turnaround 'Do Not Change Class Name
     Public Enum SyneLinIndex
         '一番先に調べる欄は 0 に置く
         Index_No                = 0

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class MELRERA_TypeC
+Partial Class NSDC_TypeC
     Inherits System.Windows.Forms.UserControl
 
     'ユーザーコントロールがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。

@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 Imports VelveNex.My.Resources
-Partial Public Class MELRERA_TypeC
+Partial Public Class NSDC_TypeC
 
     '列挙型
     Public Enum CYRIBEXButtonKind

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class MELRERA_TypeE
+Partial Class NSDC_TypeE
     Inherits System.Windows.Forms.UserControl
 
     'ユーザーコントロールがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。

@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 Imports VelveNex.My.Resources
 
-Partial Public Class MELRERA_TypeE
+Partial Public Class NSDC_TypeE
 
     '列挙型
     Public Enum CYRIBEXButtonKind

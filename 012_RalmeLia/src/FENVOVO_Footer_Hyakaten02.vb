@@ -12,7 +12,7 @@ Imports System.Windows.Forms
 ''' is nested, its numbers belong to this panel alone, and the same name in another footer panel may
 ''' carry a different number.
 ''' </summary>
-Public Class FENVOVO_Footer_Hyakaten02
+Public Class NSDD_Footer_Hyakaten02
 
 #Region "列挙定数"
     '-----------------------------------------------------------------------------------

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FENVOVO_Footer_Kagu
+Partial Class NSDD_Footer_Kagu
     Inherits System.Windows.Forms.UserControl
 
     'UserControl は、コンポーネント一覧をクリーンアップするために dispose をオーバーライドします。

@@ -10,7 +10,7 @@ Imports System.Windows.Forms
 ''' Footer panel with 35 fields, indexed 0 to 34 by the nested SyneLinIndex. These numbers are
 ''' local to this panel; for example, Txt_SeikyuDay is 6 here.
 ''' </summary>
-Public Class FENVOVO_Footer_Kagu
+Public Class NSDD_Footer_Kagu
 
 #Region "列挙定数"
     '-----------------------------------------------------------------------------------

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FENVOVO_Footer_Kashi
+Partial Class NSDD_Footer_Kashi
     Inherits System.Windows.Forms.UserControl
 
     'UserControl は、コンポーネント一覧をクリーンアップするために dispose をオーバーライドします。

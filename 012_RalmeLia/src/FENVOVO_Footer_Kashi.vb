@@ -11,7 +11,7 @@ Imports System.Windows.Forms
 ''' local to this panel, so a value taken from another footer panel's enum may name a different
 ''' field here.
 ''' </summary>
-Public Class FENVOVO_Footer_Kashi
+Public Class NSDD_Footer_Kashi
 
 #Region "列挙定数"
     '-----------------------------------------------------------------------------------

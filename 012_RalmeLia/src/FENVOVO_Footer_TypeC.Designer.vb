@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FENVOVO_Footer_TypeC
+Partial Class NSDD_Footer_TypeC
     Inherits System.Windows.Forms.UserControl
 
     'UserControl 는 Dispose를 재정의하여 구성 요소 목록을 정리합니다.

@@ -2,7 +2,7 @@
 ''' Footer panel whose fields are addressed by SyneLinIndex. The enum order is also the order
 ''' GetUsedTextIndex walks when it looks for a field to focus.
 ''' </summary>
-Public Class FENVOVO_Footer_TypeC
+Public Class NSDD_Footer_TypeC
     ''' <summary>Ctrl_Label Index</summary>
     Public Enum SyneLinIndex
         ''' <summary>

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FENVOVO_Footer_TypeE
+Partial Class NSDD_Footer_TypeE
     Inherits System.Windows.Forms.UserControl
 
     'UserControl は Dispose をオーバーライドしてコンポーネント一覧をクリーンアップします。

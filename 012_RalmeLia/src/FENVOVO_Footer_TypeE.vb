@@ -2,7 +2,7 @@
 ''' Footer panel whose fields are addressed by SyneLinIndex. The enum order is also the order
 ''' GetUsedTextIndex walks when choosing a field to focus.
 ''' </summary>
-Public Class FENVOVO_Footer_TypeE
+Public Class NSDD_Footer_TypeE
     ''' <summary>Ctrl_Label Index</summary>
     Public Enum SyneLinIndex
         ''' <summary>

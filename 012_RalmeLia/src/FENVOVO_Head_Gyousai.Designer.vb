@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FENVOVO_Head_Gyousai
+Partial Class NSDD_Head_Gyousai
     Inherits System.Windows.Forms.UserControl
 
     'UserControl は Dispose をオーバーライドしてコンポーネント一覧をクリーンアップします。

@@ -2,7 +2,7 @@
 ''' Header panel whose fields are addressed by SyneLinIndex. The enum order is the order
 ''' GetUsedTextIndex searches for the first usable field.
 ''' </summary>
-Public Class FENVOVO_Head_Gyousai
+Public Class NSDD_Head_Gyousai
 
     ''' <summary>Ctrl_Label Index</summary>
     Public Enum SyneLinIndex

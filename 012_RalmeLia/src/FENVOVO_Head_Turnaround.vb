@@ -8,7 +8,7 @@ Imports System.Windows.Forms
 ''' SyneLinIndex. A date button click records which field it belongs to and raises
 ''' Control_DayHelp_ButtonClick.
 ''' </summary>
-Public Class FENVOVO_Head_Turnaround
+Public Class NSDD_Head_Turnaround
     '■□■コントロールのコレクション
     '◆テキスト
     Enum SyneLinIndex
@@ -465,11 +465,11 @@ Public Class FENVOVO_Head_Turnaround
 
     '___________________________________________________
     '次の入力欄を返す関数
-    Public Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As FENVOVO_Head_Turnaround.SyneLinIndex
+    Public Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As NSDD_Head_Turnaround.SyneLinIndex
         ' This starting value is also what is returned when no enabled text box is found or an
         ' exception is caught. In those cases the caller gets index 0, which has no text box on
         ' this panel.
-        Dim IntVal_Index As FENVOVO_Head_Turnaround.SyneLinIndex = SyneLinIndex.Txt_JisyaDenpyouNo
+        Dim IntVal_Index As NSDD_Head_Turnaround.SyneLinIndex = SyneLinIndex.Txt_JisyaDenpyouNo
         Try
             Dim IntVal_StartIndex As Integer = 0
             Dim IntVal_EndIndex As Integer = SyneLinIndex.MaxIndex

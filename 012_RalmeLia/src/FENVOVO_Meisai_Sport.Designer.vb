@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FENVOVO_Meisai_Sport
+Partial Class NSDD_Meisai_Sport
 	Inherits System.Windows.Forms.UserControl
 
 	'UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。

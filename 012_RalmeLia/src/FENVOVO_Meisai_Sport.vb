@@ -4,7 +4,7 @@ Imports System.Windows.Forms.Cursors
 ''' One line-item row. When BorderLine is True it draws a solid border in BorderColor on every
 ''' paint, and FocusChangeBorderLine lets focus changes turn that border on and off.
 ''' </summary>
-Public Class FENVOVO_Meisai_Sport
+Public Class NSDD_Meisai_Sport
 	Inherits System.Windows.Forms.UserControl
 
 #Region " Windows フォーム デザイナで生成されたコード "

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class CYRIBEXInputLine
+Partial Class NSDInputLine
     Inherits System.Windows.Forms.UserControl
 
     'UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。

@@ -2,7 +2,7 @@
 ''' One entry row. The row number label and border can react to focus, and button clicks are passed
 ''' on as row-level events.
 ''' </summary>
-Public Class CYRIBEXInputLine
+Public Class NSDInputLine
 
 
     '---------------------------------------------------------
