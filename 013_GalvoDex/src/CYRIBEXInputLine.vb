@@ -7,7 +7,7 @@ Public Class NSDInputLine
 
     '---------------------------------------------------------
     'インデックス定義
-    Public Enum CYRIBEXTextIndex
+    Public Enum NSDTextIndex
         Index_LinkID
         Index_GyouNo
         Index_KBN
@@ -17,11 +17,23 @@ Public Class NSDInputLine
         Index_Memo
         Index_UseKind
         Index_InputLastDay
+        '入金明細の項目名 (呼び出し側の名前)
+        IndexNo = Index_LinkID
+        GyouNo = Index_GyouNo
+        KBn = Index_KBN
+        KBnText = Index_StyleName
+        Kin = Index_Money
+        TegataDay = Index_Date1
+        MeisaiMemo = Index_Memo
+        IndexNoMeisai = Index_InputLastDay
     End Enum
-    Public Enum CYRIBEXButtonIndex
+    Public Enum NSDButtonIndex
         Index_Help
         Index_Write
         Index_DayHelp
+        KBnHelp = Index_Help
+        KBnWrite = Index_Write
+        Tegata = Index_DayHelp
     End Enum
 
 
