@@ -42,6 +42,23 @@ Public Class NSDD_Footer_TypeC
         ''' it.
         ''' </summary>
         MaxIndex = Txt_DataInputLastDay
+        ' フォームで使われる項目名
+        HS_TxtValuteCd = Txt_Tekiyo
+        HS_TxtHinCnt = Txt_TotalSuu
+        HS_TxtGenkaKin = Txt_TotalGenka
+        HS_TxtBaikaKin = Txt_TotalBaika
+        HS_txtNouhinDay = Txt_SeikyuDay
+        HS_TxtGenkaKin1LineNo = Txt_TaxGenkaKin1
+        HS_TxtGenkaKin2LineNo = Txt_TaxGenkaKin2
+        HS_TxtGenkaKin3LineNo = Txt_TaxGenkaKin3
+        HS_TxtBaikaKin1LineNo = Txt_TaxBaikaKin1
+        HS_TxtBaikaKin2LineNo = Txt_TaxBaikaKin2
+        HS_TxtBaikaKin3LineNo = Txt_TaxBaikaKin3
+        HS_TxtC20 = Txt_DenpyouPrint
+        HS_TxtW20 = Txt_DenpyouWriteStyle
+        HS_TxtW30 = Txt_MeisaiID
+        HS_TxtW40 = Txt_DataInputLastDay
+        Non = -1
     End Enum
 
     ''' <summary>
@@ -62,9 +79,74 @@ Public Class NSDD_Footer_TypeC
     Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
         Get
             ' Ctrl_Label is the default property, so panel(index) reads the label for that field.
-            Return Nothing
+            Dim Ctrls As Label = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Txt_Tekiyo
+                    Ctrls = Lbl_Tekiyo
+                Case SyneLinIndex.Txt_TotalSuu
+                    Ctrls = Lbl_TotalSuu
+                Case SyneLinIndex.Txt_TotalGenka
+                    Ctrls = Lbl_TotalGenka
+                Case SyneLinIndex.Txt_TotalBaika
+                    Ctrls = Lbl_TotalBaika
+                Case SyneLinIndex.Txt_SeikyuDay
+                    Ctrls = Lbl_SeikyuDay
+                Case SyneLinIndex.Txt_TaxGenkaKin1
+                    Ctrls = Lbl_TaxGenkaKin1
+                Case SyneLinIndex.Txt_TaxGenkaKin2
+                    Ctrls = Lbl_TaxGenkaKin2
+                Case SyneLinIndex.Txt_TaxGenkaKin3
+                    Ctrls = Lbl_TaxGenkaKin3
+                Case SyneLinIndex.Txt_TaxBaikaKin1
+                    Ctrls = Lbl_TaxBaikaKin1
+                Case SyneLinIndex.Txt_TaxBaikaKin2
+                    Ctrls = Lbl_TaxBaikaKin2
+                Case SyneLinIndex.Txt_TaxBaikaKin3
+                    Ctrls = Lbl_TaxBaikaKin3
+                Case SyneLinIndex.Txt_DenpyouPrint
+                    Ctrls = Lbl_DenpyouPrint
+                Case SyneLinIndex.Txt_DenpyouWriteStyle
+                    Ctrls = Lbl_DenpyouWriteStyle
+                Case SyneLinIndex.Txt_MeisaiID
+                    Ctrls = Lbl_MeisaiID
+                Case SyneLinIndex.Txt_DataInputLastDay
+                    Ctrls = Lbl_DataInputLastDay
+            End Select
+            Return Ctrls
         End Get
         Set(ByVal Value As Label)
+            Select Case IntVal_Index
+                Case SyneLinIndex.Txt_Tekiyo
+                    Lbl_Tekiyo = value
+                Case SyneLinIndex.Txt_TotalSuu
+                    Lbl_TotalSuu = value
+                Case SyneLinIndex.Txt_TotalGenka
+                    Lbl_TotalGenka = value
+                Case SyneLinIndex.Txt_TotalBaika
+                    Lbl_TotalBaika = value
+                Case SyneLinIndex.Txt_SeikyuDay
+                    Lbl_SeikyuDay = value
+                Case SyneLinIndex.Txt_TaxGenkaKin1
+                    Lbl_TaxGenkaKin1 = value
+                Case SyneLinIndex.Txt_TaxGenkaKin2
+                    Lbl_TaxGenkaKin2 = value
+                Case SyneLinIndex.Txt_TaxGenkaKin3
+                    Lbl_TaxGenkaKin3 = value
+                Case SyneLinIndex.Txt_TaxBaikaKin1
+                    Lbl_TaxBaikaKin1 = value
+                Case SyneLinIndex.Txt_TaxBaikaKin2
+                    Lbl_TaxBaikaKin2 = value
+                Case SyneLinIndex.Txt_TaxBaikaKin3
+                    Lbl_TaxBaikaKin3 = value
+                Case SyneLinIndex.Txt_DenpyouPrint
+                    Lbl_DenpyouPrint = value
+                Case SyneLinIndex.Txt_DenpyouWriteStyle
+                    Lbl_DenpyouWriteStyle = value
+                Case SyneLinIndex.Txt_MeisaiID
+                    Lbl_MeisaiID = value
+                Case SyneLinIndex.Txt_DataInputLastDay
+                    Lbl_DataInputLastDay = value
+            End Select
         End Set
     End Property
 
@@ -76,9 +158,114 @@ Public Class NSDD_Footer_TypeC
     ''' <returns>[Out] TextBox : Ctrl_Txt</returns>
     Public Property Ctrl_Txt(ByVal IntVal_Index As SyneLinIndex) As TextBox
         Get
-            Return Nothing
+            Dim Ctrls As TextBox = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Txt_JisyaDenpyouNo
+                    Ctrls = Txt_JisyaDenpyouNo
+                Case SyneLinIndex.Txt_CustomerLinkNo
+                    Ctrls = Txt_CustomerLinkNo
+                Case SyneLinIndex.Txt_CustomerName
+                    Ctrls = Txt_CustomerName
+                Case SyneLinIndex.Txt_DenpyouSubKind
+                    Ctrls = Txt_DenpyouSubKind
+                Case SyneLinIndex.Txt_AitesakiDenpyouNo
+                    Ctrls = Txt_AitesakiDenpyouNo
+                Case SyneLinIndex.Txt_Day01
+                    Ctrls = Txt_Day01
+                Case SyneLinIndex.Txt_SeikyuDay
+                    Ctrls = Txt_SeikyuDay
+                Case SyneLinIndex.Txt_TokuisakiName
+                    Ctrls = Txt_TokuisakiName
+                Case SyneLinIndex.Txt_TorihikisakiName
+                    Ctrls = Txt_TorihikisakiName
+                Case SyneLinIndex.Txt_BunruiCodeA
+                    Ctrls = Txt_BunruiCodeA
+                Case SyneLinIndex.Txt_BunruiCodeB
+                    Ctrls = Txt_BunruiCodeB
+                Case SyneLinIndex.Txt_Tekiyo
+                    Ctrls = Txt_Tekiyo
+                Case SyneLinIndex.Txt_TotalSuu
+                    Ctrls = Txt_TotalSuu
+                Case SyneLinIndex.Txt_TotalGenka
+                    Ctrls = Txt_TotalGenka
+                Case SyneLinIndex.Txt_TotalBaika
+                    Ctrls = Txt_TotalBaika
+                Case SyneLinIndex.Txt_TaxGenkaKin1
+                    Ctrls = Txt_TaxGenkaKin1
+                Case SyneLinIndex.Txt_TaxGenkaKin2
+                    Ctrls = Txt_TaxGenkaKin2
+                Case SyneLinIndex.Txt_TaxGenkaKin3
+                    Ctrls = Txt_TaxGenkaKin3
+                Case SyneLinIndex.Txt_TaxBaikaKin1
+                    Ctrls = Txt_TaxBaikaKin1
+                Case SyneLinIndex.Txt_TaxBaikaKin2
+                    Ctrls = Txt_TaxBaikaKin2
+                Case SyneLinIndex.Txt_TaxBaikaKin3
+                    Ctrls = Txt_TaxBaikaKin3
+                Case SyneLinIndex.Txt_DenpyouPrint
+                    Ctrls = Txt_DenpyouPrint
+                Case SyneLinIndex.Txt_DenpyouWriteStyle
+                    Ctrls = Txt_DenpyouWriteStyle
+                Case SyneLinIndex.Txt_MeisaiID
+                    Ctrls = Txt_MeisaiID
+                Case SyneLinIndex.Txt_DataInputLastDay
+                    Ctrls = Txt_DataInputLastDay
+            End Select
+            Return Ctrls
         End Get
         Set(ByVal Value As TextBox)
+            Select Case IntVal_Index
+                Case SyneLinIndex.Txt_JisyaDenpyouNo
+                    Txt_JisyaDenpyouNo = value
+                Case SyneLinIndex.Txt_CustomerLinkNo
+                    Txt_CustomerLinkNo = value
+                Case SyneLinIndex.Txt_CustomerName
+                    Txt_CustomerName = value
+                Case SyneLinIndex.Txt_DenpyouSubKind
+                    Txt_DenpyouSubKind = value
+                Case SyneLinIndex.Txt_AitesakiDenpyouNo
+                    Txt_AitesakiDenpyouNo = value
+                Case SyneLinIndex.Txt_Day01
+                    Txt_Day01 = value
+                Case SyneLinIndex.Txt_SeikyuDay
+                    Txt_SeikyuDay = value
+                Case SyneLinIndex.Txt_TokuisakiName
+                    Txt_TokuisakiName = value
+                Case SyneLinIndex.Txt_TorihikisakiName
+                    Txt_TorihikisakiName = value
+                Case SyneLinIndex.Txt_BunruiCodeA
+                    Txt_BunruiCodeA = value
+                Case SyneLinIndex.Txt_BunruiCodeB
+                    Txt_BunruiCodeB = value
+                Case SyneLinIndex.Txt_Tekiyo
+                    Txt_Tekiyo = value
+                Case SyneLinIndex.Txt_TotalSuu
+                    Txt_TotalSuu = value
+                Case SyneLinIndex.Txt_TotalGenka
+                    Txt_TotalGenka = value
+                Case SyneLinIndex.Txt_TotalBaika
+                    Txt_TotalBaika = value
+                Case SyneLinIndex.Txt_TaxGenkaKin1
+                    Txt_TaxGenkaKin1 = value
+                Case SyneLinIndex.Txt_TaxGenkaKin2
+                    Txt_TaxGenkaKin2 = value
+                Case SyneLinIndex.Txt_TaxGenkaKin3
+                    Txt_TaxGenkaKin3 = value
+                Case SyneLinIndex.Txt_TaxBaikaKin1
+                    Txt_TaxBaikaKin1 = value
+                Case SyneLinIndex.Txt_TaxBaikaKin2
+                    Txt_TaxBaikaKin2 = value
+                Case SyneLinIndex.Txt_TaxBaikaKin3
+                    Txt_TaxBaikaKin3 = value
+                Case SyneLinIndex.Txt_DenpyouPrint
+                    Txt_DenpyouPrint = value
+                Case SyneLinIndex.Txt_DenpyouWriteStyle
+                    Txt_DenpyouWriteStyle = value
+                Case SyneLinIndex.Txt_MeisaiID
+                    Txt_MeisaiID = value
+                Case SyneLinIndex.Txt_DataInputLastDay
+                    Txt_DataInputLastDay = value
+            End Select
         End Set
     End Property
 
@@ -108,9 +295,22 @@ Public Class NSDD_Footer_TypeC
     ''' <returns>[Out] Button : Ctrl_Button</returns>
     Public Property Ctrl_Button(ByVal IntVal_ButtonKind As RalmeLia.CYRIBEXButtonKind, ByVal IntVal_Index As SyneLinIndex) As Button
         Get
-            Return Nothing
+            Dim Ctrls As Button = Nothing
+            Select Case IntVal_ButtonKind
+                Case CYRIBEXButtonKind.Button_DayHelp
+                    Select Case IntVal_Index
+                        Case SyneLinIndex.Txt_SeikyuDay : Ctrls = Btn_DayHelp_SeikyuDay
+                    End Select
+            End Select
+            Return Ctrls
         End Get
         Set(ByVal Value As Button)
+            Select Case IntVal_ButtonKind
+                Case CYRIBEXButtonKind.Button_DayHelp
+                    Select Case IntVal_Index
+                        Case SyneLinIndex.Txt_SeikyuDay : Btn_DayHelp_SeikyuDay = value
+                    End Select
+            End Select
         End Set
     End Property
 

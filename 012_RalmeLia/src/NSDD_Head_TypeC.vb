@@ -66,6 +66,15 @@ Public Class NSDD_Head_TypeC
         ' 最大数 24番目
         MaxIndex = 24                  ' 24
 
+        ' フォームで使われる項目名
+        HS_TxtJyuKouKbn = Txt_DenpyouSubKind
+        HS_TxtJuchuuKubun = Txt_AitesakiDenpyouNo
+        HS_TxtJuchuuDay = Txt_Day01
+        HS_TxtJuchuuSuu = Txt_TokuisakiName
+        HS_TxtTensystu = Txt_TorihikisakiName
+        HS_TxtTensyuName = Txt_BunruiCodeA
+        HS_TxtJyutyuBik = Txt_BunruiCodeB
+        Non = -1
     End Enum
 
 #End Region
@@ -89,17 +98,155 @@ Public Class NSDD_Head_TypeC
     ''' </summary>
     Default Public Shadows Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
         Get
-            Return Nothing
+            Dim Ctrls As Label = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Txt_DenpyouSubKind
+                    Ctrls = Lbl_DenpyouSubKind
+                Case SyneLinIndex.Txt_AitesakiDenpyouNo
+                    Ctrls = Lbl_AitesakiDenpyouNo
+                Case SyneLinIndex.Txt_Day01
+                    Ctrls = Lbl_Day01
+                Case SyneLinIndex.Txt_TokuisakiName
+                    Ctrls = Lbl_TokuisakiName
+                Case SyneLinIndex.Txt_TorihikisakiName
+                    Ctrls = Lbl_TorihikisakiName
+                Case SyneLinIndex.Txt_BunruiCodeA
+                    Ctrls = Lbl_BunruiCodeA
+                Case SyneLinIndex.Txt_BunruiCodeB
+                    Ctrls = Lbl_BunruiCodeB
+            End Select
+            Return Ctrls
         End Get
         Set(ByVal value As Label)
+            Select Case IntVal_Index
+                Case SyneLinIndex.Txt_DenpyouSubKind
+                    Lbl_DenpyouSubKind = value
+                Case SyneLinIndex.Txt_AitesakiDenpyouNo
+                    Lbl_AitesakiDenpyouNo = value
+                Case SyneLinIndex.Txt_Day01
+                    Lbl_Day01 = value
+                Case SyneLinIndex.Txt_TokuisakiName
+                    Lbl_TokuisakiName = value
+                Case SyneLinIndex.Txt_TorihikisakiName
+                    Lbl_TorihikisakiName = value
+                Case SyneLinIndex.Txt_BunruiCodeA
+                    Lbl_BunruiCodeA = value
+                Case SyneLinIndex.Txt_BunruiCodeB
+                    Lbl_BunruiCodeB = value
+            End Select
         End Set
     End Property
 
     Public Shadows Property Ctrl_Txt(ByVal IntVal_Index As SyneLinIndex) As TextBox
         Get
-            Return Nothing
+            Dim Ctrls As TextBox = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Txt_JisyaDenpyouNo
+                    Ctrls = Txt_JisyaDenpyouNo
+                Case SyneLinIndex.Txt_CustomerLinkNo
+                    Ctrls = Txt_CustomerLinkNo
+                Case SyneLinIndex.Txt_CustomerName
+                    Ctrls = Txt_CustomerName
+                Case SyneLinIndex.Txt_DenpyouSubKind
+                    Ctrls = Txt_DenpyouSubKind
+                Case SyneLinIndex.Txt_AitesakiDenpyouNo
+                    Ctrls = Txt_AitesakiDenpyouNo
+                Case SyneLinIndex.Txt_Day01
+                    Ctrls = Txt_Day01
+                Case SyneLinIndex.Txt_SeikyuDay
+                    Ctrls = Txt_SeikyuDay
+                Case SyneLinIndex.Txt_TokuisakiName
+                    Ctrls = Txt_TokuisakiName
+                Case SyneLinIndex.Txt_TorihikisakiName
+                    Ctrls = Txt_TorihikisakiName
+                Case SyneLinIndex.Txt_BunruiCodeA
+                    Ctrls = Txt_BunruiCodeA
+                Case SyneLinIndex.Txt_BunruiCodeB
+                    Ctrls = Txt_BunruiCodeB
+                Case SyneLinIndex.Txt_Tekiyo
+                    Ctrls = Txt_Tekiyo
+                Case SyneLinIndex.Txt_TotalSuu
+                    Ctrls = Txt_TotalSuu
+                Case SyneLinIndex.Txt_TotalGenka
+                    Ctrls = Txt_TotalGenka
+                Case SyneLinIndex.Txt_TotalBaika
+                    Ctrls = Txt_TotalBaika
+                Case SyneLinIndex.Txt_TaxGenkaKin1
+                    Ctrls = Txt_TaxGenkaKin1
+                Case SyneLinIndex.Txt_TaxGenkaKin2
+                    Ctrls = Txt_TaxGenkaKin2
+                Case SyneLinIndex.Txt_TaxGenkaKin3
+                    Ctrls = Txt_TaxGenkaKin3
+                Case SyneLinIndex.Txt_TaxBaikaKin1
+                    Ctrls = Txt_TaxBaikaKin1
+                Case SyneLinIndex.Txt_TaxBaikaKin2
+                    Ctrls = Txt_TaxBaikaKin2
+                Case SyneLinIndex.Txt_TaxBaikaKin3
+                    Ctrls = Txt_TaxBaikaKin3
+                Case SyneLinIndex.Txt_DenpyouPrint
+                    Ctrls = Txt_DenpyouPrint
+                Case SyneLinIndex.Txt_DenpyouWriteStyle
+                    Ctrls = Txt_DenpyouWriteStyle
+                Case SyneLinIndex.Txt_MeisaiID
+                    Ctrls = Txt_MeisaiID
+                Case SyneLinIndex.Txt_DataInputLastDay
+                    Ctrls = Txt_DataInputLastDay
+            End Select
+            Return Ctrls
         End Get
         Set(ByVal value As TextBox)
+            Select Case IntVal_Index
+                Case SyneLinIndex.Txt_JisyaDenpyouNo
+                    Txt_JisyaDenpyouNo = value
+                Case SyneLinIndex.Txt_CustomerLinkNo
+                    Txt_CustomerLinkNo = value
+                Case SyneLinIndex.Txt_CustomerName
+                    Txt_CustomerName = value
+                Case SyneLinIndex.Txt_DenpyouSubKind
+                    Txt_DenpyouSubKind = value
+                Case SyneLinIndex.Txt_AitesakiDenpyouNo
+                    Txt_AitesakiDenpyouNo = value
+                Case SyneLinIndex.Txt_Day01
+                    Txt_Day01 = value
+                Case SyneLinIndex.Txt_SeikyuDay
+                    Txt_SeikyuDay = value
+                Case SyneLinIndex.Txt_TokuisakiName
+                    Txt_TokuisakiName = value
+                Case SyneLinIndex.Txt_TorihikisakiName
+                    Txt_TorihikisakiName = value
+                Case SyneLinIndex.Txt_BunruiCodeA
+                    Txt_BunruiCodeA = value
+                Case SyneLinIndex.Txt_BunruiCodeB
+                    Txt_BunruiCodeB = value
+                Case SyneLinIndex.Txt_Tekiyo
+                    Txt_Tekiyo = value
+                Case SyneLinIndex.Txt_TotalSuu
+                    Txt_TotalSuu = value
+                Case SyneLinIndex.Txt_TotalGenka
+                    Txt_TotalGenka = value
+                Case SyneLinIndex.Txt_TotalBaika
+                    Txt_TotalBaika = value
+                Case SyneLinIndex.Txt_TaxGenkaKin1
+                    Txt_TaxGenkaKin1 = value
+                Case SyneLinIndex.Txt_TaxGenkaKin2
+                    Txt_TaxGenkaKin2 = value
+                Case SyneLinIndex.Txt_TaxGenkaKin3
+                    Txt_TaxGenkaKin3 = value
+                Case SyneLinIndex.Txt_TaxBaikaKin1
+                    Txt_TaxBaikaKin1 = value
+                Case SyneLinIndex.Txt_TaxBaikaKin2
+                    Txt_TaxBaikaKin2 = value
+                Case SyneLinIndex.Txt_TaxBaikaKin3
+                    Txt_TaxBaikaKin3 = value
+                Case SyneLinIndex.Txt_DenpyouPrint
+                    Txt_DenpyouPrint = value
+                Case SyneLinIndex.Txt_DenpyouWriteStyle
+                    Txt_DenpyouWriteStyle = value
+                Case SyneLinIndex.Txt_MeisaiID
+                    Txt_MeisaiID = value
+                Case SyneLinIndex.Txt_DataInputLastDay
+                    Txt_DataInputLastDay = value
+            End Select
         End Set
     End Property
 
@@ -123,9 +270,22 @@ Public Class NSDD_Head_TypeC
 
     Public Shadows Property Ctrl_Button(ByVal IntVal_ButtonKind As CYRIBEXButtonKind, ByVal IntVal_Index As SyneLinIndex) As Button
         Get
-            Return Nothing
+            Dim Ctrls As Button = Nothing
+            Select Case IntVal_ButtonKind
+                Case CYRIBEXButtonKind.Button_DayHelp
+                    Select Case IntVal_Index
+                        Case SyneLinIndex.Txt_Day01 : Ctrls = Btn_DayHelp_Day01
+                    End Select
+            End Select
+            Return Ctrls
         End Get
         Set(ByVal value As Button)
+            Select Case IntVal_ButtonKind
+                Case CYRIBEXButtonKind.Button_DayHelp
+                    Select Case IntVal_Index
+                        Case SyneLinIndex.Txt_Day01 : Btn_DayHelp_Day01 = value
+                    End Select
+            End Select
         End Set
     End Property
 

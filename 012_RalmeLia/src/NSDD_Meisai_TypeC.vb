@@ -53,6 +53,20 @@ Public Class NSDD_Meisai_TypeC
         ''' it.
         ''' </summary>
         MaxIndex = Txt_DataInputLastDay
+        ' フォームで使われる項目名
+        MS_TxtSKCode = Txt_DAtamagaki_LinkNo
+        MS_GyouNo = Txt_GyouNo
+        MS_TxtGoodsNo = Txt_Goods_LinkNo
+        MS_TxtHinName = Txt_HinName
+        MS_TxtSuu = Txt_Suu
+        MS_TxtHikiate = Txt_Hikiai
+        MS_TxtGenkaTanka = Txt_GenkaTanka
+        MS_TxtGenkaKin = Txt_GenkaKin
+        MS_TxtBaikaTanka = Txt_BaikaTanka
+        MS_TxtBaikaKin = Txt_BaikaKin
+        MS_txtBik = Txt_Bikou
+        MS_txtUkeHacu = Txt_DataInputLastDay
+        Ctrl_HinmokuMei = Txt_Goods_LinkNo
     End Enum
 #End Region
 
@@ -185,11 +199,90 @@ Public Class NSDD_Meisai_TypeC
 
     Public Property Ctrl_Txt(ByVal IntVal_Index As SyneLinIndex) As System.Windows.Forms.TextBox
         Get
-            Return Nothing
-
+            Dim Ctrls As TextBox = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Txt_DAtamagaki_LinkNo
+                    Ctrls = Txt_DAtamagaki_LinkNo
+                Case SyneLinIndex.Txt_GyouNo
+                    Ctrls = Txt_GyouNo
+                Case SyneLinIndex.Txt_Goods_LinkNo
+                    Ctrls = Txt_Goods_LinkNo
+                Case SyneLinIndex.Txt_HinName
+                    Ctrls = Txt_HinName
+                Case SyneLinIndex.Txt_Suu
+                    Ctrls = Txt_Suu
+                Case SyneLinIndex.Txt_Hikiai
+                    Ctrls = Txt_Hikiai
+                Case SyneLinIndex.Txt_GenkaTanka
+                    Ctrls = Txt_GenkaTanka
+                Case SyneLinIndex.Txt_GenkaKin
+                    Ctrls = Txt_GenkaKin
+                Case SyneLinIndex.Txt_BaikaTanka
+                    Ctrls = Txt_BaikaTanka
+                Case SyneLinIndex.Txt_BaikaKin
+                    Ctrls = Txt_BaikaKin
+                Case SyneLinIndex.Txt_Bikou
+                    Ctrls = Txt_Bikou
+                Case SyneLinIndex.Txt_TaxGenkaKin1
+                    Ctrls = Txt_TaxGenkaKin1
+                Case SyneLinIndex.Txt_TaxGenkaKin2
+                    Ctrls = Txt_TaxGenkaKin2
+                Case SyneLinIndex.Txt_TaxGenkaKin3
+                    Ctrls = Txt_TaxGenkaKin3
+                Case SyneLinIndex.Txt_TaxBaikaKin1
+                    Ctrls = Txt_TaxBaikaKin1
+                Case SyneLinIndex.Txt_TaxBaikaKin2
+                    Ctrls = Txt_TaxBaikaKin2
+                Case SyneLinIndex.Txt_TaxBaikaKin3
+                    Ctrls = Txt_TaxBaikaKin3
+                Case SyneLinIndex.Txt_Memo
+                    Ctrls = Txt_Memo
+                Case SyneLinIndex.Txt_DataInputLastDay
+                    Ctrls = Txt_DataInputLastDay
+            End Select
+            Return Ctrls
         End Get
         Set(ByVal Value As System.Windows.Forms.TextBox)
-
+            Select Case IntVal_Index
+                Case SyneLinIndex.Txt_DAtamagaki_LinkNo
+                    Txt_DAtamagaki_LinkNo = value
+                Case SyneLinIndex.Txt_GyouNo
+                    Txt_GyouNo = value
+                Case SyneLinIndex.Txt_Goods_LinkNo
+                    Txt_Goods_LinkNo = value
+                Case SyneLinIndex.Txt_HinName
+                    Txt_HinName = value
+                Case SyneLinIndex.Txt_Suu
+                    Txt_Suu = value
+                Case SyneLinIndex.Txt_Hikiai
+                    Txt_Hikiai = value
+                Case SyneLinIndex.Txt_GenkaTanka
+                    Txt_GenkaTanka = value
+                Case SyneLinIndex.Txt_GenkaKin
+                    Txt_GenkaKin = value
+                Case SyneLinIndex.Txt_BaikaTanka
+                    Txt_BaikaTanka = value
+                Case SyneLinIndex.Txt_BaikaKin
+                    Txt_BaikaKin = value
+                Case SyneLinIndex.Txt_Bikou
+                    Txt_Bikou = value
+                Case SyneLinIndex.Txt_TaxGenkaKin1
+                    Txt_TaxGenkaKin1 = value
+                Case SyneLinIndex.Txt_TaxGenkaKin2
+                    Txt_TaxGenkaKin2 = value
+                Case SyneLinIndex.Txt_TaxGenkaKin3
+                    Txt_TaxGenkaKin3 = value
+                Case SyneLinIndex.Txt_TaxBaikaKin1
+                    Txt_TaxBaikaKin1 = value
+                Case SyneLinIndex.Txt_TaxBaikaKin2
+                    Txt_TaxBaikaKin2 = value
+                Case SyneLinIndex.Txt_TaxBaikaKin3
+                    Txt_TaxBaikaKin3 = value
+                Case SyneLinIndex.Txt_Memo
+                    Txt_Memo = value
+                Case SyneLinIndex.Txt_DataInputLastDay
+                    Txt_DataInputLastDay = value
+            End Select
         End Set
     End Property
 
@@ -205,11 +298,30 @@ Public Class NSDD_Meisai_TypeC
 
     Public Property Ctrl_Button(ByVal IntVal_ButtonKind As CYRIBEXButtonKind, ByVal IntVal_Index As SyneLinIndex) As System.Windows.Forms.Button
         Get
-            Return Nothing
-
+            Dim Ctrls As Button = Nothing
+            Select Case IntVal_ButtonKind
+                Case CYRIBEXButtonKind.Button_Help
+                    Select Case IntVal_Index
+                        Case SyneLinIndex.Txt_Goods_LinkNo : Ctrls = Btn_Help_Goods_LinkNo
+                    End Select
+                Case CYRIBEXButtonKind.Button_Write
+                    Select Case IntVal_Index
+                        Case SyneLinIndex.Txt_Goods_LinkNo : Ctrls = Btn_Write_Goods_LinkNo
+                    End Select
+            End Select
+            Return Ctrls
         End Get
         Set(ByVal Value As System.Windows.Forms.Button)
-
+            Select Case IntVal_ButtonKind
+                Case CYRIBEXButtonKind.Button_Help
+                    Select Case IntVal_Index
+                        Case SyneLinIndex.Txt_Goods_LinkNo : Btn_Help_Goods_LinkNo = value
+                    End Select
+                Case CYRIBEXButtonKind.Button_Write
+                    Select Case IntVal_Index
+                        Case SyneLinIndex.Txt_Goods_LinkNo : Btn_Write_Goods_LinkNo = value
+                    End Select
+            End Select
         End Set
     End Property
 #End Region
