@@ -27,6 +27,21 @@ Public Class NSDC_Kagu
         ''' never scanned.
         ''' </summary>
         MaxIndex = Index_DataInputLastDay
+        ' フォームで使われる項目名
+        Txt_No = Index_No
+        Txt_Name = Index_Name
+        Txt_EigyousyoCode = Index_EigyousyoCode
+        Txt_EigyousyoName = Index_EigyousyoName
+        Txt_TorihikiKbn = Index_TorihikiKbn
+        Txt_OrderName = Index_OrderName
+        Txt_TCode = Index_TCode
+        Txt_TName = Index_TName
+        Txt_MeisaiBikou = Index_MeisaiBikou
+        Txt_Memo = Index_Memo
+        Txt_UseKind = Index_UseKind
+        Txt_LinkDataParentID = Index_LinkDataParentID
+        Txt_DataInputLastDay = Index_DataInputLastDay
+        PB__Size2 = Index_EigyousyoCode
     End Enum
     ' 取得コントロール
     Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
@@ -71,6 +86,12 @@ Public Class NSDC_Kagu
         Button_Unknown = 0
         Button_Help
         Button_Write
+        ' フォームで使われる項目名
+        PB__EIGYOUSYOLIST = Button_Help
+    End Enum
+    ' CYRIBEXButtonKind の別名 (フォームからの呼び出し用)
+    Public Enum NSDButtonKind
+        KensakuList = CYRIBEXButtonKind.Button_Help
     End Enum
     Public Property Ctrl_Button(ByVal IntVal_ButtonKind As CYRIBEXButtonKind, ByVal IntVal_Index As SyneLinIndex) As System.Windows.Forms.Button
         Set(ByVal value As System.Windows.Forms.Button)
@@ -85,6 +106,11 @@ Public Class NSDC_Kagu
     Public Enum CYRIBEXDirectionIndex
         First_Last = 0
         Last_First
+    End Enum
+    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
+    Public Enum NSDDirectionIndex
+        First = CYRIBEXDirectionIndex.First_Last
+        Last = CYRIBEXDirectionIndex.Last_First
     End Enum
 
     ''' <summary>

@@ -29,6 +29,22 @@ Public Class NSDC_Kashi
         ''' scan.
         ''' </summary>
         MaxIndex = Index_DataInputLastDay
+        ' フォームで使われる項目名
+        NsdC_Txt_1 = Index_No
+        NsdC_Txt_2 = Index_Name
+        NsdC_Txt_3 = Index_ECode
+        NsdC_Txt_4 = Index_1Code
+        NsdC_Txt_5 = Index_3Code
+        NsdC_Txt_6 = Index_OtodokeCode
+        NsdC_Txt_7 = Index_ChainCode
+        NsdC_Txt_8 = Index_TCode
+        NsdC_Txt_9 = Index_TName
+        NsdC_Txt_10 = Index_MakerCode
+        NsdC_Txt_11 = Index_CalcStyle
+        NsdC_Txt_12 = Index_Memo
+        NsdC_Txt_13 = Index_UseKind
+        NsdC_Txt_14 = Index_LinkDataParentID
+        NsdC_Txt_15 = Index_DataInputLastDay
     End Enum
     ' 取得コントロール
     Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
@@ -75,6 +91,11 @@ Public Class NSDC_Kashi
         Button_Help
         Button_Write
     End Enum
+    ' CYRIBEXButtonKind の別名 (フォームからの呼び出し用)
+    Public Enum NSDButtonKind
+        NsdC_But_2 = CYRIBEXButtonKind.Button_Help
+        NsdC_But_3 = CYRIBEXButtonKind.Button_Write
+    End Enum
     Public Property Ctrl_Button(ByVal IntVal_ButtonKind As CYRIBEXButtonKind, ByVal IntVal_Index As SyneLinIndex) As System.Windows.Forms.Button
         Set(ByVal value As System.Windows.Forms.Button)
             Dim a_temButton As System.Windows.Forms.Button = Nothing
@@ -88,6 +109,11 @@ Public Class NSDC_Kashi
     Public Enum CYRIBEXDirectionIndex
         First_Last = 0
         Last_First
+    End Enum
+    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
+    Public Enum NSDDirectionIndex
+        First = CYRIBEXDirectionIndex.First_Last
+        Last = CYRIBEXDirectionIndex.Last_First
     End Enum
 
     ''' <summary>

@@ -19,6 +19,12 @@ Public Class NSDC_Otodoke
         ''' and move it.
         ''' </summary>
         MaxIndex = Index_DataInputLastDay
+        ' フォームで使われる項目名
+        SAKI1 = Index_OtodokeID
+        ListView_OtodokeList = Index_OtodokeID
+        LV_OtodokeList = Index_OtodokeID
+        ListView_Otodoke = Index_OtodokeID
+        P_ListView__Teisi = Index_OtodokeID
     End Enum
     ' 取得コントロール
     Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
@@ -69,6 +75,12 @@ Public Class NSDC_Otodoke
         Button_Add
         Button_Delete
     End Enum
+    ' CYRIBEXButtonKind の別名 (フォームからの呼び出し用)
+    Public Enum NSDButtonKind
+        BTN1_OTODOKE_ADD = CYRIBEXButtonKind.Button_Add
+        BTN1_OTODOKE_DELETE = CYRIBEXButtonKind.Button_Delete
+        Button_OtodokeList_Delete = CYRIBEXButtonKind.Button_Delete
+    End Enum
     Public Property Ctrl_Button(ByVal IntVal_ButtonKind As CYRIBEXButtonKind, ByVal IntVal_Index As SyneLinIndex) As System.Windows.Forms.Button
         Set(ByVal value As System.Windows.Forms.Button)
             Dim a_temButton As System.Windows.Forms.Button = Nothing
@@ -94,6 +106,11 @@ Public Class NSDC_Otodoke
     Public Enum CYRIBEXDirectionIndex
         First_Last = 0
         Last_First
+    End Enum
+    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
+    Public Enum NSDDirectionIndex
+        First = CYRIBEXDirectionIndex.First_Last
+        Last = CYRIBEXDirectionIndex.Last_First
     End Enum
 
     ''' <summary>

@@ -25,6 +25,8 @@ Public Class NSDC_Sport
         ''' Equals 12, the last field, so 13 fields; keep it on the final entry when adding fields.
         ''' </summary>
         MaxIndex = Index_DataInputLastDay
+        ' フォームで使われる項目名
+        Cmb_Denpyou_Style = Index_Denpyou_Style
     End Enum
     ' 取得コントロール
     Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
@@ -75,6 +77,11 @@ Public Class NSDC_Sport
     Public Enum CYRIBEXDirectionIndex
         First_Last = 0
         Last_First
+    End Enum
+    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
+    Public Enum NSDDirectionIndex
+        First = CYRIBEXDirectionIndex.First_Last
+        Last = CYRIBEXDirectionIndex.Last_First
     End Enum
 
     ''' <summary>

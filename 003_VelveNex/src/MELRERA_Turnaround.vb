@@ -35,6 +35,8 @@ Public Class NSDC_Turnaround 'Do Not Change Class Name
         Index_DataInputLastDay  = 24
         '最後のコントロールのインデックス
         MaxIndex                = 24
+        ' フォームで使われる項目名
+        Cmb_Denpyou_Style = Index_Denpyou_Style
     End Enum
     Public Enum NSDButtonKind
         Button_Unknown          = 0 '意味不明な値
@@ -44,6 +46,9 @@ Public Class NSDC_Turnaround 'Do Not Change Class Name
     Public Enum NSDDirectionIndex
         First_Last              = 0
         Last_First              = 1
+        ' フォームで使われる項目名
+        First = First_Last
+        Last = Last_First
     End Enum
     '入力欄
     Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label

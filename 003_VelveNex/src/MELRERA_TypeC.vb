@@ -13,6 +13,11 @@ Partial Public Class NSDC_TypeC
         First_Last          '最初から書き込み
         Last_First          '後ろから書き込み
     End Enum
+    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
+    Public Enum NSDDirectionIndex
+        First = CYRIBEXDirectionIndex.First_Last
+        Last = CYRIBEXDirectionIndex.Last_First
+    End Enum
 
     ''' <summary>
     ''' Values must stay contiguous from 0 because GetUsedTextIndex visits every integer up to

@@ -33,6 +33,23 @@ Public Class NSDC_Gyousai
         ''' Must equal the highest row index; a row added above it is never reached by the scan.
         ''' </summary>
         MaxIndex = 14
+        ' フォームで使われる項目名
+        NsdC_Txt_1 = Index_No
+        NsdC_Txt_2 = Index_Name
+        NsdC_Txt_3 = Index_OtodokeCode
+        NsdC_Txt_4 = Index_OtodokeName
+        NsdC_Txt_5 = Index_OtodokeAddress
+        NsdC_Txt_6 = Index_TName
+        NsdC_Txt_7 = Index_TKbn
+        NsdC_Txt_8 = Index_BunruiCode
+        NsdC_Txt_9 = Index_DenpyouKbn
+        NsdC_Txt_10 = Index_TCode
+        NsdC_Txt_11 = Index_MeisaiBikou
+        NsdC_Txt_12 = Index_Memo
+        NsdC_Txt_13 = Index_UseKind
+        NsdC_Txt_14 = Index_LinkDataParentID
+        NsdC_Txt_15 = Index_DataInputLastDay
+        PB__Size2 = Index_OtodokeCode
     End Enum
 #End Region
 #Region "ボタン用定数"
@@ -43,6 +60,13 @@ Public Class NSDC_Gyousai
         Button_Unknown = 0
         Button_Help = 1
         Button_Write = 2
+        ' フォームで使われる項目名
+        PB__EIGYOUSYOLIST = Button_Help
+    End Enum
+    ' CYRIBEXButtonKind の別名 (フォームからの呼び出し用)
+    Public Enum NSDButtonKind
+        NsdC_But_2 = CYRIBEXButtonKind.Button_Help
+        NsdC_But_3 = CYRIBEXButtonKind.Button_Write
     End Enum
 #End Region
 #Region "コピー用定数"
@@ -55,6 +79,11 @@ Public Class NSDC_Gyousai
         ''' </summary>
         First_Last
         Last_First
+    End Enum
+    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
+    Public Enum NSDDirectionIndex
+        First = CYRIBEXDirectionIndex.First_Last
+        Last = CYRIBEXDirectionIndex.Last_First
     End Enum
 #End Region
 #End Region

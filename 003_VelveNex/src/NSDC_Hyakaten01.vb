@@ -65,6 +65,11 @@ Public Class NSDC_Hyakaten01
         First_Last
         Last_First
     End Enum
+    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
+    Public Enum NSDDirectionIndex
+        First = CYRIBEXDirectionIndex.First_Last
+        Last = CYRIBEXDirectionIndex.Last_First
+    End Enum
 #End Region
 #End Region
 

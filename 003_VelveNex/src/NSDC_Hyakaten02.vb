@@ -46,6 +46,35 @@ Public Class NSDC_Hyakaten02
         ''' Must equal the highest row index; a row added above it is never reached by the scan.
         ''' </summary>
         MaxIndex = 27
+        ' フォームで使われる項目名
+        Txt_No = Index_No
+        Txt_Name = Index_Name
+        Txt_IDCode = Index_IDCode
+        Txt_HCode = Index_HCode
+        Txt_MiseCode = Index_MiseCode
+        Txt_SiireKeitai = Index_SiireKeitai
+        Txt_HinbetuNo = Index_HinbetuNo
+        Txt_A = Index_A
+        Txt_Nefuda = Index_Nefuda
+        Txt_TaxKind = Index_TaxKind
+        Txt_TCode = Index_TCode
+        Txt_BR = Index_BR
+        Txt_TName = Index_TName
+        Txt_NouhinArea = Index_NouhinArea
+        Txt_MisedashiArea = Index_MisedashiArea
+        Txt_UribaName = Index_UribaName
+        Txt_NaisenNo = Index_NaisenNo
+        Txt_Tantousya = Index_Tantousya
+        Txt_NefudaHouHou = Index_NefudaHouHou
+        Txt_ColumnB = Index_ColumnB
+        Txt_ColumnC = Index_ColumnC
+        Txt_ColumnD = Index_ColumnD
+        Txt_Memo = Index_Memo
+        Txt_UseKind = Index_UseKind
+        Txt_LinkDataParentID = Index_LinkDataParentID
+        Txt_DataInputLastDay = Index_DataInputLastDay
+        TaxCalc1 = Index_TaxCalc1
+        TaxCalc2 = Index_TaxCalc2
     End Enum
 #End Region
 #Region "ボタン用定数"
@@ -68,6 +97,11 @@ Public Class NSDC_Hyakaten02
         ''' </summary>
         First_Last
         Last_First
+    End Enum
+    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
+    Public Enum NSDDirectionIndex
+        First = CYRIBEXDirectionIndex.First_Last
+        Last = CYRIBEXDirectionIndex.Last_First
     End Enum
 #End Region
 #End Region
