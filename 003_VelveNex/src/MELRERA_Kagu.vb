@@ -103,21 +103,19 @@ Public Class NSDC_Kagu
         End Get
     End Property
     ' 方向指定
-    Public Enum CYRIBEXDirectionIndex
+    Public Enum NSDDirectionIndex
         First_Last = 0
         Last_First
-    End Enum
-    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
-    Public Enum NSDDirectionIndex
-        First = CYRIBEXDirectionIndex.First_Last
-        Last = CYRIBEXDirectionIndex.Last_First
+        ' フォームで使われる項目名
+        First = First_Last
+        Last = Last_First
     End Enum
 
     ''' <summary>
     ''' Returns the first field, in the given direction, whose text box is enabled; Last_First
     ''' visits 12, 11, … 0.
     ''' </summary>
-    Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As SyneLinIndex
+    Function GetUsedTextIndex(ByVal IntVal_Direction As NSDDirectionIndex) As SyneLinIndex
         ' Index_No is the result when no box is enabled or the scan throws, since the exception is
         ' caught and dropped.
         Dim a_temIndex As SyneLinIndex = SyneLinIndex.Index_No
@@ -127,9 +125,9 @@ Public Class NSDC_Kagu
             Dim a_temIndex_MAX As Integer = SyneLinIndex.MaxIndex
             Dim a_temStep As Integer = 1
             Select Case IntVal_Direction
-                Case CYRIBEXDirectionIndex.First_Last
+                Case NSDDirectionIndex.First_Last
 
-                Case CYRIBEXDirectionIndex.Last_First
+                Case NSDDirectionIndex.Last_First
                     a_temIndex_No = SyneLinIndex.MaxIndex
                     a_temIndex_MAX = 0
                     a_temStep = -1

@@ -103,21 +103,19 @@ Public Class NSDC_Otodoke
         End Get
     End Property
     ' 方向指定
-    Public Enum CYRIBEXDirectionIndex
+    Public Enum NSDDirectionIndex
         First_Last = 0
         Last_First
-    End Enum
-    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
-    Public Enum NSDDirectionIndex
-        First = CYRIBEXDirectionIndex.First_Last
-        Last = CYRIBEXDirectionIndex.Last_First
+        ' フォームで使われる項目名
+        First = First_Last
+        Last = Last_First
     End Enum
 
     ''' <summary>
     ''' Scans 0 to 5 for First_Last or 5 down to 0 for Last_First and returns the first enabled text
     ''' box.
     ''' </summary>
-    Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As SyneLinIndex
+    Function GetUsedTextIndex(ByVal IntVal_Direction As NSDDirectionIndex) As SyneLinIndex
         ' Falls back to Index_No when no enabled box is found or the loop throws, since errors are
         ' dropped silently.
         Dim a_temIndex As SyneLinIndex = SyneLinIndex.Index_No
@@ -127,9 +125,9 @@ Public Class NSDC_Otodoke
             Dim a_temIndex_MAX As Integer = SyneLinIndex.MaxIndex
             Dim a_temStep As Integer = 1
             Select Case IntVal_Direction
-                Case CYRIBEXDirectionIndex.First_Last
+                Case NSDDirectionIndex.First_Last
 
-                Case CYRIBEXDirectionIndex.Last_First
+                Case NSDDirectionIndex.Last_First
                     a_temIndex_No = SyneLinIndex.MaxIndex
                     a_temIndex_MAX = 0
                     a_temStep = -1

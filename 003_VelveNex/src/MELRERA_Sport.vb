@@ -74,20 +74,18 @@ Public Class NSDC_Sport
         End Get
     End Property
     ' 方向指定
-    Public Enum CYRIBEXDirectionIndex
+    Public Enum NSDDirectionIndex
         First_Last = 0
         Last_First
-    End Enum
-    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
-    Public Enum NSDDirectionIndex
-        First = CYRIBEXDirectionIndex.First_Last
-        Last = CYRIBEXDirectionIndex.Last_First
+        ' フォームで使われる項目名
+        First = First_Last
+        Last = Last_First
     End Enum
 
     ''' <summary>
     ''' Returns the first enabled text box; Last_First walks 12 down to 0 instead.
     ''' </summary>
-    Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As SyneLinIndex
+    Function GetUsedTextIndex(ByVal IntVal_Direction As NSDDirectionIndex) As SyneLinIndex
         ' Index_No is returned when none is enabled or an exception is caught and ignored.
         Dim a_temIndex As SyneLinIndex = SyneLinIndex.Index_No
         Try
@@ -96,9 +94,9 @@ Public Class NSDC_Sport
             Dim a_temIndex_MAX As Integer = SyneLinIndex.MaxIndex
             Dim a_temStep As Integer = 1
             Select Case IntVal_Direction
-                Case CYRIBEXDirectionIndex.First_Last
+                Case NSDDirectionIndex.First_Last
 
-                Case CYRIBEXDirectionIndex.Last_First
+                Case NSDDirectionIndex.Last_First
                     a_temIndex_No = SyneLinIndex.MaxIndex
                     a_temIndex_MAX = 0
                     a_temStep = -1

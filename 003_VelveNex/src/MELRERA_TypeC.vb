@@ -9,14 +9,12 @@ Partial Public Class NSDC_TypeC
         Button_Write        '書き込み
     End Enum
 
-    Public Enum CYRIBEXDirectionIndex
+    Public Enum NSDDirectionIndex
         First_Last          '最初から書き込み
         Last_First          '後ろから書き込み
-    End Enum
-    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
-    Public Enum NSDDirectionIndex
-        First = CYRIBEXDirectionIndex.First_Last
-        Last = CYRIBEXDirectionIndex.Last_First
+        ' フォームで使われる項目名
+        First = First_Last
+        Last = Last_First
     End Enum
 
     ''' <summary>
@@ -94,10 +92,10 @@ Partial Public Class NSDC_TypeC
 
     '------------------------------------------------------------------------------
     '　機能：使用できるテキストボックスのインデックスを返す
-    '　引数：Byval IntVal_Direction As CYRIBEXDirectionIndex ...書き込み方向
+    '　引数：Byval IntVal_Direction As NSDDirectionIndex ...書き込み方向
     '　戻値：SyneLinIndex ...インデックス
     '------------------------------------------------------------------------------
-    Public Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As SyneLinIndex
+    Public Function GetUsedTextIndex(ByVal IntVal_Direction As NSDDirectionIndex) As SyneLinIndex
 
         ' Index_No is returned both when no enabled box is found and when the scan throws, so
         ' callers cannot tell these apart.
@@ -112,11 +110,11 @@ Partial Public Class NSDC_TypeC
             IntTo = SyneLinIndex.MaxIndex
 
             Select Case IntVal_Direction
-                Case CYRIBEXDirectionIndex.First_Last   '最初から順番
+                Case NSDDirectionIndex.First_Last   '最初から順番
                     IntFrom = 0
                     IntTo = SyneLinIndex.MaxIndex
                     IntStep = 1
-                Case CYRIBEXDirectionIndex.Last_First   '後ろから
+                Case NSDDirectionIndex.Last_First   '後ろから
                     ' Last_First checks 8, 7, … 0 and so returns the last enabled field.
                     IntFrom = SyneLinIndex.MaxIndex
                     IntTo = 0

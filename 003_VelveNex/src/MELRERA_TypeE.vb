@@ -10,14 +10,12 @@ Partial Public Class NSDC_TypeE
         Button_Write        '書き込み
     End Enum
 
-    Public Enum CYRIBEXDirectionIndex
+    Public Enum NSDDirectionIndex
         First_Last          '最初から書き込み
         Last_First          '後ろから書き込み
-    End Enum
-    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
-    Public Enum NSDDirectionIndex
-        First = CYRIBEXDirectionIndex.First_Last
-        Last = CYRIBEXDirectionIndex.Last_First
+        ' フォームで使われる項目名
+        First = First_Last
+        Last = Last_First
     End Enum
 
     ''' <summary>
@@ -101,10 +99,10 @@ Partial Public Class NSDC_TypeE
 
     '------------------------------------------------------------------------------
     '　機能：使用できるテキストボックスのインデックスを返す
-    '　引数：Byval IntVal_Direction As CYRIBEXDirectionIndex ...書き込み方向
+    '　引数：Byval IntVal_Direction As NSDDirectionIndex ...書き込み方向
     '　戻値：SyneLinIndex ...インデックス
     '------------------------------------------------------------------------------
-    Public Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As SyneLinIndex
+    Public Function GetUsedTextIndex(ByVal IntVal_Direction As NSDDirectionIndex) As SyneLinIndex
 
         ' Index_No is returned both when no box is enabled and when the scan throws, so it is not
         ' proof that field 0 is enabled.
@@ -119,11 +117,11 @@ Partial Public Class NSDC_TypeE
             IntTo = SyneLinIndex.MaxIndex
 
             Select Case IntVal_Direction
-                Case CYRIBEXDirectionIndex.First_Last   '最初から順番
+                Case NSDDirectionIndex.First_Last   '最初から順番
                     IntFrom = 0
                     IntTo = SyneLinIndex.MaxIndex
                     IntStep = 1
-                Case CYRIBEXDirectionIndex.Last_First   '後ろから
+                Case NSDDirectionIndex.Last_First   '後ろから
                     ' Last_First checks 14 down to 0, giving the last enabled field; First_Last
                     ' checks 0 up to 14.
                     IntFrom = SyneLinIndex.MaxIndex

@@ -58,17 +58,15 @@ Public Class NSDC_Hyakaten01
     ''' <summary> 
     ''' コピー用定数
     ''' </summary>
-    Public Enum CYRIBEXDirectionIndex
+    Public Enum NSDDirectionIndex
         ''' <summary>
         ''' Declared without values, so First_Last is 0 and is what an unset direction means.
         ''' </summary>
         First_Last
         Last_First
-    End Enum
-    ' CYRIBEXDirectionIndex の別名 (フォームからの呼び出し用)
-    Public Enum NSDDirectionIndex
-        First = CYRIBEXDirectionIndex.First_Last
-        Last = CYRIBEXDirectionIndex.Last_First
+        ' フォームで使われる項目名
+        First = First_Last
+        Last = Last_First
     End Enum
 #End Region
 #End Region
@@ -140,7 +138,7 @@ Public Class NSDC_Hyakaten01
     ''' 使用していたインデックス値
     ''' 無ければ0
     ''' </returns>
-    Public Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As SyneLinIndex
+    Public Function GetUsedTextIndex(ByVal IntVal_Direction As NSDDirectionIndex) As SyneLinIndex
         ' Index_No also serves as the not-found result, so 0 cannot tell "row 0 enabled" from "no
         ' row enabled".
         Dim Ret_Index As SyneLinIndex = SyneLinIndex.Index_No  '' 戻り値を設定
@@ -154,11 +152,11 @@ Public Class NSDC_Hyakaten01
             ' A direction other than these two leaves Low, High and STP at 0, 0 and 1, so only row
             ' 0 is checked.
             Select Case IntVal_Direction
-                Case CYRIBEXDirectionIndex.First_Last
+                Case NSDDirectionIndex.First_Last
                     Low = 0 '' ループ開始
                     High = SyneLinIndex.MaxIndex '' ループ終了
                     STP = 1 '' ループ増分
-                Case CYRIBEXDirectionIndex.Last_First
+                Case NSDDirectionIndex.Last_First
                     Low = SyneLinIndex.MaxIndex '' ループ開始
                     High = 0 '' ループ終了
                     STP = -1 '' ループ増分
