@@ -38,11 +38,38 @@ Public Class NSDC_Otodoke
     End Property
     Public Property Ctrl_Txt(ByVal IntVal_Index As SyneLinIndex) As TextBox
         Set(ByVal value As TextBox)
-            Dim a_temTxt As TextBox = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Index_No
+                    Txt_No = value
+                Case SyneLinIndex.Index_OtodokeID
+                    Txt_OtodokeID = value
+                Case SyneLinIndex.Index_Memo
+                    Txt_Memo = value
+                Case SyneLinIndex.Index_UseKind
+                    Txt_UseKind = value
+                Case SyneLinIndex.Index_LinkDataParentID
+                    Txt_LinkDataParentID = value
+                Case SyneLinIndex.Index_DataInputLastDay
+                    Txt_DataInputLastDay = value
+            End Select
         End Set
         Get
-            Dim a_temTxt As TextBox = Nothing
-            Return (a_temTxt)
+            Dim Ctrls As TextBox = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Index_No
+                    Ctrls = Txt_No
+                Case SyneLinIndex.Index_OtodokeID
+                    Ctrls = Txt_OtodokeID
+                Case SyneLinIndex.Index_Memo
+                    Ctrls = Txt_Memo
+                Case SyneLinIndex.Index_UseKind
+                    Ctrls = Txt_UseKind
+                Case SyneLinIndex.Index_LinkDataParentID
+                    Ctrls = Txt_LinkDataParentID
+                Case SyneLinIndex.Index_DataInputLastDay
+                    Ctrls = Txt_DataInputLastDay
+            End Select
+            Return Ctrls
         End Get
 
     End Property
@@ -83,11 +110,30 @@ Public Class NSDC_Otodoke
     End Enum
     Public Property Ctrl_Button(ByVal IntVal_ButtonKind As CYRIBEXButtonKind, ByVal IntVal_Index As SyneLinIndex) As System.Windows.Forms.Button
         Set(ByVal value As System.Windows.Forms.Button)
-            Dim a_temButton As System.Windows.Forms.Button = Nothing
+            Select Case IntVal_ButtonKind
+                Case CYRIBEXButtonKind.Button_Add
+                    Select Case IntVal_Index
+                        Case SyneLinIndex.Index_OtodokeID : Btn_OtodokeAdd = value
+                    End Select
+                Case CYRIBEXButtonKind.Button_Delete
+                    Select Case IntVal_Index
+                        Case SyneLinIndex.Index_OtodokeID : Btn_OtodokeDelete = value
+                    End Select
+            End Select
         End Set
         Get
-            Dim a_temButton As System.Windows.Forms.Button = Nothing
-            Return (a_temButton)
+            Dim Ctrls As System.Windows.Forms.Button = Nothing
+            Select Case IntVal_ButtonKind
+                Case CYRIBEXButtonKind.Button_Add
+                    Select Case IntVal_Index
+                        Case SyneLinIndex.Index_OtodokeID : Ctrls = Btn_OtodokeAdd
+                    End Select
+                Case CYRIBEXButtonKind.Button_Delete
+                    Select Case IntVal_Index
+                        Case SyneLinIndex.Index_OtodokeID : Ctrls = Btn_OtodokeDelete
+                    End Select
+            End Select
+            Return Ctrls
         End Get
     End Property
     ''' <summary>
@@ -95,11 +141,18 @@ Public Class NSDC_Otodoke
     ''' </summary>
     Public Property Ctrl_ListView(ByVal IntVal_Index As SyneLinIndex) As System.Windows.Forms.ListView
         Set(ByVal value As System.Windows.Forms.ListView)
-            Dim a_temListView As System.Windows.Forms.ListView = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Index_OtodokeID
+                    Lv_List = value
+            End Select
         End Set
         Get
-            Dim a_temListView As System.Windows.Forms.ListView = Nothing
-            Return (a_temListView)
+            Dim Ctrls As System.Windows.Forms.ListView = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Index_OtodokeID
+                    Ctrls = Lv_List
+            End Select
+            Return Ctrls
         End Get
     End Property
     ' 方向指定

@@ -41,21 +41,101 @@ Partial Public Class NSDC_TypeC
     ''' </summary>
     Default Public Property [Ctrl_Label](ByVal IntVal_Index As SyneLinIndex) As Label
         Get
-            Return Nothing
+            Dim Ctrls As Label = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Index_No
+                    Ctrls = Lbl_No
+                Case SyneLinIndex.Index_Name
+                    Ctrls = Lbl_Name
+                Case SyneLinIndex.Index_TName
+                    Ctrls = Lbl_TName
+                Case SyneLinIndex.Index_BunruiCodeA
+                    Ctrls = Lbl_BunruiCodeA
+                Case SyneLinIndex.Index_BunruiCodeB
+                    Ctrls = Lbl_BunruiCodeB
+                Case SyneLinIndex.Index_Memo
+                    Ctrls = Lbl_Memo
+                Case SyneLinIndex.Index_UseKind
+                    Ctrls = Lbl_UseKind
+                Case SyneLinIndex.Index_LinkDataParentID
+                    Ctrls = Lbl_LinkDataParentID
+                Case SyneLinIndex.Index_DataInputLastDay
+                    Ctrls = Lbl_DataInputLastDay
+            End Select
+            Return Ctrls
         End Get
 
         Set(ByVal value As Label)
-
+            Select Case IntVal_Index
+                Case SyneLinIndex.Index_No
+                    Lbl_No = value
+                Case SyneLinIndex.Index_Name
+                    Lbl_Name = value
+                Case SyneLinIndex.Index_TName
+                    Lbl_TName = value
+                Case SyneLinIndex.Index_BunruiCodeA
+                    Lbl_BunruiCodeA = value
+                Case SyneLinIndex.Index_BunruiCodeB
+                    Lbl_BunruiCodeB = value
+                Case SyneLinIndex.Index_Memo
+                    Lbl_Memo = value
+                Case SyneLinIndex.Index_UseKind
+                    Lbl_UseKind = value
+                Case SyneLinIndex.Index_LinkDataParentID
+                    Lbl_LinkDataParentID = value
+                Case SyneLinIndex.Index_DataInputLastDay
+                    Lbl_DataInputLastDay = value
+            End Select
         End Set
     End Property
 
     Public Property [Ctrl_Txt](ByVal IntVal_Index As SyneLinIndex) As TextBox
         Get
-            Return Nothing
+            Dim Ctrls As TextBox = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Index_No
+                    Ctrls = Txt_No
+                Case SyneLinIndex.Index_Name
+                    Ctrls = Txt_Name
+                Case SyneLinIndex.Index_TName
+                    Ctrls = Txt_TName
+                Case SyneLinIndex.Index_BunruiCodeA
+                    Ctrls = Txt_BunruiCodeA
+                Case SyneLinIndex.Index_BunruiCodeB
+                    Ctrls = Txt_BunruiCodeB
+                Case SyneLinIndex.Index_Memo
+                    Ctrls = Txt_Memo
+                Case SyneLinIndex.Index_UseKind
+                    Ctrls = Txt_UseKind
+                Case SyneLinIndex.Index_LinkDataParentID
+                    Ctrls = Txt_LinkDataParentID
+                Case SyneLinIndex.Index_DataInputLastDay
+                    Ctrls = Txt_DataInputLastDay
+            End Select
+            Return Ctrls
         End Get
 
         Set(ByVal value As TextBox)
-
+            Select Case IntVal_Index
+                Case SyneLinIndex.Index_No
+                    Txt_No = value
+                Case SyneLinIndex.Index_Name
+                    Txt_Name = value
+                Case SyneLinIndex.Index_TName
+                    Txt_TName = value
+                Case SyneLinIndex.Index_BunruiCodeA
+                    Txt_BunruiCodeA = value
+                Case SyneLinIndex.Index_BunruiCodeB
+                    Txt_BunruiCodeB = value
+                Case SyneLinIndex.Index_Memo
+                    Txt_Memo = value
+                Case SyneLinIndex.Index_UseKind
+                    Txt_UseKind = value
+                Case SyneLinIndex.Index_LinkDataParentID
+                    Txt_LinkDataParentID = value
+                Case SyneLinIndex.Index_DataInputLastDay
+                    Txt_DataInputLastDay = value
+            End Select
         End Set
     End Property
 

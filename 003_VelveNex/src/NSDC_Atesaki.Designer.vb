@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class NSDC_Atesaki
+Partial Class NSDC_Otodoke
     Inherits System.Windows.Forms.UserControl
 
     'UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
@@ -27,7 +27,67 @@ Partial Class NSDC_Atesaki
         Me.ColumnHeader2 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.Btn_OtodokeDelete = New System.Windows.Forms.Button()
         Me.Btn_OtodokeAdd = New System.Windows.Forms.Button()
+        Me.Txt_No = New System.Windows.Forms.TextBox()
+        Me.Txt_OtodokeID = New System.Windows.Forms.TextBox()
+        Me.Txt_Memo = New System.Windows.Forms.TextBox()
+        Me.Txt_UseKind = New System.Windows.Forms.TextBox()
+        Me.Txt_LinkDataParentID = New System.Windows.Forms.TextBox()
+        Me.Txt_DataInputLastDay = New System.Windows.Forms.TextBox()
         Me.SuspendLayout()
+        '
+        'Txt_No
+        '
+        Me.Txt_No.Enabled = False
+        Me.Txt_No.Location = New System.Drawing.Point(6, 290)
+        Me.Txt_No.Name = "Txt_No"
+        Me.Txt_No.Size = New System.Drawing.Size(28, 19)
+        Me.Txt_No.TabIndex = 6
+        Me.Txt_No.Visible = False
+        '
+        'Txt_OtodokeID
+        '
+        Me.Txt_OtodokeID.Enabled = False
+        Me.Txt_OtodokeID.Location = New System.Drawing.Point(36, 290)
+        Me.Txt_OtodokeID.Name = "Txt_OtodokeID"
+        Me.Txt_OtodokeID.Size = New System.Drawing.Size(28, 19)
+        Me.Txt_OtodokeID.TabIndex = 7
+        Me.Txt_OtodokeID.Visible = False
+        '
+        'Txt_Memo
+        '
+        Me.Txt_Memo.Enabled = False
+        Me.Txt_Memo.Location = New System.Drawing.Point(66, 290)
+        Me.Txt_Memo.Name = "Txt_Memo"
+        Me.Txt_Memo.Size = New System.Drawing.Size(28, 19)
+        Me.Txt_Memo.TabIndex = 8
+        Me.Txt_Memo.Visible = False
+        '
+        'Txt_UseKind
+        '
+        Me.Txt_UseKind.Enabled = False
+        Me.Txt_UseKind.Location = New System.Drawing.Point(96, 290)
+        Me.Txt_UseKind.Name = "Txt_UseKind"
+        Me.Txt_UseKind.Size = New System.Drawing.Size(28, 19)
+        Me.Txt_UseKind.TabIndex = 9
+        Me.Txt_UseKind.Visible = False
+        '
+        'Txt_LinkDataParentID
+        '
+        Me.Txt_LinkDataParentID.Enabled = False
+        Me.Txt_LinkDataParentID.Location = New System.Drawing.Point(126, 290)
+        Me.Txt_LinkDataParentID.Name = "Txt_LinkDataParentID"
+        Me.Txt_LinkDataParentID.Size = New System.Drawing.Size(28, 19)
+        Me.Txt_LinkDataParentID.TabIndex = 10
+        Me.Txt_LinkDataParentID.Visible = False
+        '
+        'Txt_DataInputLastDay
+        '
+        Me.Txt_DataInputLastDay.Enabled = False
+        Me.Txt_DataInputLastDay.Location = New System.Drawing.Point(156, 290)
+        Me.Txt_DataInputLastDay.Name = "Txt_DataInputLastDay"
+        Me.Txt_DataInputLastDay.Size = New System.Drawing.Size(28, 19)
+        Me.Txt_DataInputLastDay.TabIndex = 11
+        Me.Txt_DataInputLastDay.Visible = False
         '
         'Lv_List
         '
@@ -76,11 +136,24 @@ Partial Class NSDC_Atesaki
         Me.Controls.Add(Me.Btn_OtodokeDelete)
         Me.Controls.Add(Me.Btn_OtodokeAdd)
         Me.Controls.Add(Me.Lv_List)
+        Me.Controls.Add(Me.Txt_DataInputLastDay)
+        Me.Controls.Add(Me.Txt_LinkDataParentID)
+        Me.Controls.Add(Me.Txt_UseKind)
+        Me.Controls.Add(Me.Txt_Memo)
+        Me.Controls.Add(Me.Txt_OtodokeID)
+        Me.Controls.Add(Me.Txt_No)
         Me.Name = "NSDC_Atesaki"
         Me.Size = New System.Drawing.Size(469, 462)
         Me.ResumeLayout(False)
+        Me.PerformLayout()
 
     End Sub
+    Friend WithEvents Txt_No As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_OtodokeID As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_Memo As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_UseKind As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_LinkDataParentID As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_DataInputLastDay As System.Windows.Forms.TextBox
     Friend WithEvents Lv_List As System.Windows.Forms.ListView
     Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
