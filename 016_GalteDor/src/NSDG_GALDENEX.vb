@@ -7,6 +7,9 @@ Public Class NSDG_GALDENEX
         ''' </summary>
         First_Last
         Last_First
+        ' フォームで使われる項目名
+        NSDcHacchuusya = First_Last
+        NSDcHinmei = Last_First
     End Enum
     Public Enum CYRIBEXButtonKind
         ''' <summary>

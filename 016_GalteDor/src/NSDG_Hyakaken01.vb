@@ -43,6 +43,9 @@ Public Class NSDG_Hyakaken01
     Public Enum CYRIBEXDirectionIndex    'テキストコントロールを有効にする方向
         First_Last = 0
         Last_First
+        ' フォームで使われる項目名
+        NSDcHacchuusya = First_Last
+        NSDcHinmei = Last_First
     End Enum
 
 #End Region

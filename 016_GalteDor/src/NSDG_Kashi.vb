@@ -8,6 +8,9 @@ Public Class NSDG_Kashi
     Public Enum CYRIBEXDirectionIndex
         First_Last                      '  It is advanced from the lowest number toward the biggest number with "TAB". 
         Last_First                      '  It is advanced to the lowest number from the biggest number with "TAB". 
+        ' フォームで使われる項目名
+        NSDcHacchuusya = First_Last
+        NSDcHinmei = Last_First
     End Enum
 
     Public Enum CYRIBEXButtonKind

@@ -38,6 +38,9 @@ Public Class NSDG_Turnaround
     Public Enum CYRIBEXDirectionIndex
         First_Last
         Last_First
+        ' フォームで使われる項目名
+        NSDcHacchuusya = First_Last
+        NSDcHinmei = Last_First
     End Enum
 
 

@@ -8,6 +8,9 @@ Public Class NSDG_TypeC
         ''' </summary>
         First_Last
         Last_First
+        ' フォームで使われる項目名
+        NSDcHacchuusya = First_Last
+        NSDcHinmei = Last_First
     End Enum
     Public Enum CYRIBEXButtonKind
         ''' <summary>
@@ -51,20 +54,108 @@ Public Class NSDG_TypeC
     ''' </summary>
     Default Public Property Ctrl_Label(ByVal IntVal_Index As NSDG_TypeC.SyneLinIndex) As System.Windows.Forms.Label
         Get
-            Ctrl_Label = Nothing
+            Dim Ctrls As System.Windows.Forms.Label = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Index_No
+                    Ctrls = Lbl_No
+                Case SyneLinIndex.Index_HinName
+                    Ctrls = Lbl_HinName
+                Case SyneLinIndex.Index_Reference
+                    Ctrls = Lbl_Reference
+                Case SyneLinIndex.Index_MeisaiBikou
+                    Ctrls = Lbl_MeisaiBikou
+                Case SyneLinIndex.Index_Bikou
+                    Ctrls = Lbl_Bikou
+                Case SyneLinIndex.Index_DGetCode
+                    Ctrls = Lbl_DGetCode
+                Case SyneLinIndex.Index_Memo
+                    Ctrls = Lbl_Memo
+                Case SyneLinIndex.Index_UseKind
+                    Ctrls = Lbl_UseKind
+                Case SyneLinIndex.Index_LinkDataParentID
+                    Ctrls = Lbl_LinkDataParentID
+                Case SyneLinIndex.Index_DataInputLastDay
+                    Ctrls = Lbl_DataInputLastDay
+            End Select
+            Return Ctrls
         End Get
         Set(ByVal Value As System.Windows.Forms.Label)
-
+            Select Case IntVal_Index
+                Case SyneLinIndex.Index_No
+                    Lbl_No = value
+                Case SyneLinIndex.Index_HinName
+                    Lbl_HinName = value
+                Case SyneLinIndex.Index_Reference
+                    Lbl_Reference = value
+                Case SyneLinIndex.Index_MeisaiBikou
+                    Lbl_MeisaiBikou = value
+                Case SyneLinIndex.Index_Bikou
+                    Lbl_Bikou = value
+                Case SyneLinIndex.Index_DGetCode
+                    Lbl_DGetCode = value
+                Case SyneLinIndex.Index_Memo
+                    Lbl_Memo = value
+                Case SyneLinIndex.Index_UseKind
+                    Lbl_UseKind = value
+                Case SyneLinIndex.Index_LinkDataParentID
+                    Lbl_LinkDataParentID = value
+                Case SyneLinIndex.Index_DataInputLastDay
+                    Lbl_DataInputLastDay = value
+            End Select
         End Set
     End Property
 
     Public Property Ctrl_Txt(ByVal IntVal_Index As NSDG_TypeC.SyneLinIndex) As System.Windows.Forms.TextBox
 
         Get
-            Ctrl_Txt = Nothing
+            Dim Ctrls As System.Windows.Forms.TextBox = Nothing
+            Select Case IntVal_Index
+                Case SyneLinIndex.Index_No
+                    Ctrls = Txt_No
+                Case SyneLinIndex.Index_HinName
+                    Ctrls = Txt_HinName
+                Case SyneLinIndex.Index_Reference
+                    Ctrls = Txt_Reference
+                Case SyneLinIndex.Index_MeisaiBikou
+                    Ctrls = Txt_MeisaiBikou
+                Case SyneLinIndex.Index_Bikou
+                    Ctrls = Txt_Bikou
+                Case SyneLinIndex.Index_DGetCode
+                    Ctrls = Txt_DGetCode
+                Case SyneLinIndex.Index_Memo
+                    Ctrls = Txt_Memo
+                Case SyneLinIndex.Index_UseKind
+                    Ctrls = Txt_UseKind
+                Case SyneLinIndex.Index_LinkDataParentID
+                    Ctrls = Txt_LinkDataParentID
+                Case SyneLinIndex.Index_DataInputLastDay
+                    Ctrls = Txt_DataInputLastDay
+            End Select
+            Return Ctrls
         End Get
         Set(ByVal Value As System.Windows.Forms.TextBox)
-
+            Select Case IntVal_Index
+                Case SyneLinIndex.Index_No
+                    Txt_No = value
+                Case SyneLinIndex.Index_HinName
+                    Txt_HinName = value
+                Case SyneLinIndex.Index_Reference
+                    Txt_Reference = value
+                Case SyneLinIndex.Index_MeisaiBikou
+                    Txt_MeisaiBikou = value
+                Case SyneLinIndex.Index_Bikou
+                    Txt_Bikou = value
+                Case SyneLinIndex.Index_DGetCode
+                    Txt_DGetCode = value
+                Case SyneLinIndex.Index_Memo
+                    Txt_Memo = value
+                Case SyneLinIndex.Index_UseKind
+                    Txt_UseKind = value
+                Case SyneLinIndex.Index_LinkDataParentID
+                    Txt_LinkDataParentID = value
+                Case SyneLinIndex.Index_DataInputLastDay
+                    Txt_DataInputLastDay = value
+            End Select
         End Set
 
     End Property

@@ -8,6 +8,9 @@ Public Class NSDG_TypeE
         ''' </summary>
         First_Last
         Last_First
+        ' フォームで使われる項目名
+        NSDcHacchuusya = First_Last
+        NSDcHinmei = Last_First
     End Enum
     Public Enum CYRIBEXButtonKind
         ''' <summary>

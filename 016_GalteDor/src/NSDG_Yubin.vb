@@ -8,6 +8,9 @@ Public Class NSDG_Yubin
         ''' </summary>
         First_Last
         Last_First
+        ' フォームで使われる項目名
+        NSDcHacchuusya = First_Last
+        NSDcHinmei = Last_First
     End Enum
     Public Enum CYRIBEXButtonKind
         ''' <summary>
@@ -40,6 +43,22 @@ Public Class NSDG_Yubin
         ''' Index_DataInputLastDay needs MaxIndex moved onto it.
         ''' </summary>
         MaxIndex = Index_DataInputLastDay
+        ' フォームで使われる項目名
+        Txt_HinBan = Index_HinBan
+        Txt_HinName = Index_SyouhinName
+        Txt_Color = Index_Color
+        Txt_Size = Index_Size
+        Combo_Cool = Index_Cool
+        Combo_Waste = Index_Waremono
+        Combo_RowMaterials = Index_Namamono
+        Combo_Bin = Index_Bin
+        Combo_UpsideDown = Index_Sakasama
+        Combo_Bellyflop = Index_Shitazumi
+        Combo_Security = Index_Security
+        Txt_Memo = Index_Memo
+        Combo_Use = Index_UseKind
+        Txt_UriName = Index_LinkDataParentID
+        Txt_Date = Index_DataInputLastDay
     End Enum
 
     ' Public Define
