@@ -76,6 +76,29 @@ Public Class NSDD_Footer_Hyakaten02
         ''' Txt_DataInputLastDay must also raise MaxIndex, or both scan directions will miss it.
         ''' </summary>
         MaxIndex = 46
+        ' フォームで使われる項目名
+        Index_BaikaKin = Txt_TotalTax
+        Index_BaikaKin_Keigen = Txt_TotalBaika
+        Index_BaikaKin_TaxCut = Txt_TotalTeiseiBaika
+        Index_GenkaKin = Txt_TotalGenka
+        Index_GenkaKin_Keigen = Txt_TotalTeiseiGenka
+        Index_GenkaKin_TaxCut = Txt_TotalNoTax
+        Index_GoukeiBikou = Txt_Field_C
+        Index_HatyuuGoukei = Txt_NaisenTEL
+        Index_HatyuuSuu = Txt_TotalOderSuu
+        Index_SeikyuYMD = Txt_Field_D
+        Index_TaxBaikaKin1 = Txt_TaxBaikaKin1
+        Index_TaxBaikaKin2 = Txt_TaxBaikaKin2
+        Index_TaxBaikaKin3 = Txt_TaxBaikaKin3
+        Index_TaxGenkaKin1 = Txt_TaxGenkaKin1
+        Index_TaxGenkaKin2 = Txt_TaxGenkaKin2
+        Index_TaxGenkaKin3 = Txt_TaxGenkaKin3
+        Index_TeiseiGoukei = Txt_Field_B
+        Index_TeiseiSuu = Txt_TotalTeiseiSuu
+        Index_Yobi1 = Txt_DenpyouPrint
+        Index_Yobi2 = Txt_DenpyouWriteStyle
+        Index_Yobi3 = Txt_MeisaiID
+        Index_Yobi4 = Txt_DataInputLastDay
     End Enum
 #End Region
 

@@ -62,6 +62,27 @@ Public Class NSDD_Footer_Kagu
         ''' Txt_DataInputLastDay must also raise MaxIndex, or both scan directions will miss it.
         ''' </summary>
         MaxIndex = 34
+        ' フォームで使われる項目名
+        Kind_Kagu_BaikaKin = Txt_TotalBaika
+        Kind_Kagu_BaikaKin_1 = Txt_TaxBaikaKin1
+        Kind_Kagu_BaikaKin_2 = Txt_TaxBaikaKin2
+        Kind_Kagu_BaikaKin_3 = Txt_TaxBaikaKin3
+        Kind_Kagu_DenpyouBikou = Txt_DataInputLastDay
+        Kind_Kagu_GenkaKin = Txt_TotalGenka
+        Kind_Kagu_GenkaKin_1 = Txt_TaxGenkaKin1
+        Kind_Kagu_GenkaKin_2 = Txt_TaxGenkaKin2
+        Kind_Kagu_GenkaKin_3 = Txt_TaxGenkaKin3
+        Kind_Kagu_GoodsSu = Txt_Tekiyo1
+        Kind_Kagu_KosugiDay = Txt_JyuryouDay
+        Kind_Kagu_SiireTesuuryou = Txt_MeisaiID
+        Kind_Kagu_Suu = Txt_TotalSuu
+        Kind_Kagu_TeiseiBaikaKin = Txt_TotalTeiseiBaika
+        Kind_Kagu_TeiseiGenkaKin = Txt_TotalTeiseiGenka
+        Kind_Kagu_TeiseiGoodsSu = Txt_Tekiyo2
+        Kind_Kagu_TeiseiSuu = Txt_TotalTeiseiSuu
+        Kind_Kagu_TesuryoDay = Txt_SeikyuDay
+        Kind_Kagu_TotalTesuryoKin = Txt_DenpyouWriteStyle
+        Kind_Kagu_WarimasiCode = Txt_DenpyouPrint
     End Enum
 #End Region
 

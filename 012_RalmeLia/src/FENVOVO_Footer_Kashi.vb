@@ -93,6 +93,39 @@ Public Class NSDD_Footer_Kashi
         ''' Txt_DataInputLastDay must also raise MaxIndex, or both scan directions will miss it.
         ''' </summary>
         MaxIndex = 64
+        ' フォームで使われる項目名
+        Txt_1_1_Zei = Txt_TaxGenkaKin1
+        Txt_1_2_Zei = Txt_TaxGenkaKin2
+        Txt_1_3_Zei = Txt_TaxGenkaKin3
+        Txt_2_1_Zei = Txt_TaxBaikaKin1
+        Txt_2_2_Zei = Txt_TaxBaikaKin2
+        Txt_2_3_Zei = Txt_TaxBaikaKin3
+        Txt_Burikage = Txt_TotalBakiaTax
+        Txt_Burikage_Zeinuki_1 = Txt_TotalTeiseiBakiaKin
+        Txt_Burikage_Zeinuki_2 = Txt_TotalTeiseiBakiaTax
+        Txt_CommissionX = Txt_TeibanTokubaiKbn
+        Txt_ForceBallSuu = Txt_TotalBallSuu
+        Txt_ForceBaraSuu = Txt_TotalBaraSuu
+        Txt_ForceCaseSuu = Txt_TotalCaseSuu
+        Txt_HaraiCode = Txt_OroshiTeiseiDNo
+        Txt_HaraiDay_1 = Txt_Tekiyou1
+        Txt_Hikazei = Txt_TotalBakiaKin
+        Txt_KurikosiKin = Txt_DenpyouWriteStyle
+        Txt_RebateAN = Txt_SenyouDenpyoNo
+        Txt_RuikeiKin_1 = Txt_MeisaiID
+        Txt_SeikyuMemo = Txt_OroshiTeiseiDay
+        Txt_SeikyuName = Txt_MakerTeiseiDNo
+        Txt_SeikyuuForceBallSuu = Txt_TotalNiawaseBallSuu
+        Txt_SeikyuuForceCaseSuu = Txt_TotalNiawaseCaseSuu
+        Txt_SiharaiDay = Txt_SenyouDenpyoDay
+        Txt_SyouMi_Hizuke = Txt_TorihikiKbn
+        Txt_TegataCode = Txt_DenpyouPrint
+        Txt_TegataKijitu = Txt_Tekiyou2
+        Txt_TesuryoDay = Txt_MakerTeiseiDay
+        Txt_ZandakaKin_1 = Txt_DataInputLastDay
+        Txt_ZeiKomi_Kin1 = Txt_TotalKin
+        Txt_ZeiKomi_Kin2 = Txt_TotalTeiseiKin
+        Txt_ZeiSeikyuDay = Txt_SeikyuDay
     End Enum
 #End Region
 

@@ -49,6 +49,8 @@ Public Class NSDD_Footer_TypeE
         ''' MaxIndex moved with it, or the scans in GetUsedTextIndex will skip it.
         ''' </summary>
         MaxIndex = Txt_DataInputLastDay
+        ' フォームで使われる項目名
+        Kind_Txt_NouDay = Txt_SeikyuDay
     End Enum
 
     ''' <summary>

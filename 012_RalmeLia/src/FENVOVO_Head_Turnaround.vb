@@ -96,6 +96,28 @@ Public Class NSDD_Head_Turnaround
         ''' raised with it.
         ''' </summary>
         MaxIndex = 48
+        ' フォームで使われる項目名
+        Index_DenpyouDay = Txt_Day01
+        Index_DenpyouDay2 = Txt_Day02
+        Index_DenpyouDay3 = Txt_JituNouhinDay
+        Index_HeadItem04 = Txt_AitesakiDenpyouNo
+        Index_HeadItem08 = Txt_SyaName
+        Index_HeadItem09 = Txt_ShopCode
+        Index_HeadItem10 = Txt_ShopName
+        Index_HeadItem11 = Txt_BunruiCode
+        Index_HeadItem12 = Txt_DenpyoKbn
+        Index_HeadItem13 = Txt_TorihikisakiCode
+        Index_HeadItem14 = Txt_TorihikisakiName
+        Index_HeadItem18 = Txt_Bin
+        Index_HeadItem26 = Txt_Field_A
+        Index_HeadItem27 = Txt_Field_B
+        Index_HeadItem28 = Txt_Field_C
+        Index_HeadItem29 = Txt_Field_D
+        Index_HeadItem30 = Txt_Field_E
+        Index_HenpinUmu = Txt_TeiseiAri
+        Index_SetIraiUmu = Txt_TeiseiNothing
+        Index_TyousaTao = Txt_DenpyouSubKind
+        Index_UmuLabel = Txt_TeiseiAri
     End Enum
 
     '____________________________________________________________

@@ -62,6 +62,8 @@ Public Class NSDD_Meisai_Sport
 		''' so Enum.ToString on 27 may return either name.
 		''' </summary>
 		MaxIndex = 27                         '  27
+		' フォームで使われる項目名
+		Ctrl_SyouhinCode = Txt_Goods_LinkNo
 	End Enum
 
 	Public Enum CYRIBEXMeisaiStyle As Integer

@@ -53,6 +53,27 @@ Public Class NSDD_Footer_Hyakaten01
         ''' appended, or the scan stops short of the new field.
         ''' </summary>
         MaxIndex = 41               '  =41:インデックス用
+        ' フォームで使われる項目名
+        Txt_FreeArea = Txt_Field_B
+        Txt_Hyakaten01_BaikaKin = Txt_TotalBaika
+        Txt_Hyakaten01_BaikaKin2 = Txt_TaxBaikaKin1
+        Txt_Hyakaten01_BaikaKin3 = Txt_TaxBaikaKin3
+        Txt_Hyakaten01_GenkaKin = Txt_TotalGenka
+        Txt_Hyakaten01_GenkaKin2 = Txt_TaxGenkaKin1
+        Txt_Hyakaten01_GenkaKin3 = Txt_TaxGenkaKin3
+        Txt_Hyakaten01_Kazu = Txt_MeisaiID
+        Txt_Hyakaten01_KazuTeisei = Txt_DataInputLastDay
+        Txt_Hyakaten01_NouhinSuu = Txt_TotalSuu
+        Txt_Hyakaten01_NouhinSuu2 = Txt_DenpyouPrint
+        Txt_Hyakaten01_NouhinSuu3 = Txt_DenpyouWriteStyle
+        Txt_Hyakaten01_TeiseiBaikaKin = Txt_TeiseiTotalBaika
+        Txt_Hyakaten01_TeiseiBaikaKin2 = Txt_TaxBaikaKin2
+        Txt_Hyakaten01_TeiseiGenkaKin = Txt_TeiseiTotalGenka
+        Txt_Hyakaten01_TeiseiGenkaKin2 = Txt_TaxGenkaKin2
+        Txt_Hyakaten01_TeiseiNouhinSuu = Txt_TeiseiTotalSuu
+        Txt_UriageDate = Txt_SeikyuDay
+        Txt_Yobi1 = Txt_Field_C
+        Txt_Yobi2 = Txt_Tekiyo
     End Enum
 
     Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label

@@ -68,6 +68,32 @@ Public Class NSDD_Footer_Turnaround
         ''' it is never returned.
         ''' </summary>
         MaxIndex = Txt_Teisei
+        ' フォームで使われる項目名
+        Index_FooterItem31 = Txt_Field_F
+        Index_FooterItem32 = Txt_Field_G
+        Index_FooterItem33 = Txt_Field_K
+        Index_FooterItem34 = Txt_Field_H
+        Index_FooterItem35 = Txt_Field_I
+        Index_FooterItem36 = Txt_Field_J
+        Index_FooterItem37 = Txt_Field_L
+        Index_FooterItem44 = Txt_DenpyouPrint
+        Index_FooterItem45 = Txt_DenpyouWriteStyle
+        Index_FooterItem46 = Txt_MeisaiID
+        Index_FooterItem47 = Txt_DataInputLastDay
+        Index_SeikyuDay = Txt_SeikyuDay
+        Index_TaxBaikaKin1 = Txt_TaxBaikaKin1
+        Index_TaxBaikaKin2 = Txt_TaxBaikaKin2
+        Index_TaxBaikaKin3 = Txt_TaxBaikaKin3
+        Index_TaxGenkaKin1 = Txt_TaxGenkaKin1
+        Index_TaxGenkaKin2 = Txt_TaxGenkaKin2
+        Index_TaxGenkaKin3 = Txt_TaxGenkaKin3
+        Index_TotalBaikaKin = Txt_TotalSellPrice
+        Index_TotalCase = Txt_TotalCaseSuu
+        Index_TotalGenkaKin = Txt_TotalGenka
+        Index_TotalSuu = Txt_TotalSuu
+        Index_TotalTeiseiBaikaKin = Txt_TotalTeiseiSellPrice
+        Index_TotalTeiseiGenkaKin = Txt_TotalTeiseiGenka
+        Index_TotalTeiseiSuu = Txt_TotalTeiseiSuu
     End Enum
 
 #End Region

@@ -62,6 +62,26 @@ Public Class NSDD_Head_Hyakaten01
         ''' Txt_DataInputLastDay is skipped unless MaxIndex is raised with it.
         ''' </summary>
         MaxIndex = 41                  '30.(MAX)
+        ' フォームで使われる項目名
+        Cmb_BaikaStandardKin = Txt_DenpyouSubKind
+        Txt_DeliveryDate = Txt_NaisenTEL
+        Txt_EndDate = Txt_Day02
+        Txt_HeaderKindBi = Txt_TorihikisakiCode
+        Txt_Hyakaten01_Kingaku = Txt_UribaArea
+        Txt_KaisyaEndDate = Txt_HinbetuNo
+        Txt_KaisyaStartDate = Txt_HyakatenName
+        Txt_KeijyouBi = Txt_MiseBetu
+        Txt_MidashiBi = Txt_TorihikisakiName
+        Txt_MitumoriKingaku = Txt_NouhinArea
+        Txt_NouhinNo = Txt_Tantousya
+        Txt_PersonName = Txt_AitesakiDenpyouNo
+        Txt_SeikyusyoHakoubi = Txt_TaxKind
+        Txt_ShouhizeiKubunBi = Txt_Meisai_Field_A
+        Txt_SotoZeiKubunBi = Txt_HyakatenCode
+        Txt_StartDate = Txt_Day01
+        Txt_Yobi1 = Txt_Syubetu1
+        Txt_Yobi2 = Txt_Syubetu2
+        Txt_Yobi3 = Txt_MisedasiArea
     End Enum
 
 #End Region

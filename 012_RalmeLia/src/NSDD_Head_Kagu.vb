@@ -55,6 +55,19 @@ Public Class NSDD_Head_Kagu
         ''' The search includes MaxIndex, so a field added at the end needs MaxIndex raised with it.
         ''' </summary>
         MaxIndex = 34                  '(MAX)
+        ' フォームで使われる項目名
+        Kind_Kagu_Address1 = Txt_TorihikisakiName
+        Kind_Kagu_Address2 = Txt_MeisaiBikou
+        Kind_Kagu_EigyousyoCode = Txt_EigyousyoCode
+        Kind_Kagu_EigyousyoName = Txt_EigyousyoName
+        Kind_Kagu_KokyakuCode = Txt_CustomerName1
+        Kind_Kagu_NounyuDay = Txt_Day01
+        Kind_Kagu_SeikyuDay = Txt_SeikyuDay
+        Kind_Kagu_SyohinHaiSoCode = Txt_TorihikiKbun
+        Kind_Kagu_SyohinHaiSoDay = Txt_AitesakiDenpyouNo
+        Kind_Kagu_TDFC_Code = Txt_OderNo
+        Kind_Kagu_YosyaCode = Txt_OderName
+        Kind_Kagu_Zip = Txt_TorihikisakiCode
     End Enum
 
 #End Region

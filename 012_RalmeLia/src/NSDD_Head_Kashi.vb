@@ -81,6 +81,35 @@ Public Class NSDD_Head_Kashi
         ''' reach it.
         ''' </summary>
         MaxIndex = Txt_DataInputLastDay
+        ' フォームで使われる項目名
+        Txt_Bukacode = Txt_ChainCode
+        Txt_CreditCode1 = Txt_TokuisakiNameECode
+        Txt_CreditCode2 = Txt_1CodeNo
+        Txt_CreditCode3 = Txt_1CodeName
+        Txt_CustomerDay = Txt_TokuisakiName
+        Txt_Day = Txt_AitesakiDenpyouNo
+        Txt_DenpyouKubun = Txt_DenpyouSubKind
+        Txt_GenPyouNo = Txt_ShiireDenpyouNo
+        Txt_Jisyadenpyou = Txt_MakerCode
+        Txt_MemoNo = Txt_OtodokeCodeECode
+        Txt_Month = Txt_DenpyouSubKind
+        Txt_Name = Txt_TorihikisakiCode
+        Txt_Name_Kana = Txt_TorihikisakiName
+        Txt_NouKiDay = Txt_3CodeNo
+        Txt_NouKiMonth = Txt_1CodeECode
+        Txt_NouKiYear = Txt_3CodeName
+        Txt_OrosiEndDay = Txt_Day02
+        Txt_OrosiNewDay = Txt_Day01
+        Txt_Seikyuu_No = Txt_OroshiDenpyouNo
+        Txt_ShouhinKubun = Txt_OtodokeCode
+        Txt_SiharaiKigenDay = Txt_OtodokeCodeNo
+        Txt_SiharaiKigenMonth = Txt_3CodeECode
+        Txt_SiharaiKigenYear = Txt_OtodokeCodeName
+        Txt_Tantousya = Txt_1Code
+        Txt_TantousyaName = Txt_3Code
+        Txt_Tekiyou3 = Txt_ChainCodeNo
+        Txt_Tekiyou4 = Txt_ChainCodeName
+        Txt_Tekiyou5 = Txt_ChainCodeECode
     End Enum
 
     Private IntCls_Btn_Click_Index As NSDD_Head_Kashi.SyneLinIndex

@@ -49,6 +49,8 @@ Public Class NSDD_Head_Sport
         ''' are added.
         ''' </summary>
         MaxIndex = Txt_DataInputLastDay
+        ' フォームで使われる項目名
+        Cmb_Kyougi = Txt_DenpyouSubKind
     End Enum
 
     Private IntCls_Btn_Click_Index As NSDD_Head_Sport.SyneLinIndex

@@ -80,6 +80,10 @@ Public Class NSDD_Head_TypeE
         Txt_DataInputLastDay          ' 32
         ' 最大数 32番目
         MaxIndex = 32                 ' 32
+        ' フォームで使われる項目名
+        Kind_Cmb_SeikyuZan = Txt_Day01
+        Kind_Cmb_YearKind = Txt_AitesakiDenpyouNo
+        Kind_Txt_UriDay = Txt_DenpyouSubKind
     End Enum
 
 #End Region

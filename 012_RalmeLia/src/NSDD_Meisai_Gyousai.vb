@@ -67,6 +67,8 @@ Public Class NSDD_Meisai_Gyousai
         ' 最大数 19番目
         MaxIndex = 19                 ' 19
 
+        ' フォームで使われる項目名
+        Ctrl_HinmokuMei = Txt_Goods_LinkNo
     End Enum
 
 #End Region

@@ -216,6 +216,32 @@ Public Class NSDD_Meisai_Hyakaten01
         ''' falls outside 0 to MaxIndex.
         ''' </summary>
         MaxIndex = 24
+        ' フォームで使われる項目名
+        ItemGyou = Txt_Goods_LinkNo
+        Txt_GoodsNo = Txt_DAtamagaki_LinkNo
+        Txt_Goodsomote = Txt_Goods_LinkNo
+        Txt_Hyakaten01_A = Txt_Field_A
+        Txt_Hyakaten01_BaikaKin = Txt_BaikaKin
+        Txt_Hyakaten01_BaikaTanka = Txt_BaikaTanka
+        Txt_Hyakaten01_D = Txt_Field_D
+        Txt_Hyakaten01_GenkaKin = Txt_GenkaKin
+        Txt_Hyakaten01_GenkaTanka = Txt_GenkaTanka
+        Txt_Hyakaten01_HatyuSu = Txt_OderSuu
+        Txt_Hyakaten01_Hikiai = Txt_Hikiai
+        Txt_Hyakaten01_Jyan1 = Txt_TaxGenkaKin3
+        Txt_Hyakaten01_Jyan2 = Txt_TaxBaikaKin1
+        Txt_Hyakaten01_Jyan3 = Txt_TaxBaikaKin2
+        Txt_Hyakaten01_Jyan4 = Txt_TaxBaikaKin3
+        Txt_Hyakaten01_Jyan5 = Txt_Memo
+        Txt_Hyakaten01_Jyan6 = Txt_DataInputLastDay
+        Txt_Hyakaten01_NouhinSuu = Txt_NouhinSuu
+        Txt_Hyakaten01_ShouhinNo = Txt_TaxGenkaKin1
+        Txt_Hyakaten01_TeiseiBaikaKin = Txt_TeiseiBaikaKin
+        Txt_Hyakaten01_TeiseiGenkaKin = Txt_TeiseiGenkaKin
+        Txt_Hyakaten01_TeiseiNouhinSuu = Txt_TeiseiNouhinSuu
+        Txt_Hyakaten01_Unit = Txt_Unit
+        Txt_Hyakaten01_Unit2 = Txt_TaxGenkaKin2
+        Txt_UchiWakeNo = Txt_GyouNo
     End Enum
 
     ''' <summary>

@@ -216,6 +216,9 @@ Public Class NSDD_Meisai_Hyakaten02
         ''' falls outside 0 to MaxIndex.
         ''' </summary>
         MaxIndex = 23
+        ' フォームで使われる項目名
+        Index_GoodsNo = Txt_Goods_LinkNo
+        ItemGyou = Txt_GyouNo
     End Enum
 
     ''' <summary>

@@ -51,6 +51,31 @@ Public Class NSDD_Meisai_Kagu
         ''' added.
         ''' </summary>
         MaxIndex = 22
+        ' フォームで使われる項目名
+        Ctrl_HinmokuMei = Txt_Goods_LinkNo
+        Kind_Kagu_BaikaKin = Txt_BaikaKin
+        Kind_Kagu_BaikaTanka = Txt_BaikaTanka
+        Kind_Kagu_Bikou = Txt_Bikou
+        Kind_Kagu_ConstantCode = Txt_DAtamagaki_LinkNo
+        Kind_Kagu_GenkaKin = Txt_GenkaKin
+        Kind_Kagu_GenkaTanka = Txt_GenkaTanka
+        Kind_Kagu_GoodsNo = Txt_Goods_LinkNo
+        Kind_Kagu_GyouNo = Txt_GyouNo
+        Kind_Kagu_Hikiai = Txt_Hikiai
+        Kind_Kagu_HinmeiName = Txt_HinName
+        Kind_Kagu_Kikaku = Txt_Kikaku
+        Kind_Kagu_Settisyu1 = Txt_TaxGenkaKin2
+        Kind_Kagu_SireCode1 = Txt_TaxBaikaKin1
+        Kind_Kagu_SireCode2 = Txt_TaxBaikaKin2
+        Kind_Kagu_SireCode3 = Txt_TaxBaikaKin3
+        Kind_Kagu_SireCode4 = Txt_Memo
+        Kind_Kagu_SireCode5 = Txt_DataInputLastDay
+        Kind_Kagu_SoukoCode = Txt_TaxGenkaKin3
+        Kind_Kagu_Suu = Txt_Suu
+        Kind_Kagu_TeiseiBaikaKin = Txt_TeiseiBaikaKin
+        Kind_Kagu_TeiseiGenkaKin = Txt_TeiseiGenkaKin
+        Kind_Kagu_TeiseiSuuChange = Txt_TeiseiSuu
+        Kind_Kagu_Toukyaku1 = Txt_TaxGenkaKin1
     End Enum
 
     ''' <summary>

@@ -82,6 +82,35 @@ Public Class NSDD_Meisai_Kashi
         ''' </summary>
         MaxIndex = 40
 
+        ' フォームで使われる項目名
+        Ctrl_HinmokuMei = Txt_Goods_LinkNo
+        Txt_Bukacode = Txt_TaxBaikaKin1
+        Txt_GoodsNo = Txt_Goods_LinkNo
+        Txt_GyouNo2 = Txt_Goods_BoolContents
+        Txt_HendouTanka = Txt_Goods_Bara_Tanka
+        Txt_HinKubunCode = Txt_TaxBaikaKin3
+        Txt_HinSyubetu = Txt_TaxBaikaKin2
+        Txt_HonbuCode = Txt_Goods_Case_Irisuu2
+        Txt_HonbuName = Txt_Goods_Case_Irisuu1
+        Txt_HonbuTenCode = Txt_Goods_Bool_Irisuu1
+        Txt_HonbuTenName = Txt_Goods_Bool_Tanka
+        Txt_HosyouKin = Txt_Goods_Case_GenkaTanka
+        Txt_Kashi_NewDay = Txt_OrosiNewDay
+        Txt_Kin = Txt_NoTaxKin
+        Txt_MeisaiInsertNo = Txt_GyouNo
+        Txt_MeisaiNo = Txt_Goods_Bool_GenkaTanka
+        Txt_NiawaseCaseSuu1 = Txt_Goods_CaseContents
+        Txt_SireCode = Txt_Goods_Bara_GenkaTanka
+        Txt_SyainCode = Txt_TaxGenkaKin2
+        Txt_SyainName = Txt_TaxGenkaKin1
+        Txt_SyouMi_Hizuke = Txt_SyoumiDay
+        Txt_Tanka = Txt_NoTaxTanka
+        Txt_Tantousya = Txt_TaxGenkaKin3
+        Txt_TokubaiCode2 = Txt_DataInputLastDay
+        Txt_TokubaiCode3 = Txt_Goods_Case_Tanka
+        Txt_TokubaiName = Txt_Memo
+        Txt_TuujyouKakeritu = Txt_Goods_Bool_Irisuu2
+        Txt_Tyumon_Rennban = Txt_Goods_Bara_Irisuu
     End Enum
 
     ''' <summary>

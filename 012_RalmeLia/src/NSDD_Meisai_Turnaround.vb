@@ -53,6 +53,38 @@ Public Class NSDD_Meisai_Turnaround
         ''' Txt_DataInputLastDay.
         ''' </summary>
         MaxIndex = Txt_DataInputLastDay
+        ' フォームで使われる項目名
+        Ctrl_SyouhinCode = Txt_Goods_LinkNo
+        Index_BaikaKin = Txt_BaikaKin
+        Index_BaikaTanka = Txt_BaikaTanka
+        Index_Bikou = Txt_Bikou
+        Index_CaseInfo = Txt_CaseSuu
+        Index_Color = Txt_Color
+        Index_GenkaKin = Txt_GenkaKin
+        Index_GenkaTanka = Txt_GenkaTanka
+        Index_GoodsName = Txt_HinName
+        Index_GyouNo = Txt_GyouNo
+        Index_HeadBango = Txt_DAtamagaki_LinkNo
+        Index_HikiateSuu = Txt_Hikiai
+        Index_KazeiCode = Txt_TaxGenkaKin2
+        Index_KbunCode = Txt_KBN
+        Index_Kikaku = Txt_Kikaku
+        Index_Size = Txt_Size
+        Index_SouSuu = Txt_TaxBaikaKin2
+        Index_SouUnit = Txt_TaxBaikaKin3
+        Index_SousaKazeiCode = Txt_TaxBaikaKin1
+        Index_SousaKbun = Txt_Memo
+        Index_SousaKbunCode = Txt_TaxGenkaKin3
+        Index_Suu = Txt_Suu
+        Index_SyoriNo = Txt_DataInputLastDay
+        Index_Syouhin = Txt_GoodsCode
+        Index_SyouhinNo = Txt_Goods_LinkNo
+        Index_Syouhinkbun = Txt_TaxGenkaKin1
+        Index_TeiseiBaikaKin = Txt_TeiseiBaikaKin
+        Index_TeiseiGenkaKin = Txt_TeiseiGenkaKin
+        Index_TeiseiSuu = Txt_TeiseiSuu
+        Index_UnitSuu = Txt_Unit
+        Index_iriSuu = Txt_IriSuu
     End Enum
     Public Enum CYRIBEXMeisaiStyle
         Style_Normal = 0

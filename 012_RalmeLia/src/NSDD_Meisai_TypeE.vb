@@ -54,6 +54,9 @@ Public Class NSDD_Meisai_TypeE
         ''' it.
         ''' </summary>
         MaxIndex = Txt_DataInputLastDay
+        ' フォームで使われる項目名
+        Ctrl_SyouhinCode = Txt_Goods_LinkNo
+        Kind_Cmb_GoodsCode = Txt_GoodsCode
     End Enum
 #End Region
 
