@@ -68,27 +68,27 @@ Public Class NSDD_Head_Hyakaten02
         ''' </summary>
         MaxIndex = 46                  '46.(MAX)
         ' フォームで使われる項目名
-        Index_Bikou1 = Txt_HinNo
-        Index_Bikou2 = Txt_Field_A
-        Index_Bikou3 = Txt_Nefuda
-        Index_BumonCode = Txt_HyakatenCode
-        Index_BumonName = Txt_MiseCode
-        Index_ChekLAST1_1 = Txt_TaxKind
-        Index_ChekLAST1_2 = Txt_BR
-        Index_ChekLAST2_1 = Txt_NouhinArea
-        Index_CustomerCode = Txt_SeikyuDay
+        Index_Bikou1 = Txt_Field_A
+        Index_Bikou2 = Txt_Nefuda
+        Index_Bikou3 = Txt_TaxKind
+        Index_BumonCode = Txt_MiseCode
+        Index_BumonName = Txt_HyakatenName
+        Index_ChekLAST1_1 = Txt_TorihikisakiCode
+        Index_ChekLAST1_2 = Txt_NouhinArea
+        Index_ChekLAST2_1 = Txt_UribaArea
+        Index_CustomerCode = Txt_IDCode
         Index_CustomerName = Txt_CustomerName
         Index_Date = Txt_Day01
         Index_Date2 = Txt_Day02
         Index_DenpyouKbn = Txt_DenpyouSubKind
-        Index_Footer1 = Txt_UribaArea
-        Index_SeikyuNo = Txt_TorihikisakiCode
-        Index_Syouhizei = Txt_NefudaHouhou
-        Index_Syouhizei1 = Txt_TorihikisakiName
-        Index_Syouhizei2 = Txt_MisedashiArea
-        Index_TantousyaCode = Txt_HyakatenName
-        Index_TantousyaName = Txt_SiireKeitai
-        Index_Tantousyakakunin = Txt_Tantousya
+        Index_Footer1 = Txt_NaisenTEL
+        Index_SeikyuNo = Txt_TorihikisakiName
+        Index_Syouhizei = Txt_BR
+        Index_Syouhizei1 = Txt_MisedashiArea
+        Index_Syouhizei2 = Txt_Tantousya
+        Index_TantousyaCode = Txt_SiireKeitai
+        Index_TantousyaName = Txt_HinNo
+        Index_Tantousyakakunin = Txt_NefudaHouhou
         Index_TorihikiKbn = Txt_AitesakiDenpyouNo
     End Enum
 
