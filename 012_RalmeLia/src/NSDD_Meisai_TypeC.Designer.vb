@@ -58,7 +58,6 @@ Partial Class NSDD_Meisai_TypeC
         '
         Me.Txt_GyouNo.Location = New System.Drawing.Point(2, 5)
         Me.Txt_GyouNo.Name = "Txt_GyouNo"
-        Me.Txt_GyouNo.ReadOnly = True
         Me.Txt_GyouNo.Size = New System.Drawing.Size(26, 19)
         Me.Txt_GyouNo.TabIndex = 1
         '
