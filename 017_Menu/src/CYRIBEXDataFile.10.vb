@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Reflection
-Partial Public Class CYRIBEXDataFile
+Partial Public Class NSDDataFile
     Implements IDisposable
 
     ''' <summary>

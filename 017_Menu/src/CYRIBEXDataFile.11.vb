@@ -8,7 +8,7 @@ Imports System.Xml.Serialization
 Imports System.Reflection
 Imports System.Linq.Expressions
 
-Partial Public Class CYRIBEXDataFile
+Partial Public Class NSDDataFile
     Implements IDisposable
 
     '検索キーの削除

@@ -4,11 +4,11 @@ Imports System.Security.Cryptography
 Imports System.Xml.Serialization
 Imports System.Runtime.InteropServices
 
-Partial Public Class CYRIBEXDataFile
+Partial Public Class NSDDataFile
     Implements System.IDisposable
 
     'CYRIBEX_DATAFILE_ERROR_NO.ERR
-    Enum CYRIBEX_DATAFILE_ERROR_NO
+    Enum NSD_DATAFILE_ERROR_NO
         'CYRIBEX_DATAFILE_ERROR_NO.ERR
         ERR_SUCCESS = 0
         ''' <summary>
@@ -348,7 +348,7 @@ Partial Public Class CYRIBEXDataFile
     End Enum
 
     'CYRIBEX_DATA_USE_KIND.
-    Enum CYRIBEX_DATA_USE_KIND
+    Enum NSD_DATA_USE_KIND
         <XmlEnum("0")> USE_UNKNOWN = 0      '不明
         <XmlEnum("10")> USE_OK = 10         '使用
         <XmlEnum("30")> USE_STOP = 30       '停止
@@ -358,7 +358,7 @@ Partial Public Class CYRIBEXDataFile
     End Enum
 
     'CYRIBEX_DATA_DELETE.
-    Enum CYRIBEX_DATA_DELETE As Byte
+    Enum NSD_DATA_DELETE As Byte
         ''' <summary>
         ''' The type is held in one Byte, and only 0 and 1 are defined.
         ''' </summary>
@@ -367,7 +367,7 @@ Partial Public Class CYRIBEXDataFile
     End Enum
 
     'CYRIBEX_DATA_OPEN_STYLE.
-    Enum CYRIBEX_DATA_OPEN_STYLE As Byte
+    Enum NSD_DATA_OPEN_STYLE As Byte
         ''' <summary>
         ''' The type is held in one Byte, so a value above 255 will not compile.
         ''' </summary>
@@ -376,7 +376,7 @@ Partial Public Class CYRIBEXDataFile
     End Enum
 
     'CYRIBEX_DATA_TABLE_STYLE.
-    Enum CYRIBEX_DATA_TABLE_STYLE
+    Enum NSD_DATA_TABLE_STYLE
         ''' <summary>
         ''' The XmlEnum strings equal the implicit numbers 0 to 9, so a member that is added or
         ''' moved must keep the text and the number in step.
@@ -394,7 +394,7 @@ Partial Public Class CYRIBEXDataFile
     End Enum
 
     'CYRIBEX_DENPYOU_DATA_STYLE.
-    Enum CYRIBEX_DENPYOU_DATA_STYLE
+    Enum NSD_DENPYOU_DATA_STYLE
         ''' <summary>
         ''' This member has no value, so STYLE_UNKNOWN is 0, which is also the value of an unset
         ''' variable of this type.
@@ -411,7 +411,7 @@ Partial Public Class CYRIBEXDataFile
         STYLE_HEAD_MEISAI_ANY_STYLE
     End Enum
 
-    Enum CYRIBEX_DENPYOU_DATA_LINK_STYLE
+    Enum NSD_DENPYOU_DATA_LINK_STYLE
         ''' <summary>
         ''' STYLE_UNKNOWN is 0 here too, so an unset link style reads as unknown.
         ''' </summary>
@@ -425,7 +425,7 @@ Partial Public Class CYRIBEXDataFile
     End Enum
 
     'CYRIBEX_DENPYOU_NO_STYLE.
-    Enum CYRIBEX_DENPYOU_NO_STYLE
+    Enum NSD_DENPYOU_NO_STYLE
         ''' <summary>
         ''' Each numbering style is a separate bit, so a new style must take the next free power of
         ''' two below &amp;H10000 to stay inside STYLE_MASK and apart from the others.
@@ -445,7 +445,7 @@ Partial Public Class CYRIBEXDataFile
     End Enum
 
     'CYRIBEX_DENPYOU_READ_STYLE.
-    Enum CYRIBEX_DENPYOU_READ_STYLE
+    Enum NSD_DENPYOU_READ_STYLE
         ''' <summary>
         ''' Header-only is the single bit &amp;H1, and header-and-detail is that bit clear (0).
         ''' </summary>
@@ -456,12 +456,12 @@ Partial Public Class CYRIBEXDataFile
     ''' <summary>
     ''' Friend keeps this enum inside the assembly, so no Public member can take or return it.
     ''' </summary>
-    Friend Enum CYRIBEX_EACH_TIME_FILE_OPEN_CLOSE
+    Friend Enum NSD_EACH_TIME_FILE_OPEN_CLOSE
         NOT_OPEN_CLOSE = 0    '自動オープンクローズしない
         NOT_CLIENT_CLOSE = 1 '自動クライアントがクローズする
         OPEN_CLOSE = 2     '都度オープンクローズする
     End Enum
-    Enum CYRIBEX_FILE_CONTENTS_KIND
+    Enum NSD_FILE_CONTENTS_KIND
         ''' <summary>
         ''' The values 0 to 2 match their XmlEnum strings.
         ''' </summary>
@@ -471,7 +471,7 @@ Partial Public Class CYRIBEXDataFile
     End Enum
 
     'CYRIBEX_FILE_MANAGEMENT_KIND.
-    Enum CYRIBEX_FILE_MANAGEMENT_KIND
+    Enum NSD_FILE_MANAGEMENT_KIND
         KIND_SERVER = 0
         ''' <summary>
         ''' Implicitly 1.
@@ -480,7 +480,7 @@ Partial Public Class CYRIBEXDataFile
     End Enum
 
     'CYRIBEX_FILE_MANAGEMENT_RECODE_INFO.
-    Enum CYRIBEX_FILE_MANAGEMENT_RECODE_INFO
+    Enum NSD_FILE_MANAGEMENT_RECODE_INFO
         Data_Version = 1
         ''' <summary>
         ''' Implicitly 2.
@@ -489,7 +489,7 @@ Partial Public Class CYRIBEXDataFile
     End Enum
 
     'CYRIBEX_FILE_MANAGEMENT_SEARCH_INFO.
-    Friend Enum CYRIBEX_FILE_MANAGEMENT_SEARCH_INFO
+    Friend Enum NSD_FILE_MANAGEMENT_SEARCH_INFO
         ''' <summary>
         ''' Search_Key to Search_ManagementRecode are 0 to 5.
         ''' </summary>

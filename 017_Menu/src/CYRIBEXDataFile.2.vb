@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-Partial Public Class CYRIBEXDataFile
+Partial Public Class NSDDataFile
     Implements IDisposable
 
     ''' <summary>

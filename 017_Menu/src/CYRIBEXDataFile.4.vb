@@ -7,7 +7,7 @@ Imports SyneLin.CYRIBEXFunction
 Imports SyneLin.CYRIBEXConstantModule
 Imports System.Threading
 
-Partial Public Class CYRIBEXDataFile
+Partial Public Class NSDDataFile
     Implements IDisposable
 
     ''' <summary>

@@ -1,6 +1,6 @@
 Imports System.IO
 
-Partial Public Class CYRIBEXDataFile
+Partial Public Class NSDDataFile
     Implements IDisposable
 
 #Region "1干渉するイベントの宣言"

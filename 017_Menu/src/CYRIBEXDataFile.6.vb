@@ -1,6 +1,6 @@
 Imports System.IO
 
-Partial Public Class CYRIBEXDataFile
+Partial Public Class NSDDataFile
     Implements IDisposable
 
 #Region "Follow用の検索関数"

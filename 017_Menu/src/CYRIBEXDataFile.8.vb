@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.IO
 Imports System.Reflection
 
-Partial Public Class CYRIBEXDataFile
+Partial Public Class NSDDataFile
   Implements IDisposable
 
 #Region "クラス変数定義"

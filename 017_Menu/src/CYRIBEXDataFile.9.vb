@@ -1,4 +1,4 @@
-Partial Public Class CYRIBEXDataFile
+Partial Public Class NSDDataFile
     Implements IDisposable
 
     '----------------------------------------------------------------------------

@@ -4,7 +4,7 @@ Imports System.Text
 Imports System.Windows.Forms
 Imports System.Runtime.InteropServices
 
-Partial Public Class CYRIBEXDataFile
+Partial Public Class NSDDataFile
     Implements IDisposable
 
     Public Event Event_SearchGetOneData As SearchGetOneDataEventHandler
