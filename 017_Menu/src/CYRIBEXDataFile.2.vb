@@ -9,7 +9,7 @@ Partial Public Class NSDDataFile
     ''' <param name="ClsVal_DataFileInfo">ファイル情報</param>
     ''' <returns>判定(TRUE=OK,False=NG)</returns>
     ''' <remarks></remarks>
-    Public Function SetFileInfo(ByVal ClsVal_DataFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo) As Boolean
+    Public Function SetFileInfo(ByVal ClsVal_DataFileInfo As CYRIBEXDataFile.NSD_DataFileInfo) As Boolean
 
         Dim ClsLoc_DataStyle As CYRIBEXData.CYRIBEX_DATA_STYLE
         Dim BlnLoc_ret As Boolean = False

@@ -46,10 +46,10 @@ Partial Public Class CYRIBEXDenpyouPrint
     Private Cls_CustomerCommonInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo          '葬家取引先共通情報（割引率情報を今のところ作成し持っている）
     Private Cls_New_Tbl_Saiken As CYRIBEXSystemTable.CYRIBEXTbl_Saiken              '今回作った債権テーブル(Tbl_Saikenの形式）を保持しておく
 
-    Private Cls_Nyuukin_SearchKeyList() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing   '入金伝票読み込み時に使用した検索キーリスト（総枚数・合計金額を取得するため使用）
-    Private Cls_Uriage_SearchKeyList() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing     '売上伝票読み込み時に使用した検索キーリスト（消費税を分ける「消費税印刷」機能でどのデータを印刷するか判断に使う）
-    Private Cls_CustomerFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Nothing '得意先ファイル情報
-    Private Cls_GoodsFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Nothing   '商品ファイル情報
+    Private Cls_Nyuukin_SearchKeyList() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing   '入金伝票読み込み時に使用した検索キーリスト（総枚数・合計金額を取得するため使用）
+    Private Cls_Uriage_SearchKeyList() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing     '売上伝票読み込み時に使用した検索キーリスト（消費税を分ける「消費税印刷」機能でどのデータを印刷するか判断に使う）
+    Private Cls_CustomerFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Nothing '得意先ファイル情報
+    Private Cls_GoodsFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Nothing   '商品ファイル情報
 
     ''' <summary>
     ''' Declared with Dim, so it is private like the fields above.
@@ -440,11 +440,11 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property Nyuukin_SearchKeyList As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo()
+    Public Property Nyuukin_SearchKeyList As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo()
         Get
             Return Cls_Nyuukin_SearchKeyList
         End Get
-        Set(value As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo())
+        Set(value As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo())
             Cls_Nyuukin_SearchKeyList = value
         End Set
     End Property
@@ -482,11 +482,11 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property Uriage_SearchKeyList As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo()
+    Public Property Uriage_SearchKeyList As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo()
         Get
             Return Cls_Uriage_SearchKeyList
         End Get
-        Set(value As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo())
+        Set(value As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo())
             Cls_Uriage_SearchKeyList = value
         End Set
     End Property
@@ -496,11 +496,11 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property CustomerFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+    Public Property CustomerFileInfo As CYRIBEXDataFile.NSD_DataFileInfo
         Get
             Return Cls_CustomerFileInfo
         End Get
-        Set(value As CYRIBEXDataFile.CYRIBEX_DataFileInfo)
+        Set(value As CYRIBEXDataFile.NSD_DataFileInfo)
             Cls_CustomerFileInfo = value
         End Set
     End Property
@@ -510,11 +510,11 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property GoodsFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+    Public Property GoodsFileInfo As CYRIBEXDataFile.NSD_DataFileInfo
         Get
             Return Cls_GoodsFileInfo
         End Get
-        Set(value As CYRIBEXDataFile.CYRIBEX_DataFileInfo)
+        Set(value As CYRIBEXDataFile.NSD_DataFileInfo)
             Cls_GoodsFileInfo = value
         End Set
     End Property

@@ -239,20 +239,20 @@ Public Class CYRIBEXInputCommon
                             End If
                         End If
 
-                        Dim FileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Mdl_Common.ClsPub_DataFile.GetFileInfo(LinkInfo.IntCls_LinkTableNo)
+                        Dim FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Mdl_Common.ClsPub_DataFile.GetFileInfo(LinkInfo.IntCls_LinkTableNo)
 
                         Dim KeyLen As Integer = FileInfo.SearchInfo(IntLocal_CodeIDPlayNo).FieldNames.Length
-                        Dim SearchStyleData() As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE = Nothing
+                        Dim SearchStyleData() As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE = Nothing
                         ReDim SearchStyleData(KeyLen - 1)
                         For i As Integer = 0 To SearchStyleData.Length - 1
-                            SearchStyleData(i) = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_EQUAL
+                            SearchStyleData(i) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
                         Next
 
                         ' Convert.ToString(10) is already two characters, so the prefix is always
                         ' "10". It goes in front of every key value, so a code "00012" is searched
                         ' as "1000012".
                         Dim StrLocal_NoHead As String = Convert.ToString(10).PadLeft(2, "0")
-                        Dim SearchKeyData As New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+                        Dim SearchKeyData As New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
                         ReDim SearchKeyData.Item(KeyLen - 1)
                         Dim LocalCls_SearchInfo() As SFrm_HelpList.CYRIBEX_PG_HelpList_AutoSearchInfo = Nothing
                         If ClsRef_TextBox.SearchInfo IsNot Nothing Then
@@ -265,7 +265,7 @@ Public Class CYRIBEXInputCommon
                             ReDim LocalCls_SearchInfo(KeyLen - 1)
                             For i As Integer = 0 To KeyLen - 1
                                 LocalCls_SearchInfo(i) = New SFrm_HelpList.CYRIBEX_PG_HelpList_AutoSearchInfo
-                                SearchKeyData.Item(i) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+                                SearchKeyData.Item(i) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
                                 With SearchKeyData.Item(i)
                                     .FieldName = FileInfo.SearchInfo(IntLocal_CodeIDPlayNo).FieldNames(i).Clone
                                     ReDim .SearchData(0)
@@ -302,7 +302,7 @@ Public Class CYRIBEXInputCommon
                                 LocalCls_SearchInfo(0).Str_InputString = StrInputData.Clone
                             End If
                             For i As Integer = 0 To KeyLen - 1
-                                SearchKeyData.Item(i) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+                                SearchKeyData.Item(i) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
                                 With SearchKeyData.Item(i)
                                     .FieldName = FileInfo.SearchInfo(IntLocal_CodeIDPlayNo).FieldNames(i).Clone
                                     ReDim .SearchData(0)
@@ -311,21 +311,21 @@ Public Class CYRIBEXInputCommon
                             Next
                         End If
 
-                        Dim CurSearchInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_DATA_NAME_INFO = FileInfo.SearchInfo(IntLocal_CodeIDPlayNo)
+                        Dim CurSearchInfo As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO = FileInfo.SearchInfo(IntLocal_CodeIDPlayNo)
                         Dim SearchKey As Object = Mdl_Common.ClsPub_DataFile.SetDataClassSearchKeyData(FileInfo, SearchKeyData)
-                        Dim SearchArgument As New CYRIBEXDataFile.CYRIBEX_SEARCH_ARGUMENT_INFO
+                        Dim SearchArgument As New CYRIBEXDataFile.NSD_SEARCH_ARGUMENT_INFO
                         SearchArgument = Mdl_Common.ClsPub_DataFile.GetArgumentInfo(FileInfo, IntLocal_CodeIDPlayNo,
                                                                        0, SearchKey, CurSearchInfo,
                                                                        Nothing, -1)
                         '取得データ数
                         Const IntLocal_GetKeyNo As Integer = 2
 
-                        Dim SearchKeyInfo() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing
+                        Dim SearchKeyInfo() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing
                         Dim BlnLocal_AutoSearchResult As Boolean = False
                         ' IntLocal_GetKeyNo asks for two keys, which is enough to tell a single
                         ' hit from several. Only exactly one hit fills the fields; otherwise the
                         ' dialog opens with the search styles set below.
-                        If Mdl_Common.ClsPub_DataFile.GetInputSearchKeyData(SearchArgument, SearchStyleData, CurSearchInfo, IntLocal_CodeIDPlayNo, SearchKeyInfo, IntLocal_GetKeyNo, CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False) Then
+                        If Mdl_Common.ClsPub_DataFile.GetInputSearchKeyData(SearchArgument, SearchStyleData, CurSearchInfo, IntLocal_CodeIDPlayNo, SearchKeyInfo, IntLocal_GetKeyNo, CYRIBEXDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False) Then
                             If SearchKeyInfo.Length = 1 Then
                                 '
                                 '1件で見つかった場合の処理
@@ -333,7 +333,7 @@ Public Class CYRIBEXInputCommon
                                 BlnLocal_AutoSearchResult = True
                             Else
                                 For i As Integer = 0 To LocalCls_SearchInfo.Length - 1
-                                    LocalCls_SearchInfo(i).Int_SearchStyle = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_EQUAL
+                                    LocalCls_SearchInfo(i).Int_SearchStyle = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
                                 Next
                             End If
                         Else
@@ -341,13 +341,13 @@ Public Class CYRIBEXInputCommon
                             ' less-or-equal and every earlier key field with equal. With a single
                             ' entry, that entry gets less-or-equal.
                             If LocalCls_SearchInfo.Length - 1 = 0 Then
-                                LocalCls_SearchInfo(0).Int_SearchStyle = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_LT_EQUAL
+                                LocalCls_SearchInfo(0).Int_SearchStyle = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_LT_EQUAL
                             Else
                                 For i As Integer = LocalCls_SearchInfo.Length - 1 To 0 Step -1
                                     If i = LocalCls_SearchInfo.Length - 1 Then
-                                        LocalCls_SearchInfo(i).Int_SearchStyle = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_LT_EQUAL
+                                        LocalCls_SearchInfo(i).Int_SearchStyle = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_LT_EQUAL
                                     Else
-                                        LocalCls_SearchInfo(i).Int_SearchStyle = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_EQUAL
+                                        LocalCls_SearchInfo(i).Int_SearchStyle = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
                                     End If
                                 Next
                             End If
@@ -359,7 +359,7 @@ Public Class CYRIBEXInputCommon
                                 Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
                                     Call SetData_AnyCtrl(SearchKeyInfo(0).Int64_RecodeNo, LinkInfo.IntCls_LinkTableNo, ClsRef_TextBox.StyleNo, ClsRef_TextBox.IndexNo, IntVal_MainTableNo)
                                 Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
-                                    Dim LocalCls_SettingInfo As CYRIBEXDataFile.CYRIBEX_READ_AND_SETTING_CONTROL_INFO = LinkInfo.Cls_SettingObject
+                                    Dim LocalCls_SettingInfo As CYRIBEXDataFile.NSD_READ_AND_SETTING_CONTROL_INFO = LinkInfo.Cls_SettingObject
                                     LocalCls_SettingInfo.Int64_ReadRecodeNo = SearchKeyInfo(0).Int64_RecodeNo
                                     Mdl_Common.ClsPub_DataFile.Read_DataFileAndSetCtrl(LocalCls_SettingInfo)
                                     '最終取得　レコード番号の設定
@@ -411,7 +411,7 @@ EndProc:
         Try
             Dim Obj_ReadData As Object = Nothing
             Dim Bln_Result As Boolean = False
-            Dim FileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Mdl_Common.ClsPub_DataFile.GetFileInfo(Mdl_Common.ClsPub_DataFile.UseTableName(IntVal_TableNo).Name)
+            Dim FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Mdl_Common.ClsPub_DataFile.GetFileInfo(Mdl_Common.ClsPub_DataFile.UseTableName(IntVal_TableNo).Name)
             'リードを行う
             Int32Cls_ChangeCount = 0
 
@@ -743,7 +743,7 @@ EndProc:
     '	引数:	クラス参照渡し SearchFieldInfo
     '	戻値:	True - 成功、False - 失敗
     '----------------------------------------------------------------------------
-    Public Function Dispose_SearchFieldInfo(ByRef ClsRef_SearchFieldInfo() As CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO _
+    Public Function Dispose_SearchFieldInfo(ByRef ClsRef_SearchFieldInfo() As CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO _
                                             ) As Boolean
 
         Dim Ret As Boolean = False

@@ -253,7 +253,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' </summary>
         ''' <remarks></remarks>
         <System.Xml.Serialization.XmlElement(ElementName:="N001", Order:=1)>
-        Public Int_DenpyoNoStyle As CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE
+        Public Int_DenpyoNoStyle As CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE
 
         ''' <summary>
         ''' 伝票日付規定フィールド番号(0から始まる伝票日付種類の Str_YmdFieldName のインデックス)

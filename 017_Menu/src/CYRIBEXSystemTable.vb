@@ -6,7 +6,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' This array stays Nothing until a caller assigns it, so check it before indexing it or
     ''' reading Length.
     ''' </summary>
-    Public IntPub_TableFileNo As CYRIBEXDataFile.CYRIBEX_FILE_NO()
+    Public IntPub_TableFileNo As CYRIBEXDataFile.NSD_FILE_NO()
 #End Region
 
 #Region "画面出力情報リスト"

@@ -264,7 +264,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         Private IntCls_StyleNo As Integer = 0
 
         ''' <summary>連動ファイルNo</summary>
-        Private IntCls_CustomerTableFileNoList() As CYRIBEXDataFile.CYRIBEX_FILE_NO = Nothing
+        Private IntCls_CustomerTableFileNoList() As CYRIBEXDataFile.NSD_FILE_NO = Nothing
 
         ''' <summary>連動ファイルデータInfo</summary>
         Private IntCls_CustomerLinkDataIDInfo() As Integer = Nothing

@@ -90,12 +90,12 @@ Partial Public Class CYRIBEXUriageDenpyou
     End Function
 
     Private Sub Init_DataReadInfo(ByRef IntRef_TableNoList() As CYRIBEXSystemTable.TableNo, _
-                                 ByRef IntRef_TableFileNoList() As CYRIBEXDataFile.CYRIBEX_FILE_NO, _
+                                 ByRef IntRef_TableFileNoList() As CYRIBEXDataFile.NSD_FILE_NO, _
                                  ByRef IntRef_LinkDataIDInfo() As Integer)
 
         Try
             Dim TableNoList() As CYRIBEXSystemTable.TableNo = Nothing
-            Dim TableFileNoList() As CYRIBEXDataFile.CYRIBEX_FILE_NO = Nothing
+            Dim TableFileNoList() As CYRIBEXDataFile.NSD_FILE_NO = Nothing
             Dim LinkDataIDInfo() As Integer = Nothing
             ' 事前読込項目数
             Dim PreLoadItemCount As Integer = 0
@@ -212,7 +212,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
             '戻り値生成
             IntRef_TableNoList = DirectCast(TableNoList.Clone, CYRIBEXSystemTable.TableNo())
-            IntRef_TableFileNoList = DirectCast(TableFileNoList.Clone, CYRIBEXDataFile.CYRIBEX_FILE_NO())
+            IntRef_TableFileNoList = DirectCast(TableFileNoList.Clone, CYRIBEXDataFile.NSD_FILE_NO())
             IntRef_LinkDataIDInfo = DirectCast(LinkDataIDInfo.Clone, Integer())
 
         Catch ex As Exception

@@ -358,7 +358,7 @@ Partial Module Mdl_SystemMain
     ''' 自動カウント有効範囲取得
     ''' </summary>
     Public Function SetAutoNoCount( _
-            ByVal ClsVal_FileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo, _
+            ByVal ClsVal_FileInfo As CYRIBEXDataFile.NSD_DataFileInfo, _
             ByVal IntVal_TableNo As CYRIBEXSystemTable.TableNo, _
             ByVal IntVal_SearchInfoNo As Integer, _
             ByVal ClsVal_DenpyouNoInfo As CYRIBEXSystemTable.CYRIBEXDenpyouNo_Info, _
@@ -422,8 +422,8 @@ Partial Module Mdl_SystemMain
                                         Dim INT_NO_LENGTH As Integer = 0
 
                                         ' Only the bits under STYLE_MASK select the number format.
-                                        Select Case (INFO_DENPYOUNO.Int_DenpyoNoStyle And CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_MASK)
-                                            Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_NO
+                                        Select Case (INFO_DENPYOUNO.Int_DenpyoNoStyle And CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_MASK)
+                                            Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_NO
                                                 INT_NO_LENGTH = 8
 
                                                 ' Input of 8 or more characters is left alone;
@@ -462,15 +462,15 @@ Partial Module Mdl_SystemMain
                                                     CLS_DATE = New CYRIBEXDate
 
                                                     ' Styles other than these four are not rewritten.
-                                                    Select Case INFO_DENPYOUNO.Int_DenpyoNoStyle And CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_MASK
-                                                        Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_YM4, CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_YM5
+                                                    Select Case INFO_DENPYOUNO.Int_DenpyoNoStyle And CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_MASK
+                                                        Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_YM4, CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_YM5
                                                             Dim INT_NO_NO_LONG As Integer = 0
 
-                                                            Select Case (INFO_DENPYOUNO.Int_DenpyoNoStyle And CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_MASK)
-                                                                Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_YM4
+                                                            Select Case (INFO_DENPYOUNO.Int_DenpyoNoStyle And CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_MASK)
+                                                                Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_YM4
                                                                     INT_NO_LENGTH = 8
                                                                     INT_NO_NO_LONG = 4
-                                                                Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_YM5
+                                                                Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_YM5
                                                                     INT_NO_LENGTH = 9
                                                                     INT_NO_NO_LONG = 5
                                                             End Select
@@ -515,14 +515,14 @@ Partial Module Mdl_SystemMain
                                                             System.Windows.Forms.Application.DoEvents()
                                                             Exit For
 
-                                                        Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_Year6, CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_Year7
+                                                        Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_Year6, CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_Year7
                                                             Dim INT_NO_NO_LONG As Integer = 0
-                                                            Select Case (INFO_DENPYOUNO.Int_DenpyoNoStyle And CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_MASK)
-                                                                Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_Year6
+                                                            Select Case (INFO_DENPYOUNO.Int_DenpyoNoStyle And CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_MASK)
+                                                                Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_Year6
                                                                     INT_NO_LENGTH = 8
                                                                     INT_NO_NO_LONG = 6
 
-                                                                Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_Year7
+                                                                Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_Year7
                                                                     INT_NO_LENGTH = 9
                                                                     INT_NO_NO_LONG = 7
                                                             End Select

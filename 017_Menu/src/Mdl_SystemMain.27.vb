@@ -159,7 +159,7 @@ Partial Module Mdl_SystemMain
     ''' <param name="IntVal_SearchInfoNo">検索項目情報グループNo</param>
     ''' <param name="ClsVal_DenpyouNoInfo">伝票区分の場合, 伝票区分項目設定を必ず指定してください. Nothingや伝票区分でない場合, 関数内で取得します.</param>
     ''' <param name="ClsRef_TextBox">指定元テキスト</param>
-    Public Function SetAutoNoCount(ByVal ClsVal_FileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo, _
+    Public Function SetAutoNoCount(ByVal ClsVal_FileInfo As CYRIBEXDataFile.NSD_DataFileInfo, _
                                    ByVal IntVal_TableNo As CYRIBEXSystemTable.TableNo, _
                                    ByVal IntVal_SearchInfoNo As Integer, _
                                    ByVal ClsVal_DenpyouNoInfo As CYRIBEXSystemTable.CYRIBEXDenpyouNo_Info, _
@@ -169,7 +169,7 @@ Partial Module Mdl_SystemMain
         Dim BlnRtn As Boolean = False
         Try
             Dim WntTable As CYRIBEXSystemTable.TableNo = IntVal_TableNo
-            Dim CYRIBEX_DATA As CYRIBEXDataFile.CYRIBEX_DataFileInfo = ClsVal_FileInfo
+            Dim CYRIBEX_DATA As CYRIBEXDataFile.NSD_DataFileInfo = ClsVal_FileInfo
 
             ' When the search item has a help table (first entry not -1 or 0), the count field and
             ' digit rules come from that table's file info and its search group 0, not from the
@@ -233,9 +233,9 @@ Partial Module Mdl_SystemMain
                                         ' other bits of Int_DenpyoNoStyle are ignored here.
                                         Dim Int_Count As Integer = 0
                                         'カウント文字修正(伝票番号)
-                                        Select Case DenpyouNo_Info.Int_DenpyoNoStyle And CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_MASK
+                                        Select Case DenpyouNo_Info.Int_DenpyoNoStyle And CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_MASK
 
-                                            Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_NO
+                                            Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_NO
                                                 ' Plain numbers pad to 8 digits, so "123" becomes
                                                 ' "00000123".
                                                 Int_Count = 8
@@ -276,18 +276,18 @@ Partial Module Mdl_SystemMain
                                                 Try
 
                                                     CYRIBEX_DATE = New CYRIBEXDate
-                                                    Select Case (DenpyouNo_Info.Int_DenpyoNoStyle And CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_MASK)
-                                                        Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_YM4, _
-                                                            CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_YM5
+                                                    Select Case (DenpyouNo_Info.Int_DenpyoNoStyle And CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_MASK)
+                                                        Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_YM4, _
+                                                            CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_YM5
                                                             Dim Int_DataCount As Integer = 0
-                                                            Select Case DenpyouNo_Info.Int_DenpyoNoStyle And CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_MASK
-                                                                Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_YM4
+                                                            Select Case DenpyouNo_Info.Int_DenpyoNoStyle And CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_MASK
+                                                                Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_YM4
                                                                     ' Year-month styles use 4 digits of yyMM followed by
                                                                     ' 4 count digits (YM4, 8 in total) or 5 count digits
                                                                     ' (YM5, 9 in total).
                                                                     Int_Count = 8
                                                                     Int_DataCount = 4
-                                                                Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_YM5
+                                                                Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_YM5
                                                                     Int_Count = 9
                                                                     Int_DataCount = 5
                                                             End Select
@@ -323,17 +323,17 @@ Partial Module Mdl_SystemMain
                                                                 Application.DoEvents()
                                                                 Exit For
                                                             End If
-                                                        Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_Year6, _
-                                                            CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_Year7
+                                                        Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_Year6, _
+                                                            CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_Year7
                                                             Dim Int_DataCount As Integer = 0
-                                                            Select Case DenpyouNo_Info.Int_DenpyoNoStyle And CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_MASK
-                                                                Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_Year6
+                                                            Select Case DenpyouNo_Info.Int_DenpyoNoStyle And CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_MASK
+                                                                Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_Year6
                                                                     ' Year styles use a 2-digit year followed by 6 count
                                                                     ' digits (Year6, 8 in total) or 7 count digits
                                                                     ' (Year7, 9 in total), so "3" becomes yy & "000003".
                                                                     Int_Count = 8
                                                                     Int_DataCount = 6
-                                                                Case CYRIBEXDataFile.CYRIBEX_DENPYOU_NO_STYLE.STYLE_Year7
+                                                                Case CYRIBEXDataFile.NSD_DENPYOU_NO_STYLE.STYLE_Year7
                                                                     Int_Count = 9
                                                                     Int_DataCount = 7
                                                             End Select

@@ -12,15 +12,12 @@ Partial Public Class NSDDataFile
     ''' Raised once for each candidate row that meets the conditions. The handler decides through
     ''' Bln_OkSearchKey whether the row is kept.
     ''' </summary>
-    Public Event Event_SearchGetOneData As SearchGetOneDataEventHandler
     ''' <summary>
     ''' Raised before each key-table row is read. Setting Bln_Stop ends the scan.
     ''' </summary>
-    Public Event Event_SearchOneDataCheck As SearchOneDataCheckEventHandler
     ''' <summary>
     ''' Read in AddList. It is reset only at the start of GetInputSearchKeyData.
     ''' </summary>
-    Private BlnPrv_SearchStop As Boolean
 
 
     ''' <summary>

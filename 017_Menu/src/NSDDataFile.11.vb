@@ -6,16 +6,12 @@ Imports System.IO
 Partial Public Class NSDDataFile
     Implements System.IDisposable
 
-    Private ClsPrv_ServerFolder As DirectoryInfo
-    Private ClsPrv_ClientFolder As DirectoryInfo
 
 
     ''' <summary>
     ''' The retry count is the number of extra lock attempts after the first, and the retry time
     ''' is the pause in milliseconds between them.
     ''' </summary>
-    Private IntPrv_LockRetryCount As Integer
-    Private IntPrv_LockRetryTime As Integer
 
 #Region "検索関連"
 

@@ -16,11 +16,8 @@ Partial Public Class NSDDataFile
 
 #Region "管理情報の内容"
     ''' <summary>管理情報のサイズ</summary>
-    Private IntPrv_ManagementInfo_RecodeSize As Integer
     ''' <summary>管理情報の項目数</summary>
-    Private IntPrv_ManagementInfo_FieldCount As Integer
     ''' <summary>管理情報レコード情報の項目数</summary>
-    Private IntPrv_ManagementRecodeInfo_FieldCount As Integer
 #End Region
 #Region "管理情報の読込"
     ''' <summary>

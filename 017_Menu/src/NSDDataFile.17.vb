@@ -13,8 +13,6 @@ Imports SyneLin
 Partial Public Class NSDDataFile
     Implements System.IDisposable
 
-    Private ClsPrv_TextEncode As System.Text.Encoding
-    Private ClsPrv_XmlSerializerNamespaces As XmlSerializerNamespaces
 
 #Disable Warning BC42105 ' この関数の値はすべてのコード パスで返されることはありません
     ''' <summary>

@@ -20,7 +20,6 @@ Partial Public Class NSDDataFile
     ''' <summary>
     ''' Holds NSD_DataFileInfoName entries that DataFileNameToFileNo scans in order.
     ''' </summary>
-    Private ClsPrv_FileInfoList As ArrayList
 
 #End Region
 

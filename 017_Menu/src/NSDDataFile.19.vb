@@ -9,12 +9,10 @@ Partial Public Class NSDDataFile
 #End Region
 
 #Region "変数"
-    Private IntPrv_ErrNo As NSD_DATAFILE_ERROR_NO
     ''' <summary>
     ''' When True, ERR_SUCCESS no longer overwrites IntPrv_ErrNo, so an error stays visible
     ''' across later successful calls.
     ''' </summary>
-    Private BlnPrv_NOTSET_ERR_SUCCESS As Boolean
 #End Region
 
 #Region "関数"

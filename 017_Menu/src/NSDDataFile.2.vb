@@ -14,12 +14,9 @@ Partial Public Class NSDDataFile
     ''' Both arrays are indexed by file number, so they must cover the largest file number used. A
     ''' name slot belongs to the stream slot with the same index.
     ''' </summary>
-    Private ClsPrv_FileStream() As FileStream
-    Private ClsPrv_FileStreamName() As String
     ''' <summary>
     ''' Inserted between Folder and each index file name whenever a path is built.
     ''' </summary>
-    Private StrPrv_DirectorySeparatorChar As String
 
 #Region "すべての検索キー項目を名前で比較してデータの取得"
     '----------------------------------------------------------------------------

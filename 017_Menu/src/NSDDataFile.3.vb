@@ -7,12 +7,10 @@ Partial Public Class NSDDataFile
     Implements IDisposable
 
     ''' <summary>データブロックメモリー削減サイズ</summary>
-    Private IntPrv_DataBlockInfo_Size As Integer
     ''' <summary>
     ''' Management info of the search being added to. AddOneSearchKey loads it, and the insert
     ''' helpers read and update it.
     ''' </summary>
-    Private ClsPrv_Management_SearchFile As NSD_DATA_SearchManagementInfo
 
     ''' <summary>
     ''' サーチキーのデータを表示用の文字列に変換します。

@@ -19,10 +19,8 @@ Partial Public Class NSDDataFile
     '   整数型プロパティ定義変数
     '---------------------------------------------------------------------------
     ''' <summary>検索キーデータブロック情報のサイズ</summary>
-    Private IntPrv_SearchDataBlockInfo_Size As Integer
 
     ''' <summary>構造体の流し込み時リトライ回数</summary>
-    Private IntPrv_StructureToPtrRetryCount As Integer
 
 #End Region
 
@@ -32,7 +30,6 @@ Partial Public Class NSDDataFile
     '   列挙型プロパティ定義変数
     '---------------------------------------------------------------------------
     ''' <summary>都度ファイルオープンクローズスイッチ</summary>
-    Private IntPrv_EachTimeFileOpenClose As NSD_EACH_TIME_FILE_OPEN_CLOSE
 
 #End Region
 
@@ -42,7 +39,6 @@ Partial Public Class NSDDataFile
     '   整数型変数定義
     '---------------------------------------------------------------------------
     ''' <summary>検索レコード情報のレコードサイズ</summary>
-    Private IntPrv_SearchRecodeInfo_RecodeSize As Integer
 
 #End Region
 

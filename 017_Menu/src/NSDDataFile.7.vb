@@ -11,11 +11,8 @@ Partial Public Class NSDDataFile
 #Region "インスタンス変数"
     '↓データ格納用ファイルストリーム
     '↓データ格納用ファイルストリームリスト
-    Private ClsPrv_FileStreamList As ArrayList
     '↓データファイルの開き方
-    Private IntPrv_OpenStyle As NSD_DATA_OPEN_STYLE
     '↓データ格納用ファイルストリームクラスのカウンタ変数
-    Private IntPrv_OpenFileStreamClassCounter() As Integer
     '↓検索情報の最大１データのブロックサイズ
 
     '↓構造体⇔バイト配列を変換する際のデータ再処理数
@@ -25,7 +22,6 @@ Partial Public Class NSDDataFile
     '検索レコード情報の１レコードサイズ
 
     'Int64構造体サイズ
-    Private IntPrv_Int64Size As Integer
 #End Region
 
 #Region "検索情報管理"

@@ -70,7 +70,6 @@ Partial Public Class NSDDataFile
 #Region "プロパティ"
 
     'CLS091120a
-    Private ClsPrv_FileInfo() As NSD_DataFileInfo
 
 #End Region
 

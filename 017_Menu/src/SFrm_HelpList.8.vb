@@ -45,8 +45,8 @@ Partial Public Class SFrm_HelpList
 
     Public Class CYRIBEX_PG_HelpList_SearchKind
         Public Name As String
-        Public Int_GetStyle As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE
-        Public Sub New(ByVal StrVal_Name As String, ByVal IntVal_GetStyle As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE)
+        Public Int_GetStyle As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE
+        Public Sub New(ByVal StrVal_Name As String, ByVal IntVal_GetStyle As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE)
             Name = Nothing
             Try
                 Name = StrVal_Name
@@ -98,11 +98,11 @@ Partial Public Class SFrm_HelpList
         '入力された文字
         Public Str_InputString As String
         '検索文字列の種類
-        Public Int_SearchStyle As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE
+        Public Int_SearchStyle As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE
         Public Obj_Tag As Object
         Public Sub New()
             Str_InputString = Nothing
-            Int_SearchStyle = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_EQUAL
+            Int_SearchStyle = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
             Obj_Tag = Nothing
         End Sub
     End Class
@@ -111,7 +111,7 @@ Partial Public Class SFrm_HelpList
     ''' Stored in each list row's Tag, so the chosen row can be traced back to its record.
     ''' </summary>
     Public Class CYRIBEX_PG_LV_ItemTagInfo
-        Public Cls_SearchKey As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo
+        Public Cls_SearchKey As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo
         Public Int64_RecodeNo As Int64
         Public Sub New()
             Cls_SearchKey = Nothing
@@ -138,7 +138,7 @@ Partial Public Class SFrm_HelpList
     ''' <summary>
     ''' Called once for each record the search finds. It adds one list row unless a stop is pending.
     ''' </summary>
-    Private Sub SearchGetOneDataEventHandler(ByRef sender As Object, ByRef ObjRef_SearchKeyInfo As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo)
+    Private Sub SearchGetOneDataEventHandler(ByRef sender As Object, ByRef ObjRef_SearchKeyInfo As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo)
         Try
             ' A stop request is confirmed only once, while no stop has been accepted. Answering No
             ' clears BlnCls_SearchStopCheck and restarts the wait animation, so the search goes
@@ -198,7 +198,7 @@ Partial Public Class SFrm_HelpList
                                 Dim ii As Integer
                                 For ii = 0 To FieldAry_1.Length - 1
                                     If ClsInfo.Str_SourceFields = FieldAry_1(ii) Then
-                                        Dim T_FInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+                                        Dim T_FInfo As CYRIBEXDataFile.NSD_DataFileInfo
                                         T_FInfo = ClsPub_DataFile.GetFileInfo(ClsInfo.Int_TableNo)
 
                                         Dim ObjInt_Data_2 As Object = Nothing
@@ -323,7 +323,7 @@ Partial Public Class SFrm_HelpList
                     ObjR_Data = ObjR_Data & StrVal_FieldNames(i).Replace("'", "")
                 Else
                     'フィールドデータ収集
-                    ObjR_Data = ObjR_Data & ClsPub_DataFile.GetOneFieldValue(ObjVal_Data, StrVal_FieldNames(i), CYRIBEXDataFile.CYRIBEX_DATAFILE_DATEFIELD_GET_VALUE_STYLE.STYLE_DATE)
+                    ObjR_Data = ObjR_Data & ClsPub_DataFile.GetOneFieldValue(ObjVal_Data, StrVal_FieldNames(i), CYRIBEXDataFile.NSD_DATAFILE_DATEFIELD_GET_VALUE_STYLE.STYLE_DATE)
                 End If
 
             Next
@@ -336,7 +336,7 @@ Partial Public Class SFrm_HelpList
 
     End Function
 
-    Private Sub SearchLinkOneDataCheckEventHandler(ByRef sender As Object, ByRef ObjRef_SearchOneDataCheckInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_ONE_DATA_CHECK_INFO)
+    Private Sub SearchLinkOneDataCheckEventHandler(ByRef sender As Object, ByRef ObjRef_SearchOneDataCheckInfo As CYRIBEXDataFile.NSD_SEARCH_ONE_DATA_CHECK_INFO)
         Try
             ' DoEvents lets queued UI input be handled between records. The stop checks below
             ' depend on flags that only change while input is processed.
@@ -372,7 +372,7 @@ Partial Public Class SFrm_HelpList
         End Try
     End Sub
 
-    Private Sub SearchGetLinkOneDataEventHandler(ByRef sender As Object, ByRef ObjRef_SearchKeyInfo As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo)
+    Private Sub SearchGetLinkOneDataEventHandler(ByRef sender As Object, ByRef ObjRef_SearchKeyInfo As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo)
         Try
             If BlnCls_SearchStop = False AndAlso BlnCls_SearchStopCheck Then
                 If Me.IsAccessible Then
