@@ -448,7 +448,7 @@ Partial Public Class SFrm_SeikyuMain
                                         Dim Work_Tax1 As Decimal
                                         Dim Work_Tax2 As Decimal
                                         Dim Work_Tax3 As Decimal
-                                        Dim SysTax As ClsSystemMain.CYRIBEXPgSystemTaxItemInfo
+                                        Dim SysTax As ClsSystemMain.NSDPgSystemTaxItemInfo
                                         Dim TaxNo As Integer
                                         ' Tax is computed once per tax item, on the base summed
                                         ' over every slip in this call. It is not computed per

@@ -36,8 +36,8 @@ Partial Public Class SFrm_UriageMain
             Dim FooterCtrlIndex As RalmeLia.NSDD_Footer_Gyousai.SyneLinIndex   'ftb^[Ý¹Þ¯¸Ú²Ùî
             Dim HeaderCtrlIndex As RalmeLia.NSDD_Head_Gyousai.SyneLinIndex    'ftbfBOñþÙî
 
-            Dim ClsCYRIBEX_DIndex As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
-            ClsCYRIBEX_DIndex = New ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+            Dim ClsCYRIBEX_DIndex As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
+            ClsCYRIBEX_DIndex = New ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
 
             ' Style date info is loaded only for a known header kind. Otherwise the freshly
             ' created default object is used for every date index set below.

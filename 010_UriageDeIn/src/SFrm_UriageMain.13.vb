@@ -41,7 +41,7 @@ Partial Public Class SFrm_UriageMain
             ClsRef_DKind.Int_MaxMeisaiCount = Ctrl_Meisai_TypeC.Length
             Dim Ctrl_Footer_TypeC1 As RalmeLia.NSDD_Footer_TypeC = Me.CyribexD_Footer_TypeC1
 
-            Dim Cls_NowDay As New ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+            Dim Cls_NowDay As New ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
             Dim HeaderKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = ClsRef_DKind.Get_DenpyouHeaderKind()
             ' With an unknown header kind, Cls_NowDay stays the fresh instance, and the date
             ' indexes set in cases 5 and 14 go into that instance instead.

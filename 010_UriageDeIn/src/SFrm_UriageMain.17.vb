@@ -394,7 +394,7 @@ Partial Public Class SFrm_UriageMain
     ''' </summary>
     ''' <param name="ClsRef_DKind">伝票コントロール情報ポインタ</param>
     ''' <param name="ClsVal_DayPcDateInfo">伝票モードスタイル情報</param>
-    Private Sub InitControl_SetDayPcDateInfo(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal ClsVal_DayPcDateInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle)
+    Private Sub InitControl_SetDayPcDateInfo(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal ClsVal_DayPcDateInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle)
         Try
             With ClsRef_DKind
                 .Bln_DayPcDateTime = ClsVal_DayPcDateInfo.Bln_DayPcDateTime

@@ -376,7 +376,7 @@ Partial Public Class SFrm_UriageMain
             ' tax field changes.
             ClsLocal_DKind = DirectCast(Cmb_DenpyouKind.SelectedItem, CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
 
-            Dim ClsLocal_TaxInfo As ClsSystemMain.CYRIBEXPgSystemTaxItemInfo = New ClsSystemMain.CYRIBEXPgSystemTaxItemInfo
+            Dim ClsLocal_TaxInfo As ClsSystemMain.NSDPgSystemTaxItemInfo = New ClsSystemMain.NSDPgSystemTaxItemInfo
 
             Dim BlnLocal_SetData As Boolean = False
 
@@ -421,7 +421,7 @@ Partial Public Class SFrm_UriageMain
                     ' with.
                     For i As Integer = 0 To ClsPub_PgInfo.Cls_SystemInfo.Cls_TaxInfo.Cls_Item.Length - 1
 
-                        Dim ClsPubLocal_TaxInfo As ClsSystemMain.CYRIBEXPgSystemTaxItemInfo = ClsPub_PgInfo.Cls_SystemInfo.Cls_TaxInfo.Cls_Item(i)
+                        Dim ClsPubLocal_TaxInfo As ClsSystemMain.NSDPgSystemTaxItemInfo = ClsPub_PgInfo.Cls_SystemInfo.Cls_TaxInfo.Cls_Item(i)
 
                         If ClsLocal_CYRIBEXDate.IsDateData(ClsPubLocal_TaxInfo.Str_YMD) Then
 

@@ -57,7 +57,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ' The sales-slip kind is translated into the general slip kind because the
                     ' per-format settings below are looked up by the general kind.
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten01
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     ' The settings are fetched per format, so each format can use its own
                     ' Int_TaxTaisyouDay value.
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
@@ -117,7 +117,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Next
                 Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten02
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten02
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
@@ -157,7 +157,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Next
                 Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kagu
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
@@ -199,7 +199,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Next
                 Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kashi
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kashi_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kashi_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
@@ -246,7 +246,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Next
                 Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Gyousai
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Gyousai_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Gyousai_Info)
                     ' This format has four options: 2 selects Date_JitunouhinDay and the billing
@@ -297,7 +297,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Next
                 Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Type_C
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_C
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info)
                     ' Only two options exist here: 1 selects the billing date, and a setting of 2
@@ -341,7 +341,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Next
                 Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Type_E
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_E
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeE_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeE_Info)
                     ' Like TypeC, only 0 and 1 are recognised, and 1 means the billing date.
@@ -384,7 +384,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Next
                 Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Sports
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Sports
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Sports_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Sports_Info)
                     ' Only 0 and 1 are recognised, and 1 means the billing date.
@@ -428,7 +428,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                 Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
                     'ターンアラウンド
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Turnaround
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info)
                     ' This format has four options like Gyousai, with 2 reading Date_JituNouhinDay
