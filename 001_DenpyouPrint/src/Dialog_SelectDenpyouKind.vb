@@ -368,15 +368,15 @@ Public Class Dialog_SelectDenpyouKind
 
             ' Scaling runs after the list is filled, so the added column and items are included in
             ' the initial state.
-            Using Cls_DS As New CYRIBEXClass.CYRIBEX_ControlStateInfo
+            Using Cls_DS As New CYRIBEXClass.NSD_ControlStateInfo
                 Cls_DS.GetInitState(Me)
                 Cls_DS.SetStateStyle(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
 
                 SngPub_DispSizeRate = Cls_DS.GetStateRate(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
             End Using
 
-            Using Cls_WSP As New CYRIBEXClass.CYRIBEX_WindowsStartPosition
-                Cls_WSP.SetPosition(Me, CYRIBEXClass.CYRIBEX_WindowsStartPosition.CYRIBEX_FORM_START_POSITION.POSITION_CENTER)
+            Using Cls_WSP As New CYRIBEXClass.NSD_WindowsStartPosition
+                Cls_WSP.SetPosition(Me, CYRIBEXClass.NSD_WindowsStartPosition.NSD_FORM_START_POSITION.POSITION_CENTER)
             End Using
         Catch ex As Exception
         End Try

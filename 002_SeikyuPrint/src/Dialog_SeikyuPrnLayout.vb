@@ -75,7 +75,7 @@ Public Class Dialog_SeikyuPrnLayout
     ''' <summary>印刷設定情報</summary>
     Private Cls_PrinterSettingInfo As CYRIBEXPrinterInfo.SettingInfo = Nothing
     ''' <summary>プリンター情報</summary>
-    Private Cls_PrinterInfo As CYRIBEXClass.CYRIBEX_PrinterInfo = Nothing
+    Private Cls_PrinterInfo As CYRIBEXClass.NSD_PrinterInfo = Nothing
     ''' <summary>
     ''' Printer settings written to file when the printer dialog returns OK.
     ''' </summary>
@@ -95,7 +95,7 @@ Public Class Dialog_SeikyuPrnLayout
     ''' <summary>テキスト箱最小値</summary>
     Private SngCls_MinValue As Single = -300.0F
     ''' <summary>フォント情報</summary>
-    Private Cls_FontInfo As CYRIBEXClass.CYRIBEX_FontInfo = Nothing
+    Private Cls_FontInfo As CYRIBEXClass.NSD_FontInfo = Nothing
     ''' <summary>データグリッドデフォルトセルスタイル</summary>
     Private Cls_DefaultCellStyle As DataGridViewCellStyle = Nothing
     ''' <summary>データグリッド変更のセルスタイル</summary>
@@ -118,25 +118,25 @@ Public Class Dialog_SeikyuPrnLayout
     ''' Shared, so one stored handler serves every instance of this dialog. Setting
     ''' Event_P_PrintPreviewShow on any instance replaces it for all of them.
     ''' </summary>
-    Private Shared IntCls_Event_PrintPreviewShow As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewShow = Nothing
+    Private Shared IntCls_Event_PrintPreviewShow As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow = Nothing
 
     ''' <summary>
     ''' Shared like the preview handler; setting Event_P_PrintLayoutSet on any instance replaces it
     ''' for all.
     ''' </summary>
-    Private Shared IntCls_Event_PrintLayoutSet As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintLayoutSet = Nothing
+    Private Shared IntCls_Event_PrintLayoutSet As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet = Nothing
 
     ''' <summary>
     ''' 印刷プレビュー表示
     ''' </summary>
     ''' <remarks></remarks>
-    Public Shared Event Event_PrintPreviewShow As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewShow
+    Public Shared Event Event_PrintPreviewShow As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow
 
     ''' <summary>
     ''' 印刷レイアウトセットイベント
     ''' </summary>
     ''' <remarks></remarks>
-    Public Shared Event Event_PrintLayoutSet As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintLayoutSet
+    Public Shared Event Event_PrintLayoutSet As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet
 #End Region
 
 #Region "イベント処理"
@@ -260,8 +260,8 @@ Public Class Dialog_SeikyuPrnLayout
     End Property
 
     ''' <summary>印刷プレビューイベント</summary>
-    Public Property Event_P_PrintPreviewShow() As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewShow
-        Set(ByVal value As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewShow)
+    Public Property Event_P_PrintPreviewShow() As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow
+        Set(ByVal value As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow)
             'イベントを削除する
             RemoveHandler_PrintPreviewShow()
             ' The previous handler was removed just above, so repeated sets leave at most one
@@ -276,8 +276,8 @@ Public Class Dialog_SeikyuPrnLayout
     End Property
 
     ''' <summary>印刷レイアウト設定イベント</summary>
-    Public Property Event_P_PrintLayoutSet() As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintLayoutSet
-        Set(ByVal value As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintLayoutSet)
+    Public Property Event_P_PrintLayoutSet() As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet
+        Set(ByVal value As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet)
             'イベントを削除する
             RemoveHandler_PrintLayoutSet()
             ' As with the preview handler, the old one is removed first so handlers do not pile up
@@ -311,8 +311,8 @@ Public Class Dialog_SeikyuPrnLayout
         End Get
     End Property
 
-    Public Property PrinterInfo() As CYRIBEXClass.CYRIBEX_PrinterInfo
-        Set(ByVal value As CYRIBEXClass.CYRIBEX_PrinterInfo)
+    Public Property PrinterInfo() As CYRIBEXClass.NSD_PrinterInfo
+        Set(ByVal value As CYRIBEXClass.NSD_PrinterInfo)
             Cls_PrinterInfo = value
         End Set
         Get
@@ -332,7 +332,7 @@ Public Class Dialog_SeikyuPrnLayout
     Private Sub Dialog_PrnCoord_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             If Cls_FontInfo Is Nothing Then
-                Cls_FontInfo = New CYRIBEXClass.CYRIBEX_FontInfo
+                Cls_FontInfo = New CYRIBEXClass.NSD_FontInfo
             End If
 
 
@@ -765,9 +765,9 @@ Public Class Dialog_SeikyuPrnLayout
                                     ' Only Style_TitleNameAndData shows as linked to data; every
                                     ' other style shows as fixed. The cell text is only a label,
                                     ' and the raw style is kept in Tag.
-                                    Dim NIS As CYRIBEXClass.CYRIBEX_PrintOutItem_Style = EntryItem(Int_Index, 0).Int_ItemStyle
+                                    Dim NIS As CYRIBEXClass.NSD_PrintOutItem_Style = EntryItem(Int_Index, 0).Int_ItemStyle
                                     Select Case NIS
-                                        Case CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
+                                        Case CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleNameAndData
                                             .Value = "データ連動"
                                         Case Else
                                             .Value = "固定"
@@ -1407,12 +1407,12 @@ Public Class Dialog_SeikyuPrnLayout
             RaiseEvent Event_PrintLayoutSet(Cls_SeikyuLayoutInfoTmp)
 
 
-            Dim PreviewArgs As New CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewEventArgs
+            Dim PreviewArgs As New CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs
             ' Cls_PrinterSettingInfo must be set. A Nothing value throws at Clone, after
             ' Event_PrintLayoutSet was already raised, and no preview is shown. The preview gets a
             ' clone, not the dialog's own settings object.
             With PreviewArgs
-                .PreviewShowDataStyle = CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_Sample
+                .PreviewShowDataStyle = CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_Sample
                 .PrinterSeikyuLayoutInfo = Cls_SeikyuLayoutInfoTmp
 
                 '印刷設定
@@ -1454,18 +1454,18 @@ Public Class Dialog_SeikyuPrnLayout
 
 
                         Select Case EntryInfoItem.Int_ItemStyle
-                            Case CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data, CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleName, CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
+                            Case CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data, CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleName, CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleNameAndData
                                 EntryInfoItem_Connect = Nothing
                                 ' The initial values come from the check box Tag in the same row.
                                 ' Column 1 is Columns_TitleOutOnOff and column 8 is
                                 ' Columns_DataOutOnOff. For items that have both a title and data,
                                 ' the clicked column decides which side is used.
                                 Select Case EntryInfoItem.Int_ItemStyle
-                                    Case CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleName
+                                    Case CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleName
                                         EntryInfoItem_Connect = DirectCast(DirectCast(sender, DataGridView)(1, e.RowIndex).Tag, CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo)
-                                    Case CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
+                                    Case CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data
                                         EntryInfoItem_Connect = DirectCast(DirectCast(sender, DataGridView)(8, e.RowIndex).Tag, CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo)
-                                    Case CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
+                                    Case CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleNameAndData
                                         Select Case e.ColumnIndex
                                             Case CYRIBEXColumnsNo.Columns_TitleDetail
                                                 EntryInfoItem_Connect = DirectCast(DirectCast(sender, DataGridView)(1, e.RowIndex).Tag, CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo)
@@ -1485,11 +1485,11 @@ Public Class Dialog_SeikyuPrnLayout
 
                                         'タイトル/データ名の設定
                                         Select Case EntryInfoItem.Int_ItemStyle
-                                            Case CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleName
+                                            Case CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleName
                                                 .TitleOrDataName = "タイトル"
-                                            Case CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
+                                            Case CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data
                                                 .TitleOrDataName = "データ"
-                                            Case CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
+                                            Case CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleNameAndData
                                                 Select Case e.ColumnIndex
                                                     Case CYRIBEXColumnsNo.Columns_TitleDetail
                                                         .TitleOrDataName = "タイトル"

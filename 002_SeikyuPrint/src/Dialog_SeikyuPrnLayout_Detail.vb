@@ -19,29 +19,29 @@ Public Class Dialog_SeikyuPrnLayout_Detail
             With Cls_ItemInfo
                 '横設定
                 If RB_Horizontal01.Checked = True Then
-                    .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                    .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                 Else
-                    .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                    .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
                 End If
                 '印刷幅(文字数)(Sng_Print_Width_Count)
                 .Sng_Print_Width_Count = CType(NUD_Width.Value, Single)
                 '印刷幅の場所(Int_Print_Width_Align)
                 If RB_Width01.Checked = True Then
-                    .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                    .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Left
                 ElseIf RB_Width02.Checked = True Then
-                    .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Center
+                    .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Center
                 Else
                     ' Any state other than left or centre, including no radio checked, is saved as
                     ' right.
-                    .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                    .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                 End If
                 '[固定数]NUD_InputCount
                 .Int_Print_FixCount = CType(NUD_InputCount.Value, Integer)
                 '[固定数]Radioボタン
                 If RB_Input01.Checked = True Then
-                    .Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                    .Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Left
                 Else
-                    .Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                    .Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                 End If
                 '横揃い設定で.[最大数]NUD_H_MaxCount
                 .Int_HorizontalMaxCount = CType(NUD_H_MaxCount.Value, Integer)
@@ -54,12 +54,12 @@ Public Class Dialog_SeikyuPrnLayout_Detail
                 .Sng_Print_Row_Count = CType(NUD_Row.Value, Single)
                 '印刷場所行数(Int_Print_Row_Align)
                 If RB_Row01.Checked = True Then
-                    .Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Top
+                    .Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Top
                 ElseIf RB_Row02.Checked = True Then
-                    .Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                    .Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                 Else
                     ' Any state other than top or centre is saved as bottom.
-                    .Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                    .Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
                 End If
                 '縦設定で[最大数]NUD_V_MaxCount
                 .Int_VerticalMaxCount = CType(NUD_V_MaxCount.Value, Integer)
@@ -155,20 +155,20 @@ Public Class Dialog_SeikyuPrnLayout_Detail
             With ClsVal_InitItemInfo
                 '横設定
                 Select Case .Int_HorizontalSettingStyle
-                    Case CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                    Case CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                         RB_Horizontal01.Checked = True
-                    Case CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
+                    Case CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
                         RB_Horizontal02.Checked = True
                 End Select
                 '印刷幅(文字数)(Sng_Print_Width_Count)
                 NUD_Width.Value = CType(.Sng_Print_Width_Count, Decimal)
                 '印刷幅の場所(Int_Print_Width_Align)
                 Select Case .Int_Print_Width_Align
-                    Case CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                    Case CYRIBEXClass.NSD_HorizontalAlignment.Left
                         RB_Width01.Checked = True
-                    Case CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                    Case CYRIBEXClass.NSD_HorizontalAlignment.Right
                         RB_Width03.Checked = True
-                    Case CYRIBEXClass.CYRIBEX_HorizontalAlignment.Center
+                    Case CYRIBEXClass.NSD_HorizontalAlignment.Center
                         RB_Width02.Checked = True
                 End Select
                 ' A NumericUpDown raises ValueChanged only when the value actually changes, so the
@@ -179,9 +179,9 @@ Public Class Dialog_SeikyuPrnLayout_Detail
                 NUD_InputCount.Value = CType(.Int_Print_FixCount, Decimal)
                 '[固定数]Radioボタン
                 Select Case .Int_Print_FixCount_Align
-                    Case CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                    Case CYRIBEXClass.NSD_HorizontalAlignment.Left
                         RB_Input01.Checked = True
-                    Case CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                    Case CYRIBEXClass.NSD_HorizontalAlignment.Right
                         RB_Input02.Checked = True
                     ' An unknown fixed-count alignment falls back to left. Width and row alignment
                     ' instead leave their radios untouched.
@@ -205,11 +205,11 @@ Public Class Dialog_SeikyuPrnLayout_Detail
                 NUD_Row.Value = CType(.Sng_Print_Row_Count, Decimal)
                 '印刷場所行数(Int_Print_Row_Align)
                 Select Case .Int_Print_Row_Align
-                    Case CYRIBEXClass.CYRIBEX_VerticalAlignment.Top
+                    Case CYRIBEXClass.NSD_VerticalAlignment.Top
                         RB_Row01.Checked = True
-                    Case CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                    Case CYRIBEXClass.NSD_VerticalAlignment.Bottom
                         RB_Row03.Checked = True
-                    Case CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                    Case CYRIBEXClass.NSD_VerticalAlignment.Center
                         RB_Row02.Checked = True
                 End Select
                 Call NUD_Row_ValueChanged_Sub()
@@ -388,7 +388,7 @@ Public Class Dialog_SeikyuPrnLayout_Detail
                 ' The font is set before SetControlValue because that routine ends by showing
                 ' Cls_ItemInfo's font. Unlike the other fields, this font change is written to the
                 ' item at once, not in OK_Button_Click.
-                Cls_ItemInfo.Cls_Font = CType(Cls_InitItemInfo.Cls_Font.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                Cls_ItemInfo.Cls_Font = CType(Cls_InitItemInfo.Cls_Font.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                 Call SetControlValue(Cls_InitItemInfo)
             End If
         Catch ex As Exception
@@ -475,7 +475,7 @@ Public Class Dialog_SeikyuPrnLayout_Detail
                     ' Passes the item's current font as the dialog's starting value.
                     .FontInfo = Cls_ItemInfo.Cls_Font
                     ' Cls_InitItemInfo.Cls_Font must be set, since both font handlers read it.
-                    .InitFontInfo = CType(Cls_InitItemInfo.Cls_Font.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                    .InitFontInfo = CType(Cls_InitItemInfo.Cls_Font.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     .ItemName = Cls_ItemInfo.Str_ItemName & "フォント"
                     If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                         ' The chosen font goes into the item immediately rather than on OK.

@@ -8,7 +8,7 @@ Public Class Dialog_SelectSeikyuDenpyouKind
     Private Cls_PrinterSettingInfo As CYRIBEXPrinterInfo.SettingInfo = Nothing
     Private IntCls_SelectHeaderKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Unknown
     Private Cls_SPrinterInfo As CYRIBEXPrinterInfo = Nothing
-    Private Cls_PrinterInfo As CYRIBEXClass.CYRIBEX_PrinterInfo = Nothing
+    Private Cls_PrinterInfo As CYRIBEXClass.NSD_PrinterInfo = Nothing
     ''' <summary>
     ''' Tag object for each list row, pairing the array slot with the layout shown in that row.
     ''' </summary>
@@ -37,7 +37,7 @@ Public Class Dialog_SelectSeikyuDenpyouKind
     ''' Shared, so a value set through Event_P_PrintLayoutSet on any instance is handed to every
     ''' later layout editor opened from this class.
     ''' </summary>
-    Private Shared IntCls_Event_PrintLayoutSet As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintLayoutSet = Nothing
+    Private Shared IntCls_Event_PrintLayoutSet As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet = Nothing
 
     Public Delegate Sub ChangeDenpyouEventHandler(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -234,8 +234,8 @@ Public Class Dialog_SelectSeikyuDenpyouKind
         End Get
     End Property
 
-    Public Property Event_P_PrintLayoutSet() As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintLayoutSet
-        Set(ByVal value As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintLayoutSet)
+    Public Property Event_P_PrintLayoutSet() As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet
+        Set(ByVal value As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet)
             IntCls_Event_PrintLayoutSet = value
         End Set
         Get
@@ -252,8 +252,8 @@ Public Class Dialog_SelectSeikyuDenpyouKind
         End Get
     End Property
 
-    Public Property PrinterInfo() As CYRIBEXClass.CYRIBEX_PrinterInfo
-        Set(ByVal value As CYRIBEXClass.CYRIBEX_PrinterInfo)
+    Public Property PrinterInfo() As CYRIBEXClass.NSD_PrinterInfo
+        Set(ByVal value As CYRIBEXClass.NSD_PrinterInfo)
             Cls_PrinterInfo = value
         End Set
         Get
@@ -294,14 +294,14 @@ Public Class Dialog_SelectSeikyuDenpyouKind
 
             End With
 
-            Using frmCls_State As New CYRIBEXClass.CYRIBEX_ControlStateInfo
+            Using frmCls_State As New CYRIBEXClass.NSD_ControlStateInfo
                 frmCls_State.GetInitState(Me)
                 frmCls_State.SetStateStyle(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
                 SngPub_DispSizeRate = frmCls_State.GetStateRate(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
             End Using
 
-            Using frmStartPosition As New CYRIBEXClass.CYRIBEX_WindowsStartPosition
-                frmStartPosition.SetPosition(Me, CYRIBEXClass.CYRIBEX_WindowsStartPosition.CYRIBEX_FORM_START_POSITION.POSITION_CENTER)
+            Using frmStartPosition As New CYRIBEXClass.NSD_WindowsStartPosition
+                frmStartPosition.SetPosition(Me, CYRIBEXClass.NSD_WindowsStartPosition.NSD_FORM_START_POSITION.POSITION_CENTER)
             End Using
 
         Catch ex As Exception

@@ -38,10 +38,10 @@ Public Class Dialog_SetSeikyuPrinter
     End Function
 
     '印刷プレビュー表示用のイベント
-    Public Shared Event Event_PrintPreviewShow As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewShow
+    Public Shared Event Event_PrintPreviewShow As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow
 
     '印刷プレビュー表示用のイベント
-    Private Shared IntCls_Event_PrintPreviewShow As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewShow = Nothing
+    Private Shared IntCls_Event_PrintPreviewShow As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow = Nothing
 #End Region
 
 #Region " 引数のぷロパティ宣言 "
@@ -76,11 +76,11 @@ Public Class Dialog_SetSeikyuPrinter
     End Property
 
     '印刷プレビュー表示用のイベント
-    Public Property Event_P_PrintPreviewShow() As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewShow
+    Public Property Event_P_PrintPreviewShow() As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow
         Get
             Return IntCls_Event_PrintPreviewShow
         End Get
-        Set(ByVal Value As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewShow)
+        Set(ByVal Value As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow)
             ' This property writes a Shared field, so the value is common to every dialog
             ' instance.
             IntCls_Event_PrintPreviewShow = Value

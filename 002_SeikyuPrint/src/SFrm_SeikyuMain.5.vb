@@ -65,7 +65,7 @@ Partial Public Class SFrm_SeikyuMain
                         Dim NyuukinStyle_Kbn As CYRIBEXSystemTable.CYRIBEXTbl_NyuukinStyle.CYRIBEX_NYUUKIN_SYUUKEI_KBN
                         Dim NyuukinStyle_LinkNo As Long
                         Dim InCls_Data As Object
-                        Dim Cls_DenpyouData As CYRIBEXDataFile.CYRIBEX_DENPYOU_DATA_STYLE_INFO
+                        Dim Cls_DenpyouData As CYRIBEXDataFile.NSD_DENPYOU_DATA_STYLE_INFO
 
 
                         ' With no key list, nothing is read, nothing is added, and the function
@@ -179,7 +179,7 @@ Partial Public Class SFrm_SeikyuMain
                         Dim IntSub_DenpyouTaxIndex As Integer
                         Dim IntSub_DenpyouTaxCnt As Integer
                         Dim IntSub_DenpyouTaxKind As CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn
-                        Dim Cls_DenpyouData As CYRIBEXDataFile.CYRIBEX_DENPYOU_DATA_STYLE_INFO
+                        Dim Cls_DenpyouData As CYRIBEXDataFile.NSD_DENPYOU_DATA_STYLE_INFO
 
                         IndexTaxCount = 0
                         If ClsPub_PgInfo Is Nothing = False Then
@@ -630,7 +630,7 @@ Partial Public Class SFrm_SeikyuMain
                                                                           .IntCls_SearchInfoNo, _
                                                                           .Cls_SearchKeyList, _
                                                                           IntVal_GetCount, _
-                                                                          CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, _
+                                                                          CYRIBEXDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, _
                                                                           False)
                 Catch ex As Exception
                 Finally

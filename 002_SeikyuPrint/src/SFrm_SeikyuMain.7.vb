@@ -2,7 +2,7 @@ Option Strict On
 Partial Public Class SFrm_SeikyuMain
     Inherits System.Windows.Forms.Form
 
-    Private Cls_PrinterInfo As CYRIBEXClass.CYRIBEX_PrinterInfo
+    Private Cls_PrinterInfo As CYRIBEXClass.NSD_PrinterInfo
     Private Cls_SPrinterInfo As CYRIBEXPrinterInfo
     Private Cls_SeikyuPrinterInfo As CYRIBEXPrinterInfo.SettingInfo
     ''' <summary>
@@ -14,20 +14,20 @@ Partial Public Class SFrm_SeikyuMain
 #Region "画面表示設定"
     Private Sub SetChecked_TSMI_Visible_Info()
         Try
-            Dim IntPG_DispSize As CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE
+            Dim IntPG_DispSize As CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE
             Dim IntPG_FontSize As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE
             Dim IntCtrl As Integer
             Dim BlnTbl() As Boolean
-            IntPG_DispSize = CType(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE)
+            IntPG_DispSize = CType(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE)
             ' Sized to Size_Large + 1, so Size_Large must stay the highest display size value. A
             ' stored size outside 0..Size_Large leaves every size item unchecked.
-            ReDim BlnTbl(CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.Size_Large)
+            ReDim BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.Size_Large)
             For IntCtrl = 0 To BlnTbl.Length - 1
                 BlnTbl(IntCtrl) = (CInt(IntPG_DispSize) = IntCtrl)
             Next
-            TSMI_Size_Normal.Checked = BlnTbl(CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.Mormal)
-            TSMI_Size_Middle.Checked = BlnTbl(CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.Size_Middle)
-            TSMI_Size_Large.Checked = BlnTbl(CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.Size_Large)
+            TSMI_Size_Normal.Checked = BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.Mormal)
+            TSMI_Size_Middle.Checked = BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.Size_Middle)
+            TSMI_Size_Large.Checked = BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.Size_Large)
             IntPG_FontSize = CType(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE)
             ' Six flags for the six font menu items. The stored integer is used directly as the
             ' index, so a value of 2 checks TSMI_InputTxtSize_03. A value outside 0..5 checks
@@ -77,7 +77,7 @@ Partial Public Class SFrm_SeikyuMain
     Private Sub ChangeDispFontSize()
         Try
             ' One size is computed once and applied to every registered box.
-            Dim FontSize As Single = GetTextFontSize(CType(-1, CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE), CType(-1, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE))
+            Dim FontSize As Single = GetTextFontSize(CType(-1, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE), CType(-1, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE))
             Dim IntCtrl As Integer
             For IntCtrl = 0 To Cls_TextBox.Length - 1
                 With Cls_TextBox(IntCtrl)
@@ -109,7 +109,7 @@ Partial Public Class SFrm_SeikyuMain
                 ' takes effect at the next start.
                 ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, ClsPub_PgInfo)
                 'プロパティに値をセット
-                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize = CType(CType(sender, ToolStripMenuItem).Tag, CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE)
+                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize = CType(CType(sender, ToolStripMenuItem).Tag, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE)
                 '設定情報を書き込み
                 WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, True)
                 If CYRIBEXMsgBox("プログラムを再起動します。" + vbNewLine + "よろしいですか？" _
@@ -481,14 +481,14 @@ Partial Public Class SFrm_SeikyuMain
             End Try
         End Sub
         Public IntCls_SearchInfoNo As Integer
-        Public Cls_FileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
-        Public Cls_FSearchInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_DATA_NAME_INFO
-        Public IntCls_GetStyle() As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE
-        Public IntCls_GetEndStyle() As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE = Nothing
+        Public Cls_FileInfo As CYRIBEXDataFile.NSD_DataFileInfo
+        Public Cls_FSearchInfo As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO
+        Public IntCls_GetStyle() As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE
+        Public IntCls_GetEndStyle() As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE = Nothing
         Public StrCls_StartData() As String = Nothing
         Public StrCls_EndData() As String = Nothing
-        Public Cls_SearchArgumentInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_ARGUMENT_INFO = Nothing
-        Public Cls_SearchKeyList() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing
+        Public Cls_SearchArgumentInfo As CYRIBEXDataFile.NSD_SEARCH_ARGUMENT_INFO = Nothing
+        Public Cls_SearchKeyList() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing
 
         Public Overridable Sub Dispose() Implements IDisposable.Dispose
             Try

@@ -25,13 +25,13 @@ Partial Public Class SFrm_SeikyuMain
     'Windows フォーム デザイナーで必要です。
     Private components As System.ComponentModel.IContainer
 
-    Private ClsPrv_FileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Nothing     'ファイル検索情報
-    Private ClsPrv_SearchInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_DATA_NAME_INFO = Nothing  'ファイルの定義情報
+    Private ClsPrv_FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Nothing     'ファイル検索情報
+    Private ClsPrv_SearchInfo As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO = Nothing  'ファイルの定義情報
 
-    Private Cls_UriageDenpyouHeaderFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Nothing     'ファイル検索情報
-    Private Cls_UriageDenpyouMeisaiFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Nothing     'ファイル検索情報
-    Private Cls_NyuukinDenpyouHeaderFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Nothing     'ファイル検索情報
-    Private Cls_NyuukinDenpyouMeisaiFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Nothing     'ファイル検索情報
+    Private Cls_UriageDenpyouHeaderFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Nothing     'ファイル検索情報
+    Private Cls_UriageDenpyouMeisaiFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Nothing     'ファイル検索情報
+    Private Cls_NyuukinDenpyouHeaderFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Nothing     'ファイル検索情報
+    Private Cls_NyuukinDenpyouMeisaiFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Nothing     'ファイル検索情報
 
     ''' <summary>
     ''' -1 means no lookup has found a match yet, so check for -1 before using this as an index.
@@ -63,7 +63,7 @@ Partial Public Class SFrm_SeikyuMain
     Private Cls_DenpyouCount As CYRIBEX_PG_ReadDenpyouMaxCount_Info = Nothing '伝票最大数
     Private IntCls_DenpyouKind As Integer = 0 '前回の伝票種類
 
-    Private Cls_SearchInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_DATA_NAME_INFO = Nothing     'ファイル検索情報
+    Private Cls_SearchInfo As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO = Nothing     'ファイル検索情報
     Private IntCls_SearchInfoNo As Integer = -1  '検索した項目が何番目にあるか
 
     ''' <summary>

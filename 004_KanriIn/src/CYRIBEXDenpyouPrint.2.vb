@@ -24,7 +24,7 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' <remarks></remarks>
     Public Function Set_Print_Seikyuusyo_Uriage(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo,
                                                 ByVal ClsVal_Info As CYRIBEX_URIAGE_DENPYOU_INFO,
-                                                ByVal ClsVal_DenpyouDataInfo As CYRIBEXDataFile.CYRIBEX_DENPYOU_DATA_STYLE_INFO,
+                                                ByVal ClsVal_DenpyouDataInfo As CYRIBEXDataFile.NSD_DENPYOU_DATA_STYLE_INFO,
                                                 ByVal IntVal_SetMeisaiGyouNo As Integer,
                                                 ByRef IntRef_TotalKin As Long,
                                                 ByVal BlnVal_SetHeaderInfo As Boolean,

@@ -389,26 +389,26 @@ Partial Public Class CYRIBEXUriageDenpyou
             Dim BlnRet As Boolean = True
             Dim BlnPrint As Boolean                                                 '印字する／しない
             Dim StrItemName As String = Nothing                                     '項目名
-            Dim IntItemStyle As CYRIBEXClass.CYRIBEX_PrintOutItem_Style = Nothing           '項目構造
+            Dim IntItemStyle As CYRIBEXClass.NSD_PrintOutItem_Style = Nothing           '項目構造
             Dim SngPrintX As Single = 0.0!                                          'X位置
             Dim SngPrintY As Single = 0.0!                                          'Y位置
-            Dim IntHorizontalSettingStyle As CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style = Nothing
+            Dim IntHorizontalSettingStyle As CYRIBEXClass.NSD_Print_Horizontal_Setting_Style = Nothing
             Dim SngPrintWidthCount As Single = 0.0!                                 '幅（文字数） 
-            Dim IntPrintWidthAlign As CYRIBEXClass.CYRIBEX_HorizontalAlignment = Nothing    '印字文字列
+            Dim IntPrintWidthAlign As CYRIBEXClass.NSD_HorizontalAlignment = Nothing    '印字文字列
             Dim IntPrintFixCount As Integer = 0                                     '文字数
-            Dim IntPrintFixCountAlign As CYRIBEXClass.CYRIBEX_HorizontalAlignment = Nothing '文字数位置
+            Dim IntPrintFixCountAlign As CYRIBEXClass.NSD_HorizontalAlignment = Nothing '文字数位置
             Dim IntHorizontalMaxCount As Integer = 0                                '最大列数
             Dim SngPrintWidthSpace As Single = 0.0!                                 '列間隔
             Dim SngPrintRowCount As Single = 1.0!                                   '行数
-            Dim IntPrintRowAlign As CYRIBEXClass.CYRIBEX_VerticalAlignment = CYRIBEXClass.CYRIBEX_VerticalAlignment.Top       '行の整列
+            Dim IntPrintRowAlign As CYRIBEXClass.NSD_VerticalAlignment = CYRIBEXClass.NSD_VerticalAlignment.Top       '行の整列
             Dim IntVerticalMaxCount As Integer = 0                                  '最大行数
             Dim SngPrintAddX As Single = 0.0!                                       'X軸追加
             Dim SngPrintAddY As Single = 0.0!                                       'Y軸追加
-            Dim ClsPrnFont As CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo = Nothing           'フォント情報
+            Dim ClsPrnFont As CYRIBEXClass.NSD_FontInfo.NSDFontInfo = Nothing           'フォント情報
             Dim IntMaxPrintDataCount As Integer = 1                                 '最大印字データ件数
             Dim IntMaxMeisaiCount As Integer                                        '最大明細件数
             Dim StrSampleData As String = Nothing
-            Dim IntSamplePrint As CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal    'サンプルデータ設定
+            Dim IntSamplePrint As CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle = CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle.Style_Normal    'サンプルデータ設定
             Dim SngPrintAddAfterX As Single = 0.0!                                  'X軸追加
             Dim SngPrintAddAfterY As Single = 0.0!                                  'Y軸追加
             Dim StrAddBeforeString As String = Nothing
@@ -422,25 +422,25 @@ Partial Public Class CYRIBEXUriageDenpyou
                 ' aligned and one data entry.
                 BlnPrint = True
                 StrItemName = Nothing
-                IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
+                IntItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data
                 SngPrintX = 0.0!
                 SngPrintY = 0.0!
-                IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                 SngPrintWidthCount = 0.0!
-                IntPrintWidthAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                IntPrintWidthAlign = CYRIBEXClass.NSD_HorizontalAlignment.Left
                 IntPrintFixCount = 0
-                IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Left
                 IntHorizontalMaxCount = 0
                 SngPrintWidthSpace = 0.0!
                 SngPrintRowCount = 1.0!
-                IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Top
+                IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Top
                 IntVerticalMaxCount = 0
                 SngPrintAddX = 0.0!
                 SngPrintAddY = 0.0!
                 ClsPrnFont = Nothing
                 IntMaxPrintDataCount = 1
                 StrSampleData = Nothing
-                IntSamplePrint = CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal
+                IntSamplePrint = CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle.Style_Normal
                 SngPrintAddAfterX = 0.0!
                 SngPrintAddAfterY = 0.0!
                 StrAddBeforeString = Nothing
@@ -460,7 +460,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ' Indices 0, 13, 27 and 37 are group titles (Style_Name, not printed). They
                     ' split the list into header, detail, footer and other items.
                     Case 0
-                        IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        IntItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         BlnPrint = False
                         StrItemName = "ヘッダー情報"
 
@@ -479,7 +479,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' set below.
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ----- 得意先名(1) ----- *,* ----- 得意先名(2) ----- *,* ----- 得意先名(3) ----- *,* ----- 得意先名(4) ----- *", vbNewLine)
                         SngPrintRowCount = 4.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 27.0!
 
                     Case 3
@@ -496,7 +496,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Two sample parts match the two rows.
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ----- 営業所名(1) ----- *,* ----- 営業所名(2) ----- *", vbNewLine)
                         SngPrintRowCount = 2.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 27.0!
 
                     Case 5
@@ -534,7 +534,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Three sample parts match the three rows.
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ------- 取引先名(1) ------- *,* ------- 取引先名(2) ------- *,* ------- 取引先名(3) ------- *", vbNewLine)
                         SngPrintRowCount = 3.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 31.0!
 
                     Case 10
@@ -566,7 +566,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintWidthCount = 11.0!
 
                     Case 13
-                        IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        IntItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         BlnPrint = False
                         StrItemName = "明細情報"
 
@@ -613,8 +613,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrSampleData = "99999"
                         ' In fixed-count style the field holds IntPrintFixCount characters, right
                         ' aligned. The sample "99999" has the same 5 characters.
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 5
                         SngPrintWidthSpace = 1.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
@@ -625,8 +625,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 48.0!
                         SngPrintY = 12.0!
                         StrSampleData = "99999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 5
                         SngPrintWidthSpace = 1.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
@@ -639,7 +639,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Two sample parts match the two rows of this field.
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1*,*2*", vbNewLine)
                         SngPrintRowCount = 2.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 3.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
                         SngPrintAddY = 2.0!
@@ -649,8 +649,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 56.0!
                         SngPrintY = 12.0!
                         StrSampleData = "9999999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         ' 10 characters, matching the sample "9999999999".
                         IntPrintFixCount = 10
                         SngPrintWidthSpace = 1.0!
@@ -662,8 +662,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 66.0!
                         SngPrintY = 11.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         ' 8 characters, matching the sample "99999999". The other amount fields
                         ' use the same count.
                         IntPrintFixCount = 8
@@ -676,8 +676,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 66.0!
                         SngPrintY = 12.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
@@ -688,8 +688,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 89.0!
                         SngPrintY = 12.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
@@ -700,8 +700,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 97.0!
                         SngPrintY = 11.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
@@ -712,8 +712,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 97.0!
                         SngPrintY = 12.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
@@ -727,13 +727,13 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' the header.
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*明細備考(1)-*,*明細備考(2)-*", vbNewLine)
                         SngPrintRowCount = 2.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 14.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
                         SngPrintAddY = 2.0!
 
                     Case 27
-                        IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        IntItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         BlnPrint = False
                         StrItemName = "フッター情報"
 
@@ -744,7 +744,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Two sample parts match the two rows. 摘要2 sits 3 lower, at Y 26.5.
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 摘要1(1) ---------- *,* ---------- 摘要1(2) ---------- *", vbNewLine)
                         SngPrintRowCount = 2.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 34.0!
 
                     Case 29
@@ -753,7 +753,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintY = 26.5!
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 摘要2(1) ---------- *,* ---------- 摘要2(2) ---------- *", vbNewLine)
                         SngPrintRowCount = 2.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 34.0!
 
                     ' The totals use the same X positions and character counts as the detail
@@ -764,8 +764,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 48.0!
                         SngPrintY = 24.0!
                         StrSampleData = "99999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 5
                         SngPrintWidthSpace = 1.0!
 
@@ -774,8 +774,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 48.0!
                         SngPrintY = 25.8!
                         StrSampleData = "99999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 5
                         SngPrintWidthSpace = 1.0!
 
@@ -784,8 +784,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 66.0!
                         SngPrintY = 24.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
 
@@ -794,8 +794,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 66.0!
                         SngPrintY = 25.8!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
 
@@ -804,8 +804,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 97.0!
                         SngPrintY = 24.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
 
@@ -814,8 +814,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 97.0!
                         SngPrintY = 25.8!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
 
@@ -831,7 +831,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintWidthSpace = 1.05!
 
                     Case 37
-                        IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        IntItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         BlnPrint = False
                         StrItemName = "その他情報"
 
@@ -845,7 +845,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Two lines for the two rows, aligned to the bottom.
                         StrSampleData = "0000" & vbNewLine & "0001"
                         SngPrintRowCount = 2.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Bottom
                         SngPrintWidthCount = 5.0!
 
                     Case 39
@@ -900,7 +900,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Else
                         ' Each entry gets its own clone of the font, so changing one item's font
                         ' does not change another's.
-                        .Cls_Font = DirectCast(ClsPrnFont.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                        .Cls_Font = DirectCast(ClsPrnFont.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     End If
                     .Int_MaxPrintDataCount = IntMaxPrintDataCount             '最大印字データ件数
                     ' ReDim discards any earlier print data. There is one slot per data entry: a

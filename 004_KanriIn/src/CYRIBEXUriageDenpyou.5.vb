@@ -152,7 +152,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         Private IntCls_StyleNo As Integer = 0
 
         '顧客情報
-        Private IntCls_CustomerTableFileNoList() As CYRIBEXDataFile.CYRIBEX_FILE_NO = Nothing
+        Private IntCls_CustomerTableFileNoList() As CYRIBEXDataFile.NSD_FILE_NO = Nothing
         Private IntCls_CustomerLinkDataIDInfo() As Integer = Nothing
         ''' <summary>
         ''' Starts at -1, which is below every valid array index.
@@ -269,25 +269,25 @@ Partial Public Class CYRIBEXUriageDenpyou
             Try
                 Dim Bln_Print As Boolean = True
                 Dim Str_ItemName As String = Nothing
-                Dim Int_Style As CYRIBEXClass.CYRIBEX_PrintOutItem_Style = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
+                Dim Int_Style As CYRIBEXClass.NSD_PrintOutItem_Style = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data
                 Dim Sng_Print_X As Single = 0
                 Dim Sng_Print_Y As Single = 0
-                Dim Int_HorizontalSetting As CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                Dim Int_HorizontalSetting As CYRIBEXClass.NSD_Print_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                 Dim Sng_Print_Width_Count As Single = 0
-                Dim Int_Print_Width_Align As CYRIBEXClass.CYRIBEX_HorizontalAlignment = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                Dim Int_Print_Width_Align As CYRIBEXClass.NSD_HorizontalAlignment = CYRIBEXClass.NSD_HorizontalAlignment.Left
                 Dim Int_Print_FixCount As Integer = 0
-                Dim Int_Print_FixCount_Align As CYRIBEXClass.CYRIBEX_HorizontalAlignment = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                Dim Int_Print_FixCount_Align As CYRIBEXClass.NSD_HorizontalAlignment = CYRIBEXClass.NSD_HorizontalAlignment.Left
                 Dim Int_HorizontalMaxCount As Integer = 0
                 Dim Sng_Print_Width_Space As Single = 0
                 Dim Sng_Print_Row_Count As Single = 1
-                Dim Int_Print_Row_Align As CYRIBEXClass.CYRIBEX_VerticalAlignment = CYRIBEXClass.CYRIBEX_VerticalAlignment.Top
+                Dim Int_Print_Row_Align As CYRIBEXClass.NSD_VerticalAlignment = CYRIBEXClass.NSD_VerticalAlignment.Top
                 Dim Int_VerticalMaxCount As Integer = 0
                 Dim Sng_AddX As Single = 0
                 Dim Sng_AddY As Single = 0
-                Dim Cls_Font As CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo = Nothing
+                Dim Cls_Font As CYRIBEXClass.NSD_FontInfo.NSDFontInfo = Nothing
                 Dim Int_DataMaxCount As Integer = 1
                 Dim Str_SampleData As String = Nothing
-                Dim Int_SampleDataStyle As CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal
+                Dim Int_SampleDataStyle As CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle = CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle.Style_Normal
                 Dim Sng_Print_Hosei_X As Single = 0 '補正:X軸
                 Dim Sng_Print_Hosei_Y As Single = 0 '補正:Y軸
                 Dim Str_AddBeforeString As String = Nothing '追記:前文字列(省略可)
@@ -322,7 +322,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Section rows 0, 25, 44 and 66 are Style_Name headings with printing off.
                         ' They group the items and carry no position or sample data.
                         Bln_Print = False
-                        Int_Style = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        Int_Style = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         Str_ItemName = "ヘッダー情報"
 
                     Case 1
@@ -464,7 +464,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                                 "* ---------- 取引先名(3) ----------- *",
                                                 vbCrLf)
                         Sng_Print_Row_Count = 3
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 38
 
                     Case 20
@@ -507,7 +507,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                     Case 25 'CYRIBEX_UriageDenpyou_Data_PrintState_Index.MeisaiInfo
                         Bln_Print = False
-                        Int_Style = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        Int_Style = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         Str_ItemName = "明細情報"
 
                     Case 26
@@ -552,7 +552,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                                 "*-共通(2)*",
                                                 vbCrLf)
                         Sng_Print_Row_Count = 2
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 10
                         Int_DataMaxCount = ArrayMaxMeisaiCount : Sng_AddY = 2
 
@@ -583,10 +583,10 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' and wrapped in "(" and ")". The case count directly below (Y 12, same X
                         ' 60) uses a fixed count of 5 instead, so both fields occupy 5 columns
                         ' from X 60.
-                        Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Sng_Print_Width_Count = 5
                         Int_HorizontalMaxCount = 5
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
                         Int_DataMaxCount = ArrayMaxMeisaiCount : Sng_AddY = 2
                         Str_AddBeforeString = "(" '追記[前文字列] 
                         Str_AddAfterString = ")" '追記[後文字列] 
@@ -598,8 +598,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "99999"
                         ' Fixed-count fields set Int_Print_FixCount and leave
                         ' Sng_Print_Width_Count at 0, so the fix count is the only size they give.
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         ' The five-digit sample "99999" fills the fixed count of 5.
                         Int_Print_FixCount = 5
                         Sng_Print_Width_Space = 1
@@ -610,10 +610,10 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 65        '定数
                         Sng_Print_Y = 11
                         Str_SampleData = "99999"
-                        Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Sng_Print_Width_Count = 5
                         Int_HorizontalMaxCount = 5
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
                         Int_DataMaxCount = ArrayMaxMeisaiCount : Sng_AddY = 2
                         Str_AddBeforeString = "<" '追記[前文字列] 
                         Str_AddAfterString = ">" '追記[後文字列] 
@@ -625,8 +625,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 65        '定数
                         Sng_Print_Y = 12
                         Str_SampleData = "99999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 5
                         Sng_Print_Width_Space = 1
                         Int_DataMaxCount = ArrayMaxMeisaiCount : Sng_AddY = 2
@@ -636,8 +636,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 70        '定数
                         Sng_Print_Y = 12
                         Str_SampleData = "9999999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         ' The seven-digit sample "9999999" fills the fixed count of 7.
                         Int_Print_FixCount = 7
                         Sng_Print_Width_Space = 1
@@ -653,7 +653,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                                 "*1,*2",
                                                 vbCrLf)
                         Sng_Print_Row_Count = 2
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 2
                         Int_DataMaxCount = ArrayMaxMeisaiCount : Sng_AddY = 2
 
@@ -666,8 +666,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 79
                         Sng_Print_Y = 12
                         Str_SampleData = "99999999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 8
                         Sng_Print_Width_Space = 1
                         Int_DataMaxCount = ArrayMaxMeisaiCount : Sng_AddY = 2
@@ -677,8 +677,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 87
                         Sng_Print_Y = 12
                         Str_SampleData = "999999999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
                         Int_DataMaxCount = ArrayMaxMeisaiCount : Sng_AddY = 2
@@ -688,8 +688,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 96
                         Sng_Print_Y = 11
                         Str_SampleData = "99999999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 8
                         Sng_Print_Width_Space = 1
                         Int_DataMaxCount = ArrayMaxMeisaiCount : Sng_AddY = 2
@@ -699,8 +699,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 104
                         Sng_Print_Y = 11
                         Str_SampleData = "999999999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
                         Int_DataMaxCount = ArrayMaxMeisaiCount : Sng_AddY = 2
@@ -723,7 +723,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_Y = 12
                         Str_SampleData = "* ---- 1 ------ *"
                         Sng_Print_Row_Count = 1
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 17
                         Int_DataMaxCount = ArrayMaxMeisaiCount : Sng_AddY = 2
 
@@ -732,7 +732,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '-------------------------------------------------------
                     Case 44 'CYRIBEX_UriageDenpyou_Data_PrintState_Index.FooterInfo
                         Bln_Print = False
-                        Int_Style = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        Int_Style = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         Str_ItemName = "フッター情報"
 
                     Case 45
@@ -810,7 +810,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                                 "* ---------- 摘要1(2) --------- *",
                                                 vbCrLf)
                         Sng_Print_Row_Count = 2
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 33
 
                     Case 54
@@ -824,7 +824,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                                 "* --------- 摘要2(3) ---------- *",
                                                 vbCrLf)
                         Sng_Print_Row_Count = 3
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 33
 
                     Case 55
@@ -834,10 +834,10 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' 23.8), the same stacking the detail rows use at Y 11 and 12.
                         Sng_Print_Y = 22.8
                         Str_SampleData = "99999"
-                        Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Sng_Print_Width_Count = 5
                         Int_HorizontalMaxCount = 5
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
                         Str_AddBeforeString = "(" '追記[前文字列] 
                         Str_AddAfterString = ")" '追記[後文字列] 
 
@@ -846,8 +846,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 60       '定数
                         Sng_Print_Y = 23.8
                         Str_SampleData = "99999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 5
                         Sng_Print_Width_Space = 1
 
@@ -856,10 +856,10 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 65        '定数
                         Sng_Print_Y = 22.8
                         Str_SampleData = "99999"
-                        Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Sng_Print_Width_Count = 5
                         Int_HorizontalMaxCount = 5
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
                         Str_AddBeforeString = "<" '追記[前文字列]
                         Str_AddAfterString = ">" '追記[後文字列]
 
@@ -868,8 +868,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 65       '定数
                         Sng_Print_Y = 23.8
                         Str_SampleData = "99999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 5
                         Sng_Print_Width_Space = 1
 
@@ -878,8 +878,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 70      '定数
                         Sng_Print_Y = 23.8
                         Str_SampleData = "9999999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 7
                         Sng_Print_Width_Space = 1
 
@@ -891,8 +891,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 87
                         Sng_Print_Y = 23.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -903,8 +903,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' so both line up under the 税別金額 column.
                         Sng_Print_Y = 25.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -913,8 +913,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 104
                         Sng_Print_Y = 22.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -923,8 +923,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 104
                         Sng_Print_Y = 23.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -933,8 +933,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 104
                         Sng_Print_Y = 24.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -943,14 +943,14 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 104
                         Sng_Print_Y = 25.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSetting = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
                     Case 66
                         Bln_Print = False
-                        Int_Style = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        Int_Style = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         Str_ItemName = "その他情報"
 
                     Case 67
@@ -963,7 +963,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' The two sample lines match Sng_Print_Row_Count = 2.
                         Str_SampleData = "0000" & vbCrLf & "0001"
                         Sng_Print_Row_Count = 2
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
                         Sng_Print_Width_Count = 5
 
                     Case 68
@@ -1022,7 +1022,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Else
                         ' The font is cloned so that the stored item never shares a font object
                         ' with this method's local.
-                        .Cls_Font = DirectCast(Cls_Font.Clone(), CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                        .Cls_Font = DirectCast(Cls_Font.Clone(), CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     End If
 
                     ' This equals the length of the three arrays allocated next. Keep them in

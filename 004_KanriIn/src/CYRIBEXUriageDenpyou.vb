@@ -57,16 +57,16 @@ Partial Public Class CYRIBEXUriageDenpyou
 
         '=== PUBLIC 変数 =================================
         'プリンタ情報
-        Public Cls_PrinterInfo As CYRIBEXClass.CYRIBEX_PrinterInfo
+        Public Cls_PrinterInfo As CYRIBEXClass.NSD_PrinterInfo
         '伝票読み取り構造信息
-        Public Cls_DenpyoReadStructureInfo As CYRIBEXClass.CYRIBEX_DenpyoReadStructureInfo
+        Public Cls_DenpyoReadStructureInfo As CYRIBEXClass.NSD_DenpyoReadStructureInfo
         '明細の最大行数
         Public IntCls_MaxMeisaiCount As Integer
 
         Public BlnCls_InitDenpyouStyleNo As Boolean = False
         Public IntCls_DenpyouStyleNo As Integer = 0
 
-        Public Cls_CYRIBEXString As CYRIBEXClass.CYRIBEX_StringInfo = Nothing
+        Public Cls_CYRIBEXString As CYRIBEXClass.NSD_StringInfo = Nothing
 
         '一意検索用
         Public IntCls_GroupNo As Integer = 0
@@ -88,9 +88,9 @@ Partial Public Class CYRIBEXUriageDenpyou
             ' Any exception is swallowed, so fields set after the failing step keep their
             ' defaults, e.g. IntCls_MaxMeisaiCount stays 0.
             Try
-                Cls_CYRIBEXString = New CYRIBEXClass.CYRIBEX_StringInfo
+                Cls_CYRIBEXString = New CYRIBEXClass.NSD_StringInfo
 
-                If Cls_PrinterInfo Is Nothing Then Cls_PrinterInfo = New CYRIBEXClass.CYRIBEX_PrinterInfo()
+                If Cls_PrinterInfo Is Nothing Then Cls_PrinterInfo = New CYRIBEXClass.NSD_PrinterInfo()
                 Cls_PrinterInfo.SetInfomation(StrVal_MyName, True)
 
                 ' The style list is shared, so each style number is added only once however many
@@ -99,7 +99,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ClsPub_DenpyouStyleInfo.AddItem(StrVal_MyName, CInt(IntVal_DStyle), True)
                 End If
 
-                If Cls_DenpyoReadStructureInfo Is Nothing Then Cls_DenpyoReadStructureInfo = New CYRIBEXClass.CYRIBEX_DenpyoReadStructureInfo()
+                If Cls_DenpyoReadStructureInfo Is Nothing Then Cls_DenpyoReadStructureInfo = New CYRIBEXClass.NSD_DenpyoReadStructureInfo()
                 Cls_DenpyoReadStructureInfo.SetInfomation(StrVal_MyName, True)
 
                 IntCls_MaxMeisaiCount = ClsPub_SystemTableWrite.GetMaxMeisaiCount(IntVal_HeaderKind, 0) 'この書籍の最大明細数を取得する
@@ -118,9 +118,9 @@ Partial Public Class CYRIBEXUriageDenpyou
         '
         ' 機　能： クラスで確保された全リソースを解放します。
         '
-        ' 備　考： 解放対象： CYRIBEXClass.CYRIBEX_StringInfo
-        '                     CYRIBEXClass.CYRIBEX_PrinterInfo
-        '                     CYRIBEXClass.CYRIBEX_DenpyoReadStructureInfo
+        ' 備　考： 解放対象： CYRIBEXClass.NSD_StringInfo
+        '                     CYRIBEXClass.NSD_PrinterInfo
+        '                     CYRIBEXClass.NSD_DenpyoReadStructureInfo
         '========================================================================
         Public Overridable Sub Dispose() Implements System.IDisposable.Dispose
             Try
@@ -171,10 +171,10 @@ Partial Public Class CYRIBEXUriageDenpyou
         Public Function GetGroupNo(ByVal StrVal_CustomerLinkNo As String, ByVal IntVal_CustomerStyle As CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle) As Boolean
             GetGroupNo = False
             Try
-                Dim ObjVal_FileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+                Dim ObjVal_FileInfo As CYRIBEXDataFile.NSD_DataFileInfo
                 Dim IntVal_Size As Integer
                 Dim Int64Val_LinkNo As Long
-                Dim FileNo_Customer As CYRIBEXDataFile.CYRIBEX_FILE_NO
+                Dim FileNo_Customer As CYRIBEXDataFile.NSD_FILE_NO
                 Dim ObjVal_Customer As Object
 
                 ' Both values are reset first so a group from an earlier customer is never kept

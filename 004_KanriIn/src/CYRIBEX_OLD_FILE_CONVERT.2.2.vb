@@ -16,7 +16,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
         ''' This is used only to trim the strings of ledger condition records. If it is Nothing,
         ''' GetOldDataLayOutType2_1 stops at its first string field.
         ''' </summary>
-        Private Cls_String As CYRIBEXClass.CYRIBEX_StringInfo
+        Private Cls_String As CYRIBEXClass.NSD_StringInfo
 
 #Region "旧変換用"
         '**************************************************************************************

@@ -79,7 +79,7 @@ Public Class Dialog_CalcPrint
             Call SetCtrl(True)
 
             'コントロールの状態をセット
-            Using ControlState As New CYRIBEXClass.CYRIBEX_ControlStateInfo
+            Using ControlState As New CYRIBEXClass.NSD_ControlStateInfo
                 ControlState.GetInitState(Me)
                 '表示サイズを設定
                 Call ControlState.SetStateStyle(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
@@ -87,9 +87,9 @@ Public Class Dialog_CalcPrint
                 SngPub_DispSizeRate = ControlState.GetStateRate(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
             End Using
             '画面位置
-            Using WinControl As New CYRIBEXClass.CYRIBEX_WindowsStartPosition
+            Using WinControl As New CYRIBEXClass.NSD_WindowsStartPosition
                 '中央起動
-                WinControl.SetPosition(Me, CYRIBEXClass.CYRIBEX_WindowsStartPosition.CYRIBEX_FORM_START_POSITION.POSITION_CENTER)
+                WinControl.SetPosition(Me, CYRIBEXClass.NSD_WindowsStartPosition.NSD_FORM_START_POSITION.POSITION_CENTER)
             End Using
 
         Catch ex As Exception

@@ -423,7 +423,7 @@ Partial Public Class Dialog_TankaWrite
             Dim ClsWk_PG_DataReadWriteInfo As New CYRIBEX_PG_DataReadWriteInfo
             With ClsWk_PG_DataReadWriteInfo
                 Dim Int_Cnt As Integer = 0
-                SetCtrlToDataBuffer(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.Type_ChangeDB, _
+                SetCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.Type_ChangeDB, _
                                     Int64Cls_ReadDataID(0), _
                                     ClsWk_Original_Data_Info)
             End With

@@ -107,7 +107,7 @@ Partial Public Class Dialog_TankaWrite
             If Me.NUD_DispData.Value <> 1 Then
                 Me.NUD_DispData.Value = 1
             Else
-                Call Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_First, 1)
+                Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First, 1)
             End If
 
         Catch ex As Exception
@@ -184,7 +184,7 @@ Partial Public Class Dialog_TankaWrite
                 If .Value <> .Maximum Then
                     .Value = .Maximum
                 Else
-                    Call Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum))
+                    Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum))
                 End If
             End With
         Catch ex As Exception
@@ -229,7 +229,7 @@ Partial Public Class Dialog_TankaWrite
                 If IntVal_DataNo = 0 Then
                     Me.ClearData(True)
                 Else
-                    Call Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_SelectNo, IntVal_DataNo)
+                    Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_SelectNo, IntVal_DataNo)
                 End If
             Else
                 If IntVal_DataNo = 0 Then
@@ -249,7 +249,7 @@ Partial Public Class Dialog_TankaWrite
                 Else
                     ' With a key list the counter is 1-based and the list is 0-based, so position
                     ' 1 reads Cls_SearchKeyList(0). Position 0 is kept for new mode.
-                    Call Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_SelectNo, IntVal_DataNo - 1)
+                    Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_SelectNo, IntVal_DataNo - 1)
                 End If
             End If
 
@@ -265,22 +265,22 @@ Partial Public Class Dialog_TankaWrite
     '　　　：IntVal_DataNo       : データNo
     '　戻値：なし
     '----------------------------------------------------------------------------------------
-    Private Sub Disp_SearchData(ByVal IntVal_SearchStyle As CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle, ByVal IntVal_DataNo As Integer)
+    Private Sub Disp_SearchData(ByVal IntVal_SearchStyle As CYRIBEXClass.NSD_PG_SearchDataNoStyle, ByVal IntVal_DataNo As Integer)
         Try
             Dim BlnWrkLocal_DispDataFlag As Boolean 'データセットフラグ
             Dim BlnWrkLocal_SearchFlag As Boolean   '検索フラグ
             Dim BlnWrkLocal_RetResult As Boolean
             Dim BlnWrkLocal_DataExistFlag As Boolean
-            Dim ClsWrkLocal_SerchNameData As CYRIBEXDataFile.CYRIBEX_SEARCH_DATA_NAME_INFO
+            Dim ClsWrkLocal_SerchNameData As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO
             Dim Int64Wrk_RecodeNo As Long
-            Dim Enmlocal_Result As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_DATA_RESULT
+            Dim Enmlocal_Result As CYRIBEXDataFile.NSD_SEARCH_GET_DATA_RESULT
 
             ' Without file info there is nothing to search, so the call returns without a message.
             If Cls_FileInfo Is Nothing Then
                 Exit Sub
             End If
             ClsWrkLocal_SerchNameData = Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo)
-            Enmlocal_Result = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
+            Enmlocal_Result = CYRIBEXDataFile.NSD_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
             Int64Wrk_RecodeNo = 0
             BlnWrkLocal_DispDataFlag = False
             BlnWrkLocal_SearchFlag = False
@@ -290,18 +290,18 @@ Partial Public Class Dialog_TankaWrite
             If Cls_SearchKeyList Is Nothing OrElse Cls_SearchKeyList.Length = 0 Then
                 '検索を行う
                 Select Case IntVal_SearchStyle
-                    Case CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_First   '先頭データ
+                    Case CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First   '先頭データ
                         Me.Cls_SearchKey = Nothing
                         ' Cls_SearchKey is cleared before each search so that a search which sets
                         ' nothing cannot leave the previous position's key behind.
-                        BlnWrkLocal_RetResult = ClsPub_DataFile.GetFirstSearchKeyData(ClsWrkLocal_SerchNameData, CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK, IntCls_SearchInfoNo, Me.Cls_FileInfo, Me.Cls_SearchKey)
-                    Case CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_Last    '最終データ
+                        BlnWrkLocal_RetResult = ClsPub_DataFile.GetFirstSearchKeyData(ClsWrkLocal_SerchNameData, CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK, IntCls_SearchInfoNo, Me.Cls_FileInfo, Me.Cls_SearchKey)
+                    Case CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_Last    '最終データ
                         Me.Cls_SearchKey = Nothing
-                        BlnWrkLocal_RetResult = ClsPub_DataFile.GetLastSearchKeyData(ClsWrkLocal_SerchNameData, CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK, IntCls_SearchInfoNo, Me.Cls_FileInfo, Me.Cls_SearchKey)
+                        BlnWrkLocal_RetResult = ClsPub_DataFile.GetLastSearchKeyData(ClsWrkLocal_SerchNameData, CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK, IntCls_SearchInfoNo, Me.Cls_FileInfo, Me.Cls_SearchKey)
                         '次データ、前データ
                     Case Else                                           '指定データ
                         Me.Cls_SearchKey = Nothing
-                        BlnWrkLocal_RetResult = ClsPub_DataFile.GetSelectNoSearchKeyData(ClsWrkLocal_SerchNameData, CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK, IntCls_SearchInfoNo, Me.Cls_FileInfo, IntVal_DataNo, Me.Cls_SearchKey)
+                        BlnWrkLocal_RetResult = ClsPub_DataFile.GetSelectNoSearchKeyData(ClsWrkLocal_SerchNameData, CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK, IntCls_SearchInfoNo, Me.Cls_FileInfo, IntVal_DataNo, Me.Cls_SearchKey)
                 End Select
                 '検索が成功した場合
                 If BlnWrkLocal_RetResult = True Then

@@ -719,7 +719,7 @@ Partial Public Class Dialog_TankaWrite
                             'テキストボックスの変更違反の場合の処理で
                             'ログの書込処理をしない為に使用する
                             If CtrlBuf.SetCheckObject Is Nothing Then
-                                Dim Cls_CalcInfo As New CYRIBEXClass.CYRIBEX_CalcInfo
+                                Dim Cls_CalcInfo As New CYRIBEXClass.NSD_CalcInfo
                                 Try
                                     '連動の処理が動作中であることを定数で代入します。
                                     '連動は表示を変えるコントロールを直接変える為、
@@ -900,7 +900,7 @@ Partial Public Class Dialog_TankaWrite
                         TextBox_LostFocus_Sub(TextCls)
 
                     Case TypeOf .Cls_CtrlList.Item(IntVal_ChangeNo) Is CYRIBEXCheckBox
-                        Dim CalcInfo As New CYRIBEXClass.CYRIBEX_CalcInfo
+                        Dim CalcInfo As New CYRIBEXClass.NSD_CalcInfo
                         Dim CheckCtrl As CYRIBEXCheckBox = CType(.Cls_CtrlList.Item(IntVal_ChangeNo), CYRIBEXCheckBox)
                         ' Setting Checked raises CheckedChanged only when the value actually
                         ' changes, which can chain into that checkbox's own conditions.

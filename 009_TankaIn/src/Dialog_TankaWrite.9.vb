@@ -21,7 +21,7 @@ Partial Public Class Dialog_TankaWrite
         ''' <summary>各テーブルCls_DataUnitの内容を取得する</summary>
         Friend Obj_ClsData() As Object
         ''' <summary>Iniファイルに記述されているDataの場所</summary>
-        Friend Int_TableFileNoList() As CYRIBEXDataFile.CYRIBEX_FILE_NO
+        Friend Int_TableFileNoList() As CYRIBEXDataFile.NSD_FILE_NO
         ''' <summary>各ファイルの読み込み時の信息用（現状ファイル番号のみ必要）</summary>
         Friend Int_CtrlTableInfoList() As CYRIBEX_PG_CtrlTableInfo
         ''' <summary>商品台帳のリンク情報</summary>
@@ -388,7 +388,7 @@ Partial Public Class Dialog_TankaWrite
                             ' The display position is reset to 0 before the record count is shown
                             ' for the newly chosen table.
                             .Value = 0
-                            SetLbl_MaxDataCount(ClsPub_DataFile.GetDataCount(Cls_FileInfo, CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK))
+                            SetLbl_MaxDataCount(ClsPub_DataFile.GetDataCount(Cls_FileInfo, CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK))
                         End With
 
                         ' The list name comes from the table opposite the source basis. Source

@@ -172,7 +172,7 @@ Partial Public Class SFrm_Tanka
         Try
 
             Dim Cls_NowTbl As TableNo
-            Dim Cls_Fi As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+            Dim Cls_Fi As CYRIBEXDataFile.NSD_DataFileInfo
             Dim Int64_GetID As Long
             Dim WK_Byte As Object
 

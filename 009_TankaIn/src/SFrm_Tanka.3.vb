@@ -84,7 +84,7 @@ Partial Public Class SFrm_Tanka
                 ReDim Cls_SearchFieldInfo(.SearchInfo.Length - 1)
                 For I = 0 To .SearchInfo.Length - 1
 
-                    Cls_SearchFieldInfo(I) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+                    Cls_SearchFieldInfo(I) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
 
                     ' J ends as the largest FieldNames upper bound over all search entries. For
                     ' example, field counts 1, 3 and 2 give J = 2 and three search text boxes.
@@ -93,7 +93,7 @@ Partial Public Class SFrm_Tanka
                     ReDim Preserve Cls_SearchFieldInfo(I).Item(.SearchInfo(I).FieldNames.Length - 1)
 
                     For IntLoop_Loop = 0 To .SearchInfo(I).FieldNames.Length - 1
-                        Cls_SearchFieldInfo(I).Item(IntLoop_Loop) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+                        Cls_SearchFieldInfo(I).Item(IntLoop_Loop) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
                         With Cls_SearchFieldInfo(I).Item(IntLoop_Loop)
 
                             .FieldName = Cls_FileInfo.SearchInfo(I).FieldNames(IntLoop_Loop).Clone

@@ -24,7 +24,7 @@ Partial Public Class SFrm_Tanka
     ''' <returns>0未満：エラー　0以上：クラスインデックス</returns>
     ''' <remarks>クラス情報を１件追加する　Mdl_PG以外から呼ばない事</remarks>
     Private Function SetReadDataInfo(ByRef ClsRef_DataWrite As Object(),
-                                          ByRef IntRef_TableFileNoList As CYRIBEXDataFile.CYRIBEX_FILE_NO(),
+                                          ByRef IntRef_TableFileNoList As CYRIBEXDataFile.NSD_FILE_NO(),
                                           ByVal IntVal_TableNo As CYRIBEXSystemTable.TableNo,
                                           ByRef IntRef_LinkDataInfo As CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID()) As Integer
         ' -1 is returned on every failure, including when Cls_MainCtrlInfo is not set or an
@@ -230,7 +230,7 @@ Partial Public Class SFrm_Tanka
 
             ' Focus switches the spinner to the input background and to the SIZE_UNKNOWN font
             ' size.
-            DirectCast(sender, NumericUpDown).Font = New Font(DirectCast(sender, NumericUpDown).Font.FontFamily, Mdl_Common.GetTextFontSize(CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STYLE_UNKNOWN, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_UNKNOWN))
+            DirectCast(sender, NumericUpDown).Font = New Font(DirectCast(sender, NumericUpDown).Font.FontFamily, Mdl_Common.GetTextFontSize(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STYLE_UNKNOWN, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_UNKNOWN))
 
             GB_Search.BorderColor = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_TitleForColor
             GB_Search.Refresh()
@@ -242,9 +242,9 @@ Partial Public Class SFrm_Tanka
         Try
             DirectCast(sender, NumericUpDown).BackColor = Color.White
             ' When the normal size is 0, the font is left unchanged and only the colour is reset.
-            If Mdl_Common.GetTextFontSize(CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STYLE_UNKNOWN, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL) = 0 Then
+            If Mdl_Common.GetTextFontSize(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STYLE_UNKNOWN, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL) = 0 Then
             Else
-                DirectCast(sender, NumericUpDown).Font = New Font(DirectCast(sender, NumericUpDown).Font.FontFamily, Mdl_Common.GetTextFontSize(CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STYLE_UNKNOWN, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL))
+                DirectCast(sender, NumericUpDown).Font = New Font(DirectCast(sender, NumericUpDown).Font.FontFamily, Mdl_Common.GetTextFontSize(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STYLE_UNKNOWN, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL))
             End If
             GB_Search.BorderColor = Color.White
             GB_Search.Refresh()
@@ -268,7 +268,7 @@ Partial Public Class SFrm_Tanka
                 NUD_DispData.Value = 1
             Else
                 'データ表示
-                Call Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_First, 1)
+                Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First, 1)
             End If
         Catch ex As Exception
         End Try
@@ -334,7 +334,7 @@ Partial Public Class SFrm_Tanka
                     .Value = .Maximum
                 Else
                     'データ表示
-                    Call Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_Last, .Maximum)
+                    Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_Last, .Maximum)
                 End If
             End With
         Catch ex As Exception
@@ -376,7 +376,7 @@ Partial Public Class SFrm_Tanka
 
                 Else
                     'データ表示
-                    Call Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_SelectNo, IntVal_DataNo)
+                    Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_SelectNo, IntVal_DataNo)
 
                 End If
             Else
@@ -401,7 +401,7 @@ Partial Public Class SFrm_Tanka
                     End If
                 Else
                     'データ表示
-                    Call Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_SelectNo, IntVal_DataNo - 1)
+                    Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_SelectNo, IntVal_DataNo - 1)
 
                 End If
             End If
@@ -419,17 +419,17 @@ Partial Public Class SFrm_Tanka
     '   戻り値  :
     '   備考    :
     '========================================================================================
-    Private Sub Disp_SearchData(ByVal IntVal_SearchStyle As CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle, ByVal IntVal_DataNo As Integer)
+    Private Sub Disp_SearchData(ByVal IntVal_SearchStyle As CYRIBEXClass.NSD_PG_SearchDataNoStyle, ByVal IntVal_DataNo As Integer)
         Try
             '情報ファイル
             If Cls_FileInfo Is Nothing Then Exit Try
 
-            Dim Cls_SearchInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_DATA_NAME_INFO
+            Dim Cls_SearchInfo As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO
             ' IntCls_SearchInfoNo selects which search pattern, and therefore which key fields, is
             ' used for both key lookup and filling the search boxes.
             Cls_SearchInfo = Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo)
 
-            Dim IntWk_GetResult As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_DATA_RESULT = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
+            Dim IntWk_GetResult As CYRIBEXDataFile.NSD_SEARCH_GET_DATA_RESULT = CYRIBEXDataFile.NSD_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
             Dim Int64Wk_RecodeNo As Int64 = 0
             Dim BlnWk_DataExistence As Boolean = False
             Dim BlnWk_ReadIDSet As Boolean = False          'データリードカレントIDセットフラグ
@@ -439,25 +439,25 @@ Partial Public Class SFrm_Tanka
             ' one, the record number is taken from the stored list.
             If (Cls_SearchKeyList Is Nothing) OrElse (Cls_SearchKeyList.Length = 0) Then
                 Select Case IntVal_SearchStyle
-                    Case CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_First
+                    Case CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First
                         '検索キー情報クリア
                         Cls_SearchKey = Nothing
                         '一番最初データのキー取得
                         BlnWk_DataExistence = _
                             Mdl_Common.ClsPub_DataFile.GetFirstSearchKeyData( _
                                 Cls_SearchInfo, _
-                                CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK, _
+                                CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK, _
                                 IntCls_SearchInfoNo, _
                                 Cls_FileInfo, _
                                 Cls_SearchKey)
-                    Case CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_Last
+                    Case CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_Last
                         '検索キー情報クリア
                         Cls_SearchKey = Nothing
                         '一番最後のデータのキー取得
                         BlnWk_DataExistence = _
                             Mdl_Common.ClsPub_DataFile.GetLastSearchKeyData( _
                                 Cls_SearchInfo, _
-                                CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK, _
+                                CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK, _
                                 IntCls_SearchInfoNo, _
                                 Cls_FileInfo, _
                                 Cls_SearchKey)
@@ -468,7 +468,7 @@ Partial Public Class SFrm_Tanka
                         BlnWk_DataExistence = _
                             Mdl_Common.ClsPub_DataFile.GetSelectNoSearchKeyData( _
                                 Cls_SearchInfo, _
-                                CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK, _
+                                CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK, _
                                 IntCls_SearchInfoNo, _
                                 Cls_FileInfo, _
                                 IntVal_DataNo, _

@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports System.Reflection
 Imports CYRIBEX_DenpyoDataInfo.CYRIBEX_TextBox_Info
-Imports CYRIBEXClass.CYRIBEX_ControlToBuffer_Info
+Imports CYRIBEXClass.NSD_ControlToBuffer_Info
 Imports GalteDor
 Imports VelveNex
 

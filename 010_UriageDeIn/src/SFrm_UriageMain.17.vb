@@ -456,7 +456,7 @@ Partial Public Class SFrm_UriageMain
     ''' <param name="ClsRef_TextBox">対象テキストボックス参照</param>
     ''' <param name="IntVal_Keys">Keys定数</param>
     Private Sub SetFKey(ByRef ClsRef_TextBox As CYRIBEXTextBox, ByVal IntVal_Keys As System.Windows.Forms.Keys)
-        Dim ObjFkey As CYRIBEXClass.CYRIBEX_ControlFKeyInfo.CYRIBEX_ControlFKeyInfo_EnabledInfo
+        Dim ObjFkey As CYRIBEXClass.NSD_ControlFKeyInfo.NSD_ControlFKeyInfo_EnabledInfo
         Try
             ObjFkey = Nothing
             ' The first call creates the enabled-key info and attaches it, and later calls append
@@ -464,9 +464,9 @@ Partial Public Class SFrm_UriageMain
             ' stores it twice. If FKeyInfo holds another type, the cast throws and no key is
             ' added.
             If (ClsRef_TextBox.FKeyInfo Is Nothing) Then
-                ObjFkey = New CYRIBEXClass.CYRIBEX_ControlFKeyInfo.CYRIBEX_ControlFKeyInfo_EnabledInfo
+                ObjFkey = New CYRIBEXClass.NSD_ControlFKeyInfo.NSD_ControlFKeyInfo_EnabledInfo
             Else
-                ObjFkey = CType(ClsRef_TextBox.FKeyInfo, CYRIBEXClass.CYRIBEX_ControlFKeyInfo.CYRIBEX_ControlFKeyInfo_EnabledInfo)
+                ObjFkey = CType(ClsRef_TextBox.FKeyInfo, CYRIBEXClass.NSD_ControlFKeyInfo.NSD_ControlFKeyInfo_EnabledInfo)
             End If
             With ObjFkey
                 If (.Cls_Enabled_True_List Is Nothing) Then
@@ -500,7 +500,7 @@ Partial Public Class SFrm_UriageMain
             ' The last argument is 1 here and 2 in PrintPage_Hyakaten02, each paired with its own
             ' header and detail buffers. The two handlers differ only in these values and must be
             ' kept in step.
-            Call SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.STYLE_PREVIEW, ClsPub_UriageDenpyou_Header_Hyakaten01_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten01_Data, ClsTmp_DKind, 1)
+            Call SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.STYLE_PREVIEW, ClsPub_UriageDenpyou_Header_Hyakaten01_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten01_Data, ClsTmp_DKind, 1)
             Call ClsPub_UriageDenpyou_Hyakaten01.GetGroupNo(ClsPub_UriageDenpyou_Header_Hyakaten01_Data.Str_CustomerLinkNo)
             BlnTmp_IsPreviewNow = ClsPub_DenpyouPrint.IsPrintPreview(IntCls_DenpyouExclusiveNo)
             ' If PrintPage_Start left ClsTmp_DKind as Nothing, this line throws. The exception is
@@ -525,7 +525,7 @@ Partial Public Class SFrm_UriageMain
             BlnTmp_IsPrintPreview = False
             Call SetDenpyouExclusiveNo(False)
             Call Mdl_SystemMain.ClsPub_DenpyouPrint.PrintPage_Start(sender, e, ClsTmp_DKind, BlnTmp_UpDateStyle, BlnTmp_IsPrintPreview, IntCls_DenpyouExclusiveNo)
-            Call SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.STYLE_PREVIEW, ClsPub_UriageDenpyou_Header_Hyakaten02_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten02_Data, ClsTmp_DKind, 2)
+            Call SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.STYLE_PREVIEW, ClsPub_UriageDenpyou_Header_Hyakaten02_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten02_Data, ClsTmp_DKind, 2)
             Call ClsPub_UriageDenpyou_Hyakaten02.GetGroupNo(ClsPub_UriageDenpyou_Header_Hyakaten02_Data.Str_CustomerLinkNo)
             BlnTmp_IsPreviewNow = ClsPub_DenpyouPrint.IsPrintPreview(IntCls_DenpyouExclusiveNo)
             Call ClsPub_UriageDenpyou_Hyakaten02.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Hyakaten02_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten02_Data, ClsTmp_DKind.Cls_PrintInfo(ClsTmp_DKind.Int_DenpyouExclusiveNo).Cls_PPI, BlnTmp_IsPrintPreview, BlnTmp_IsPreviewNow, CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)

@@ -49,7 +49,7 @@ Partial Public Class SFrm_UriageMain
 
             ' BufferToCtrl copies the header and rows onto the controls. The data number 5 must
             ' match the IntCls_MaxMeisaiGyouCount element used above, so change both together.
-            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.BufferToCtrl,
+            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl,
                                                 ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 5)
 
         Catch ex As Exception
@@ -89,7 +89,7 @@ Partial Public Class SFrm_UriageMain
             Next
 
             ' Data number 6 must match the row-count element 6 used above.
-            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.BufferToCtrl,
+            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl,
                                                ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 6)
 
         Catch ex As Exception
@@ -126,7 +126,7 @@ Partial Public Class SFrm_UriageMain
             Next
 
             ' Data number 7 must match the row-count element 7 used above.
-            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.BufferToCtrl,
+            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl,
                                            ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 7)
 
         Catch ex As Exception
@@ -163,7 +163,7 @@ Partial Public Class SFrm_UriageMain
             Next
 
             ' Data number 8 must match the row-count element 8 used above.
-            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.BufferToCtrl,
+            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl,
                                                 ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 8)
 
         Catch ex As Exception
@@ -200,7 +200,7 @@ Partial Public Class SFrm_UriageMain
             Next
 
             ' Data number 9 must match the row-count element 9 used above.
-            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.BufferToCtrl,
+            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl,
                                                 ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 9)
 
         Catch ex As Exception
@@ -212,7 +212,7 @@ Partial Public Class SFrm_UriageMain
     '''<param name="ClsRef_Obj">対象データ</param>
     '''<param name="ClsVal_DKind">TextBoxコントロールバッファ</param>
     '''<param name="IntVal_DataNo">取得するデータ位置</param>
-    Private Sub SetControlToBuff_Denpyou(ByVal IntVal_Style As CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle,
+    Private Sub SetControlToBuff_Denpyou(ByVal IntVal_Style As CYRIBEXClass.NSD_PG_SetCtrlBuffStyle,
                                          ByRef ClsRef_Obj As Object, ByVal ClsVal_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo,
                                          ByVal IntVal_DataNo As Integer)
         '================================================
@@ -228,7 +228,7 @@ Partial Public Class SFrm_UriageMain
             'スレッドのカルチャをインバリアントに設定します
             System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
 
-            Dim ClsLocal_Calc As New CYRIBEXClass.CYRIBEX_CalcInfo          '再計算用クラス
+            Dim ClsLocal_Calc As New CYRIBEXClass.NSD_CalcInfo          '再計算用クラス
 
             Dim intTableFieldCount As Integer
             Dim SysTable_CtrlIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
@@ -249,7 +249,7 @@ Partial Public Class SFrm_UriageMain
             intLoop1 = 0
             ClsStrc = New CYRIBEXStrcInfo
             Select Case IntVal_Style
-                Case CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.BufferToCtrl '対象データをコントロールへセット
+                Case CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl '対象データをコントロールへセット
                     Dim ClsLocal_Date As New CYRIBEXDate
                     Dim strOutputFieldName As String
                     Dim ClsStrc_TableField As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo
@@ -308,8 +308,8 @@ Partial Public Class SFrm_UriageMain
                                         Else
 
                                             Dim intReadDataNum As Integer = 0
-                                            Dim LocalCYRIBEX_FILE_NO As CYRIBEXDataFile.CYRIBEX_FILE_NO = CType(Mdl_Common.ClsPub_DataFile.UseTableName(ClsStrc_TableField.Int_LinkTableNo),
-                                                                                        CYRIBEXDataFile.CYRIBEX_DataFileInfoName).FileNo
+                                            Dim LocalCYRIBEX_FILE_NO As CYRIBEXDataFile.NSD_FILE_NO = CType(Mdl_Common.ClsPub_DataFile.UseTableName(ClsStrc_TableField.Int_LinkTableNo),
+                                                                                        CYRIBEXDataFile.NSD_DataFileInfoName).FileNo
                                             ' If the read fails, the text box keeps its previous
                                             ' Text and Tag.
                                             If Mdl_Common.ClsPub_DataFile.Read_DataFile(objReturnVal, intReadDataNum, LocalCYRIBEX_FILE_NO, lngValue, Nothing) Then
@@ -364,7 +364,7 @@ Partial Public Class SFrm_UriageMain
                         End If
                     Next
                     ClsLocal_Date = Nothing
-                Case CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.CtrlToBuffer '調整値をデータ内に書き戻す
+                Case CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer '調整値をデータ内に書き戻す
                     Dim strOutputFieldName As String
                     Dim ClsStrc_TableField As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo
                     Dim intStrcCtrlIndex As Integer

@@ -216,7 +216,7 @@ Partial Public Class SFrm_UriageMain
     Private BlnCls_NotSetDenpyouExclusiveNo As Boolean = False
 
     ''' <summary>コントロール情報</summary>
-    Private Cls_ControlInfo As New CYRIBEXClass.CYRIBEX_ControlInfo
+    Private Cls_ControlInfo As New CYRIBEXClass.NSD_ControlInfo
 
     ''' <summary>データ内容注意メッセージを出力しない</summary>
     Private BlnCls_Skip_Msg_NUD_DispData_ValueChanged As Boolean = False

@@ -469,7 +469,7 @@ Partial Public Class SFrm_UriageMain
 
                         If BlnT_Edit = True Then
                             '///検索データがある時
-                            Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_SelectNo, 0, Lng_DenpyouNumber)
+                            Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_SelectNo, 0, Lng_DenpyouNumber)
                         Else
                             '検索データなし
                             Btn_New_Click_Sub(True, True)
@@ -517,7 +517,7 @@ Partial Public Class SFrm_UriageMain
         Dim Cls_Condition As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item_Conditions
         Dim Int_Index As Integer
         Dim BlnT_ChangeCheck As Boolean
-        Dim Cls_CalcInfo As CYRIBEXClass.CYRIBEX_CalcInfo
+        Dim Cls_CalcInfo As CYRIBEXClass.NSD_CalcInfo
         Dim Int_NowIndex As Integer
         Dim StrAry_EquelValue() As String
         Dim BlnT_WorkCheck As Boolean

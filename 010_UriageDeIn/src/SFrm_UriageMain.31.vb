@@ -28,7 +28,7 @@ Partial Public Class SFrm_UriageMain
 
             ElseIf TypeOf Cls_ObjectCtrl Is CYRIBEXCheckBox Then
 
-                Dim Cls_CalcInfo As New CYRIBEXClass.CYRIBEX_CalcInfo
+                Dim Cls_CalcInfo As New CYRIBEXClass.NSD_CalcInfo
 
                 Dim Cls_SetCheckBox As CYRIBEXCheckBox
 
@@ -102,7 +102,7 @@ Partial Public Class SFrm_UriageMain
 
                         ' The key list is copied before the dialog is disposed at End Using. The
                         ' copy is shallow, so its entries are the same key objects.
-                        Cls_SearchKeyList = DirectCast(.SearchKeyList.Clone, CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo())
+                        Cls_SearchKeyList = DirectCast(.SearchKeyList.Clone, CYRIBEXDataFile.NSD_DATA_SearchKeyInfo())
 
                         With NUD_DispData
 
@@ -113,7 +113,7 @@ Partial Public Class SFrm_UriageMain
                             ' changes. When it is already 1, the first record is shown directly.
                             If .Value = 1 Then
 
-                                Call Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_First, 0, -1)
+                                Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First, 0, -1)
 
                             Else
 

@@ -489,7 +489,7 @@ Partial Public Class SFrm_UriageMain
 
                     ' Fixed value text is turned into the check state by CBoolean. With
                     ' BlnVal_SetDayOnly True, check boxes are left as they are.
-                    Dim ClsLocal_Calc As New CYRIBEXClass.CYRIBEX_CalcInfo
+                    Dim ClsLocal_Calc As New CYRIBEXClass.NSD_CalcInfo
 
                     For IntLocal_Text = IntLocal_MaxCount To IntLocal_TextCount
 

@@ -152,7 +152,7 @@ Partial Public Class SFrm_UriageMain
             Dim E_Index As CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex
 
             Dim CulT_DummySysTable As Object
-            Dim Cls_Dsys_FileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+            Dim Cls_Dsys_FileInfo As CYRIBEXDataFile.NSD_DataFileInfo
 
             Dim ClsTableIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
 
@@ -677,7 +677,7 @@ Partial Public Class SFrm_UriageMain
             Dim N_MasterID As Long
             Dim CulT_DummySysTable As Object
             Dim N_ReadIDList() As Long
-            Dim Cyribex_File_No As CYRIBEXDataFile.CYRIBEX_FILE_NO
+            Dim Cyribex_File_No As CYRIBEXDataFile.NSD_FILE_NO
             Dim N_Open_Flag As Integer
             Dim TempCls_Txt As CYRIBEXTextBox
 
@@ -729,7 +729,7 @@ Partial Public Class SFrm_UriageMain
                     N_Open_Flag = 0
 
                     'マスタファイル情報取得
-                    Cyribex_File_No = DirectCast(ClsPub_DataFile.UseTableName(ClsTextInfo.Int_LinkTableNo), CYRIBEXDataFile.CYRIBEX_DataFileInfoName).FileNo
+                    Cyribex_File_No = DirectCast(ClsPub_DataFile.UseTableName(ClsTextInfo.Int_LinkTableNo), CYRIBEXDataFile.NSD_DataFileInfoName).FileNo
 
                     '指定されたID情報をもとに、取得処理を行う
                     If ClsPub_DataFile.Read_DataFile(CulT_DummySysTable, _

@@ -63,7 +63,7 @@ Partial Public Class SFrm_UriageMain
                     Btn_New_Click_Sub(True, True)
                 Else
                     '件数0件での新規追加時の配列No以外が入ってきた時
-                    Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_SelectNo,
+                    Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_SelectNo,
                                     IntVal_DataNo,
                                     -1)
                 End If
@@ -101,7 +101,7 @@ Partial Public Class SFrm_UriageMain
                 Else
                     '該当データの表示
                     '.Value の値は1からのNoであるため、デクリメントをする
-                    Call Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_SelectNo,
+                    Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_SelectNo,
                                          (IntVal_DataNo - 1),
                                          -1)
                 End If

@@ -200,7 +200,7 @@ Partial Public Class SFrm_UriageMain
             If Cls_DropDownComboButtonImage Is Nothing = True Then
                 ' The image is loaded only while the field is Nothing. After Init_End_StdControl
                 ' releases it, the next call loads it again.
-                With New CYRIBEXClass.CYRIBEX_ControlInfo
+                With New CYRIBEXClass.NSD_ControlInfo
                     Cls_DropDownComboButtonImage = .GetDropDownComboButtonImage
                 End With
 

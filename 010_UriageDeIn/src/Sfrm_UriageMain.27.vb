@@ -52,7 +52,7 @@ Partial Public Class SFrm_UriageMain
 							If Equals(Cls_OtodokesakiCodeTextBox, Text_Info) Then
 								Dim WW_TableNo As TableNo
 								WW_TableNo = TableNo.Tbl_OtodokeInfo
-								Dim Fileinfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+								Dim Fileinfo As CYRIBEXDataFile.NSD_DataFileInfo
 								Fileinfo = ClsPub_DataFile.GetFileInfo(WW_TableNo)
 
 								Dim FieldCount As Integer = 0
@@ -61,11 +61,11 @@ Partial Public Class SFrm_UriageMain
 
 								' One GET_EQUAL per key field, so every key field of search index
 								' 0 must match exactly.
-								Dim Keys(FieldCount - 1) As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE
+								Dim Keys(FieldCount - 1) As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE
 
 								Dim GetKeyCount As Integer
 								For GetKeyCount = 0 To Keys.Length - 1
-									Keys(GetKeyCount) = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_EQUAL
+									Keys(GetKeyCount) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
 								Next
 
 								' Called before the key is built, so the key uses the box text as
@@ -78,12 +78,12 @@ Partial Public Class SFrm_UriageMain
 								SeardhKeyData(0) = Convert.ToString(10).PadLeft(2, "0"c)
 								SeardhKeyData(1) = Convert.ToString(11).PadLeft(2, "0"c)
 
-								Dim SetSearchKeys(0) As CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
-								SetSearchKeys(0) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+								Dim SetSearchKeys(0) As CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
+								SetSearchKeys(0) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
 								With SetSearchKeys(0)
 									ReDim .Item(FieldCount - 1)
 									For Count As Integer = 0 To FieldCount - 1
-										.Item(Count) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+										.Item(Count) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
 										With .Item(Count)
 											.FieldName = CStr(Fileinfo.SearchInfo(SearchInfoIndex).FieldNames(Count).Clone)
 											ReDim .SearchData(0)
@@ -101,19 +101,19 @@ Partial Public Class SFrm_UriageMain
 								Dim SarcchKeyData(0) As Object
 								SarcchKeyData(0) = ClsPub_DataFile.SetDataClassSearchKeyData(Fileinfo, SetSearchKeys(0))
 
-								Dim ArgumentInfo As New CYRIBEXDataFile.CYRIBEX_SEARCH_ARGUMENT_INFO
-								Dim SearchInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_DATA_NAME_INFO
+								Dim ArgumentInfo As New CYRIBEXDataFile.NSD_SEARCH_ARGUMENT_INFO
+								Dim SearchInfo As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO
 								SearchInfo = Fileinfo.SearchInfo(SearchInfoIndex)
 								ArgumentInfo = ClsPub_DataFile.GetArgumentInfo(Fileinfo, SearchInfoIndex, 0, SarcchKeyData(0), SearchInfo, Nothing, -1)
 
 								Dim SeardhDataCount As Integer = 1
 
-								Dim KeyInfo() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing
+								Dim KeyInfo() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing
 
 								Dim strr As Boolean = False
 								' A failed search is treated the same as no match.
 								Try
-									strr = ClsPub_DataFile.GetInputSearchKeyData(ArgumentInfo, Keys, SearchInfo, SearchInfoIndex, KeyInfo, SeardhDataCount, CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False)
+									strr = ClsPub_DataFile.GetInputSearchKeyData(ArgumentInfo, Keys, SearchInfo, SearchInfoIndex, KeyInfo, SeardhDataCount, CYRIBEXDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False)
 								Catch ex As Exception
 								End Try
 								If strr AndAlso KeyInfo IsNot Nothing Then
@@ -244,7 +244,7 @@ Partial Public Class SFrm_UriageMain
 														DirectCast(.GeneralStyleNo, CYRIBEX_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo <> TCode Then
 										'得意先詳細・・・
 										Dim WW_CustomerInfo As Object = Nothing
-										Dim FileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerInfo)
+										Dim FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerInfo)
 										Dim WW_DataLength As Integer = 0
 										If ClsPub_DataFile.Read_DataFile(WW_CustomerInfo, WW_DataLength, FileInfo.FileNo, TCode, Nothing) = True Then
 											' The customer ID is updated only on a successful
@@ -371,7 +371,7 @@ Partial Public Class SFrm_UriageMain
 
 										'得意先詳細・・・
 										Dim WW_Customer As Object = Nothing
-										Dim FileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerInfo)
+										Dim FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerInfo)
 										Dim WW_DataLength As Integer = 0
 										' A successful read only updates Int64Prv_CustomerID; the
 										' record itself is not used here.
@@ -385,7 +385,7 @@ Partial Public Class SFrm_UriageMain
 										' The number is stored even if the read fails.
 										If .GeneralStyleNo IsNot Nothing AndAlso DirectCast(.GeneralStyleNo, CYRIBEX_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo <> WW_GoodsInfoID Then
 											Dim data As Object = Nothing
-											Dim FileInfo1 As CYRIBEXDataFile.CYRIBEX_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_GoodsInfo)
+											Dim FileInfo1 As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_GoodsInfo)
 											Dim WW_DataLength1 As Integer = 0
 											If ClsPub_DataFile.Read_DataFile(data, WW_DataLength1, FileInfo1.FileNo, WW_GoodsInfoID, Nothing) = True Then
 												Int64Prv_GoodsID = WW_GoodsInfoID

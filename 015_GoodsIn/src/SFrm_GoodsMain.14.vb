@@ -11,7 +11,7 @@ Partial Public Class SFrm_GoodsMain
     ''' positions in CyribexG_Turnaround1, and registers every item for keyboard movement.
     ''' </summary>
     Private Sub Init_GoodsTurnaroundInfoControl(ByVal IntVal_Index As CYRIBEX_PG_CtrlTableInfo)
-        Dim Cls_CToBuffer As CYRIBEXClass.CYRIBEX_ControlToBuffer_Info = Nothing
+        Dim Cls_CToBuffer As CYRIBEXClass.NSD_ControlToBuffer_Info = Nothing
 
         Try
 
@@ -51,7 +51,7 @@ Partial Public Class SFrm_GoodsMain
 
             ' The buffer holds the per-table context that InitControl_OneTextBoxItem needs for
             ' each text box. It is disposed in Finally.
-            Cls_CToBuffer = New CYRIBEXClass.CYRIBEX_ControlToBuffer_Info()
+            Cls_CToBuffer = New CYRIBEXClass.NSD_ControlToBuffer_Info()
 
             With Cls_CToBuffer
                 .SetTableNo = _TableNo
@@ -360,7 +360,7 @@ Partial Public Class SFrm_GoodsMain
     ''' CyribexG_GALDENEX1. The Cool combo is filled first.
     ''' </summary>
     Private Sub Init_GoodsGaldenexInfoControl(ByVal IntVal_Index As CYRIBEX_PG_CtrlTableInfo)
-        Dim Cls_CToBuffer As CYRIBEXClass.CYRIBEX_ControlToBuffer_Info = Nothing
+        Dim Cls_CToBuffer As CYRIBEXClass.NSD_ControlToBuffer_Info = Nothing
 
         Try
             Dim IntDataStyleNo As Integer
@@ -403,7 +403,7 @@ Partial Public Class SFrm_GoodsMain
             'コントロールのインスタンスを作成
             ReDim Cls_OneTableInfo.Cls_TextBox(IntMaxControlCount - 1)
 
-            Cls_CToBuffer = New CYRIBEXClass.CYRIBEX_ControlToBuffer_Info()
+            Cls_CToBuffer = New CYRIBEXClass.NSD_ControlToBuffer_Info()
 
             With Cls_CToBuffer
                 .SetTableNo = _TableNo

@@ -409,7 +409,7 @@ Partial Public Class SFrm_GoodsMain
             If PinPinNo = CYRIBEX_PG_CtrlTableInfo.Table_Unknown Then Exit Sub
 
             'ジェネリック型テーブルに書込む
-            Using Cls_CtrlBuff As CYRIBEXClass.CYRIBEX_ControlToBuffer_Info = New CYRIBEXClass.CYRIBEX_ControlToBuffer_Info
+            Using Cls_CtrlBuff As CYRIBEXClass.NSD_ControlToBuffer_Info = New CYRIBEXClass.NSD_ControlToBuffer_Info
                 With Cls_CtrlBuff
                     ' Table number and control info both come from the slot found above, so they
                     ' always refer to the same table.
@@ -419,7 +419,7 @@ Partial Public Class SFrm_GoodsMain
                     .SystemTableWrite = ClsPub_SystemTableWrite
                     .DataFile = ClsPub_DataFile
 
-                    Call .SetCtrlToDataBuffer(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.BufferToCtrl, _
+                    Call .SetCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl, _
                                               ClsRef_TableInfo, 0L)
                 End With
             End Using
@@ -455,7 +455,7 @@ Partial Public Class SFrm_GoodsMain
             ' For example, a file holding 1234 records shows "登録数(1,234件)". Any error while
             ' counting leaves the previous text on the label.
             Lbl_WriteCount.Text = "登録数(" & _
-                                  ClsPub_DataFile.GetDataCount(Cls_FileInfo, CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_UNKNOWN).ToString("#,0") & _
+                                  ClsPub_DataFile.GetDataCount(Cls_FileInfo, CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN).ToString("#,0") & _
                                   "件)"
         Catch ex As Exception
         End Try

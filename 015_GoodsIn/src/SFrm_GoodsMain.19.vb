@@ -354,7 +354,7 @@ Partial Public Class SFrm_GoodsMain
 
     Private Sub CheckBox_CheckedChanged_Sub(ByVal sender As Object)
 
-        Dim Cls_CalcInfo As CYRIBEXClass.CYRIBEX_CalcInfo
+        Dim Cls_CalcInfo As CYRIBEXClass.NSD_CalcInfo
         Dim Cls_Item As CYRIBEX_DDI_DCI_Item
         Dim IntCnt As Integer
 
@@ -379,7 +379,7 @@ Partial Public Class SFrm_GoodsMain
                                 ' back here. The marker stops this check box from running its
                                 ' conditions twice.
                                 If .SetCheckObject Is Nothing Then
-                                    Cls_CalcInfo = New CYRIBEXClass.CYRIBEX_CalcInfo
+                                    Cls_CalcInfo = New CYRIBEXClass.NSD_CalcInfo
 
                                     Try
                                         Dim BlnWk_ConditionsExecution As Boolean
@@ -808,7 +808,7 @@ Partial Public Class SFrm_GoodsMain
 
                 Case TypeOf ObjWk_Ctrl Is CYRIBEXCheckBox
 
-                    Dim ClsWk_CalcInfo As CYRIBEXClass.CYRIBEX_CalcInfo = New CYRIBEXClass.CYRIBEX_CalcInfo
+                    Dim ClsWk_CalcInfo As CYRIBEXClass.NSD_CalcInfo = New CYRIBEXClass.NSD_CalcInfo
 
                     With CType(ClsRef_DInfo.Cls_CtrlList(IntVal_ChangeNo), CYRIBEXCheckBox)
                         ' CheckedChanged fires only if the value really changes, and that then

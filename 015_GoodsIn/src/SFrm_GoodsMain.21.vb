@@ -58,7 +58,7 @@ Partial Public Class SFrm_GoodsMain
                 '----------------------------------------------------------------------------------
                 'クリック時の値をプログラム情報に反映
                 '----------------------------------------------------------------------------------
-                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize = CType(CType(sender, System.Windows.Forms.ToolStripMenuItem).Tag, CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE)
+                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize = CType(CType(sender, System.Windows.Forms.ToolStripMenuItem).Tag, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE)
                 '----------------------------------------------------------------------------------
                 'プログラム情報を書き込み
                 '----------------------------------------------------------------------------------
@@ -562,7 +562,7 @@ Partial Public Class SFrm_GoodsMain
         ''' <summary>登録データ実体</summary>
         Friend Obj_ClsData() As Object
         ''' <summary>テーブルのファイルNo</summary>
-        Friend Int_TableFileNoList() As CYRIBEXDataFile.CYRIBEX_FILE_NO
+        Friend Int_TableFileNoList() As CYRIBEXDataFile.NSD_FILE_NO
         ''' <summary>テーブル情報定義配列</summary>
         Friend Int_CtrlTableInfoList() As CYRIBEX_PG_CtrlTableInfo
         ''' <summary>リンク情報　INDEX</summary>

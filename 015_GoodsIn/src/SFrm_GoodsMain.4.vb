@@ -112,7 +112,7 @@ Partial Public Class SFrm_GoodsMain
                 ReDim Cls_SearchFieldInfo(.SearchInfo.Length - 1)
 
                 For And_I = 0 To .SearchInfo.Length - 1
-                    Cls_SearchFieldInfo(And_I) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+                    Cls_SearchFieldInfo(And_I) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
                     ' Int_MaxField becomes the largest field index over all keys. For example,
                     ' keys with 2 and 4 fields give 3, so four text boxes are prepared.
                     If Int_MaxField < .SearchInfo(And_I).FieldNames.Length - 1 Then
@@ -123,7 +123,7 @@ Partial Public Class SFrm_GoodsMain
 
                     '検索キーの項目数だけコントロールを初期化（最初の検索がNULLになるのを防ぐため）
                     For And_J = 0 To .SearchInfo(And_I).FieldNames.Length - 1
-                        Cls_SearchFieldInfo(And_I).Item(And_J) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+                        Cls_SearchFieldInfo(And_I).Item(And_J) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
                         With Cls_SearchFieldInfo(And_I).Item(And_J)
                             .FieldName = CStr(Cls_FileInfo.SearchInfo(And_I).FieldNames(And_J).Clone)
                             .SearchData = Nothing
@@ -305,7 +305,7 @@ Partial Public Class SFrm_GoodsMain
     Private Sub SFrm_Main_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Dim And_I As Integer
         Dim And_J As Integer
-        Dim Cls_Combo As CYRIBEXClass.CYRIBEX_Combobox_Info
+        Dim Cls_Combo As CYRIBEXClass.NSD_Combobox_Info
         Dim And_Cnt As Integer
         Dim Cls_DispLabel As CYRIBEXLabel
         Dim And_Ctrlcnt As Integer
@@ -471,7 +471,7 @@ Partial Public Class SFrm_GoodsMain
                                                         ' Cls_SettingObject must hold a
                                                         ' CYRIBEX_READ_AND_SETTING_CONTROL_INFO, or this
                                                         ' cast throws.
-                                                        CType(.Cls_SettingObject, CYRIBEXDataFile.CYRIBEX_READ_AND_SETTING_CONTROL_INFO).Dispose()
+                                                        CType(.Cls_SettingObject, CYRIBEXDataFile.NSD_READ_AND_SETTING_CONTROL_INFO).Dispose()
                                                         .Cls_SettingObject = Nothing
                                                     End If
                                                 End With

@@ -204,7 +204,7 @@ Partial Public Class SFrm_GoodsMain
                 ' already loaded when they are copied into each later buffer.
                 For I As Integer = 0 To .Obj_ClsData.Length - 1
 
-                    Call SetAnyCtrlToDataBuffer(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.CtrlToBuffer, .Int_CtrlTableInfoList(I), 0, .Obj_ClsData(I))
+                    Call SetAnyCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, .Int_CtrlTableInfoList(I), 0, .Obj_ClsData(I))
                     If I = 0 Then
                         Call Cls_InpuCommon.GetCommonDataValueInfo(.Obj_ClsData(0))
                     Else
@@ -216,7 +216,7 @@ Partial Public Class SFrm_GoodsMain
             ' ErrNo is reset before the write so the branches below do not read a code left from
             ' an earlier call; the flag is set back to False after either outcome.
             Mdl_Common.ClsPub_DataFile.NOTSET_ERR_SUCCESS = True
-            Mdl_Common.ClsPub_DataFile.ErrNo = CYRIBEXDataFile.CYRIBEX_DATAFILE_ERROR_NO.ERR_SUCCESS
+            Mdl_Common.ClsPub_DataFile.ErrNo = CYRIBEXDataFile.NSD_DATAFILE_ERROR_NO.ERR_SUCCESS
             If Mdl_Common.ClsPub_DataFile.Write_DataFile(ClsDataWrite.Obj_ClsData, Int32Cls_ChangeCount, ClsDataWrite.Int_TableFileNoList, Int64Cls_ReadDataID, ClsDataWrite.Int_LinkDataInfo) = True Then
                 ' IDs are recorded only when BlnCls_SetInitData is set, and the same entry is not
                 ' added twice.
@@ -251,11 +251,11 @@ Partial Public Class SFrm_GoodsMain
                 Call SetEnabled_WriteButton(False)
             Else
 
-                If Mdl_Common.ClsPub_DataFile.ErrNo = CYRIBEXDataFile.CYRIBEX_DATAFILE_ERROR_NO.ERR_CHANGE_DATA Then
+                If Mdl_Common.ClsPub_DataFile.ErrNo = CYRIBEXDataFile.NSD_DATAFILE_ERROR_NO.ERR_CHANGE_DATA Then
                     Mdl_Msg.CYRIBEXMsgBox("既に他のクライアントでデータが変更されています。" & ControlChars.CrLf & _
                     "データの変更を行う前に、再度データを呼び出してください。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
 
-                ElseIf Mdl_Common.ClsPub_DataFile.ErrNo = CYRIBEXDataFile.CYRIBEX_DATAFILE_ERROR_NO.ERR_DUPLICATION_DATA Then
+                ElseIf Mdl_Common.ClsPub_DataFile.ErrNo = CYRIBEXDataFile.NSD_DATAFILE_ERROR_NO.ERR_DUPLICATION_DATA Then
                     If String.IsNullOrEmpty(Mdl_Common.ClsPub_DataFile.ErrItemInfo) = True Then
 
                         Mdl_Msg.CYRIBEXMsgBox("同一データが存在します。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
@@ -282,7 +282,7 @@ Partial Public Class SFrm_GoodsMain
     '************************************************************************************
     '   機能      ： 領域を拡張し初期値セット
     '************************************************************************************
-    Private Function SetNewWriteDataInfo(ByRef ClsRef_DataWrite() As Object, ByRef IntRef_TableFileNoList() As CYRIBEXDataFile.CYRIBEX_FILE_NO, ByVal IntVal_TableInfoNo As CYRIBEX_PG_CtrlTableInfo, ByRef IntRef_TableInfoList() As CYRIBEX_PG_CtrlTableInfo, ByRef IntRef_LinkDataInfo() As CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID) As Integer
+    Private Function SetNewWriteDataInfo(ByRef ClsRef_DataWrite() As Object, ByRef IntRef_TableFileNoList() As CYRIBEXDataFile.NSD_FILE_NO, ByVal IntVal_TableInfoNo As CYRIBEX_PG_CtrlTableInfo, ByRef IntRef_TableInfoList() As CYRIBEX_PG_CtrlTableInfo, ByRef IntRef_LinkDataInfo() As CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID) As Integer
 
         ' Grows the four parallel arrays by one slot and fills the new slot; returns its index, or
         ' -1 when Cls_MainCtrlInfo is Nothing or something throws.

@@ -35,7 +35,7 @@ Partial Public Class SFrm_GoodsMain
                     ' Without a key list the number goes to GetSelectNoSearchKeyData as it is,
                     ' with no minus one.
                     Call Disp_SearchData _
-                         (CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_SelectNo, _
+                         (CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_SelectNo, _
                           IntVal_DataNo)
                 End If
             Else
@@ -65,7 +65,7 @@ Partial Public Class SFrm_GoodsMain
                 Else
                     'ｺﾝﾄﾛｰﾙ、配列の添え字を考慮
                     Call Disp_SearchData _
-                         (CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_SelectNo, _
+                         (CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_SelectNo, _
                           IntVal_DataNo - 1)
                 End If
             End If
@@ -92,14 +92,14 @@ Partial Public Class SFrm_GoodsMain
     ''' <param name="IntVal_SearchStyle">データ検索スタイル</param>
     ''' <param name="IntVal_DataNo">呼び出しデータ番号</param>
     Private Sub Disp_SearchData _
-            (ByVal IntVal_SearchStyle As CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle, _
+            (ByVal IntVal_SearchStyle As CYRIBEXClass.NSD_PG_SearchDataNoStyle, _
              ByVal IntVal_DataNo As Integer)
 
         Try
 
-            Dim ClsInfo_SearchInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_DATA_NAME_INFO
+            Dim ClsInfo_SearchInfo As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO
             Dim Int64Val_RecodeNo As Long
-            Dim IntVal_GetResult As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_DATA_RESULT
+            Dim IntVal_GetResult As CYRIBEXDataFile.NSD_SEARCH_GET_DATA_RESULT
             Dim BlnVal_ReadResult As Boolean
             Dim BlnVal_DispOK As Boolean
             Dim BlnVal_UpdateOK As Boolean
@@ -119,7 +119,7 @@ Partial Public Class SFrm_GoodsMain
                 Int64Val_RecodeNo = 0
                 ' These values start as a failure, so a style that finds nothing shows the no-data
                 ' message.
-                IntVal_GetResult = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
+                IntVal_GetResult = CYRIBEXDataFile.NSD_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
                 BlnVal_UpdateOK = False
                 BlnVal_DispOK = False
 
@@ -127,7 +127,7 @@ Partial Public Class SFrm_GoodsMain
                 If (Cls_SearchKeyList Is Nothing) OrElse (Cls_SearchKeyList.Length = 0) = True Then
                     '検索した先頭、最終、前、次、選択位置のデータのレコードNO
                     Select Case IntVal_SearchStyle
-                        Case CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_First
+                        Case CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First
                             'データパックの検索キー情報を初期化
                             Cls_SearchKey = Nothing
 
@@ -136,18 +136,18 @@ Partial Public Class SFrm_GoodsMain
                             BlnVal_UpdateOK = _
                                 ClsPub_DataFile.GetFirstSearchKeyData _
                                 (ClsInfo_SearchInfo, _
-                                 CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK, _
+                                 CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK, _
                                  IntCls_SearchInfoNo, _
                                  Cls_FileInfo, _
                                  Cls_SearchKey)
-                        Case CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_Last
+                        Case CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_Last
                             'データパックの検索キー情報を初期化
                             Cls_SearchKey = Nothing
 
                             BlnVal_UpdateOK = _
                                 ClsPub_DataFile.GetLastSearchKeyData _
                                 (ClsInfo_SearchInfo, _
-                                 CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK, _
+                                 CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK, _
                                  IntCls_SearchInfoNo, _
                                  Cls_FileInfo, _
                                  Cls_SearchKey)
@@ -159,7 +159,7 @@ Partial Public Class SFrm_GoodsMain
                             BlnVal_UpdateOK = _
                                 ClsPub_DataFile.GetSelectNoSearchKeyData _
                                 (ClsInfo_SearchInfo, _
-                                 CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK, _
+                                 CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK, _
                                  IntCls_SearchInfoNo, _
                                  Cls_FileInfo, _
                                  IntVal_DataNo, _
@@ -325,7 +325,7 @@ FuncEnd:
 
                     'コントロールのデータをセット
                     Call SetAnyCtrlToDataBuffer _
-                         (CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.BufferToCtrl, _
+                         (CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl, _
                           Cls_DRWInfo.Int_CtrlTableInfoList(IntVal_i), _
                           Int64Val_ReadID(IntVal_ReadIndex), _
                           Cls_DRWInfo.Obj_ClsData(IntVal_i))

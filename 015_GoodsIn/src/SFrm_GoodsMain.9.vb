@@ -88,9 +88,9 @@ Partial Public Class SFrm_GoodsMain
 
                     ' Each entry pairs the text shown in the list with the use kind that the field
                     ' stores.
-                    .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("外税①", CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.OutTax_Use1))
-                    .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("外税②", CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.OutTax_Use2))
-                    .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("外税③", CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.OutTax_Use3))
+                    .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("外税①", CYRIBEXDataFile.NSD_DATA_USE_KIND.OutTax_Use1))
+                    .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("外税②", CYRIBEXDataFile.NSD_DATA_USE_KIND.OutTax_Use2))
+                    .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("外税③", CYRIBEXDataFile.NSD_DATA_USE_KIND.OutTax_Use3))
                 End With
 
                 ' The combo box is initialised only after its items are in place.

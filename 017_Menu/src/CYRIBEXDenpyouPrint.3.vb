@@ -259,7 +259,7 @@ Partial Public Class CYRIBEXDenpyouPrint
                 ' tested.
                 If EntryItems(EntCnt, 0).Bln_Print = True OrElse _
                         EntryItems(EntCnt, 1).Bln_Print = True Then
-                    If EntryItems(EntCnt, 0).Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData Then
+                    If EntryItems(EntCnt, 0).Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleNameAndData Then
                         ' Exit For stops at the first match, so at most one line is added.
                         IntCls_Nyuukin_TotalLineCount += 1
                         Exit For	'総合計項目は一つ

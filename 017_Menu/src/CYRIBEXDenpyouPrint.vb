@@ -525,7 +525,7 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Public Sub Denpyou_PrintPreview(sender As Object, ByRef e As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewEventArgs)
+    Public Sub Denpyou_PrintPreview(sender As Object, ByRef e As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs)
         Try
             ' The run entry is taken from the table for the current DenpyouKind, so that property
             ' must be set before this call.
@@ -534,7 +534,7 @@ Partial Public Class CYRIBEXDenpyouPrint
             ' The mode is stored before any printing starts, because PrintPage_Start branches on
             ' it.
             Select Case e.PreviewShowDataStyle
-                Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_SampleCheck
+                Case CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_SampleCheck
                     Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_SettingCheck
                 Case Else
                     Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrintPreview
@@ -560,7 +560,7 @@ Partial Public Class CYRIBEXDenpyouPrint
             e.PrinterPrintInfo.Copy(Cls_PrintInfo.Cls_PPI)
 
             Select Case e.PreviewShowDataStyle
-                Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_SampleCheck
+                Case CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_SampleCheck
                     Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_SettingCheck
                     '**************************************************************************
                     '伝票印刷のプリント設定チェック
@@ -586,7 +586,7 @@ Partial Public Class CYRIBEXDenpyouPrint
                 Case Else
                     Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrintPreview
                     Select Case e.PreviewShowDataStyle
-                        Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_Input
+                        Case CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_Input
                             ' Only Data_Input previews real input data; every other style previews
                             ' sample data.
                             Cls_Denpyou_SubRunInfo.Bln_PrintPreviewDataSample = False
@@ -622,7 +622,7 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Public Sub Seikyu_PrintPreview(sender As Object, ByRef e As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewEventArgs)
+    Public Sub Seikyu_PrintPreview(sender As Object, ByRef e As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs)
         ' Invoice preview. It uses the run entry carried in the event args, not the per-kind
         ' table, so DenpyouKind plays no part.
         Try
@@ -631,7 +631,7 @@ Partial Public Class CYRIBEXDenpyouPrint
             ' Invoice preview always runs in preview mode; no setting-check path exists here.
             Cls_Seikyu_RunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrintPreview
             Select Case e.PreviewShowDataStyle
-                Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_Input
+                Case CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_Input
                     Cls_Seikyu_RunInfo.Bln_PrintPreviewDataSample = False
                 Case Else
                     Cls_Seikyu_RunInfo.Bln_PrintPreviewDataSample = True

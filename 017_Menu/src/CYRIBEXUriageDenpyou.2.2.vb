@@ -146,7 +146,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             Try
                 Dim BlnW_Print As Boolean = True                '印刷するか
                 Dim StrW_Name As String = Nothing               '項目名
-                Dim IntW_ItemStyle As CYRIBEXClass.CYRIBEX_PrintOutItem_Style = CYRIBEX_PrintOutItem_Style.Style_Data   '項目タイプ(データ or ヘッダー)
+                Dim IntW_ItemStyle As CYRIBEXClass.NSD_PrintOutItem_Style = CYRIBEX_PrintOutItem_Style.Style_Data   '項目タイプ(データ or ヘッダー)
                 ' Nothing on a Single, Integer or enum local means 0, so any field a case does not
                 ' set goes out as 0.
                 Dim SngW_PrintPX As Single = Nothing            '印刷位置X
@@ -170,7 +170,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                 Dim SngW_PrintHoseiX As Single = Nothing        '位置補正X
                 Dim SngW_PrintHoseiY As Single = Nothing        '位置補正Y
 
-                Dim ClsW_Font As CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo = Nothing '初期フォント
+                Dim ClsW_Font As CYRIBEXClass.NSD_FontInfo.NSDFontInfo = Nothing '初期フォント
                 ' Header and footer items hold one slot; detail items raise it to
                 ' IntW_MeisaiMaxCount.
                 Dim IntW_PrintDataMaxCount As Integer = 1       '印刷データ数
@@ -700,7 +700,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     If ClsW_Font Is Nothing Then
                         .Cls_Font = Nothing
                     Else
-                        .Cls_Font = CType(ClsW_Font.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                        .Cls_Font = CType(ClsW_Font.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     End If
                     .Int_MaxPrintDataCount = IntW_PrintDataMaxCount
                     ' ReDim without Preserve recreates the three parallel arrays empty, each with

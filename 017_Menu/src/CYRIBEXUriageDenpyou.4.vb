@@ -19,29 +19,29 @@ Partial Public Class CYRIBEXUriageDenpyou
             Try
                 Dim BlnVal_Print As Boolean = True
                 Dim StrVal_Name As String = Nothing
-                Dim IntVal_Style As CYRIBEXClass.CYRIBEX_PrintOutItem_Style = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
+                Dim IntVal_Style As CYRIBEXClass.NSD_PrintOutItem_Style = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data
                 Dim SngVal_Print_X As Single = 0
                 Dim SngVal_Print_Y As Single = 0
-                Dim IntVal_Horizontal_Setting_Style As CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                Dim IntVal_Horizontal_Setting_Style As CYRIBEXClass.NSD_Print_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                 Dim SngVal_Print_Width_Count As Single = 0
-                Dim IntVal_Print_Width_Align As CYRIBEXClass.CYRIBEX_HorizontalAlignment = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                Dim IntVal_Print_Width_Align As CYRIBEXClass.NSD_HorizontalAlignment = CYRIBEXClass.NSD_HorizontalAlignment.Left
                 Dim IntVal_Print_FixCount As Integer = 0
-                Dim IntVal_Print_FixCount_Align As CYRIBEXClass.CYRIBEX_HorizontalAlignment = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                Dim IntVal_Print_FixCount_Align As CYRIBEXClass.NSD_HorizontalAlignment = CYRIBEXClass.NSD_HorizontalAlignment.Left
                 Dim IntVal_Print_HorizontalMaxCount As Integer = 0
                 Dim SngVal_Print_Width_Space As Single = 0
                 ' One row is the default. Multi-row fields override it, and their sample text
                 ' holds one comma-separated part per row.
                 Dim SngVal_Print_Row_Count As Single = 1
-                Dim IntVal_Print_Row_Align As CYRIBEXClass.CYRIBEX_VerticalAlignment = CYRIBEXClass.CYRIBEX_VerticalAlignment.Top
+                Dim IntVal_Print_Row_Align As CYRIBEXClass.NSD_VerticalAlignment = CYRIBEXClass.NSD_VerticalAlignment.Top
                 Dim IntVal_Print_VerticalMaxCount As Integer = 0
                 Dim SngVal_Print_Hosei_X As Single = 0
                 Dim SngVal_Print_Hosei_Y As Single = 0
-                Dim ClsVal_Font As CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo = Nothing
+                Dim ClsVal_Font As CYRIBEXClass.NSD_FontInfo.NSDFontInfo = Nothing
                 ' Header and footer fields keep a single data slot. Detail fields replace this
                 ' with the detail row count, and that count sizes the arrays allocated at the end.
                 Dim IntVal_MaxPrintDataCount As Integer = 1
                 Dim StrVal_SampleData As String = Nothing
-                Dim IntVal_SampleDataStyle As CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal
+                Dim IntVal_SampleDataStyle As CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle = CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle.Style_Normal
                 Dim SngVal_AddX As Single = 0
                 Dim SngVal_AddY As Single = 0
                 Dim StrVal_BeforeString As String = Nothing
@@ -63,7 +63,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ' footer and other info. They are never printed and have no position.
                     Case 0 'ヘッダー
                         BlnVal_Print = False
-                        IntVal_Style = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        IntVal_Style = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         StrVal_Name = "ヘッダー情報"
                     Case 1 '得意先№
                         StrVal_Name = "得意先№"
@@ -82,7 +82,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' two-row field below follows the same pattern.
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*ID-1*,*ID-2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 6
                     Case 3 '百貨店コード
                         StrVal_Name = "百貨店コード"
@@ -90,7 +90,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 6
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1*,*2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 3
                     Case 4 '店コード
                         StrVal_Name = "店コード"
@@ -98,7 +98,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 6
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1,*2", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 2
                     Case 5 '百貨店名
                         StrVal_Name = "百貨店名"
@@ -106,7 +106,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 6
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-百貨店名(1)-*,*-百貨店名(2)-*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 15
                     Case 6 '仕入形態
                         StrVal_Name = "仕入形態"
@@ -114,7 +114,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 6
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-S1-*,*-S2-*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 6
                     Case 7 '品別番号
                         StrVal_Name = "品別番号"
@@ -122,7 +122,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 6
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*HIN-1*,*HIN-2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 7
                     Case 8 '百貨店用
                         StrVal_Name = "A(百貨店用)"
@@ -130,7 +130,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 6
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*百貨店用1*,*百貨店用2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 11
                     Case 9 '値札
                         StrVal_Name = "値札"
@@ -138,7 +138,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 6
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1*,*2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 3
                     Case 10 '税種
                         StrVal_Name = "税種"
@@ -146,7 +146,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 6
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* 税種(1)*,* 税種(2)*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 10
                     Case 11 '伝票番号
                         StrVal_Name = "伝票番号"
@@ -168,7 +168,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 6
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*TCode1*,*TCode2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 8
                     Case 14 'BR
                         StrVal_Name = "BR"
@@ -176,7 +176,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 6
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1,*2", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 2
                     Case 15 '取引先名
                         StrVal_Name = "取引先名"
@@ -184,7 +184,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 6
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* - 取引先名(1) -*,* - 取引先名(2) -*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 18
                     Case 16 '納品場所
                         StrVal_Name = "納品場所"
@@ -237,7 +237,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                     Case 23 '明細
                         BlnVal_Print = False
-                        IntVal_Style = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        IntVal_Style = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         StrVal_Name = "明細情報"
                     Case 24 '商品№
                         ' The product number is off by default and shares X 11 / Y 9.9 with the
@@ -259,7 +259,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 9.9
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -- 商品コード(1) --- *,* -- 商品コード(2) --- *", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 24
                         IntVal_MaxPrintDataCount = IntVal_MaxMeisaiCount
                         SngVal_AddY = 2
@@ -269,7 +269,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 9.9
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*---品名(1)---*,*---品名(2)---*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 15
                         IntVal_MaxPrintDataCount = IntVal_MaxMeisaiCount
                         SngVal_AddY = 2
@@ -280,8 +280,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_SampleData = "999999"
                         ' Fixed-count fields are right-aligned in IntVal_Print_FixCount cells. The
                         ' sample keeps the same number of digits, here 6 for 999999.
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 6
                         SngVal_Print_Width_Space = 1
                         IntVal_MaxPrintDataCount = IntVal_MaxMeisaiCount
@@ -301,8 +301,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 58
                         SngVal_Print_Y = 10.9
                         StrVal_SampleData = "999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 6
                         SngVal_Print_Width_Space = 1
                         IntVal_MaxPrintDataCount = IntVal_MaxMeisaiCount
@@ -313,7 +313,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 9.9
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-S1-*,*-S2-*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 6
                         IntVal_MaxPrintDataCount = IntVal_MaxMeisaiCount
                         SngVal_AddY = 2
@@ -322,8 +322,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 70
                         SngVal_Print_Y = 10.9
                         StrVal_SampleData = "99999999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 11
                         SngVal_Print_Width_Space = 1
                         IntVal_MaxPrintDataCount = IntVal_MaxMeisaiCount
@@ -336,8 +336,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 81
                         SngVal_Print_Y = 9.9
                         StrVal_SampleData = "999999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 9
                         SngVal_Print_Width_Space = 1
                         IntVal_MaxPrintDataCount = IntVal_MaxMeisaiCount
@@ -347,8 +347,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 81
                         SngVal_Print_Y = 10.9
                         StrVal_SampleData = "999999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 9
                         SngVal_Print_Width_Space = 1
                         IntVal_MaxPrintDataCount = IntVal_MaxMeisaiCount
@@ -358,8 +358,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 90
                         SngVal_Print_Y = 10.9
                         StrVal_SampleData = "999999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 9
                         SngVal_Print_Width_Space = 1
                         IntVal_MaxPrintDataCount = IntVal_MaxMeisaiCount
@@ -369,8 +369,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 99
                         SngVal_Print_Y = 9.9
                         StrVal_SampleData = "999999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 9
                         SngVal_Print_Width_Space = 1
                         IntVal_MaxPrintDataCount = IntVal_MaxMeisaiCount
@@ -380,8 +380,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 99
                         SngVal_Print_Y = 10.9
                         StrVal_SampleData = "999999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 9
                         SngVal_Print_Width_Space = 1
                         IntVal_MaxPrintDataCount = IntVal_MaxMeisaiCount
@@ -392,14 +392,14 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 9.9
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*MB-1*,*MB-2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 6
                         IntVal_MaxPrintDataCount = IntVal_MaxMeisaiCount
                         SngVal_AddY = 2
 
                     Case 38 'フッター
                         BlnVal_Print = False
-                        IntVal_Style = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        IntVal_Style = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         StrVal_Name = "フッター情報"
                     Case 39 'B欄
                         StrVal_Name = "B欄"
@@ -407,7 +407,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 29.9
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -- B(1) - *,* -- B(2) - *,* -- B(3) - *,* -- B(4) - *,* -- B(5) - *", vbCrLf)
                         SngVal_Print_Row_Count = 5
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 13
                     Case 40 'C欄
                         StrVal_Name = "C欄"
@@ -415,15 +415,15 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 28.9
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---- C(1) ----- *,* ---- C(2) ----- *,* ---- C(3) ----- *", vbCrLf)
                         SngVal_Print_Row_Count = 3
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 19
                     Case 41 '発注合計数
                         StrVal_Name = "発注合計数"
                         SngVal_Print_X = 48
                         SngVal_Print_Y = 26.7
                         StrVal_SampleData = "9999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 7
                         SngVal_Print_Width_Space = 1
                     Case 42 '訂正合計数
@@ -431,8 +431,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 57
                         SngVal_Print_Y = 26.7
                         StrVal_SampleData = "9999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 7
                         SngVal_Print_Width_Space = 1
                     Case 43 '原価金額合計
@@ -440,8 +440,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 80
                         SngVal_Print_Y = 26.7
                         StrVal_SampleData = "9999999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 10
                         SngVal_Print_Width_Space = 1
                     Case 44 '税額
@@ -449,8 +449,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 80
                         SngVal_Print_Y = 28.5
                         StrVal_SampleData = "9999999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 10
                         SngVal_Print_Width_Space = 1
                     Case 45 '訂正原価合計
@@ -458,8 +458,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 76.5
                         SngVal_Print_Y = 30.1
                         StrVal_SampleData = "9999999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 10
                         ' This total and the one at 48 use a cell spacing of 1.38, while the other
                         ' totals use 1.
@@ -469,8 +469,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 98
                         SngVal_Print_Y = 26.7
                         StrVal_SampleData = "9999999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 10
                         SngVal_Print_Width_Space = 1
                     Case 47 '税抜金額
@@ -478,8 +478,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 98
                         SngVal_Print_Y = 28.5
                         StrVal_SampleData = "9999999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 10
                         SngVal_Print_Width_Space = 1
                     Case 48 '訂正売価合計
@@ -487,8 +487,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_X = 94.5
                         SngVal_Print_Y = 30.1
                         StrVal_SampleData = "9999999999"
-                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntVal_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntVal_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntVal_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntVal_Print_FixCount = 10
                         SngVal_Print_Width_Space = 1.38
                     Case 49 'D
@@ -497,11 +497,11 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 31.4
                         StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ------------------- D(1) ------------------- *,* ------------------- D(2) ------------------- *,* ------------------- D(3) ------------------- *,* ------------------- D(4) ------------------- *", vbCrLf)
                         SngVal_Print_Row_Count = 4
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 48
                     Case 50 '他情報
                         BlnVal_Print = False
-                        IntVal_Style = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        IntVal_Style = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         StrVal_Name = "その他情報"
                     Case 51 '自社伝票№
                         StrVal_Name = "自社伝票№"
@@ -511,7 +511,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' This sample is already split into two lines, so it is not joined here.
                         StrVal_SampleData = "0000" & vbCrLf & "0001"
                         SngVal_Print_Row_Count = 2
-                        IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
                         SngVal_Print_Width_Count = 5
                     Case 52 '請求日
                         StrVal_Name = "請求日"
@@ -560,7 +560,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     If ClsVal_Font Is Nothing Then
                         .Cls_Font = Nothing
                     Else
-                        .Cls_Font = CType(ClsVal_Font.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                        .Cls_Font = CType(ClsVal_Font.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     End If
                     .Int_MaxPrintDataCount = IntVal_MaxPrintDataCount
                     ' The three arrays are sized together, one slot per printable data row, and

@@ -398,27 +398,27 @@ Partial Public Class CYRIBEXUriageDenpyou
                 ' differs, and anything a Case leaves alone is written to the item as the default
                 ' shown here.
                 Dim Str_ItemName As String = Nothing                  '印刷項目名
-                Dim Int_ItemStyle As CYRIBEXClass.CYRIBEX_PrintOutItem_Style = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data '項目区分(明細項目と具だし、それ以外)
+                Dim Int_ItemStyle As CYRIBEXClass.NSD_PrintOutItem_Style = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data '項目区分(明細項目と具だし、それ以外)
                 Dim Sng_Print_X As Single = 0                  'X位置
                 Dim Sng_Print_Y As Single = 0                  'Y位置
-                Dim Int_HorizontalSettingStyle As CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width '横文字揃え片寄せスタイル
+                Dim Int_HorizontalSettingStyle As CYRIBEXClass.NSD_Print_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width '横文字揃え片寄せスタイル
                 Dim Sng_Print_Width_Count As Single = 0       'X方向幅 文字単位
-                Dim Int_Print_Width_Align As CYRIBEXClass.CYRIBEX_HorizontalAlignment = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left '横文字揃え
+                Dim Int_Print_Width_Align As CYRIBEXClass.NSD_HorizontalAlignment = CYRIBEXClass.NSD_HorizontalAlignment.Left '横文字揃え
                 Dim Int_Print_FixCount As Integer = 0          '入力文字数
-                Dim Int_Print_FixCount_Align As CYRIBEXClass.CYRIBEX_HorizontalAlignment = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left '入力文字数横揃え
+                Dim Int_Print_FixCount_Align As CYRIBEXClass.NSD_HorizontalAlignment = CYRIBEXClass.NSD_HorizontalAlignment.Left '入力文字数横揃え
                 Dim Sng_Print_Width_Space As Single = 0       '入力文字間隔(文字単位)
                 Dim Int_HorizontalMaxCount As Integer = 0      '横方向半角文字の数(文字数を少なくする為の文字数)
                 Dim Sng_Print_Row_Count As Single = 1         'Y方向行数 行指定ではなくセル単位
-                Dim Int_Print_Row_Align As CYRIBEXClass.CYRIBEX_VerticalAlignment = CYRIBEXClass.CYRIBEX_VerticalAlignment.Top '行数指定がある場合の揃え位置
+                Dim Int_Print_Row_Align As CYRIBEXClass.NSD_VerticalAlignment = CYRIBEXClass.NSD_VerticalAlignment.Top '行数指定がある場合の揃え位置
                 Dim Int_VerticalMaxCount As Integer = 0        '縦方向半角文字の数(文字数を少なくする為の文字数)
                 Dim Sng_Print_Hosei_X As Single = 0            '補正X位置
                 Dim Sng_Print_Hosei_Y As Single = 0            '補正Y位置
-                Dim Cls_Font As CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo = Nothing                    'フォント情報
+                Dim Cls_Font As CYRIBEXClass.NSD_FontInfo.NSDFontInfo = Nothing                    'フォント情報
                 ' Header and footer items keep 1, so their data arrays get a single slot at index
                 ' 0.
                 Dim Int_MaxPrintDataCount As Integer = 1       '印刷データ件数
                 Dim Str_SampleData As String = Nothing                          'サンプルデータ
-                Dim Int_SampleDataStyle As CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal 'サンプルデータ表示スタイル
+                Dim Int_SampleDataStyle As CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle = CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle.Style_Normal 'サンプルデータ表示スタイル
                 Dim Sng_Print_AddX As Single = 0               '位置追加X位置(次の文字開始位置が決定していて開始位置を加算したいときに使用)
                 Dim Sng_Print_AddY As Single = 0               '位置追加Y位置(次の文字開始位置が決定していて開始位置を加算したいときに使用)
                 Dim Str_Add_BeforeString As String = Nothing                       '印刷データの前に文字があるときに使用
@@ -449,7 +449,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.HeaderInfo
                         Bln_Print = False
 
-                        Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
 
                         Str_ItemName = "ヘッダー情報"
 
@@ -614,7 +614,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
 
                         Sng_Print_Row_Count = 3
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 38
 
                     Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireSyukka
@@ -671,7 +671,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.MeisaiInfo
                         Bln_Print = False
 
-                        Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
 
                         Str_ItemName = "明細情報"
 
@@ -725,7 +725,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Two comma-separated parts match Sng_Print_Row_Count 2.
                         Str_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-共通(1)*,*-共通(2)*", vbCrLf)
                         Sng_Print_Row_Count = 2
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 10
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
@@ -764,10 +764,10 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 60
                         Sng_Print_Y = 11
                         Str_SampleData = "99999"
-                        Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Sng_Print_Width_Count = 5
                         Int_HorizontalMaxCount = 5
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
 
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
@@ -785,8 +785,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "99999"
                         ' With the fixed-count style, the width comes from Int_Print_FixCount and
                         ' Sng_Print_Width_Space, so Sng_Print_Width_Count stays 0.
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         ' Per the declarations above, this gives 5 input slots, 1 column apart,
                         ' right-aligned: "123" fills the last three slots. The sample has exactly
                         ' 5 digits to show every slot. The 7-, 8- and 9-digit fields below follow
@@ -802,10 +802,10 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 65
                         Sng_Print_Y = 11
                         Str_SampleData = "99999"
-                        Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Sng_Print_Width_Count = 5
                         Int_HorizontalMaxCount = 5
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
 
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
@@ -821,8 +821,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 65
                         Sng_Print_Y = 12
                         Str_SampleData = "99999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 5
                         Sng_Print_Width_Space = 1
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
@@ -834,8 +834,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 70
                         Sng_Print_Y = 12
                         Str_SampleData = "9999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 7
                         Sng_Print_Width_Space = 1
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
@@ -849,7 +849,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_Y = 11
                         Str_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1,*2", vbCrLf)
                         Sng_Print_Row_Count = 2
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 2
 
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
@@ -861,8 +861,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 79
                         Sng_Print_Y = 12
                         Str_SampleData = "99999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 8
                         Sng_Print_Width_Space = 1
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
@@ -874,8 +874,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 87
                         Sng_Print_Y = 12
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
@@ -887,8 +887,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 96
                         Sng_Print_Y = 11
                         Str_SampleData = "99999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 8
                         Sng_Print_Width_Space = 1
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
@@ -901,8 +901,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_Y = 11
 
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -932,7 +932,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_Y = 12
                         Str_SampleData = "* ---- 1 ------ *"
                         Sng_Print_Row_Count = 1
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 17
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
@@ -940,7 +940,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.FooterInfo
                         Bln_Print = False
 
-                        Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
 
                         Str_ItemName = "フッター情報"
 
@@ -1027,7 +1027,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                         ' This must equal the two comma-separated parts of the sample.
                         Sng_Print_Row_Count = 2
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 33
 
                     Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Tekiyo2
@@ -1041,7 +1041,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         vbCrLf)
 
                         Sng_Print_Row_Count = 3
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 33
 
                     Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalSuu
@@ -1053,10 +1053,10 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 60
                         Sng_Print_Y = 22.8
                         Str_SampleData = "99999"
-                        Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Sng_Print_Width_Count = 5
                         Int_HorizontalMaxCount = 5
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
 
                         Str_Add_BeforeString = "("
                         Str_Add_AfterString = ")"
@@ -1069,8 +1069,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 60
                         Sng_Print_Y = 23.8
                         Str_SampleData = "99999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 5
                         Sng_Print_Width_Space = 1
 
@@ -1080,10 +1080,10 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 65
                         Sng_Print_Y = 22.8
                         Str_SampleData = "99999"
-                        Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Sng_Print_Width_Count = 5
                         Int_HorizontalMaxCount = 5
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
 
                         Str_Add_BeforeString = "<"
                         Str_Add_AfterString = ">"
@@ -1094,8 +1094,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 65
                         Sng_Print_Y = 23.8
                         Str_SampleData = "99999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 5
                         Sng_Print_Width_Space = 1
 
@@ -1105,8 +1105,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 70
                         Sng_Print_Y = 23.8
                         Str_SampleData = "9999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 7
                         Sng_Print_Width_Space = 1
 
@@ -1119,8 +1119,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 87
                         Sng_Print_Y = 23.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -1130,8 +1130,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 87
                         Sng_Print_Y = 25.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -1144,8 +1144,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 104
                         Sng_Print_Y = 22.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -1155,8 +1155,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 104
                         Sng_Print_Y = 23.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -1166,8 +1166,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 104
                         Sng_Print_Y = 24.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -1178,8 +1178,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 104
                         Sng_Print_Y = 25.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -1187,7 +1187,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.OtherInfo
                         Bln_Print = False
 
-                        Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
 
                         Str_ItemName = "その他情報"
 
@@ -1201,7 +1201,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Two lines joined with vbCrLf match Sng_Print_Row_Count 2.
                         Str_SampleData = "0000" & vbCrLf & "0001"
                         Sng_Print_Row_Count = 2
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
 
                         Sng_Print_Width_Count = 5
 

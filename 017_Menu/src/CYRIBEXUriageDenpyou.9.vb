@@ -239,10 +239,10 @@ Partial Public Class CYRIBEXUriageDenpyou
                 Dim IntLocal_VerticalMaxCount As Integer = 0
                 Dim SngLocal_Print_HoseiX As Single = 0
                 Dim SngLocal_Print_HoseiY As Single = 0
-                Dim ClsLocal_Font As CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo = Nothing
+                Dim ClsLocal_Font As CYRIBEXClass.NSD_FontInfo.NSDFontInfo = Nothing
                 Dim IntLocal_MaxPrintDataCount As Integer = 1
                 Dim StrLocal_SampleData As String = Nothing
-                Dim IntLocal_SampleDataStyle As CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal
+                Dim IntLocal_SampleDataStyle As CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle = CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle.Style_Normal
                 Dim SngLocal_Print_AddX As Single = 0                                               'Add 2011/05/25
                 Dim SngLocal_Print_AddY As Single = 0                                               'Add 2011/05/25
                 Dim StrLocal_Add_BeforeString As String = Nothing                                   'Add 2011/05/25
@@ -585,7 +585,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     If ClsLocal_Font Is Nothing Then
                         .Cls_Font = Nothing
                     Else
-                        .Cls_Font = CType(ClsLocal_Font.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                        .Cls_Font = CType(ClsLocal_Font.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     End If
 
                     .Int_MaxPrintDataCount = IntLocal_MaxPrintDataCount

@@ -29,7 +29,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
         'プリント共通処理（クラス）
         Private Cls_OneDate As CYRIBEXDate = Nothing '日付クラス
-        Private Cls_CYRIBEXString As CYRIBEXClass.CYRIBEX_StringInfo = Nothing '文字列関連クラス
+        Private Cls_CYRIBEXString As CYRIBEXClass.NSD_StringInfo = Nothing '文字列関連クラス
 
         '---------------------------------------------------------------------
         '   機能      :  初期処理
@@ -47,7 +47,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                 '日付クラス初期化
                 Cls_OneDate = New CYRIBEXDate
-                Cls_CYRIBEXString = New CYRIBEXClass.CYRIBEX_StringInfo
+                Cls_CYRIBEXString = New CYRIBEXClass.NSD_StringInfo
 
             Catch ex As Exception
 

@@ -165,7 +165,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                 Cls_SPrint = New CYRIBEX_SeikyuPrint
                 Cls_OneDate = New CYRIBEXDate
-                Cls_CYRIBEXString = New CYRIBEXClass.CYRIBEX_StringInfo
+                Cls_CYRIBEXString = New CYRIBEXClass.NSD_StringInfo
 
             Catch ex As Exception
 

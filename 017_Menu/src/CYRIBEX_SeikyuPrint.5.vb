@@ -34,9 +34,9 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             .Bln_Print = False
                             Select Case Cnt2
                                 Case CYRIBEX_Item_Index2Style.Style_Title
-                                    .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleName
+                                    .Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleName
                                 Case CYRIBEX_Item_Index2Style.Style_Data
-                                    .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
+                                    .Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data
                             End Select
                             '↓Add 20180427
                             ClsRef_Info.Int_PageTotalItemsStyle(Cnt1) = CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
@@ -53,20 +53,20 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                         .Sng_Print_X = 56
                                         .Sng_Print_Y = 61.75
 
-                                        .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                        .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                                     Case CYRIBEX_Item_Index2Style.Style_Data
                                         .Sng_Print_X = 66.5
                                         .Sng_Print_Y = 61.75
 
-                                        .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                        .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                                         ' Thousands separators with no decimals, e.g. 1234567
                                         ' prints as 1,234,567 and -1234 as -1,234.
                                         .Str_ChangeFormat = "{0:#,##0}"
                                         ' The value is right-aligned in a fixed 11-count field, so
                                         ' amounts of different lengths end at the same edge.
-                                        .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                                        .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                                         .Sng_Print_Width_Count = 11
-                                        .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                                        .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                                 End Select
                             End If
                             ' Rows other than the page total skip the block above. This gives them
@@ -75,9 +75,9 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             If .Cls_Font Is Nothing = True Then
                                 Select Case Cnt2
                                     Case CYRIBEX_Item_Index2Style.Style_Title
-                                        .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                        .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                                     Case CYRIBEX_Item_Index2Style.Style_Data
-                                        .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                        .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                                 End Select
                             End If
                         End With
@@ -258,7 +258,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 Select Case .Int_ItemStyle
                                     ' The date goes on every row, payment and sales alike, but
                                     ' only for items whose style is not TitleNameAndData.
-                                    Case Is <> CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
+                                    Case Is <> CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleNameAndData
                                         Select Case CType(Cnt1, CYRIBEX_Meisai_Index)
                                             Case CYRIBEX_Meisai_Index.Index_Day1
                                                 '↓↓2014/08/13 採番対応 UPD ------------------------------------------------------------------

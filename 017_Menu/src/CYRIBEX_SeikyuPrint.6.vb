@@ -771,7 +771,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
         '================================================================================
         Private Cls_SPrint As CYRIBEX_SeikyuPrint
         Private Cls_OneDate As CYRIBEXDate
-        Private Cls_CYRIBEXString As CYRIBEXClass.CYRIBEX_StringInfo
+        Private Cls_CYRIBEXString As CYRIBEXClass.NSD_StringInfo
 
         '================================================================================
         '   クラス定数宣言

@@ -134,26 +134,26 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                             .Sng_Print_Y = 61.75!
 
 
-                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
 
                                         Case CYRIBEX_Item_Index2Style.Style_Data    '//見出し行のスタイル
                                             .Sng_Print_X = 66.75!
                                             .Sng_Print_Y = 61.75!
 
-                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
 
                                             ' Thousands separators and no decimals, so 1234567
                                             ' prints as 1,234,567.
                                             .Str_ChangeFormat = "{0:#,##0}"
 
-                                            .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                                            .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
 
                                             ' With Style_Width the value is laid out over a width
                                             ' count of 11 and right-aligned, so figures line up on
                                             ' their last digit.
                                             .Sng_Print_Width_Count = 11
 
-                                            .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right  '//右寄せ
+                                            .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right  '//右寄せ
 
                                     End Select
 
@@ -168,9 +168,9 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                     ' matters only once more rows are added.
                                     Select Case Index_Item
                                         Case CYRIBEX_Item_Index2Style.Style_Title   '//項目行のスタイル
-                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                                         Case CYRIBEX_Item_Index2Style.Style_Data    '//見出し行のスタイル
-                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                                     End Select
                                 End If
 
@@ -390,7 +390,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                             ' Items styled TitleNameAndData get no date.
                             Select Case ClsRef_ItemInfo.Int_ItemStyle
-                                Case CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
+                                Case CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleNameAndData
                                     'データがない
                                 Case Else
                                     '//明細欄の1〜N行目

@@ -35,9 +35,9 @@ Partial Public Class CYRIBEX_SeikyuPrint
               ' and data uses Mincho 10, except the サイズ and ケース captions, which use Gothic 8.
               Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
                 Case CYRIBEX_Item_Index2Style.Style_Title
-                  .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleName
+                  .Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleName
                 Case CYRIBEX_Item_Index2Style.Style_Data
-                  .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
+                  .Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data
               End Select
               ' Every cell starts with the detail source. Rows that read from the header, or
               ' from no source, override it after their inner Select, so those overrides must
@@ -55,11 +55,11 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = "日付"
                       .Sng_Print_X = 10.0!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 9.5!
                       .Sng_Print_Y = 23.6!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       ' With MM/dd the date prints as two-digit month and day with no year, for
                       ' example the fifth of March as 03/05.
                       .Bln_DayChange = True
@@ -80,11 +80,11 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = ""
                       .Sng_Print_X = 14.0!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 14.0!
                       .Sng_Print_Y = 23.6!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       .Str_SampleCheckData1 = "99999999999"
                       .Bln_CheckDenpyouKbn = True
                   End Select
@@ -98,11 +98,11 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = ""
                       .Sng_Print_X = 62.0!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 62.0!
                       .Sng_Print_Y = 23.6!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                   End Select
                 ' The data cell shares X 66.5 and Y 24.5 with the 金額 data cell, so both amounts
                 ' fall in one right-aligned column.
@@ -114,22 +114,22 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = ""
                       .Sng_Print_X = 66.5!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                      .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
+                      .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                       ' Caption and data share X 66.5 and width 11 with right alignment, so the
                       ' caption ends on the same edge as the amount under it.
                       .Sng_Print_Width_Count = 11.0!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 66.5!
                       .Sng_Print_Y = 24.5!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       ' Whole number with group separators, for example 1234567 prints as
                       ' 1,234,567 and 0 prints as 0.
                       .Str_ChangeFormat = "{0:#,##0}"
-                      .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                      .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 11.0!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                   End Select
                 Case CYRIBEX_Meisai_Index.Index_NyuukinBikou
                   .Bln_Print = True
@@ -139,12 +139,12 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = ""
                       .Sng_Print_X = 27.0!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       ' The data starts at X 22.75, left of its caption at X 27.0.
                       .Sng_Print_X = 22.75!
                       .Sng_Print_Y = 23.6!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                   End Select
                 Case CYRIBEX_Meisai_Index.Index_NyuukinTotal
                   .Bln_Print = True
@@ -154,20 +154,20 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = "ご入金額"
                       .Sng_Print_X = 62.0!
                       .Sng_Print_Y = 23.6!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       ' Replaces the caption-only style set at the top of the loop, so this
                       ' caption cell is printed as caption plus data. It sits on the data line
                       ' (Y 23.6), not the caption line.
-                      .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
+                      .Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleNameAndData
                       .Int_DataConnectedKeisenNo = 1
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 66.5!
                       .Sng_Print_Y = 23.6!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       .Str_ChangeFormat = "{0:#,##0}"
-                      .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                      .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 11.0!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                   End Select
                   ' Neither cell of this row has a data source; this replaces the detail source
                   ' set above.
@@ -180,11 +180,11 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = "伝票番号"
                       .Sng_Print_X = 14.0!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 14.0!
                       .Sng_Print_Y = 23.6!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       .Str_SampleCheckData1 = "99999999999"
                       .Bln_CheckDenpyouKbn = True
                   End Select
@@ -197,11 +197,11 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = "品名・規格"
                       .Sng_Print_X = 23.0!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 23.0!
                       .Sng_Print_Y = 23.6!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                   End Select
                 ' The caption is empty and shares X 23.0 with 品名・規格. The data drops to the
                 ' second line (Y 24.5) under the 品名 data.
@@ -213,11 +213,11 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = ""
                       .Sng_Print_X = 23.0!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 23.0!
                       .Sng_Print_Y = 24.5!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                   End Select
                 Case CYRIBEX_Meisai_Index.Index_Color
                   .Bln_Print = True
@@ -227,11 +227,11 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = "色/入数"
                       .Sng_Print_X = 41.5!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 41.5!
                       .Sng_Print_Y = 23.6!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                   End Select
                 ' The data drops to the second line under 色, starting at X 40.0 rather than
                 ' 41.5, and is right-aligned in width 7.
@@ -243,17 +243,17 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = ""
                       .Sng_Print_X = 41.5!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 40.0!
                       .Sng_Print_Y = 24.5!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       ' Rounds to a whole number with no decimals, for example 12.6 prints as 13
                       ' and 0 prints as 0.
                       .Str_ChangeFormat = "{0:##0}"
-                      .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                      .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 7.0!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                       .Str_SampleCheckData1 = "999999.9"
                   End Select
                 Case CYRIBEX_Meisai_Index.Index_Size
@@ -267,11 +267,11 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = "ｻｲｽﾞ"
                       .Sng_Print_X = 47.5!
                       .Sng_Print_Y = 22.2!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_8.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_8.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 47.5!
                       .Sng_Print_Y = 23.6!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                   End Select
                 Case CYRIBEX_Meisai_Index.Index_Case
                   .Bln_Print = True
@@ -281,17 +281,17 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = "/ｹｰｽ"
                       .Sng_Print_X = 49.0!
                       .Sng_Print_Y = 22.8!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_8.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_8.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       ' The data starts left of its caption (45.0 against 49.0) and is
                       ' right-aligned in width 7.
                       .Sng_Print_X = 45.0!
                       .Sng_Print_Y = 24.5!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       .Str_ChangeFormat = "{0:##0}"
-                      .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                      .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 7.0!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                       .Str_SampleCheckData1 = "99999"
                   End Select
                 Case CYRIBEX_Meisai_Index.Index_Unit
@@ -304,15 +304,15 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       ' up on the same center.
                       .Sng_Print_X = 52.0!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       .Sng_Print_Width_Count = 3.5!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Center
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Center
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 52.0!
                       .Sng_Print_Y = 24.5!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       .Sng_Print_Width_Count = 3.5!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Center
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Center
                   End Select
                 Case CYRIBEX_Meisai_Index.Index_Suu
                   .Bln_Print = True
@@ -322,19 +322,19 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = "数量"
                       .Sng_Print_X = 54.5!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                      .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
+                      .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 7.0!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 54.5!
                       .Sng_Print_Y = 24.5!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       ' One decimal place, for example 3 prints as 3.0 and 12.34 prints as 12.3.
                       .Str_ChangeFormat = "{0:##0.0}"
-                      .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                      .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 7.0!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                       .Str_SampleCheckData1 = "999999.9"
                   End Select
                 Case CYRIBEX_Meisai_Index.Index_Tanka
@@ -345,20 +345,20 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = "単価"
                       .Sng_Print_X = 59.0!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                      .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
+                      .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 10.0!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 59.0!
                       .Sng_Print_Y = 24.5!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       ' Two decimals with group separators, for example 1234.5 prints as
                       ' 1,234.50.
                       .Str_ChangeFormat = "{0:#,##0.00}"
-                      .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                      .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 10.0!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                       .Str_SampleCheckData1 = "999999.99"
                   End Select
                 Case CYRIBEX_Meisai_Index.Index_Kin
@@ -369,18 +369,18 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = "金額"
                       .Sng_Print_X = 66.5!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                      .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
+                      .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 11.0!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 66.5!
                       .Sng_Print_Y = 24.5!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                       .Str_ChangeFormat = "{0:#,##0}"
-                      .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                      .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 11.0!
-                      .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                      .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                   End Select
                 Case CYRIBEX_Meisai_Index.Index_Bikou
                   ' Positions and fonts are still filled in, so this flag alone decides whether
@@ -392,11 +392,11 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = ""
                       .Sng_Print_X = 25.0!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 25.0!
                       .Sng_Print_Y = 23.6!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                   End Select
                 Case CYRIBEX_Meisai_Index.Index_GoodsCode
                   .Bln_Print = False
@@ -406,11 +406,11 @@ Partial Public Class CYRIBEX_SeikyuPrint
                       .Str_FixData = ""
                       .Sng_Print_X = 25.0!
                       .Sng_Print_Y = 22.35!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     Case CYRIBEX_Item_Index2Style.Style_Data
                       .Sng_Print_X = 25.0!
                       .Sng_Print_Y = 23.6!
-                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                      .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                   End Select
               End Select
               ' A row whose index matches no Case above keeps Bln_Print False. It still gets the
@@ -419,9 +419,9 @@ Partial Public Class CYRIBEX_SeikyuPrint
               If .Cls_Font Is Nothing Then
                 Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
                   Case CYRIBEX_Item_Index2Style.Style_Title
-                    .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                    .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                   Case CYRIBEX_Item_Index2Style.Style_Data
-                    .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                    .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                 End Select
               End If
             End With

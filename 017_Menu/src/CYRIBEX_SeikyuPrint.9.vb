@@ -49,14 +49,14 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                             .Str_FixData = "頁計(御買上額)"
                                             .Sng_Print_X = 58.0
                                             .Sng_Print_Y = 61.75
-                                            .Cls_Font = DirectCast(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                            .Cls_Font = DirectCast(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                                         Case CYRIBEX_Item_Index2Style.Style_Data
                                             ' This uses the same Y as the title, with X at 66.5
                                             ' against the title's 58.0, so the amount sits to the
                                             ' right on the same line.
                                             .Sng_Print_X = 66.5
                                             .Sng_Print_Y = 61.75
-                                            .Cls_Font = DirectCast(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                            .Cls_Font = DirectCast(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
 
                                             ' 1234567 prints as "1,234,567" and 0 prints as "0".
                                             ' No decimals are shown.
@@ -68,7 +68,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                             ' "999,999,999" is exactly 11 characters, so nine
                                             ' digits with separators fit.
                                             .Sng_Print_Width_Count = 11
-                                            .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                                            .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                                     End Select
                                 End If
                                 ' Rows other than Index_PageTotal get no font above. This gives
@@ -77,9 +77,9 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 If .Cls_Font Is Nothing Then
                                     Select Case l_LoopIndex2
                                         Case CYRIBEX_Item_Index2Style.Style_Title
-                                            .Cls_Font = DirectCast(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                            .Cls_Font = DirectCast(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                                         Case CYRIBEX_Item_Index2Style.Style_Data
-                                            .Cls_Font = DirectCast(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                            .Cls_Font = DirectCast(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                                     End Select
                                 End If
                             End With

@@ -96,9 +96,9 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             ' Column 0 or 1 of the second dimension decides whether a cell is the
                             ' title or the data part of its row.
                             Case CYRIBEX_Item_Index2Style.Style_Title
-                                .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleName
+                                .Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleName
                             Case CYRIBEX_Item_Index2Style.Style_Data
-                                .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
+                                .Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data
                         End Select
                         Select Case i_Index
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Title

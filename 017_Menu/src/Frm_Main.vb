@@ -302,7 +302,7 @@ Public Class Frm_Main
                         Else
                             .Text = Me.Cls_MenuInfo.TitleName
 
-                            Using fi As New CYRIBEXClass.CYRIBEX_FontInfo
+                            Using fi As New CYRIBEXClass.NSD_FontInfo
                                 .Font = fi.GetFont(Me.Cls_MenuInfo.TitleFont)
                             End Using
                             .ForeColor = Me.Cls_MenuInfo.TitleFont.FontColor
@@ -467,7 +467,7 @@ Public Class Frm_Main
                             ' CYRIBEXMenuItem. Dispose_Button clears it.
                             .Tag = Me.Cls_MenuInfo.Item(ii)
 
-                            Using fi As New CYRIBEXClass.CYRIBEX_FontInfo
+                            Using fi As New CYRIBEXClass.NSD_FontInfo
                                 .Font = fi.GetFont(Me.Cls_MenuInfo.ItemFont)
                             End Using
                             .ForeColor = Me.Cls_MenuInfo.ItemFont.FontColor

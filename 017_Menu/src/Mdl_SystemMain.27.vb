@@ -42,7 +42,7 @@ Partial Module Mdl_SystemMain
         MaxIndex = Info_ColumnsWidth_Goods
     End Enum
     ''' <summary>自動計算設定</summary>
-    Public Enum CYRIBEX_AutoCalc_SettingInfo
+    Public Enum NSD_AutoCalc_SettingInfo
         ''' <summary>計算項目 設定</summary>
         Set_CalcInfo_Setting
         ''' <summary>計算項目 チェック+設定</summary>

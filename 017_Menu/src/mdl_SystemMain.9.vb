@@ -83,7 +83,7 @@ Partial Module Mdl_SystemMain
 
                             ClsLoc_PrinterInfo = New CYRIBEXPrinterInfo
 
-                            Using ClsLoc_PLayoutStdInfo As New CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEX_PrinterLayoutStdInfo
+                            Using ClsLoc_PLayoutStdInfo As New CYRIBEXClass.NSD_PrinterInfo.NSD_PrinterLayoutStdInfo
 
                                 ' The init data is filled before the loop because
                                 ' ReadInfo_PrinterLayOut receives it with every pattern.

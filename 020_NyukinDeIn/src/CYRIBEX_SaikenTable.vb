@@ -50,24 +50,24 @@ Public Class CYRIBEX_SaikenTable
             Dim IntLoopMaxCnt As Integer = 0
             Dim IntSearchKeyNumber As Integer = 0
             Dim IntFieldCount As Integer = 0
-            Dim typDataFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = ClsPub_DataFile.GetFileInfo(IntCls_MainTableNo)
+            Dim typDataFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(IntCls_MainTableNo)
             IntFieldCount = typDataFileInfo.SearchInfo(IntSearchKeyNumber).FieldNames.Length
-            Dim GetStyles(IntFieldCount - 1) As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE
+            Dim GetStyles(IntFieldCount - 1) As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE
             For IntLoopCnt = 0 To GetStyles.Length - 1
                 Select Case IntLoopCnt
                     Case 0
-                        GetStyles(IntLoopCnt) = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_EQUAL
+                        GetStyles(IntLoopCnt) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
                     Case 1
-                        GetStyles(IntLoopCnt) = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_GT_EQUAL
+                        GetStyles(IntLoopCnt) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_GT_EQUAL
                 End Select
             Next
             ' The value 10 already has two digits, so PadLeft leaves it as "10". For customer
             ' 123 the first key field becomes "10123".
             Dim StrIndex As String = Convert.ToString(10).PadLeft(2, "0"c)
-            Dim typSearchKeyFieldsInfo As New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+            Dim typSearchKeyFieldsInfo As New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
             ReDim typSearchKeyFieldsInfo.Item(IntFieldCount - 1)
             For IntLoopCnt = 0 To IntFieldCount - 1
-                typSearchKeyFieldsInfo.Item(IntLoopCnt) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+                typSearchKeyFieldsInfo.Item(IntLoopCnt) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
                 With typSearchKeyFieldsInfo.Item(IntLoopCnt)
                     .FieldName = CType(typDataFileInfo.SearchInfo(IntSearchKeyNumber).FieldNames(IntLoopCnt).Clone(), String)
                     ReDim .SearchData(0)
@@ -88,15 +88,15 @@ Public Class CYRIBEX_SaikenTable
             Next
             Dim typSearchDataNameInfo = typDataFileInfo.SearchInfo(IntSearchKeyNumber)
             Dim objSearchKeyData As Object = ClsPub_DataFile.SetDataClassSearchKeyData(typDataFileInfo, typSearchKeyFieldsInfo)
-            Dim typArgumentInfo As New CYRIBEXDataFile.CYRIBEX_SEARCH_ARGUMENT_INFO
+            Dim typArgumentInfo As New CYRIBEXDataFile.NSD_SEARCH_ARGUMENT_INFO
             typArgumentInfo = ClsPub_DataFile.GetArgumentInfo(typDataFileInfo, IntSearchKeyNumber, 0, objSearchKeyData, typSearchDataNameInfo, Nothing, -1)
             ' At most two matching keys are asked for. Two are enough to tell "exactly one"
             ' apart from "more than one".
             IntLoopMaxCnt = 2
-            Dim typReadKeys() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing
+            Dim typReadKeys() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing
             Dim blnFind As Boolean = False
             If (ClsPub_DataFile.GetInputSearchKeyData(typArgumentInfo, GetStyles, typSearchDataNameInfo, _
-                                                  IntSearchKeyNumber, typReadKeys, IntLoopMaxCnt, CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False) = True) Then
+                                                  IntSearchKeyNumber, typReadKeys, IntLoopMaxCnt, CYRIBEXDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False) = True) Then
                 blnFind = True
             End If
 
@@ -153,24 +153,24 @@ Public Class CYRIBEX_SaikenTable
             Dim IntDataCnt As Integer = 0
             Dim IntSearchKeyNumber As Integer = 0
             Dim IntFieldCount As Integer = 0
-            Dim typDataFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = ClsPub_DataFile.GetFileInfo(IntCls_MainTableNo)
+            Dim typDataFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(IntCls_MainTableNo)
             IntFieldCount = typDataFileInfo.SearchInfo(IntSearchKeyNumber).FieldNames.Length
-            Dim GetStyles(IntFieldCount - 1) As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE
+            Dim GetStyles(IntFieldCount - 1) As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE
             For IntLoopCnt = 0 To GetStyles.Length - 1
                 Select Case IntLoopCnt
                     Case 0
-                        GetStyles(IntLoopCnt) = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_EQUAL
+                        GetStyles(IntLoopCnt) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
                     Case 1
                         ' The second key field is searched as a range, unlike the open lower
                         ' bound used in CheckEditData.
-                        GetStyles(IntLoopCnt) = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_GT_EQUAL_LE_EQUAL
+                        GetStyles(IntLoopCnt) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_GT_EQUAL_LE_EQUAL
                 End Select
             Next
             Dim StrIndex As String = Convert.ToString(10).PadLeft(2, "0"c)
-            Dim typSearchKeyFieldsInfo As New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+            Dim typSearchKeyFieldsInfo As New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
             ReDim typSearchKeyFieldsInfo.Item(IntFieldCount - 1)
             For IntLoopCnt = 0 To IntFieldCount - 1
-                typSearchKeyFieldsInfo.Item(IntLoopCnt) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+                typSearchKeyFieldsInfo.Item(IntLoopCnt) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
                 With typSearchKeyFieldsInfo.Item(IntLoopCnt)
                     .FieldName = CType(typDataFileInfo.SearchInfo(IntSearchKeyNumber).FieldNames(IntLoopCnt).Clone(), String)
                     ReDim .SearchData(0)
@@ -193,15 +193,15 @@ Public Class CYRIBEX_SaikenTable
             Next
             Dim typSearchDataNameInfo = typDataFileInfo.SearchInfo(IntSearchKeyNumber)
             Dim objWork As Object = ClsPub_DataFile.SetDataClassSearchKeyData(typDataFileInfo, typSearchKeyFieldsInfo)
-            Dim typArgumentInfo As New CYRIBEXDataFile.CYRIBEX_SEARCH_ARGUMENT_INFO
+            Dim typArgumentInfo As New CYRIBEXDataFile.NSD_SEARCH_ARGUMENT_INFO
             typArgumentInfo = ClsPub_DataFile.GetArgumentInfo(typDataFileInfo, IntSearchKeyNumber, 0, objWork, typSearchDataNameInfo, Nothing, -1)
             ' STYLE_SMALL with a limit of 2 returns at most two keys, the same as in
             ' CheckEditData.
             Dim IntLoopMaxCnt As Integer = 2
-            Dim typReadKeys() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing
+            Dim typReadKeys() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing
             Dim blnFind As Boolean = False
             If (ClsPub_DataFile.GetInputSearchKeyData(typArgumentInfo, GetStyles, typSearchDataNameInfo, _
-                                                  IntSearchKeyNumber, typReadKeys, IntLoopMaxCnt, CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False) = True) Then
+                                                  IntSearchKeyNumber, typReadKeys, IntLoopMaxCnt, CYRIBEXDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False) = True) Then
                 blnFind = True
             End If
             If (blnFind = True) Then

@@ -19,7 +19,7 @@ Partial Public Class SFrm_CustomerMain
             ' The image is fetched once and cached. Later calls reuse it until Init_End_StdControl
             ' clears it.
             If Cls_DropDownComboButtonImage Is Nothing Then
-                Dim ClsDropDownComboButtonImage As New CYRIBEXClass.CYRIBEX_ControlInfo
+                Dim ClsDropDownComboButtonImage As New CYRIBEXClass.NSD_ControlInfo
                 Cls_DropDownComboButtonImage = ClsDropDownComboButtonImage.GetDropDownComboButtonImage
                 ClsDropDownComboButtonImage = Nothing
             End If
@@ -42,9 +42,9 @@ Partial Public Class SFrm_CustomerMain
             TSMI_InputTxtSize_06.Tag = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_05
 
             'Help-Size変更用
-            TSMI_Size_Normal.Tag = CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STATE_NORMAL
-            TSMI_Size_Middle.Tag = CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STATE_MIDDLE
-            TSMI_Size_Large.Tag = CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STATE_LARGE
+            TSMI_Size_Normal.Tag = CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_NORMAL
+            TSMI_Size_Middle.Tag = CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_MIDDLE
+            TSMI_Size_Large.Tag = CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_LARGE
         Catch ex As Exception
         End Try
     End Sub
@@ -76,9 +76,9 @@ Partial Public Class SFrm_CustomerMain
                 .Items.Clear()
                 ' The item order sets the index: 0 is USE_OK, 1 is USE_STOP, 2 is USE_DELETE. So
                 ' SelectedIndex 0 starts the box on "in use".
-                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("使用中", CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK))
-                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("停止中", CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_STOP))
-                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("削除", CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_DELETE))
+                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("使用中", CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK))
+                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("停止中", CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_STOP))
+                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("削除", CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_DELETE))
                 .SelectedIndex = 0
             End With
         Catch ex As Exception
@@ -103,7 +103,7 @@ Partial Public Class SFrm_CustomerMain
             End If
             ' Calling this twice for the same combo box adds a second entry and attaches every
             ' handler a second time.
-            Cls_CmbBoxList.Add(New CYRIBEXClass.CYRIBEX_Combobox_Info(ClsRef_Cmb, ClsRef_ParentBColorChange, ClsRef_TabControl))
+            Cls_CmbBoxList.Add(New CYRIBEXClass.NSD_Combobox_Info(ClsRef_Cmb, ClsRef_ParentBColorChange, ClsRef_TabControl))
             AddHandler ClsRef_Cmb.GotFocus, AddressOf Cmb_GotFocus
             AddHandler ClsRef_Cmb.LostFocus, AddressOf Cmb_LostFocus
             AddHandler ClsRef_Cmb.SelectedIndexChanged, AddressOf Cmb_SelectedIndexChanged

@@ -802,7 +802,7 @@ Partial Public Class SFrm_CustomerMain
                             'フォーカスを失った時
                             If Con_CYRIBEXCheckBox.SetCheckObject Is Nothing Then
                                 '新たなカスタム計算クラスを生成
-                                Dim Cls_CalcInfo As New CYRIBEXClass.CYRIBEX_CalcInfo
+                                Dim Cls_CalcInfo As New CYRIBEXClass.NSD_CalcInfo
                                 Try
                                     'チェックオブジェクトをセット
                                     Con_CYRIBEXCheckBox.SetCheckObject = CstIntCls_ConditionsCheck

@@ -2,7 +2,7 @@ Imports Microsoft.VisualBasic.ControlChars
 Imports CYRIBEX.WinBase.API.KeyBeepAPI
 Imports CYRIBEX.WinBase.API.KeyStateAPI
 Imports CYRIBEX.WinBase.API.WindowAPI
-Imports CYRIBEXClass.CYRIBEX_ControlToBuffer_Info
+Imports CYRIBEXClass.NSD_ControlToBuffer_Info
 Imports CYRIBEXClass.CYRIBEX_Validation_Info
 Imports CYRIBEXClass.CYRIBEX_Validation_Info.CYRIBEX_Validation_Number_Info
 Imports CYRIBEXClass.CYRIBEX_Validation_Info.CYRIBEX_Validation_String_Info
@@ -65,11 +65,11 @@ Partial Public Class SFrm_CustomerMain
                              ByVal e As System.EventArgs
                             )
         Dim IntLoop As Integer
-        Dim TmpClsCmbBoxInfo As CYRIBEXClass.CYRIBEX_Combobox_Info
+        Dim TmpClsCmbBoxInfo As CYRIBEXClass.NSD_Combobox_Info
         Try
             If Cls_CmbBoxList IsNot Nothing Then
                 For IntLoop = 0 To Cls_CmbBoxList.Count - 1
-                    TmpClsCmbBoxInfo = DirectCast(Cls_CmbBoxList(IntLoop), CYRIBEXClass.CYRIBEX_Combobox_Info)
+                    TmpClsCmbBoxInfo = DirectCast(Cls_CmbBoxList(IntLoop), CYRIBEXClass.NSD_Combobox_Info)
                     ' Only the first registered combo that matches the sender is handled.
                     If sender.Equals(TmpClsCmbBoxInfo.Cls_Cmb) = True Then
                         Try
@@ -93,11 +93,11 @@ Partial Public Class SFrm_CustomerMain
                               ByVal e As System.EventArgs
                           )
         Dim IntLoop As Integer
-        Dim TmpClsCmbBoxInfo As CYRIBEXClass.CYRIBEX_Combobox_Info
+        Dim TmpClsCmbBoxInfo As CYRIBEXClass.NSD_Combobox_Info
         Try
             If Cls_CmbBoxList IsNot Nothing Then
                 For IntLoop = 0 To Cls_CmbBoxList.Count - 1
-                    TmpClsCmbBoxInfo = DirectCast(Cls_CmbBoxList(IntLoop), CYRIBEXClass.CYRIBEX_Combobox_Info)
+                    TmpClsCmbBoxInfo = DirectCast(Cls_CmbBoxList(IntLoop), CYRIBEXClass.NSD_Combobox_Info)
                     If sender.Equals(TmpClsCmbBoxInfo.Cls_Cmb) = True Then
                         Try
                             If TmpClsCmbBoxInfo.Cls_BColorChangeCtrl IsNot Nothing Then
@@ -122,12 +122,12 @@ Partial Public Class SFrm_CustomerMain
     '---------------------------------------------------------------------------
     Private Sub Cmb_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim IntLoop As Integer
-        Dim TmpClsCmbBoxInfo As CYRIBEXClass.CYRIBEX_Combobox_Info
+        Dim TmpClsCmbBoxInfo As CYRIBEXClass.NSD_Combobox_Info
         Dim IntTmpSelectIndexVal As Integer
         Try
             If Cls_CmbBoxList IsNot Nothing Then
                 For IntLoop = 0 To Cls_CmbBoxList.Count - 1
-                    TmpClsCmbBoxInfo = DirectCast(Cls_CmbBoxList(IntLoop), CYRIBEXClass.CYRIBEX_Combobox_Info)
+                    TmpClsCmbBoxInfo = DirectCast(Cls_CmbBoxList(IntLoop), CYRIBEXClass.NSD_Combobox_Info)
                     If sender.Equals(TmpClsCmbBoxInfo.Cls_Cmb) = True Then
                         Try
                             IntTmpSelectIndexVal = DirectCast(sender, System.Windows.Forms.ComboBox).SelectedIndex
@@ -312,7 +312,7 @@ Partial Public Class SFrm_CustomerMain
                 End With
 
             ElseIf TypeOf TmpCtrlObj Is CYRIBEXCheckBox Then
-                Dim TmpCalcInfo As New CYRIBEXClass.CYRIBEX_CalcInfo
+                Dim TmpCalcInfo As New CYRIBEXClass.NSD_CalcInfo
                 With DirectCast(ClsRef_DInfo.Cls_CtrlList(IntVal_ChangeNo),
                                 CYRIBEXCheckBox)
                     ' The string is turned into a Boolean by CBoolean. Control types other than
@@ -488,7 +488,7 @@ Partial Public Class SFrm_CustomerMain
 
                 For IntFielddLoop = 0 To TmpStlGetStyle.Length - 1
                     '検索条件
-                    TmpStlGetStyle(IntFielddLoop) = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_GT_EQUAL
+                    TmpStlGetStyle(IntFielddLoop) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_GT_EQUAL
                 Next
 
                 '自動採番条件変更(検索to検索)
@@ -537,7 +537,7 @@ Partial Public Class SFrm_CustomerMain
                         ReDim TmpSearchKeyFields(IntSearchLoop).Item(IntFieldCnt - 1)
 
                         For IntFielddLoop = 0 To IntFieldCnt - 1
-                            TmpSearchKeyFields(IntSearchLoop).Item(IntFielddLoop) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+                            TmpSearchKeyFields(IntSearchLoop).Item(IntFielddLoop) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
 
                             With TmpSearchKeyFields(IntSearchLoop).Item(IntFielddLoop)
                                 .FieldName = CStr(Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo).FieldNames(IntFielddLoop).Clone)
@@ -693,7 +693,7 @@ Partial Public Class SFrm_CustomerMain
 
             For IntFielddLoop = 0 To TmpStlGetStyle.Length - 1
                 '検索条件
-                TmpStlGetStyle(IntFielddLoop) = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_EQUAL
+                TmpStlGetStyle(IntFielddLoop) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
             Next
 
             IntLoopCnt = 0
@@ -703,11 +703,11 @@ Partial Public Class SFrm_CustomerMain
                 ' over a suspended or deleted one with the same code.
                 Select Case IntLoopCnt
                     Case 0
-                        IntGetCmpUseKindSearchLoop = CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK
+                        IntGetCmpUseKindSearchLoop = CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK
                     Case 1
-                        IntGetCmpUseKindSearchLoop = CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_STOP
+                        IntGetCmpUseKindSearchLoop = CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_STOP
                     Case 2
-                        IntGetCmpUseKindSearchLoop = CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_DELETE
+                        IntGetCmpUseKindSearchLoop = CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_DELETE
                 End Select
                 ' The use kind becomes a two-digit prefix for the key. For example, a kind value
                 ' of 1 gives "01". PadLeft only pads and never truncates, so a value of 100 or
@@ -715,11 +715,11 @@ Partial Public Class SFrm_CustomerMain
                 StrUse = System.Convert.ToString(CInt(IntGetCmpUseKindSearchLoop)).PadLeft(2, "0"c)
                 '初回取得
                 '検索キーフィールド情報
-                TmpSearchKeyFields = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+                TmpSearchKeyFields = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
                 ReDim TmpSearchKeyFields.Item(IntFieldCnt - 1)
 
                 For IntFielddLoop = 0 To IntFieldCnt - 1
-                    TmpSearchKeyFields.Item(IntFielddLoop) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+                    TmpSearchKeyFields.Item(IntFielddLoop) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
 
                     With TmpSearchKeyFields.Item(IntFielddLoop)
                         .FieldName = CStr(Cls_FileInfo.SearchInfo(IntSearchInfoNo).FieldNames(IntFielddLoop).Clone)

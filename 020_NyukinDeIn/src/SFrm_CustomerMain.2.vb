@@ -1,5 +1,5 @@
-Imports CYRIBEXClass.CYRIBEX_ControlToBuffer_Info
-Imports CYRIBEXDataFile.CYRIBEX_DataFileInfo
+Imports CYRIBEXClass.NSD_ControlToBuffer_Info
+Imports CYRIBEXDataFile.NSD_DataFileInfo
 Imports CYRIBEXInputCommon
 Imports CYRIBEXSystemTable
 Imports CYRIBEXSystemTableWrite

@@ -344,7 +344,7 @@ Partial Public Class SFrm_CustomerMain
                     ' If no used table matches the customer file, IntCls_MainTableNo keeps its
                     ' earlier value. That value is later used as a table index and as an index
                     ' into the saved search key settings.
-                    If Cls_FileInfo.FileNo = CType(ClsPub_DataFile.UseTableName.Item(LintLoop), CYRIBEXDataFile.CYRIBEX_DataFileInfoName).FileNo Then
+                    If Cls_FileInfo.FileNo = CType(ClsPub_DataFile.UseTableName.Item(LintLoop), CYRIBEXDataFile.NSD_DataFileInfoName).FileNo Then
                         IntCls_MainTableNo = LintLoop
                         Exit For
                     End If
@@ -484,7 +484,7 @@ Partial Public Class SFrm_CustomerMain
 
                 ' NUD_DispData is left out of the scaling. The rate worked out here is stored for
                 ' the whole program in SngPub_DispSizeRate.
-                Using cCYRIBEX_CtrlState As New CYRIBEXClass.CYRIBEX_ControlStateInfo
+                Using cCYRIBEX_CtrlState As New CYRIBEXClass.NSD_ControlStateInfo
 
                     '初期化
                     Call cCYRIBEX_CtrlState.GetInitState(Me)
@@ -513,9 +513,9 @@ Partial Public Class SFrm_CustomerMain
                 Call RestTextStdFont()
 
                 'Fromをセンタリング[2008/10/21 追加]
-                Using cCYRIBEX_FormLocation As New CYRIBEXClass.CYRIBEX_WindowsStartPosition
+                Using cCYRIBEX_FormLocation As New CYRIBEXClass.NSD_WindowsStartPosition
                     '表示場所を設定する
-                    Call cCYRIBEX_FormLocation.SetPosition(Me, CYRIBEXClass.CYRIBEX_WindowsStartPosition.CYRIBEX_FORM_START_POSITION.POSITION_CENTER)
+                    Call cCYRIBEX_FormLocation.SetPosition(Me, CYRIBEXClass.NSD_WindowsStartPosition.NSD_FORM_START_POSITION.POSITION_CENTER)
                 End Using
 
                 '検索条件設定

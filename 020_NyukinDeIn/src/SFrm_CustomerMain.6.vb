@@ -550,9 +550,9 @@ Partial Public Class SFrm_CustomerMain
                             For I As Integer = 0 To .Obj_ClsData.Length - 1
                                 Select Case .Int_CtrlTableInfoList(I)
                                     Case SFrm_CustomerMain.CYRIBEX_PG_CtrlTableInfo.Table_CustomerOtodokeListInfo
-                                        SetOtodokeListCtrlToDataBuffer(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.Data_AND_ClearCtrl, .Int_CtrlTableInfoList(I), 0, .Obj_ClsData(I))
+                                        SetOtodokeListCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.Data_AND_ClearCtrl, .Int_CtrlTableInfoList(I), 0, .Obj_ClsData(I))
                                     Case Else
-                                        SetAnyCtrlToDataBuffer(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.ClearCtrl, .Int_CtrlTableInfoList(I), 0, .Obj_ClsData(I))
+                                        SetAnyCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.ClearCtrl, .Int_CtrlTableInfoList(I), 0, .Obj_ClsData(I))
                                 End Select
                             Next
                         End If
@@ -568,7 +568,7 @@ Partial Public Class SFrm_CustomerMain
                     ' here would skip every later step through the outer catch.
                     .Value = 0
                     ' The count label shows only records whose use kind is USE_OK.
-                    SetLbl_MaxDataCount(ClsPub_DataFile.GetDataCount(Cls_FileInfo, CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK))
+                    SetLbl_MaxDataCount(ClsPub_DataFile.GetDataCount(Cls_FileInfo, CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK))
                 End With
 
                 ' Only the list buttons of slip kinds this company uses are touched. Buttons of
@@ -710,7 +710,7 @@ Partial Public Class SFrm_CustomerMain
     Private Sub NUD_DispData_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles NUD_DispData.GotFocus
         Try
             DirectCast(sender, NumericUpDown).BackColor = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_InputTextBackColor
-            DirectCast(sender, NumericUpDown).Font = New Font(DirectCast(sender, NumericUpDown).Font.FontFamily, GetTextFontSize(CType(-1, CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE), CType(-1, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE)))
+            DirectCast(sender, NumericUpDown).Font = New Font(DirectCast(sender, NumericUpDown).Font.FontFamily, GetTextFontSize(CType(-1, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE), CType(-1, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE)))
             GB_Search.BorderColor = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_TitleForColor
             GB_Search.Refresh()
         Catch ex As Exception
@@ -721,8 +721,8 @@ Partial Public Class SFrm_CustomerMain
             DirectCast(sender, NumericUpDown).BackColor = Color.White
             ' The font is rebuilt only when the normal size is non-zero. A Font of size 0 would
             ' throw, and the catch would then skip the border reset below.
-            If GetTextFontSize(CType(-1, CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE), CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL) Then
-                DirectCast(sender, NumericUpDown).Font = New Font(DirectCast(sender, NumericUpDown).Font.FontFamily, GetTextFontSize(CType(-1, CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE), CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL))
+            If GetTextFontSize(CType(-1, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE), CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL) Then
+                DirectCast(sender, NumericUpDown).Font = New Font(DirectCast(sender, NumericUpDown).Font.FontFamily, GetTextFontSize(CType(-1, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE), CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL))
             End If
 
             GB_Search.BorderColor = Color.White
@@ -749,7 +749,7 @@ Partial Public Class SFrm_CustomerMain
                 NUD_DispData.Value = 1
             Else
                 '同じ場合変更しても変わらないので直接呼び出し
-                Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_First, 1)
+                Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First, 1)
 
             End If
 
@@ -815,7 +815,7 @@ Partial Public Class SFrm_CustomerMain
                     .Value = .Maximum
                 Else
                     '同じ場合変更しても変わらないので直接呼び出し
-                    Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum))
+                    Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum))
                 End If
             End With
         Catch ex As Exception

@@ -36,7 +36,7 @@ Partial Public Class SFrm_CustomerMain
 
     ''39808 作成
     Private Sub Init_CustomerOtodokeListControl(ByVal IntVal_Index As CYRIBEX_PG_CtrlTableInfo)
-        Dim ItemInfoClass As CYRIBEXClass.CYRIBEX_ControlToBuffer_Info = Nothing '追加時46072　20180209
+        Dim ItemInfoClass As CYRIBEXClass.NSD_ControlToBuffer_Info = Nothing '追加時46072　20180209
         Try
             '使用変数
             Dim IsMouseSetInfo As Boolean '46311追対応 追加時のコントロールの作成 20180301
@@ -86,7 +86,7 @@ Partial Public Class SFrm_CustomerMain
             ' returns for a text box field must be below it. A count of 0 yields an empty array.
             ReDim CtrlInfo.Cls_TextBox(FieldTextBoxMaxCount - 1)
 
-            ItemInfoClass = New CYRIBEXClass.CYRIBEX_ControlToBuffer_Info  '追加時46072　20180209
+            ItemInfoClass = New CYRIBEXClass.NSD_ControlToBuffer_Info  '追加時46072　20180209
             With ItemInfoClass
                 .SetTableNo = TableNo
                 .DataStyleNo = DataStyleNo
@@ -311,7 +311,7 @@ Partial Public Class SFrm_CustomerMain
     End Sub
 
     Private Sub Init_CustomerHyakaten1InfoControl(ByVal IntVal_Index As CYRIBEX_PG_CtrlTableInfo)
-        Dim ItemInfoClass As CYRIBEXClass.CYRIBEX_ControlToBuffer_Info = Nothing '追加時46072　20180209
+        Dim ItemInfoClass As CYRIBEXClass.NSD_ControlToBuffer_Info = Nothing '追加時46072　20180209
         Try
             '使用変数
             Dim IsMouseSetInfo As Boolean '46311追対応 追加時のコントロールの作成 20180301
@@ -393,7 +393,7 @@ Partial Public Class SFrm_CustomerMain
             ' returns for a text box field must be below it. A count of 0 yields an empty array.
             ReDim CtrlInfo.Cls_TextBox(FieldTextBoxMaxCount - 1)
 
-            ItemInfoClass = New CYRIBEXClass.CYRIBEX_ControlToBuffer_Info  '追加時46072　20180209
+            ItemInfoClass = New CYRIBEXClass.NSD_ControlToBuffer_Info  '追加時46072　20180209
             With ItemInfoClass
                 .SetTableNo = TableNo
                 .DataStyleNo = DataStyleNo

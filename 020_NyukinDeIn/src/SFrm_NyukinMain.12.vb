@@ -441,7 +441,7 @@ Partial Public Class SFrm_NyukinMain
     ''' DropDownComboButton用画像のセット
     ''' </summary>
     Private Sub Init_SetDropDownComboButtonImage()
-        Dim myControlInfo As CYRIBEXClass.CYRIBEX_ControlInfo
+        Dim myControlInfo As CYRIBEXClass.NSD_ControlInfo
 
         Try
             ' The image is loaded once and cached. If loading fails, the field stays Nothing, so
@@ -449,7 +449,7 @@ Partial Public Class SFrm_NyukinMain
             If Cls_DropDownComboButtonImage Is Nothing Then
                 myControlInfo = Nothing
                 Try
-                    myControlInfo = New CYRIBEXClass.CYRIBEX_ControlInfo
+                    myControlInfo = New CYRIBEXClass.NSD_ControlInfo
                     Cls_DropDownComboButtonImage = myControlInfo.GetDropDownComboButtonImage()
 
                 Catch ex As Exception

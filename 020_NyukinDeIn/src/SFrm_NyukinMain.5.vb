@@ -5,8 +5,8 @@ Imports Nyukin_DeIn.CYRIBEX_DenpyoDataInfo
 Imports Nyukin_DeIn.CYRIBEX_DenpyoDataInfo.CYRIBEX_D_PrintInfo
 Imports Nyukin_DeIn.CYRIBEX_DenpyoDataInfo.CYRIBEX_D_TableInfo
 Imports Nyukin_DeIn.CYRIBEXClass
-Imports Nyukin_DeIn.CYRIBEXClass.CYRIBEX_ControlFKeyInfo
-Imports Nyukin_DeIn.CYRIBEXClass.CYRIBEX_ControlFKeyInfo.CYRIBEX_ControlFKeyInfo_EnabledInfo
+Imports Nyukin_DeIn.CYRIBEXClass.NSD_ControlFKeyInfo
+Imports Nyukin_DeIn.CYRIBEXClass.NSD_ControlFKeyInfo.NSD_ControlFKeyInfo_EnabledInfo
 Imports Nyukin_DeIn.CYRIBEXControlMove
 Imports Nyukin_DeIn.CYRIBEXSystemTableWrite
 
@@ -42,7 +42,7 @@ Partial Public Class SFrm_NyukinMain
 
 
             'CYRIBEX_ControlStateInfo
-            Using WorkInfo As New CYRIBEXClass.CYRIBEX_ControlStateInfo
+            Using WorkInfo As New CYRIBEXClass.NSD_ControlStateInfo
 
                 ' GetInitState records the current layout before SetStateStyle resizes it.
                 ' NUD_DispData is registered in between so that it keeps its size.
@@ -135,7 +135,7 @@ Partial Public Class SFrm_NyukinMain
 
                 ' The image is loaded only while the field is Nothing. Init_End_StdControl clears
                 ' it at the end of each Init_Control.
-                Dim TmpClass As New CYRIBEXClass.CYRIBEX_ControlInfo
+                Dim TmpClass As New CYRIBEXClass.NSD_ControlInfo
 
                 Cls_DropDownComboButtonImage = TmpClass.GetDropDownComboButtonImage()
 
@@ -167,10 +167,10 @@ Partial Public Class SFrm_NyukinMain
             Me.TSMI_InputTxtSize_06.Tag = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_05
 
             'サイズ初期化
-            Me.TSMI_Size_Normal.Tag = CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STATE_NORMAL
+            Me.TSMI_Size_Normal.Tag = CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_NORMAL
             ' Each menu item's Tag holds the screen size style it stands for.
-            Me.TSMI_Size_Middle.Tag = CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STATE_MIDDLE
-            Me.TSMI_Size_Large.Tag = CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STATE_LARGE
+            Me.TSMI_Size_Middle.Tag = CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_MIDDLE
+            Me.TSMI_Size_Large.Tag = CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_LARGE
 
 
         Catch ex As Exception

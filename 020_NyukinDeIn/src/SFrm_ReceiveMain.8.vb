@@ -83,18 +83,18 @@ Partial Public Class SFrm_ReceiveMain
       Dim IntLocVal_SearchInfoNo As Integer                                                       '検索情報INDEX
       Dim IntLocVal_UseKindNo As Integer                                                          '使用区分カウント用
 
-      Dim ClsLocVal_SearchInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_DATA_NAME_INFO
-      Dim ClsLocVal_SearchKey As CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+      Dim ClsLocVal_SearchInfo As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO
+      Dim ClsLocVal_SearchKey As CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
 
-      Dim ClsLocVal_SearchStyle() As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE
+      Dim ClsLocVal_SearchStyle() As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE
       Dim IntLocVal_StyleCount As Integer, IntLocVal_KeyCount As Integer
       Dim BlnLocVal_SearchData As Boolean                                                         '検索キー取得
-      Dim ClsLocVal_ArmInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_ARGUMENT_INFO
-      Dim ClsLocVal_SearchKeyBuff() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo
+      Dim ClsLocVal_ArmInfo As CYRIBEXDataFile.NSD_SEARCH_ARGUMENT_INFO
+      Dim ClsLocVal_SearchKeyBuff() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo
 
       Dim IntLocVal_ReadCount As Integer
 
-      Dim UseKind As CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND
+      Dim UseKind As CYRIBEXDataFile.NSD_DATA_USE_KIND
       Dim StrLocVal_Data As String
 
       Dim ClsLocVal_DataInfo As Object
@@ -110,7 +110,7 @@ Partial Public Class SFrm_ReceiveMain
       ReDim ClsLocVal_SearchStyle(IntLocVal_KeyCount - 1)
       For IntLocVal_StyleCount = 0 To ClsLocVal_SearchStyle.Length - 1
         ' GET_EQUAL asks for an exact match on every key field.
-        ClsLocVal_SearchStyle(IntLocVal_StyleCount) = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_EQUAL
+        ClsLocVal_SearchStyle(IntLocVal_StyleCount) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
       Next
 
       ' Each use kind is tried in turn: OK, then stopped, then deleted. The first kind that yields
@@ -118,19 +118,19 @@ Partial Public Class SFrm_ReceiveMain
       For IntLocVal_UseKindNo = 0 To 2
         Select Case IntLocVal_UseKindNo
           Case 0
-            UseKind = CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK
+            UseKind = CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK
           Case 1
-            UseKind = CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_STOP
+            UseKind = CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_STOP
           Case 2
-            UseKind = CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_DELETE
+            UseKind = CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_DELETE
         End Select
         ' The search value is the use kind as a two-digit, zero-padded number followed by the
         ' caller's data. For example, a kind whose value is 1 and data "123" give "01123".
         StrLocVal_Data = Convert.ToString(CInt(UseKind)).PadLeft(2, "0"c)
-        ClsLocVal_SearchKey = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+        ClsLocVal_SearchKey = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
         ReDim ClsLocVal_SearchKey.Item(IntLocVal_KeyCount - 1)
         For IntLocVal_Count = 0 To IntLocVal_KeyCount - 1
-          ClsLocVal_SearchKey.Item(IntLocVal_Count) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+          ClsLocVal_SearchKey.Item(IntLocVal_Count) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
           With ClsLocVal_SearchKey.Item(IntLocVal_Count)
             .FieldName = CStr(Cls_FileInfo.SearchInfo(IntLocVal_SearchInfoNo).FieldNames(IntLocVal_Count).Clone)
             ReDim .SearchData(0)
@@ -140,7 +140,7 @@ Partial Public Class SFrm_ReceiveMain
         Next
 
         ClsLocVal_DataInfo = ClsPub_DataFile.SetDataClassSearchKeyData(Cls_FileInfo, ClsLocVal_SearchKey)
-        ClsLocVal_ArmInfo = New CYRIBEXDataFile.CYRIBEX_SEARCH_ARGUMENT_INFO
+        ClsLocVal_ArmInfo = New CYRIBEXDataFile.NSD_SEARCH_ARGUMENT_INFO
         ClsLocVal_ArmInfo = ClsPub_DataFile.GetArgumentInfo(Cls_FileInfo, _
                                                             IntLocVal_SearchInfoNo, _
                                                             0, _
@@ -156,7 +156,7 @@ Partial Public Class SFrm_ReceiveMain
                                                                      ClsLocVal_SearchInfo, _
                                                                      IntLocVal_SearchInfoNo, _
                                                                      ClsLocVal_SearchKeyBuff, IntLocVal_ReadCount, _
-                                                                     CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, _
+                                                                     CYRIBEXDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, _
                                                                      False)
         If BlnLocVal_SearchData = True Then
           If ClsLocVal_SearchKeyBuff IsNot Nothing Then
@@ -187,21 +187,21 @@ Partial Public Class SFrm_ReceiveMain
     Dim SngLocVal_No As Single = 0
 
     '検証条件：削除を除かない。
-    Dim UseKind As CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND
+    Dim UseKind As CYRIBEXDataFile.NSD_DATA_USE_KIND
     '変数宣言
     Dim IntLocVal_Count As Integer, IntLocVal_Loop As Integer                                   'カウント用
     Dim IntLocVal_SearchInfoNo As Integer                                                       '検索情報INDEX
     Dim IntLocVal_UseKindNo As Integer                                                          '使用区分カウント用
 
     '検索キー情報
-    Dim ClsLocVal_SearchInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_DATA_NAME_INFO
-    Dim ClsLocVal_SearchKey() As CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+    Dim ClsLocVal_SearchInfo As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO
+    Dim ClsLocVal_SearchKey() As CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
 
-    Dim ClsLocVal_SearchStyle() As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE
+    Dim ClsLocVal_SearchStyle() As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE
     Dim IntLocVal_StyleCount As Integer, IntLocVal_KeyCount As Integer
     Dim BlnLocVal_SearchData As Boolean                                                         '検索キー取得
-    Dim ClsLocVal_ArmInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_ARGUMENT_INFO
-    Dim ClsLocVal_SearchKeyBuff() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo
+    Dim ClsLocVal_ArmInfo As CYRIBEXDataFile.NSD_SEARCH_ARGUMENT_INFO
+    Dim ClsLocVal_SearchKeyBuff() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo
 
     Dim IntLocVal_ReadCount As Integer
 
@@ -227,17 +227,17 @@ Partial Public Class SFrm_ReceiveMain
         For IntLocVal_StyleCount = 0 To ClsLocVal_SearchStyle.Length - 1
           ' GET_LT on every field makes this a less-than search, unlike the exact search in
           ' GetSearchOneDataNo.
-          ClsLocVal_SearchStyle(IntLocVal_StyleCount) = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_LT
+          ClsLocVal_SearchStyle(IntLocVal_StyleCount) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_LT
         Next
 
         For IntLocVal_UseKindNo = 0 To 2
           Select Case IntLocVal_UseKindNo
             Case 0
-              UseKind = CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK
+              UseKind = CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK
             Case 1
-              UseKind = CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_STOP
+              UseKind = CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_STOP
             Case 2
-              UseKind = CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_DELETE
+              UseKind = CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_DELETE
           End Select
 
           ReDim UseKindArray(1)
@@ -249,10 +249,10 @@ Partial Public Class SFrm_ReceiveMain
 
           ReDim ClsLocVal_SearchKey(1)
           For IntLocVal_Loop = 0 To ClsLocVal_SearchKey.Length - 1
-            ClsLocVal_SearchKey(IntLocVal_Loop) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+            ClsLocVal_SearchKey(IntLocVal_Loop) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
             ReDim ClsLocVal_SearchKey(IntLocVal_Loop).Item(IntLocVal_KeyCount - 1)
             For IntLocVal_Count = 0 To IntLocVal_KeyCount - 1
-              ClsLocVal_SearchKey(IntLocVal_Loop).Item(IntLocVal_Count) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+              ClsLocVal_SearchKey(IntLocVal_Loop).Item(IntLocVal_Count) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
               With ClsLocVal_SearchKey(IntLocVal_Loop).Item(IntLocVal_Count)
                 .FieldName = CStr(Cls_FileInfo.SearchInfo(IntLocVal_SearchInfoNo).FieldNames(IntLocVal_Count).Clone)
                 ReDim .SearchData(0)
@@ -264,7 +264,7 @@ Partial Public Class SFrm_ReceiveMain
           ReDim ClsLocVal_DataInfo(1)
           ClsLocVal_DataInfo(0) = ClsPub_DataFile.SetDataClassSearchKeyData(Cls_FileInfo, ClsLocVal_SearchKey(0))
           ClsLocVal_DataInfo(1) = ClsPub_DataFile.SetDataClassSearchKeyData(Cls_FileInfo, ClsLocVal_SearchKey(1))
-          ClsLocVal_ArmInfo = New CYRIBEXDataFile.CYRIBEX_SEARCH_ARGUMENT_INFO
+          ClsLocVal_ArmInfo = New CYRIBEXDataFile.NSD_SEARCH_ARGUMENT_INFO
           ClsLocVal_ArmInfo = ClsPub_DataFile.GetArgumentInfo(Cls_FileInfo, _
                                                               IntLocVal_SearchInfoNo, _
                                                               0, _
@@ -280,7 +280,7 @@ Partial Public Class SFrm_ReceiveMain
                                                                        ClsLocVal_SearchInfo, _
                                                                        IntLocVal_SearchInfoNo, _
                                                                        ClsLocVal_SearchKeyBuff, IntLocVal_ReadCount, _
-                                                                       CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, _
+                                                                       CYRIBEXDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, _
                                                                        False)
           If BlnLocVal_SearchData = True Then
             If ClsLocVal_SearchKeyBuff IsNot Nothing Then
@@ -355,13 +355,13 @@ Partial Public Class SFrm_ReceiveMain
 
           If .ShowDialog(Me) = DialogResult.OK Then
             '検索キー情報返却
-            Cls_SearchKeyList = CType(.SearchKeyList.Clone, CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo())
+            Cls_SearchKeyList = CType(.SearchKeyList.Clone, CYRIBEXDataFile.NSD_DATA_SearchKeyInfo())
             With NUD_DispData
               SetLbl_MaxDataCount(Cls_SearchKeyList.Length)
               ' Setting Value raises ValueChanged only when the value actually changes. When it is
               ' already 1, the first entry is shown directly instead.
               If .Value = 1 Then
-                Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_First, 0)
+                Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First, 0)
               Else
                 .Value = 1
               End If
@@ -529,7 +529,7 @@ Partial Public Class SFrm_ReceiveMain
     '変数宣言
     Dim SetTSMI() As Boolean                                                                    'メニュー選択
 
-    Dim SetDispSize As CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE
+    Dim SetDispSize As CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE
     Dim SetTextSize As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE
 
     Dim IntCount As Integer
@@ -540,7 +540,7 @@ Partial Public Class SFrm_ReceiveMain
       ' slot has no menu item.
       ReDim SetTSMI(3)
       For IntCount = 0 To SetTSMI.Length - 1
-        SetTSMI(IntCount) = CBool(If(SetDispSize = CType(IntCount, CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE), True, False))
+        SetTSMI(IntCount) = CBool(If(SetDispSize = CType(IntCount, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE), True, False))
       Next
       TSMI_Size_Normal.Checked = SetTSMI(0)
       TSMI_Size_Middle.Checked = SetTSMI(1)
@@ -606,7 +606,7 @@ Partial Public Class SFrm_ReceiveMain
     Try
       ' The font size is the same for every box. Only the family of each box's current font is
       ' kept.
-      SngLocVal_HomeFontSize = GetTextFontSize(CType(-1, CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE),
+      SngLocVal_HomeFontSize = GetTextFontSize(CType(-1, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE),
                                                CType(-1, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE))
 
       '画面作成
@@ -668,7 +668,7 @@ Partial Public Class SFrm_ReceiveMain
         ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, ClsPub_PgInfo)
         '表示サイズ
         ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize = _
-        CType(CType(sender, ToolStripMenuItem).Tag, CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE)
+        CType(CType(sender, ToolStripMenuItem).Tag, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE)
         ' The new screen size is saved after the first Yes, even if the restart is declined. It
         ' then takes effect at the next start.
         WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, True)
@@ -726,7 +726,7 @@ Partial Public Class SFrm_ReceiveMain
                                              Nothing) = True Then
               ' The record read is cast to the CYRIBEXTbl_OtodokeInfo table type, and every
               ' control is refreshed from it.
-              SetCtrlToDataBuffer(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.SET_BUFFER_ALL, CType(ClsLocVal_Tbl, CYRIBEXSystemTable.CYRIBEXTbl_OtodokeInfo))
+              SetCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.SET_BUFFER_ALL, CType(ClsLocVal_Tbl, CYRIBEXSystemTable.CYRIBEXTbl_OtodokeInfo))
               SetLbl_EditKind()
             End If
           End If

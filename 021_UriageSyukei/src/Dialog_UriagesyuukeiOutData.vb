@@ -24,7 +24,7 @@ Public Class Dialog_UriagesyuukeiOutData
     Public Delegate Sub DGV_Data_RefreshEventHandler()
 
     'データコントロール
-    Private Shared Cls_ControlInfo As CYRIBEXClass.CYRIBEX_ControlInfo = Nothing
+    Private Shared Cls_ControlInfo As CYRIBEXClass.NSD_ControlInfo = Nothing
     'データ更新中フラグ
     Private Shared BlnCls_DGV_Data_BeginUpdate As Boolean = False
 

@@ -127,7 +127,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
                             ' This is an exact match on the code. It is set after
                             ' SetSearchArgumentInfo, so it is the style in place when the lookup
                             ' runs.
-                            .IntCls_GetStyle(0) = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_EQUAL
+                            .IntCls_GetStyle(0) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
                         End With
 
 
@@ -143,7 +143,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
                             AddHandler Mdl_Common.ClsPub_DataFile.Event_SearchOneDataCheck, AddressOf SearchOneDataCheckEventHandler
                             AddHandler Mdl_Common.ClsPub_DataFile.Event_SearchGetOneData, AddressOf SearchGetCustomerOneDataEventHandler
                             Try
-                                BlnWork_OK = Mdl_Common.ClsPub_DataFile.GetInputSearchKeyData(.Cls_SearchArgumentInfo, .IntCls_GetStyle, .IntCls_GetEndStyle, .Cls_FSearchInfo, .IntCls_SearchInfoNo, .Cls_SearchKeyList, IntLoop_Cnt2, CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False)
+                                BlnWork_OK = Mdl_Common.ClsPub_DataFile.GetInputSearchKeyData(.Cls_SearchArgumentInfo, .IntCls_GetStyle, .IntCls_GetEndStyle, .Cls_FSearchInfo, .IntCls_SearchInfoNo, .Cls_SearchKeyList, IntLoop_Cnt2, CYRIBEXDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False)
                             Catch ex As Exception
                             Finally
                                 RemoveHandler Mdl_Common.ClsPub_DataFile.Event_SearchGetOneData, AddressOf SearchGetCustomerOneDataEventHandler
