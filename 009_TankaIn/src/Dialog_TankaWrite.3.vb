@@ -32,7 +32,7 @@ Partial Public Class Dialog_TankaWrite
             ' Catch below then returns Nothing instead of a value.
             Select Case Obj.GetOneFieldType(Val_Field)
                 ' An unknown field type is converted as a Byte.
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Unknown
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Unknown
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToByte("0")
@@ -45,10 +45,10 @@ Partial Public Class Dialog_TankaWrite
 
                 ' Enum fields are converted as Byte, so an enum value above 255 overflows and the
                 ' result is Nothing.
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Enum
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Enum
                     Rtn_Obj = Convert.ToByte(ObjVal_Data)
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Byte
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Byte
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToByte("0")
@@ -59,7 +59,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToByte(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_SByte
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_SByte
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToSByte("0")
@@ -70,7 +70,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToSByte(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UShort
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UShort
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToUInt16("0")
@@ -81,7 +81,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToUInt16(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Short
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Short
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToInt16("0")
@@ -92,7 +92,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToInt16(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UInteger
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UInteger
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToUInt32("0")
@@ -103,7 +103,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToUInt32(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Integer
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Integer
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToInt32("0")
@@ -117,7 +117,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToInt32(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_ULong
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_ULong
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToUInt64("0")
@@ -128,7 +128,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToUInt64(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Long
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Long
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToInt64("0")
@@ -139,7 +139,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToInt64(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Single
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Single
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToSingle("0")
@@ -150,7 +150,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToSingle(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Double
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Double
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToDouble("0")
@@ -163,16 +163,16 @@ Partial Public Class Dialog_TankaWrite
 
                 ' Convert.ToChar throws on an empty or multi-character string, so those inputs
                 ' give Nothing.
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Char
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Char
                     Rtn_Obj = Convert.ToChar(ObjVal_Data)
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_String
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_String
                     Rtn_Obj = Convert.ToString(ObjVal_Data)
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Boolean
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Boolean
                     Rtn_Obj = Mdl_Common.IsBool(ObjVal_Data, False)
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Date
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Date
                     ' With the flag set, dates come back as formatted strings, not as DateTime.
                     ' The caller must expect either type.
                     If BlnVal_DateChangeString = True Then
@@ -183,7 +183,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToDateTime(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Datetime
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Datetime
                     If BlnVal_DateChangeString = True Then
                         Dim ClsDate As New CYRIBEXDate
                         Rtn_Obj = ClsDate.DateFormat(Convert.ToDateTime(ObjVal_Data), "yyyy/MM/dd HH:mm:ss")
@@ -192,7 +192,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToDateTime(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Decimal
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Decimal
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToDecimal("0")
@@ -203,7 +203,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToDecimal(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Int16
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Int16
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = System.Convert.ToInt16("0")
@@ -214,7 +214,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = System.Convert.ToInt16(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Int32
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Int32
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToInt32("0")
@@ -225,7 +225,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToInt32(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Int64
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Int64
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToInt64("0")
@@ -236,7 +236,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToInt64(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UInt16
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UInt16
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToUInt16("0")
@@ -247,7 +247,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToUInt16(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UInt32
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UInt32
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToUInt32("0")
@@ -258,7 +258,7 @@ Partial Public Class Dialog_TankaWrite
                         Rtn_Obj = Convert.ToUInt32(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UInt64
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UInt64
                     If TypeOf (ObjVal_Data) Is String Then
                         If String.IsNullOrEmpty(CStr(ObjVal_Data)) = True Then
                             Rtn_Obj = Convert.ToUInt64("0")
@@ -270,10 +270,10 @@ Partial Public Class Dialog_TankaWrite
                     End If
 
                 ' Pointer-sized fields are passed through without conversion or type check.
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Intptr
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Intptr
                     Rtn_Obj = ObjVal_Data
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UIntptr
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UIntptr
                     Rtn_Obj = ObjVal_Data
 
                 ' Any other field type returns Nothing.

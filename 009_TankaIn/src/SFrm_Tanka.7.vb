@@ -32,7 +32,7 @@ Partial Public Class SFrm_Tanka
             cls_FldInfo = New CYRIBEXStrcInfo
             Select Case cls_FldInfo.GetOneFieldType(Val_Field)
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Unknown
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Unknown
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             ' An empty or Nothing string is mapped to zero by hand because
@@ -48,12 +48,12 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToByte(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Enum
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Enum
                     ' Enum fields are stored as Byte, so an enum value above 255 overflows and the
                     ' result is Nothing. Empty strings are not special-cased here, so "" also
                     ' yields Nothing.
                     objReturn = Convert.ToByte(ObjVal_Data)
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Byte
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Byte
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToByte("0")
@@ -64,7 +64,7 @@ Partial Public Class SFrm_Tanka
                         objReturn = Convert.ToByte(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_SByte
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_SByte
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToSByte("0")
@@ -74,7 +74,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToSByte(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UShort
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UShort
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToUInt16("0")
@@ -84,7 +84,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToUInt16(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Short
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Short
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToInt16("0")
@@ -94,7 +94,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToInt16(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UInteger
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UInteger
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToUInt32("0")
@@ -104,7 +104,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToUInt32(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Integer
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Integer
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToInt32("0")
@@ -114,7 +114,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToInt32(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_ULong
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_ULong
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToUInt64("0")
@@ -124,7 +124,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToUInt64(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Long
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Long
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToInt64("0")
@@ -134,7 +134,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToInt64(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Single
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Single
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToSingle("0")
@@ -146,7 +146,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToSingle(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Double
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Double
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToDouble("0")
@@ -156,13 +156,13 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToDouble(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Char
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Char
                     objReturn = Convert.ToChar(ObjVal_Data)
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_String
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_String
                     objReturn = Convert.ToString(ObjVal_Data)
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Boolean
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Boolean
                     objReturn = IsBool(ObjVal_Data, False)
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Date
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Date
                     If BlnVal_DateChangeString Then
                         Dim date_Cls As New CYRIBEXDate
                         ' With BlnVal_DateChangeString the result is a formatted String, not a
@@ -172,7 +172,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToDateTime(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Datetime
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Datetime
                     If BlnVal_DateChangeString Then
                         Dim date_Cls As New CYRIBEXDate
                         objReturn = date_Cls.DateFormat(Convert.ToDateTime(ObjVal_Data), "yyyy/MM/dd HH:mm:ss")
@@ -180,7 +180,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToDateTime(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Decimal
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Decimal
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToDecimal("0")
@@ -191,7 +191,7 @@ Partial Public Class SFrm_Tanka
                         objReturn = Convert.ToDecimal(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Int16
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Int16
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToInt16("0")
@@ -201,7 +201,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToInt16(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Int32
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Int32
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToInt32("0")
@@ -211,7 +211,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToInt32(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Int64
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Int64
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToInt64("0")
@@ -221,7 +221,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToInt64(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UInt16
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UInt16
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToUInt16("0")
@@ -231,7 +231,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToUInt16(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UInt32
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UInt32
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToUInt32("0")
@@ -241,7 +241,7 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToUInt32(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UInt64
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UInt64
                     If TypeOf ObjVal_Data Is String Then
                         If String.IsNullOrEmpty(CType(ObjVal_Data, String)) Then
                             objReturn = Convert.ToUInt64("0")
@@ -251,11 +251,11 @@ Partial Public Class SFrm_Tanka
                     Else
                         objReturn = Convert.ToUInt64(ObjVal_Data)
                     End If
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Intptr
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Intptr
                     ' Pointer-sized types are returned as given, with no conversion or range
                     ' check.
                     objReturn = ObjVal_Data
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UIntptr
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UIntptr
                     objReturn = ObjVal_Data
             End Select
 

@@ -32,7 +32,7 @@ Partial Public Class SFrm_GoodsMain
             Select Case Cls_StrcInfo.GetOneFieldType(Val_Field)
 
                 ' Unknown field types are handled exactly like Byte.
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Unknown
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Unknown
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -48,12 +48,12 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToByte(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Enum
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Enum
                     ' Enum values are narrowed to Byte, so anything outside 0 to 255 throws and
                     ' yields Nothing.
                     Obj_Data = Convert.ToByte(ObjVal_Data)
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Byte
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Byte
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -66,7 +66,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToByte(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_SByte
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_SByte
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -79,7 +79,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToSByte(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UShort
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UShort
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -92,7 +92,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToUInt16(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Short
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Short
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -105,7 +105,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToInt16(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UInteger
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UInteger
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -118,7 +118,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToUInt32(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Integer
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Integer
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -134,7 +134,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToInt32(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_ULong
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_ULong
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -147,7 +147,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToUInt64(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Long
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Long
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -160,7 +160,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToInt64(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Single
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Single
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -173,7 +173,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToSingle(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Double
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Double
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -186,20 +186,20 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToDouble(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Char
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Char
                     ' Convert.ToChar on a string needs exactly one character. Empty or longer text
                     ' throws, so the result is Nothing.
                     Obj_Data = Convert.ToChar(ObjVal_Data)
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_String
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_String
                     ' Convert.ToString turns Nothing into an empty string, so a String field never
                     ' receives Nothing from this case.
                     Obj_Data = Convert.ToString(ObjVal_Data)
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Boolean
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Boolean
                     Obj_Data = IsBool(ObjVal_Data, False)
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Date
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Date
 
                     If BlnVal_DateChangeString = True Then
                         Dim Cls_CYRIBEXDate As CYRIBEXDate = Nothing 'NSD日付検査クラス
@@ -214,7 +214,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToDateTime(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Datetime
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Datetime
 
                     If BlnVal_DateChangeString = True Then
                         Dim Cls_CYRIBEXDate As CYRIBEXDate = Nothing 'NSD日付検査クラス
@@ -226,7 +226,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToDateTime(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Decimal
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Decimal
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -241,7 +241,7 @@ Partial Public Class SFrm_GoodsMain
 
                 ' These cases convert the same way as the Short, Integer, Long and unsigned cases
                 ' above.
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Int16
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Int16
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -254,7 +254,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToInt16(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Int32
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Int32
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -267,7 +267,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToInt32(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Int64
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Int64
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -280,7 +280,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToInt64(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UInt16
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UInt16
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -293,7 +293,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToUInt16(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UInt32
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UInt32
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -306,7 +306,7 @@ Partial Public Class SFrm_GoodsMain
                         Obj_Data = Convert.ToUInt32(ObjVal_Data)
                     End If
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UInt64
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UInt64
 
                     If TypeOf ObjVal_Data Is String Then
 
@@ -321,10 +321,10 @@ Partial Public Class SFrm_GoodsMain
 
                 ' Pointer-sized fields get the value passed through with no conversion or range
                 ' check.
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_Intptr
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_Intptr
                     Obj_Data = ObjVal_Data
 
-                Case CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_UIntptr
+                Case CYRIBEXStrcInfo.NSD_FieldType.Type_UIntptr
                     Obj_Data = ObjVal_Data
 
             End Select

@@ -159,10 +159,10 @@ Partial Public Class NSDDataFile
                                 Dim StrLoc_Fields() As String = StrLoc_SearchKeyNames(m).Split("+"c)
                                 ReDim Preserve ClsLoc_SearchDataNameInfo.FieldSize(IntLoc_SearchKeyCount)
                                 Dim ClsLoc_FieldInfo As FieldInfo = ClsVal_DataFileInfo.FileType(0).GetField(StrLoc_Fields(0))
-                                ClsLoc_SearchDataNameInfo.FieldSize(IntLoc_SearchKeyCount) = ClsLoc_StcInfo.GetOneFieldSize(ClsLoc_FieldInfo, CYRIBEXStrcInfo.CYRIBEX_Field_Size_Style.FieldSize, ClsLoc_DataStyle, Nothing)
+                                ClsLoc_SearchDataNameInfo.FieldSize(IntLoc_SearchKeyCount) = ClsLoc_StcInfo.GetOneFieldSize(ClsLoc_FieldInfo, CYRIBEXStrcInfo.NSD_Field_Size_Style.FieldSize, ClsLoc_DataStyle, Nothing)
 
                                 ReDim Preserve ClsLoc_SearchDataNameInfo.FieldDataSize(IntLoc_SearchKeyCount)
-                                ClsLoc_SearchDataNameInfo.FieldDataSize(IntLoc_SearchKeyCount) = ClsLoc_StcInfo.GetOneFieldSize(ClsLoc_FieldInfo, CYRIBEXStrcInfo.CYRIBEX_Field_Size_Style.DataSize, ClsLoc_DataStyle, Nothing)
+                                ClsLoc_SearchDataNameInfo.FieldDataSize(IntLoc_SearchKeyCount) = ClsLoc_StcInfo.GetOneFieldSize(ClsLoc_FieldInfo, CYRIBEXStrcInfo.NSD_Field_Size_Style.DataSize, ClsLoc_DataStyle, Nothing)
 
                                 ReDim Preserve ClsLoc_SearchDataNameInfo.DataStyle(IntLoc_SearchKeyCount)
                                 ' Stores ClsLoc_DataStyle as it stands after the size calls above.
@@ -654,8 +654,8 @@ Partial Public Class NSDDataFile
                                     Else
                                         ClsLoc_SubFieldInfo = ClsVal_FileInfo.FileClass.GetType.GetField(StrLoc_Fields(StrFLoc_loopTo))
                                     End If
-                                    Dim FieldType As CYRIBEXStrcInfo.CYRIBEX_FieldType = ClsLoc_StcInfo.GetOneFieldType(ClsLoc_SubFieldInfo)
-                                    If FieldType = CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_String Then
+                                    Dim FieldType As CYRIBEXStrcInfo.NSD_FieldType = ClsLoc_StcInfo.GetOneFieldType(ClsLoc_SubFieldInfo)
+                                    If FieldType = CYRIBEXStrcInfo.NSD_FieldType.Type_String Then
                                         ClsLoc_SubFieldInfo.SetValue(clsocs_Data, Nothing)
                                     End If
                                 Next

@@ -124,7 +124,7 @@ Partial Public Class NSDDataFile
                     ' is read or written.
                     IntPrv_DataBlockInfo_Size +=
                         ClsLoc_StrcInfo.GetOneFieldSize(ClsLoc_OneDataFieldInfo,
-                                                        CYRIBEXStrcInfo.CYRIBEX_Field_Size_Style.FieldSize,
+                                                        CYRIBEXStrcInfo.NSD_Field_Size_Style.FieldSize,
                                                         ClsLoc_EnumDataType,
                                                         Nothing)
                 Next
@@ -135,7 +135,7 @@ Partial Public Class NSDDataFile
                 For Each ClsLoc_OneDataFieldInfo In .GetType.GetFields
                     IntPrv_SearchDataBlockInfo_Size +=
                         ClsLoc_StrcInfo.GetOneFieldSize(ClsLoc_OneDataFieldInfo,
-                                                        CYRIBEXStrcInfo.CYRIBEX_Field_Size_Style.FieldSize,
+                                                        CYRIBEXStrcInfo.NSD_Field_Size_Style.FieldSize,
                                                         ClsLoc_EnumDataType,
                                                         Nothing)
                 Next
