@@ -411,7 +411,7 @@ tugi_setei:
                     ' Each list is sorted by its key before any position is taken from it.
                     For I = 0 To ObjaryData.Length - 1
                         If ObjaryData(I) Is Nothing = False Then
-                            Using DataSort As New CYRIBEXSort.CYRIBEXArrayListDataSort
+                            Using DataSort As New CYRIBEXSort.NSDArrayListDataSort
                                 With DataSort
                                     .List = DirectCast(ObjaryData(I), ArrayList)
                                     .ShellSort_ItemInt32Sort()

@@ -160,6 +160,17 @@ Module Mdl_LowLevelFunction
         Return BlnRtn
     End Function
 
+    ''' <summary>文字列の一部を取り出す(長さ 0 は開始位置から最後まで、範囲外は取れる分だけ、Nothing は空文字)</summary>
+    Public Function NSDSubstring(ByVal StrVal_Data As String, ByVal IntVal_Start As Integer, ByVal IntVal_Length As Integer) As String
+        If String.IsNullOrEmpty(StrVal_Data) Then Return ""
+        If IntVal_Start < 0 Then IntVal_Start = 0
+        If IntVal_Start >= StrVal_Data.Length Then Return ""
+        If IntVal_Length <= 0 OrElse IntVal_Start + IntVal_Length > StrVal_Data.Length Then
+            Return StrVal_Data.Substring(IntVal_Start)
+        End If
+        Return StrVal_Data.Substring(IntVal_Start, IntVal_Length)
+    End Function
+
     ''' <summary>文字の種類を取得する(先頭の１文字で判定)</summary>
     Public Function GetStringStyle(ByVal StrVal_Data As String) As NSD_STRING_STYLE
         If String.IsNullOrEmpty(StrVal_Data) Then Return NSD_STRING_STYLE.STRING_STYLE_NOMAL
