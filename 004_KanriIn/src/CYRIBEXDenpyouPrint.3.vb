@@ -99,7 +99,7 @@ Partial Public Class CYRIBEXDenpyouPrint
                     ' From here on, font, size, limits and formats come from ClsVal_PrintItem2,
                     ' while the rows and offsets come from ClsVal_PrintItem.
                     With ClsVal_PrintItem2
-                        Dim ClsType_FontInfo As New CYRIBEX_FontInfo.CYRIBEXFontInfo
+                        Dim ClsType_FontInfo As New CYRIBEX_FontInfo.NSDFontInfo
                         If .Cls_Font Is Nothing Then
                             ' When the item has no font of its own, the shared form font is used.
                             ClsType_FontInfo = ClsPub_AllFont.Clone()

@@ -6,7 +6,7 @@ Partial Public Class CYRIBEXUriageDenpyou
     '      Out:消費税率設定INDEX
     Public Function GetTaxIndex(ByVal DateVal_Day As Date) As Integer
         Dim ClsDate As CYRIBEXDate
-        Dim ClsDateDiff As CYRIBEXDate.CYRIBEXDateDiff
+        Dim ClsDateDiff As CYRIBEXDate.NSDDateDiff
         Dim IntLoopCount As Integer
         Dim DateVal_TaxDay As Date
 
@@ -17,7 +17,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         ClsDateDiff = Nothing
         Try
             ClsDate = New CYRIBEXDate
-            ClsDateDiff = New CYRIBEXDate.CYRIBEXDateDiff
+            ClsDateDiff = New CYRIBEXDate.NSDDateDiff
 
             ' Every item whose start date is on or before the day overwrites the result, so the
             ' last matching index in array order wins, not the first. With items 1 and 2 both

@@ -28,7 +28,7 @@ Partial Public Class SFrm_Tanka
             Dim I As Integer
             Dim J As Integer
             Dim IntLoop_Loop As Integer
-            Dim ClsLast_EndInfo As CYRIBEX_ControlFKeyInfo.CYRIBEX_ControlFKeyInfo_EnabledInfo
+            Dim ClsLast_EndInfo As CYRIBEX_ControlFKeyInfo.NSD_ControlFKeyInfo_EnabledInfo
 
 
             '前回の検索番号を記憶
@@ -154,7 +154,7 @@ Partial Public Class SFrm_Tanka
                         .InputTextChangeWidth = False
                         .InputTextSize = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize
 
-                        ClsLast_EndInfo = New CYRIBEX_ControlFKeyInfo.CYRIBEX_ControlFKeyInfo_EnabledInfo
+                        ClsLast_EndInfo = New CYRIBEX_ControlFKeyInfo.NSD_ControlFKeyInfo_EnabledInfo
 
 
                         With ClsLast_EndInfo

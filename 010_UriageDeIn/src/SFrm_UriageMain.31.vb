@@ -364,12 +364,12 @@ Partial Public Class SFrm_UriageMain
     Private Sub Calc_Tax()
 
         Dim ClsLocal_CYRIBEXDate As CYRIBEXDate = Nothing
-        Dim ClsLocal_CYRIBEXDateDiff As CYRIBEXDate.CYRIBEXDateDiff = Nothing
+        Dim ClsLocal_CYRIBEXDateDiff As CYRIBEXDate.NSDDateDiff = Nothing
 
         Try
 
             ClsLocal_CYRIBEXDate = New CYRIBEXDate
-            ClsLocal_CYRIBEXDateDiff = New CYRIBEXDate.CYRIBEXDateDiff
+            ClsLocal_CYRIBEXDateDiff = New CYRIBEXDate.NSDDateDiff
 
             Dim ClsLocal_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
             ' With no slip kind selected, this is Nothing and the exception is swallowed, so no

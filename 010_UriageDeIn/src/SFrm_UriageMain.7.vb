@@ -182,7 +182,7 @@ Partial Public Class SFrm_UriageMain
             Lbl_SaikenMsg.Text = Nothing
 
             '印刷パターンの設定
-            Using ClsP_Info As New CYRIBEX_PrinterInfo.CYRIBEX_PrinterLayoutStdInfo
+            Using ClsP_Info As New CYRIBEX_PrinterInfo.NSD_PrinterLayoutStdInfo
                 With Cmb_PrintPattern
                     .Items.Clear()
 
@@ -230,9 +230,9 @@ Partial Public Class SFrm_UriageMain
             Me.TSMI_InputTxtSize_06.Tag = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_05
 
             ' Each display-size menu item carries its state style in Tag.
-            Me.TSMI_Size_Normal.Tag = CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STATE_NORMAL
-            Me.TSMI_Size_Middle.Tag = CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STATE_MIDDLE
-            Me.TSMI_Size_Large.Tag = CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STATE_LARGE
+            Me.TSMI_Size_Normal.Tag = CYRIBEX_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_NORMAL
+            Me.TSMI_Size_Middle.Tag = CYRIBEX_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_MIDDLE
+            Me.TSMI_Size_Large.Tag = CYRIBEX_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_LARGE
 
         Catch ex As Exception
 

@@ -341,6 +341,7 @@ Partial Public Class NSDDataFile
         ERR_READ_ANY_STYLE_ONE_DATA_FILE = 8260
 
         ERR_CONVERT_MANAGEMENTINFO = 8280
+        ERR_NSD_SPLIT = 8290
 
         ERR_WRITE_DENPYOUFILE_HEADER_MEISAI_DATA = 8300
         ERR_WRITE_DENPYOUFILE_DENPYOUNO = 8320
@@ -435,6 +436,9 @@ Partial Public Class NSDDataFile
         STYLE_YM5 = 4           '[Year]_[No] 年を非表示(月が３桁)
         STYLE_Year6 = 8     '[Year]_4桁_[No] 年を４桁
         STYLE_Year7 = 16    '[Year]_6桁_[No] 年を６桁(月が2桁)
+        STYLE_YM6 = 32          '年月６桁
+        STYLE_YM7 = 64          '年月７桁
+        STYLE_AUTO_NO_FREE = 128    '伝票自動採番しない
         ''' <summary>
         ''' STYLE_MASK covers the low 16 bits, so the numbering styles 1 to 16 sit inside it and
         ''' STYLE_ECode (bit 16) sits outside it. Example: STYLE_YM4 Or STYLE_ECode = &amp;H10002,

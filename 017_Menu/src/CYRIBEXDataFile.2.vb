@@ -11,7 +11,7 @@ Partial Public Class NSDDataFile
     ''' <remarks></remarks>
     Public Function SetFileInfo(ByVal ClsVal_DataFileInfo As CYRIBEXDataFile.NSD_DataFileInfo) As Boolean
 
-        Dim ClsLoc_DataStyle As CYRIBEXData.CYRIBEX_DATA_STYLE
+        Dim ClsLoc_DataStyle As CYRIBEXData.NSD_DATA_STYLE
         Dim BlnLoc_ret As Boolean = False
 
         ''■初期処理
@@ -39,9 +39,9 @@ Partial Public Class NSDDataFile
                 ' STYLE_Direct uses Folder as a full path and leaves it unchanged. STYLE_Index
                 ' adds Folder under the base folder and writes the joined path back into Folder.
                 Select Case ClsVal_DataFileInfo.InitFolderStyle
-                    Case CYRIBEX_DataFileInfo.CYRIBEX_DATAFILE_INIT_FOLDER_STYLE.STYLE_Direct
+                    Case CYRIBEX_DataFileInfo.NSD_DATAFILE_INIT_FOLDER_STYLE.STYLE_Direct
                         StrLoc_FolderPath = ClsVal_DataFileInfo.Folder
-                    Case CYRIBEX_DataFileInfo.CYRIBEX_DATAFILE_INIT_FOLDER_STYLE.STYLE_Index
+                    Case CYRIBEX_DataFileInfo.NSD_DATAFILE_INIT_FOLDER_STYLE.STYLE_Index
                         ' Adds a separator only when one is missing, e.g. "D:\Data" + "Sub" gives
                         ' "D:\Data\Sub".
                         If StrLoc_FolderPath.EndsWith(System.IO.Path.DirectorySeparatorChar) = False Then
@@ -176,14 +176,14 @@ Partial Public Class NSDDataFile
                                     ClsLoc_SearchDataNameInfo.SearchDataStyle(IntLoc_SearchKeyCount) = CInt(StrLoc_SearchDataStyles(m))
                                 End If
 
-                                Dim ClsLoc_SortTypes() As CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE = Nothing
+                                Dim ClsLoc_SortTypes() As CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE = Nothing
                                 ' With no sort types given, every key gets ASC. The array is
                                 ' rebuilt on each key, so the last call holds one ASC per
                                 ' registered key.
                                 If ClsLoc_SearchDataNameInfo.SortType Is Nothing Then
                                     ReDim ClsLoc_SortTypes(IntLoc_SearchKeyCount)
                                     For l = 0 To ClsLoc_SortTypes.Length - 1
-                                        ClsLoc_SortTypes(l) = CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE.ASC
+                                        ClsLoc_SortTypes(l) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.ASC
                                     Next
                                 Else
                                     ClsLoc_SortTypes = ClsLoc_SearchDataNameInfo.SortType

@@ -61,7 +61,7 @@ Partial Public Class NSDDataFile
             Next
             intForNo = 0
             '----< 2014/09/19 Start >-------------'
-            Dim RetSortType() As CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE = Nothing
+            Dim RetSortType() As CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE = Nothing
             ' RetSortType is indexed by key number, so it must have an entry for every key that is
             ' compared.
             Call ClsVal_SearchInfo.GetSortType(RetSortType)
@@ -117,7 +117,7 @@ Partial Public Class NSDDataFile
                             If intRe = 0 Then
                                 intIsMatching = True
                             Else
-                                If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE.Desc Then
+                                If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                     intRe *= -1
                                 End If
                             End If
@@ -163,7 +163,7 @@ Partial Public Class NSDDataFile
                                     intIsMatching = True
                                 Else
                                     'DESC（降順）の場合は比較結果を反転（asc（昇順）の場合そのまま）
-                                    If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE.Desc Then
+                                    If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                         intRe *= -1
                                     End If
                                 End If
@@ -177,7 +177,7 @@ Partial Public Class NSDDataFile
                                 Else
                                     intRe = 1
                                 End If
-                                If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE.Desc Then
+                                If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                     intRe *= -1
                                 End If
                             End If
@@ -193,7 +193,7 @@ Partial Public Class NSDDataFile
                             End If
                             '----< 2014/01/08 SearchCompea改修 >-----'
 
-                            If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE.Desc Then
+                            If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                 intRe *= -1
                             End If
                     End Select
@@ -279,7 +279,7 @@ Partial Public Class NSDDataFile
                                                     If intRe = 0 Then
                                                         intIsMatching = True
                                                     Else
-                                                        If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE.Desc Then
+                                                        If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                                             intRe *= -1
                                                         End If
                                                     End If
@@ -292,7 +292,7 @@ Partial Public Class NSDDataFile
                                                     If intRe = 0 Then
                                                         intIsMatching = True
                                                     End If
-                                                    If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE.Desc Then
+                                                    If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                                         intRe *= -1
                                                     End If
                                                     If intRe < 0 Then
@@ -303,7 +303,7 @@ Partial Public Class NSDDataFile
                                                     If intRe = 0 Then
                                                         intIsMatching = True
                                                     End If
-                                                    If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE.Desc Then
+                                                    If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                                         intRe *= -1
                                                     End If
                                                     If intRe > 0 Then
@@ -424,7 +424,7 @@ Partial Public Class NSDDataFile
                                     ' The sort direction is applied before the match checks below,
                                     ' so "less" and "greater" are judged in sort order, not by raw
                                     ' value.
-                                    If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE.Desc Then
+                                    If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                         intRe *= -1
                                     End If
                                     ' On the last key intIsMatching stays False here, so the loop

@@ -55,7 +55,7 @@ Partial Public Class NSDDataFile
 
             NumCnt1 = 0
             Dim IntLoopCnt As Integer
-            Dim BlnSortDes As CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE() = Nothing
+            Dim BlnSortDes As CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE() = Nothing
             Dim CmpSt As String
 
             Call ClsVal_SearchInfo.GetSortType(BlnSortDes)

@@ -50,7 +50,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                 ' defaults.
                 Dim sngHoseiX As Single = 0
                 Dim sngHoseiY As Single = 0
-                Dim clsFont As CYRIBEX_FontInfo.CYRIBEXFontInfo = Nothing
+                Dim clsFont As CYRIBEX_FontInfo.NSDFontInfo = Nothing
                 Dim intMaxPrintDataCount As Integer = 1
                 Dim strSampleData As String = Nothing
                 Dim intSampleDataStyle As CYRIBEX_PrintOutItem_SampleDataStyle = CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal
@@ -1643,7 +1643,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     If clsFont Is Nothing Then
                         .Cls_Font = Nothing
                     Else
-                        .Cls_Font = CType(clsFont.Clone(), CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                        .Cls_Font = CType(clsFont.Clone(), CYRIBEX_FontInfo.NSDFontInfo)
                     End If
                     ' The stored data count equals the length of the three arrays created next, so
                     ' the count and the arrays always agree.

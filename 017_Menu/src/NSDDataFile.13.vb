@@ -471,7 +471,7 @@ ReturnValue:
                         With ClsPrv_FileInfo(IntFileNo)
                             Dim IntSearchNameNo As Integer = 0
                             For A = 0 To .UniqueDataFieldInfo.UniqueInfoCount - 1
-                                IntSearchNameNo = .UniqueDataFieldInfo.Item(A).SearchDataNameNo
+                                IntSearchNameNo = .UniqueDataFieldInfo(A).SearchDataNameNo
 
                                 Dim SearchData As NSD_SEARCH_DATA_NAME_INFO = ClsPrv_FileInfo(IntFileNo).SearchInfo(IntSearchNameNo)
 

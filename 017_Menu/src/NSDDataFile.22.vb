@@ -167,6 +167,9 @@ Partial Public Class NSDDataFile
         STYLE_EQUAL = 0
         STYLE_LT = -1
         STYLE_GT = 1
+        STYLE_EQ = 0        '一致(STYLE_EQUAL と同じ)
+        STYLE_NEAR = 2      '近い(前方一致)
+        STYLE_KEY = 3       'キーデータ
     End Enum
 
     Public Enum NSD_DATAFILE_DATEFIELD_GET_VALUE_STYLE As Integer

@@ -105,9 +105,65 @@ Partial Public Class NSDDataFile
 
         ''' <summary>
         ''' The comparison styles each take one bit, up to &amp;H100, with GET_EQUAL as zero.
-        ''' GET_ALL_LARGE sits at bit 16, apart from them.
+        ''' GET_ALL_LARGE sits at bit 15, apart from them, so a style still fits in a UShort.
         ''' </summary>
-        GET_ALL_LARGE = &H10000
+        GET_ALL_LARGE = &H8000
+
+        '一致・範囲・文字列の検索スタイル(値で比べる。GET_ALL_LARGE のビットは使わない)
+        GET_MATCH = &H200
+        GET_MATCH_SAME_LENGTH = &H201
+        GET_MATCH_NULL_LENGTH_ONLY_CONSIDERED = &H202
+        GET_MATCH_NULL_LENGTH_NOT_CONSIDERED = &H203
+        GET_MATCH_NULL_LENGTH_ALWAYS_NO_CONSIDERED = &H204
+        GET_MATCH_LARGE_EQUAL = &H205
+        GET_MATCH_LARGE_EQUAL_SAME_LENGTH = &H206
+        GET_MATCH_LITTLE_EQUAL = &H207
+        GET_MATCH_LITTLE_EQUAL_SAME_LENGTH = &H208
+        GET_ALL_EQUAL = &H209
+        GET_ALL_SMALL = &H20A
+        GET_ALL_LITTLE_EQUAL = &H20B
+        GET_ALL_LARGE_EQUAL = &H20C
+        GET_STARTTEXT = &H20D
+        GET_ENDTEXT = &H20E
+        GET_M_CONTAIN = &H20F
+        GET_STARTWITH = &H210
+        GET_PREFIX = &H211
+        GET_SEQUENCE = &H212
+        GET_NOT_SEQUENCE = &H213
+        GET_INSERT_SEQUENCE = &H214
+        GET_ISNULL = &H215
+        GET_ISNULL_OR_WHITESPACE = &H216
+        GET_HAVE_LETTER = &H217
+        GET_HAVE_NUMBER = &H218
+        GET_HAVE_ANY_KEY = &H219
+        GET_BITBYTE_ON = &H21A
+        GET_TABLE_EQUAL = &H21B
+        GET_NOT_TABLE_EQUAL = &H21C
+        GET_ONE_EQUAL = &H21D
+        GET_DISP_EQUAL = &H21E
+        GET_GT_EQUAL_LE_EQUAL = &H21F
+
+        '前後のキーを読む検索スタイル(値で比べる)
+        STYLE_NON = &H1000
+        STYLE_EQUAL = &H1001
+        STYLE_LT = &H1002
+        STYLE_GT = &H1003
+        STYLE_LE = &H1004
+        STYLE_GE = &H1005
+        STYLE_NOT_EQUAL = &H1006
+        STYLE_NOT_LT = &H1007
+        STYLE_NOT_GT = &H1008
+        STYLE_ALL_START_CHR = &H1009
+        STYLE_ALL_END_CHR = &H100A
+        STYLE_NEXT = &H100B
+        STYLE_BEFORE = &H100C
+        STYLE_KEY_NEXT = &H100D
+        STYLE_KEY_BEFORE = &H100E
+        STYLE_KEY_EQ_NEXT = &H100F
+        STYLE_KEY_EQ_BEFORE = &H1010
+        STYLE_KEY_GT_NEXT = &H1011
+        STYLE_KEY_LT_BEFORE = &H1012
+        STYLE_KEY_SPECIAL_NEXT = &H1013
     End Enum
     ''' <summary>検索スタイル</summary>
     ''' <remarks>昇順、降順の検索スタイル</remarks>

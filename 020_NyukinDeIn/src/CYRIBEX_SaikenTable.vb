@@ -37,13 +37,13 @@ Public Class CYRIBEX_SaikenTable
     ''' </summary>
     Public Function CheckEditData(ByVal IntVal_CustomerID As Long, ByVal StrVal_CheckDay As String) As CYRIBEX_SAIKEN_EDIT_STYLE
         Dim EndDate As CYRIBEXDate = Nothing
-        Dim DateDiffData As CYRIBEXDate.CYRIBEXDateDiff = Nothing
+        Dim DateDiffData As CYRIBEXDate.NSDDateDiff = Nothing
         CheckEditData = CYRIBEX_SAIKEN_EDIT_STYLE.EDIT_OK
         Try
             ' An empty date skips the search entirely, so the result stays EDIT_OK.
             If String.IsNullOrEmpty(StrVal_CheckDay) Then Exit Try
             EndDate = New CYRIBEXDate
-            DateDiffData = New CYRIBEXDate.CYRIBEXDateDiff
+            DateDiffData = New CYRIBEXDate.NSDDateDiff
             Dim IntLoopCnt As Integer = 0
             Dim objWork() As Object = Nothing
             Dim DtmCheckDay As New Date

@@ -170,7 +170,7 @@ Partial Public Class SFrm_CustomerMain
                 ' The current icon is disposed before a new one is assigned from the image list.
                 Call Dispose_MyIcon()
                 Using CYRIBEXImageList As New CYRIBEX_ImageList
-                    .Icon = CYRIBEXImageList.GetIcon(ClsPub_PgImage(CYRIBEX_ImageList.CYRIBEX_ImageNo.IMG_Write))
+                    .Icon = CYRIBEXImageList.GetIcon(ClsPub_PgImage(CYRIBEX_ImageList.NSD_ImageNo.IMG_Write))
                 End Using
 
 
@@ -283,7 +283,7 @@ Partial Public Class SFrm_CustomerMain
                 End If
 
                 If Cls_SpeciallyIndexInfo Is Nothing Then
-                    Cls_SpeciallyIndexInfo = New CYRIBEX_ControlToBuffer_Info.CYRIBEX_CONTROL_SPECIALLY_INDEX_INFO
+                    Cls_SpeciallyIndexInfo = New CYRIBEX_ControlToBuffer_Info.NSD_CONTROL_SPECIALLY_INDEX_INFO
                 End If
 
                 'IMEの初期設定

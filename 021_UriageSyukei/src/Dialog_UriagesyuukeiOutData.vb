@@ -195,7 +195,7 @@ Public Class Dialog_UriagesyuukeiOutData
             ' Centering runs after the saved size is applied, so the window is centered at its
             ' restored size.
             Using ClsWk_StartPos As New CYRIBEX_WindowsStartPosition
-                ClsWk_StartPos.SetPosition(Me, CYRIBEX_WindowsStartPosition.CYRIBEX_FORM_START_POSITION.POSITION_CENTER)
+                ClsWk_StartPos.SetPosition(Me, CYRIBEX_WindowsStartPosition.NSD_FORM_START_POSITION.POSITION_CENTER)
             End Using
 
             SetTimer()
@@ -366,7 +366,7 @@ Public Class Dialog_UriagesyuukeiOutData
         OutSearchData = False
 
         Dim WkCls_Date As CYRIBEXDate = Nothing
-        Dim WkCls_DateChk As CYRIBEXDate.CYRIBEXDateCheck = Nothing
+        Dim WkCls_DateChk As CYRIBEXDate.NSDDateCheck = Nothing
 
         Try
             Dim IntWk_GetCount As Integer
@@ -380,7 +380,7 @@ Public Class Dialog_UriagesyuukeiOutData
             IntWk_ErrCount = 0
 
             WkCls_Date = New CYRIBEXDate
-            WkCls_DateChk = New CYRIBEXDate.CYRIBEXDateCheck
+            WkCls_DateChk = New CYRIBEXDate.NSDDateCheck
 
 
             IntWk_ColWidth = Nothing
