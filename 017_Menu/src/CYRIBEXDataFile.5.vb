@@ -95,7 +95,7 @@ Partial Public Class NSDDataFile
                                         ' The event is raised once per bisection step. A handler
                                         ' sets Bln_Stop to cancel, and a cancelled search returns
                                         ' False unless a key was already found.
-                                        RaiseEvent SearchOneDataCheckEvent(Me, ClsVal_SearchOneDataCheckInfo1)
+                                        RaiseEvent Event_SearchOneDataCheck(Me, ClsVal_SearchOneDataCheckInfo1)
                                         BlnError = ClsVal_SearchOneDataCheckInfo1.Bln_Stop
                                         If BlnError = True Then
                                             '入力中断
@@ -511,7 +511,7 @@ nextrecode:
                                                 ' block number so it can show progress.
                                                 .Int64_Value1 = LongVal_RdCount_Wrk
 
-                                                RaiseEvent SearchOneDataCheckEvent(Me, ClsVal_SearchOneDataCheckInfo)
+                                                RaiseEvent Event_SearchOneDataCheck(Me, ClsVal_SearchOneDataCheckInfo)
                                                 BlnError = ClsVal_SearchOneDataCheckInfo.Bln_Stop
                                                 If BlnError = True Then
                                                     '入力中断

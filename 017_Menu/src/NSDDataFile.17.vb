@@ -327,7 +327,7 @@ Partial Public Class NSDDataFile
 
             Dim IntLc_ItemNo As Integer
             Dim IntLc_SelectNo As Integer
-            Dim ClsLc_SeachData() As NSD_DataFileInfo.NSD_DataHeader
+            Dim ClsLc_SeachData() As NSD_SEARCH_DATA_NAME_INFO
 
             IntLc_SelectNo = -1
             For IntLc_ItemNo = 0 To ClsVal_FileInfo.SearchName.Length - 1
