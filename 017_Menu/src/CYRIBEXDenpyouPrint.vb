@@ -26,7 +26,7 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' When True, PrintPage_Start advances PrintPageNo once on each page request before reading.
     ''' </summary>
     Private BlnCls_SkipAutoCountPrintPageNo As Boolean = False  '長計査定費用のときページ移動繰り返し処理（印刷カウントアップ動作の禁止をスキップする)
-    Private IntCls_DenpyouSaikenStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage     '伝票の債権処理形式（STYLE_Uriage,STYLE_NyuukinとST)
+    Private IntCls_DenpyouSaikenStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage     '伝票の債権処理形式（STYLE_Uriage,STYLE_NyuukinとST)
     Private BlnCls_CheckPrintUnitOneData As Boolean = False     'ユニットでできる印刷機能か（今であれば棚入力印刷以外）
     ''' <summary>
     ''' Starts True and is used only when CheckPrintUnitOneData is True.
@@ -43,7 +43,7 @@ Partial Public Class CYRIBEXDenpyouPrint
     Private IntCls_UriageDenpyouCount As Integer = 0            '[計算用]同じ伝票内での売上データ印刷した件数
     Private IntCls_UriageMeisaiCount As Integer = 0             '[計算用]同じ伝票内での売上データ印刷した明細件数
     Private IntCls_PrintPageTotalMoney As Integer = 0           '[計算用]同じページ内での集計・消費税・合計データを印刷した件数
-    Private Cls_CustomerCommonInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo          '葬家取引先共通情報（割引率情報を今のところ作成し持っている）
+    Private Cls_CustomerCommonInfo As CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo          '葬家取引先共通情報（割引率情報を今のところ作成し持っている）
     Private Cls_New_Tbl_Saiken As CYRIBEXSystemTable.CYRIBEXTbl_Saiken              '今回作った債権テーブル(Tbl_Saikenの形式）を保持しておく
 
     Private Cls_Nyuukin_SearchKeyList() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing   '入金伝票読み込み時に使用した検索キーリスト（総枚数・合計金額を取得するため使用）
@@ -412,11 +412,11 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property CustomerCommonInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo
+    Public Property CustomerCommonInfo As CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo
         Get
             Return Cls_CustomerCommonInfo
         End Get
-        Set(value As CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo)
+        Set(value As CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo)
             Cls_CustomerCommonInfo = value
         End Set
     End Property

@@ -419,8 +419,8 @@ EndProc:
                 Dim CurStyleNo As Integer = IntVal_StyleNo
                 ' A style of -1 is treated as style 0.
                 If CurStyleNo = -1 Then CurStyleNo = 0
-                Dim BaseIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo
-                Dim CtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+                Dim BaseIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
+                Dim CtrlIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
                 '
                 '今回現在、基本テーブルは単表とするが、間は後日対応
                 '
@@ -578,7 +578,7 @@ EndProc:
                         End If
                         ' For Style_SetIDValue items the Tag holds the record number that was
                         ' read. The clear method removes it again.
-                        If BaseIndexInfo.Items(i).Int_Specially_InputStyle = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then
+                        If BaseIndexInfo.Items(i).Int_Specially_InputStyle = CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then
                             ClsLocal_Text.SetTextBox.Tag = IntVal_Int64_DataRecodeNo
                         End If
                     End If
@@ -601,8 +601,8 @@ EndProc:
 
             ' Clearing always uses IntCls_MainTableNo with no connected-table redirection, unlike
             ' SetData_AnyCtrl.
-            Dim BaseIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo = Cls_SystemTableWrite(IntCls_MainTableNo, CurStyleNo)
-            Dim CtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo = Cls_SystemTableWrite.TableCtrlIndex(IntCls_MainTableNo, CurStyleNo)
+            Dim BaseIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemInputInfo = Cls_SystemTableWrite(IntCls_MainTableNo, CurStyleNo)
+            Dim CtrlIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo = Cls_SystemTableWrite.TableCtrlIndex(IntCls_MainTableNo, CurStyleNo)
             'グレープ動作していない場合の処理
             If BaseIndexInfo.Items(IntVal_IndexNo).Int_GroupNo = -1 Then
                 Exit Sub
@@ -621,7 +621,7 @@ EndProc:
                     ' StrCls_NothigString whatever table they link to.
                     If Not Mdl_Common.CYRIBEXIsNullOrEmpty(BaseIndexInfo.Items(i).Str_LinkFieldNo) Then
                         ClsLocal_Text.SetTextBox.Text = Nothing
-                        If BaseIndexInfo.Items(i).Int_Specially_InputStyle = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then
+                        If BaseIndexInfo.Items(i).Int_Specially_InputStyle = CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then
                             ClsLocal_Text.SetTextBox.Tag = Nothing
                         End If
                         If ClsLocal_Text.SetLinkInfoObject IsNot Nothing Then

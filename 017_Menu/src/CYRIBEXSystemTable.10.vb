@@ -1,12 +1,12 @@
-Imports Menu.CYRIBEXSystemTableWrite
+Imports Menu.NSDSystemTableWrite
 
-Partial Public Class CYRIBEXSystemTable
+Partial Public Class NSDSystemTable
     Implements IDisposable
 
 #Region "Item 宣言 Write用 1/1"
     Partial Public Class CYRIBEXWrite_Uriage_Meisai_Kagu_InfoInfo
         '表項目情報
-        Public Items() As CYRIBEXSystemTable.CYRIBEXWrite_ItemName
+        Public Items() As CYRIBEXSystemTable.NSDWrite_ItemName
         ''' <summary>
         ''' Write entries for Uriage_Meisai_Kagu_Info, one per text index, in the order of cases 0
         ''' to 22.
@@ -14,7 +14,7 @@ Partial Public Class CYRIBEXSystemTable
         Public Sub New()
             Try
                 Dim Item_Index As Integer = 0
-                Dim OutItemNameInfo As New CYRIBEXSystemTable.CYRIBEXOut_ItemNameInfo
+                Dim OutItemNameInfo As New CYRIBEXSystemTable.NSDOut_ItemNameInfo
 
                 ' Numbering must stay continuous. The first missing case number reaches Case Else
                 ' and ends the list.
@@ -51,7 +51,7 @@ Partial Public Class CYRIBEXSystemTable
                     ' Each pass grows Items by one and keeps the earlier entries. With 23 cases
                     ' the upper bound ends at 22.
                     ReDim Preserve Items(Item_Index)
-                    Items(Item_Index) = New CYRIBEXSystemTable.CYRIBEXWrite_ItemName(Arg)
+                    Items(Item_Index) = New CYRIBEXSystemTable.NSDWrite_ItemName(Arg)
                     Item_Index += 1
                 End While
             Catch ex As Exception
@@ -69,13 +69,13 @@ Partial Public Class CYRIBEXSystemTable
     ''' </summary>
     Public Class CYRIBEXSearch_Uriage_Meisai_Kashi_Info
         'アイテム情報
-        Public Item() As CYRIBEXSystemTable.CYRIBEXSearch_ItemName = Nothing
+        Public Item() As CYRIBEXSystemTable.NSDSearch_ItemName = Nothing
         Public Sub New()
             Try
                 Dim Item_Index As Integer = 0
                 ' A single style value is shared by every entry, so all columns get Style_All.
                 ' Changing one column's style needs a separate value in that case.
-                Dim DispListStyle As CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle = CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All
+                Dim DispListStyle As CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle = CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All
 
                 ' The gap rule applies here as well: the first unused case number ends the list.
                 While True
@@ -107,7 +107,7 @@ Partial Public Class CYRIBEXSystemTable
                     ' This class fills Item, not Items. Item starts as Nothing and holds 19
                     ' entries, upper bound 18, after the loop.
                     ReDim Preserve Item(Item_Index)
-                    Item(Item_Index) = New CYRIBEXSearch_ItemName(Arg)
+                    Item(Item_Index) = New NSDSearch_ItemName(Arg)
                     Item_Index += 1
                 End While
             Catch ex As Exception
@@ -124,38 +124,38 @@ Partial Public Class CYRIBEXSystemTable
     ''' </summary>
     Public Class CYRIBEXOut_Uriage_Meisai_Kashi_InfoInfo
         '表項目情報
-        Public Items() As CYRIBEXSystemTable.CYRIBEXOut_ItemName
+        Public Items() As CYRIBEXSystemTable.NSDOut_ItemName
         Public Sub New()
             Try
                 Dim Item_Index As Integer = 0
                 Dim ColNo As Integer = 0
-                Dim OutItemNameInfo As New CYRIBEXSystemTable.CYRIBEXOut_ItemNameInfo
+                Dim OutItemNameInfo As New CYRIBEXSystemTable.NSDOut_ItemNameInfo
                 ' Cases must stay numbered 0, 1, 2 and so on without gaps. The first missing
                 ' number hits Case Else and ends the list, which drops every later case.
                 While True
                     Dim Arg() As Object = Nothing
-                    Dim ValueInfo As CYRIBEXSystemTable.CYRIBEXOut_ItemName_ValueInfo = Nothing
+                    Dim ValueInfo As CYRIBEXSystemTable.NSDOut_ItemName_ValueInfo = Nothing
                     Select Case Item_Index
                         ' "@" is the spreadsheet text format, so values in these columns stay
                         ' text. A code such as 00123 keeps its leading zeros instead of becoming
                         ' 123.
-                        Case 0 : Arg = New Object() {"伝票ID", "Str_DAtamagaki_LinkNo", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 1 : Arg = New Object() {"行番号", "Str_GyouNo", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 2 : Arg = New Object() {"商品№", "Str_Goods_LinkNo", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 0 : Arg = New Object() {"伝票ID", "Str_DAtamagaki_LinkNo", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 1 : Arg = New Object() {"行番号", "Str_GyouNo", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 2 : Arg = New Object() {"商品№", "Str_Goods_LinkNo", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                             ' The statements after the colon still belong to case 2, so this block
                             ' runs only for the goods number column, after Arg has been set.
-                            ValueInfo = New CYRIBEXSystemTable.CYRIBEXOut_ItemName_ValueInfo
+                            ValueInfo = New CYRIBEXSystemTable.NSDOut_ItemName_ValueInfo
                             With ValueInfo
                                 ' The value for this column is taken through the link to
                                 ' Tbl_GoodsCommonInfo, field Str_No, rather than as the raw
                                 ' Str_Goods_LinkNo value.
-                                .ValueStyle = CYRIBEX_OutItemValueStyle.Value_GetLinkData
+                                .ValueStyle = NSD_OutItemValueStyle.Value_GetLinkData
                                 .ValueCount = 1
                                 ' ValueEntry is sized from ValueCount. A count of 1 gives upper
                                 ' bound 0, so there is exactly one slot. Raising ValueCount
                                 ' without filling the new slots leaves them Nothing.
                                 ReDim .ValueEntry(.ValueCount - 1)
-                                .ValueEntry(0) = New CYRIBEXOut_ItemName_ValueEntry(New Object() _
+                                .ValueEntry(0) = New NSDOut_ItemName_ValueEntry(New Object() _
                                                 {"",
                                                  "",
                                                  CYRIBEXSystemTable.TableNo.Tbl_GoodsCommonInfo,
@@ -165,42 +165,42 @@ Partial Public Class CYRIBEXSystemTable
                         ' The first pattern is a .NET date format and the second a spreadsheet
                         ' number format. A month of 3 and day of 5 are written as /03/05 by the
                         ' first pattern and shown as /3/5 under the second.
-                        Case 3 : Arg = New Object() {"卸最新在庫日付", "Date_OrosiNewDay", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
-                        Case 4 : Arg = New Object() {"品名", "Str_HinName", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 5 : Arg = New Object() {"共通コード", "Str_CommonCode", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 6 : Arg = New Object() {"荷合入数内容", "Str_Contents1", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 7 : Arg = New Object() {"商品入数内容", "Str_Contents2", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 8 : Arg = New Object() {"荷合梱包", "Str_NiawaseCaseSuu", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 9 : Arg = New Object() {"ケース数", "Str_CaseSuu", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 10 : Arg = New Object() {"荷合端数", "Str_NiawaseBallSuu", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 11 : Arg = New Object() {"ボール数", "Str_BallSuu", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 12 : Arg = New Object() {"バラ総数", "Str_BaraSuu", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 13 : Arg = New Object() {"引合", "Str_Hikiai", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 14 : Arg = New Object() {"税別単価", "Str_NoTaxTanka", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 15 : Arg = New Object() {"税別金額", "Str_NoTaxKin", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 16 : Arg = New Object() {"売価単価", "Str_BaikaTanka", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 17 : Arg = New Object() {"正味金額", "Str_BaikaKin", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 18 : Arg = New Object() {"賞味期限", "Date_SyoumiDay", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
-                        Case 19 : Arg = New Object() {"明細備考", "Str_Bikou", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 20 : Arg = New Object() {"原価又は訂正原価金額の外税額1", "Str_TaxGenkaKin1", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 21 : Arg = New Object() {"原価又は訂正原価金額の外税額2", "Str_TaxGenkaKin2", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 22 : Arg = New Object() {"原価又は訂正原価金額の外税額3", "Str_TaxGenkaKin3", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 23 : Arg = New Object() {"売価金額又は訂正売価金額の外税額1", "Str_TaxBaikaKin1", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 24 : Arg = New Object() {"売価金額又は訂正売価金額の外税額2", "Str_TaxBaikaKin2", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 25 : Arg = New Object() {"売価金額又は訂正売価金額の外税額3", "Str_TaxBaikaKin3", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 26 : Arg = New Object() {"メモ", Mdl_Common.StrPub_Field_Name_Memo, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
-                        Case 27 : Arg = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
+                        Case 3 : Arg = New Object() {"卸最新在庫日付", "Date_OrosiNewDay", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
+                        Case 4 : Arg = New Object() {"品名", "Str_HinName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 5 : Arg = New Object() {"共通コード", "Str_CommonCode", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 6 : Arg = New Object() {"荷合入数内容", "Str_Contents1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 7 : Arg = New Object() {"商品入数内容", "Str_Contents2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 8 : Arg = New Object() {"荷合梱包", "Str_NiawaseCaseSuu", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 9 : Arg = New Object() {"ケース数", "Str_CaseSuu", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 10 : Arg = New Object() {"荷合端数", "Str_NiawaseBallSuu", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 11 : Arg = New Object() {"ボール数", "Str_BallSuu", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 12 : Arg = New Object() {"バラ総数", "Str_BaraSuu", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 13 : Arg = New Object() {"引合", "Str_Hikiai", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 14 : Arg = New Object() {"税別単価", "Str_NoTaxTanka", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 15 : Arg = New Object() {"税別金額", "Str_NoTaxKin", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 16 : Arg = New Object() {"売価単価", "Str_BaikaTanka", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 17 : Arg = New Object() {"正味金額", "Str_BaikaKin", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 18 : Arg = New Object() {"賞味期限", "Date_SyoumiDay", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
+                        Case 19 : Arg = New Object() {"明細備考", "Str_Bikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 20 : Arg = New Object() {"原価又は訂正原価金額の外税額1", "Str_TaxGenkaKin1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 21 : Arg = New Object() {"原価又は訂正原価金額の外税額2", "Str_TaxGenkaKin2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 22 : Arg = New Object() {"原価又は訂正原価金額の外税額3", "Str_TaxGenkaKin3", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 23 : Arg = New Object() {"売価金額又は訂正売価金額の外税額1", "Str_TaxBaikaKin1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 24 : Arg = New Object() {"売価金額又は訂正売価金額の外税額2", "Str_TaxBaikaKin2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 25 : Arg = New Object() {"売価金額又は訂正売価金額の外税額3", "Str_TaxBaikaKin3", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 26 : Arg = New Object() {"メモ", Mdl_Common.StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                        Case 27 : Arg = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
                         ' This exports the same field as case 27 a second time, with the time of
                         ' day included. It is the only entry whose last argument is False. The
                         ' same update value ends up in two cells, one with the date alone and one
                         ' with date and time.
-                        Case 28 : Arg = New Object() {"更新日時", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
+                        Case 28 : Arg = New Object() {"更新日時", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
                         Case Else : Exit While
                     End Select
                     ' ReDim Preserve grows the array by one per column and keeps the earlier
                     ' entries. With 29 cases the loop ends with upper bound 28.
                     ReDim Preserve Items(Item_Index)
-                    Items(Item_Index) = New CYRIBEXSystemTable.CYRIBEXOut_ItemName(Arg)
+                    Items(Item_Index) = New CYRIBEXSystemTable.NSDOut_ItemName(Arg)
                     ' A blank display caption falls back to OutName.
                     If String.IsNullOrEmpty(Items(Item_Index).DispName) Then
                         Items(Item_Index).DispName = Items(Item_Index).OutName
@@ -211,7 +211,7 @@ Partial Public Class CYRIBEXSystemTable
                     Items(Item_Index).ColNo = ColNo
                     ' ValueInfo is reset to Nothing at the top of every pass and only case 2
                     ' assigns it, so only the goods number column gets a lookup attached. Every
-                    ' other column keeps whatever ValueInfo the CYRIBEXOut_ItemName constructor
+                    ' other column keeps whatever ValueInfo the NSDOut_ItemName constructor
                     ' gave it.
                     If (ValueInfo IsNot Nothing) Then
                         Items(Item_Index).ValueInfo = ValueInfo
@@ -236,11 +236,11 @@ Partial Public Class CYRIBEXSystemTable
     ''' </summary>
     Public Class CYRIBEXWrite_Uriage_Meisai_Kashi_InfoInfo
         '表項目情報
-        Public Items() As CYRIBEXSystemTable.CYRIBEXWrite_ItemName
+        Public Items() As CYRIBEXSystemTable.NSDWrite_ItemName
         Public Sub New()
             Try
                 Dim Item_Index As Integer = 0
-                Dim OutItemNameInfo As New CYRIBEXSystemTable.CYRIBEXOut_ItemNameInfo
+                Dim OutItemNameInfo As New CYRIBEXSystemTable.NSDOut_ItemNameInfo
 
                 ' Numbering must stay continuous. The first missing case number reaches Case Else
                 ' and ends the list.
@@ -282,7 +282,7 @@ Partial Public Class CYRIBEXSystemTable
                     ' Each pass grows Items by one and keeps the earlier entries. With 28 cases
                     ' the upper bound ends at 27.
                     ReDim Preserve Items(Item_Index)
-                    Items(Item_Index) = New CYRIBEXSystemTable.CYRIBEXWrite_ItemName(Arg)
+                    Items(Item_Index) = New CYRIBEXSystemTable.NSDWrite_ItemName(Arg)
                     Item_Index += 1
                 End While
             Catch ex As Exception
@@ -295,9 +295,8 @@ Partial Public Class CYRIBEXSystemTable
 
 #Region "Item 宣言 Search用 9/14"
     '値項目情報
-    Partial Public Class CYRIBEXSearch_Uriage_Meisai_Gyousai_Info
+    Partial Public Class NSDSearch_Uriage_Meisai_Gyousai_Info
         'アイテム情報
-        Public Item() As CYRIBEXSystemTable.CYRIBEXSearch_ItemName
     End Class
 #End Region
 End Class

@@ -1,6 +1,6 @@
 Imports System.Xml.Serialization
 
-Partial Public Class CYRIBEXSystemTable
+Partial Public Class NSDSystemTable
     Implements IDisposable
 
 #Region "発注管理_定数テーブル"
@@ -9,7 +9,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT010")>
-    Public Class CYRIBEXTbl_GoodsHyakaten1Info
+    Public Class NSDTbl_GoodsHyakaten1Info
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -67,7 +67,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsHyakaten1Info
+        Public Shadows Function Clone() As NSDTbl_GoodsHyakaten1Info
             ' MemberwiseClone copies every field as it stands and does not rerun the field
             ' initializers. The copy therefore keeps this instance's current Int_GoodsKind (10
             ' unless changed), Int_UseKind, Int64_LinkDataParentID and Date_DataInputLastDay
@@ -75,7 +75,7 @@ Partial Public Class CYRIBEXSystemTable
             ' immutable String, so assigning a field on the copy never changes the original. A
             ' list, array or other mutable object added later would be shared by both
             ' instances.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsHyakaten1Info)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsHyakaten1Info)
         End Function
         ''' <summary>
         ''' This explicit ICloneable member is Private, so callers holding the class type see
@@ -93,7 +93,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT011")>
-    Public Class CYRIBEXTbl_GoodsHyakaten02Info
+    Public Class NSDTbl_GoodsHyakaten02Info
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -151,12 +151,12 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsHyakaten02Info
+        Public Shadows Function Clone() As NSDTbl_GoodsHyakaten02Info
             ' This is the same shallow copy as the other tables. Int_GoodsKind stays whatever
             ' this instance holds, which is 11 by default, matching the GT011 root name. The
             ' copy keeps the same Int64_LinkDataParentID, so it still points at the same
             ' parent record until the caller reassigns it.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsHyakaten02Info)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsHyakaten02Info)
         End Function
         ''' <summary>
         ''' The ICloneable path, typed as Object, delegates to the typed Clone so both ways of
@@ -172,7 +172,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT012")>
-    Public Class CYRIBEXTbl_GoodsKaguInfo
+    Public Class NSDTbl_GoodsKaguInfo
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -226,16 +226,16 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsKaguInfo
+        Public Shadows Function Clone() As NSDTbl_GoodsKaguInfo
             ' The DirectCast cannot fail. MemberwiseClone returns an object of this instance's
             ' own runtime type, which is this class or one derived from it, so a derived
             ' instance comes back as itself, typed as this class. The default kind here is 12,
             ' under root GT012.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsKaguInfo)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsKaguInfo)
         End Function
         ''' <summary>
         ''' This delegates to the typed Clone; interface callers must cast the Object result
-        ''' back to CYRIBEXTbl_GoodsKaguInfo.
+        ''' back to NSDTbl_GoodsKaguInfo.
         ''' </summary>
         Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
             Return Me.Clone()
@@ -247,7 +247,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT013")>
-    Public Class CYRIBEXTbl_GoodsKashiInfo
+    Public Class NSDTbl_GoodsKashiInfo
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -309,12 +309,12 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsKashiInfo
+        Public Shadows Function Clone() As NSDTbl_GoodsKashiInfo
             ' This table (GT013, kind 13) carries nine item fields, N001 through N009.
             ' MemberwiseClone copies whatever fields the class declares, so a new N field is
             ' included in the copy without editing this method, provided it is a value type or
             ' a String.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsKashiInfo)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsKashiInfo)
         End Function
         ''' <summary>
         ''' This delegates to the typed Clone so the interface path and the direct path produce
@@ -330,7 +330,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT014")>
-    Public Class CYRIBEXTbl_GoodsGyousaiInfo
+    Public Class NSDTbl_GoodsGyousaiInfo
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -380,12 +380,12 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsGyousaiInfo
+        Public Shadows Function Clone() As NSDTbl_GoodsGyousaiInfo
             ' This makes a shallow copy for kind 14 under root GT014. Date_DataInputLastDay
             ' defaults to Nothing, which for a Date is Date.MinValue, not a null reference. A
             ' copy of a record whose input was never completed keeps that value, so a test
             ' against Date.MinValue gives the same answer on the copy.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsGyousaiInfo)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsGyousaiInfo)
         End Function
         ''' <summary>
         ''' This delegates to the typed Clone; interface callers receive an Object of this
@@ -401,7 +401,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT015")>
-    Public Class CYRIBEXTbl_GoodsTypeCInfo
+    Public Class NSDTbl_GoodsTypeCInfo
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -451,12 +451,12 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsTypeCInfo
+        Public Shadows Function Clone() As NSDTbl_GoodsTypeCInfo
             ' This makes a shallow copy for kind 15 under root GT015. Str_Memo (N990) and
             ' Int_UseKind (N999) are copied along with the item fields, so a copy made from a
             ' record that is out of use is out of use as well until the caller changes the
             ' flag.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsTypeCInfo)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsTypeCInfo)
         End Function
         ''' <summary>
         ''' This delegates to the typed Clone so the interface path stays in step with the
@@ -472,7 +472,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT016")>
-    Public Class CYRIBEXTbl_GoodsTypeEInfo
+    Public Class NSDTbl_GoodsTypeEInfo
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -534,15 +534,15 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsTypeEInfo
+        Public Shadows Function Clone() As NSDTbl_GoodsTypeEInfo
             ' This makes a shallow copy for kind 16 under root GT016, including Str_HatyuNo
             ' and Str_MeisaiCheck exactly as they stand. String fields left at Nothing stay
             ' Nothing in the copy; they are not turned into empty strings.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsTypeEInfo)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsTypeEInfo)
         End Function
         ''' <summary>
         ''' This delegates to the typed Clone; interface callers must cast the Object result
-        ''' back to CYRIBEXTbl_GoodsTypeEInfo.
+        ''' back to NSDTbl_GoodsTypeEInfo.
         ''' </summary>
         Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
             Return Me.Clone()
@@ -554,7 +554,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT018")>
-    Public Class CYRIBEXTbl_GoodsSportsInfo
+    Public Class NSDTbl_GoodsSportsInfo
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -632,12 +632,12 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsSportsInfo
+        Public Shadows Function Clone() As NSDTbl_GoodsSportsInfo
             ' This makes a shallow copy for kind 18 under root GT018, the widest table here,
             ' with item fields N001 through N013. Str_Size1 to Str_Size4 are separate String
             ' fields, so each is copied on its own and editing one size on the copy leaves the
             ' others and the original untouched.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsSportsInfo)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsSportsInfo)
         End Function
         ''' <summary>
         ''' This delegates to the typed Clone so both ways of copying give the same result.
@@ -652,7 +652,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT019")>
-    Public Class CYRIBEXTbl_GoodsTurnaroundInfo
+    Public Class NSDTbl_GoodsTurnaroundInfo
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -714,11 +714,11 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsTurnaroundInfo
+        Public Shadows Function Clone() As NSDTbl_GoodsTurnaroundInfo
             ' This makes a shallow copy for kind 19 under root GT019. Str_Color, Str_Size and
             ' Str_Tani are copied as references to the same immutable strings, so no text is
             ' duplicated, yet reassigning them on the copy does not affect the original.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsTurnaroundInfo)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsTurnaroundInfo)
         End Function
         ''' <summary>
         ''' This delegates to the typed Clone; interface callers receive an Object of this
@@ -734,7 +734,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT020")>
-    Public Class CYRIBEXTbl_GoodsGaldenexInfo
+    Public Class NSDTbl_GoodsGaldenexInfo
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -772,11 +772,11 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsGaldenexInfo
+        Public Shadows Function Clone() As NSDTbl_GoodsGaldenexInfo
             ' This makes a shallow copy for kind 20 under root GT020. Apart from the shared
             ' fields (N990, N999, LPID, INPUTDATE), this table holds only number, name and
             ' Str_Cool, so the copy consists of these and nothing more.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsGaldenexInfo)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsGaldenexInfo)
         End Function
         ''' <summary>
         ''' This delegates to the typed Clone so the interface path stays identical to the
@@ -792,7 +792,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT021")>
-    Public Class CYRIBEXTbl_GoodsSagawaInfo
+    Public Class NSDTbl_GoodsSagawaInfo
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -854,16 +854,16 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsSagawaInfo
+        Public Shadows Function Clone() As NSDTbl_GoodsSagawaInfo
             ' This makes a shallow copy for kind 21 under root GT021. The handling-related
             ' strings, Str_Waremono through Str_Youryou, are all copied as they stand. Any
             ' string such as Str_YouryouKbn that callers may parse is not parsed or checked
             ' during copying.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsSagawaInfo)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsSagawaInfo)
         End Function
         ''' <summary>
         ''' This delegates to the typed Clone; interface callers must cast the Object result
-        ''' back to CYRIBEXTbl_GoodsSeinouInfo's sibling type, CYRIBEXTbl_GoodsSagawaInfo.
+        ''' back to NSDTbl_GoodsSeinouInfo's sibling type, NSDTbl_GoodsSagawaInfo.
         ''' </summary>
         Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
             Return Me.Clone()
@@ -875,7 +875,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT022")>
-    Public Class CYRIBEXTbl_GoodsSeinouInfo
+    Public Class NSDTbl_GoodsSeinouInfo
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -909,11 +909,11 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsSeinouInfo
+        Public Shadows Function Clone() As NSDTbl_GoodsSeinouInfo
             ' This makes a shallow copy for kind 22 under root GT022, the smallest table here.
             ' It has only number and name as item fields next to memo, usage flag, parent link
             ' and input date.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsSeinouInfo)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsSeinouInfo)
         End Function
         ''' <summary>
         ''' This delegates to the typed Clone so both ways of copying give the same result.
@@ -928,7 +928,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' 定数テーブル商品種類情報テーブル
     ''' </summary>
     <XmlRoot(ElementName:="GT023")>
-    Public Class CYRIBEXTbl_GoodsYubinInfo
+    Public Class NSDTbl_GoodsYubinInfo
         Implements ICloneable
 
         ''' <summary>商品種類</summary>
@@ -1002,12 +1002,12 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' クローンを作成します
         ''' </summary>
-        Public Shadows Function Clone() As CYRIBEXTbl_GoodsYubinInfo
+        Public Shadows Function Clone() As NSDTbl_GoodsYubinInfo
             ' This makes a shallow copy for kind 23 under root GT023. In this table N002 holds
             ' Str_HinBan and N003 holds Str_HinName, so code reading elements by name must not
             ' assume N002 is the item name as it is in the other tables. The copy goes field
             ' by field, so this ordering does not affect it.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_GoodsYubinInfo)
+            Return DirectCast(Me.MemberwiseClone(), NSDTbl_GoodsYubinInfo)
         End Function
         ''' <summary>
         ''' This delegates to the typed Clone; interface callers receive an Object of this

@@ -2,7 +2,7 @@ Option Explicit On
 Imports System
 Imports System.Xml.Serialization
 
-Partial Public Class CYRIBEXSystemTable
+Partial Public Class NSDSystemTable
     Implements IDisposable
 
 #Region "未リファクタリング"
@@ -58,14 +58,14 @@ Partial Public Class CYRIBEXSystemTable
     End Class
 
     '取引先別単価テーブル
-    Public Class CYRIBEXTbl_Tanka : Implements ICloneable
+    Public Class NSDTbl_Tanka : Implements ICloneable
         ''' <summary>
         ''' The XML holds the XmlEnum text, not the number. Style_CustomerGroup (0) is written as
         ''' "1" and Style_Customer (1) as "0", so changing either the numbers or the texts changes
         ''' how stored files are read.
         ''' </summary>
         <XmlType("CYRIBEX_TDS")>
-        Public Enum CYRIBEX_TANKA_DATA_STYLE
+        Public Enum NSD_TANKA_DATA_STYLE
             <XmlEnum("1")> Style_CustomerGroup = 0
             <XmlEnum("0")> Style_Customer = 1
             <XmlEnum("2")> Style_Goods = 2
@@ -120,7 +120,7 @@ Partial Public Class CYRIBEXSystemTable
         Public Sub New()
             ' CStr on an enum gives its number, so this stores "1". That is Style_Customer's
             ' number, not its XML text "0".
-            Str_DataKbn = CStr(CYRIBEX_TANKA_DATA_STYLE.Style_Customer)            'データキーのデータ区分はクラスにより固定
+            Str_DataKbn = CStr(NSD_TANKA_DATA_STYLE.Style_Customer)            'データキーのデータ区分はクラスにより固定
 
             ' CStr(Nothing) stays Nothing, and XmlSerializer writes no element for a Nothing
             ' string. CBool(Nothing) is False, CInt(Nothing) is 0 and CDate(Nothing) is
@@ -169,10 +169,10 @@ Partial Public Class CYRIBEXSystemTable
         End Sub
 
         '売上データ１レコード新データコピー
-        Public Function Clone() As CYRIBEXTbl_Tanka
+        Public Function Clone() As NSDTbl_Tanka
             ' MemberwiseClone is shallow, but every field here is a String, Integer, Boolean or
             ' DateTime, so the copy shares nothing that can change.
-            Clone = DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_Tanka)
+            Clone = DirectCast(Me.MemberwiseClone(), NSDTbl_Tanka)
         End Function
 
         Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
@@ -486,7 +486,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' Classification code record. The gaps in Order up to 990, 999 and 1000 let new fields go in
     ''' between without renumbering.
     ''' </summary>
-    Public Class CYRIBEXTbl_Bunrui : Implements ICloneable
+    Public Class NSDTbl_Bunrui : Implements ICloneable
         <XmlElement("N000", Order:=0)> Public Str_No As String
         <XmlElement("N001", Order:=1)> Public Str_Kbun As String
         <XmlElement("N002", Order:=2)> Public Str_Name As String
@@ -503,10 +503,10 @@ Partial Public Class CYRIBEXSystemTable
             Date_DataInputLastDay = CDate(Nothing)
         End Sub
 
-        Public Function Clone() As CYRIBEXTbl_Bunrui
+        Public Function Clone() As NSDTbl_Bunrui
             ' This is a shallow copy, but all fields are strings, an Integer or a DateTime, so no
             ' changeable object is shared.
-            Clone = DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_Bunrui)
+            Clone = DirectCast(Me.MemberwiseClone(), NSDTbl_Bunrui)
         End Function
 
         Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
@@ -589,7 +589,7 @@ Partial Public Class CYRIBEXSystemTable
             ICloneable_Clone = Clone()
         End Function
     End Class
-    Partial Public Class CYRIBEXTbl_Uriage_Header_Hyakaten01_Info : Implements ICloneable
+    Partial Public Class NSDTbl_Uriage_Header_Hyakaten01_Info : Implements ICloneable
         ''' <summary>
         ''' DKIND, JDNO, ADNO, DAY01, DAY02, SDAY, PRNT, DWS and INPUTDATE match the common header's
         ''' element names. Here, though, the customer link number is CuNO, not CLN01, and CLN02 sits

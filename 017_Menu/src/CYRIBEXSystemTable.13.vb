@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports System.Xml.Serialization
 
-Partial Public Class CYRIBEXSystemTable
+Partial Public Class NSDSystemTable
     Implements IDisposable                                  'DISPOSEインターフェース
 
 #Region "売上ヘッダターンアラウンド"
@@ -11,7 +11,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' Header of a slip. The format-specific fields use NH tags and the trailing fields use the
     ''' 1000 range. MID links the header to its line items by ID.
     ''' </summary>
-    Public Class CYRIBEXTbl_Uriage_Header_Turnaround_Info
+    Public Class NSDTbl_Uriage_Header_Turnaround_Info
         Implements ICloneable
         ''' <summary>
         ''' Every serialized member carries an Order, and XmlSerializer rejects a type where only
@@ -168,8 +168,8 @@ Partial Public Class CYRIBEXSystemTable
         ''' Writing an element through either object changes both. Assign a new array to the clone
         ''' before editing its IDs.
         ''' </summary>
-        Public Function Clone() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info
-            Return DirectCast(MemberwiseClone(), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info)
+        Public Function Clone() As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info
+            Return DirectCast(MemberwiseClone(), CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info)
         End Function
 
         ''' <summary>
@@ -188,7 +188,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' memo and input date are serialized. The amount and tax fields are XmlIgnore, so an XML round
     ''' trip loses them and they come back as Nothing.
     ''' </summary>
-    Public Class CYRIBEXTbl_Uriage_Meisai_Common_Info
+    Public Class NSDTbl_Uriage_Meisai_Common_Info
         Implements ICloneable
         ''' <summary>
         ''' NM000 to NM002 and the trailing NY091 and INPUTDATE use the same tags and orders in
@@ -236,8 +236,8 @@ Partial Public Class CYRIBEXSystemTable
         ''' All fields here are String or Date, so this shallow copy shares nothing mutable with the
         ''' original.
         ''' </summary>
-        Public Function Clone() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Common_Info
-            Return DirectCast(MemberwiseClone(), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Common_Info)
+        Public Function Clone() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Common_Info
+            Return DirectCast(MemberwiseClone(), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Common_Info)
         End Function
 
         Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
@@ -247,60 +247,8 @@ Partial Public Class CYRIBEXSystemTable
 #End Region
 
 #Region "売上明細菓子"
-    Partial Public Class CYRIBEXTbl_Uriage_Meisai_Kashi_Info
+    Partial Public Class NSDTbl_Uriage_Meisai_Kashi_Info
         Implements ICloneable
-        ''' <summary>
-        ''' Tags NM003 onward mean different fields in each line format. NM003 is a Date here,
-        ''' Str_Field_A in the Hyakaten01 class and Str_GoodsCode in the Hyakaten02 class. XML
-        ''' written for one format must be read with the matching class. Read with another class,
-        ''' values land in the wrong fields, or a date element can fail to parse.
-        ''' </summary>
-        <XmlElement(ElementName:="NM000", Order:=0)> Public Str_DAtamagaki_LinkNo As String
-        <XmlElement(ElementName:="NM001", Order:=1)> Public Str_GyouNo As String
-        <XmlElement(ElementName:="NM002", Order:=2)> Public Str_Goods_LinkNo As String
-        <XmlElement(ElementName:="NM003", Order:=3)> Public Date_OrosiNewDay As Date
-        <XmlElement(ElementName:="NM004", Order:=4)> Public Str_HinName As String
-        <XmlElement(ElementName:="NM005", Order:=5)> Public Str_CommonCode As String
-        <XmlElement(ElementName:="NM006", Order:=6)> Public Str_Contents1 As String
-        <XmlElement(ElementName:="NM007", Order:=7)> Public Str_Contents2 As String
-        <XmlElement(ElementName:="NM008", Order:=8)> Public Str_NiawaseCaseSuu As String
-        <XmlElement(ElementName:="NM009", Order:=9)> Public Str_CaseSuu As String
-        <XmlElement(ElementName:="NM010", Order:=10)> Public Str_NiawaseBallSuu As String
-        <XmlElement(ElementName:="NM011", Order:=11)> Public Str_BallSuu As String
-        <XmlElement(ElementName:="NM012", Order:=12)> Public Str_BaraSuu As String
-        <XmlElement(ElementName:="NM013", Order:=13)> Public Str_Hikiai As String
-        <XmlElement(ElementName:="NM014", Order:=14)> Public Str_NoTaxTanka As String
-        <XmlElement(ElementName:="NM015", Order:=15)> Public Str_NoTaxKin As String
-        <XmlElement(ElementName:="NM016", Order:=16)> Public Str_BaikaTanka As String
-        <XmlElement(ElementName:="NM017", Order:=17)> Public Str_BaikaKin As String
-        <XmlElement(ElementName:="NM018", Order:=18)> Public Date_SyoumiDay As Date
-        <XmlElement(ElementName:="NM019", Order:=19)> Public Str_Bikou As String
-        <XmlElement(ElementName:="NM020", Order:=20)> Public Str_TaxGenkaKin1 As String
-        <XmlElement(ElementName:="NM021", Order:=21)> Public Str_TaxGenkaKin2 As String
-        <XmlElement(ElementName:="NM022", Order:=22)> Public Str_TaxGenkaKin3 As String
-        <XmlElement(ElementName:="NM023", Order:=23)> Public Str_TaxBaikaKin1 As String
-        <XmlElement(ElementName:="NM024", Order:=24)> Public Str_TaxBaikaKin2 As String
-        <XmlElement(ElementName:="NM025", Order:=25)> Public Str_TaxBaikaKin3 As String
-        <XmlElement(ElementName:="NY091", Order:=1000)> Public Str_Memo As String
-        <XmlElement(ElementName:="INPUTDATE", Order:=1001)> Public Date_DataInputLastDay As Date
-        ''' <summary>
-        ''' Case, ball and loose-unit prices, pack counts and contents are XmlIgnore. They are not
-        ''' part of the saved XML and have to be set again after loading.
-        ''' </summary>
-        <XmlIgnore()> Public Str_Goods_Case_Tanka As String
-        <XmlIgnore()> Public Str_Goods_Case_Irisuu1 As String
-        <XmlIgnore()> Public Str_Goods_Case_Irisuu2 As String
-        <XmlIgnore()> Public Str_Goods_Bool_Tanka As String
-        <XmlIgnore()> Public Str_Goods_Bool_Irisuu1 As String
-        <XmlIgnore()> Public Str_Goods_Bool_Irisuu2 As String
-        <XmlIgnore()> Public Str_Goods_Bara_Tanka As String
-        <XmlIgnore()> Public Str_Goods_Bara_Irisuu As String
-        <XmlIgnore()> Public Str_Goods_Case_GenkaTanka As String
-        <XmlIgnore()> Public Str_Goods_Bool_GenkaTanka As String
-        <XmlIgnore()> Public Str_Goods_Bara_GenkaTanka As String
-        <XmlIgnore()> Public Str_Goods_BoolContents As String
-        <XmlIgnore()> Public Str_Goods_CaseContents As String
-        <XmlIgnore()> Public Str_Goods_ReadNo As String
     End Class
 #End Region
 
@@ -310,7 +258,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' values, and both sets are persisted. Its NM tags follow this class's own numbering, so its
     ''' XML cannot be read with another line class.
     ''' </summary>
-    Public Class CYRIBEXTbl_Uriage_Meisai_Hyakaten01_Info
+    Public Class NSDTbl_Uriage_Meisai_Hyakaten01_Info
         Implements ICloneable
         <XmlElement(ElementName:="NM000", Order:=0)> Public Str_DAtamagaki_LinkNo As String
         <XmlElement(ElementName:="NM001", Order:=1)> Public Str_GyouNo As String
@@ -372,8 +320,8 @@ Partial Public Class CYRIBEXSystemTable
         ''' As in the common line class, every field is a String or Date, so the shallow copy is
         ''' independent of the original.
         ''' </summary>
-        Public Function Clone() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten01_Info
-            Return DirectCast(MemberwiseClone(), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten01_Info)
+        Public Function Clone() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten01_Info
+            Return DirectCast(MemberwiseClone(), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten01_Info)
         End Function
 
         Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
@@ -387,7 +335,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' NM003 here is the goods code, and from NM005 the tag-to-field mapping differs from the
     ''' Hyakaten01 class. Read its XML only with this class.
     ''' </summary>
-    Public Class CYRIBEXTbl_Uriage_Meisai_Hyakaten02_Info
+    Public Class NSDTbl_Uriage_Meisai_Hyakaten02_Info
         Implements ICloneable
         <XmlElement(ElementName:="NM000", Order:=0)> Public Str_DAtamagaki_LinkNo As String
         <XmlElement(ElementName:="NM001", Order:=1)> Public Str_GyouNo As String
@@ -446,8 +394,8 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' Every field is a String or Date, so the shallow copy is independent of the original.
         ''' </summary>
-        Public Function Clone() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten02_Info
-            Return DirectCast(MemberwiseClone(), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten02_Info)
+        Public Function Clone() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten02_Info
+            Return DirectCast(MemberwiseClone(), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten02_Info)
         End Function
 
         Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
@@ -461,7 +409,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' Tags run NM003 to NM020 with one quantity pair (Str_TeiseiSuu, Str_Suu), so its XML is
     ''' shorter than the department store formats and cannot be exchanged with them.
     ''' </summary>
-    Public Class CYRIBEXTbl_Uriage_Meisai_Kagu_Info
+    Public Class NSDTbl_Uriage_Meisai_Kagu_Info
         Implements ICloneable
         <XmlElement(ElementName:="NM000", Order:=0)> Public Str_DAtamagaki_LinkNo As String
         <XmlElement(ElementName:="NM001", Order:=1)> Public Str_GyouNo As String
@@ -518,8 +466,8 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' Every field is a String or Date, so the shallow copy is independent of the original.
         ''' </summary>
-        Public Function Clone() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kagu_Info
-            Return DirectCast(MemberwiseClone(), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kagu_Info)
+        Public Function Clone() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kagu_Info
+            Return DirectCast(MemberwiseClone(), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kagu_Info)
         End Function
 
         Private Function ICloneable_Clone() As Object Implements ICloneable.Clone

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports CYRIBEXFile
-Partial Public Class CYRIBEXSystemTable
+Partial Public Class NSDSystemTable
     ''' <summary>
     ''' Search columns for type C goods: number, name and data import code.
     ''' </summary>
@@ -12,7 +12,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' 検索アイテムの表示順
         ''' </summary>
         ''' <remarks></remarks>
-        Public Enum CYRIBEX_SearchIndexNo
+        Public Enum NSD_SearchIndexNo
             ''' <summary>
             ''' Each value is the position of the matching entry in Item as built by New (No 0,
             ''' HinName 1, DGetCode 2). If the enum or the cases are reordered alone, the two no
@@ -27,7 +27,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' 検索アイテム情報
         ''' </summary>
         ''' <remarks></remarks>
-        Public Item() As CYRIBEXSearch_ItemName = Nothing
+        Public Item() As NSDSearch_ItemName = Nothing
 
 #Region "New"
         ''' <summary>
@@ -42,7 +42,7 @@ Partial Public Class CYRIBEXSystemTable
                 '-------------------------------------------------------------------
                 Dim intCnt As Integer = 0
                 ' Every search entry gets this same list style and a width of 100.
-                Dim DispNo As CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle = CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All
+                Dim DispNo As CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle = CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do
                     Dim ItemInfo() As Object = Nothing
                     Select Case intCnt
@@ -58,7 +58,7 @@ Partial Public Class CYRIBEXSystemTable
                     'アイテム情報データ用の領域追加
                     ReDim Preserve Item(intCnt)
                     'アイテムデータ領域にデータを設定
-                    Item(intCnt) = New CYRIBEXSystemTable.CYRIBEXSearch_ItemName(ItemInfo)
+                    Item(intCnt) = New CYRIBEXSystemTable.NSDSearch_ItemName(ItemInfo)
 
                     'カウントアップ
                     intCnt += 1
@@ -78,7 +78,7 @@ Partial Public Class CYRIBEXSystemTable
     <Serializable()> _
     Public Class CYRIBEXOut_GoodsTypeCInfoInfo
 
-        Public Items() As CYRIBEXOut_ItemName
+        Public Items() As NSDOut_ItemName
 
 #Region "New"
         Public Sub New()
@@ -88,51 +88,51 @@ Partial Public Class CYRIBEXSystemTable
                 '-------------------------------------------------------------------
                 Dim intCnt As Integer = 0
                 Dim intDispNo As Integer = 0
-                Dim InfoItem As New CYRIBEXOut_ItemNameInfo()
+                Dim InfoItem As New NSDOut_ItemNameInfo()
 
                 Do
                     Dim ItemInfo() As Object = Nothing
                     ' The "= Nothing" initializer clears this on every pass. Without it, the
                     ' usage-type value list set in case 7 would carry into cases 8, 9 and 10.
-                    Dim IteminfoV As CYRIBEXOut_ItemName_ValueInfo = Nothing
+                    Dim IteminfoV As NSDOut_ItemName_ValueInfo = Nothing
                     Select Case intCnt
                         Case 0
-                            ItemInfo = New Object() {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 1
-                            ItemInfo = New Object() {"品名", "Str_HinName", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"品名", "Str_HinName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 2
-                            ItemInfo = New Object() {"引合", "Str_Reference", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"引合", "Str_Reference", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 3
                             ' This column binds to Str_MeisaiBikou, while the goods-info export
                             ' binds to Str_MisaiBikou. Cases cannot be copied between the two
                             ' lists without checking the field name.
-                            ItemInfo = New Object() {"明細備考", "Str_MeisaiBikou", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"明細備考", "Str_MeisaiBikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 4
-                            ItemInfo = New Object() {"備考", "Str_Bikou", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"備考", "Str_Bikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 5
-                            ItemInfo = New Object() {"データ取込コード", "Str_DGetCode", -1, -1, "", CYRIBEXSystemTable.CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"データ取込コード", "Str_DGetCode", -1, -1, "", CYRIBEXSystemTable.NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 6
-                            ItemInfo = New Object() {"メモ", Mdl_Common.StrPub_Field_Name_Memo, -1, -1, "", CYRIBEXSystemTable.CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"メモ", Mdl_Common.StrPub_Field_Name_Memo, -1, -1, "", CYRIBEXSystemTable.NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 7
-                            ItemInfo = New Object() {"使用種類", Mdl_Common.StrPub_Field_Name_UseKind, -1, -1, "", CYRIBEXSystemTable.CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"使用種類", Mdl_Common.StrPub_Field_Name_UseKind, -1, -1, "", CYRIBEXSystemTable.NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                             'アイテムに設定される値を設定
                             IteminfoV = InfoItem.GetItemNameValueInfo_UseInfo()
                         Case 8
-                            ItemInfo = New Object() {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", CYRIBEXSystemTable.CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", CYRIBEXSystemTable.NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 9
                             ' Both date cases read the same last-input field. Case 9 uses
                             ' date-only formats; case 10 adds the time and is the only entry whose
                             ' last element is False.
-                            ItemInfo = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
+                            ItemInfo = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
                         Case 10
-                            ItemInfo = New Object() {"更新日時", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
+                            ItemInfo = New Object() {"更新日時", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
                         Case Else
                             Exit Do
                     End Select
                     'アイテム名情報データ用の領域追加
                     ReDim Preserve Items(intCnt)
                     'アイテム名データ領域にデータを設定
-                    Items(intCnt) = New CYRIBEXSystemTable.CYRIBEXOut_ItemName(ItemInfo)
+                    Items(intCnt) = New CYRIBEXSystemTable.NSDOut_ItemName(ItemInfo)
 
                     '表示名が設定されていない項目に項目名と同じ表示名を設定する
                     If String.IsNullOrEmpty(Items(intCnt).DispName) = True Then
@@ -168,7 +168,7 @@ Partial Public Class CYRIBEXSystemTable
     <Serializable()> _
     Public Class CYRIBEXWrite_GoodsTypeCInfoInfo
 
-        Public Items() As CYRIBEXWrite_ItemName
+        Public Items() As NSDWrite_ItemName
 
 #Region "New"
         ''' <summary>
@@ -182,37 +182,37 @@ Partial Public Class CYRIBEXSystemTable
                 '-------------------------------------------------------------------
                 Dim intCnt As Integer = 0
 
-                Dim InfoItem As New CYRIBEXOut_ItemNameInfo()
+                Dim InfoItem As New NSDOut_ItemNameInfo()
                 Do
                     Dim ItemInfo() As Object = Nothing
                     Select Case intCnt
                         Case 0
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeCInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeCInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeCInfo_TextIndex.Txt_HinName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeCInfo_TextIndex.Txt_HinName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeCInfo_TextIndex.Txt_Reference, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeCInfo_TextIndex.Txt_Reference, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeCInfo_TextIndex.Txt_MeisaiBikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeCInfo_TextIndex.Txt_MeisaiBikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeCInfo_TextIndex.Txt_Bikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeCInfo_TextIndex.Txt_Bikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeCInfo_TextIndex.Txt_DGetCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeCInfo_TextIndex.Txt_DGetCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeCInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeCInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeCInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeCInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeCInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeCInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeCInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeCInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else
                             Exit Do
                     End Select
                     'アイテム名情報データ用の領域追加
                     ReDim Preserve Items(intCnt)
                     'アイテム名データ領域にデータを設定
-                    Items(intCnt) = New CYRIBEXSystemTable.CYRIBEXWrite_ItemName(ItemInfo)
+                    Items(intCnt) = New CYRIBEXSystemTable.NSDWrite_ItemName(ItemInfo)
 
                     'カウントアップ
                     intCnt += 1
@@ -235,7 +235,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' 検索アイテムの表示順
         ''' </summary>
         ''' <remarks></remarks>
-        Public Enum CYRIBEX_SearchIndexNo
+        Public Enum NSD_SearchIndexNo
             ''' <summary>
             ''' Each value is the position of the matching entry in Item (No 0, HinName 1, KataBan
             ''' 2, Code 3, DGetCode 4). Reordering the enum or the cases alone breaks this match.
@@ -251,7 +251,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' 検索アイテム情報
         ''' </summary>
         ''' <remarks></remarks>
-        Public Item() As CYRIBEXSearch_ItemName = Nothing
+        Public Item() As NSDSearch_ItemName = Nothing
 
 #Region "New"
         ''' <summary>
@@ -264,7 +264,7 @@ Partial Public Class CYRIBEXSystemTable
                 'ﾃｰﾌﾞﾙ項目名設定
                 '-------------------------------------------------------------------
                 Dim intCnt As Integer = 0
-                Dim DispNo As CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle = CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All
+                Dim DispNo As CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle = CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do
                     Dim ItemInfo() As Object = Nothing
                     Select Case intCnt
@@ -284,7 +284,7 @@ Partial Public Class CYRIBEXSystemTable
                     'アイテム情報データ用の領域追加
                     ReDim Preserve Item(intCnt)
                     'アイテムデータ領域にデータを設定
-                    Item(intCnt) = New CYRIBEXSystemTable.CYRIBEXSearch_ItemName(ItemInfo)
+                    Item(intCnt) = New CYRIBEXSystemTable.NSDSearch_ItemName(ItemInfo)
 
                     'カウントアップ
                     intCnt += 1
@@ -304,7 +304,7 @@ Partial Public Class CYRIBEXSystemTable
     <Serializable()> _
     Public Class CYRIBEXOut_GoodsTypeEInfoInfo
 
-        Public Items() As CYRIBEXOut_ItemName
+        Public Items() As NSDOut_ItemName
 
 #Region "New"
         Public Sub New()
@@ -314,56 +314,56 @@ Partial Public Class CYRIBEXSystemTable
                 '-------------------------------------------------------------------
                 Dim intCnt As Integer = 0
                 Dim intDispNo As Integer = 0
-                Dim InfoItem As New CYRIBEXOut_ItemNameInfo()
+                Dim InfoItem As New NSDOut_ItemNameInfo()
 
                 Do
                     Dim ItemInfo() As Object = Nothing
                     ' The "= Nothing" initializer clears this on every pass. Without it, the
                     ' usage-type value list set in case 10 would also attach to cases 11 to 13.
-                    Dim IteminfoV As CYRIBEXOut_ItemName_ValueInfo = Nothing
+                    Dim IteminfoV As NSDOut_ItemName_ValueInfo = Nothing
                     Select Case intCnt
                         Case 0
-                            ItemInfo = New Object() {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 1
-                            ItemInfo = New Object() {"商品名", "Str_HinName", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"商品名", "Str_HinName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 2
-                            ItemInfo = New Object() {"型番", "Str_KataBan", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"型番", "Str_KataBan", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 3
-                            ItemInfo = New Object() {"商品コード", "Str_Code", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"商品コード", "Str_Code", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 4
-                            ItemInfo = New Object() {"発注№", "Str_HatyuNo", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"発注№", "Str_HatyuNo", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 5
-                            ItemInfo = New Object() {"明細チェック", "Str_MeisaiCheck", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"明細チェック", "Str_MeisaiCheck", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 6
-                            ItemInfo = New Object() {"明細摘要", "Str_MeisaiTekiyou", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"明細摘要", "Str_MeisaiTekiyou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 7
-                            ItemInfo = New Object() {"備考", "Str_Bikou", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"備考", "Str_Bikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 8
-                            ItemInfo = New Object() {"データ取込コード", "Str_DGetCode", -1, -1, "", CYRIBEXSystemTable.CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"データ取込コード", "Str_DGetCode", -1, -1, "", CYRIBEXSystemTable.NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 9
-                            ItemInfo = New Object() {"メモ", Mdl_Common.StrPub_Field_Name_Memo, -1, -1, "", CYRIBEXSystemTable.CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"メモ", Mdl_Common.StrPub_Field_Name_Memo, -1, -1, "", CYRIBEXSystemTable.NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 10
                             ' The usage-type value list goes on index 10 here, not index 7 as in
                             ' the type C and goods-info exports. Any code that looks it up by
                             ' position must use the right index for each goods kind.
-                            ItemInfo = New Object() {"使用種類", Mdl_Common.StrPub_Field_Name_UseKind, -1, -1, "", CYRIBEXSystemTable.CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"使用種類", Mdl_Common.StrPub_Field_Name_UseKind, -1, -1, "", CYRIBEXSystemTable.NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                             'アイテムに設定される値を設定
                             IteminfoV = InfoItem.GetItemNameValueInfo_UseInfo()
                         Case 11
-                            ItemInfo = New Object() {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", CYRIBEXSystemTable.CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            ItemInfo = New Object() {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", CYRIBEXSystemTable.NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 12
                             ' Case 12 exports the last-input field as a date and case 13 exports
                             ' it as a date and time. Only case 13 has False as its last element.
-                            ItemInfo = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
+                            ItemInfo = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
                         Case 13
-                            ItemInfo = New Object() {"更新日時", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
+                            ItemInfo = New Object() {"更新日時", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
                         Case Else
                             Exit Do
                     End Select
                     'アイテム名情報データ用の領域追加
                     ReDim Preserve Items(intCnt)
                     'アイテム名データ領域にデータを設定
-                    Items(intCnt) = New CYRIBEXSystemTable.CYRIBEXOut_ItemName(ItemInfo)
+                    Items(intCnt) = New CYRIBEXSystemTable.NSDOut_ItemName(ItemInfo)
 
                     '表示名が設定されていない項目に項目名と同じ表示名を設定する
                     If String.IsNullOrEmpty(Items(intCnt).DispName) = True Then
@@ -396,7 +396,7 @@ Partial Public Class CYRIBEXSystemTable
     <Serializable()> _
     Public Class CYRIBEXWrite_GoodsTypeEInfoInfo
 
-        Public Items() As CYRIBEXWrite_ItemName
+        Public Items() As NSDWrite_ItemName
 
 #Region "New"
         ''' <summary>
@@ -411,43 +411,43 @@ Partial Public Class CYRIBEXSystemTable
                 '-------------------------------------------------------------------
                 Dim intCnt As Integer = 0
 
-                Dim InfoItem As New CYRIBEXOut_ItemNameInfo()
+                Dim InfoItem As New NSDOut_ItemNameInfo()
                 Do
                     Dim ItemInfo() As Object = Nothing
                     Select Case intCnt
                         Case 0
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_HinName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_HinName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_KataBan, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_KataBan, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_Code, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_Code, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_HatyuNo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_HatyuNo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_MeisaiCheck, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_MeisaiCheck, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_MeisaiTekiyou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_MeisaiTekiyou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_Bikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_Bikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_DGetCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_DGetCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 10
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 11
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 12
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTypeEInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else
                             Exit Do
                     End Select
                     'アイテム名情報データ用の領域追加
                     ReDim Preserve Items(intCnt)
                     'アイテム名データ領域にデータを設定
-                    Items(intCnt) = New CYRIBEXSystemTable.CYRIBEXWrite_ItemName(ItemInfo)
+                    Items(intCnt) = New CYRIBEXSystemTable.NSDWrite_ItemName(ItemInfo)
 
                     'カウントアップ
                     intCnt += 1

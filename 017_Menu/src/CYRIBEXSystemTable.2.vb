@@ -1,6 +1,6 @@
 Imports System.IO
 
-Partial Public Class CYRIBEXSystemTable : Implements IDisposable
+Partial Public Class NSDSystemTable : Implements IDisposable
     ''' <summary>
     ''' Folder created under the client data folder that holds every saved output pattern. It is the
     ''' first level of the path built by GetPattenFileName.
@@ -82,9 +82,9 @@ Partial Public Class CYRIBEXSystemTable : Implements IDisposable
     ''' Created together with the instance and never set to Nothing by Dispose, so it stays usable
     ''' after Dispose.
     ''' </summary>
-    Public MyCompanyInfo As New CYRIBEXMyCompany_Info()
+    Public MyCompanyInfo As New NSDMyCompany_Info()
 
-    Public MyCustomerGroupInfo As New CYRIBEXCustomerGroup_Info()
+    Public MyCustomerGroupInfo As New NSDCustomerGroup_Info()
 
     ''' <summary>
     ''' Set to Nothing by Dispose. Any access through this instance after Dispose throws
@@ -99,27 +99,27 @@ Partial Public Class CYRIBEXSystemTable : Implements IDisposable
     ''' class is constructed. None of the customer definitions are released by Dispose.
     ''' </summary>
     Public OutCustomerCommonInfoName As New CYRIBEXOut_CustomerCommonInfo()
-    Public WriteCustomerCommonInfoName As New CYRIBEXWrite_CustomerCommonInfo()
+    Public WriteCustomerCommonInfoName As New NSDWrite_CustomerCommonInfo()
 
-    Public SearchCustomerOtodokeListInfoName As New CYRIBEXSearch_CustomerOtodokeListInfo()
-    Public OutCustomerOtodokeListInfoInfoName As New CYRIBEXOut_CustomerOtodokeListInfoInfo()
-    Public WriteCustomerOtodokeListInfoInfoName As New CYRIBEXWrite_CustomerOtodokeListInfoInfo()
+    Public SearchCustomerOtodokeListInfoName As New NSDSearch_CustomerOtodokeListInfo()
+    Public OutCustomerOtodokeListInfoInfoName As New NSDOut_CustomerOtodokeListInfoInfo()
+    Public WriteCustomerOtodokeListInfoInfoName As New NSDWrite_CustomerOtodokeListInfoInfo()
 
-    Public SearchCustomerHyakaten1InfoName As New CYRIBEXSearch_CustomerHyakaten1Info()
-    Public OutCustomerHyakaten1InfoName As New CYRIBEXOut_CustomerHyakaten1Info()
-    Public WriteCustomerHyakaten1InfoName As New CYRIBEXWrite_CustomerHyakaten1Info()
+    Public SearchCustomerHyakaten1InfoName As New NSDSearch_CustomerHyakaten1Info()
+    Public OutCustomerHyakaten1InfoName As New NSDOut_CustomerHyakaten1Info()
+    Public WriteCustomerHyakaten1InfoName As New NSDWrite_CustomerHyakaten1Info()
 
-    Public SearchCustomerHyakaten02InfoName As New CYRIBEXSearch_CustomerHyakaten02Info()
-    Public OutCustomerHyakaten02InfoName As New CYRIBEXOut_CustomerHyakaten02Info()
-    Public WriteCustomerHyakaten02InfoName As New CYRIBEXWrite_CustomerHyakaten02Info()
+    Public SearchCustomerHyakaten02InfoName As New NSDSearch_CustomerHyakaten02Info()
+    Public OutCustomerHyakaten02InfoName As New NSDOut_CustomerHyakaten02Info()
+    Public WriteCustomerHyakaten02InfoName As New NSDWrite_CustomerHyakaten02Info()
 
-    Public SearchCustomerKaguInfoName As New CYRIBEXSearch_CustomerKaguInfo()
-    Public OutCustomerKaguInfoName As New CYRIBEXOut_CustomerKaguInfo()
-    Public WriteCustomerKaguInfoName As New CYRIBEXWrite_CustomerKaguInfo()
+    Public SearchCustomerKaguInfoName As New NSDSearch_CustomerKaguInfo()
+    Public OutCustomerKaguInfoName As New NSDOut_CustomerKaguInfo()
+    Public WriteCustomerKaguInfoName As New NSDWrite_CustomerKaguInfo()
 
-    Public SearchCustomerKashiInfoName As New CYRIBEXSearch_CustomerKashiInfo()
-    Public OutCustomerKashiInfoName As New CYRIBEXOut_CustomerKashiInfo()
-    Public WriteCustomerKashiInfoName As New CYRIBEXWrite_CustomerKashiInfo()
+    Public SearchCustomerKashiInfoName As New NSDSearch_CustomerKashiInfo()
+    Public OutCustomerKashiInfoName As New NSDOut_CustomerKashiInfo()
+    Public WriteCustomerKashiInfoName As New NSDWrite_CustomerKashiInfo()
 
     Public SearchCustomerGyousaiInfoName As New CYRIBEXSearch_CustomerGyousaiInfo()
     Public OutCustomerGyousaiInfoName As New CYRIBEXOut_CustomerGyousaiInfo()
@@ -131,32 +131,32 @@ Partial Public Class CYRIBEXSystemTable : Implements IDisposable
 
     Public SearchCustomerTypeEInfoName As New CYRIBEXSearch_CustomerTypeEInfo()
     Public OutCustomerTypeEInfoName As New CYRIBEXOut_CustomerTypeEInfo()
-    Public WriteCustomerTypeEInfoName As New CYRIBEXWrite_CustomerTypeEInfo()
+    Public WriteCustomerTypeEInfoName As New NSDWrite_CustomerTypeEInfo()
 
-    Public SearchCustomerSportInfoName As New CYRIBEXSearch_CustomerSportInfo()
-    Public OutCustomerSportInfoName As New CYRIBEXOut_CustomerSportInfo()
-    Public WriteCustomerSportInfoName As New CYRIBEXWrite_CustomerSportInfo()
+    Public SearchCustomerSportInfoName As New NSDSearch_CustomerSportInfo()
+    Public OutCustomerSportInfoName As New NSDOut_CustomerSportInfo()
+    Public WriteCustomerSportInfoName As New NSDWrite_CustomerSportInfo()
 
-    Public SearchCustomerTurnaroundInfoName As New CYRIBEXSearch_CustomerTurnaroundInfo()
-    Public OutCustomerTurnaroundInfoName As New CYRIBEXOut_CustomerTurnaroundInfo()
-    Public WriteCustomerTurnaroundInfoName As New CYRIBEXWrite_CustomerTurnaroundInfo()
+    Public SearchCustomerTurnaroundInfoName As New NSDSearch_CustomerTurnaroundInfo()
+    Public OutCustomerTurnaroundInfoName As New NSDOut_CustomerTurnaroundInfo()
+    Public WriteCustomerTurnaroundInfoName As New NSDWrite_CustomerTurnaroundInfo()
 
     ''' <summary>一般用　共通項目名称テーブル</summary>
-    Public SearchGoodsCommonInfoName As New CYRIBEXSearch_GoodsCommonInfo()
+    Public SearchGoodsCommonInfoName As New NSDSearch_GoodsCommonInfo()
     ''' <summary>
     ''' The goods definitions follow the same Search, Out and Write pattern. Dispose does not
     ''' release them.
     ''' </summary>
-    Public OutGoodsCommonInfoInfoName As New CYRIBEXOut_GoodsCommonInfoInfo()
-    Public WriteGoodsCommonInfoInfoName As New CYRIBEXWrite_GoodsCommonInfoInfo()
+    Public OutGoodsCommonInfoInfoName As New NSDOut_GoodsCommonInfoInfo()
+    Public WriteGoodsCommonInfoInfoName As New NSDWrite_GoodsCommonInfoInfo()
 
-    Public SearchGoodsHyakaten1InfoName As New CYRIBEXSearch_GoodsHyakaten1Info()
-    Public OutGoodsHyakaten1InfoInfoName As New CYRIBEXOut_GoodsHyakaten1InfoInfo()
-    Public WriteGoodsHyakaten1InfoInfoName As New CYRIBEXWrite_GoodsHyakaten1InfoInfo()
+    Public SearchGoodsHyakaten1InfoName As New NSDSearch_GoodsHyakaten1Info()
+    Public OutGoodsHyakaten1InfoInfoName As New NSDOut_GoodsHyakaten1InfoInfo()
+    Public WriteGoodsHyakaten1InfoInfoName As New NSDWrite_GoodsHyakaten1InfoInfo()
 
-    Public SearchGoodsHyakaten02InfoName As New CYRIBEXSearch_GoodsHyakaten02Info()
-    Public OutGoodsHyakaten02InfoInfoName As New CYRIBEXOut_GoodsHyakaten02InfoInfo()
-    Public WriteGoodsHyakaten02InfoInfoName As New CYRIBEXWrite_GoodsHyakaten02InfoInfo()
+    Public SearchGoodsHyakaten02InfoName As New NSDSearch_GoodsHyakaten02Info()
+    Public OutGoodsHyakaten02InfoInfoName As New NSDOut_GoodsHyakaten02InfoInfo()
+    Public WriteGoodsHyakaten02InfoInfoName As New NSDWrite_GoodsHyakaten02InfoInfo()
 
     Public SearchGoodsKaguInfoName As New CYRIBEXSearch_GoodsKaguInfo()
     Public OutGoodsKaguInfoInfoName As New CYRIBEXOut_GoodsKaguInfoInfo()
@@ -188,38 +188,38 @@ Partial Public Class CYRIBEXSystemTable : Implements IDisposable
 
     Public SearchGoodsGaldenexInfoName As New CYRIBEXSearch_GoodsGaldenexInfo()
     Public OutGoodsGaldenexInfoInfoName As New CYRIBEXOut_GoodsGaldenexInfoInfo()
-    Public WriteGoodsGaldenexInfoInfoName As New CYRIBEXWrite_GoodsGaldenexInfoInfo()
+    Public WriteGoodsGaldenexInfoInfoName As New NSDWrite_GoodsGaldenexInfoInfo()
 
-    Public SearchGoodsSagawaInfoName As New CYRIBEXSearch_GoodsSagawaInfo()
-    Public OutGoodsSagawaInfoInfoName As New CYRIBEXOut_GoodsSagawaInfoInfo()
-    Public WriteGoodsSagawaInfoInfoName As New CYRIBEXWrite_GoodsSagawaInfoInfo()
+    Public SearchGoodsSagawaInfoName As New NSDSearch_GoodsSagawaInfo()
+    Public OutGoodsSagawaInfoInfoName As New NSDOut_GoodsSagawaInfoInfo()
+    Public WriteGoodsSagawaInfoInfoName As New NSDWrite_GoodsSagawaInfoInfo()
 
-    Public SearchGoodsSeinouInfoName As New CYRIBEXSearch_GoodsSeinouInfo()
-    Public OutGoodsSeinouInfoInfoName As New CYRIBEXOut_GoodsSeinouInfoInfo()
-    Public WriteGoodsSeinouInfoInfoName As New CYRIBEXWrite_GoodsSeinouInfoInfo()
+    Public SearchGoodsSeinouInfoName As New NSDSearch_GoodsSeinouInfo()
+    Public OutGoodsSeinouInfoInfoName As New NSDOut_GoodsSeinouInfoInfo()
+    Public WriteGoodsSeinouInfoInfoName As New NSDWrite_GoodsSeinouInfoInfo()
 
-    Public SearchGoodsYubinInfoName As New CYRIBEXSearch_GoodsYubinInfo()
-    Public OutGoodsYubinInfoInfoName As New CYRIBEXOut_GoodsYubinInfoInfo()
-    Public WriteGoodsYubinInfoInfoName As New CYRIBEXWrite_GoodsYubinInfoInfo()
+    Public SearchGoodsYubinInfoName As New NSDSearch_GoodsYubinInfo()
+    Public OutGoodsYubinInfoInfoName As New NSDOut_GoodsYubinInfoInfo()
+    Public WriteGoodsYubinInfoInfoName As New NSDWrite_GoodsYubinInfoInfo()
 
-    Public SearchOtodokeInfoName As New CYRIBEXSearch_OtodokeInfo()
-    Public OutOtodokeInfoName As New CYRIBEXOut_PBInfo()
-    Public WriteOtodokeInfoName As New CYRIBEXWrite_OtodokeInfo()
+    Public SearchOtodokeInfoName As New NSDSearch_OtodokeInfo()
+    Public OutOtodokeInfoName As New NSDOut_PBInfo()
+    Public WriteOtodokeInfoName As New NSDWrite_OtodokeInfo()
 
     ''' <summary>
     ''' Dispose sets this group and the later master groups, up to Gyousyu, to Nothing. Code that
     ''' runs after Dispose must not read them.
     ''' </summary>
-    Public SearchPBInfoName As New CYRIBEXSearch_PBInfo()
-    Public OutPBInfoName As New CYRIBEXOut_PBInfo()
-    Public WritePBInfoName As New CYRIBEXWrite_PBInfo()
+    Public SearchPBInfoName As New NSDSearch_PBInfo()
+    Public OutPBInfoName As New NSDOut_PBInfo()
+    Public WritePBInfoName As New NSDWrite_PBInfo()
 
-    Public SearchTantousyaName As New CYRIBEXSearch_Tantousya()
-    Public OutTantousyaInfoName As New CYRIBEXOut_TantousyaInfo()
-    Public WriteTantousyaInfoName As New CYRIBEXWrite_TantousyaInfo()
+    Public SearchTantousyaName As New NSDSearch_Tantousya()
+    Public OutTantousyaInfoName As New NSDOut_TantousyaInfo()
+    Public WriteTantousyaInfoName As New NSDWrite_TantousyaInfo()
 
-    Public SearchSyaryouName As New CYRIBEXSearch_Syaryou()
-    Public OutSyaryouInfoName As New CYRIBEXOut_SyaryouInfo()
+    Public SearchSyaryouName As New NSDSearch_Syaryou()
+    Public OutSyaryouInfoName As New NSDOut_SyaryouInfo()
     Public WriteSyaryouInfoName As New CYRIBEXWrite_SyaryouInfo()
 
     Public SearchNisugataName As New CYRIBEXSearch_Nisugata()
@@ -235,102 +235,102 @@ Partial Public Class CYRIBEXSystemTable : Implements IDisposable
     Public WriteToxicSubstanceInfoName As New CYRIBEXWrite_ToxicSubstanceInfo()
 
     Public SearchDisposalMethodName As New CYRIBEXSearch_DisposalMethod()
-    Public OutDisposalMethodInfoName As New CYRIBEXOut_DisposalMethodInfo()
-    Public WriteDisposalMethodInfoName As New CYRIBEXWrite_DisposalMethodInfo()
+    Public OutDisposalMethodInfoName As New NSDOut_DisposalMethodInfo()
+    Public WriteDisposalMethodInfoName As New NSDWrite_DisposalMethodInfo()
 
-    Public SearchKindName As New CYRIBEXSearch_Kind()
-    Public OutKindInfoName As New CYRIBEXOut_KindInfo()
-    Public WriteKindInfoName As New CYRIBEXWrite_KindInfo()
+    Public SearchKindName As New NSDSearch_Kind()
+    Public OutKindInfoName As New NSDOut_KindInfo()
+    Public WriteKindInfoName As New NSDWrite_KindInfo()
 
-    Public SearchUnitName As New CYRIBEXSearch_Unit()
-    Public OutUnitInfoName As New CYRIBEXOut_UnitInfo()
-    Public WriteUnitInfoName As New CYRIBEXWrite_UnitInfo()
+    Public SearchUnitName As New NSDSearch_Unit()
+    Public OutUnitInfoName As New NSDOut_UnitInfo()
+    Public WriteUnitInfoName As New NSDWrite_UnitInfo()
 
-    Public SearchBikouName As New CYRIBEXSearch_Bikou()
-    Public OutBikouInfoName As New CYRIBEXOut_BikouInfo()
-    Public WriteBikouInfoName As New CYRIBEXWrite_BikouInfo()
+    Public SearchBikouName As New NSDSearch_Bikou()
+    Public OutBikouInfoName As New NSDOut_BikouInfo()
+    Public WriteBikouInfoName As New NSDWrite_BikouInfo()
 
-    Public SearchGyousyuName As New CYRIBEXSearch_Gyousyu()
-    Public OutGyousyuInfoName As New CYRIBEXOut_GyousyuInfo()
-    Public WriteGyousyuInfoName As New CYRIBEXWrite_GyousyuInfo()
+    Public SearchGyousyuName As New NSDSearch_Gyousyu()
+    Public OutGyousyuInfoName As New NSDOut_GyousyuInfo()
+    Public WriteGyousyuInfoName As New NSDWrite_GyousyuInfo()
 
     ''' <summary>
     ''' The payment, receivables, unit price and classification definitions are not touched by
     ''' Dispose.
     ''' </summary>
-    Public SearchNyuukinStyleInfoName As New CYRIBEXSearch_NyuukinStyle()
-    Public OutNyuukinStyleInfoName As New CYRIBEXOut_NyuukinStyleInfo()
-    Public WriteNyuukinStyleInfoName As New CYRIBEXWrite_NyuukinStyleInfo()
+    Public SearchNyuukinStyleInfoName As New NSDSearch_NyuukinStyle()
+    Public OutNyuukinStyleInfoName As New NSDOut_NyuukinStyleInfo()
+    Public WriteNyuukinStyleInfoName As New NSDWrite_NyuukinStyleInfo()
 
-    Public SearchNyuukinDenpyouInfoName As New CYRIBEXSearch_NyuukinDenpyou()
-    Public OutNyuukinDenpyouInfoName As New CYRIBEXOut_NyuukinDenpyouInfo()
-    Public WriteNyuukinDenpyouInfoName As New CYRIBEXWrite_NyuukinDenpyouInfo()
+    Public SearchNyuukinDenpyouInfoName As New NSDSearch_NyuukinDenpyou()
+    Public OutNyuukinDenpyouInfoName As New NSDOut_NyuukinDenpyouInfo()
+    Public WriteNyuukinDenpyouInfoName As New NSDWrite_NyuukinDenpyouInfo()
 
-    Public SearchNyuukinMeisaiInfoName As New CYRIBEXSearch_NyuukinMeisai()
-    Public OutNyuukinMeisaiInfoName As New CYRIBEXOut_NyuukinMeisaiInfo()
-    Public WriteNyuukinMeisaiInfoName As New CYRIBEXWrite_NyuukinMeisaiInfo()
+    Public SearchNyuukinMeisaiInfoName As New NSDSearch_NyuukinMeisai()
+    Public OutNyuukinMeisaiInfoName As New NSDOut_NyuukinMeisaiInfo()
+    Public WriteNyuukinMeisaiInfoName As New NSDWrite_NyuukinMeisaiInfo()
 
-    Public SearchSaikenInfoName As New CYRIBEXSearch_Saiken()
-    Public OutSaikenInfoName As New CYRIBEXOut_SaikenInfo()
-    Public WriteSaikenInfoName As New CYRIBEXWrite_SaikenInfo()
+    Public SearchSaikenInfoName As New NSDSearch_Saiken()
+    Public OutSaikenInfoName As New NSDOut_SaikenInfo()
+    Public WriteSaikenInfoName As New NSDWrite_SaikenInfo()
 
-    Public SearchTankaNameInfo As New CYRIBEXSearch_Tanka()
-    Public OutTankaInfoName As New CYRIBEXOut_TankaInfo()
-    Public WriteTankaInfoName As New CYRIBEXWrite_TankaInfo()
+    Public SearchTankaNameInfo As New NSDSearch_Tanka()
+    Public OutTankaInfoName As New NSDOut_TankaInfo()
+    Public WriteTankaInfoName As New NSDWrite_TankaInfo()
 
-    Public SearchBunruiName As New CYRIBEXSearch_Bunrui()
-    Public OutBunruiInfoName As New CYRIBEXOut_BunruiInfo()
-    Public WriteBunruiInfoName As New CYRIBEXWrite_BunruiInfo()
+    Public SearchBunruiName As New NSDSearch_Bunrui()
+    Public OutBunruiInfoName As New NSDOut_BunruiInfo()
+    Public WriteBunruiInfoName As New NSDWrite_BunruiInfo()
 
     ''' <summary>売上_共通項目名称テーブル</summary>
-    Public SearchUriageCommonHeaderName As New CYRIBEXSearch_UriageCommonHeader()
+    Public SearchUriageCommonHeaderName As New NSDSearch_UriageCommonHeader()
     ''' <summary>
     ''' The sales header kinds listed below carry only an Out definition. Only the common header has
     ''' Search and Write definitions.
     ''' </summary>
-    Public OutUriageCommonHeaderInfoName As New CYRIBEXOut_UriageCommonHeaderInfo()
-    Public WriteUriageCommonHeaderInfoName As New CYRIBEXWrite_UriageCommonHeaderInfo()
+    Public OutUriageCommonHeaderInfoName As New NSDOut_UriageCommonHeaderInfo()
+    Public WriteUriageCommonHeaderInfoName As New NSDWrite_UriageCommonHeaderInfo()
 
     ''' <summary>売上_ヘッダ_共通部_家電</summary>
-    Public OutUriage_Header_Hyakaten01_InfoInfoName As New CYRIBEXOut_Uriage_Header_Hyakaten01_InfoInfo()
+    Public OutUriage_Header_Hyakaten01_InfoInfoName As New NSDOut_Uriage_Header_Hyakaten01_InfoInfo()
     ''' <summary>売上_ヘッダ_共通部_PC</summary>
-    Public OutUriage_Header_Hyakaten02_InfoInfoName As New CYRIBEXOut_Uriage_Header_Hyakaten02_InfoInfo()
+    Public OutUriage_Header_Hyakaten02_InfoInfoName As New NSDOut_Uriage_Header_Hyakaten02_InfoInfo()
     ''' <summary>売上_ヘッダ_家具</summary>
-    Public OutUriage_Header_Kagu_InfoInfoName As New CYRIBEXOut_Uriage_Header_Kagu_InfoInfo()
+    Public OutUriage_Header_Kagu_InfoInfoName As New NSDOut_Uriage_Header_Kagu_InfoInfo()
     ''' <summary>売上_ヘッダ_貸衣装</summary>
-    Public OutUriage_Header_Kashi_InfoInfoName As New CYRIBEXOut_Uriage_Header_Kashi_InfoInfo()
+    Public OutUriage_Header_Kashi_InfoInfoName As New NSDOut_Uriage_Header_Kashi_InfoInfo()
     ''' <summary>売上_ヘッダ_業務用品</summary>
-    Public OutUriage_Header_Gyousai_InfoInfoName As New CYRIBEXOut_Uriage_Header_Gyousai_InfoInfo()
+    Public OutUriage_Header_Gyousai_InfoInfoName As New NSDOut_Uriage_Header_Gyousai_InfoInfo()
     ''' <summary>売上_ヘッダ_タイプ_C</summary>
-    Public OutUriage_Header_TypeC_InfoInfoName As New CYRIBEXOut_Uriage_Header_TypeC_InfoInfo()
+    Public OutUriage_Header_TypeC_InfoInfoName As New NSDOut_Uriage_Header_TypeC_InfoInfo()
     ''' <summary>売上_ヘッダ_タイプE</summary>
-    Public OutUriage_Header_TypeE_InfoInfoName As New CYRIBEXOut_Uriage_Header_TypeE_InfoInfo()
+    Public OutUriage_Header_TypeE_InfoInfoName As New NSDOut_Uriage_Header_TypeE_InfoInfo()
     ''' <summary>売上_ヘッダ_スポーツ</summary>
-    Public OutUriage_Header_Sport_InfoInfoName As New CYRIBEXOut_Uriage_Header_Sport_InfoInfo()
+    Public OutUriage_Header_Sport_InfoInfoName As New NSDOut_Uriage_Header_Sport_InfoInfo()
     ''' <summary>売上_ヘッダ_ターンアラウンド</summary>
-    Public OutUriage_Header_Turnaround_InfoInfoName As New CYRIBEXOut_Uriage_Header_Turnaround_InfoInfo()
+    Public OutUriage_Header_Turnaround_InfoInfoName As New NSDOut_Uriage_Header_Turnaround_InfoInfo()
 
 
     ''' <summary>売上_明細_共通部_一般</summary>
-    Public SearchUriage_Meisai_Common_InfoName As New CYRIBEXSearch_Uriage_Meisai_Common_Info()
+    Public SearchUriage_Meisai_Common_InfoName As New NSDSearch_Uriage_Meisai_Common_Info()
     ''' <summary>
     ''' Each sales detail kind has its own Search, Out and Write triple. Dispose leaves all of them
     ''' in place.
     ''' </summary>
-    Public OutUriage_Meisai_Common_InfoInfoName As New CYRIBEXOut_Uriage_Meisai_Common_InfoInfo()
-    Public WriteUriage_Meisai_Common_InfoInfoName As New CYRIBEXWrite_Uriage_Meisai_Common_InfoInfo()
+    Public OutUriage_Meisai_Common_InfoInfoName As New NSDOut_Uriage_Meisai_Common_InfoInfo()
+    Public WriteUriage_Meisai_Common_InfoInfoName As New NSDWrite_Uriage_Meisai_Common_InfoInfo()
 
-    Public SearchUriage_Meisai_Hyakaten01_InfoName As New CYRIBEXSearch_Uriage_Meisai_Hyakaten01_Info()
-    Public OutUriage_Meisai_Hyakaten01_InfoInfoName As New CYRIBEXOut_Uriage_Meisai_Hyakaten01_InfoInfo()
-    Public WriteUriage_Meisai_Hyakaten01_InfoInfoName As New CYRIBEXWrite_Uriage_Meisai_Hyakaten01_InfoInfo()
+    Public SearchUriage_Meisai_Hyakaten01_InfoName As New NSDSearch_Uriage_Meisai_Hyakaten01_Info()
+    Public OutUriage_Meisai_Hyakaten01_InfoInfoName As New NSDOut_Uriage_Meisai_Hyakaten01_InfoInfo()
+    Public WriteUriage_Meisai_Hyakaten01_InfoInfoName As New NSDWrite_Uriage_Meisai_Hyakaten01_InfoInfo()
 
-    Public SearchUriage_Meisai_Hyakaten02_InfoName As New CYRIBEXSearch_Uriage_Meisai_Hyakaten02_Info()
-    Public OutUriage_Meisai_Hyakaten02_InfoInfoName As New CYRIBEXOut_Uriage_Meisai_Hyakaten02_InfoInfo()
-    Public WriteUriage_Meisai_Hyakaten02_InfoInfoName As New CYRIBEXWrite_Uriage_Meisai_Hyakaten02_InfoInfo()
+    Public SearchUriage_Meisai_Hyakaten02_InfoName As New NSDSearch_Uriage_Meisai_Hyakaten02_Info()
+    Public OutUriage_Meisai_Hyakaten02_InfoInfoName As New NSDOut_Uriage_Meisai_Hyakaten02_InfoInfo()
+    Public WriteUriage_Meisai_Hyakaten02_InfoInfoName As New NSDWrite_Uriage_Meisai_Hyakaten02_InfoInfo()
 
     ''' <summary>売上_明細_共通部_家具</summary>
-    Public SearchUriage_Meisai_Kagu_InfoName As New CYRIBEXSearch_Uriage_Meisai_Kagu_Info()
-    Public OutUriage_Meisai_Kagu_InfoInfoName As New CYRIBEXOut_Uriage_Meisai_Kagu_InfoInfo()
+    Public SearchUriage_Meisai_Kagu_InfoName As New NSDSearch_Uriage_Meisai_Kagu_Info()
+    Public OutUriage_Meisai_Kagu_InfoInfoName As New NSDOut_Uriage_Meisai_Kagu_InfoInfo()
     Public WriteUriage_Meisai_Kagu_InfoInfoName As New CYRIBEXWrite_Uriage_Meisai_Kagu_InfoInfo()
 
     ''' <summary>売上_明細_共通部_貸衣装</summary>
@@ -339,57 +339,57 @@ Partial Public Class CYRIBEXSystemTable : Implements IDisposable
     Public WriteUriage_Meisai_Kashi_InfoInfoName As New CYRIBEXWrite_Uriage_Meisai_Kashi_InfoInfo()
 
     ''' <summary>売上_明細_共通部_業務用品</summary>
-    Public SearchUriage_Meisai_Gyousai_InfoName As New CYRIBEXSearch_Uriage_Meisai_Gyousai_Info()
-    Public OutUriage_Meisai_Gyousai_InfoInfoName As New CYRIBEXOut_Uriage_Meisai_Gyousai_InfoInfo()
-    Public WriteUriage_Meisai_Gyousai_InfoInfoName As New CYRIBEXWrite_Uriage_Meisai_Gyousai_InfoInfo()
+    Public SearchUriage_Meisai_Gyousai_InfoName As New NSDSearch_Uriage_Meisai_Gyousai_Info()
+    Public OutUriage_Meisai_Gyousai_InfoInfoName As New NSDOut_Uriage_Meisai_Gyousai_InfoInfo()
+    Public WriteUriage_Meisai_Gyousai_InfoInfoName As New NSDWrite_Uriage_Meisai_Gyousai_InfoInfo()
 
     ''' <summary>売上_明細_共通部_タイプ_C</summary>
-    Public SearchUriage_Meisai_TypeC_InfoName As New CYRIBEXSearch_Uriage_Meisai_TypeC_Info()
-    Public OutUriage_Meisai_TypeC_InfoInfoName As New CYRIBEXOut_Uriage_Meisai_TypeC_InfoInfo()
-    Public WriteUriage_Meisai_TypeC_InfoInfoName As New CYRIBEXWrite_Uriage_Meisai_TypeC_InfoInfo()
+    Public SearchUriage_Meisai_TypeC_InfoName As New NSDSearch_Uriage_Meisai_TypeC_Info()
+    Public OutUriage_Meisai_TypeC_InfoInfoName As New NSDOut_Uriage_Meisai_TypeC_InfoInfo()
+    Public WriteUriage_Meisai_TypeC_InfoInfoName As New NSDWrite_Uriage_Meisai_TypeC_InfoInfo()
 
     ''' <summary>売上_明細_共通部_タイプE</summary>
-    Public SearchUriage_Meisai_TypeE_InfoName As New CYRIBEXSearch_Uriage_Meisai_TypeE_Info()
-    Public OutUriage_Meisai_TypeE_InfoInfoName As New CYRIBEXOut_Uriage_Meisai_TypeE_InfoInfo()
-    Public WriteUriage_Meisai_TypeE_InfoInfoName As New CYRIBEXWrite_Uriage_Meisai_TypeE_InfoInfo()
+    Public SearchUriage_Meisai_TypeE_InfoName As New NSDSearch_Uriage_Meisai_TypeE_Info()
+    Public OutUriage_Meisai_TypeE_InfoInfoName As New NSDOut_Uriage_Meisai_TypeE_InfoInfo()
+    Public WriteUriage_Meisai_TypeE_InfoInfoName As New NSDWrite_Uriage_Meisai_TypeE_InfoInfo()
 
 
     ''' <summary>売上_明細_共通部_スポーツ</summary>
-    Public SearchUriage_Meisai_Sports_InfoName As New CYRIBEXSearch_Uriage_Meisai_Sports_Info()
-    Public OutUriage_Meisai_Sports_InfoInfoName As New CYRIBEXOut_Uriage_Meisai_Sports_InfoInfo()
-    Public WriteUriage_Meisai_Sports_InfoInfoName As New CYRIBEXWrite_Uriage_Meisai_Sports_InfoInfo()
+    Public SearchUriage_Meisai_Sports_InfoName As New NSDSearch_Uriage_Meisai_Sports_Info()
+    Public OutUriage_Meisai_Sports_InfoInfoName As New NSDOut_Uriage_Meisai_Sports_InfoInfo()
+    Public WriteUriage_Meisai_Sports_InfoInfoName As New NSDWrite_Uriage_Meisai_Sports_InfoInfo()
 
 
     ''' <summary>売上_明細_共通部_ターンアラウンド</summary>
-    Public SearchUriage_Meisai_Turnaround_InfoName As New CYRIBEXSearch_Uriage_Meisai_Turnaround_Info()
-    Public OutUriage_Meisai_Turnaround_InfoInfoName As New CYRIBEXOut_Uriage_Meisai_Turnaround_InfoInfo()
-    Public WriteUriage_Meisai_Turnaround_InfoInfoName As New CYRIBEXWrite_Uriage_Meisai_Turnaround_InfoInfo()
+    Public SearchUriage_Meisai_Turnaround_InfoName As New NSDSearch_Uriage_Meisai_Turnaround_Info()
+    Public OutUriage_Meisai_Turnaround_InfoInfoName As New NSDOut_Uriage_Meisai_Turnaround_InfoInfo()
+    Public WriteUriage_Meisai_Turnaround_InfoInfoName As New NSDWrite_Uriage_Meisai_Turnaround_InfoInfo()
 
     ''' <summary>マニフェスト伝票情報</summary>
-    Public SearchManifestDenpyouInfoName As New CYRIBEXSearch_ManifestDenpyouInfo()
+    Public SearchManifestDenpyouInfoName As New NSDSearch_ManifestDenpyouInfo()
     ''' <summary>
     ''' Dispose sets all of the manifest definitions, from here to the construction-related waste
     ''' data, to Nothing.
     ''' </summary>
-    Public OutManifestDenpyouInfo As New CYRIBEXOut_ManifestDenpyouInfo()
+    Public OutManifestDenpyouInfo As New NSDOut_ManifestDenpyouInfo()
     ''' <summary>マニフェスト伝票_廃棄物情報</summary>
-    Public OutManifest_Wastes_InfoName As New CYRIBEXOut_Manifest_Wastes_Info()
+    Public OutManifest_Wastes_InfoName As New NSDOut_Manifest_Wastes_Info()
 
     ''' <summary>マニフェスト伝票_産業廃棄物A</summary>
-    Public OutDManifest_IndustrialWaste_A_Nonstop_InfoName As New CYRIBEXOut_DManifest_IndustrialWaste_A_Nonstop_Info()
+    Public OutDManifest_IndustrialWaste_A_Nonstop_InfoName As New NSDOut_DManifest_IndustrialWaste_A_Nonstop_Info()
     ''' <summary>マニフェスト伝票_産業廃棄物_積み替え_直行_A_産業廃棄物情報部分</summary>
-    Public OutManifest_IndustrialWaste_A_Transshipment_InfoName As New CYRIBEXOut_Manifest_IndustrialWaste_A_Transshipment_Info()
+    Public OutManifest_IndustrialWaste_A_Transshipment_InfoName As New NSDOut_Manifest_IndustrialWaste_A_Transshipment_Info()
 
     ''' <summary>マニフェスト伝票_産業廃棄物_お客様関連廃棄物情報</summary>
-    Public OutIndustrialWaste_Construction_Relation_Waste_Data_InfoName As New CYRIBEXOut_IndustrialWaste_Construction_Relation_Waste_Data_Info()
+    Public OutIndustrialWaste_Construction_Relation_Waste_Data_InfoName As New NSDOut_IndustrialWaste_Construction_Relation_Waste_Data_Info()
 
     ''' <summary>郵便番号テーブル</summary>
-    Public SearchZipCodeInfoName As New CYRIBEXSearch_ZipCode()
+    Public SearchZipCodeInfoName As New NSDSearch_ZipCode()
     ''' <summary>
     ''' The zip code definitions are not released by Dispose.
     ''' </summary>
-    Public OutZipCodeInfoName As New CYRIBEXOut_ZipCodeInfo()
-    Public WriteZipCodeInfoName As New CYRIBEXWrite_ZipCodeInfo()
+    Public OutZipCodeInfoName As New NSDOut_ZipCodeInfo()
+    Public WriteZipCodeInfoName As New NSDWrite_ZipCodeInfo()
 
 
 #Region "IDisposable Support"

@@ -3,7 +3,7 @@ Option Explicit On
 Imports CYRIBEXFile
 Imports CYRIBEXDataFile
 
-Partial Public Class CYRIBEXSystemTable
+Partial Public Class NSDSystemTable
     Implements IDisposable
 
     ''' <summary>
@@ -172,7 +172,7 @@ Partial Public Class CYRIBEXSystemTable
                     ' Each item is stamped with the table number and style it was fetched for.
                     ' Consumers that receive the items without the table number can then tell
                     ' where each item came from.
-                    With CType(RetObj.Items(Num), CYRIBEXOut_ItemName)
+                    With CType(RetObj.Items(Num), NSDOut_ItemName)
                         .ConnectedTableNo = IntVal_TableNo      '対象テーブル番号
                         .StyleNo = ClsLc_DataStyle              '売上伝票であれば売上伝票書式番号を設定
                     End With
@@ -197,7 +197,7 @@ Partial Public Class CYRIBEXSystemTable
             Using CloneInst As New CYRIBEXFile.CYRIBEXXmlFile
                 ' The result stays False when the reader throws. ClsRef_Info then holds whatever
                 ' the reader left in it.
-                Read_OutInfo = CloneInst.ReadXmlFile(StrVal_InfoFileName, GetType(CYRIBEXOut_ItemName()), ClsRef_Info)
+                Read_OutInfo = CloneInst.ReadXmlFile(StrVal_InfoFileName, GetType(NSDOut_ItemName()), ClsRef_Info)
             End Using
         Catch ex As Exception
 
@@ -214,10 +214,10 @@ Partial Public Class CYRIBEXSystemTable
             '対象の情報を情報XMLファイルを保存する
             Using CloneInst As New CYRIBEXFile.CYRIBEXXmlFile
                 ' Only the Items array of the passed object is written, as an array of
-                ' CYRIBEXOut_ItemName. Read_OutInfo reads the same array type back, so the file
+                ' NSDOut_ItemName. Read_OutInfo reads the same array type back, so the file
                 ' never holds the wrapper object. Any failure, including an object without Items,
                 ' is swallowed with no result.
-                CloneInst.WriteXmlFile(StrVal_InfoFileName, GetType(CYRIBEXOut_ItemName()), ClsVal_Info.Items)
+                CloneInst.WriteXmlFile(StrVal_InfoFileName, GetType(NSDOut_ItemName()), ClsVal_Info.Items)
             End Using
 
         Catch ex As Exception
@@ -292,7 +292,7 @@ Partial Public Class CYRIBEXSystemTable
             ' Without a slip kind, both date slots get display names but no field names.
             Try
                 '日付規定フィールドなし
-                SetNew(CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_UNKNOWN)
+                SetNew(CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_UNKNOWN)
             Catch ex As Exception
 
             End Try
@@ -302,7 +302,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' クラス初期化処理(採番伝票の種類を設定する)
         ''' </summary>
         ''' <remarks></remarks>
-        Public Sub New(IntVal_SaikenStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE)
+        Public Sub New(IntVal_SaikenStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE)
             Try
                 SetNew(IntVal_SaikenStyle)
             Catch ex As Exception
@@ -315,7 +315,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' ReDim with upper bound 1 gives two slots: index 0 is the input date and index 1 is the
         ''' slip date. Int_YmdFieldNo indexes these.
         ''' </summary>
-        Private Sub SetNew(IntVal_SaikenStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE)
+        Private Sub SetNew(IntVal_SaikenStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE)
             Try
                 Dim IntLc_Buffer As Integer
                 '日付規定フィールド
@@ -334,10 +334,10 @@ Partial Public Class CYRIBEXSystemTable
 
                 '採番する伝票の種類によって日付規定フィールド
                 Select Case IntVal_SaikenStyle
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
+                    Case CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
                         Str_YmdFieldName(IntLc_Buffer) = "Date_Day01"
                         Str_YmdName(IntLc_Buffer) = "伝票日付"
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
+                    Case CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
                         Str_YmdFieldName(IntLc_Buffer) = "Date_NyukinProcessDay"
                         Str_YmdName(IntLc_Buffer) = "入金処理日"
                 End Select
@@ -373,14 +373,14 @@ Partial Public Class CYRIBEXSystemTable
 
     '自社情報基本クラス
     <System.Xml.Serialization.XmlRoot(ElementName:="MC_I")>
-    Public Class CYRIBEXMyCompany_Info
+    Public Class NSDMyCompany_Info
         Implements ICloneable, IDisposable
 
         '自身データのコピー作成関数
-        Public Shadows Function Clone() As CYRIBEXMyCompany_Info
+        Public Shadows Function Clone() As NSDMyCompany_Info
             ' The shallow copy shares all arrays and the CYRIBEXMyInfo_MyName objects with the
             ' original. Disposing either one clears the objects the other still points to.
-            Return CType(MemberwiseClone(), CYRIBEXMyCompany_Info)
+            Return CType(MemberwiseClone(), NSDMyCompany_Info)
         End Function
         '自身データのコピー作成関数(ICloneableのCloneメソッド実装)
         Private Function ICloneable_Clone() As Object Implements System.ICloneable.Clone
@@ -653,7 +653,7 @@ Partial Public Class CYRIBEXSystemTable
 
             ''' <summary> 現在の自社情報の印刷スタイル  0=印刷無し, 1=自社情報のみ印刷, 2=伝票記入項目のみ印刷, 3=伝票及び自社情報印刷 </summary>
             <System.Xml.Serialization.XmlElement(ElementName:="NN03", Order:=3)>
-            Public IntCls_MyPrintStyle As CYRIBEXMyNamePrintStyle = CYRIBEXMyNamePrintStyle.Style_DenpyoMyInfo
+            Public IntCls_MyPrintStyle As NSDMyNamePrintStyle = NSDMyNamePrintStyle.Style_DenpyoMyInfo
 
             ''' <summary> 印刷を行う項目の設定クラス </summary>
             <System.Xml.Serialization.XmlElement(ElementName:="NN04", Order:=4)>
@@ -729,11 +729,11 @@ Partial Public Class CYRIBEXSystemTable
             ''' </summary>
             ''' <remarks></remarks>
             <System.Xml.Serialization.XmlIgnore()>
-            Public Property MyPrintStyle As CYRIBEXMyNamePrintStyle
+            Public Property MyPrintStyle As NSDMyNamePrintStyle
                 Get
                     Return IntCls_MyPrintStyle
                 End Get
-                Set(value As CYRIBEXMyNamePrintStyle)
+                Set(value As NSDMyNamePrintStyle)
                     IntCls_MyPrintStyle = value
                 End Set
             End Property
@@ -823,7 +823,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' 自社情報印刷設定スタイル
         ''' </summary>
         ''' <remarks></remarks>
-        Public Enum CYRIBEXMyNamePrintStyle As Integer
+        Public Enum NSDMyNamePrintStyle As Integer
             ''' <summary>
             ''' XmlSerializer writes enum fields by member name. Renaming a member stops saved
             ''' settings from loading, while changing only a number does not affect saved files.
@@ -842,20 +842,8 @@ Partial Public Class CYRIBEXSystemTable
     ''' </summary>
     ''' <remarks></remarks>
     <System.Xml.Serialization.XmlRoot(ElementName:="CG_I")>
-    Partial Public Class CYRIBEXCustomerGroup_Info
+    Partial Public Class NSDCustomerGroup_Info
         Implements ICloneable, IDisposable
-
-        ''' <summary> グループ設定無し項目に表示する文字列 </summary>
-        Public Const StrPub_NoSelectName As String = "グループ指定なし"
-
-
-        ''' <summary> グループ指定なしの要素のデータクラス </summary>
-        <System.Xml.Serialization.XmlElement(ElementName:="N000", Order:=0)>
-        Public Cls_NoGroupItem() As CYRIBEXSystemTable.CYRIBEXCustomerGroupItem_Info
-
-        ''' <summary> 指定されたグループの要素を統括するデータクラス </summary>
-        <System.Xml.Serialization.XmlElement(ElementName:="N001", Order:=1)>
-        Public Cls_Item() As CYRIBEXSystemTable.CYRIBEXCustomerGroupItem_Info
 
     End Class
 

@@ -1,16 +1,16 @@
 Imports System.Xml.Serialization
-Partial Public Class CYRIBEXSystemTable
+Partial Public Class NSDSystemTable
     Implements IDisposable
-    Partial Public Class CYRIBEXCustomerGroup_Info
+    Partial Public Class NSDCustomerGroup_Info
         Implements ICloneable
         Implements IDisposable
 #Region "取引先情報印字検索構造体"
         ''' <summary>
         ''' Slip formats a customer group can print. The numbers are stored as Int_CustomerStyle, so
         ''' existing values must keep their meaning. Style_Unknown (0) is what a new
-        ''' CYRIBEXCustomerGroupItem_Info starts with.
+        ''' NSDCustomerGroupItem_Info starts with.
         ''' </summary>
-        Public Enum CYRIBEX_Strikethrough_DenpyouStyle
+        Public Enum NSD_Strikethrough_DenpyouStyle
             Style_Unknown = 0
             Style_Hyakaten1Info = 1
             Style_Hyakaten02Info = 2
@@ -191,7 +191,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' changing saved files. Changing the XmlEnum strings would stop existing files from
         ''' reading back.
         ''' </summary>
-        Public Enum CYRIBEX_CalcPrint_TotalTeiseiStyle
+        Public Enum NSD_CalcPrint_TotalTeiseiStyle
             <XmlEnum("0")> Style_TeiseiOnly = 0
             <XmlEnum("1")> Style_TeiseiAndSuu = 1
             <XmlEnum("2")> Style_Nothing = 2
@@ -207,7 +207,7 @@ Partial Public Class CYRIBEXSystemTable
             HasuuStyle = 1
             ''' <summary>
             ''' TotalTeiseiCalcStyle = 1 matches Style_TeiseiAndSuu in
-            ''' CYRIBEX_CalcPrint_TotalTeiseiStyle.
+            ''' NSD_CalcPrint_TotalTeiseiStyle.
             ''' </summary>
             CheckTotalTeisei = 0
             TotalTeiseiCalcStyle = 1
@@ -307,18 +307,18 @@ Partial Public Class CYRIBEXSystemTable
     ''' already saved.
     ''' </summary>
     <XmlRoot(ElementName:="CGI_I")> _
-    Public Class CYRIBEXCustomerGroupItem_Info
+    Public Class NSDCustomerGroupItem_Info
         Implements ICloneable
-        Public Int_CustomerStyle As CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle ' システム区分(対象帳票)
+        Public Int_CustomerStyle As NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle ' システム区分(対象帳票)
         Public Str_Name As String                                   ' 項目名称
-        Public Cls_PrintStrikethroughInfo As CYRIBEXPrintStrikethroughInfo  ' 印字線
-        Public Cls_CalcPrintInfo As CYRIBEXCalcPrintInfo             ' 印字計算
+        Public Cls_PrintStrikethroughInfo As NSDPrintStrikethroughInfo  ' 印字線
+        Public Cls_CalcPrintInfo As NSDCalcPrintInfo             ' 印字計算
         ''' <summary>
         ''' Both settings objects start as Nothing, so callers must assign them before use.
         ''' </summary>
         Public Sub New()
             MyBase.New()
-            Int_CustomerStyle = CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_Unknown
+            Int_CustomerStyle = NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_Unknown
             Str_Name = Nothing
             Cls_PrintStrikethroughInfo = Nothing
             Cls_CalcPrintInfo = Nothing
@@ -328,8 +328,8 @@ Partial Public Class CYRIBEXSystemTable
         ''' original, so a change through either object shows in both. To make them independent,
         ''' replace the reference or clone Cls_CalcPrintInfo separately.
         ''' </summary>
-        Public Function Clone() As CYRIBEXCustomerGroupItem_Info
-            Return CType(MemberwiseClone(), CYRIBEXCustomerGroupItem_Info)
+        Public Function Clone() As NSDCustomerGroupItem_Info
+            Return CType(MemberwiseClone(), NSDCustomerGroupItem_Info)
         End Function
         Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
             Return Clone()
@@ -340,7 +340,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' The constructor does not allocate either array; both stay Nothing until a caller sizes them.
     ''' The strikethrough enum Count members give how many entries each slip format uses.
     ''' </summary>
-    Public Class CYRIBEXPrintStrikethroughInfo
+    Public Class NSDPrintStrikethroughInfo
         Public Int_LineStyle As CYRIBEXDenpyouPrint.CYRIBEX_Strikethrough_LineStyle    ' 印字線タイプ
         Public Bln_Line_Teisei_NotZero() As Boolean   ' 訂正数、がゼロではない場合、罫線を印字する配列
         Public Bln_Line_Teisei_Zero() As Boolean      ' 訂正数、がゼロの場合、罫線を印字する配列
@@ -353,30 +353,30 @@ Partial Public Class CYRIBEXSystemTable
     ''' Rounding, correction-total and decimal-zero print settings for one customer group. Most
     ''' settings come as a Bln_Check_ flag followed by the value that goes with it.
     ''' </summary>
-    Public Class CYRIBEXCalcPrintInfo
+    Public Class NSDCalcPrintInfo
         Implements ICloneable
         Public Bln_CheckHasuu As Boolean
-        Public Int_HasuuStyle As CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_HasuuStyle
+        Public Int_HasuuStyle As NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle
         Public Bln_CheckTotalTeisei As Boolean
-        Public Int_TotalTeiseiCalcStyle As CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_TotalTeiseiStyle
+        Public Int_TotalTeiseiCalcStyle As NSDCustomerGroup_Info.NSD_CalcPrint_TotalTeiseiStyle
         Public Bln_CheckDecimalPointZero As Boolean
         Public Bln_CheckSuuDecimalPointZero As Boolean
-        Public Int_CheckSuuDecimalPointZeroStyle As CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrintDecimalPointZeroStyle
+        Public Int_CheckSuuDecimalPointZeroStyle As NSDCustomerGroup_Info.NSD_CalcPrintDecimalPointZeroStyle
         Public Bln_CheckTankaDecimalPointZero As Boolean
-        Public Int_CheckTankaDecimalPointZeroStyle As CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrintDecimalPointZeroStyle
+        Public Int_CheckTankaDecimalPointZeroStyle As NSDCustomerGroup_Info.NSD_CalcPrintDecimalPointZeroStyle
         Public Bln_OverFlow As Boolean
         Public Bln_Check_AutoSettingTeiseiAri As Boolean
         Public Bln_AutoSettingTeiseiAri As Boolean
         Public Bln_Check_CheckTeiseiEqualSuu As Boolean
         Public Bln_CheckTeiseiEqualSuu As Boolean
         Public Bln_Check_Setting_Money_Bikou As Boolean
-        Public Int_Setting_Money_Bikou As CYRIBEX_TEISEI_BIKOU_SETTING_NO
+        Public Int_Setting_Money_Bikou As NSD_TEISEI_BIKOU_SETTING_NO
         Public IntCls_HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND
 
         ''' <summary>
         ''' SETTING_UNKNOWN is -1, so 0 is a real choice (money), not an unset marker.
         ''' </summary>
-        Public Enum CYRIBEX_TEISEI_BIKOU_SETTING_NO
+        Public Enum NSD_TEISEI_BIKOU_SETTING_NO
             SETTING_UNKNOWN = -1
             SETTING_MONEY = 0
             SETTING_BIKOU = 1
@@ -391,29 +391,29 @@ Partial Public Class CYRIBEXSystemTable
         ''' </summary>
         Public Sub New()
             Bln_CheckHasuu = False
-            Int_HasuuStyle = CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_HasuuStyle.Style_4Down5Up
+            Int_HasuuStyle = NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_4Down5Up
             Bln_CheckTotalTeisei = False
-            Int_TotalTeiseiCalcStyle = CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_TotalTeiseiStyle.Style_TeiseiAndSuu
+            Int_TotalTeiseiCalcStyle = NSDCustomerGroup_Info.NSD_CalcPrint_TotalTeiseiStyle.Style_TeiseiAndSuu
             Bln_CheckDecimalPointZero = True
             Bln_CheckSuuDecimalPointZero = False
-            Int_CheckSuuDecimalPointZeroStyle = CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrintDecimalPointZeroStyle.Style_NotPrint
+            Int_CheckSuuDecimalPointZeroStyle = NSDCustomerGroup_Info.NSD_CalcPrintDecimalPointZeroStyle.Style_NotPrint
             Bln_CheckTankaDecimalPointZero = False
-            Int_CheckTankaDecimalPointZeroStyle = CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrintDecimalPointZeroStyle.Style_NotPrint
+            Int_CheckTankaDecimalPointZeroStyle = NSDCustomerGroup_Info.NSD_CalcPrintDecimalPointZeroStyle.Style_NotPrint
             Bln_OverFlow = False
             Bln_Check_AutoSettingTeiseiAri = False
             Bln_AutoSettingTeiseiAri = True
             Bln_Check_CheckTeiseiEqualSuu = False
             Bln_CheckTeiseiEqualSuu = True
             Bln_Check_Setting_Money_Bikou = False
-            Int_Setting_Money_Bikou = CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
+            Int_Setting_Money_Bikou = NSD_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
             IntCls_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Unknown
         End Sub
         ''' <summary>
         ''' MemberwiseClone copies the Boolean fields by value, so the clone's flags can change
         ''' without touching the original.
         ''' </summary>
-        Public Function Clone() As CYRIBEXCalcPrintInfo
-            Return CType(MemberwiseClone(), CYRIBEXCalcPrintInfo)
+        Public Function Clone() As NSDCalcPrintInfo
+            Return CType(MemberwiseClone(), NSDCalcPrintInfo)
         End Function
         Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
             Return Clone()
@@ -572,7 +572,7 @@ Partial Public Class CYRIBEXSystemTable
     End Class
 #Region "項目名称構造体"
     ''' <summary>
-    ''' Builds the searchable customer fields, one entry per CYRIBEX_SearchIndexNo value, in index
+    ''' Builds the searchable customer fields, one entry per NSD_SearchIndexNo value, in index
     ''' order.
     ''' </summary>
     Public Class CYRIBEXSearch_CustomerCommonInfo
@@ -582,7 +582,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' Values must run from 0 with no gaps. The constructor stops at the first number with no
         ''' case, so a gap drops every later field.
         ''' </summary>
-        Public Enum CYRIBEX_SearchIndexNo
+        Public Enum NSD_SearchIndexNo
             Index_No = 0
             Index_RName = 1
             Index_Furigana = 2
@@ -596,44 +596,44 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' Stays Nothing if the constructor fails before the first entry is added.
         ''' </summary>
-        Public Item As CYRIBEXSearch_ItemName() = Nothing
+        Public Item As NSDSearch_ItemName() = Nothing
         Public Sub New()
             Try
                 Dim Obj As Object() = Nothing
                 Dim I As Integer = 0
                 ' Every field gets the Style_All display style.
-                Dim J As Integer = CInt(CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All)
+                Dim J As Integer = CInt(NSDSearch_ItemName.NSDDispListStyle.Style_All)
                 While (True)
                     Obj = Nothing
                     Select Case I
-                        Case CYRIBEX_SearchIndexNo.Index_No
+                        Case NSD_SearchIndexNo.Index_No
                             ' Each entry has six elements: display label, field name, 100, two
                             ' empty strings, and display style. This array is what
-                            ' CYRIBEXSearch_ItemName's constructor receives, so the order must be
+                            ' NSDSearch_ItemName's constructor receives, so the order must be
                             ' kept.
-                            Obj = New Object() {"取引先№", Mdl_Common.StrPub_Field_Name_No, 100, "", "", CType(J, CYRIBEXSearch_ItemName.CYRIBEXDispListStyle)}
+                            Obj = New Object() {"取引先№", Mdl_Common.StrPub_Field_Name_No, 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
                             Exit Select
-                        Case CYRIBEX_SearchIndexNo.Index_RName
-                            Obj = New Object() {"略称", "Str_RName", 100, "", "", CType(J, CYRIBEXSearch_ItemName.CYRIBEXDispListStyle)}
+                        Case NSD_SearchIndexNo.Index_RName
+                            Obj = New Object() {"略称", "Str_RName", 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
                             Exit Select
-                        Case CYRIBEX_SearchIndexNo.Index_Furigana
-                            Obj = New Object() {"フリガナ", "Str_Furigana", 100, "", "", CType(J, CYRIBEXSearch_ItemName.CYRIBEXDispListStyle)}
+                        Case NSD_SearchIndexNo.Index_Furigana
+                            Obj = New Object() {"フリガナ", "Str_Furigana", 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
                             Exit Select
-                        Case CYRIBEX_SearchIndexNo.Index_Tel_1
-                            Obj = New Object() {"電話番号①", "Str_Tel_1", 100, "", "", CType(J, CYRIBEXSearch_ItemName.CYRIBEXDispListStyle)}
+                        Case NSD_SearchIndexNo.Index_Tel_1
+                            Obj = New Object() {"電話番号①", "Str_Tel_1", 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
                             Exit Select
-                        Case CYRIBEX_SearchIndexNo.Index_Tel_3
-                            Obj = New Object() {"FAX番号", "Str_Tel_3", 100, "", "", CType(J, CYRIBEXSearch_ItemName.CYRIBEXDispListStyle)}
+                        Case NSD_SearchIndexNo.Index_Tel_3
+                            Obj = New Object() {"FAX番号", "Str_Tel_3", 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
                             Exit Select
 
-                        Case CYRIBEX_SearchIndexNo.Index_GroupNo
-                            Obj = New Object() {"グループ№", "Int_GroupNo", 100, "", "", CType(J, CYRIBEXSearch_ItemName.CYRIBEXDispListStyle)}
+                        Case NSD_SearchIndexNo.Index_GroupNo
+                            Obj = New Object() {"グループ№", "Int_GroupNo", 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
                             Exit Select
-                        Case CYRIBEX_SearchIndexNo.Index_DataTrikomiCode
-                            Obj = New Object() {"データ取込コード", "Str_DataTrikomiCode", 100, "", "", CType(J, CYRIBEXSearch_ItemName.CYRIBEXDispListStyle)}
+                        Case NSD_SearchIndexNo.Index_DataTrikomiCode
+                            Obj = New Object() {"データ取込コード", "Str_DataTrikomiCode", 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
                             Exit Select
-                        Case CYRIBEX_SearchIndexNo.Index_DataInputLastDay
-                            Obj = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, 100, "", "", CType(J, CYRIBEXSearch_ItemName.CYRIBEXDispListStyle)}
+                        Case NSD_SearchIndexNo.Index_DataInputLastDay
+                            Obj = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
                             Exit Select
 
                         ' The first index without a case ends the loop. With eight fields the loop
@@ -645,7 +645,7 @@ Partial Public Class CYRIBEXSystemTable
                     ' reallocations, with earlier entries kept.
                     ReDim Preserve Item(I)
 
-                    Item(I) = New CYRIBEXSearch_ItemName(Obj)
+                    Item(I) = New NSDSearch_ItemName(Obj)
 
                     I += 1
                 End While
@@ -662,7 +662,6 @@ END_WHILE:
         ''' <summary>
         ''' Not allocated here. It stays Nothing until a caller fills it.
         ''' </summary>
-        Public Items() As CYRIBEXOut_ItemName
     End Class
 #End Region
 

@@ -1,19 +1,19 @@
 Imports CYRIBEXController
 
-Partial Public Class CYRIBEXSystemTable
+Partial Public Class NSDSystemTable
     Implements System.IDisposable
 #Region "内部テーブル"
     Partial Public Class CYRIBEXSearch_GoodsSportsInfo
         ''' <summary>
         ''' Stays Nothing until the constructor adds its first row.
         ''' </summary>
-        Public Item() As CYRIBEXSystemTable.CYRIBEXSearch_ItemName = Nothing
+        Public Item() As CYRIBEXSystemTable.NSDSearch_ItemName = Nothing
         ''' <summary>
         ''' The members run 0 to 9 in the same order as the Case numbers in the constructor, so each
         ''' value is also the index of its column in Item. Inserting a column means shifting both
         ''' lists together.
         ''' </summary>
-        Public Enum CYRIBEX_SearchIndexNo
+        Public Enum NSD_SearchIndexNo
             Index_No
             Index_HinName
             Index_Hinban
@@ -39,32 +39,32 @@ Partial Public Class CYRIBEXSystemTable
                     ' drops every column after it.
                     Select Case (i)
                         Case 0
-                            obj = {"商品№", StrPub_Field_Name_No, 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"商品№", StrPub_Field_Name_No, 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 1
-                            obj = {"品名", "Str_HinName", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"品名", "Str_HinName", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 2
-                            obj = {"品番", "Str_Hinban", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"品番", "Str_Hinban", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 3
-                            obj = {"規格", "Str_Kikaku", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"規格", "Str_Kikaku", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 4
-                            obj = {"サイズ①", "Str_Size1", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"サイズ①", "Str_Size1", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 5
-                            obj = {"サイズ②", "Str_Size2", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"サイズ②", "Str_Size2", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 6
-                            obj = {"サイズ③", "Str_Size3", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"サイズ③", "Str_Size3", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 7
-                            obj = {"サイズ④", "Str_Size4", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"サイズ④", "Str_Size4", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 8
-                            obj = {"単位", "Str_Tani", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"単位", "Str_Tani", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 9
-                            obj = {"データ取込コード", "Str_DGetCode", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"データ取込コード", "Str_DGetCode", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case Else
                             Exit Do
                     End Select
                     ' The array grows by one per row, keeping earlier rows. After the last case,
                     ' Item holds 10 entries with indexes 0 to 9.
                     ReDim Preserve Item(i)
-                    Item(i) = New CYRIBEXSystemTable.CYRIBEXSearch_ItemName(obj)
+                    Item(i) = New CYRIBEXSystemTable.NSDSearch_ItemName(obj)
                     i += 1
                 Loop
             Catch ex As Exception
@@ -76,14 +76,14 @@ Partial Public Class CYRIBEXSystemTable
     ''' patterns. Every other row has an empty pattern and "@" in the same two slots.
     ''' </summary>
     Public Class CYRIBEXOut_GoodsSportsInfoInfo
-        Public Items() As CYRIBEXSystemTable.CYRIBEXOut_ItemName
+        Public Items() As CYRIBEXSystemTable.NSDOut_ItemName
         Public Sub New()
             ' As in the search table, a failure while building a row is swallowed and leaves Items
             ' holding only the rows built so far.
             Try
                 Dim i As Integer = 0
                 Dim ii As Integer = 0
-                Dim tmpCYRIBEXOut_ItemNameInfo As New CYRIBEXOut_ItemNameInfo
+                Dim tmpCYRIBEXOut_ItemNameInfo As New NSDOut_ItemNameInfo
                 'コントロール
                 Do While (True)
                     Dim obj() As Object = Nothing
@@ -91,56 +91,56 @@ Partial Public Class CYRIBEXSystemTable
                     ' without an initializer inside a Visual Basic loop keeps its value from the
                     ' previous iteration, which would attach the 使用種類 value list to every later
                     ' column.
-                    Dim ValueInfo As CYRIBEXOut_ItemName_ValueInfo = Nothing
+                    Dim ValueInfo As NSDOut_ItemName_ValueInfo = Nothing
                     Select Case (i)
                         Case 0
-                            obj = {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 1
-                            obj = {"品名", "Str_HinName", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"品名", "Str_HinName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 2
-                            obj = {"品番", "Str_Hinban", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"品番", "Str_Hinban", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 3
-                            obj = {"規格", "Str_Kikaku", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"規格", "Str_Kikaku", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 4
-                            obj = {"サイズ①", "Str_Size1", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"サイズ①", "Str_Size1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 5
-                            obj = {"サイズ②", "Str_Size2", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"サイズ②", "Str_Size2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 6
-                            obj = {"サイズ③", "Str_Size3", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"サイズ③", "Str_Size3", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 7
-                            obj = {"サイズ④", "Str_Size4", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"サイズ④", "Str_Size4", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 8
-                            obj = {"単位", "Str_Tani", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"単位", "Str_Tani", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 9
-                            obj = {"空欄", "Str_Kuran", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"空欄", "Str_Kuran", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 10
-                            obj = {"明細備考", "Str_MeisaiBikou", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"明細備考", "Str_MeisaiBikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 11
-                            obj = {"備考", "Str_Bikou", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"備考", "Str_Bikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 12
-                            obj = {"データ取込コード", "Str_DGetCode", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"データ取込コード", "Str_DGetCode", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 13
-                            obj = {"メモ", StrPub_Field_Name_Memo, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"メモ", StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 14
-                            obj = {"使用種類", StrPub_Field_Name_UseKind, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"使用種類", StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                             ' Only the 使用種類 row carries a value list. It is fetched from the
                             ' helper created before the loop.
                             ValueInfo = tmpCYRIBEXOut_ItemNameInfo.GetItemNameValueInfo_UseInfo
                         Case 15
-                            obj = {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 16
-                            obj = {"更新日", StrPub_Field_Name_DataInputLastDay, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "yyyy/MM/dd", "yyyy/m/d", True}
+                            obj = {"更新日", StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "yyyy/MM/dd", "yyyy/m/d", True}
                         Case 17
                             ' Reads the same field as 更新日. It differs only in its two format
                             ' strings and in the final flag, which is False here and True on every
                             ' other row. Because both rows share one field, the edit table below
                             ' has 17 entries against 18 here.
-                            obj = {"更新日時", StrPub_Field_Name_DataInputLastDay, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
+                            obj = {"更新日時", StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
                         Case Else
                             Exit Do
                     End Select
                     ReDim Preserve Items(i)
-                    Items(i) = New CYRIBEXSystemTable.CYRIBEXOut_ItemName(obj)
+                    Items(i) = New CYRIBEXSystemTable.NSDOut_ItemName(obj)
                     ' When the built item has an empty DispName, OutName is copied in so the
                     ' caption is never left empty.
                     If String.IsNullOrEmpty(Items(i).DispName) Then Items(i).DispName = Items(i).OutName
@@ -164,11 +164,11 @@ Partial Public Class CYRIBEXSystemTable
     ''' no box of its own, giving 17 entries with indexes 0 to 16.
     ''' </summary>
     Public Class CYRIBEXWrite_GoodsSportsInfoInfo
-        Public Items() As CYRIBEXWrite_ItemName
+        Public Items() As NSDWrite_ItemName
         Public Sub New()
             Try
                 Dim i As Integer = 0
-                Dim tmpCYRIBEXOut_ItemNameInfo As New CYRIBEXOut_ItemNameInfo
+                Dim tmpCYRIBEXOut_ItemNameInfo As New NSDOut_ItemNameInfo
                 'コントロール変更情報
                 Do While (True)
                     Dim obj() As Object = Nothing
@@ -177,44 +177,44 @@ Partial Public Class CYRIBEXSystemTable
                             ' All rows share the same values except the text-box index. A new
                             ' column needs the next Case number and the matching TextIndex member,
                             ' placed so that the row order still follows the export table.
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_No, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_No, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_HinName, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_HinName, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_Hinban, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Hinban, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_Kikaku, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Kikaku, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_Size1, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size1, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_Size2, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size2, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_Size3, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size3, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_Size4, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size4, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_Tani, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Tani, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_Kuran, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Kuran, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 10
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_MeisaiBikou, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_MeisaiBikou, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 11
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_Bikou, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Bikou, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 12
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_DGetCode, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_DGetCode, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 13
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_Memo, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Memo, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 14
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_UseKind, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_UseKind, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 15
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_LinkDataParentID, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_LinkDataParentID, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 16
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsSportsInfo_TextIndex.Txt_DataInputLastDay, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_DataInputLastDay, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else
                             Exit Do
                     End Select
                     ReDim Preserve Items(i)
-                    Items(i) = New CYRIBEXSystemTable.CYRIBEXWrite_ItemName(obj)
+                    Items(i) = New CYRIBEXSystemTable.NSDWrite_ItemName(obj)
                     i += 1
                 Loop
             Catch ex As Exception
@@ -223,16 +223,16 @@ Partial Public Class CYRIBEXSystemTable
     End Class
     ''' <summary>
     ''' Search layout for the turnaround catalogue, with 8 columns indexed by
-    ''' CYRIBEX_SearchIndexNo.
+    ''' NSD_SearchIndexNo.
     ''' </summary>
     Public Class CYRIBEXSearch_GoodsTurnaroundInfo
-        Public Item() As CYRIBEXSystemTable.CYRIBEXSearch_ItemName = Nothing
+        Public Item() As CYRIBEXSystemTable.NSDSearch_ItemName = Nothing
         ''' <summary>
         ''' Members 0 to 7 match the Case order below. The order differs from the sports table:
         ''' there is no 品番, and 商品コード, 色 and a single サイズ are added, so index values cannot be
         ''' shared between the two enums.
         ''' </summary>
-        Public Enum CYRIBEX_SearchIndexNo
+        Public Enum NSD_SearchIndexNo
             Index_No
             Index_HinName
             Index_Kikaku
@@ -250,26 +250,26 @@ Partial Public Class CYRIBEXSystemTable
                     Dim obj() As Object = Nothing
                     Select Case (i)
                         Case 0
-                            obj = {"商品№", StrPub_Field_Name_No, 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"商品№", StrPub_Field_Name_No, 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 1
-                            obj = {"品名", "Str_HinName", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"品名", "Str_HinName", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 2
-                            obj = {"規格", "Str_Kikaku", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"規格", "Str_Kikaku", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 3
-                            obj = {"商品コード", "Str_SCode", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"商品コード", "Str_SCode", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 4
-                            obj = {"色", "Str_Color", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"色", "Str_Color", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 5
-                            obj = {"サイズ", "Str_Size", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"サイズ", "Str_Size", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 6
-                            obj = {"単位", "Str_Tani", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"単位", "Str_Tani", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 7
-                            obj = {"データ取込コード", "Str_DGetCode", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"データ取込コード", "Str_DGetCode", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case Else
                             Exit Do
                     End Select
                     ReDim Preserve Item(i)
-                    Item(i) = New CYRIBEXSystemTable.CYRIBEXSearch_ItemName(obj)
+                    Item(i) = New CYRIBEXSystemTable.NSDSearch_ItemName(obj)
                     i += 1
                 Loop
             Catch ex As Exception
@@ -281,55 +281,55 @@ Partial Public Class CYRIBEXSystemTable
     ''' columns, so its ColNo values do not line up with the sports export.
     ''' </summary>
     Public Class CYRIBEXOut_GoodsTurnaroundInfoInfo
-        Public Items() As CYRIBEXSystemTable.CYRIBEXOut_ItemName
+        Public Items() As CYRIBEXSystemTable.NSDOut_ItemName
         Public Sub New()
             Try
                 Dim i As Integer = 0
                 Dim ii As Integer = 0
-                Dim tmpCYRIBEXOut_ItemNameInfo As New CYRIBEXOut_ItemNameInfo
+                Dim tmpCYRIBEXOut_ItemNameInfo As New NSDOut_ItemNameInfo
                 'コントロール
                 Do While (True)
                     Dim obj() As Object = Nothing
                     ' Explicitly reset to Nothing each pass, so only the 使用種類 row receives a value
                     ' list and later rows do not inherit it.
-                    Dim ValueInfo As CYRIBEXOut_ItemName_ValueInfo = Nothing
+                    Dim ValueInfo As NSDOut_ItemName_ValueInfo = Nothing
                     Select Case (i)
                         Case 0
-                            obj = {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 1
-                            obj = {"品名", "Str_HinName", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"品名", "Str_HinName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 2
-                            obj = {"規格", "Str_Kikaku", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"規格", "Str_Kikaku", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 3
-                            obj = {"商品コード", "Str_SCode", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"商品コード", "Str_SCode", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 4
-                            obj = {"色", "Str_Color", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"色", "Str_Color", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 5
-                            obj = {"サイズ", "Str_Size", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"サイズ", "Str_Size", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 6
-                            obj = {"単位", "Str_Tani", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"単位", "Str_Tani", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 7
-                            obj = {"明細備考", "Str_MeisaiBikou", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"明細備考", "Str_MeisaiBikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 8
-                            obj = {"データ取込コード", "Str_DGetCode", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"データ取込コード", "Str_DGetCode", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 9
-                            obj = {"メモ", StrPub_Field_Name_Memo, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"メモ", StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 10
-                            obj = {"使用種類", StrPub_Field_Name_UseKind, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"使用種類", StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                             ValueInfo = tmpCYRIBEXOut_ItemNameInfo.GetItemNameValueInfo_UseInfo
                         Case 11
-                            obj = {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
                         Case 12
-                            obj = {"更新日", StrPub_Field_Name_DataInputLastDay, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "yyyy/MM/dd", "yyyy/m/d", True}
+                            obj = {"更新日", StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "yyyy/MM/dd", "yyyy/m/d", True}
                         Case 13
                             ' Shares its field with 更新日, so the edit table has 13 entries against
                             ' the 14 built here.
-                            obj = {"更新日時", StrPub_Field_Name_DataInputLastDay, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, CInt(0), "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
+                            obj = {"更新日時", StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
                         Case Else
                             Exit Do
                     End Select
                     ReDim Preserve Items(i)
-                    Items(i) = New CYRIBEXSystemTable.CYRIBEXOut_ItemName(obj)
+                    Items(i) = New CYRIBEXSystemTable.NSDOut_ItemName(obj)
                     If String.IsNullOrEmpty(Items(i).DispName) Then Items(i).DispName = Items(i).OutName
                     ' Both counters advance together, so the 14 rows get ColNo 0 to 13.
                     Items(i).ColNo = ii
@@ -349,11 +349,11 @@ Partial Public Class CYRIBEXSystemTable
     ''' without 更新日時.
     ''' </summary>
     Public Class CYRIBEXWrite_GoodsTurnaroundInfoInfo
-        Public Items() As CYRIBEXWrite_ItemName
+        Public Items() As NSDWrite_ItemName
         Public Sub New()
             Try
                 Dim i As Integer = 0
-                Dim tmpCYRIBEXOut_ItemNameInfo As New CYRIBEXOut_ItemNameInfo
+                Dim tmpCYRIBEXOut_ItemNameInfo As New NSDOut_ItemNameInfo
                 'コントロール変更情報
                 Do While (True)
                     Dim obj() As Object = Nothing
@@ -388,7 +388,7 @@ Partial Public Class CYRIBEXSystemTable
                             Exit Do
                     End Select
                     ReDim Preserve Items(i)
-                    Items(i) = New CYRIBEXSystemTable.CYRIBEXWrite_ItemName(obj)
+                    Items(i) = New CYRIBEXSystemTable.NSDWrite_ItemName(obj)
                     i += 1
                 Loop
             Catch ex As Exception
@@ -400,7 +400,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' positions 0 to 2 have no named constants.
     ''' </summary>
     Public Class CYRIBEXSearch_GoodsGaldenexInfo
-        Public Item() As CYRIBEXSystemTable.CYRIBEXSearch_ItemName = Nothing
+        Public Item() As CYRIBEXSystemTable.NSDSearch_ItemName = Nothing
         Public Sub New()
             Try
                 Dim i As Integer = 0
@@ -409,16 +409,16 @@ Partial Public Class CYRIBEXSystemTable
                     Dim obj() As Object = Nothing
                     Select Case (i)
                         Case 0
-                            obj = {"商品№", StrPub_Field_Name_No, 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"商品№", StrPub_Field_Name_No, 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 1
-                            obj = {"品名", "Str_HinName", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"品名", "Str_HinName", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case 2
-                            obj = {"クール", "Str_Cool", 100, "", "", CYRIBEXSystemTable.CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All}
+                            obj = {"クール", "Str_Cool", 100, "", "", CYRIBEXSystemTable.NSDSearch_ItemName.NSDDispListStyle.Style_All}
                         Case Else
                             Exit Do
                     End Select
                     ReDim Preserve Item(i)
-                    Item(i) = New CYRIBEXSystemTable.CYRIBEXSearch_ItemName(obj)
+                    Item(i) = New CYRIBEXSystemTable.NSDSearch_ItemName(obj)
                     i += 1
                 Loop
             Catch ex As Exception
@@ -426,7 +426,6 @@ Partial Public Class CYRIBEXSystemTable
         End Sub
     End Class
     Partial Public Class CYRIBEXOut_GoodsGaldenexInfoInfo
-        Public Items() As CYRIBEXSystemTable.CYRIBEXOut_ItemName
     End Class
 #End Region
 End Class

@@ -2,14 +2,14 @@ Option Explicit On
 
 Imports Common
 
-Partial Public Class CYRIBEXSystemTable
+Partial Public Class NSDSystemTable
     Implements IDisposable
 
     Partial Public Class CYRIBEXWrite_SyaryouInfo
         ''' <summary>
         ''' Input fields of the edit screen for this list, one entry per text box, in case order.
         ''' </summary>
-        Public Items() As CYRIBEXWrite_ItemName
+        Public Items() As NSDWrite_ItemName
 
         ''' <summary>
         ''' Builds eight rows: No, SyaryouBangou, Syasyu, SyasyuNo, Bunrui1, Memo, UseKind and
@@ -21,7 +21,7 @@ Partial Public Class CYRIBEXSystemTable
             ' failed.
             Try
                 Dim iRow As Integer = 0
-                Dim clsItemNameInfo As New CYRIBEXOut_ItemNameInfo
+                Dim clsItemNameInfo As New NSDOut_ItemNameInfo
 
                 ' Rows come from counting iRow up from 0 until no Case matches. Cases must stay
                 ' consecutive: a skipped number ends the loop there and drops every row after it.
@@ -32,7 +32,7 @@ Partial Public Class CYRIBEXSystemTable
                         Case 0
                             ' Each row is a positional Object array, so the compiler does not
                             ' check element count, order or types. They must match what the
-                            ' CYRIBEXWrite_ItemName constructor expects. All rows here differ
+                            ' NSDWrite_ItemName constructor expects. All rows here differ
                             ' only in the TextIndex member in the second slot.
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Syaryou_TextIndex.Txt_No, _
@@ -83,7 +83,7 @@ Partial Public Class CYRIBEXSystemTable
                     ' entries into it. So Items always has exactly iRow + 1 entries after this
                     ' line.
                     ReDim Preserve Items(iRow)
-                    Items(iRow) = New CYRIBEXSystemTable.CYRIBEXWrite_ItemName(Buf)
+                    Items(iRow) = New CYRIBEXSystemTable.NSDWrite_ItemName(Buf)
 
 
                     iRow += 1
@@ -100,7 +100,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' indices 0 to 3.
     ''' </summary>
     Public Class CYRIBEXSearch_Nisugata
-        Public Item() As CYRIBEXSearch_ItemName = Nothing
+        Public Item() As NSDSearch_ItemName = Nothing
         ''' <summary>
         ''' Rows are added in case order until a Case is not matched. The third slot is 100 in every
         ''' row.
@@ -110,7 +110,7 @@ Partial Public Class CYRIBEXSystemTable
             ' Nothing if the first row failed.
             Try
                 Dim iRow As Integer = 0
-                Dim DispStyle As CYRIBEXSearch_ItemName.CYRIBEXDispListStyle = CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All
+                Dim DispStyle As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do
                     Dim Buf() As Object = Nothing
                     Select Case iRow
@@ -126,7 +126,7 @@ Partial Public Class CYRIBEXSystemTable
                             Exit Do
                     End Select
                     ReDim Preserve Item(iRow)
-                    Item(iRow) = New CYRIBEXSearch_ItemName(Buf)
+                    Item(iRow) = New NSDSearch_ItemName(Buf)
                     iRow += 1
                 Loop
 
@@ -141,7 +141,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' value info.
     ''' </summary>
     Public Class CYRIBEXOut_NisugataInfo
-        Public Items() As CYRIBEXOut_ItemName
+        Public Items() As NSDOut_ItemName
         ''' <summary>
         ''' Builds nine rows, indices 0 to 8, and numbers their columns from 0 in the same order.
         ''' </summary>
@@ -151,33 +151,33 @@ Partial Public Class CYRIBEXSystemTable
                 ' added, each with ColNo and display name set.
                 Dim iRow As Integer = 0
                 Dim iCol As Integer = 0
-                Dim clsItemNameInfo As New CYRIBEXOut_ItemNameInfo
+                Dim clsItemNameInfo As New NSDOut_ItemNameInfo
                 Do
                     Dim Buf() As Object = Nothing
                     ' A Dim inside a loop keeps its value from the previous pass unless it has an
                     ' initializer. The "= Nothing" is what stops the UseKind value info set in row
                     ' 6 from also landing on rows 7 and 8.
-                    Dim ItemNameValueInfo As CYRIBEXOut_ItemName_ValueInfo = Nothing
+                    Dim ItemNameValueInfo As NSDOut_ItemName_ValueInfo = Nothing
                     Select Case iRow
                         Case 0
-                            Buf = New Object() {"荷姿№", StrPub_Field_Name_No, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            Buf = New Object() {"荷姿№", StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 1
                             ' The field text joins Contents1 and Contents2 with "+" into one
                             ' combined column. Rows 2 and 3 export the two halves on their own and
                             ' carry False in the last slot, where the combined row has True.
                             Buf = New Object() {"内容", "Str_Contents1+Str_Contents2", -1, -1, "", _
-                                                CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                                                NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 2
-                            Buf = New Object() {"内容(上段)", "Str_Contents1", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", False}   'Mod 2017.14.25 上段＝内容の変数へ
+                            Buf = New Object() {"内容(上段)", "Str_Contents1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", False}   'Mod 2017.14.25 上段＝内容の変数へ
                         Case 3
-                            Buf = New Object() {"内容(下段)", "Str_Contents2", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", False}   'Mod 2017.14.25 下段＝内容の変数へ
+                            Buf = New Object() {"内容(下段)", "Str_Contents2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", False}   'Mod 2017.14.25 下段＝内容の変数へ
                         Case 4
-                            Buf = New Object() {"分類", "Str_Bunrui1", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}            'Add 2017.14.25 分類
+                            Buf = New Object() {"分類", "Str_Bunrui1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}            'Add 2017.14.25 分類
                         Case 5
-                            Buf = New Object() {"メモ", StrPub_Field_Name_Memo, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            Buf = New Object() {"メモ", StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 6
                             Buf = New Object() {"使用種類", StrPub_Field_Name_UseKind, -1, -1, _
-                                                "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}         'Add 2017.14.23 使用種類（0:使わない 1:使う）
+                                                "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}         'Add 2017.14.23 使用種類（0:使わない 1:使う）
                             ' Only this row gets value info, which is applied after the row is
                             ' built. Moving the call to another case moves the value mapping to
                             ' that column.
@@ -189,17 +189,17 @@ Partial Public Class CYRIBEXSystemTable
                             ' clock, so 9:05:03 in the evening shows as 21:05:03.
                             Buf = New Object() {"更新日", _
                                                 StrPub_Field_Name_DataInputLastDay, -1, -1, "", _
-                                                CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/mm/dd", True}         'Add 2017.02.13 更新日(yyyymmdd＝yyyy/mm/dd)
+                                                NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/mm/dd", True}         'Add 2017.02.13 更新日(yyyymmdd＝yyyy/mm/dd)
                         Case 8
                             Buf = New Object() {"更新日時", _
                                                 StrPub_Field_Name_DataInputLastDay, -1, -1, "", _
-                                                CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}       'Add 2017.02.13 更新日時
+                                                NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}       'Add 2017.02.13 更新日時
 
                         Case Else
                             Exit Do
                     End Select
                     ReDim Preserve Items(iRow)
-                    Items(iRow) = New CYRIBEXOut_ItemName(Buf)
+                    Items(iRow) = New NSDOut_ItemName(Buf)
                     ' When the display name comes back empty, the row falls back to its OutName,
                     ' so a header is blank only if OutName is too.
                     If String.IsNullOrEmpty(Items(iRow).DispName) Then
@@ -210,7 +210,7 @@ Partial Public Class CYRIBEXSystemTable
                     ' moving a case renumbers every column after it.
                     Items(iRow).ColNo = iCol
                     ' ValueInfo is assigned only when a case set it. Every other row keeps
-                    ' whatever CYRIBEXOut_ItemName gave it by default.
+                    ' whatever NSDOut_ItemName gave it by default.
                     If Not ItemNameValueInfo Is Nothing Then                        'Add 2017.14.23 使用種類値属性
                         Items(iRow).ValueInfo = ItemNameValueInfo
                     End If
@@ -231,7 +231,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' Edit-screen input fields for the Nisugata list.
     ''' </summary>
     Public Class CYRIBEXWrite_NisugataInfo
-        Public Items() As CYRIBEXWrite_ItemName
+        Public Items() As NSDWrite_ItemName
         ''' <summary>
         ''' Builds seven rows, indices 0 to 6: No, Contents1, Contents2, Bunrui1, Memo, UseKind and
         ''' DataInputLastDay. There is one fewer row than the export list, which splits the date
@@ -240,7 +240,7 @@ Partial Public Class CYRIBEXSystemTable
         Public Sub New()
             Try
                 Dim iRow As Integer = 0
-                Dim clsItemNameInfo As New CYRIBEXOut_ItemNameInfo
+                Dim clsItemNameInfo As New NSDOut_ItemNameInfo
 
                 Do
                     Dim Buf() As Object = Nothing
@@ -290,7 +290,7 @@ Partial Public Class CYRIBEXSystemTable
                     End Select
 
                     ReDim Preserve Items(iRow)
-                    Items(iRow) = New CYRIBEXSystemTable.CYRIBEXWrite_ItemName(Buf)
+                    Items(iRow) = New CYRIBEXSystemTable.NSDWrite_ItemName(Buf)
 
 
                     iRow += 1
@@ -307,14 +307,14 @@ Partial Public Class CYRIBEXSystemTable
     ''' Search-list columns for the HaikibutuName list, four rows, indices 0 to 3.
     ''' </summary>
     Public Class CYRIBEXSearch_HaikibutuName
-        Public Item() As CYRIBEXSearch_ItemName = Nothing
+        Public Item() As NSDSearch_ItemName = Nothing
         ''' <summary>
         ''' Every row uses DispStyle, which is Style_All throughout.
         ''' </summary>
         Public Sub New()
             Try
                 Dim iRow As Integer = 0
-                Dim DispStyle As CYRIBEXSearch_ItemName.CYRIBEXDispListStyle = CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All
+                Dim DispStyle As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do
                     Dim Buf() As Object = Nothing
                     Select Case iRow
@@ -330,7 +330,7 @@ Partial Public Class CYRIBEXSystemTable
                             Exit Do
                     End Select
                     ReDim Preserve Item(iRow)
-                    Item(iRow) = New CYRIBEXSearch_ItemName(Buf)
+                    Item(iRow) = New NSDSearch_ItemName(Buf)
                     iRow += 1
                 Loop
 
@@ -345,7 +345,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' the first header.
     ''' </summary>
     Public Class CYRIBEXOut_HaikibutuNameInfo
-        Public Items() As CYRIBEXOut_ItemName
+        Public Items() As NSDOut_ItemName
         ''' <summary>
         ''' Builds nine rows with ColNo 0 to 8 in case order. An exception ends the build with the
         ''' rows made so far.
@@ -354,48 +354,48 @@ Partial Public Class CYRIBEXSystemTable
             Try
                 Dim iRow As Integer = 0
                 Dim iCol As Integer = 0
-                Dim clsItemNameInfo As New CYRIBEXOut_ItemNameInfo
+                Dim clsItemNameInfo As New NSDOut_ItemNameInfo
                 Do
                     Dim Buf() As Object = Nothing
                     ' The "= Nothing" resets this on every pass. Without it, the value info from
                     ' row 6 would stay set and be attached to the two date rows after it.
-                    Dim ItemNameValueInfo As CYRIBEXOut_ItemName_ValueInfo = Nothing
+                    Dim ItemNameValueInfo As NSDOut_ItemName_ValueInfo = Nothing
                     Select Case iRow
                         Case 0
-                            Buf = New Object() {"廃棄物№", StrPub_Field_Name_No, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            Buf = New Object() {"廃棄物№", StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 1
                             ' Combined Contents1+Contents2 column. The two halves follow as
                             ' separate rows with False in the last slot.
                             Buf = New Object() {"内容", "Str_Contents1+Str_Contents2", -1, -1, "", _
-                                                CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                                                NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 2
-                            Buf = New Object() {"内容(上段)", "Str_Contents1", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", False}   'Mod 2017.14.25 上段＝内容の変数へ
+                            Buf = New Object() {"内容(上段)", "Str_Contents1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", False}   'Mod 2017.14.25 上段＝内容の変数へ
                         Case 3
-                            Buf = New Object() {"内容(下段)", "Str_Contents2", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", False}   'Mod 2017.14.25 下段＝内容の変数へ
+                            Buf = New Object() {"内容(下段)", "Str_Contents2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", False}   'Mod 2017.14.25 下段＝内容の変数へ
                         Case 4
-                            Buf = New Object() {"分類", "Str_Bunrui1", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}            'Add 2017.14.25 分類
+                            Buf = New Object() {"分類", "Str_Bunrui1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}            'Add 2017.14.25 分類
                         Case 5
-                            Buf = New Object() {"メモ", StrPub_Field_Name_Memo, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            Buf = New Object() {"メモ", StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 6
                             Buf = New Object() {"使用種類", StrPub_Field_Name_UseKind, -1, -1, _
-                                                "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}         'Add 2017.14.23 使用種類（0:使わない 1:使う）
+                                                "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}         'Add 2017.14.23 使用種類（0:使わない 1:使う）
                             ItemNameValueInfo = clsItemNameInfo.GetItemNameValueInfo_UseInfo()
                         Case 7
                             ' Same field as the next row. The two differ only in whether the time
                             ' of day is included.
                             Buf = New Object() {"更新日", _
                                                 StrPub_Field_Name_DataInputLastDay, -1, -1, "", _
-                                                CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/mm/dd", True}         'Add 2017.02.13 更新日(yyyymmdd＝yyyy/mm/dd)
+                                                NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/mm/dd", True}         'Add 2017.02.13 更新日(yyyymmdd＝yyyy/mm/dd)
                         Case 8
                             Buf = New Object() {"更新日時", _
                                                 StrPub_Field_Name_DataInputLastDay, -1, -1, "", _
-                                                CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}       'Add 2017.02.13 更新日時
+                                                NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}       'Add 2017.02.13 更新日時
 
                         Case Else
                             Exit Do
                     End Select
                     ReDim Preserve Items(iRow)
-                    Items(iRow) = New CYRIBEXOut_ItemName(Buf)
+                    Items(iRow) = New NSDOut_ItemName(Buf)
                     If String.IsNullOrEmpty(Items(iRow).DispName) Then
                         Items(iRow).DispName = Items(iRow).OutName
                     End If
@@ -422,7 +422,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' Edit-screen input fields for the HaikibutuName list.
     ''' </summary>
     Public Class CYRIBEXWrite_HaikibutuNameInfo
-        Public Items() As CYRIBEXWrite_ItemName
+        Public Items() As NSDWrite_ItemName
         ''' <summary>
         ''' Builds seven rows, indices 0 to 6. An exception ends the build with only the rows
         ''' already added.
@@ -430,7 +430,7 @@ Partial Public Class CYRIBEXSystemTable
         Public Sub New()
             Try
                 Dim iRow As Integer = 0
-                Dim clsItemNameInfo As New CYRIBEXOut_ItemNameInfo
+                Dim clsItemNameInfo As New NSDOut_ItemNameInfo
 
                 Do
                     Dim Buf() As Object = Nothing
@@ -480,7 +480,7 @@ Partial Public Class CYRIBEXSystemTable
                     End Select
 
                     ReDim Preserve Items(iRow)
-                    Items(iRow) = New CYRIBEXSystemTable.CYRIBEXWrite_ItemName(Buf)
+                    Items(iRow) = New CYRIBEXSystemTable.NSDWrite_ItemName(Buf)
 
 
                     iRow += 1
@@ -497,14 +497,14 @@ Partial Public Class CYRIBEXSystemTable
     ''' Search-list columns for the ToxicSubstance list, four rows, indices 0 to 3.
     ''' </summary>
     Public Class CYRIBEXSearch_ToxicSubstance
-        Public Item() As CYRIBEXSearch_ItemName = Nothing
+        Public Item() As NSDSearch_ItemName = Nothing
         ''' <summary>
         ''' Every row uses DispStyle, which is Style_All throughout.
         ''' </summary>
         Public Sub New()
             Try
                 Dim iRow As Integer = 0
-                Dim DispStyle As CYRIBEXSearch_ItemName.CYRIBEXDispListStyle = CYRIBEXSearch_ItemName.CYRIBEXDispListStyle.Style_All
+                Dim DispStyle As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do
                     Dim Buf() As Object = Nothing
                     Select Case iRow
@@ -520,7 +520,7 @@ Partial Public Class CYRIBEXSystemTable
                             Exit Do
                     End Select
                     ReDim Preserve Item(iRow)
-                    Item(iRow) = New CYRIBEXSearch_ItemName(Buf)
+                    Item(iRow) = New NSDSearch_ItemName(Buf)
                     iRow += 1
                 Loop
 
@@ -535,7 +535,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' as the first header.
     ''' </summary>
     Public Class CYRIBEXOut_ToxicSubstanceInfo
-        Public Items() As CYRIBEXOut_ItemName
+        Public Items() As NSDOut_ItemName
         ''' <summary>
         ''' Builds nine rows with ColNo 0 to 8 in case order. An exception ends the build with the
         ''' rows made so far.
@@ -544,48 +544,48 @@ Partial Public Class CYRIBEXSystemTable
             Try
                 Dim iRow As Integer = 0
                 Dim iCol As Integer = 0
-                Dim clsItemNameInfo As New CYRIBEXOut_ItemNameInfo
+                Dim clsItemNameInfo As New NSDOut_ItemNameInfo
                 Do
                     Dim Buf() As Object = Nothing
                     ' The "= Nothing" resets this on every pass. Without it, the UseKind value
                     ' info from row 6 would also be attached to rows 7 and 8.
-                    Dim ItemNameValueInfo As CYRIBEXOut_ItemName_ValueInfo = Nothing
+                    Dim ItemNameValueInfo As NSDOut_ItemName_ValueInfo = Nothing
                     Select Case iRow
                         Case 0
-                            Buf = New Object() {"有害物質№", StrPub_Field_Name_No, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            Buf = New Object() {"有害物質№", StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 1
                             ' Combined Contents1+Contents2 column. The two halves follow as
                             ' separate rows with False in the last slot.
                             Buf = New Object() {"内容", "Str_Contents1+Str_Contents2", -1, -1, "", _
-                                                CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                                                NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 2
-                            Buf = New Object() {"内容(上段)", "Str_Contents1", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", False}   'Mod 2017.14.25 上段＝内容の変数へ
+                            Buf = New Object() {"内容(上段)", "Str_Contents1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", False}   'Mod 2017.14.25 上段＝内容の変数へ
                         Case 3
-                            Buf = New Object() {"内容(下段)", "Str_Contents2", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", False}   'Mod 2017.14.25 下段＝内容の変数へ
+                            Buf = New Object() {"内容(下段)", "Str_Contents2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", False}   'Mod 2017.14.25 下段＝内容の変数へ
                         Case 4
-                            Buf = New Object() {"分類", "Str_Bunrui1", -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}            'Add 2017.14.25 分類
+                            Buf = New Object() {"分類", "Str_Bunrui1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}            'Add 2017.14.25 分類
                         Case 5
-                            Buf = New Object() {"メモ", StrPub_Field_Name_Memo, -1, -1, "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+                            Buf = New Object() {"メモ", StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 6
                             Buf = New Object() {"使用種類", StrPub_Field_Name_UseKind, -1, -1, _
-                                                "", CYRIBEX_OutItemRunStyle.Run_Normal, 0, "", "@", True}         'Add 2017.14.23 使用種類（0:使わない 1:使う）
+                                                "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}         'Add 2017.14.23 使用種類（0:使わない 1:使う）
                             ItemNameValueInfo = clsItemNameInfo.GetItemNameValueInfo_UseInfo()
                         Case 7
                             ' Same field as the next row. The two differ only in whether the time
                             ' of day is included.
                             Buf = New Object() {"更新日", _
                                                 StrPub_Field_Name_DataInputLastDay, -1, -1, "", _
-                                                CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/mm/dd", True}         'Add 2017.02.13 更新日(yyyymmdd＝yyyy/mm/dd)
+                                                NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/mm/dd", True}         'Add 2017.02.13 更新日(yyyymmdd＝yyyy/mm/dd)
                         Case 8
                             Buf = New Object() {"更新日時", _
                                                 StrPub_Field_Name_DataInputLastDay, -1, -1, "", _
-                                                CYRIBEX_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}       'Add 2017.02.13 更新日時
+                                                NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}       'Add 2017.02.13 更新日時
 
                         Case Else
                             Exit Do
                     End Select
                     ReDim Preserve Items(iRow)
-                    Items(iRow) = New CYRIBEXOut_ItemName(Buf)
+                    Items(iRow) = New NSDOut_ItemName(Buf)
                     If String.IsNullOrEmpty(Items(iRow).DispName) Then
                         Items(iRow).DispName = Items(iRow).OutName
                     End If
@@ -612,7 +612,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' Edit-screen input fields for the ToxicSubstance list.
     ''' </summary>
     Public Class CYRIBEXWrite_ToxicSubstanceInfo
-        Public Items() As CYRIBEXWrite_ItemName
+        Public Items() As NSDWrite_ItemName
         ''' <summary>
         ''' Builds seven rows, indices 0 to 6. An exception ends the build with only the rows
         ''' already added.
@@ -620,7 +620,7 @@ Partial Public Class CYRIBEXSystemTable
         Public Sub New()
             Try
                 Dim iRow As Integer = 0
-                Dim clsItemNameInfo As New CYRIBEXOut_ItemNameInfo
+                Dim clsItemNameInfo As New NSDOut_ItemNameInfo
 
                 Do
                     Dim Buf() As Object = Nothing
@@ -670,7 +670,7 @@ Partial Public Class CYRIBEXSystemTable
                     End Select
 
                     ReDim Preserve Items(iRow)
-                    Items(iRow) = New CYRIBEXSystemTable.CYRIBEXWrite_ItemName(Buf)
+                    Items(iRow) = New CYRIBEXSystemTable.NSDWrite_ItemName(Buf)
 
 
                     iRow += 1
@@ -686,7 +686,6 @@ Partial Public Class CYRIBEXSystemTable
         ''' <summary>
         ''' This part of the class declares only the array, with no initializer and no constructor.
         ''' </summary>
-        Public Item() As CYRIBEXSearch_ItemName 'Add 2023/04/25
     End Class
     'Add 2023/04/25 end
 

@@ -1,4 +1,4 @@
-Partial Public Class CYRIBEXSystemTable
+Partial Public Class NSDSystemTable
     Implements IDisposable
 
 #Region "テーブルファイル名"
@@ -21,7 +21,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' <summary>
     ''' Stays Nothing until assigned, like the table file number array above.
     ''' </summary>
-    Public ClsPub_WriteTableItemListInfo As Menu.CYRIBEXSystemTable.CYRIBEXWrite_ItemNames()
+    Public ClsPub_WriteTableItemListInfo As Menu.NSDSystemTable.NSDWrite_ItemNames()
 #End Region
 
 #Region "伝票数関連"

@@ -1,6 +1,6 @@
 Imports System.Xml
 
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
     Implements IDisposable
 
 #Region "<<コントロール移動情報ファイル書込み>>"
@@ -29,17 +29,17 @@ Partial Public Class CYRIBEXSystemTableWrite
 
     ''' <summary>
     ''' Settings for one input field on a table-entry screen. It holds the same data as
-    ''' CYRIBEXTableItemInputInfo_Entry plus runtime-only members such as Int_SkipGroupNo,
+    ''' NSDTableItemInputInfo_Entry plus runtime-only members such as Int_SkipGroupNo,
     ''' Bln_Move, Bln_NothingMove and Int_MaxLineCount.
     ''' </summary>
-    Public Class CYRIBEX_PG_TableFieldInfo
+    Public Class NSD_PG_TableFieldInfo
         Implements System.ICloneable
         Public Str_Name As String
         Public Str_InsideName As String
         Public Txt_IMEMode As System.Windows.Forms.ImeMode
         Public Txt_InputString As CYRIBEXTextBox.INPUT_STRING
         Public Txt_ReadOnly As Boolean
-        Public Int_ControlKind As CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND
+        Public Int_ControlKind As CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND
         Public Int_LinkTableNo As Integer
         Public Str_LinkFieldNo As String
         Public Str_LinkDispFieldNo As String
@@ -48,10 +48,10 @@ Partial Public Class CYRIBEXSystemTableWrite
         Public Int_SkipGroupNo As Integer
         Public Int_MaxInputCount As Integer
         Public Int_InputStyle As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE
-        Public Int_Specially_InputStyle As CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE
+        Public Int_Specially_InputStyle As CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE
         Public Str_Explanation As String
         Public Str_ComboBoxContents As String
-        Public Int_NecessaryInput As CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style
+        Public Int_NecessaryInput As CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style
         Public Str_InitValue As String
         Public Bln_CtrlDataInput As Boolean
         Public Bln_InputPgVisible As Boolean
@@ -62,7 +62,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         Public Int_MaxLineCount As Integer
 
         ''' <summary>
-        ''' Each default that has a matching member in CYRIBEXTableItemInputInfo_Entry uses the
+        ''' Each default that has a matching member in NSDTableItemInputInfo_Entry uses the
         ''' same value there. Keep the two in step so a new object and an entry read from a file
         ''' without that element agree.
         ''' </summary>
@@ -72,7 +72,7 @@ Partial Public Class CYRIBEXSystemTableWrite
             Me.Txt_IMEMode = ImeMode.On
             Me.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
             Me.Txt_ReadOnly = False
-            Me.Int_ControlKind = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+            Me.Int_ControlKind = CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
             Me.Int_LinkTableNo = -1
             Me.Str_LinkFieldNo = Nothing
             Me.Str_LinkDispFieldNo = Nothing
@@ -81,12 +81,12 @@ Partial Public Class CYRIBEXSystemTableWrite
             Me.Int_SkipGroupNo = -1
             Me.Int_MaxInputCount = 0
             Me.Int_InputStyle = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_NORMAL
-            Me.Int_Specially_InputStyle = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Nomal
+            Me.Int_Specially_InputStyle = CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_Nomal
 
 
             Me.Str_Explanation = Nothing
             Me.Str_ComboBoxContents = Nothing
-            Me.Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_OFF
+            Me.Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_OFF
             Me.Str_InitValue = Nothing
             Me.Bln_CtrlDataInput = True
             Me.Bln_InputPgVisible = True
@@ -101,11 +101,11 @@ Partial Public Class CYRIBEXSystemTableWrite
         ''' <summary>
         ''' コピーを作成します。
         ''' </summary>
-        Public Function Clone() As CYRIBEX_PG_TableFieldInfo
+        Public Function Clone() As NSD_PG_TableFieldInfo
             ' MemberwiseClone makes a shallow copy. This is independent now because every field is
             ' a value type, an enum or an immutable String. A mutable reference-type field added
             ' later would be shared by the original and the copy.
-            Return DirectCast(Me.MemberwiseClone(), CYRIBEX_PG_TableFieldInfo)
+            Return DirectCast(Me.MemberwiseClone(), NSD_PG_TableFieldInfo)
         End Function
 
         ''' <summary>
@@ -127,22 +127,22 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' nested, the element name comes from the owning member.
     ''' </summary>
     <System.Xml.Serialization.XmlRoot("NSDTILII")> _
-    Public Class CYRIBEXTableItemListInputInfoList
+    Public Class NSDTableItemListInputInfoList
         ''' <summary>
         ''' With XmlElement on an array, each item is written as its own repeated element with no
         ''' wrapper element around them.
         ''' </summary>
         <System.Xml.Serialization.XmlElement("List", Order:=0)> _
-        Public List As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo()
+        Public List As CYRIBEXSystemTableWrite.NSDTableItemInputInfo()
 
         <System.Xml.Serialization.XmlElement("CIndex", Order:=0)> _
-        Public CtrlIndexNo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo()
+        Public CtrlIndexNo As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo()
     End Class
 
     <System.Xml.Serialization.XmlRoot("NSDTIII")> _
-    Public Class CYRIBEXTableItemInputInfo
+    Public Class NSDTableItemInputInfo
         <System.Xml.Serialization.XmlElement("Items", Order:=0)> _
-        Public Items As CYRIBEXTableItemInputInfo_Entry()
+        Public Items As NSDTableItemInputInfo_Entry()
 
         ''' <summary>
         ''' FileName is not written to the XML, so after reading it stays Nothing until the caller
@@ -153,7 +153,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     End Class
 
     <System.Xml.Serialization.XmlRoot("NSDTIII2")> _
-    Public Class CYRIBEXTableItemIndexInfo
+    Public Class NSDTableItemIndexInfo
         <System.Xml.Serialization.XmlElement("Items", Order:=0)> _
         Public Items As Integer()
     End Class
@@ -165,7 +165,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' effect.
     ''' </summary>
     <System.Xml.Serialization.XmlRoot("ENT")> _
-    Public Class CYRIBEXTableItemInputInfo_Entry
+    Public Class NSDTableItemInputInfo_Entry
         <System.Xml.Serialization.XmlElement("N00", Order:=0)> _
         Public Str_Name As String = Nothing
         <System.Xml.Serialization.XmlElement("N01", Order:=1)> _
@@ -175,7 +175,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         <System.Xml.Serialization.XmlElement("N03", Order:=3)> _
         Public Txt_ReadOnly As Boolean = False
         <System.Xml.Serialization.XmlElement("N04", Order:=4)> _
-        Public Int_ControlKind As CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+        Public Int_ControlKind As CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND = CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
         <System.Xml.Serialization.XmlElement("N05", Order:=5)> _
         Public Int_LinkTableNo As Integer = -1
         <System.Xml.Serialization.XmlElement("N06", Order:=6)> _
@@ -191,7 +191,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         <System.Xml.Serialization.XmlElement("N11", Order:=11)> _
         Public Int_InputStyle As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_NORMAL
         <System.Xml.Serialization.XmlElement("N12", Order:=12)> _
-        Public Int_Specially_InputStyle As CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Nomal
+        Public Int_Specially_InputStyle As CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE = CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_Nomal
 
         ''' <summary>
         ''' Str_InsideName sits after N12 in the code but keeps the next number, N13. A new member
@@ -204,7 +204,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         <System.Xml.Serialization.XmlElement("N15", Order:=15)> _
         Public Str_ComboBoxContents As String = Nothing
         <System.Xml.Serialization.XmlElement("N16", Order:=16)> _
-        Public Int_NecessaryInput As CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_OFF
+        Public Int_NecessaryInput As CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_OFF
         <System.Xml.Serialization.XmlElement("N17", Order:=17)> _
         Public Str_InitValue As String = Nothing
         <System.Xml.Serialization.XmlElement("N18", Order:=18)> _
@@ -216,7 +216,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         <System.Xml.Serialization.XmlElement("N21", Order:=21)> _
         Public Int_FieldNo As Integer = -1
         ''' <summary>
-        ''' This member has no counterpart in CYRIBEX_PG_TableFieldInfo. It defaults to "MS UI
+        ''' This member has no counterpart in NSD_PG_TableFieldInfo. It defaults to "MS UI
         ''' Gothic" when the element is absent.
         ''' </summary>
         <System.Xml.Serialization.XmlElement("N22", Order:=22)> _
@@ -232,7 +232,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' Field indexes for the category screen, from 0 up to MaxIndex. New fields go before MaxIndex,
     ''' and MaxIndex must then point at the new last field.
     ''' </summary>
-    Public Enum CYRIBEX_Bunrui_TextIndex As Integer
+    Public Enum NSD_Bunrui_TextIndex As Integer
         Txt_No = 0
         Txt_Kbun
         Txt_Name
@@ -259,7 +259,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' <summary>
     ''' Memo screen indexes. MaxIndex is 14, so TextBoxCount is 15.
     ''' </summary>
-    Public Enum CYRIBEX_Bikou_TextIndex As Integer
+    Public Enum NSD_Bikou_TextIndex As Integer
         Txt_No = 0
         Txt_Contents1
         Txt_Contents2
@@ -289,7 +289,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' <summary>
     ''' Disposal-method screen indexes. MaxIndex is 6, so TextBoxCount is 7.
     ''' </summary>
-    Public Enum CYRIBEX_DisposalMethod_TextIndex As Integer
+    Public Enum NSD_DisposalMethod_TextIndex As Integer
         Txt_No = 0
         Txt_Contents1
         Txt_Contents2
@@ -313,7 +313,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' Only values from 0 upward identify a detail table. Inserting a member shifts every value
     ''' after it.
     ''' </summary>
-    Public Enum CYRIBEX_CustomerCommonInfo_LinkDataID As Integer
+    Public Enum NSD_CustomerCommonInfo_LinkDataID As Integer
         ID_UNKNOWN = -2
         ID_CustomerCommonInfo = -1
         ID_CustomerHyakaten1Info = 0
@@ -332,7 +332,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' The three Chk_ members sit at 9 to 11, between text fields, so text indexes are not one
     ''' continuous range.
     ''' </summary>
-    Public Enum CYRIBEX_CustomerCommonInfo_TextIndex As Integer
+    Public Enum NSD_CustomerCommonInfo_TextIndex As Integer
         Txt_No = 0
         Txt_RName
         Txt_Furigana
@@ -428,7 +428,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         StartIndex = Txt_No
     End Enum
 
-    Public Enum CYRIBEX_CustomerHyakaten02Info_TextIndex As Integer
+    Public Enum NSD_CustomerHyakaten02Info_TextIndex As Integer
         Txt_No = 0
         Txt_Name
 
@@ -471,7 +471,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         StartIndex = Txt_No
     End Enum
 
-    Public Enum CYRIBEX_CustomerKaguInfo_TextIndex As Integer
+    Public Enum NSD_CustomerKaguInfo_TextIndex As Integer
         Txt_No = 0
         Txt_Name
 
@@ -494,7 +494,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         StartIndex = Txt_No
     End Enum
 
-    Public Enum CYRIBEX_CustomerKashiInfo_TextIndex As Integer
+    Public Enum NSD_CustomerKashiInfo_TextIndex As Integer
         Txt_No = 0
         Txt_Name
 
@@ -521,7 +521,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         StartIndex = Txt_No
     End Enum
 
-    Public Enum CYRIBEX_CustomerGyousaiInfo_TextIndex As Integer
+    Public Enum NSD_CustomerGyousaiInfo_TextIndex As Integer
         Txt_No = 0
         Txt_Name
 
@@ -549,7 +549,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         StartIndex = Txt_No
     End Enum
 
-    Public Enum CYRIBEX_CustomerTypeEInfo_TextIndex As Integer
+    Public Enum NSD_CustomerTypeEInfo_TextIndex As Integer
         Txt_No = 0
         Txt_Name
         Txt_NouhinArea
@@ -599,7 +599,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         StartIndex = Txt_No
     End Enum
 
-    Public Enum CYRIBEX_CustomerTypeCInfo_TextIndex As Integer
+    Public Enum NSD_CustomerTypeCInfo_TextIndex As Integer
         Txt_No = 0
         Txt_Name
         Txt_TName
@@ -619,7 +619,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         StartIndex = Txt_No
     End Enum
 
-    Public Enum CYRIBEX_CustomerSportInfo_TextIndex As Integer
+    Public Enum NSD_CustomerSportInfo_TextIndex As Integer
         Txt_No = 0
         Txt_Name
 
@@ -644,7 +644,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         StartIndex = Txt_No
     End Enum
 
-    Public Enum CYRIBEX_CustomerTurnaroundInfo_TextIndex As Integer
+    Public Enum NSD_CustomerTurnaroundInfo_TextIndex As Integer
         Txt_No = 0
         Txt_SyaName
         Txt_TenName
@@ -867,7 +867,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' Valid styles run from 0 to MaxIndex, which gives four styles. STYLE_UNKNOWN (-1) lies
     ''' outside that range.
     ''' </summary>
-    Public Enum CYRIBEX_DENPYOU_SAIKEN_STYLE As Integer
+    Public Enum NSD_DENPYOU_SAIKEN_STYLE As Integer
         STYLE_UNKNOWN = -1
         STYLE_Uriage '売上
         STYLE_Nyukin '入金

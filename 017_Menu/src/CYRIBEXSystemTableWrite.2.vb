@@ -1,7 +1,7 @@
 Option Explicit On
 Imports SyneLin
 
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
     Implements System.IDisposable
 
 
@@ -13,7 +13,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' object for each field number, or values such as Int_MaxLineCount and Int_SkipGroupNo carry
     ''' over from the previous field.
     ''' </summary>
-    Private Function GetFieldName_GoodsKashiInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_GoodsKashiInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
 
 
         Dim FiledName As String = Nothing
@@ -24,7 +24,7 @@ Partial Public Class CYRIBEXSystemTableWrite
             With ClsRef_Info
                 ' This is set before the Select, so every number, even one no case matches, ends
                 ' up marked as a text box.
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 
                 ' The field number is the only key to a column. Renumbering or inserting a case
                 ' changes which column every caller receives for the numbers that follow.
@@ -38,7 +38,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         ' The number column is the only one with Style_CodeNo, and it has no skip
                         ' group.
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_CodeNo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_CodeNo
 
                     Case 1
                         '品名
@@ -126,7 +126,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
                         '入力のスタイルも必要な場合は設定
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                         ' Memo is the only column with an input length cap, set at 2048
                         ' characters.
                         .Int_MaxInputCount = 2048
@@ -140,7 +140,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         '入力のスタイルも必要な場合は設定
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                         '「0:使用中|1:停止中|2:削除」と 3つあるけど ComboBoxの setValueは Itemで一つに付き 2つの情報を「:」()で切って渡せるので 複数追加する時は「|」()で切ってやって 3つデータにする。
                         .Str_ComboBoxContents = "0:使用中:10|1:停止中:30|2:削除:90"
 
@@ -190,13 +190,13 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' properties named in a case are written, so reuse of the info object carries earlier values
     ''' over.
     ''' </summary>
-    Private Function GetFieldName_GoodsGyousaiInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_GoodsGyousaiInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
 
         Dim FiledName As String = Nothing
         Try
 
             With ClsRef_Info
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 
                 Select Case IntVal_FieldNo
                     Case 0
@@ -206,7 +206,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         '入力の設定
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_CodeNo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_CodeNo
 
                     Case 1
                         '品名
@@ -266,7 +266,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
                         '入力のスタイルも必要な場合は設定
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                         ' The memo cap is 2048 characters here as in the other tables.
                         .Int_MaxInputCount = 2048
 
@@ -279,7 +279,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         '入力のスタイルも必要な場合は設定
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                         '「0:使用中|1:停止中|2:削除」と 3つあるけど ComboBoxの setValueは Itemで一つに付き 2つの情報を「:」()で切って渡せるので 複数追加する時は「|」()で切ってやって 3つデータにする。
                         .Str_ComboBoxContents = "0:使用中:10|1:停止中:30|2:削除:90"
                     Case 8
@@ -327,13 +327,13 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' Same layout for another goods table, with field numbers 0 to 9 and skip group 8. Columns and
     ''' numbers match the table above, except that 引合 is limited to two lines here.
     ''' </summary>
-    Private Function GetFieldName_GoodsTypeCInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_GoodsTypeCInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
 
         Dim FiledName As String = Nothing
         Try
 
             With ClsRef_Info
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 
                 ' Numbers map to columns in the same order as in the table above, so a number
                 ' means the same column in both.
@@ -345,7 +345,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         '入力の設定
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_CodeNo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_CodeNo
 
                     Case 1
                         '品名
@@ -404,7 +404,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
                         '入力のスタイルも必要な場合は設定
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                         .Int_MaxInputCount = 2048
 
                     Case 7
@@ -416,7 +416,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         '入力のスタイルも必要な場合は設定
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                         '「0:使用中|1:停止中|2:削除」と 3つあるけど ComboBoxの setValueは Itemで一つに付き 2つの情報を「:」()で切って渡せるので 複数追加する時は「|」()で切ってやって 3つデータにする。
                         .Str_ComboBoxContents = "0:使用中:10|1:停止中:30|2:削除:90"
                     Case 8
@@ -463,13 +463,13 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' Field list for another goods table, with field numbers 0 to 12 and skip group 9. Only the
     ''' properties named in a case are written.
     ''' </summary>
-    Private Function GetFieldName_GoodsTypeEInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_GoodsTypeEInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
 
         Dim FiledName As String = Nothing
         Try
 
             With ClsRef_Info
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 
                 Select Case IntVal_FieldNo
                     Case 0
@@ -479,7 +479,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         '入力の設定
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_CodeNo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_CodeNo
 
                     Case 1
                         '商品名
@@ -574,7 +574,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
                         '入力のスタイルも必要な場合は設定
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                         .Int_MaxInputCount = 2048
 
                     Case 10
@@ -586,7 +586,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         '入力のスタイルも必要な場合は設定
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                         '「0:使用中|1:停止中|2:削除」と 3つあるけど ComboBoxの setValueは Itemで一つに付き 2つの情報を「:」()で切って渡せるので 複数追加する時は「|」()で切ってやって 3つデータにする。
                         .Str_ComboBoxContents = "0:使用中:10|1:停止中:30|2:削除:90"
                     Case 11
@@ -632,14 +632,14 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' the longest list, so the memo, use kind, parent ID and update date columns sit at 13 to 16
     ''' instead of their positions in the other tables.
     ''' </summary>
-    Private Function GetFieldName_GoodsSportsInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_GoodsSportsInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
 
 
         Dim FiledName As String = Nothing
         Try
 
             With ClsRef_Info
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 
                 ' The four size columns take consecutive numbers 4 to 7. Inserting a column before
                 ' them shifts every later number, including the shared trailing columns.
@@ -651,7 +651,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         '入力の設定
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_CodeNo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_CodeNo
 
                     Case 1
                         '品名
@@ -772,7 +772,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
                         '入力のスタイルも必要な場合は設定
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                         .Int_MaxInputCount = 2048
 
                     Case 14
@@ -786,7 +786,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' stored values 0, 1 and 2 mean the same thing in each.
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         '入力のスタイルも必要な場合は設定
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                         '「0:使用中|1:停止中|2:削除」と 3つあるけど ComboBoxの setValueは Itemで一つに付き 2つの情報を「:」()で切って渡せるので 複数追加する時は「|」()で切ってやって 3つデータにする。
                         .Str_ComboBoxContents = "0:使用中:10|1:停止中:30|2:削除:90"
                     Case 15

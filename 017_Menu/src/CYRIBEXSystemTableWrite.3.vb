@@ -4,7 +4,7 @@ Option Explicit On
 Imports SyneLin.CYRIBEXConstClass
 Imports System.Data.SqlClient
 
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
     Implements IDisposable
 
 
@@ -19,7 +19,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     '   戻値：フィールド名（物理名）
     '--------------------------------------------------------------------------------
     Private Function GetFieldName_Uriage_Header_Hyakaten01_Info(ByVal IntVal_FieldNo As Integer,
-                                       ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+                                       ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
         ' Stays Nothing when IntVal_FieldNo matches no case, that is anything outside 0 to 41.
         ' That Nothing is then stored in Str_InsideName and returned, so a Nothing return marks a
         ' field number this table does not define.
@@ -34,7 +34,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                 ' link, read-only, visibility, required style, input style) keep whatever
                 ' ClsRef_Info already holds, so pass a fresh info object for each field or earlier
                 ' values carry over into this one.
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                 .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
                 .Bln_Move = False           'フィールド移動対象フラグ
                 .Bln_NothingMove = False    '削除フラグなど中には書き込まないが、移動の対象になるフィールド
@@ -62,7 +62,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' link field 1 of the same table, is read-only and is not flagged to move.
                         .Int_LinkTableNo = 3
                         .Str_LinkFieldNo = Convert.ToInt32(0)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Bln_Move = True
                     Case 2
                         StrVal_FieldName = "Str_CustomerName"
@@ -72,7 +72,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
                         .Int_LinkTableNo = 3                '取引先テーブル
                         .Str_LinkFieldNo = Convert.ToInt32(1)                 '1:得意先名
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Txt_ReadOnly = True                                    'データ読み込み専用
                     Case 3
                         StrVal_FieldName = "Str_DenpyouSubKind"
@@ -308,7 +308,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 33
@@ -317,7 +317,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 34
@@ -326,7 +326,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 35
@@ -335,7 +335,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True                                                '編集禁止 
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 36
@@ -344,7 +344,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True                                                '編集禁止 
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 37
@@ -353,17 +353,17 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 38						'発行フラグ
                         StrVal_FieldName = "Str_DenpyouPrint"					'発行フラグ（売上伝票番号）
                         .Str_Name = "発行フラグ"								'発行フラグ
-                        .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                        .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     ' Fields 38 to 40 follow the same hidden, read-only, never-required footer
@@ -374,7 +374,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 40					'明細ID
@@ -385,7 +385,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Bln_CtrlDataInput = False                               'コントロールを使わないデータ
                         .Bln_InputPgVisible = False								'前回値として使用する
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 41						'更新日

@@ -1,13 +1,13 @@
 Option Explicit On
 Imports SyneLin
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
 #Region "データフィールド情報配列格納前処理サブルーチン"
 
     ''' <summary>
     ''' データフィールド情報配列(p_ClsSystemTable.p_Info(配列No))に格納するフィールド名と情報を取得する関数を記載
     ''' </summary>
 
-    Private Function GetFieldName_Uriage_Header_Hyakaten02_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_Uriage_Header_Hyakaten02_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo) As String
 
         ' Stays Nothing unless a Case below matches. Any field number with no Case (negative,
         ' above 46, or a gap) returns Nothing and sets Str_InsideName to Nothing.
@@ -24,7 +24,7 @@ Partial Public Class CYRIBEXSystemTableWrite
             ' fresh or default-initialised info object for each field, or values from an earlier
             ' field carry over.
             With ClsRef_Info
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                 .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
                 .Bln_Move = False
 
@@ -58,7 +58,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 
                         .Int_LinkTableNo = 3
                         .Str_LinkFieldNo = Convert.ToInt32(0)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 
                         .Bln_Move = True
 
@@ -72,7 +72,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 
                         .Int_LinkTableNo = 3
                         .Str_LinkFieldNo = Convert.ToInt32(1)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 
 
                         ' The name is read-only, so it cannot be typed here. Unlike the number
@@ -423,7 +423,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
@@ -435,7 +435,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
@@ -447,7 +447,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
@@ -459,7 +459,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
@@ -471,7 +471,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
@@ -483,7 +483,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
@@ -494,7 +494,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         Str_InsideField_Name = "Str_DenpyouPrint"
                         .Str_Name = "発行フラグ"
 
-                        .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                        .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 
                         .Bln_InputPgVisible = False
 

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
     Implements IDisposable
 
 
@@ -15,7 +15,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     '           ：ClsRef_Info               - O :結果を返す
     '備考       ：
     Private Function GetFieldName_Uriage_Header_Kagu_Info(ByVal IntVal_FieldNo As Integer, _
-                                            ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+                                            ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
         ' Stays Nothing for a field number with no case. That Nothing is both written to
         ' Str_InsideName and returned.
         Dim StrVal_FieldName As String = Nothing            'データーテーブル項目名称
@@ -26,7 +26,7 @@ Partial Public Class CYRIBEXSystemTableWrite
             With ClsRef_Info
 
                 'コントロールの種類　固定
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 
                 '内容についての説明
                 '売上伝票ヘッダー部の「移動」のデータの書き込みを行います。
@@ -64,7 +64,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' number reads column "0" of table 3 and the customer name reads column
                         ' "1", both in group 1 with Style_SetIDValue.
                         .Str_LinkFieldNo = CStr(Convert.ToInt32(0)) '参照データーテーブル項目名
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Bln_Move = True         '移動対象
 
                     Case 2      '得意先名
@@ -75,7 +75,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
                         .Int_LinkTableNo = 3 '得意先テーブル番号
                         .Str_LinkFieldNo = CStr(Convert.ToInt32(1)) '参照データーテーブル項目名
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         ' The customer name is display only. It shares the table 3 link and group
                         ' 1 with the customer number above.
                         .Txt_ReadOnly = True         '表示のみ
@@ -272,7 +272,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' The six tax amount fields 25 to 30 share the same settings: Money input,
                         ' read-only, Style_FixOFF, hidden from the program screen, and footer
                         ' style.
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
@@ -282,7 +282,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
@@ -292,7 +292,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
@@ -302,7 +302,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
@@ -312,7 +312,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
@@ -322,7 +322,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
@@ -332,7 +332,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' This only repeats the control kind fixed at the top. Field 31 sets no
                         ' IME mode or input string, so those keep the values already held by
                         ' ClsRef_Info.
-                        .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                        .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 

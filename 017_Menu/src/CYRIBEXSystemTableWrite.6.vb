@@ -1,14 +1,14 @@
 Option Strict Off
 Option Explicit On
 
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
     Implements IDisposable
 
 #Region "伝票テーブルの項目名と項目情報取得 売上伝票区分毎・開始"
 	''' <summary>
 	''' 伝票テーブルの項目情報取得 売上タイプC
 	''' </summary>
-	Private Function GetFieldName_Uriage_Header_TypeC_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+	Private Function GetFieldName_Uriage_Header_TypeC_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
 		' Maps a field number of the type C slip layout to its internal field name and fills
 		' ClsRef_Info with how that field's input control behaves. Numbers 0 to 24 each map to one
 		' field. Any other number returns Nothing and also sets Str_InsideName to Nothing.
@@ -24,7 +24,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 			With ClsRef_Info
 				' Fields are header text boxes unless their case overrides this. Every footer
 				' field sets Style_Footer itself.
-				.Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+				.Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 				.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
 				.Bln_Move = False
 				.Bln_NothingMove = False
@@ -50,7 +50,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 						.Int_LinkTableNo = 3
 						.Str_LinkFieldNo = Convert.ToInt32(SysTbl_Jdn_Pos.TokuisakiNo)
-						.Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+						.Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 						.Bln_Move = True
 					Case 2
 						Str_FieldName = "Str_CustomerName"
@@ -60,7 +60,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
 						.Int_LinkTableNo = 3
 						.Str_LinkFieldNo = Convert.ToInt32(SysTbl_Jdn_Pos.TokuisakiName)
-						.Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+						.Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 						' The customer name is read-only here, although its IME mode is on like
 						' the other free-text fields.
 						.Txt_ReadOnly = True
@@ -158,7 +158,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 16		'Add
@@ -167,7 +167,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 17		'Add
@@ -176,7 +176,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 18		'Add
@@ -185,7 +185,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 19		'Add
@@ -194,7 +194,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 20		'Add
@@ -203,7 +203,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 21		'Add
@@ -212,7 +212,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						' This case repeats the default control kind and sets no IME mode or
 						' input-string type, so those two keep the values already in the passed
 						' object.
-						.Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+						.Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 22		'Add
@@ -258,7 +258,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 	''' <summary>
 	''' 伝票テーブルの項目情報取得 売上タイプE
 	''' </summary>
-	Private Function GetFieldName_Uriage_Header_TypeE_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+	Private Function GetFieldName_Uriage_Header_TypeE_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
 		' Same contract as the type C function, for the type E layout. Numbers 0 to 32 each map to
 		' one field, and any other number returns Nothing. The same four properties are the only
 		' ones reset, so the same fresh-object requirement applies.
@@ -268,7 +268,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 
 		Try
 			With ClsRef_Info
-				.Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+				.Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 				.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
 				.Bln_Move = False
 				.Bln_NothingMove = False
@@ -287,7 +287,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 						.Int_LinkTableNo = 3
 						.Str_LinkFieldNo = Convert.ToInt32(SysTbl_Jdn_Pos.TokuisakiNo)
-						.Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+						.Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 						.Bln_Move = True
 					Case 2
 						Str_FieldName = "Str_CustomerName"
@@ -297,7 +297,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
 						.Int_LinkTableNo = 3
 						.Str_LinkFieldNo = Convert.ToInt32(SysTbl_Jdn_Pos.TokuisakiName)
-						.Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+						.Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 						.Txt_ReadOnly = True
 					Case 3
 						Str_FieldName = "Str_DenpyouSubKind"
@@ -455,7 +455,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 24		'Add
@@ -464,7 +464,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 25		'Add
@@ -473,7 +473,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 26		'Add
@@ -482,7 +482,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 27		'Add
@@ -491,7 +491,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 28		'Add
@@ -500,7 +500,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 29		'Add
@@ -509,7 +509,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						' object.
 						Str_FieldName = "Str_DenpyouPrint"
 						.Str_Name = "発行フラグ"
-						.Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+						.Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 						.Bln_InputPgVisible = False
 						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 30		'Add

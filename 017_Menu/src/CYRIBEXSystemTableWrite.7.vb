@@ -5,7 +5,7 @@ Imports System
 
 Imports System.Math
 
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
     Implements IDisposable
 
     '****************************************************************
@@ -18,7 +18,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     '****************************************************************
     Private Function GetFieldName_Uriage_Header_Sports_Info( _
                                                   ByVal IntVal_FieldNo As Integer, _
-                                                  ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo _
+                                                  ByRef ClsRef_Info As NSD_PG_TableFieldInfo _
                                                   ) _
                                                             As String
         ' Returns the internal field name for IntVal_FieldNo and fills ClsRef_Info with that
@@ -32,7 +32,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                 ' header text box that does not move. All other members are only ever assigned,
                 ' never cleared, so the caller must pass an info whose other members already hold
                 ' their defaults.
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                 ' Every footer case below overrides this with Style_Footer. Any case that does not
                 ' is placed in the header.
                 .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
@@ -67,7 +67,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' With Option Strict Off, the Integer from Convert.ToInt32 is converted
                         ' implicitly to the type of Str_LinkFieldNo.
                         .Str_LinkFieldNo = Convert.ToInt32(Field_Kind.Str_JisyaDenpyouNo)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Bln_Move = True
                     End With
                 Case Field_Kind.Str_CustomerName
@@ -81,7 +81,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' 得意先名 links on 得意先№, while 得意先№ links on 自社伝票№. This gives a chain of
                         ' three fields within link table 3.
                         .Str_LinkFieldNo = Convert.ToInt32(Field_Kind.Str_CustomerLinkNo)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         ' The user cannot type into this field. It is the only read-only field
                         ' among the header fields that are visible.
                         .Txt_ReadOnly = True
@@ -290,7 +290,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
@@ -301,7 +301,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
@@ -312,7 +312,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
@@ -323,7 +323,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
@@ -334,7 +334,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
@@ -345,7 +345,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
@@ -356,7 +356,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' This repeats the default control kind. No IME mode or input string is
                         ' set for this case, so those keep the values the caller's info already
                         ' held.
-                        .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                        .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                         .Bln_InputPgVisible = False
                         .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With

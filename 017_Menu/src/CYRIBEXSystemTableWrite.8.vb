@@ -1,11 +1,11 @@
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
     Implements IDisposable
 
 #Region "GetFieldName"
 
     '--------------------------------------------------------------------------
     'テーブルEnum　取得関数
-    Private Function GetFieldName_Uriage_Meisai_Kagu_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_Uriage_Meisai_Kagu_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
         ' Fills ClsRef_Info with the settings of one line-item field of the
         ' quantity-and-correction layout and returns its inside name. Only four settings are reset
         ' on every call: control kind, header/detail style, Bln_Move and Bln_NothingMove. Any
@@ -17,7 +17,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                 ' These four settings are written on every call, before the Select Case, so each
                 ' case only states what differs. A case that sets Bln_Move True overrides the
                 ' False written here.
-                .Int_ControlKind = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
                 .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
                 .Bln_Move = False
                 .Bln_NothingMove = False
@@ -53,7 +53,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' both layouts. If one changes, keep the other in step.
                         .Int_LinkTableNo = 14
                         .Str_LinkFieldNo = System.Convert.ToInt32(0)
-                        .Int_Specially_InputStyle = Menu.CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = Menu.NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 1
                         .Bln_Move = True
                     Case 3
@@ -144,7 +144,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                     Case 16
                         StrWk_InsideName = "Str_TaxGenkaKin2"
@@ -152,7 +152,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                     Case 17
                         StrWk_InsideName = "Str_TaxGenkaKin3"
@@ -160,7 +160,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                     Case 18
                         StrWk_InsideName = "Str_TaxBaikaKin1"
@@ -168,7 +168,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                     Case 19
                         StrWk_InsideName = "Str_TaxBaikaKin2"
@@ -176,7 +176,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                     Case 20
                         StrWk_InsideName = "Str_TaxBaikaKin3"
@@ -184,14 +184,14 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                     Case 21
                         StrWk_InsideName = Mdl_Common.StrPub_Field_Name_Memo
                         .Str_Name = "メモ"
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_Specially_InputStyle = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                        .Int_Specially_InputStyle = CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                         ' The memo input is capped at 2048 by Int_MaxInputCount. Its inside name,
                         ' like the update date's, comes from Mdl_Common rather than a literal, so
                         ' both layouts follow that shared value.
@@ -229,13 +229,13 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' 20 there. A field number therefore only has meaning together with the function that defines
     ''' it.
     ''' </summary>
-    Private Function GetFieldName_Uriage_Meisai_Kashi_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_Uriage_Meisai_Kashi_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
         Dim StrWk_InsideName As String = Nothing
         Try
             With ClsRef_Info
                 ' Reset on every call as in the quantity layout. The cases below that set Bln_Move
                 ' or Bln_NothingMove True override these values.
-                .Int_ControlKind = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
                 .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
                 .Bln_Move = False
                 .Bln_NothingMove = False
@@ -268,7 +268,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         .Int_LinkTableNo = 14
                         .Str_LinkFieldNo = System.Convert.ToInt32(0)
-                        .Int_Specially_InputStyle = Menu.CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = Menu.NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 1
                         .Bln_Move = True
                     Case 3
@@ -403,7 +403,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                     Case 21
                         StrWk_InsideName = "Str_TaxGenkaKin2"
@@ -411,7 +411,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                     Case 22
                         StrWk_InsideName = "Str_TaxGenkaKin3"
@@ -419,7 +419,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                     Case 23
                         StrWk_InsideName = "Str_TaxBaikaKin1"
@@ -427,7 +427,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                     Case 24
                         StrWk_InsideName = "Str_TaxBaikaKin2"
@@ -435,7 +435,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                     Case 25
                         StrWk_InsideName = "Str_TaxBaikaKin3"
@@ -443,14 +443,14 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
                     Case 26
                         StrWk_InsideName = Mdl_Common.StrPub_Field_Name_Memo
                         .Str_Name = "メモ"
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_Specially_InputStyle = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                        .Int_Specially_InputStyle = CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                         ' Same memo cap of 2048 and shared Mdl_Common name as in the quantity
                         ' layout.
                         .Int_MaxInputCount = 2048

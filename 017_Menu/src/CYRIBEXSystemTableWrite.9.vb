@@ -1,7 +1,7 @@
 Imports Menu.Mdl_Common
 Imports SyneLin.CYRIBEXFunction
 
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
     Implements IDisposable
 
 
@@ -11,7 +11,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' 19. Any other number matches no case, so Str_InsideName is set to Nothing and Nothing is
     ''' returned.
     ''' </summary>
-    Private Function GetFieldName_Uriage_Meisai_Gyousai_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_Uriage_Meisai_Gyousai_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
 
         Dim Str_FieldName As String = Nothing
 
@@ -24,7 +24,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                 ' Bln_InputPgVisible, keeps whatever value ClsRef_Info already held. A case that
                 ' does not assign one of them inherits it, so the result depends on the object
                 ' passed in.
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                 .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
                 .Bln_Move = False
                 .Bln_NothingMove = False
@@ -68,7 +68,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' repeated unchanged in all three layouts.
                         .Int_LinkTableNo = 14
                         .Str_LinkFieldNo = Convert.ToInt32(0)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         ' Product number is skip group 1. Every other editable column is skip
                         ' group 2. The hidden and read-only columns assign no skip group and keep
                         ' the incoming value.
@@ -158,7 +158,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 13
@@ -167,7 +167,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 14
@@ -176,7 +176,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 15
@@ -185,7 +185,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 16
@@ -194,7 +194,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 17
@@ -203,7 +203,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 18
@@ -211,7 +211,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "メモ"
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                         ' Memo is limited to 2048 input characters and uses the memo input style.
                         ' Its field name comes from StrPub_Field_Name_Memo rather than a literal,
                         ' as does the update date's name.
@@ -255,7 +255,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' number lower than in the other two layouts. Defaults, unknown numbers and exceptions are
     ''' handled as in the first layout.
     ''' </summary>
-    Private Function GetFieldName_Uriage_Meisai_TypeC_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_Uriage_Meisai_TypeC_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
 
         Dim Str_FieldName As String = Nothing
 
@@ -265,7 +265,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 
                 ' As in the first layout, only these four properties are reset. Any others not
                 ' assigned in a case keep their incoming values.
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                 .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
                 .Bln_Move = False
                 .Bln_NothingMove = False
@@ -296,7 +296,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         .Int_LinkTableNo = 14
                         .Str_LinkFieldNo = Convert.ToInt32(0)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 1
                         .Bln_Move = True
 
@@ -371,7 +371,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 12
@@ -380,7 +380,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 13
@@ -389,7 +389,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 14
@@ -398,7 +398,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 15
@@ -407,7 +407,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 16
@@ -416,7 +416,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 17
@@ -424,7 +424,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "メモ"
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                         .Int_MaxInputCount = 2048
                         .Bln_InputPgVisible = False
 
@@ -455,7 +455,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     ''' code, product name, model number, detail check and detail summary. The tax columns, memo and
     ''' update date keep the same numbers 12 to 19 as the first layout.
     ''' </summary>
-    Private Function GetFieldName_Uriage_Meisai_TypeE_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_Uriage_Meisai_TypeE_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
 
         Dim Str_FieldName As String = Nothing
 
@@ -465,7 +465,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 
                 ' As in the other layouts, only these four properties are reset. Any others not
                 ' assigned in a case keep their incoming values.
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                 .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
                 .Bln_Move = False
                 .Bln_NothingMove = False
@@ -496,7 +496,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         .Int_LinkTableNo = 14
                         .Str_LinkFieldNo = Convert.ToInt32(0)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 1
                         .Bln_Move = True
 
@@ -581,7 +581,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 13
@@ -590,7 +590,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 14
@@ -599,7 +599,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 15
@@ -608,7 +608,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 16
@@ -617,7 +617,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 17
@@ -626,7 +626,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
                     Case 18
@@ -634,7 +634,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "メモ"
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                         .Int_MaxInputCount = 2048
                         .Bln_InputPgVisible = False
 

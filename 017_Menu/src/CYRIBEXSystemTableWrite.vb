@@ -4,13 +4,13 @@ Option Explicit On
 Imports SyneLin.CYRIBEXTextBox
 
 
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
     Implements IDisposable
 
     '==============================================
     'テーブル：取引先テーブル内の情報を取得する
     '==============================================
-    Private Function GetFieldName_CustomerCommonInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_CustomerCommonInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
         ' Maps a customer-table field number to its stored field name and fills ClsRef_Info with
         ' the label, input mode and grouping for that field. Field numbers 0 to 39 are recognised.
         ' Any other number matches no case, so the function returns Nothing and Str_InsideName is
@@ -24,7 +24,7 @@ Partial Public Class CYRIBEXSystemTableWrite
             With ClsRef_Info
                 ' Text box is the default for every field. Only the check-box cases 9 to 11
                 ' overwrite it, so this must stay ahead of the Select.
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 
                 ' The field number is the key callers pass in, so renumbering a case changes which
                 ' field every caller receives for that number.
@@ -34,7 +34,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "取引先№"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_CodeNo
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_CodeNo
                 Case 1
                     StrRet_FieldName = "Str_RName"
                     .Str_Name = "略称"
@@ -116,19 +116,19 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "お届け先の有無"
                     ' The check box replaces the text-box default set before the Select. No IME or
                     ' input-string setting is written for these fields.
-                    .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
+                    .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_CheckBox
                     .Int_SkipGroupNo = 1
                     .Bln_InputPgVisible = False
                 Case 10
                     StrRet_FieldName = "Bln_Okurijyou_Irainushi"
                     .Str_Name = "依頼主の有無"
-                    .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
+                    .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_CheckBox
                     .Int_SkipGroupNo = 1
                     .Bln_InputPgVisible = False
                 Case 11
                     StrRet_FieldName = "Bln_Okurijyou_Triatukai"
                     .Str_Name = "取扱先の有無"
-                    .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
+                    .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_CheckBox
                     .Int_SkipGroupNo = 1
                     .Bln_InputPgVisible = False
                 Case 12
@@ -204,7 +204,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "消費税区分"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                     ' Each combo entry has three parts separated by ":", and entries are separated
                     ' by "|". The default "1" below matches the 請求単位 entry, whose first and third
                     ' parts are both 1.
@@ -239,7 +239,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "請求書金額"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                     .Str_ComboBoxContents = _
                                     "0:原単価金額:0|" & _
                                     "1:売価金額:1"
@@ -249,7 +249,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "請求書種類"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                     .Str_ComboBoxContents = _
                                     "0:基本請求書:0|" & _
                                     "1:請求書(繰越なし):1|" & _
@@ -261,7 +261,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "請求書の控え"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                     .Str_ComboBoxContents = _
                                     "0:印刷しない:0|" & _
                                     "1:印刷する:1"
@@ -286,14 +286,14 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "レイアウト名"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                     .Int_SkipGroupNo = 3
                 Case 30
                     StrRet_FieldName = "Int_StdCustomerStyle"
                     .Str_Name = "基準伝票スタイル"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                     .Int_SkipGroupNo = 3
                 Case 32
                     StrRet_FieldName = "Str_Bikou1"
@@ -326,7 +326,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "メモ"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                     .Txt_InputString = INPUT_STRING.ALL
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                     ' Every memo field in the three tables uses the same Int_MaxInputCount of
                     ' 2048.
                     .Int_MaxInputCount = 2048
@@ -336,7 +336,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "使用種類"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                     ' In the use-kind list the first and third parts differ: 0 pairs with 10, 1
                     ' with 30 and 2 with 90. Code that reads this list cannot treat the list
                     ' position as the third value. The same string is repeated in all three
@@ -377,7 +377,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     '==============================================
     'テーブル：取引先お届け先一覧表登録テーブル内の情報を取得する
     '==============================================
-    Private Function GetFieldName_CustomerOtodokeListInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_CustomerOtodokeListInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
         ' Works the same way for the delivery-destination list table, which has field numbers 0 to
         ' 5. Any other number returns Nothing and sets Str_InsideName to Nothing. No field in this
         ' table sets Int_SkipGroupNo.
@@ -387,7 +387,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         ' Nothing or an already assigned name.
         Try
             With ClsRef_Info
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 
                 Select Case IntVal_FieldNo
                 Case 0
@@ -395,7 +395,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "得意先№"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_CodeNo
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_CodeNo
                 Case 1
                     StrRet_FieldName = "Str_OtodokeID"
                     .Str_Name = "お届け先"
@@ -410,14 +410,14 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "メモ"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                     .Txt_InputString = INPUT_STRING.ALL
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                     .Int_MaxInputCount = 2048
                 Case 3
                     StrRet_FieldName = StrPub_Field_Name_UseKind   '使用種類
                     .Str_Name = "使用種類"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                     .Str_ComboBoxContents = _
                         "0:使用中:10|" & _
                         "1:停止中:30|" & _
@@ -448,7 +448,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     '==============================================
     'テーブル：取引先百貨店１一覧表登録テーブル内の情報を取得する
     '==============================================
-    Private Function GetFieldName_CustomerHyakaten1Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_CustomerHyakaten1Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
         ' Works the same way for the first department-store list table, which has field numbers 0
         ' to 23. Fields 1 to 19 all use skip group 4, which is distinct from groups 1 to 3 of the
         ' customer table. Fields 0 and 20 to 23 get no skip group.
@@ -458,7 +458,7 @@ Partial Public Class CYRIBEXSystemTableWrite
         ' failure.
         Try
             With ClsRef_Info
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 
                 Select Case IntVal_FieldNo
                 Case 0
@@ -466,7 +466,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "得意先№"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_CodeNo
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_CodeNo
                 Case 1
                     StrRet_FieldName = "Str_Name"
                     .Str_Name = "百貨店名"
@@ -605,14 +605,14 @@ Partial Public Class CYRIBEXSystemTableWrite
                     .Str_Name = "メモ"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                     .Txt_InputString = INPUT_STRING.ALL
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_Memo
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_Memo
                     .Int_MaxInputCount = 2048
                 Case 21
                     StrRet_FieldName = StrPub_Field_Name_UseKind
                     .Str_Name = "使用種類"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
-                    .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                     .Str_ComboBoxContents = _
                         "0:使用中:10|" & _
                         "1:停止中:30|" & _

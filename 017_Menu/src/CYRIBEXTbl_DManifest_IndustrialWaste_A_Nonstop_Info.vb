@@ -1,4 +1,4 @@
-Partial Public Class CYRIBEXSystemTable
+Partial Public Class NSDSystemTable
     Implements IDisposable
 
 
@@ -320,7 +320,7 @@ Partial Public Class CYRIBEXSystemTable
     '2012/10/29 追加
 
     <System.Xml.Serialization.XmlRoot("N_Denpyo3")>
-    Partial Public Class CYRIBEXTbl_Manifest_IndustrialWaste_A_Transshipment_Info
+    Partial Public Class NSDTbl_Manifest_IndustrialWaste_A_Transshipment_Info
         Implements ICloneable
 
 

@@ -146,13 +146,13 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                                     With Mdl_Common.ClsPub_Table.MyCompanyInfo
                                         Select Case .Cls_MyName(ClsRef_ValueInfo.Int_MyIndex).MyPrintStyle
-                                            Case CYRIBEXSystemTable.CYRIBEXMyCompany_Info.CYRIBEXMyNamePrintStyle.Style_NoPrint
+                                            Case CYRIBEXSystemTable.NSDMyCompany_Info.NSDMyNamePrintStyle.Style_NoPrint
                                                 StrRtn_ResultStr = Nothing
 
-                                            Case CYRIBEXSystemTable.CYRIBEXMyCompany_Info.CYRIBEXMyNamePrintStyle.Style_MyInfoPrint
+                                            Case CYRIBEXSystemTable.NSDMyCompany_Info.NSDMyNamePrintStyle.Style_MyInfoPrint
                                                 StrRtn_ResultStr = Cls_UriageDenpyou.GetTokuisaki(.Cls_MyName(ClsRef_ValueInfo.Int_MyIndex))
 
-                                            Case CYRIBEXSystemTable.CYRIBEXMyCompany_Info.CYRIBEXMyNamePrintStyle.Style_DenpyoMyInfo
+                                            Case CYRIBEXSystemTable.NSDMyCompany_Info.NSDMyNamePrintStyle.Style_DenpyoMyInfo
                                                 ' This fills only an empty read name, unlike
                                                 ' MyInfoPrint, which always overwrites.
                                                 If String.IsNullOrEmpty(StrRtn_ResultStr) = True Then StrRtn_ResultStr = Cls_UriageDenpyou.GetTokuisaki(.Cls_MyName(ClsRef_ValueInfo.Int_MyIndex))
@@ -526,7 +526,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                 ' Groups are looked up under the sports slip style, and the result is False when
                 ' the lookup throws.
-                BlnRtn_Result = Cls_Item.GetGroupNo(StrVal_CustomerLinkNo, CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_SportsInfo)
+                BlnRtn_Result = Cls_Item.GetGroupNo(StrVal_CustomerLinkNo, CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_SportsInfo)
 
             Catch ex As Exception
 
@@ -540,7 +540,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' </summary>
         ''' <param name="ClsVal_GroupInfo"></param>
         ''' <remarks></remarks>
-        Public Sub SetGroupInfo(ByVal ClsVal_GroupInfo As CYRIBEXSystemTable.CYRIBEXCustomerGroupItem_Info)
+        Public Sub SetGroupInfo(ByVal ClsVal_GroupInfo As CYRIBEXSystemTable.NSDCustomerGroupItem_Info)
             Try
                 ' The group is stored as given, with no check for Nothing.
                 Cls_Item.GroupItemInfo = ClsVal_GroupInfo
@@ -592,8 +592,8 @@ Partial Public Class CYRIBEXUriageDenpyou
             Friend Bln_Exit As Boolean = False
             Friend Bln_NotDataSet As Boolean = False
             Friend Int_ItemIndex As CYRIBEX_UriageDenpyou_Data_PrintState_Index = CYRIBEX_UriageDenpyou_Data_PrintState_Index.HeaderInfo
-            Friend Cls_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Sports_Info
-            Friend Cls_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Sports_Info
+            Friend Cls_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Sports_Info
+            Friend Cls_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Sports_Info
             Friend Cls_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo
             Friend Bln_SampleDataSet As Boolean
 
@@ -606,7 +606,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             ''' </summary>
             Friend Int_MyIndex As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO
 
-            Friend Cls_CalcInfo As CYRIBEXSystemTable.CYRIBEXCalcPrintInfo
+            Friend Cls_CalcInfo As CYRIBEXSystemTable.NSDCalcPrintInfo
             Friend Cls_PrintInfo As CYRIBEXOneItemPrintInfo = Nothing
             Friend OneDate As CYRIBEXDate = Nothing
 

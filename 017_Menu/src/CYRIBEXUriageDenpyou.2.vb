@@ -13,7 +13,7 @@ Partial Public Class CYRIBEXUriageDenpyou
     ''' <remarks>税率適用対象日付を元に、消費税税率が適用される変更後の伝票から変更前の伝票を作成する</remarks>
     Public Function ChangeStdDenpyou(ByVal ObjVal_SourceHeader As Object, ByVal ObjVal_SourceMeisai() As Object, _
                                          ByRef ObjRef_StdHeader As CYRIBEXSystemTable.CYRIBEXTbl_UriageCommonHeader, _
-                                         ByRef ObjRef_StdMeisai() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Common_Info _
+                                         ByRef ObjRef_StdMeisai() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Common_Info _
                                         ) As Boolean
 
         ' Returns True only when the source kind is one of the handled formats and every cast and
@@ -39,7 +39,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             If ObjRef_StdMeisai Is Nothing = True Then
                 ReDim ObjRef_StdMeisai(ObjVal_SourceMeisai.Length - 1)
                 For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                    ObjRef_StdMeisai(_IntI) = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Common_Info
+                    ObjRef_StdMeisai(_IntI) = New CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Common_Info
                 Next _IntI
             End If
             '-----------------------------------
@@ -64,7 +64,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ' If the header object is not of the type that matches its own kind value,
                     ' this cast throws and False is returned. No field of the header has been
                     ' changed by this branch yet at that point.
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten01_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten01_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten01_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten01_Info)
                     ' Int_TaxTaisyouDay chooses which source date becomes Date_Day01, the date the
                     ' tax rates are judged by. A value with no matching Case leaves Date_Day01 as
                     ' it was, which is the default of a new header or whatever a reused header
@@ -101,7 +101,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
                         ' Each detail element must be of this format's detail type. A mismatched
                         ' or Nothing element throws, leaving the rows before it already converted.
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten01_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten01_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten01_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten01_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ObjRef_StdMeisai(_IntI).Str_TeiseiGenkaKin = CloneStringValue(_Uriage_Meisai.Str_TeiseiGenkaKin)
                         ObjRef_StdMeisai(_IntI).Str_GenkaKin = CloneStringValue(_Uriage_Meisai.Str_GenkaKin)
@@ -119,7 +119,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten02
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
                             ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
@@ -141,7 +141,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten02_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten02_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten02_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten02_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ObjRef_StdMeisai(_IntI).Str_TeiseiGenkaKin = CloneStringValue(_Uriage_Meisai.Str_TeiseiGenkaKin)
                         ObjRef_StdMeisai(_IntI).Str_GenkaKin = CloneStringValue(_Uriage_Meisai.Str_GenkaKin)
@@ -159,7 +159,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kagu
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kagu_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kagu_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
                             ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
@@ -183,7 +183,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kagu_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kagu_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kagu_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kagu_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ObjRef_StdMeisai(_IntI).Str_TeiseiGenkaKin = CloneStringValue(_Uriage_Meisai.Str_TeiseiGenkaKin)
                         ObjRef_StdMeisai(_IntI).Str_GenkaKin = CloneStringValue(_Uriage_Meisai.Str_GenkaKin)
@@ -201,7 +201,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kashi
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kashi_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kashi_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kashi_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kashi_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
                             ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
@@ -226,7 +226,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kashi_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kashi_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kashi_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kashi_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ' These details carry no corrected amounts, so both corrected fields are
                         ' set to Nothing explicitly. Without this, a reused destination row would
@@ -248,7 +248,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Gyousai
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Gyousai_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Gyousai_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Gyousai_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Gyousai_Info)
                     ' This format has four options: 2 selects Date_JitunouhinDay and the billing
                     ' date moves to 3.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
@@ -279,7 +279,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Gyousai_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Gyousai_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Gyousai_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Gyousai_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ObjRef_StdMeisai(_IntI).Str_TeiseiGenkaKin = Nothing
                         ' Each row has a single amount, which is copied into both the cost and the
@@ -299,7 +299,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_C
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info)
                     ' Only two options exist here: 1 selects the billing date, and a setting of 2
                     ' or 3 leaves Date_Day01 unchanged.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
@@ -323,7 +323,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeC_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeC_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeC_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeC_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ' The detail rows likewise have no corrected amounts, so the corrected
                         ' fields are cleared.
@@ -343,7 +343,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_E
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeE_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeE_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeE_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeE_Info)
                     ' Like TypeC, only 0 and 1 are recognised, and 1 means the billing date.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
@@ -366,7 +366,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeE_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeE_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeE_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeE_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ObjRef_StdMeisai(_IntI).Str_TeiseiGenkaKin = Nothing
                         ' The single row amount is copied into both the cost and the selling
@@ -386,7 +386,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Sports
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Sports_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Sports_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Sports_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Sports_Info)
                     ' Only 0 and 1 are recognised, and 1 means the billing date.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
@@ -409,7 +409,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Sports_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Sports_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Sports_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Sports_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ObjRef_StdMeisai(_IntI).Str_TeiseiGenkaKin = Nothing
                         ' The single row amount is copied into both the cost and the selling
@@ -430,7 +430,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Turnaround
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info)
                     ' This format has four options like Gyousai, with 2 reading Date_JituNouhinDay
                     ' and 3 the billing date.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
@@ -457,7 +457,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Turnaround_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Turnaround_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Turnaround_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Turnaround_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ' These details carry corrected amounts, so all four cost and selling
                         ' fields are copied from the source.

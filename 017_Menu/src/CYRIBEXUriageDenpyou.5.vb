@@ -3,7 +3,7 @@ Option Explicit On
 Imports SyneLin
 
 Imports Menu.CYRIBEX_Denpyou_CSV_Info
-Imports Menu.CYRIBEXSystemTable
+Imports Menu.NSDSystemTable
 Imports Menu.CYRIBEXUriageDenpyou.CYRIBEXUriage_Hyakaten02
 
 Imports System.Runtime.CompilerServices
@@ -113,17 +113,17 @@ Partial Public Class CYRIBEXUriageDenpyou
                                             ' the slip is kept.
                                             Select Case .Cls_MyName(ClsRef_ValueInfo.Int_MyIndex).MyPrintStyle
 
-                                                Case CYRIBEXMyCompany_Info.CYRIBEXMyNamePrintStyle.Style_NoPrint
+                                                Case NSDMyCompany_Info.NSDMyNamePrintStyle.Style_NoPrint
                                                     ' ****自社マスタに登録がある上で、自社の印字をしない印字
                                                     StrInfo = Nothing
 
-                                                Case CYRIBEXMyCompany_Info.CYRIBEXMyNamePrintStyle.Style_MyInfoPrint
+                                                Case NSDMyCompany_Info.NSDMyNamePrintStyle.Style_MyInfoPrint
                                                     ' ****自社マスタに登録がある上で、自社の印字　優先
                                                     StrInfo = Cls_UriageDenpyou.GetTokuisaki(.Cls_MyName(ClsRef_ValueInfo.Int_MyIndex))
 
                                                 ' Slip name first. The master name is used only when
                                                 ' the slip name is Nothing or empty.
-                                                Case CYRIBEXMyCompany_Info.CYRIBEXMyNamePrintStyle.Style_DenpyoMyInfo
+                                                Case NSDMyCompany_Info.NSDMyNamePrintStyle.Style_DenpyoMyInfo
                                                     ' ****自社マスタに登録がある上で、伝票ファイルの得意先名優先
                                                     If String.IsNullOrEmpty(StrInfo) Then
                                                         StrInfo = Cls_UriageDenpyou.GetTokuisaki(.Cls_MyName(ClsRef_ValueInfo.Int_MyIndex))

@@ -56,9 +56,9 @@ Partial Public Class CYRIBEXUriageDenpyou
 
             '------商品型
             ''' <summary>ヘッダー情報</summary>
-            Friend Cls_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info
+            Friend Cls_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kagu_Info
             ''' <summary>詳細情報</summary>
-            Friend Cls_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kagu_Info
+            Friend Cls_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kagu_Info
             '------/商品型
 
             ''' <summary>出力情報</summary>
@@ -77,7 +77,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             Friend Int_MyIndex As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO
 
             ''' <summary>今回集計データ</summary>
-            Friend Cls_CalcInfo As CYRIBEXSystemTable.CYRIBEXCalcPrintInfo
+            Friend Cls_CalcInfo As CYRIBEXSystemTable.NSDCalcPrintInfo
 
             ''' <summary>訂正数</summary>
             Friend Str_TeiseiSuu() As String = Nothing

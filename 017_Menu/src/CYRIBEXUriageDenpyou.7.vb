@@ -133,12 +133,12 @@ Partial Public Class CYRIBEXUriageDenpyou
                                         ' the Catch below swallows the error and the field stays
                                         ' as already set.
                                         Select Case .Cls_MyName(ClsRef_ValueInfo.Int_MyIndex).MyPrintStyle
-                                            Case CYRIBEXSystemTable.CYRIBEXMyCompany_Info.CYRIBEXMyNamePrintStyle.Style_NoPrint
+                                            Case CYRIBEXSystemTable.NSDMyCompany_Info.NSDMyNamePrintStyle.Style_NoPrint
                                                 GetDataValue = Nothing
-                                            Case CYRIBEXSystemTable.CYRIBEXMyCompany_Info.CYRIBEXMyNamePrintStyle.Style_MyInfoPrint
+                                            Case CYRIBEXSystemTable.NSDMyCompany_Info.NSDMyNamePrintStyle.Style_MyInfoPrint
                                                 GetDataValue = Cls_UriageDenpyou.GetTokuisaki( _
                                                             .Cls_MyName(ClsRef_ValueInfo.Int_MyIndex))
-                                            Case CYRIBEXSystemTable.CYRIBEXMyCompany_Info.CYRIBEXMyNamePrintStyle.Style_DenpyoMyInfo
+                                            Case CYRIBEXSystemTable.NSDMyCompany_Info.NSDMyNamePrintStyle.Style_DenpyoMyInfo
                                                 If String.IsNullOrEmpty(GetDataValue) Then
                                                     GetDataValue = Cls_UriageDenpyou.GetTokuisaki( _
                                                                 .Cls_MyName(ClsRef_ValueInfo.Int_MyIndex))
@@ -406,14 +406,14 @@ BTTTT:
                                 Dim Bln_Set As Boolean = True
 
                                 Select Case .Cls_CalcInfo.Int_Setting_Money_Bikou
-                                    Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
+                                    Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
                                         Bln_Set = True
-                                    Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_BIKOU
+                                    Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_BIKOU
                                         If String.IsNullOrEmpty(.Cls_MeisaiData(Int_i). _
                                                 Str_Bikou) = False Then
                                             Bln_Set = False
                                         End If
-                                    Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY_AND_BIKOU
+                                    Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY_AND_BIKOU
                                         Bln_Set = True
                                 End Select
 
@@ -453,15 +453,15 @@ BZBZBZ:
                                 ' both setting values, each row shows either the date or the
                                 ' remark, never both.
                                 Select Case .Cls_CalcInfo.Int_Setting_Money_Bikou
-                                    Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
+                                    Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
                                         If .OneDate. _
                                                 IsDateNothing(.Cls_MeisaiData(Int_i). _
                                                               Date_SyoumiDay) = False Then
                                             Bln_Set = False
                                         End If
-                                    Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_BIKOU
+                                    Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_BIKOU
                                         Bln_Set = True
-                                    Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY_AND_BIKOU
+                                    Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY_AND_BIKOU
                                         Bln_Set = True
                                 End Select
 

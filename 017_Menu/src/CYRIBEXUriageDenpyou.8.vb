@@ -134,13 +134,13 @@ Partial Public Class CYRIBEXUriageDenpyou
             ''' ヘッダーデータ
             ''' </summary>
             ''' <remarks></remarks>
-            Friend Cls_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kashi_Info
+            Friend Cls_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kashi_Info
 
             ''' <summary>
             ''' 明細情報
             ''' </summary>
             ''' <remarks></remarks>
-            Friend Cls_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kashi_Info
+            Friend Cls_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kashi_Info
 
             ''' <summary>
             ''' 印刷情報
@@ -176,7 +176,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             ''' 計算データクラス
             ''' </summary>
             ''' <remarks></remarks>
-            Friend Cls_CalcInfo As CYRIBEXSystemTable.CYRIBEXCalcPrintInfo
+            Friend Cls_CalcInfo As CYRIBEXSystemTable.NSDCalcPrintInfo
 
             ''' <summary>
             ''' 1項目のデータ
@@ -185,13 +185,13 @@ Partial Public Class CYRIBEXUriageDenpyou
             Friend Cls_PrintInfo As CYRIBEXOneItemPrintInfo = Nothing
 
             '---得意先
-            Friend Cls_Customer1 As CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo = Nothing
-            Friend One_Customer2 As CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo = Nothing
-            Friend One_Customer3 As CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo = Nothing
-            Friend One_CustomerOtodoke As CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo = Nothing
+            Friend Cls_Customer1 As CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo = Nothing
+            Friend One_Customer2 As CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo = Nothing
+            Friend One_Customer3 As CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo = Nothing
+            Friend One_CustomerOtodoke As CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo = Nothing
             '--- 共通テーブルの得意先
-            Friend One_CustomerCommonOtodoke As CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo = Nothing
-            Friend One_CustomerChain As CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo = Nothing
+            Friend One_CustomerCommonOtodoke As CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo = Nothing
+            Friend One_CustomerChain As CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo = Nothing
             '---摘要
             Friend Str_TeiseiCaseSuu() As String = Nothing
             Friend Str_TeiseiBallSuu() As String = Nothing
@@ -279,7 +279,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             Try
                 ' False when the lookup throws; otherwise the result of Cls_Item.GetGroupNo for
                 ' the lending style.
-                GetGroupNo = Cls_Item.GetGroupNo(StrVal_CustomerLinkNo, CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_KashiInfo)
+                GetGroupNo = Cls_Item.GetGroupNo(StrVal_CustomerLinkNo, CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_KashiInfo)
             Catch ex As Exception
             End Try
         End Function
@@ -289,7 +289,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' </summary>
         ''' <param name="ClsVal_GroupInfo"></param>
         ''' <remarks></remarks>
-        Public Sub SetGroupInfo(ByVal ClsVal_GroupInfo As CYRIBEXSystemTable.CYRIBEXCustomerGroupItem_Info)
+        Public Sub SetGroupInfo(ByVal ClsVal_GroupInfo As CYRIBEXSystemTable.NSDCustomerGroupItem_Info)
             Try
                 Cls_Item.GroupItemInfo = ClsVal_GroupInfo
             Catch ex As Exception
@@ -323,7 +323,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' <param name="ObjVal_Object"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Private Function Get_CustomerKashiInfo(ByVal ObjVal_Object As Object) As CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo
+        Private Function Get_CustomerKashiInfo(ByVal ObjVal_Object As Object) As CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo
             Get_CustomerKashiInfo = Nothing
             Try
                 ' ObjVal_Object is late-bound: Length and indexing resolve at run time, so it must
@@ -332,14 +332,14 @@ Partial Public Class CYRIBEXUriageDenpyou
                     IntCls_CustomerMainIndex <> -1 Then
                     ' Example: with index 2, the element is read only when Length is at least 3.
                     If ObjVal_Object.Length > IntCls_CustomerMainIndex Then
-                        Get_CustomerKashiInfo = CType(ObjVal_Object(IntCls_CustomerMainIndex), CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo)
+                        Get_CustomerKashiInfo = CType(ObjVal_Object(IntCls_CustomerMainIndex), CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo)
                     End If
                 End If
                 ' A missing or short input yields an empty record instead of Nothing. If CType
                 ' throws because the element has another type, the catch skips this step and
                 ' Nothing is returned.
                 If Get_CustomerKashiInfo Is Nothing Then
-                    Get_CustomerKashiInfo = New CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo
+                    Get_CustomerKashiInfo = New CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo
                 End If
             Catch ex As Exception
             End Try

@@ -9,7 +9,7 @@ Partial Public Class CYRIBEXUriageDenpyou
     ''' <remarks>
     ''' 出力可能な情報がないときは処理を中断
     ''' </remarks>
-    Public Function GetTokuisaki(ByVal ClsVal_MyName As CYRIBEXSystemTable.CYRIBEXMyCompany_Info.CYRIBEXMyInfo_MyName) As String
+    Public Function GetTokuisaki(ByVal ClsVal_MyName As CYRIBEXSystemTable.NSDMyCompany_Info.CYRIBEXMyInfo_MyName) As String
 
         GetTokuisaki = Nothing
 
@@ -104,7 +104,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             Const ITEM_COUNTS As Integer = 2
 
             ' 連結データID情報初期化
-            Dim LinkDataID_Info(ITEM_COUNTS - 1) As CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID
+            Dim LinkDataID_Info(ITEM_COUNTS - 1) As CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID
             ' Two slots is the most tables a single slip type adds, and only slip index 1 uses
             ' both.
             Dim TableNo_Info(ITEM_COUNTS - 1) As CYRIBEXSystemTable.TableNo
@@ -138,7 +138,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                             TableNo_Info(ii) = CYRIBEXSystemTable.TableNo.Tbl_Unknown
                             ' Both slots are reset for each slip, or a second entry left by slip 1
                             ' would be added again under a later slip.
-                            LinkDataID_Info(ii) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_UNKNOWN
+                            LinkDataID_Info(ii) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_UNKNOWN
 
                         Next
 
@@ -149,38 +149,38 @@ Partial Public Class CYRIBEXUriageDenpyou
                             ' indexes leave both slots Unknown and add nothing.
                             Case 1
                                 TableNo_Info(0) = CYRIBEXSystemTable.TableNo.Tbl_CustomerHyakaten1Info
-                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerHyakaten1Info
+                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerHyakaten1Info
                                 TableNo_Info(1) = CYRIBEXSystemTable.TableNo.Tbl_CustomerHyakaten02Info
-                                LinkDataID_Info(1) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerHyakaten02Info
+                                LinkDataID_Info(1) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerHyakaten02Info
 
                             Case 2
                                 TableNo_Info(0) = CYRIBEXSystemTable.TableNo.Tbl_CustomerKaguInfo
-                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerKaguInfo
+                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerKaguInfo
                             Case 3
                                 TableNo_Info(0) = CYRIBEXSystemTable.TableNo.Tbl_CustomerKashiInfo
-                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerKashiInfo
+                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerKashiInfo
 
                             Case 4
                                 TableNo_Info(0) = CYRIBEXSystemTable.TableNo.Tbl_CustomerGyousaiInfo
-                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerGyousaiInfo
+                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerGyousaiInfo
                             Case 5
                                 TableNo_Info(0) = CYRIBEXSystemTable.TableNo.Tbl_CustomerTypeCInfo
-                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerTypeCInfo
+                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerTypeCInfo
 
                             Case 6
                                 TableNo_Info(0) = CYRIBEXSystemTable.TableNo.Tbl_CustomerTypeEInfo
-                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerTypeEInfo
+                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerTypeEInfo
                             Case 7
                                 TableNo_Info(0) = CYRIBEXSystemTable.TableNo.Tbl_CustomerSportsInfo
-                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerSportsInfo
+                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerSportsInfo
 
                             Case 8
                                 TableNo_Info(0) = CYRIBEXSystemTable.TableNo.Tbl_CustomerTurnaroundInfo
-                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerTurnaroundInfo
+                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerTurnaroundInfo
 
                             Case 14
                                 TableNo_Info(0) = CYRIBEXSystemTable.TableNo.Tbl_CustomerOtodokeListInfo
-                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerOtodokeListInfo
+                                LinkDataID_Info(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerOtodokeListInfo
                         End Select
 
                         '追加取得データあればデータ追加

@@ -17,8 +17,8 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' <summary>
         ''' DBから読み込んだデータを印字する用データへセットする
         ''' </summary>
-        Public Sub SetReadDataToPrintData(ClsVal_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info,
-                                          ClsVal_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Turnaround_Info,
+        Public Sub SetReadDataToPrintData(ClsVal_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info,
+                                          ClsVal_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Turnaround_Info,
                                           ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo,
                                           Optional BlnVal_SampleDataSet As Boolean = False,
                                           Optional BlnVal_Preview As Boolean = False,

@@ -383,9 +383,9 @@ Public Class Cls_Main_Init
                             .SetMasterDefaltFileNo()
 
                             ReDim AryLc_FileClass(0)
-                            AryLc_FileClass(0) = GetType(NSDSystemTable.NSDTbl_NyuukinStyle)
+                            AryLc_FileClass(0) = GetType(NSDSystemTable.CYRIBEXTbl_NyuukinStyle)
                             .FileType = AryLc_FileClass
-                            .FileClass = New NSDSystemTable.NSDTbl_NyuukinStyle
+                            .FileClass = New NSDSystemTable.CYRIBEXTbl_NyuukinStyle
 
                         Case NSDSystemTable.TableNo.Tbl_NyukinDenpyou
                             StrLc_FileName = "NyuukinDenpyou01"
@@ -481,9 +481,9 @@ Public Class Cls_Main_Init
                             .SetMasterDefaltFileNo()
 
                             ReDim AryLc_FileClass(0)
-                            AryLc_FileClass(0) = GetType(NSDSystemTable.NSDTbl_Saiken)
+                            AryLc_FileClass(0) = GetType(NSDSystemTable.CYRIBEXTbl_Saiken)
                             .FileType = AryLc_FileClass
-                            .FileClass = New NSDSystemTable.NSDTbl_Saiken
+                            .FileClass = New NSDSystemTable.CYRIBEXTbl_Saiken
                             ' Payment balance records register no unique-field info.
                             BlnLc_UniqueOK = False
 
@@ -553,7 +553,7 @@ Public Class Cls_Main_Init
                             ' ClsLc_DenpyouInfo indexes must stay the same. Index 0 is the common
                             ' header, and 1 to 9 are the slip-specific headers.
                             ReDim AryLc_FileClass(9)
-                            AryLc_FileClass(0) = GetType(NSDSystemTable.NSDTbl_UriageCommonHeader)
+                            AryLc_FileClass(0) = GetType(NSDSystemTable.CYRIBEXTbl_UriageCommonHeader)
                             AryLc_FileClass(1) = GetType(NSDSystemTable.NSDTbl_Uriage_Header_Hyakaten01_Info)
                             AryLc_FileClass(2) = GetType(NSDSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info)
                             AryLc_FileClass(3) = GetType(NSDSystemTable.NSDTbl_Uriage_Header_Kagu_Info)
@@ -575,7 +575,7 @@ Public Class Cls_Main_Init
 
                             IntLc_ClassCount = 0
                             AryLc_ClassSubName(IntLc_ClassCount) = "売上伝票"
-                            AryLc_Classinfo(IntLc_ClassCount) = New NSDSystemTable.NSDTbl_UriageCommonHeader
+                            AryLc_Classinfo(IntLc_ClassCount) = New NSDSystemTable.CYRIBEXTbl_UriageCommonHeader
                             ' The common header belongs to no large kind and no header kind, so
                             ' both stay D_Unknown.
                             ClsLc_DenpyouInfo.Int_ExclusiveDenpyouLargeKindNo(IntLc_ClassCount) = NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
@@ -1989,7 +1989,7 @@ Public Class Cls_Main_Init
 
                             For Wk_Print As Integer = 0 To .Cls_MyName(Wk_ExclusiveStyle).Cls_PrintInfo.Length - 1
 
-                                .Cls_MyName(Wk_ExclusiveStyle).Cls_PrintInfo(Wk_Print) = New NSDSystemTable.NSDMyCompany_Info.NSDMyInfo_ItemInfo
+                                .Cls_MyName(Wk_ExclusiveStyle).Cls_PrintInfo(Wk_Print) = New NSDSystemTable.NSDMyCompany_Info.CYRIBEXMyInfo_ItemInfo
 
                                 .Cls_MyName(Wk_ExclusiveStyle).Cls_PrintInfo(Wk_Print).Str_TitleName = CStr(StrLc_TitleName(Wk_Print).Clone())
 

@@ -26,8 +26,8 @@ Partial Module Mdl_SystemMain
             Dim HeaderMaxCount As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(
                                                      NowTableNo1,
                                                      HeaderKind,
-                                                     CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All,
-                                                     CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                                                     CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All,
+                                                     CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             ' The header count comes from Tbl_UriageDenpyou and the detail count from
             ' Tbl_UriageMeisai, both for the same slip kind. MaxCount adds 2 because the header
             ' range 0..HeaderMaxCount and the detail range 0..MeisaiMaxCount are both inclusive.
@@ -37,8 +37,8 @@ Partial Module Mdl_SystemMain
             Dim MeisaiMaxCount As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(
                                                      NowTableNo2,
                                                      HeaderKind,
-                                                     CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All,
-                                                     CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                                                     CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All,
+                                                     CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             '項目の個数
             Dim MaxCount As Integer = HeaderMaxCount + MeisaiMaxCount + 2
             '最大表示数

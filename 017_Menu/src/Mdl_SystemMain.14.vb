@@ -26,9 +26,9 @@ Partial Module Mdl_SystemMain
             ' To W_HEAD_TBL_MAX_INDEX inclusive, and line-item indices run from 0 to
             ' W_MEISAI_TBL_MAX_INDEX inclusive.
             Dim W_HEAD_TBL_MAX_INDEX As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(Head_TableNo, Ptn_Kind, _
-                                                                                CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                                                                                CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             Dim W_MEISAI_TBL_MAX_INDEX As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(Meisai_TableNo, Ptn_Kind, _
-                                                                                CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                                                                                CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             ' Adding 2 turns the two inclusive last indices into one item count. For example, if
             ' the header gave 64 and the line items gave 40, this would be 65 + 41 = 106 items,
             ' with IDs 0 to 105.

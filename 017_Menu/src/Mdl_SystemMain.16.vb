@@ -16,9 +16,9 @@ Partial Module Mdl_SystemMain
             Dim UriageMeisaiTable_No As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
 
             '伝票ヘッダのレコード数を取得
-            Dim HeaderFooterSetMaxCnt As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(UriageDenpyoTable_No, DenpyoHeaderKind, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim HeaderFooterSetMaxCnt As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(UriageDenpyoTable_No, DenpyoHeaderKind, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             '伝票明細のレコード数を取得
-            Dim MeisaiSetMaxCnt As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(UriageMeisaiTable_No, DenpyoHeaderKind, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim MeisaiSetMaxCnt As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(UriageMeisaiTable_No, DenpyoHeaderKind, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             ' Both counts act as highest indexes, not item counts. Header and footer fields take
             ' positions 0 to HeaderFooterSetMaxCnt, and line fields take 0 to MeisaiSetMaxCnt, so
             ' each section adds one. For example, 38 and 19 give 39 + 20 = 59 entries.
@@ -288,104 +288,104 @@ Partial Module Mdl_SystemMain
                     IDcnt = setCnt - (HeaderFooterSetMaxCnt + 1)
 
                     Select Case IDcnt
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_DAtamagaki_LinkNo
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_DAtamagaki_LinkNo
                             NameWk = "伝票ID"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             ' Line fields restart their section index at 0, independent of the
                             ' header and footer numbering.
                             NameCntWk = 0
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_GyouNo
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_GyouNo
                             NameWk = "行番号"
                             SamleDataWk = "9"
                             NameCntWk = 1
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Goods_LinkNo
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Goods_LinkNo
                             NameWk = "商品№"
                             SamleDataWk = "99999999"
                             NameCntWk = 2
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_HinName
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_HinName
                             NameWk = "品名"
                             SamleDataWk = "* -------------- 品名 ------------- *"
                             NameCntWk = 3
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_IriSuu
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_IriSuu
                             NameWk = "入数"
                             SamleDataWk = "99999"
                             NameCntWk = 4
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_CaseSuu
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_CaseSuu
                             NameWk = "ケース数"
                             SamleDataWk = "99999"
                             NameCntWk = 5
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Suu
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Suu
                             NameWk = "数量"
                             SamleDataWk = "9999999"
                             NameCntWk = 6
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_NouhinSuu
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_NouhinSuu
                             NameWk = "納品数量"
                             SamleDataWk = "9999999"
                             NameCntWk = 7
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Hikiai
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Hikiai
                             NameWk = "引合"
                             SamleDataWk = "**"
                             NameCntWk = 8
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Tanka
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Tanka
                             NameWk = "単価"
                             SamleDataWk = "9999999999"
                             NameCntWk = 9
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Kin
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Kin
                             NameWk = "金額"
                             SamleDataWk = "9999999999"
                             NameCntWk = 10
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Bikou
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Bikou
                             NameWk = "明細備考"
                             SamleDataWk = "* --- 備考 -- *"
                             NameCntWk = 11
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxGenkaKin1
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxGenkaKin1
                             NameWk = "原価又は訂正原価金額の外税額1"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 12
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxGenkaKin2
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxGenkaKin2
                             NameWk = "原価又は訂正原価金額の外税額2"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 13
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxGenkaKin3
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxGenkaKin3
                             NameWk = "原価又は訂正原価金額の外税額3"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 14
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxBaikaKin1
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxBaikaKin1
                             NameWk = "売価金額又は訂正売価金額の外税額1"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 15
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxBaikaKin2
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxBaikaKin2
                             NameWk = "売価金額又は訂正売価金額の外税額2"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 16
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxBaikaKin3
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxBaikaKin3
                             NameWk = "売価金額又は訂正売価金額の外税額3"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 17
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Memo
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Memo
                             NameWk = "メモ"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 18
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_DataInputLastDay
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_DataInputLastDay
                             NameWk = "更新日"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 19

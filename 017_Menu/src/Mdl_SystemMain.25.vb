@@ -24,8 +24,8 @@ Partial Module Mdl_SystemMain
             ' Both counts are read for the same header kind, D_Turnaround: this one from the slip
             ' table and the next from the detail table. The loop below treats each as the highest
             ' field index, not as the number of fields.
-            Dim ConstVal_HeaderFooterCount As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(ConstVal_TableNo, CType(ConstVal_HeaderType, Integer), CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Dim ConstVal_MeisaiCount As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(ConstVal_MeisaiTableNo, CType(ConstVal_HeaderType, Integer), CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim ConstVal_HeaderFooterCount As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(ConstVal_TableNo, CType(ConstVal_HeaderType, Integer), CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim ConstVal_MeisaiCount As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(ConstVal_MeisaiTableNo, CType(ConstVal_HeaderType, Integer), CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
             '表示アイテム数
             Dim IntVal_DataItemSuu As Integer = ConstVal_HeaderFooterCount + ConstVal_MeisaiCount + 2
@@ -384,152 +384,152 @@ Partial Module Mdl_SystemMain
                         Select Case IntVal_DispDirItemNo
 
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_DAtamagaki_LinkNo
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_DAtamagaki_LinkNo
                                 StrVal_HeaderText = "伝票ID"
                                 Cst_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IntVal_TextIndexFormulaNo = 0
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_GyouNo
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_GyouNo
                                 StrVal_HeaderText = "行番号"
                                 StrVal_ItemLength = "9"
                                 IntVal_TextIndexFormulaNo = 1
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Goods_LinkNo
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Goods_LinkNo
                                 StrVal_HeaderText = "商品№"
                                 StrVal_ItemLength = "99999"
                                 IntVal_TextIndexFormulaNo = 2
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_HinName
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_HinName
                                 StrVal_HeaderText = "品名"
                                 StrVal_ItemLength = "*--- 品名---*"
                                 IntVal_TextIndexFormulaNo = 3
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Kikaku
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Kikaku
                                 StrVal_HeaderText = "規格"
                                 StrVal_ItemLength = "*--- 規格 ---*"
                                 IntVal_TextIndexFormulaNo = 4
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_GoodsCode
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_GoodsCode
                                 StrVal_HeaderText = "商品コード"
                                 StrVal_ItemLength = "0123456789012"
                                 IntVal_TextIndexFormulaNo = 5
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Color
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Color
                                 StrVal_HeaderText = "色"
                                 StrVal_ItemLength = "*Color*"
                                 IntVal_TextIndexFormulaNo = 6
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_IriSuu
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_IriSuu
                                 StrVal_HeaderText = "入数"
                                 StrVal_ItemLength = "1234567"
                                 IntVal_TextIndexFormulaNo = 7
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Size
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Size
                                 StrVal_HeaderText = "サイズ"
                                 StrVal_ItemLength = "SIZE"
                                 IntVal_TextIndexFormulaNo = 8
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_CaseSuu
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_CaseSuu
                                 StrVal_HeaderText = "ケース"
                                 StrVal_ItemLength = "99999"
                                 IntVal_TextIndexFormulaNo = 9
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Unit
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Unit
                                 StrVal_HeaderText = "単位"
                                 StrVal_ItemLength = "個"
                                 IntVal_TextIndexFormulaNo = 10
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TeiseiSuu
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TeiseiSuu
                                 StrVal_HeaderText = "訂正後数量"
                                 StrVal_ItemLength = "999999"
                                 IntVal_TextIndexFormulaNo = 11
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Suu
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Suu
                                 StrVal_HeaderText = "数量"
                                 StrVal_ItemLength = "999999"
                                 IntVal_TextIndexFormulaNo = 12
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Hikiai
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Hikiai
                                 StrVal_HeaderText = "引合"
                                 StrVal_ItemLength = "01"
                                 IntVal_TextIndexFormulaNo = 13
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_KBN
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_KBN
                                 StrVal_HeaderText = "区分"
                                 StrVal_ItemLength = "02"
                                 IntVal_TextIndexFormulaNo = 14
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_GenkaTanka
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_GenkaTanka
                                 StrVal_HeaderText = "原単価"
                                 StrVal_ItemLength = "99999901"
                                 IntVal_TextIndexFormulaNo = 15
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_GenkaKin
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_GenkaKin
                                 StrVal_HeaderText = "原価金額"
                                 StrVal_ItemLength = "999999999"
                                 IntVal_TextIndexFormulaNo = 16
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TeiseiGenkaKin
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TeiseiGenkaKin
                                 StrVal_HeaderText = "訂正原価金額"
                                 StrVal_ItemLength = "123456789"
                                 IntVal_TextIndexFormulaNo = 17
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_BaikaTanka
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_BaikaTanka
                                 StrVal_HeaderText = "売単価"
                                 StrVal_ItemLength = "999999"
                                 IntVal_TextIndexFormulaNo = 18
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_BaikaKin
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_BaikaKin
                                 StrVal_HeaderText = "売価金額"
                                 StrVal_ItemLength = "999999999"
                                 IntVal_TextIndexFormulaNo = 19
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TeiseiBaikaKin
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TeiseiBaikaKin
                                 StrVal_HeaderText = "訂正売価金額"
                                 StrVal_ItemLength = "123456789"
                                 IntVal_TextIndexFormulaNo = 20
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Bikou
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Bikou
                                 StrVal_HeaderText = "備考"
                                 StrVal_ItemLength = "*- 備考-*"
                                 IntVal_TextIndexFormulaNo = 21
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TaxGenkaKin1
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TaxGenkaKin1
                                 StrVal_HeaderText = "原価又は訂正原価金額の外税額1"
                                 Cst_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IntVal_TextIndexFormulaNo = 22
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TaxGenkaKin2
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TaxGenkaKin2
                                 StrVal_HeaderText = "原価又は訂正原価金額の外税額2"
                                 Cst_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IntVal_TextIndexFormulaNo = 23
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TaxGenkaKin3
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TaxGenkaKin3
                                 StrVal_HeaderText = "原価又は訂正原価金額の外税額3"
                                 Cst_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IntVal_TextIndexFormulaNo = 24
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TaxBaikaKin1
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TaxBaikaKin1
                                 StrVal_HeaderText = "売価金額又は訂正売価金額の外税額1"
                                 Cst_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IntVal_TextIndexFormulaNo = 25
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TaxBaikaKin2
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TaxBaikaKin2
                                 StrVal_HeaderText = "売価金額又は訂正売価金額の外税額2"
                                 Cst_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IntVal_TextIndexFormulaNo = 26
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TaxBaikaKin3
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_TaxBaikaKin3
                                 StrVal_HeaderText = "売価金額又は訂正売価金額の外税額3"
                                 Cst_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IntVal_TextIndexFormulaNo = 27
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Memo
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Memo
                                 StrVal_HeaderText = "メモ"
                                 Cst_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IntVal_TextIndexFormulaNo = 28
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_DataInputLastDay
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_DataInputLastDay
                                 StrVal_HeaderText = "更新日"
                                 Cst_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IntVal_TextIndexFormulaNo = 29

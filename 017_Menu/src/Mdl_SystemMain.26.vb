@@ -76,9 +76,9 @@ Partial Module Mdl_SystemMain
             CLS_BASIC_TABLE_NO = CYRIBEXSystemTable.TableNo.Tbl_Unknown
 
 
-            CLS_TABLE_NO_INDEXMAX = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(CLS_TABLE_NO, INT_PAPER_MAX_COUNT, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            CLS_MEISAI_TABLE_NO_INDEXMAX = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(CLS_MEISAI_TABLE_NO, INT_PAPER_MAX_COUNT, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(CLS_BASIC_TABLE_NO, INT_PAPER_MAX_COUNT, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            CLS_TABLE_NO_INDEXMAX = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(CLS_TABLE_NO, INT_PAPER_MAX_COUNT, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            CLS_MEISAI_TABLE_NO_INDEXMAX = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(CLS_MEISAI_TABLE_NO, INT_PAPER_MAX_COUNT, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(CLS_BASIC_TABLE_NO, INT_PAPER_MAX_COUNT, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
             '最大明細行数
             INT_INPUT_MAXCOUNT = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(D_KIND, 0)
@@ -284,40 +284,40 @@ Partial Module Mdl_SystemMain
 
         Try
 
-            ClsRef_DRDInfo.Cls_GroupItemInfo = New CYRIBEXSystemTable.CYRIBEXCustomerGroupItem_Info
+            ClsRef_DRDInfo.Cls_GroupItemInfo = New CYRIBEXSystemTable.NSDCustomerGroupItem_Info
             With ClsRef_DRDInfo.Cls_GroupItemInfo
-                .Cls_PrintStrikethroughInfo = New CYRIBEXSystemTable.CYRIBEXPrintStrikethroughInfo
-                .Cls_CalcPrintInfo = New CYRIBEXSystemTable.CYRIBEXCalcPrintInfo
+                .Cls_PrintStrikethroughInfo = New CYRIBEXSystemTable.NSDPrintStrikethroughInfo
+                .Cls_CalcPrintInfo = New CYRIBEXSystemTable.NSDCalcPrintInfo
 
                 ' The style number is matched against the sales header kinds. For any other
                 ' number, Int_CustomerStyle is not set here.
                 Select Case IntVal_DStyleNo
                     Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
-                        .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_Hyakaten1Info
+                        .Int_CustomerStyle = CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_Hyakaten1Info
 
                     Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten02
-                        .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_Hyakaten02Info
+                        .Int_CustomerStyle = CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_Hyakaten02Info
 
                     Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
-                        .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_KaguInfo
+                        .Int_CustomerStyle = CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_KaguInfo
 
                     Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
-                        .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_KashiInfo
+                        .Int_CustomerStyle = CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_KashiInfo
 
                     Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
-                        .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_GyousaiInfo
+                        .Int_CustomerStyle = CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_GyousaiInfo
 
                     Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Type_C
-                        .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_TypeCInfo
+                        .Int_CustomerStyle = CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_TypeCInfo
 
                     Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Type_E
-                        .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_TypeEInfo
+                        .Int_CustomerStyle = CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_TypeEInfo
 
                     Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Sports
-                        .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_SportsInfo
+                        .Int_CustomerStyle = CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_SportsInfo
 
                     Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
-                        .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_TurnaroundInfo
+                        .Int_CustomerStyle = CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_TurnaroundInfo
 
                     Case Else
 
@@ -390,17 +390,17 @@ Partial Module Mdl_SystemMain
                                     ' other table pads to the master digit count.
                                     Case CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, CYRIBEXSystemTable.TableNo.Tbl_NyukinDenpyou, CYRIBEXSystemTable.TableNo.Tbl_SiireDenpyou, CYRIBEXSystemTable.TableNo.Tbl_SiharaiDenpyou
 
-                                        Dim INT_SAIKEN_STYLE As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
+                                        Dim INT_SAIKEN_STYLE As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
 
                                         Select Case IntVal_TableNo
                                             Case CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
-                                                INT_SAIKEN_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
+                                                INT_SAIKEN_STYLE = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
                                             Case CYRIBEXSystemTable.TableNo.Tbl_NyukinDenpyou
-                                                INT_SAIKEN_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
+                                                INT_SAIKEN_STYLE = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
                                             Case CYRIBEXSystemTable.TableNo.Tbl_SiireDenpyou
-                                                INT_SAIKEN_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Siire
+                                                INT_SAIKEN_STYLE = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siire
                                             Case CYRIBEXSystemTable.TableNo.Tbl_SiharaiDenpyou
-                                                INT_SAIKEN_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
+                                                INT_SAIKEN_STYLE = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
                                             Case CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
                                             Case CYRIBEXSystemTable.TableNo.Tbl_SiireMeisai
                                         End Select

@@ -203,17 +203,17 @@ Partial Module Mdl_SystemMain
                                     Case CYRIBEXSystemTable.TableNo.Tbl_NyukinDenpyou, CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
                                         CYRIBEXSystemTable.TableNo.Tbl_SiireDenpyou, CYRIBEXSystemTable.TableNo.Tbl_SiharaiDenpyou
                                         '伝票
-                                        Dim Int_SkStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE _
-                                                = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
+                                        Dim Int_SkStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE _
+                                                = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
                                         Select Case WntTable
                                             Case CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
-                                                Int_SkStyle = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
+                                                Int_SkStyle = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
                                             Case CYRIBEXSystemTable.TableNo.Tbl_NyukinDenpyou
-                                                Int_SkStyle = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
+                                                Int_SkStyle = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
                                             Case CYRIBEXSystemTable.TableNo.Tbl_SiireDenpyou
-                                                Int_SkStyle = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Siire
+                                                Int_SkStyle = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siire
                                             Case CYRIBEXSystemTable.TableNo.Tbl_SiharaiDenpyou
-                                                Int_SkStyle = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
+                                                Int_SkStyle = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
                                             Case CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
                                             Case CYRIBEXSystemTable.TableNo.Tbl_SiireMeisai
                                         End Select

@@ -101,7 +101,7 @@ Partial Module Mdl_SystemMain
 
 
     '伝票Noの各サーバによる採番情報があるかどうか
-    Public Function IsDenpyouNoInfo(ByVal StrVal_FileName As String, ByVal IntVal_SaikenStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE) As Boolean
+    Public Function IsDenpyouNoInfo(ByVal StrVal_FileName As String, ByVal IntVal_SaikenStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE) As Boolean
         Dim BlnRtn As Boolean
         Dim StrWK As String
         BlnRtn = False
@@ -126,7 +126,7 @@ Partial Module Mdl_SystemMain
 
 
     '伝票Noの各サーバによる採番し、その最大値のファイル
-    Public Sub ReadDenpyouNoInfo(ByRef ClsRef_DenpyouNoInfo As CYRIBEXDenpyouNo_Info, ByVal IntVal_SaikenStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE)
+    Public Sub ReadDenpyouNoInfo(ByRef ClsRef_DenpyouNoInfo As CYRIBEXDenpyouNo_Info, ByVal IntVal_SaikenStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE)
         Try
             Dim StrFileName As String
             ' The folder comes from the program settings, not from a parameter. When it is empty
@@ -151,7 +151,7 @@ Partial Module Mdl_SystemMain
 
 
     '伝票Noの各サーバによる採番し、その最大値のファイル
-    Public Sub WriteDenpyouNoInfo(ByVal ClsVal_DenpyouNoInfo As CYRIBEXDenpyouNo_Info, ByVal IntVal_SaikenStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE)
+    Public Sub WriteDenpyouNoInfo(ByVal ClsVal_DenpyouNoInfo As CYRIBEXDenpyouNo_Info, ByVal IntVal_SaikenStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE)
         Try
             Dim StrFileName As String
             StrFileName = ClsPub_PgInfo.Str_SystemDataFolder
@@ -171,18 +171,18 @@ Partial Module Mdl_SystemMain
     ''' <summary>
     ''' Only the four slip kinds map to a file name, and any other value returns Nothing.
     ''' </summary>
-    Private Function GetDenpyouNoInfoName(ByVal IntVal_SaikenStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE) As String
+    Private Function GetDenpyouNoInfoName(ByVal IntVal_SaikenStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE) As String
         Dim StrFileName As String
         StrFileName = Nothing
         Try
             Select Case IntVal_SaikenStyle
-                Case CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
+                Case CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
                     StrFileName = StrMdl_Uriage_DenpyouNoInfoFileName
-                Case CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
+                Case CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
                     StrFileName = StrMdl_Nyukin_DenpyouNoInfoFileName
-                Case CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Siire
+                Case CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siire
                     StrFileName = StrMdl_Siire_DenpyouNoInfoFileName
-                Case CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
+                Case CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
                     StrFileName = StrMdl_Siharai_DenpyouNoInfoFileName
             End Select
         Catch ex As Exception
@@ -249,7 +249,7 @@ Partial Module Mdl_SystemMain
 
 
                 Using Cls_File_Xml As New CYRIBEXFile.CYRIBEXXmlFile
-                    BlnRtn = Cls_File_Xml.ReadXmlFile(StrFileName, GetType(CYRIBEXMyCompany_Info), ClsRef_Info)
+                    BlnRtn = Cls_File_Xml.ReadXmlFile(StrFileName, GetType(NSDMyCompany_Info), ClsRef_Info)
                 End Using
             End Using
         Catch ex As Exception
@@ -274,7 +274,7 @@ Partial Module Mdl_SystemMain
                 End If
                 StrFileName = StrFileName & StrMdl_MyCompanyInfoFileName
                 Using Cls_File_Xml As New CYRIBEXFile.CYRIBEXXmlFile
-                    BlnRtn = Cls_File_Xml.WriteXmlFile(StrFileName, GetType(CYRIBEXMyCompany_Info), ClsVal_Info)
+                    BlnRtn = Cls_File_Xml.WriteXmlFile(StrFileName, GetType(NSDMyCompany_Info), ClsVal_Info)
                 End Using
             End If
 
@@ -358,7 +358,7 @@ Partial Module Mdl_SystemMain
                 Using Cls_File_Xml As New CYRIBEXFile.CYRIBEXXmlFile
                     ' Returns False on any exception, as well as when the read itself reports
                     ' failure.
-                    BlnRtn = Cls_File_Xml.ReadXmlFile(StrFileName, GetType(CYRIBEXCustomerGroup_Info), ClsRef_Info)
+                    BlnRtn = Cls_File_Xml.ReadXmlFile(StrFileName, GetType(NSDCustomerGroup_Info), ClsRef_Info)
                 End Using
             End Using
         Catch ex As Exception
@@ -381,7 +381,7 @@ Partial Module Mdl_SystemMain
                 StrFileName = StrFileName & Cls_File.AddLastDirectorySeparatorChar(GetSystemInfoFolder(CYRIBEX_SystemInfoFolder_No.Info_Customer))
                 StrFileName = StrFileName & StrMdl_CustomerGroupInfoFileName
                 Using Cls_File_Xml As New CYRIBEXFile.CYRIBEXXmlFile
-                    BlnRtn = Cls_File_Xml.WriteXmlFile(StrFileName, GetType(CYRIBEXCustomerGroup_Info), ClsVal_Info)
+                    BlnRtn = Cls_File_Xml.WriteXmlFile(StrFileName, GetType(NSDCustomerGroup_Info), ClsVal_Info)
                 End Using
             End Using
         Catch ex As Exception
@@ -415,7 +415,7 @@ Partial Module Mdl_SystemMain
             ' The header and rows are created only when missing, so a slip already held here
             ' survives repeated calls.
             If (ClsPub_NyukinDenpyou_Header_Data Is Nothing) Then
-                ClsPub_NyukinDenpyou_Header_Data = New CYRIBEXTbl_NyuukinDenpyou
+                ClsPub_NyukinDenpyou_Header_Data = New NSDTbl_NyuukinDenpyou
             End If
 
             If (ClsPub_NyukinDenpyou_Meisai_Data Is Nothing) Then
@@ -423,7 +423,7 @@ Partial Module Mdl_SystemMain
                 ' new object, so no row is left Nothing.
                 ReDim ClsPub_NyukinDenpyou_Meisai_Data(5)
                 For IntIdx = 0 To ClsPub_NyukinDenpyou_Meisai_Data.Length - 1
-                    ClsPub_NyukinDenpyou_Meisai_Data(IntIdx) = New CYRIBEXTbl_NyuukinMeisai
+                    ClsPub_NyukinDenpyou_Meisai_Data(IntIdx) = New NSDTbl_NyuukinMeisai
                 Next
             End If
 
@@ -448,7 +448,7 @@ Partial Module Mdl_SystemMain
                 ' Init_CSVInfo is never called for them.
                 If (ClsPub_SystemTableWrite IsNot Nothing) Then
                     Init_CSVInfo(Cls_ReadData_Info, IntDStyle, _
-                                 ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXSystemTable.TableNo.Tbl_NyukinDenpyou, 0, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal), _
+                                 ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXSystemTable.TableNo.Tbl_NyukinDenpyou, 0, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal), _
                                  Nothing)
                 End If
             Next

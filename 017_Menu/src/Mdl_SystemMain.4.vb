@@ -39,9 +39,9 @@ Partial Module Mdl_SystemMain
             BikouTableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
             ShouhinTableNo = CYRIBEXSystemTable.TableNo.Tbl_Unknown
 
-            HeaderItemCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(TableNo, 1, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            MeisaiItemCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(BikouTableNo, 1, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            FooterItemCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(ShouhinTableNo, 1, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            HeaderItemCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(TableNo, 1, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            MeisaiItemCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(BikouTableNo, 1, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            FooterItemCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(ShouhinTableNo, 1, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             MaxMeisaiCount = ClsPub_SystemTableWrite.GetMaxMeisaiCount(Kind, 0)
 
             ' The header covers indexes 0 through HeaderItemCount inclusive (see the >= test

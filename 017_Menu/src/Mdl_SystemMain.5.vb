@@ -20,8 +20,8 @@ Partial Module Mdl_SystemMain
             'ヘッダテーブル・明細テーブル情報取得
             Dim Enum_Table_Uriage_Header As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
             Dim Enum_Table_Uriage_Meisai As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
-            Dim Int_MaxCount_OneSet_Uriage_Header As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(Enum_Table_Uriage_Header, Enum_Struct_Header, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Dim Int_MaxCount_OneSet_Uriage_Meisai As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(Enum_Table_Uriage_Meisai, Enum_Struct_Header, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim Int_MaxCount_OneSet_Uriage_Header As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(Enum_Table_Uriage_Header, Enum_Struct_Header, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim Int_MaxCount_OneSet_Uriage_Meisai As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(Enum_Table_Uriage_Meisai, Enum_Struct_Header, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             ' Both ranges below include their upper bound, so each table takes one slot more than
             ' its count, which is why 2 is added. With a header count of 41 and a line-item count
             ' of 24 this gives 67 items: header and footer rows at positions 0 to 41, line-item
@@ -364,8 +364,8 @@ Partial Module Mdl_SystemMain
 
                     Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                         '販売伝票明細
-                        Select Case CType(Int_TableIndex, CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex)
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_DAtamagaki_LinkNo
+                        Select Case CType(Int_TableIndex, CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex)
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_DAtamagaki_LinkNo
                                 '----- 伝票ID -----
                                 Str_Name = "伝票ID"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
@@ -373,145 +373,145 @@ Partial Module Mdl_SystemMain
                                 ' identifies an item only together with HeaderStyle.
                                 Int_ItemInfo_Index = 0
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_GyouNo
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_GyouNo
                                 '----- 行番号 -----
                                 Str_Name = "行番号"
                                 Str_SampleData = "9"
                                 Int_ItemInfo_Index = 1
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Goods_LinkNo
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Goods_LinkNo
                                 '----- 商品№ -----
                                 Str_Name = "商品№"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 2
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Field_A
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Field_A
                                 '----- A欄の内容 -----
                                 Str_Name = "A欄の内容"
                                 Str_SampleData = "*---- A\CHK0-9 ---*"
                                 Int_ItemInfo_Index = 3
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_HinName
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_HinName
                                 '----- 品名 -----
                                 Str_Name = "品名"
                                 Str_SampleData = "*--- \CHK0-9 ---*"
                                 Int_ItemInfo_Index = 4
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_OderSuu
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_OderSuu
                                 '----- 発注数量 -----
                                 Str_Name = "発注数量"
                                 Str_SampleData = "99999"
                                 Int_ItemInfo_Index = 5
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TeiseiNouhinSuu
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TeiseiNouhinSuu
                                 '----- 訂正納品数量 -----
                                 Str_Name = "訂正納品数量"
                                 Str_SampleData = "123456"
                                 Int_ItemInfo_Index = 6
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_NouhinSuu
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_NouhinSuu
                                 '----- 納品数量 -----
                                 Str_Name = "納品数量"
                                 Str_SampleData = "999999"
                                 Int_ItemInfo_Index = 7
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Unit
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Unit
                                 '----- 単位 -----
                                 Str_Name = "単位"
                                 Str_SampleData = "ｺ"
                                 Int_ItemInfo_Index = 8
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_GenkaTanka
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_GenkaTanka
                                 '----- 原価単価 -----
                                 Str_Name = "原価単価"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 9
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TeiseiGenkaKin
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TeiseiGenkaKin
                                 '----- 訂正原価金額 -----
                                 Str_Name = "訂正原価金額"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 10
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_GenkaKin
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_GenkaKin
                                 '----- 原価金額 -----
                                 Str_Name = "原価金額"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 11
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Hikiai
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Hikiai
                                 '----- 引合 -----
                                 Str_Name = "引合"
                                 Str_SampleData = "*H\CHK0-9*"
                                 Int_ItemInfo_Index = 12
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_BaikaTanka
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_BaikaTanka
                                 '----- 売価単価 -----
                                 Str_Name = "売価単価"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 13
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TeiseiBaikaKin
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TeiseiBaikaKin
                                 '----- 訂正売価金額 -----
                                 Str_Name = "訂正売価金額"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 14
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_BaikaKin
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_BaikaKin
                                 '----- 売価金額　-----
                                 Str_Name = "売価金額"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 15
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Field_D
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Field_D
                                 '----- D欄 -----
                                 Str_Name = "D欄"
                                 Str_SampleData = "*D\CHK0-9*"
                                 Int_ItemInfo_Index = 16
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin1
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin1
                                 '----- 原価又は訂正原価金額の外税額1 -----
                                 Str_Name = "原価又は訂正原価金額の外税額1"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 17
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin2
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin2
                                 '----- 原価又は訂正原価金額の外税額2 -----
                                 Str_Name = "原価又は訂正原価金額の外税額2"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 18
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin3
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin3
                                 '----- 原価又は訂正原価金額の外税額3 -----
                                 Str_Name = "原価又は訂正原価金額の外税額3"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 19
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxBaikaKin1
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxBaikaKin1
                                 '----- 売価金額又は訂正売価金額の外税額1 -----
                                 Str_Name = "売価金額又は訂正売価金額の外税額1"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 20
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxBaikaKin2
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxBaikaKin2
                                 '----- 売価金額又は訂正売価金額の外税額2 -----
                                 Str_Name = "売価金額又は訂正売価金額の外税額2"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 21
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxBaikaKin3
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxBaikaKin3
                                 '----- 売価金額又は訂正売価金額の外税額3 -----
                                 Str_Name = "売価金額又は訂正売価金額の外税額3"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 22
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Memo
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Memo
                                 '----- メモ -----
                                 Str_Name = "メモ"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 23
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_DataInputLastDay
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_DataInputLastDay
                                 '----- 更新日 -----
                                 Str_Name = "更新日"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect

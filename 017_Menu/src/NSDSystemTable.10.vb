@@ -6,7 +6,7 @@ Partial Public Class NSDSystemTable
     Implements System.IDisposable
 
 #Region "ヤマト品名マスタ"
-    Partial Public Class NSDOut_GoodsGaldenexInfoInfo
+    Partial Public Class CYRIBEXOut_GoodsGaldenexInfoInfo
         ''' <summary>
         ''' Filled by the constructor with one entry per output column, in column order. Any
         ''' exception while building is caught and discarded, so Items keeps only the entries built
@@ -105,19 +105,19 @@ Partial Public Class NSDSystemTable
                         Case 0
                             ' Entry-screen entries differ only in their text-box index. The other
                             ' six values are the same for every field.
-                            s = New Object() {100, NSDSystemTableWrite.NSD_GoodsGaldenexInfo_TextIndex.Txt_No, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            s = New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_No, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1
-                            s = New Object() {100, NSDSystemTableWrite.NSD_GoodsGaldenexInfo_TextIndex.Txt_HinName, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            s = New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_HinName, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2
-                            s = New Object() {100, NSDSystemTableWrite.NSD_GoodsGaldenexInfo_TextIndex.Txt_Cool, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            s = New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_Cool, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3
-                            s = New Object() {100, NSDSystemTableWrite.NSD_GoodsGaldenexInfo_TextIndex.Txt_Memo, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            s = New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_Memo, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4
-                            s = New Object() {100, NSDSystemTableWrite.NSD_GoodsGaldenexInfo_TextIndex.Txt_UseKind, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            s = New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_UseKind, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5
-                            s = New Object() {100, NSDSystemTableWrite.NSD_GoodsGaldenexInfo_TextIndex.Txt_LinkDataParentID, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            s = New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_LinkDataParentID, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6
-                            s = New Object() {100, NSDSystemTableWrite.NSD_GoodsGaldenexInfo_TextIndex.Txt_DataInputLastDay, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            s = New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_DataInputLastDay, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else
                             Exit Do
                     End Select

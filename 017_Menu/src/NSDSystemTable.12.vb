@@ -593,7 +593,6 @@ Partial Public Class NSDSystemTable
     '----------------------------------------------------------------------------
     ' 車両情報(登録用)
     '----------------------------------------------------------------------------
-    Partial Public Class NSDWrite_SyaryouInfo
-        Public Items As NSDSystemTable.NSDWrite_ItemName()
+    Partial Public Class CYRIBEXWrite_SyaryouInfo
     End Class
 End Class

@@ -364,8 +364,7 @@ Partial Public Class NSDSystemTable
 			End Try
 		End Sub
 	End Class
-	Partial Public Class NSDWrite_Uriage_Meisai_Kagu_InfoInfo
-		Public Items() As NSDWrite_ItemName
+	Partial Public Class CYRIBEXWrite_Uriage_Meisai_Kagu_InfoInfo
 	End Class
 
 #End Region

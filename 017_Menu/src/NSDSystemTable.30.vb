@@ -539,7 +539,7 @@ Partial Public Class NSDSystemTable
         Public Str_TankaIrisuu5$ = Nothing
 
         ''' <summary>
-        ''' The tax kind is stored as text with a default of "0". Read it back to an NSD_GoodsTaxKbn
+        ''' The tax kind is stored as text with a default of "0". Read it back to an CYRIBEX_GoodsTaxKbn
         ''' value by parsing it as a number. A missing N023 element loads as "0".
         ''' </summary>
         <XmlElement(ElementName:="N023", Order:=23)>
@@ -586,7 +586,7 @@ Partial Public Class NSDSystemTable
         ''' <summary>
         ''' 商品消費税区分
         ''' </summary>
-        Public Enum NSD_GoodsTaxKbn
+        Public Enum CYRIBEX_GoodsTaxKbn
             ''' <summary>
             ''' Tax-excluded kinds use the values 11 to 13, and tax-included kinds use 21.
             ''' </summary>

@@ -699,7 +699,7 @@ Partial Public Class NSDSystemTable
     End Class
 
     ''' <summary>入金入力：入金方法データ</summary>
-    Public Class NSDTbl_NyuukinStyle
+    Public Class CYRIBEXTbl_NyuukinStyle
         Implements ICloneable
 
         ''' <summary>ＮＯ　－　他のテーブルからはこの番号を使う（ユーザーの入力番号）</summary>
@@ -730,11 +730,11 @@ Partial Public Class NSDSystemTable
         ''' <summary>
         ''' クラス複製ルーチン
         ''' </summary>
-        Public Function Clone() As NSDTbl_NyuukinStyle
+        Public Function Clone() As CYRIBEXTbl_NyuukinStyle
             ' Int_Kbn, Int_UseKind and Date_DataInputLastDay are set to Nothing, which for
             ' these value types means 0, 0 and DateTime.MinValue. A new record therefore
             ' starts with Int_Kbn = 0, which is KBN_0 (現金), not "no kind".
-            Return DirectCast(Me.MemberwiseClone(), NSDTbl_NyuukinStyle)
+            Return DirectCast(Me.MemberwiseClone(), CYRIBEXTbl_NyuukinStyle)
         End Function
 
         Private Function ICloneable_Clone() As Object Implements ICloneable.Clone
@@ -743,7 +743,7 @@ Partial Public Class NSDSystemTable
 
 
         ''' <summary>入金方法集計区分</summary>
-        Public Enum NSD_NYUUKIN_SYUUKEI_KBN
+        Public Enum CYRIBEX_NYUUKIN_SYUUKEI_KBN
             ''' <summary>現金</summary>
             KBN_0 = 0
             ''' <summary>手形</summary>
@@ -900,7 +900,7 @@ Partial Public Class NSDSystemTable
     End Class
 
     ''' <summary>請求データ</summary>
-    Partial Public Class NSDTbl_Saiken
+    Partial Public Class CYRIBEXTbl_Saiken
 
         ''' <summary>売上伝票リンク番号</summary>
         <XmlElement(ElementName:="SA001", Order:=1)> _

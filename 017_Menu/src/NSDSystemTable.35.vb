@@ -338,7 +338,7 @@ Partial Public Class NSDSystemTable
     'マニフェスト継続用口座情報
     '年月集計系0x0010
     <XmlRoot("N_Denpyo2")>
-    Partial Public Class NSDTbl_DManifest_IndustrialWaste_A_Nonstop_Info
+    Partial Public Class CYRIBEXTbl_DManifest_IndustrialWaste_A_Nonstop_Info
         Implements ICloneable
 
         '伝票区分

@@ -401,7 +401,7 @@ Partial Public Class NSDSystemTable : Implements System.IDisposable
     ''' each carrier has one, so casting a customer kind above 16 gives the wrong goods kind.
     ''' For example, customer KIND_TURNAROUND = 18 casts to goods KIND_SPORT2.
     ''' </summary>
-    Public Enum NSD_GOODS_KIND As Integer
+    Public Enum CYRIBEX_GOODS_KIND As Integer
         KIND_UNKNOWN = 0
         KIND_COMMON = 1
         KIND_HYAKKATEN_1 = 10

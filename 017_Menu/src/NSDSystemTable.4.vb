@@ -2,7 +2,7 @@ Partial Public Class NSDSystemTable
     Implements IDisposable
 
     ''' <summary>得意先基本情報</summary>
-    Partial Public Class NSDOut_CustomerCommonInfo
+    Partial Public Class CYRIBEXOut_CustomerCommonInfo
         ''' <summary>
         ''' Filled by the constructor in case order. After construction it holds 37 rows, indices 0
         ''' to 36, and each row's ColNo equals its index.
@@ -401,17 +401,17 @@ Partial Public Class NSDSystemTable
                         Case 0
                             ' Each array is passed by position to NSDWrite_ItemName in seven
                             ' slots. Only the text index differs between rows.
-                            ItemName = New Object() {100, NSDSystemTableWrite.NSD_CustomerOtodokeListInfo_TextIndex.Txt_No, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemName = New Object() {100, NSDSystemTableWrite.CYRIBEX_CustomerOtodokeListInfo_TextIndex.Txt_No, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1
-                            ItemName = New Object() {100, NSDSystemTableWrite.NSD_CustomerOtodokeListInfo_TextIndex.Txt_OtodokeID, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemName = New Object() {100, NSDSystemTableWrite.CYRIBEX_CustomerOtodokeListInfo_TextIndex.Txt_OtodokeID, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2
-                            ItemName = New Object() {100, NSDSystemTableWrite.NSD_CustomerOtodokeListInfo_TextIndex.Txt_Memo, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemName = New Object() {100, NSDSystemTableWrite.CYRIBEX_CustomerOtodokeListInfo_TextIndex.Txt_Memo, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3
-                            ItemName = New Object() {100, NSDSystemTableWrite.NSD_CustomerOtodokeListInfo_TextIndex.Txt_UseKind, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemName = New Object() {100, NSDSystemTableWrite.CYRIBEX_CustomerOtodokeListInfo_TextIndex.Txt_UseKind, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4
-                            ItemName = New Object() {100, NSDSystemTableWrite.NSD_CustomerOtodokeListInfo_TextIndex.Txt_LinkDataParentID, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemName = New Object() {100, NSDSystemTableWrite.CYRIBEX_CustomerOtodokeListInfo_TextIndex.Txt_LinkDataParentID, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5
-                            ItemName = New Object() {100, NSDSystemTableWrite.NSD_CustomerOtodokeListInfo_TextIndex.Txt_DataInputLastDay, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemName = New Object() {100, NSDSystemTableWrite.CYRIBEX_CustomerOtodokeListInfo_TextIndex.Txt_DataInputLastDay, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else
                             Exit Do
                     End Select

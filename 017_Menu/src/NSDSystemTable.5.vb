@@ -454,7 +454,7 @@ Partial Public Class NSDSystemTable
 
     ''' <summary>
     ''' Input-form layout for the 百貨店_1 customer master. Entries map to text boxes through
-    ''' NSD_CustomerHyakaten1Info_TextIndex, in the same order as the export table.
+    ''' CYRIBEX_CustomerHyakaten1Info_TextIndex, in the same order as the export table.
     ''' </summary>
     Public Class NSDWrite_CustomerHyakaten1Info
 
@@ -479,7 +479,7 @@ Partial Public Class NSDSystemTable
                             ' Every write entry shares this shape. Only the text-box index in the
                             ' second slot changes from entry to entry.
                             _data = {100, _
-                                    NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_No, _
+                                    NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_No, _
                                     0, _
                                     NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                                     False, _
@@ -487,7 +487,7 @@ Partial Public Class NSDSystemTable
                                     -1}
                         Case 1
                             _data = {100, _
-                            NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_Name, _
+                            NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_Name, _
                             0, _
                             NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                             False, _
@@ -495,7 +495,7 @@ Partial Public Class NSDSystemTable
                             -1}
                         Case 2
                             _data = {100, _
-                            NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_HCode, _
+                            NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_HCode, _
                             0, _
                             NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                             False, _
@@ -503,7 +503,7 @@ Partial Public Class NSDSystemTable
                             -1}
                         Case 3
                             _data = {100, _
-                            NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_MiseBetu, _
+                            NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_MiseBetu, _
                             0, _
                             NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                             False, _
@@ -511,7 +511,7 @@ Partial Public Class NSDSystemTable
                             -1}
                         Case 4
                             _data = {100, _
-                            NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_HinbetuNo, _
+                            NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_HinbetuNo, _
                             0, _
                             NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                             False, _
@@ -519,7 +519,7 @@ Partial Public Class NSDSystemTable
                             -1}
                         Case 5
                             _data = {100, _
-                            NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_TCode, _
+                            NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_TCode, _
                             0, _
                             NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                             False, _
@@ -528,7 +528,7 @@ Partial Public Class NSDSystemTable
 
                         Case 6
                             _data = {100, _
-                         NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_TName, _
+                         NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_TName, _
                          0, _
                          NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                          False, _
@@ -537,7 +537,7 @@ Partial Public Class NSDSystemTable
 
                         Case 7
                             _data = {100, _
-                         NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_TaxKind, _
+                         NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_TaxKind, _
                          0, _
                          NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                          False, _
@@ -545,7 +545,7 @@ Partial Public Class NSDSystemTable
                          -1}
                         Case 8
                             _data = {100, _
-                         NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_Syubetu1, _
+                         NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_Syubetu1, _
                          0, _
                          NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                          False, _
@@ -553,7 +553,7 @@ Partial Public Class NSDSystemTable
                          -1}
                         Case 9
                             _data = {100, _
-                         NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_Syubetu2, _
+                         NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_Syubetu2, _
                          0, _
                          NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                          False, _
@@ -561,7 +561,7 @@ Partial Public Class NSDSystemTable
                          -1}
                         Case 10
                             _data = {100, _
-                      NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_NouhinArea, _
+                      NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_NouhinArea, _
                       0, _
                       NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                       False, _
@@ -571,7 +571,7 @@ Partial Public Class NSDSystemTable
 
                         Case 11
                             _data = {100, _
-                            NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_MisedashiArea, _
+                            NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_MisedashiArea, _
                             0, _
                             NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                             False, _
@@ -579,7 +579,7 @@ Partial Public Class NSDSystemTable
                             -1}
                         Case 12
                             _data = {100, _
-                      NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_UribaName, _
+                      NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_UribaName, _
                       0, _
                       NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                       False, _
@@ -588,7 +588,7 @@ Partial Public Class NSDSystemTable
 
                         Case 13
                             _data = {100, _
-                      NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_NaisenNo, _
+                      NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_NaisenNo, _
                       0, _
                       NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                       False, _
@@ -597,7 +597,7 @@ Partial Public Class NSDSystemTable
 
                         Case 14
                             _data = {100, _
-                      NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_Tantousya, _
+                      NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_Tantousya, _
                       0, _
                       NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                       False, _
@@ -606,7 +606,7 @@ Partial Public Class NSDSystemTable
 
                         Case 15
                             _data = {100, _
-                      NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_ColumnB, _
+                      NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_ColumnB, _
                       0, _
                       NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                       False, _
@@ -616,7 +616,7 @@ Partial Public Class NSDSystemTable
 
                         Case 16
                             _data = {100, _
-                      NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_ColumnC, _
+                      NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_ColumnC, _
                       0, _
                       NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                       False, _
@@ -626,7 +626,7 @@ Partial Public Class NSDSystemTable
 
                         Case 17
                             _data = {100, _
-                            NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_ColumnD, _
+                            NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_ColumnD, _
                       0, _
                       NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                       False, _
@@ -635,7 +635,7 @@ Partial Public Class NSDSystemTable
 
                         Case 18
                             _data = {100, _
-                       NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_MeisaiColumnA, _
+                       NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_MeisaiColumnA, _
                        0, _
                        NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                        False, _
@@ -645,7 +645,7 @@ Partial Public Class NSDSystemTable
 
                         Case 19
                             _data = {100, _
-                         NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_Denpyou_Style, _
+                         NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_Denpyou_Style, _
                          0, _
                          NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                          False, _
@@ -653,7 +653,7 @@ Partial Public Class NSDSystemTable
                          -1}
                         Case 20
                             _data = {100, _
-                         NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_Memo, _
+                         NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_Memo, _
                          0, _
                          NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                          False, _
@@ -662,7 +662,7 @@ Partial Public Class NSDSystemTable
 
                         Case 21
                             _data = {100, _
-                            NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_UseKind, _
+                            NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_UseKind, _
                             0, _
                             NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                             False, _
@@ -670,7 +670,7 @@ Partial Public Class NSDSystemTable
                             -1}
                         Case 22
                             _data = {100, _
-                            NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_LinkDataParentID, _
+                            NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_LinkDataParentID, _
                             0, _
                             NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                             False, _
@@ -681,7 +681,7 @@ Partial Public Class NSDSystemTable
                             ' export table writes twice, once as a date and once as a date with
                             ' time.
                             _data = {100, _
-                            NSDSystemTableWrite.NSD_CustomerHyakaten1Info_TextIndex.Txt_DataInputLastDay, _
+                            NSDSystemTableWrite.CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_DataInputLastDay, _
                             0, _
                             NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, _
                             False, _

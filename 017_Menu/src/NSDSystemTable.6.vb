@@ -953,7 +953,6 @@ Partial Public Class NSDSystemTable
 
 #Region "NSDWrite_CustomerKashiInfo 書き込み用得意先情報テーブル"
     Partial Public Class NSDWrite_CustomerKashiInfo
-        Public Items() As NSDWrite_ItemName
 
     End Class
 #End Region

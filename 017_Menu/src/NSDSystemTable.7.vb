@@ -7,7 +7,7 @@ Partial Public Class NSDSystemTable
     Implements IDisposable
 
 #Region "  NSD更新情報に対する設定  "
-    Partial Public Class NSDOut_CustomerTypeEInfo
+    Partial Public Class CYRIBEXOut_CustomerTypeEInfo
         ''' <summary>
         ''' Export columns for TypeE customer records, in output order. Each row is built from a
         ''' ten-value array passed to NSDOut_ItemName.

@@ -27,132 +27,132 @@ Partial Public Class NSDSystemTable
                             ' Every row here has the same settings apart from the text index, so a
                             ' change to one field's behaviour belongs in that field's row only.
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_No,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_No,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_RName,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_RName,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_GenkaTanka1,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_GenkaTanka1,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 3
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_GenkaTanka2,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_GenkaTanka2,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_GenkaTanka3,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_GenkaTanka3,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_GenkaTanka4,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_GenkaTanka4,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_GenkaTanka5,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_GenkaTanka5,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Tanka1,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Tanka1,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Irisuu1,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Irisuu1,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu1,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu1,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 10
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Tanka2,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Tanka2,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 11
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Irisuu2,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Irisuu2,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 12
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu2,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu2,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 13
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Tanka3,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Tanka3,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 14
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Irisuu3,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Irisuu3,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 15
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu3,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu3,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 16
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Tanka4,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Tanka4,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 17
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Irisuu4,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Irisuu4,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 18
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu4,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu4,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 19
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Tanka5,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Tanka5,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 20
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Irisuu5,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Irisuu5,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 21
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu5,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu5,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 22
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_TaxKind,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_TaxKind,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 23
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Bunrui1ID,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Bunrui1ID,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 24
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Bunrui2ID,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Bunrui2ID,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 25
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Bunrui3ID,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Bunrui3ID,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 26
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Memo,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Memo,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 27
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_UseKind,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_UseKind,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 28
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_LinkDataID,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_LinkDataID,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 29
                             ar =
-                                New Object() {100, NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_DataInputLastDay,
+                                New Object() {100, NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_DataInputLastDay,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case Else
@@ -176,7 +176,7 @@ Partial Public Class NSDSystemTable
     ''' offered for searching.
     ''' </summary>
     Public Class NSDSearch_GoodsHyakaten1Info
-        Public Item() As NSDSYSTABLE.NSDSearch_ItemName = Nothing
+        Public Item() As NSDSystemTable.NSDSearch_ItemName = Nothing
 
         Public Sub New()
             Try
@@ -431,7 +431,7 @@ Partial Public Class NSDSystemTable
     ''' field in place of the A and detail D fields of the first layout.
     ''' </summary>
     Public Class NSDSearch_GoodsHyakaten02Info
-        Public Item() As NSDSYSTABLE.NSDSearch_ItemName = Nothing
+        Public Item() As NSDSystemTable.NSDSearch_ItemName = Nothing
 
         Public Sub New()
             Try
@@ -589,7 +589,6 @@ Partial Public Class NSDSystemTable
     End Class
 
     Partial Public Class NSDWrite_GoodsHyakaten02InfoInfo
-        Public Items() As NSDWrite_ItemName
 
     End Class
 

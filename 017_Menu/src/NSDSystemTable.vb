@@ -5,112 +5,7 @@ Option Explicit On
 Partial Public Class NSDSystemTable
 		Implements IDisposable
 
-	'情報取得書込設定保持領域
-	Public ClsPub_WriteTableItemListInfo() As NSDWrite_ItemNames
 
-	'納品書使用時の取得書込設定保持領域
-	Public IntPub_UsedHeaderCount As Integer
-	''' <summary>
-	''' Slip header settings. Init_WriteTableInfo copies both values into ClsPub_SystemTableWrite
-	''' before any field lookup, so they must be set beforehand.
-	''' </summary>
-	Public IntPub_OneHeaderKind As NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND
-
-	''' <summary>
-	''' One Search/Write pair per table. Init_WriteTableInfo reads .Items from every Write field it
-	''' maps, and GetSearchInfoNameItem reads .Item from the Search fields. These fields must be
-	''' filled before those methods are called.
-	''' </summary>
-	Public SearchCustomerCommonInfoName As NSDSearch_CustomerCommonInfo
-	Public WriteCustomerCommonInfoName As NSDWrite_CustomerCommonInfo
-	Public SearchCustomerOtodokeListInfoName As NSDSearch_CustomerOtodokeListInfo
-	Public WriteCustomerOtodokeListInfoInfoName As NSDWrite_CustomerOtodokeListInfoInfo
-	Public SearchCustomerHyakaten1InfoName As NSDSearch_CustomerHyakaten1Info
-	Public WriteCustomerHyakaten1InfoName As NSDWrite_CustomerHyakaten1Info
-	Public SearchCustomerHyakaten02InfoName As NSDSearch_CustomerHyakaten02Info
-	Public WriteCustomerHyakaten02InfoName As NSDWrite_CustomerHyakaten02Info
-	Public SearchCustomerKaguInfoName As NSDSearch_CustomerKaguInfo
-	Public WriteCustomerKaguInfoName As NSDWrite_CustomerKaguInfo
-	Public SearchCustomerKashiInfoName As NSDSearch_CustomerKashiInfo
-	Public WriteCustomerKashiInfoName As NSDWrite_CustomerKashiInfo
-	Public SearchCustomerGyousaiInfoName As NSDSearch_CustomerGyousaiInfo
-	Public WriteCustomerGyousaiInfoName As NSDWrite_CustomerGyousaiInfo
-	Public SearchCustomerTypeCInfoName As NSDSearch_CustomerTypeCInfo
-	Public WriteCustomerTypeCInfoName As NSDWrite_CustomerTypeCInfo
-	Public SearchCustomerTypeEInfoName As NSDSearch_CustomerTypeEInfo
-	Public WriteCustomerTypeEInfoName As NSDWrite_CustomerTypeEInfo
-	Public SearchCustomerSportInfoName As NSDSearch_CustomerSportInfo
-	Public WriteCustomerSportInfoName As NSDWrite_CustomerSportInfo
-	Public SearchCustomerTurnaroundInfoName As NSDSearch_CustomerTurnaroundInfo
-	Public WriteCustomerTurnaroundInfoName As NSDWrite_CustomerTurnaroundInfo
-	Public SearchGoodsCommonInfoName As NSDSearch_GoodsCommonInfo
-	Public WriteGoodsCommonInfoInfoName As NSDWrite_GoodsCommonInfoInfo
-	Public SearchGoodsHyakaten1InfoName As NSDSearch_GoodsHyakaten1Info
-	Public WriteGoodsHyakaten1InfoInfoName As NSDWrite_GoodsHyakaten1InfoInfo
-	Public SearchGoodsHyakaten02InfoName As NSDSearch_GoodsHyakaten02Info
-	Public WriteGoodsHyakaten02InfoInfoName As NSDWrite_GoodsHyakaten02InfoInfo
-	Public SearchGoodsKaguInfoName As NSDSearch_GoodsKaguInfo
-	Public WriteGoodsKaguInfoInfoName As NSDWrite_GoodsKaguInfoInfo
-	Public SearchGoodsKashiInfoName As NSDSearch_GoodsKashiInfo
-	Public WriteGoodsKashiInfoInfoName As NSDWrite_GoodsKashiInfoInfo
-	Public SearchGoodsGyousaiInfoName As NSDSearch_GoodsGyousaiInfo
-	Public WriteGoodsGyousaiInfoInfoName As NSDWrite_GoodsGyousaiInfoInfo
-	Public SearchGoodsTypeCInfoName As NSDSearch_GoodsTypeCInfo
-	Public WriteGoodsTypeCInfoInfoName As NSDWrite_GoodsTypeCInfoInfo
-	Public SearchGoodsTypeEInfoName As NSDSearch_GoodsTypeEInfo
-	Public WriteGoodsTypeEInfoInfoName As NSDWrite_GoodsTypeEInfoInfo
-	Public SearchGoodsSportsInfoName As NSDSearch_GoodsSportsInfo
-	Public WriteGoodsSportsInfoInfoName As NSDWrite_GoodsSportsInfoInfo
-	Public SearchGoodsTurnaroundInfoName As NSDSearch_GoodsTurnaroundInfo
-	Public WriteGoodsTurnaroundInfoInfoName As NSDWrite_GoodsTurnaroundInfoInfo
-	Public SearchGoodsGaldenexInfoName As NSDSearch_GoodsGaldenexInfo
-	Public WriteGoodsGaldenexInfoInfoName As NSDWrite_GoodsGaldenexInfoInfo
-	Public SearchGoodsSagawaInfoName As NSDSearch_GoodsSagawaInfo
-	Public WriteGoodsSagawaInfoInfoName As NSDWrite_GoodsSagawaInfoInfo
-	Public SearchGoodsSeinouInfoName As NSDSearch_GoodsSeinouInfo
-	Public WriteGoodsSeinouInfoInfoName As NSDWrite_GoodsSeinouInfoInfo
-	Public SearchGoodsYubinInfoName As NSDSearch_GoodsYubinInfo
-	Public WriteGoodsYubinInfoInfoName As NSDWrite_GoodsYubinInfoInfo
-	Public SearchOtodokeInfoName As NSDSearch_OtodokeInfo
-	Public WriteOtodokeInfoName As NSDWrite_OtodokeInfo
-	Public SearchTantousyaName As NSDSearch_Tantousya
-	Public WriteTantousyaInfoName As NSDWrite_TantousyaInfo
-	Public SearchBikouName As NSDSearch_Bikou
-	Public WriteBikouInfoName As NSDWrite_BikouInfo
-	Public SearchNyuukinStyleInfoName As NSDSearch_NyuukinStyle
-	Public WriteNyuukinStyleInfoName As NSDWrite_NyuukinStyleInfo
-	Public SearchNyuukinDenpyouInfoName As NSDSearch_NyuukinDenpyou
-	Public WriteNyuukinDenpyouInfoName As NSDWrite_NyuukinDenpyouInfo
-	Public SearchNyuukinMeisaiInfoName As NSDSearch_NyuukinMeisai
-	Public WriteNyuukinMeisaiInfoName As NSDWrite_NyuukinMeisaiInfo
-	Public SearchSaikenInfoName As NSDSearch_Saiken
-	Public WriteSaikenInfoName As NSDWrite_SaikenInfo
-	Public SearchTankaNameInfo As NSDSearch_Tanka
-	Public WriteTankaInfoName As NSDWrite_TankaInfo
-	Public SearchBunruiName As NSDSearch_Bunrui
-	Public WriteBunruiInfoName As NSDWrite_BunruiInfo
-	''' <summary>
-	''' The slip header has only common search and write settings. The per-style header classes are
-	''' used only when GetNewTableData creates records.
-	''' </summary>
-	Public SearchUriageCommonHeaderName As NSDSearch_UriageCommonHeader
-	Public WriteUriageCommonHeaderInfoName As NSDWrite_UriageCommonHeaderInfo
-	''' <summary>
-	''' Slip detail search lists exist per style (Common plus nine styles), but no write fields are
-	''' declared for them, so Init_WriteTableInfo fills no write slot for the detail tables.
-	''' </summary>
-	Public SearchUriage_Meisai_Common_InfoName As NSDSearch_Uriage_Meisai_Common_Info
-	Public SearchUriage_Meisai_Hyakaten01_InfoName As NSDSearch_Uriage_Meisai_Hyakaten01_Info
-	Public SearchUriage_Meisai_Hyakaten02_InfoName As NSDSearch_Uriage_Meisai_Hyakaten02_Info
-	Public SearchUriage_Meisai_Kagu_InfoName As NSDSearch_Uriage_Meisai_Kagu_Info
-	Public SearchUriage_Meisai_Kashi_InfoName As NSDSearch_Uriage_Meisai_Kashi_Info
-	Public SearchUriage_Meisai_Gyousai_InfoName As NSDSearch_Uriage_Meisai_Gyousai_Info
-	Public SearchUriage_Meisai_TypeC_InfoName As NSDSearch_Uriage_Meisai_TypeC_Info
-	Public SearchUriage_Meisai_TypeE_InfoName As NSDSearch_Uriage_Meisai_TypeE_Info
-	Public SearchUriage_Meisai_Sports_InfoName As NSDSearch_Uriage_Meisai_Sports_Info
-	Public SearchUriage_Meisai_Turnaround_InfoName As NSDSearch_Uriage_Meisai_Turnaround_Info
-	Public SearchZipCodeInfoName As NSDSearch_ZipCode
-	Public WriteZipCodeInfoName As NSDWrite_ZipCodeInfo
 
     ''' <summary>
     ''' 書込域初期処理
@@ -338,13 +233,13 @@ Partial Public Class NSDSystemTable
 				Case TableNo.Tbl_Bikou
 					wReturn = New NSDTbl_Bikou()
 				Case TableNo.Tbl_NyuukinStyle
-					wReturn = New NSDTbl_NyuukinStyle()
+					wReturn = New CYRIBEXTbl_NyuukinStyle()
 				Case TableNo.Tbl_NyukinDenpyou
 					wReturn = New NSDTbl_NyuukinDenpyou()
 				Case TableNo.Tbl_NyukinMeisai
 					wReturn = New NSDTbl_NyuukinMeisai()
 				Case TableNo.Tbl_Saiken
-					wReturn = New NSDTbl_Saiken()
+					wReturn = New CYRIBEXTbl_Saiken()
 				Case TableNo.Tbl_Tanka
 					wReturn = New NSDTbl_Tanka()
 				Case TableNo.Tbl_Bunrui

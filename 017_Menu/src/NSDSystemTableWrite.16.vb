@@ -33,7 +33,7 @@ Partial Public Class NSDSystemTableWrite
     End Enum
 
     '廃棄物名表
-    Enum NSD_HaikibutuName_TextIndex As Integer
+    Enum CYRIBEX_HaikibutuName_TextIndex As Integer
         ''' <summary>
         ''' Unlike the product layouts, this one has no LinkDataParentID field. Txt_DataInputLastDay
         ''' is 6 and TextBoxCount is 7.
@@ -187,7 +187,7 @@ Partial Public Class NSDSystemTableWrite
     End Enum
 
     '商品（汎用項目:楽冠用）
-    Enum NSD_GoodsTurnaroundInfo_TextIndex As Integer
+    Enum CYRIBEX_GoodsTurnaroundInfo_TextIndex As Integer
         Txt_No = 0                  'NO            番号
         Txt_HinName                 '品名          品名
         Txt_Kikaku                  '規格          規格
@@ -250,7 +250,7 @@ Partial Public Class NSDSystemTableWrite
     End Enum
 
     '商品（汎用項目:ヤマト）
-    Enum NSD_GoodsGaldenexInfo_TextIndex As Integer
+    Enum CYRIBEX_GoodsGaldenexInfo_TextIndex As Integer
         Txt_No = 0                  'NO                     番号
         Txt_HinName                 '品名                   品名
         Txt_Cool                    'クール                 クール
@@ -591,7 +591,7 @@ Partial Public Class NSDSystemTableWrite
     '種類別定数
     Enum NSD_Kind_TextIndex As Integer
         ''' <summary>
-        ''' Names and values match NSD_HaikibutuName_TextIndex position for position, but the two
+        ''' Names and values match CYRIBEX_HaikibutuName_TextIndex position for position, but the two
         ''' are separate types, and changing one leaves the other as it is.
         ''' </summary>
         Txt_No = 0                  'NO              番号
@@ -634,7 +634,7 @@ Partial Public Class NSDSystemTableWrite
     End Enum
 
     '商品（共通情報）
-    Enum NSD_GoodsCommonInfo_TextIndex As Integer
+    Enum CYRIBEX_GoodsCommonInfo_TextIndex As Integer
         Txt_No = 0                  'NO              番号
         Txt_RName                   '表侭            品名称
         Txt_GenkaTanka1             '原価単価１      

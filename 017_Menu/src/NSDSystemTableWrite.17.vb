@@ -102,7 +102,7 @@ Partial Public Class NSDSystemTableWrite
         CheckBoxCount = 0
     End Enum
     '--- 担当車輌 ---
-    Public Enum NSD_Syaryou_TextIndex
+    Public Enum CYRIBEX_Syaryou_TextIndex
         Txt_No
         Txt_SyaryouBangou
         Txt_Syasyu
@@ -149,7 +149,7 @@ Partial Public Class NSDSystemTableWrite
         CheckBoxCount = 0
     End Enum
     '--- 荷方 ---
-    Public Enum NSD_Nisugata_TextIndex
+    Public Enum CYRIBEX_Nisugata_TextIndex
         Txt_No
         Txt_Contents1
         Txt_Contents2

@@ -46,7 +46,7 @@ Partial Public Class NSDSystemTableWrite
     ''' <summary>
     ''' 売上データ　ヘッダー関連　業販モード　ヘッダー項目インデックス
     ''' </summary>
-    Public Enum NSD_Uriage_Header_Gyousai_Info_TextIndex
+    Public Enum CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex
         Txt_JisyaDenpyouNo
         Txt_CustomerLinkNo
         Txt_CustomerName
@@ -111,7 +111,7 @@ Partial Public Class NSDSystemTableWrite
     ''' <summary>
     ''' 売上データ　ヘッダー関連　百貨店01モード　ヘッダー項目インデックス
     ''' </summary>
-    Public Enum NSD_Uriage_Header_Hyakaten01_Info_TextIndex
+    Public Enum CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex
         Txt_JisyaDenpyouNo
         Txt_CustomerLinkNo
         Txt_CustomerName
@@ -230,7 +230,7 @@ Partial Public Class NSDSystemTableWrite
     ''' <summary>
     ''' 売上データ　ヘッダー関連　家具モード　ヘッダー項目インデックス
     ''' </summary>
-    Public Enum NSD_Uriage_Header_Kagu_Info_TextIndex
+    Public Enum CYRIBEX_Uriage_Header_Kagu_Info_TextIndex
         Txt_JisyaDenpyouNo
         Txt_CustomerLinkNo
         Txt_CustomerName
@@ -280,7 +280,7 @@ Partial Public Class NSDSystemTableWrite
     ''' <summary>
     ''' 売上データ　ヘッダー関連　貸衣装モード　ヘッダー項目インデックス
     ''' </summary>
-    Public Enum NSD_Uriage_Header_Kashi_Info_TextIndex
+    Public Enum CYRIBEX_Uriage_Header_Kashi_Info_TextIndex
         Txt_JisyaDenpyouNo
         Txt_CustomerLinkNo
         Txt_CustomerName
@@ -407,7 +407,7 @@ Partial Public Class NSDSystemTableWrite
     ''' <summary>
     ''' 売上データ　ヘッダー関連　TurnAroundモード　ヘッダー項目インデックス
     ''' </summary>
-    Public Enum NSD_Uriage_Header_Turnaround_Info_TextIndex
+    Public Enum CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex
         Txt_JisyaDenpyouNo
         Txt_CustomerLinkNo
         Txt_CustomerName
@@ -691,7 +691,7 @@ Partial Public Class NSDSystemTableWrite
     ''' <summary>
     ''' 売上データ　明細関連　値だけ取得する項目　家具モード
     ''' </summary>
-    Public Enum NSD_Uriage_Meisai_Kagu_Info_TextIndex
+    Public Enum CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex
         Txt_DAtamagaki_LinkNo
         Txt_GyouNo
         Txt_Goods_LinkNo
@@ -726,7 +726,7 @@ Partial Public Class NSDSystemTableWrite
     ''' <summary>
     ''' 売上データ　明細関連　値だけ取得する項目　貸衣装モード
     ''' </summary>
-    Public Enum NSD_Uriage_Meisai_Kashi_Info_TextIndex
+    Public Enum CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex
         Txt_DAtamagaki_LinkNo
         Txt_GyouNo
         Txt_Goods_LinkNo
@@ -939,7 +939,7 @@ Partial Public Class NSDSystemTableWrite
 #End Region
 
 #Region "毒劇物"
-    Public Enum NSD_ToxicSubstance_TextIndex
+    Public Enum CYRIBEX_ToxicSubstance_TextIndex
         Txt_No
         Txt_Contents1
         Txt_Contents2

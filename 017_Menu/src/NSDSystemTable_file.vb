@@ -8,7 +8,7 @@ Imports SyneLin.NSD_Observer_Ctrl_Notification
 Partial Public Class NSDSystemTable
 #Region "Public Class"
 #Region "条件検索定義用テーブル"
-    Partial Public Class NSDSearch_DisposalMethod
+    Partial Public Class CYRIBEXSearch_DisposalMethod
         ''' <summary>
         ''' Search fields for the disposal-method table. There are four fields, each 100 wide, all
         ''' using Style_All.

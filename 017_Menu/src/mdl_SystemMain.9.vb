@@ -26,13 +26,13 @@ Partial Module Mdl_SystemMain
             '変数初期化のため伝票種類クラスのイニシャライズで情報読込フォルダを初期化するため
             ClsRef_DKind.Str_DenpyoReadStructureInformationFolder = ClsPub_UriageDenpyou_Kagu.DenpyoReadStructureInformationFolder
             ClsRef_DKind.Int_Kind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Kagu
-            ClsRef_DKind.Int_SaikenStyle = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage      '再建スタイルを登録する
+            ClsRef_DKind.Int_SaikenStyle = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage      '再建スタイルを登録する
 
             'メニュー表示のため伝票種類クラスのイニシャライズ
             Call Mdl_SystemMain.Init_DenpyouKind(ClsRef_DKind)
 
             If ClsPub_UriageDenpyou_Header_Kagu_Data Is Nothing Then
-                ClsPub_UriageDenpyou_Header_Kagu_Data = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info
+                ClsPub_UriageDenpyou_Header_Kagu_Data = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kagu_Info
             End If
 
             If ClsPub_UriageDenpyou_Meisai_Kagu_Data Is Nothing Then
@@ -40,7 +40,7 @@ Partial Module Mdl_SystemMain
                 ' left Nothing.
                 ReDim ClsPub_UriageDenpyou_Meisai_Kagu_Data(5)
                 For IntCnt As Integer = 0 To ClsPub_UriageDenpyou_Meisai_Kagu_Data.Length - 1
-                    ClsPub_UriageDenpyou_Meisai_Kagu_Data(IntCnt) = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kagu_Info
+                    ClsPub_UriageDenpyou_Meisai_Kagu_Data(IntCnt) = New CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kagu_Info
                 Next
             End If
 
@@ -146,9 +146,9 @@ Partial Module Mdl_SystemMain
             CYRIBEXHeaderTableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
             CYRIBEXMeisaiTableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
             CYRIBEXFooterTableNo = CYRIBEXSystemTable.TableNo.Tbl_Unknown
-            IntLoc_HeaderCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXHeaderTableNo, IntLoc_PrintDenpyouNo, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            IntLoc_MeisaiCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXMeisaiTableNo, IntLoc_PrintDenpyouNo, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            IntLoc_FooterCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXFooterTableNo, IntLoc_PrintDenpyouNo, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            IntLoc_HeaderCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXHeaderTableNo, IntLoc_PrintDenpyouNo, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            IntLoc_MeisaiCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXMeisaiTableNo, IntLoc_PrintDenpyouNo, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            IntLoc_FooterCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXFooterTableNo, IntLoc_PrintDenpyouNo, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
             IntLoc_AllCnt = ClsPub_SystemTableWrite.GetMaxMeisaiCount(CyribexLoc_DenpyouHeaderKind, 0)
             ' Total field slots are the header fields, plus the line-item fields times the maximum
@@ -225,9 +225,9 @@ Partial Module Mdl_SystemMain
             CYRIBEXMeisaiTableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
             CYRIBEXFooterTableNo = CYRIBEXSystemTable.TableNo.Tbl_Unknown
 
-            IntLoc_HeaderCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXHeaderTableNo, IntLoc_PrintDenpyouNo, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            IntLoc_MeisaiCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXMeisaiTableNo, IntLoc_PrintDenpyouNo, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            IntLoc_FooterCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXFooterTableNo, IntLoc_PrintDenpyouNo, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            IntLoc_HeaderCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXHeaderTableNo, IntLoc_PrintDenpyouNo, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            IntLoc_MeisaiCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXMeisaiTableNo, IntLoc_PrintDenpyouNo, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            IntLoc_FooterCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CYRIBEXFooterTableNo, IntLoc_PrintDenpyouNo, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
             IntLoc_AllCnt = ClsPub_SystemTableWrite.GetMaxMeisaiCount(CyribexLoc_DenpyouHeaderKind, 0)
             IntLoc_AllCnt = IntLoc_HeaderCount + (IntLoc_MeisaiCount * IntLoc_AllCnt) + IntLoc_FooterCount
