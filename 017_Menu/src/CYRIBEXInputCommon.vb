@@ -715,7 +715,7 @@ EndProc:
     '-----------------------------------------------
     '機能:検索情報配列の削除を行う
     '-----------------------------------------------
-    Public Function Dispose_HelpComboBoxList(ByRef ClsRef_HelpComboBoxList() As CYRIBEXSearchDataInfo.CYRIBEX_HelpSelsectDispInfo _
+    Public Function Dispose_HelpComboBoxList(ByRef ClsRef_HelpComboBoxList() As CYRIBEXSearchDataInfo.NSD_HelpSelsectDispInfo _
                             ) As Boolean
 
         Dim Ret As Boolean = False

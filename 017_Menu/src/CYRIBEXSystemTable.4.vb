@@ -341,11 +341,11 @@ Partial Public Class NSDSystemTable
     ''' The strikethrough enum Count members give how many entries each slip format uses.
     ''' </summary>
     Public Class NSDPrintStrikethroughInfo
-        Public Int_LineStyle As CYRIBEXDenpyouPrint.CYRIBEX_Strikethrough_LineStyle    ' 印字線タイプ
+        Public Int_LineStyle As CYRIBEXDenpyouPrint.NSD_Strikethrough_LineStyle    ' 印字線タイプ
         Public Bln_Line_Teisei_NotZero() As Boolean   ' 訂正数、がゼロではない場合、罫線を印字する配列
         Public Bln_Line_Teisei_Zero() As Boolean      ' 訂正数、がゼロの場合、罫線を印字する配列
         Public Sub New()
-            Int_LineStyle = CYRIBEXDenpyouPrint.CYRIBEX_Strikethrough_LineStyle.Style_OneLine
+            Int_LineStyle = CYRIBEXDenpyouPrint.NSD_Strikethrough_LineStyle.Style_OneLine
         End Sub
     End Class
 #Region "取引先印字計算情報構造体"

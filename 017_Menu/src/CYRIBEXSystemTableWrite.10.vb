@@ -8,7 +8,7 @@ Partial Public Class NSDSystemTableWrite
     ''' <summary>
     ''' コントロール移動情報ファイル書込み
     ''' </summary>
-    Public Sub Write_DenpyouMoveInfo(ByVal StrVal_InfoFileName As String, ByVal ClsVal_Info As CYRIBEXControlMove.CYRIBEX_CM_MoveInfo_List)
+    Public Sub Write_DenpyouMoveInfo(ByVal StrVal_InfoFileName As String, ByVal ClsVal_Info As CYRIBEXControlMove.NSD_CM_MoveInfo_List)
         ' Any exception from the write is caught and dropped here, so the caller gets no result
         ' and cannot tell whether the file was written.
         Try
@@ -16,7 +16,7 @@ Partial Public Class NSDSystemTableWrite
             Using File As New CYRIBEXFile.CYRIBEXXmlFile
                 ' The type passed in has to be the type of ClsVal_Info, because the XML layout is
                 ' built from that type.
-                Call File.WriteXmlFile(StrVal_InfoFileName, GetType(CYRIBEXControlMove.CYRIBEX_CM_MoveInfo_List), ClsVal_Info)
+                Call File.WriteXmlFile(StrVal_InfoFileName, GetType(CYRIBEXControlMove.NSD_CM_MoveInfo_List), ClsVal_Info)
             End Using
         Catch ex As Exception
 
@@ -55,7 +55,7 @@ Partial Public Class NSDSystemTableWrite
         Public Str_InitValue As String
         Public Bln_CtrlDataInput As Boolean
         Public Bln_InputPgVisible As Boolean
-        Public Int_HeaderMeisaiStyle As CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE
+        Public Int_HeaderMeisaiStyle As CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE
         Public Int_FieldNo As Integer
         Public Bln_Move As Boolean
         Public Bln_NothingMove As Boolean
@@ -90,7 +90,7 @@ Partial Public Class NSDSystemTableWrite
             Me.Str_InitValue = Nothing
             Me.Bln_CtrlDataInput = True
             Me.Bln_InputPgVisible = True
-            Me.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Unknown
+            Me.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Unknown
             Me.Int_FieldNo = -1
             Me.Bln_Move = False
             Me.Bln_NothingMove = False
@@ -212,7 +212,7 @@ Partial Public Class NSDSystemTableWrite
         <System.Xml.Serialization.XmlElement("N19", Order:=19)> _
         Public Bln_InputPgVisible As Boolean = True
         <System.Xml.Serialization.XmlElement("N20", Order:=20)> _
-        Public Int_HeaderMeisaiStyle As CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Unknown
+        Public Int_HeaderMeisaiStyle As CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Unknown
         <System.Xml.Serialization.XmlElement("N21", Order:=21)> _
         Public Int_FieldNo As Integer = -1
         ''' <summary>
