@@ -35,7 +35,7 @@ Partial Public Class NSDSystemTableWrite
                 ' ClsRef_Info already holds, so pass a fresh info object for each field or earlier
                 ' values carry over into this one.
                 .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
-                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
+                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header
                 .Bln_Move = False           'フィールド移動対象フラグ
                 .Bln_NothingMove = False    '削除フラグなど中には書き込まないが、移動の対象になるフィールド
                 ' Cases are matched by value, not position, so 31 sitting between 6 and 7 makes no
@@ -112,7 +112,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "請求日"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
 
@@ -231,7 +231,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "B欄"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         ' Fields 22, 23 and 24 are the only ones with both flags True. The other
                         ' movable fields (0, 1, 4, 5, 6 and 31) keep Bln_NothingMove False.
@@ -242,7 +242,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "C欄"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True                    '開始終了以外追加処理以外の移動対象
                         .Bln_NothingMove = True             '書き込み対象以外のデータ
@@ -251,7 +251,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "摘要"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True                    '開始終了以外追加処理以外の移動対象
                         .Bln_NothingMove = True             '書き込み対象以外のデータ
@@ -262,42 +262,42 @@ Partial Public Class NSDSystemTableWrite
                         ' Counts 25 and 26 use the Money input string, the same as amounts 27 to
                         ' 30. None of fields 25 to 30 is flagged to move.
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     Case 26
                         StrVal_FieldName = "Str_TeiseiTotalSuu"
                         .Str_Name = "納品訂正合計数"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     Case 27
                         StrVal_FieldName = "Str_TotalGenka"
                         .Str_Name = "合計原価金額"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     Case 28
                         StrVal_FieldName = "Str_TeiseiTotalGenka"
                         .Str_Name = "合計訂正原価金額"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     Case 29
                         StrVal_FieldName = "Str_TotalBaika"
                         .Str_Name = "合計売価金額"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     Case 30
                         StrVal_FieldName = "Str_TeiseiTotalBaika"
                         .Str_Name = "合計訂正売価金額"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     ' Fields 32 to 37 hold three tax slots each, for the cost amount and for the
                     ' retail amount. All of them are read-only, never required, hidden on the
@@ -310,7 +310,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True                                                '編集禁止
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 33
                         StrVal_FieldName = "Str_TaxGenkaKin2"
                         .Str_Name = "原価又は訂正原価金額の外税額2"
@@ -319,7 +319,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True                                                '編集禁止
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 34
                         StrVal_FieldName = "Str_TaxGenkaKin3"
                         .Str_Name = "原価又は訂正原価金額の外税額3"
@@ -328,7 +328,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True                                                '編集禁止
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 35
                         StrVal_FieldName = "Str_TaxBaikaKin1"
                         .Str_Name = "売価金額又は訂正売価金額の外税額1"
@@ -337,7 +337,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True                                                '編集禁止 
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 36
                         StrVal_FieldName = "Str_TaxBaikaKin2"
                         .Str_Name = "売価金額又は訂正売価金額の外税額2"
@@ -346,7 +346,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True                                                '編集禁止 
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 37
                         StrVal_FieldName = "Str_TaxBaikaKin3"
                         .Str_Name = "売価金額又は訂正売価金額の外税額3"
@@ -355,7 +355,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True                                                '編集禁止
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 38						'発行フラグ
                         StrVal_FieldName = "Str_DenpyouPrint"					'発行フラグ（売上伝票番号）
                         .Str_Name = "発行フラグ"								'発行フラグ
@@ -365,7 +365,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True                                                '編集禁止
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     ' Fields 38 to 40 follow the same hidden, read-only, never-required footer
                     ' pattern as the tax fields 32 to 37.
                     Case 39										'伝票の書き込みスタイル
@@ -376,7 +376,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True                                                '編集禁止
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 40					'明細ID
                         StrVal_FieldName = "Int64_MeisaiID"
                         .Str_Name = "明細ID"
@@ -387,7 +387,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True                                                '編集禁止
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 41						'更新日
                         ' Unlike every other case, the name comes from Mdl_Common rather than a
                         ' literal, so changing that shared value renames this field as well.
@@ -398,7 +398,7 @@ Partial Public Class NSDSystemTableWrite
                         ' Hidden like 32 to 40, but neither read-only nor marked Style_FixOFF.
                         ' Those two members therefore keep the values already in ClsRef_Info.
                         .Bln_InputPgVisible = False								'前回値として使用する
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                 End Select
                 ' Also runs for undefined field numbers, writing Nothing into Str_InsideName
                 ' before SetExplanation is called with it.

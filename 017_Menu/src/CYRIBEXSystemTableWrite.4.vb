@@ -25,7 +25,7 @@ Partial Public Class NSDSystemTableWrite
             ' field carry over.
             With ClsRef_Info
                 .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
-                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
+                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header
                 .Bln_Move = False
 
                 .Bln_NothingMove = False
@@ -127,7 +127,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "請求日"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
 
@@ -303,7 +303,7 @@ Partial Public Class NSDSystemTableWrite
 
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
 
@@ -314,7 +314,7 @@ Partial Public Class NSDSystemTableWrite
 
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
 
@@ -327,7 +327,7 @@ Partial Public Class NSDSystemTableWrite
 
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 29
@@ -337,7 +337,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 30
@@ -347,7 +347,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 31
@@ -358,7 +358,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 32
@@ -368,7 +368,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 33
@@ -378,7 +378,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 34
@@ -388,7 +388,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 35
@@ -398,7 +398,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 27
@@ -407,7 +407,7 @@ Partial Public Class NSDSystemTableWrite
 
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
 
@@ -426,7 +426,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                     Case 38
                         Str_InsideField_Name = "Str_TaxGenkaKin2"
@@ -438,7 +438,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                     Case 39
                         Str_InsideField_Name = "Str_TaxGenkaKin3"
@@ -450,7 +450,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                     Case 40
                         Str_InsideField_Name = "Str_TaxBaikaKin1"
@@ -462,7 +462,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                     Case 41
                         Str_InsideField_Name = "Str_TaxBaikaKin2"
@@ -474,7 +474,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                     Case 42
                         Str_InsideField_Name = "Str_TaxBaikaKin3"
@@ -486,7 +486,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                     ' This Case sets neither IME mode nor input string, so both keep whatever
                     ' ClsRef_Info held before the call.
@@ -498,7 +498,7 @@ Partial Public Class NSDSystemTableWrite
 
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 44
                         Str_InsideField_Name = "Int_DenpyouWriteStyle"
                         .Str_Name = "伝票の書き込みスタイル"
@@ -508,7 +508,7 @@ Partial Public Class NSDSystemTableWrite
 
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     ' Like Case 3, this field is hidden and has Bln_CtrlDataInput False.
                     Case 45
                         Str_InsideField_Name = "Int64_MeisaiID"
@@ -519,7 +519,7 @@ Partial Public Class NSDSystemTableWrite
                         .Bln_CtrlDataInput = False
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 46
                         ' The inside name comes from StrPub_Field_Name_DataInputLastDay rather
                         ' than a literal. Changing that shared value changes this field's inside
@@ -531,7 +531,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                 End Select
 

@@ -31,7 +31,7 @@ Partial Public Class NSDSystemTableWrite
                 '内容についての説明
                 '売上伝票ヘッダー部の「移動」のデータの書き込みを行います。
                 '「移動」の場合は、販売情報４から追加情報を得て表示・書き込みを行います。
-                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header '明細ヘッダー　固定
+                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header '明細ヘッダー　固定
                 ' These two flags are reset to False on every call before the Select, so only the
                 ' fields that set them True below get them. Properties such as Int_GroupNo,
                 ' Int_SkipGroupNo, Txt_ReadOnly and Bln_InputPgVisible are not reset here, so a
@@ -116,7 +116,7 @@ Partial Public Class NSDSystemTableWrite
                         ' Field 24 sits among the header cases but overrides the fixed header
                         ' style with the footer style and skip group 3, like the other footer
                         ' fields.
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True         '移動対象
 
@@ -188,7 +188,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "摘要1"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True         '移動対象
                         ' Only the two remarks fields 15 and 16 set Bln_NothingMove to True.
@@ -199,7 +199,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "摘要2"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True         '移動対象
                         .Bln_NothingMove = True
@@ -211,7 +211,7 @@ Partial Public Class NSDSystemTableWrite
                         ' Quantity totals use Number2 input, while the amount totals in fields 19
                         ' to 22 use Money.
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number2
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
                         .Int_SkipGroupNo = 3
 
                     Case 18     '訂正数量合計
@@ -219,7 +219,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "訂正数量合計"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number2
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
                         .Int_SkipGroupNo = 3
 
                     Case 19     '原価金額合計
@@ -227,7 +227,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "金額合計"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
                         .Int_SkipGroupNo = 3
 
                     Case 20     '訂正原価金額合計
@@ -235,7 +235,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "訂正金額合計"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
                         .Int_SkipGroupNo = 3
 
                     Case 21     '売価金額合計
@@ -243,7 +243,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "売価金額合計"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
                         .Int_SkipGroupNo = 3
 
                     Case 22     '訂正売価金額合計
@@ -251,7 +251,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "訂正売価金額合計"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
                         .Int_SkipGroupNo = 3
 
                     Case 23       '受領年月日
@@ -259,7 +259,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "受領年月日"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True         '移動対象
 
@@ -274,7 +274,7 @@ Partial Public Class NSDSystemTableWrite
                         ' style.
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
                     Case 26    '原価又は訂正原価金額の外税額2
                         StrVal_FieldName = "Str_TaxGenkaKin2"
@@ -284,7 +284,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
                     Case 27    '原価又は訂正原価金額の外税額3
                         StrVal_FieldName = "Str_TaxGenkaKin3"
@@ -294,7 +294,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
                     Case 28     '売価金額又は訂正売価金額の外税額1
                         StrVal_FieldName = "Str_TaxBaikaKin1"
@@ -304,7 +304,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
                     Case 29     '売価金額又は訂正売価金額の外税額2
                         StrVal_FieldName = "Str_TaxBaikaKin2"
@@ -314,7 +314,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
                     Case 30    '売価金額又は訂正売価金額の外税額3
                         StrVal_FieldName = "Str_TaxBaikaKin3"
@@ -324,7 +324,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
                     Case 31      '印刷有無
                         StrVal_FieldName = "Str_DenpyouPrint"
@@ -334,7 +334,7 @@ Partial Public Class NSDSystemTableWrite
                         ' ClsRef_Info.
                         .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
                     Case 32      '売上伝票書き込みスタイル
                         StrVal_FieldName = "Int_DenpyouWriteStyle"
@@ -342,7 +342,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
                     Case 33      '明細ID
                         StrVal_FieldName = "Int64_MeisaiID"
@@ -352,7 +352,7 @@ Partial Public Class NSDSystemTableWrite
                         .Bln_CtrlDataInput = False         'NSDコントロール自動入力
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
                     Case 34      '最終更新日
                         ' The name comes from a shared variable rather than a literal, so changing
@@ -362,7 +362,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
                         .Bln_InputPgVisible = False         'プログラムでの表示なし
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer            '明細ヘッダー　固定
 
                     Case Else
                         '何もしません

@@ -25,7 +25,7 @@ Partial Public Class NSDSystemTableWrite
 				' Fields are header text boxes unless their case overrides this. Every footer
 				' field sets Style_Footer itself.
 				.Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
-				.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
+				.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header
 				.Bln_Move = False
 				.Bln_NothingMove = False
 				' Select Case matches on the value, so the order of the Case clauses has no
@@ -92,7 +92,7 @@ Partial Public Class NSDSystemTableWrite
 						.Str_Name = "請求日"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 						.Bln_Move = True
 					Case 6		'Add
@@ -124,7 +124,7 @@ Partial Public Class NSDSystemTableWrite
 						.Str_Name = "摘要"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.On
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 						.Bln_Move = True
 						.Bln_NothingMove = True
@@ -133,21 +133,21 @@ Partial Public Class NSDSystemTableWrite
 						.Str_Name = "合計数量"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 12		'UPD
 						Str_FieldName = "Str_TotalGenka"
 						.Str_Name = "合計金額"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 13		'UPD
 						Str_FieldName = "Str_TotalBaika"
 						.Str_Name = "合計売価金額"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 15		'Add
 						' Cases 15 to 20 are read-only, hidden footer amounts with Style_FixOFF
@@ -160,7 +160,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_ReadOnly = True
 						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 16		'Add
 						Str_FieldName = "Str_TaxGenkaKin2"
 						.Str_Name = "原価又は訂正原価金額の外税額2"
@@ -169,7 +169,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_ReadOnly = True
 						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 17		'Add
 						Str_FieldName = "Str_TaxGenkaKin3"
 						.Str_Name = "原価又は訂正原価金額の外税額3"
@@ -178,7 +178,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_ReadOnly = True
 						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 18		'Add
 						Str_FieldName = "Str_TaxBaikaKin1"
 						.Str_Name = "売価金額又は訂正売価金額の外税額1"
@@ -187,7 +187,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_ReadOnly = True
 						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 19		'Add
 						Str_FieldName = "Str_TaxBaikaKin2"
 						.Str_Name = "売価金額又は訂正売価金額の外税額2"
@@ -196,7 +196,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_ReadOnly = True
 						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 20		'Add
 						Str_FieldName = "Str_TaxBaikaKin3"
 						.Str_Name = "売価金額又は訂正売価金額の外税額3"
@@ -205,7 +205,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_ReadOnly = True
 						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 21		'Add
 						Str_FieldName = "Str_DenpyouPrint"
 						.Str_Name = "発行フラグ"
@@ -214,14 +214,14 @@ Partial Public Class NSDSystemTableWrite
 						' object.
 						.Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 22		'Add
 						Str_FieldName = "Int_DenpyouWriteStyle"
 						.Str_Name = "伝票の書き込みスタイル"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 23		'Add
 						Str_FieldName = "Int64_MeisaiID"
 						.Str_Name = "明細ID"
@@ -229,7 +229,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 						.Bln_CtrlDataInput = False
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 24		'Add
 						' The name is taken from StrPub_Field_Name_DataInputLastDay rather than a
 						' literal, so it follows that value wherever it is set.
@@ -238,7 +238,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 				End Select
 				' This runs for every number, including unmatched ones, so an unmatched number
 				' leaves Str_InsideName as Nothing.
@@ -269,7 +269,7 @@ Partial Public Class NSDSystemTableWrite
 		Try
 			With ClsRef_Info
 				.Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
-				.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
+				.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header
 				.Bln_Move = False
 				.Bln_NothingMove = False
 				Select Case IntVal_FieldNo
@@ -327,7 +327,7 @@ Partial Public Class NSDSystemTableWrite
 						.Str_Name = "請求日"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 						.Bln_Move = True
 					Case 10		'Add
@@ -409,7 +409,7 @@ Partial Public Class NSDSystemTableWrite
 						.Str_Name = "摘要"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.On
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 						.Bln_Move = True
 						.Bln_NothingMove = True
@@ -420,7 +420,7 @@ Partial Public Class NSDSystemTableWrite
                         ' The quantity total uses Number2 here, whereas type C uses Money for the
                         ' same Str_TotalSuu field.
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number2
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 19		'UPD
 						' The footer amount field is Str_TotalKin in this layout and
@@ -430,21 +430,21 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "合計金額"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 20		'UPD
 						Str_FieldName = "Str_JuryoukakuninCode"
                         .Str_Name = "受領確認コード"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 21		'Add
 						Str_FieldName = "Str_JuryoukakuninName"
                         .Str_Name = "受領確認者"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.On
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 23		'Add
 						' Cases 23 to 28 match type C's 15 to 20 by name and settings, shifted by
@@ -457,7 +457,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_ReadOnly = True
 						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 24		'Add
 						Str_FieldName = "Str_TaxGenkaKin2"
                         .Str_Name = "原価又は訂正原価金額の外税額2"
@@ -466,7 +466,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_ReadOnly = True
 						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 25		'Add
 						Str_FieldName = "Str_TaxGenkaKin3"
                         .Str_Name = "原価又は訂正原価金額の外税額3"
@@ -475,7 +475,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_ReadOnly = True
 						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 26		'Add
 						Str_FieldName = "Str_TaxBaikaKin1"
                         .Str_Name = "売価金額又は訂正売価金額の外税額1"
@@ -484,7 +484,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_ReadOnly = True
 						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 27		'Add
 						Str_FieldName = "Str_TaxBaikaKin2"
                         .Str_Name = "売価金額又は訂正売価金額の外税額2"
@@ -493,7 +493,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_ReadOnly = True
 						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 28		'Add
 						Str_FieldName = "Str_TaxBaikaKin3"
                         .Str_Name = "売価金額又は訂正売価金額の外税額3"
@@ -502,7 +502,7 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_ReadOnly = True
 						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 29		'Add
 						' This case repeats the default control kind and sets no IME mode or
 						' input-string type, so those two keep the values already in the passed
@@ -511,14 +511,14 @@ Partial Public Class NSDSystemTableWrite
 						.Str_Name = "発行フラグ"
 						.Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 30		'Add
 						Str_FieldName = "Int_DenpyouWriteStyle"
 						.Str_Name = "伝票の書き込みスタイル"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 31		'Add
 						Str_FieldName = "Int64_MeisaiID"
 						.Str_Name = "明細ID"
@@ -526,14 +526,14 @@ Partial Public Class NSDSystemTableWrite
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 						.Bln_CtrlDataInput = False
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 32		'Add
 						Str_FieldName = StrPub_Field_Name_DataInputLastDay
 						.Str_Name = "更新日"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 				End Select
 				' This runs for every number, including unmatched ones, so an unmatched number
 				' leaves Str_InsideName as Nothing.

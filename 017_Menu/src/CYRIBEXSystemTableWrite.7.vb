@@ -35,7 +35,7 @@ Partial Public Class NSDSystemTableWrite
                 .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                 ' Every footer case below overrides this with Style_Footer. Any case that does not
                 ' is placed in the header.
-                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
+                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header
 
                 ' Only the cases that set Bln_Move to True take part in moving. Bln_NothingMove is
                 ' set to True only in footer cases that also set Bln_Move to True.
@@ -126,7 +126,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
                         ' 請求日 is a date like 年月日, but it is placed in the footer and skip group 3
                         ' rather than the header group.
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                     End With
@@ -176,7 +176,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "送り先・備考"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         ' The footer text fields from 送り先・備考 to 運賃区分, and also 個数, set both
@@ -189,7 +189,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "運送方法"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         .Bln_NothingMove = True
@@ -200,7 +200,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "d欄"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         .Bln_NothingMove = True
@@ -211,7 +211,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "諸掛"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         .Bln_NothingMove = True
@@ -222,7 +222,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "個数"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         .Bln_NothingMove = True
@@ -235,7 +235,7 @@ Partial Public Class NSDSystemTableWrite
                         ' Unlike 個数, 運賃 accepts INPUT_STRING.ALL rather than Number, and its IME
                         ' is off.
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         .Bln_NothingMove = True
@@ -246,7 +246,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "運賃区分"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         .Bln_NothingMove = True
@@ -259,7 +259,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "品代合計"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     End With
                 Case Field_Kind.Str_TotalTax
@@ -268,7 +268,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "消費税等"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     End With
                 Case Field_Kind.Str_Total
@@ -277,7 +277,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "総合計"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     End With
                 ' The six tax amount fields (原価 1 to 3 and 売価 1 to 3) are identical except for
@@ -292,7 +292,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Str_TaxGenkaKin2
                     Str_RetVal = "Str_TaxGenkaKin2"
@@ -303,7 +303,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Str_TaxGenkaKin3
                     Str_RetVal = "Str_TaxGenkaKin3"
@@ -314,7 +314,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Str_TaxBaikaKin1
                     Str_RetVal = "Str_TaxBaikaKin1"
@@ -325,7 +325,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Str_TaxBaikaKin2
                     Str_RetVal = "Str_TaxBaikaKin2"
@@ -336,7 +336,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Str_TaxBaikaKin3
                     Str_RetVal = "Str_TaxBaikaKin3"
@@ -347,7 +347,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_ReadOnly = True
                         .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Str_DenpyouPrint
                     Str_RetVal = "Str_DenpyouPrint"
@@ -358,7 +358,7 @@ Partial Public Class NSDSystemTableWrite
                         ' held.
                         .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Int_DenpyouWriteStyle
                     Str_RetVal = "Int_DenpyouWriteStyle"
@@ -367,7 +367,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Int64_MeisaiID
                     Str_RetVal = "Int64_MeisaiID"
@@ -379,7 +379,7 @@ Partial Public Class NSDSystemTableWrite
                         ' other hidden footer fields, it is not shown on the input screen.
                         .Bln_CtrlDataInput = False
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Date_DataInputLastDay
                     ' This name comes from the shared member StrPub_Field_Name_DataInputLastDay,
@@ -391,7 +391,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
             End Select
 

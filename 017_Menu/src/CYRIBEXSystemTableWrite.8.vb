@@ -18,7 +18,7 @@ Partial Public Class NSDSystemTableWrite
                 ' case only states what differs. A case that sets Bln_Move True overrides the
                 ' False written here.
                 .Int_ControlKind = CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
-                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
+                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai
                 .Bln_Move = False
                 .Bln_NothingMove = False
                 ' There is no Case Else. A field number outside 0 to 22 sets no caption or input
@@ -236,7 +236,7 @@ Partial Public Class NSDSystemTableWrite
                 ' Reset on every call as in the quantity layout. The cases below that set Bln_Move
                 ' or Bln_NothingMove True override these values.
                 .Int_ControlKind = CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
-                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
+                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai
                 .Bln_Move = False
                 .Bln_NothingMove = False
                 ' The cases are listed out of numeric order: 11 and 12 come before 6, and 14 comes

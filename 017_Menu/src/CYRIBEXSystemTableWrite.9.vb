@@ -25,7 +25,7 @@ Partial Public Class NSDSystemTableWrite
                 ' does not assign one of them inherits it, so the result depends on the object
                 ' passed in.
                 .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
-                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
+                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai
                 .Bln_Move = False
                 .Bln_NothingMove = False
 
@@ -266,7 +266,7 @@ Partial Public Class NSDSystemTableWrite
                 ' As in the first layout, only these four properties are reset. Any others not
                 ' assigned in a case keep their incoming values.
                 .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
-                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
+                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai
                 .Bln_Move = False
                 .Bln_NothingMove = False
 
@@ -466,7 +466,7 @@ Partial Public Class NSDSystemTableWrite
                 ' As in the other layouts, only these four properties are reset. Any others not
                 ' assigned in a case keep their incoming values.
                 .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
-                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
+                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai
                 .Bln_Move = False
                 .Bln_NothingMove = False
 

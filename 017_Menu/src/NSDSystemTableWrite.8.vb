@@ -6,7 +6,7 @@ Imports System.Data.SqlTypes
 Imports JBCMSSQL
 Imports SyneLin
 
-Imports SyneLin.NSDControlMove
+Imports Menu.NSDControlMove
 
 Partial Public Class NSDSystemTableWrite
 
