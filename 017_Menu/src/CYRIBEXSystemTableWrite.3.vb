@@ -4,7 +4,7 @@ Option Explicit On
 Imports SyneLin.CYRIBEXConstClass
 Imports System.Data.SqlClient
 
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
     Implements IDisposable
 
 
@@ -19,7 +19,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     '   戻値：フィールド名（物理名）
     '--------------------------------------------------------------------------------
     Private Function GetFieldName_Uriage_Header_Hyakaten01_Info(ByVal IntVal_FieldNo As Integer,
-                                       ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+                                       ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
         ' Stays Nothing when IntVal_FieldNo matches no case, that is anything outside 0 to 41.
         ' That Nothing is then stored in Str_InsideName and returned, so a Nothing return marks a
         ' field number this table does not define.
@@ -34,8 +34,8 @@ Partial Public Class CYRIBEXSystemTableWrite
                 ' link, read-only, visibility, required style, input style) keep whatever
                 ' ClsRef_Info already holds, so pass a fresh info object for each field or earlier
                 ' values carry over into this one.
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
-                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header
                 .Bln_Move = False           'フィールド移動対象フラグ
                 .Bln_NothingMove = False    '削除フラグなど中には書き込まないが、移動の対象になるフィールド
                 ' Cases are matched by value, not position, so 31 sitting between 6 and 7 makes no
@@ -62,7 +62,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' link field 1 of the same table, is read-only and is not flagged to move.
                         .Int_LinkTableNo = 3
                         .Str_LinkFieldNo = Convert.ToInt32(0)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Bln_Move = True
                     Case 2
                         StrVal_FieldName = "Str_CustomerName"
@@ -72,7 +72,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
                         .Int_LinkTableNo = 3                '取引先テーブル
                         .Str_LinkFieldNo = Convert.ToInt32(1)                 '1:得意先名
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Txt_ReadOnly = True                                    'データ読み込み専用
                     Case 3
                         StrVal_FieldName = "Str_DenpyouSubKind"
@@ -112,7 +112,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "請求日"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
 
@@ -210,7 +210,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.TelNo
                         ' This is the only field that sets Int_InputStyle. Every other field
                         ' leaves it at whatever ClsRef_Info already holds.
-                        .Int_InputStyle = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_TEL
+                        .Int_InputStyle = CYRIBEXTextBox.NSD_TEXT_INPUT_STYLE.INPUT_TEL
                         .Int_SkipGroupNo = 1
                     Case 20
                         StrVal_FieldName = "Str_Tantousya"
@@ -231,7 +231,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "B欄"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         ' Fields 22, 23 and 24 are the only ones with both flags True. The other
                         ' movable fields (0, 1, 4, 5, 6 and 31) keep Bln_NothingMove False.
@@ -242,7 +242,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "C欄"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True                    '開始終了以外追加処理以外の移動対象
                         .Bln_NothingMove = True             '書き込み対象以外のデータ
@@ -251,7 +251,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "摘要"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True                    '開始終了以外追加処理以外の移動対象
                         .Bln_NothingMove = True             '書き込み対象以外のデータ
@@ -262,42 +262,42 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' Counts 25 and 26 use the Money input string, the same as amounts 27 to
                         ' 30. None of fields 25 to 30 is flagged to move.
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     Case 26
                         StrVal_FieldName = "Str_TeiseiTotalSuu"
                         .Str_Name = "納品訂正合計数"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     Case 27
                         StrVal_FieldName = "Str_TotalGenka"
                         .Str_Name = "合計原価金額"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     Case 28
                         StrVal_FieldName = "Str_TeiseiTotalGenka"
                         .Str_Name = "合計訂正原価金額"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     Case 29
                         StrVal_FieldName = "Str_TotalBaika"
                         .Str_Name = "合計売価金額"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     Case 30
                         StrVal_FieldName = "Str_TeiseiTotalBaika"
                         .Str_Name = "合計訂正売価金額"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     ' Fields 32 to 37 hold three tax slots each, for the cost amount and for the
                     ' retail amount. All of them are read-only, never required, hidden on the
@@ -308,64 +308,64 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 33
                         StrVal_FieldName = "Str_TaxGenkaKin2"
                         .Str_Name = "原価又は訂正原価金額の外税額2"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 34
                         StrVal_FieldName = "Str_TaxGenkaKin3"
                         .Str_Name = "原価又は訂正原価金額の外税額3"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 35
                         StrVal_FieldName = "Str_TaxBaikaKin1"
                         .Str_Name = "売価金額又は訂正売価金額の外税額1"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True                                                '編集禁止 
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 36
                         StrVal_FieldName = "Str_TaxBaikaKin2"
                         .Str_Name = "売価金額又は訂正売価金額の外税額2"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True                                                '編集禁止 
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 37
                         StrVal_FieldName = "Str_TaxBaikaKin3"
                         .Str_Name = "売価金額又は訂正売価金額の外税額3"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 38						'発行フラグ
                         StrVal_FieldName = "Str_DenpyouPrint"					'発行フラグ（売上伝票番号）
                         .Str_Name = "発行フラグ"								'発行フラグ
-                        .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                        .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     ' Fields 38 to 40 follow the same hidden, read-only, never-required footer
                     ' pattern as the tax fields 32 to 37.
                     Case 39										'伝票の書き込みスタイル
@@ -374,9 +374,9 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 40					'明細ID
                         StrVal_FieldName = "Int64_MeisaiID"
                         .Str_Name = "明細ID"
@@ -385,9 +385,9 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Bln_CtrlDataInput = False                               'コントロールを使わないデータ
                         .Bln_InputPgVisible = False								'前回値として使用する
                         .Txt_ReadOnly = True                                                '編集禁止
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF         '常にOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF         '常にOFF
                         .Bln_InputPgVisible = False                                         '必要な時のみ表示
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 41						'更新日
                         ' Unlike every other case, the name comes from Mdl_Common rather than a
                         ' literal, so changing that shared value renames this field as well.
@@ -398,7 +398,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' Hidden like 32 to 40, but neither read-only nor marked Style_FixOFF.
                         ' Those two members therefore keep the values already in ClsRef_Info.
                         .Bln_InputPgVisible = False								'前回値として使用する
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                 End Select
                 ' Also runs for undefined field numbers, writing Nothing into Str_InsideName
                 ' before SetExplanation is called with it.
