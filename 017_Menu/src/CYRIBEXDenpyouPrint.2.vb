@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports SyneLin
 
-Partial Public Class CYRIBEXDenpyouPrint
+Partial Public Class NSDDenpyouPrint
 	Implements IDisposable
 #Region "プライベート変数"
 #End Region

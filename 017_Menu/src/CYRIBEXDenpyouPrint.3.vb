@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports System.Drawing.Printing
-Partial Public Class CYRIBEXDenpyouPrint
+Partial Public Class NSDDenpyouPrint
 
     Implements IDisposable		'破棄可能にするためInterface（データを破棄するデストラクタのような機能をになう、IFのメソッド）
 

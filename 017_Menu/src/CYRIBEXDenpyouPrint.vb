@@ -1,4 +1,4 @@
-Partial Public Class CYRIBEXDenpyouPrint
+Partial Public Class NSDDenpyouPrint
     Implements IDisposable
 
     Private IntCls_DenpyouKind As Integer = 0                   '伝票種類(CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KINDS)

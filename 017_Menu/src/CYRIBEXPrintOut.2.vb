@@ -5,38 +5,8 @@ Imports System.Drawing.Printing
 Imports System.Drawing.Imaging
 Imports System.Drawing.Text
 
-Partial Public Class CYRIBEXPrintOut : Implements IDisposable
+Partial Public Class NSDPrintOut : Implements IDisposable
 
-    ''' <summary>
-    ''' Its resolution is the reference for scaling colour-toned pictures.
-    ''' </summary>
-    Private Cls_PicBmp As Bitmap
-
-    Private Cls_Font As Font
-    Private IntCls_BackgroundStyle() As CYRIBEXBackgroundStyle
-    Private Cls_LinearGB() As LinearGradientBrush
-    Private Cls_SelectLinearGB() As LinearGradientBrush
-    Private SngCls_GradationAreaY(,) As Single
-    Private SngCls_GradationAreaX(,) As Single
-    Private IntCls_Text_V_State As CYRIBEXTextPositionStyle
-    Private IntCls_Text_H_State As CYRIBEXTextPositionStyle
-    Private BlnCls_DrawStroke As Boolean
-    Private Cls_DrawStrokeColor As Color
-    Private Cls_DrawStrokeColor1 As Color
-    Private Cls_DrawStrokeColor2 As Color
-    Private Cls_DrawStrokeColor3 As Color
-    Private Cls_DrawStrokeColor4 As Color
-    Private Cls_DrawStrokeColor5 As Color
-    Private Cls_DrawStrokeColor6 As Color
-    Private Cls_DrawStrokeColor7 As Color
-    Private Cls_DrawStrokeColor8 As Color
-    Private Cls_DrawStrokeColor9 As Color
-    Private SngCls_DrawStrokeWidth As Single
-    ''' <summary>
-    ''' This is a colour-cycle counter from 0 to 9 that persists across calls. Each stroked draw
-    ''' advances it, and after Cls_DrawStrokeColor9 it returns to 0.
-    ''' </summary>
-    Private IntCls_DrawStrokeColorNo As Single
 
     ''' <summary>
     ''' This draws one caption into Ref_Bmp or onto the print page. It returns True once a Graphics
@@ -242,14 +212,14 @@ Partial Public Class CYRIBEXPrintOut : Implements IDisposable
                         Dim RecF2 As New RectangleF(RecF.X, RecF.Y, RecF.Width, RecF.Height) '描画区域
 
                         Select Case IntCls_Text_V_State
-                            Case CYRIBEXTextPositionStyle.Position_V_CENTER
+                            Case NSDTextPositionStyle.Position_V_CENTER
                                 If RecF.Height > AutoFontStrHeight1 Then
                                     ' This only applies when the box is taller than the text. With
                                     ' box 50 and text 20, Y moves down by 15; otherwise the text
                                     ' stays at the top.
                                     RecF.Y += CSng((RecF.Height - AutoFontStrHeight1) / 2)
                                 End If
-                            Case CYRIBEXTextPositionStyle.Position_V_BOTTOM
+                            Case NSDTextPositionStyle.Position_V_BOTTOM
                                 If RecF.Height > AutoFontStrHeight1 Then
                                     ' Y is assigned, not offset, from the box height, then shifted
                                     ' by the ascent difference between the original and the fitted
@@ -257,7 +227,7 @@ Partial Public Class CYRIBEXPrintOut : Implements IDisposable
                                     ' give Y = 50 - 20 - 3 = 27.
                                     RecF.Y = CSng(RecF.Height - AutoFontStrHeight1 - (FontHeightJikkou1 - FontHeightJikkou2))
                                 End If
-                            Case CYRIBEXTextPositionStyle.Position_V_TOP
+                            Case NSDTextPositionStyle.Position_V_TOP
 
                         End Select
 
@@ -265,18 +235,18 @@ Partial Public Class CYRIBEXPrintOut : Implements IDisposable
                         ' centres, Position_V_BOTTOM right-aligns, and Position_V_TOP leaves the
                         ' text at the left.
                         Select Case IntCls_Text_H_State
-                            Case CYRIBEXTextPositionStyle.Position_V_CENTER
+                            Case NSDTextPositionStyle.Position_V_CENTER
                                 If RecF.Width > AutoFontStrWidth1 Then
                                     ' With width 100 and text 60, the text is moved right by 20.
                                     RecF.X += CSng((RecF.Width - AutoFontStrWidth1) / 2)
                                 End If
-                            Case CYRIBEXTextPositionStyle.Position_V_BOTTOM
+                            Case NSDTextPositionStyle.Position_V_BOTTOM
                                 If RecF.Width > AutoFontStrWidth1 Then
                                     ' X is assigned from the box width. For example, width 100 and
                                     ' text 60 give X = 40.
                                     RecF.X = CSng(RecF.Width - AutoFontStrWidth1)
                                 End If
-                            Case CYRIBEXTextPositionStyle.Position_V_TOP
+                            Case NSDTextPositionStyle.Position_V_TOP
 
                         End Select
 
@@ -301,25 +271,25 @@ Partial Public Class CYRIBEXPrintOut : Implements IDisposable
                                     '背景の描画オプションの設定が通常の場合
 
                                     Select Case IntCls_BackgroundStyle(0)
-                                        Case CYRIBEXBackgroundStyle.Normal
+                                        Case NSDBackgroundStyle.Normal
                                             Using Brush As New SolidBrush(Val_Color)
                                                 '前景色の描画
                                                 Clg.FillPath(Brush, GP)
                                             End Using
-                                        Case CYRIBEXBackgroundStyle.Gradation
-                                            SetGradationBrush(CYRIBEXBorderKind.Origin, RecF)
+                                        Case NSDBackgroundStyle.Gradation
+                                            SetGradationBrush(NSDBorderKind.Origin, RecF)
                                             '前景色の描画
                                             Clg.FillPath(Cls_LinearGB(0), GP)
-                                        Case CYRIBEXBackgroundStyle.Gradation_SelectArea
+                                        Case NSDBackgroundStyle.Gradation_SelectArea
                                             ' Row 0 holds the start and row 1 the end of the
                                             ' gradient area, for example X 10 to 110 giving a
                                             ' width of 100. The path is already built, so moving
                                             ' RecF only affects the brush.
-                                            RecF.X = SngCls_GradationAreaX(0, CYRIBEXBorderKind.Origin)
-                                            RecF.Y = SngCls_GradationAreaY(0, CYRIBEXBorderKind.Origin)
-                                            RecF.Width = SngCls_GradationAreaX(1, CYRIBEXBorderKind.Origin) - SngCls_GradationAreaX(0, CYRIBEXBorderKind.Origin)
-                                            RecF.Height = SngCls_GradationAreaY(1, CYRIBEXBorderKind.Origin) - SngCls_GradationAreaY(0, CYRIBEXBorderKind.Origin)
-                                            SetSelectAreaGradationBrush(CYRIBEXBorderKind.Origin, RecF)
+                                            RecF.X = SngCls_GradationAreaX(0, NSDBorderKind.Origin)
+                                            RecF.Y = SngCls_GradationAreaY(0, NSDBorderKind.Origin)
+                                            RecF.Width = SngCls_GradationAreaX(1, NSDBorderKind.Origin) - SngCls_GradationAreaX(0, NSDBorderKind.Origin)
+                                            RecF.Height = SngCls_GradationAreaY(1, NSDBorderKind.Origin) - SngCls_GradationAreaY(0, NSDBorderKind.Origin)
+                                            SetSelectAreaGradationBrush(NSDBorderKind.Origin, RecF)
                                             '前景色の描画
                                             Clg.FillPath(Cls_SelectLinearGB(0), GP)
                                     End Select
@@ -351,27 +321,27 @@ Partial Public Class CYRIBEXPrintOut : Implements IDisposable
                                 If String.IsNullOrEmpty(StrVal_FileName2) Then
 
                                     Select Case IntCls_BackgroundStyle(1)
-                                        Case CYRIBEXBackgroundStyle.Normal
+                                        Case NSDBackgroundStyle.Normal
                                             Using Pen As New Pen(Val_BorderColor, PenLineWith)
                                                 '枠線の描画
                                                 Clg.DrawPath(Pen, GP)
                                             End Using
-                                        Case CYRIBEXBackgroundStyle.Gradation
+                                        Case NSDBackgroundStyle.Gradation
                                             ' If the fill used Gradation_SelectArea, RecF already
                                             ' holds the fill's gradient area here rather than the
                                             ' text box.
-                                            SetGradationBrush(CYRIBEXBorderKind.Border, RecF)
-                                            Using Pen As New Pen(Cls_LinearGB(CYRIBEXBorderKind.Border), PenLineWith)
+                                            SetGradationBrush(NSDBorderKind.Border, RecF)
+                                            Using Pen As New Pen(Cls_LinearGB(NSDBorderKind.Border), PenLineWith)
                                                 '枠線の描画
                                                 Clg.DrawPath(Pen, GP)
                                             End Using
-                                        Case CYRIBEXBackgroundStyle.Gradation_SelectArea
-                                            RecF.X = SngCls_GradationAreaX(0, CYRIBEXBorderKind.Border)
-                                            RecF.Y = SngCls_GradationAreaY(0, CYRIBEXBorderKind.Border)
-                                            RecF.Width = SngCls_GradationAreaX(1, CYRIBEXBorderKind.Border) - SngCls_GradationAreaX(0, CYRIBEXBorderKind.Border)
-                                            RecF.Height = SngCls_GradationAreaY(1, CYRIBEXBorderKind.Border) - SngCls_GradationAreaY(0, CYRIBEXBorderKind.Border)
-                                            SetSelectAreaGradationBrush(CYRIBEXBorderKind.Border, RecF)
-                                            Using Pen As New Pen(Cls_SelectLinearGB(CYRIBEXBorderKind.Border), PenLineWith)
+                                        Case NSDBackgroundStyle.Gradation_SelectArea
+                                            RecF.X = SngCls_GradationAreaX(0, NSDBorderKind.Border)
+                                            RecF.Y = SngCls_GradationAreaY(0, NSDBorderKind.Border)
+                                            RecF.Width = SngCls_GradationAreaX(1, NSDBorderKind.Border) - SngCls_GradationAreaX(0, NSDBorderKind.Border)
+                                            RecF.Height = SngCls_GradationAreaY(1, NSDBorderKind.Border) - SngCls_GradationAreaY(0, NSDBorderKind.Border)
+                                            SetSelectAreaGradationBrush(NSDBorderKind.Border, RecF)
+                                            Using Pen As New Pen(Cls_SelectLinearGB(NSDBorderKind.Border), PenLineWith)
                                                 '枠線の描画
                                                 Clg.DrawPath(Pen, GP)
                                             End Using
@@ -397,21 +367,21 @@ Partial Public Class CYRIBEXPrintOut : Implements IDisposable
                             If String.IsNullOrEmpty(StrVal_FileName1) Then
 
                                 Select Case IntCls_BackgroundStyle(0)
-                                    Case CYRIBEXBackgroundStyle.Normal
+                                    Case NSDBackgroundStyle.Normal
                                         '通常の描画オプションの設定が通常の場合
                                         Using Brush As New SolidBrush(Val_Color)
                                             Clg.DrawString(StrVal_Text, Font1, Brush, RecF, Format1) '文字の描画
                                         End Using
-                                    Case CYRIBEXBackgroundStyle.Gradation
-                                        SetGradationBrush(CYRIBEXBorderKind.Origin, RecF)
-                                        Clg.DrawString(StrVal_Text, Font1, Cls_LinearGB(CYRIBEXBorderKind.Origin), RecF, Format1) '文字の描画
-                                    Case CYRIBEXBackgroundStyle.Gradation_SelectArea
-                                        RecF.X = SngCls_GradationAreaX(0, CYRIBEXBorderKind.Origin)
-                                        RecF.Y = SngCls_GradationAreaY(0, CYRIBEXBorderKind.Origin)
-                                        RecF.Width = SngCls_GradationAreaX(1, CYRIBEXBorderKind.Origin) - SngCls_GradationAreaX(0, CYRIBEXBorderKind.Origin)
-                                        RecF.Height = SngCls_GradationAreaY(1, CYRIBEXBorderKind.Origin) - SngCls_GradationAreaY(0, CYRIBEXBorderKind.Origin)
-                                        SetSelectAreaGradationBrush(CYRIBEXBorderKind.Origin, RecF)
-                                        Clg.DrawString(StrVal_Text, Font1, Cls_SelectLinearGB(CYRIBEXBorderKind.Origin), RecF, Format1) '文字の描画
+                                    Case NSDBackgroundStyle.Gradation
+                                        SetGradationBrush(NSDBorderKind.Origin, RecF)
+                                        Clg.DrawString(StrVal_Text, Font1, Cls_LinearGB(NSDBorderKind.Origin), RecF, Format1) '文字の描画
+                                    Case NSDBackgroundStyle.Gradation_SelectArea
+                                        RecF.X = SngCls_GradationAreaX(0, NSDBorderKind.Origin)
+                                        RecF.Y = SngCls_GradationAreaY(0, NSDBorderKind.Origin)
+                                        RecF.Width = SngCls_GradationAreaX(1, NSDBorderKind.Origin) - SngCls_GradationAreaX(0, NSDBorderKind.Origin)
+                                        RecF.Height = SngCls_GradationAreaY(1, NSDBorderKind.Origin) - SngCls_GradationAreaY(0, NSDBorderKind.Origin)
+                                        SetSelectAreaGradationBrush(NSDBorderKind.Origin, RecF)
+                                        Clg.DrawString(StrVal_Text, Font1, Cls_SelectLinearGB(NSDBorderKind.Origin), RecF, Format1) '文字の描画
                                 End Select
 
                             Else
@@ -627,7 +597,7 @@ Partial Public Class CYRIBEXPrintOut : Implements IDisposable
                                          , ByVal Val_TextRenderingHint As TextRenderingHint _
                                          , Optional ByVal SngVal_AddHoseiValue_Width As Single = 1 _
                                          , Optional ByVal SngVal_AddHoseiValue_Height As Single = 1 _
-                                         , Optional ByVal IntVal_HeightStyle As CYRIBEXTextHeightStyle = CYRIBEXTextHeightStyle.Style_GetHeight _
+                                         , Optional ByVal IntVal_HeightStyle As NSDTextHeightStyle = NSDTextHeightStyle.Style_GetHeight _
                                          ) As Boolean
         '文字列の出力幅と高さを取得
         Dim BlnRtnVal As Boolean = False
@@ -654,11 +624,11 @@ Partial Public Class CYRIBEXPrintOut : Implements IDisposable
                 ' gives the GDI+ layout height. Any other value leaves the incoming SngRef_Height
                 ' and only adds the margin.
                 Select Case IntVal_HeightStyle
-                    Case CYRIBEXTextHeightStyle.Style_GetHeight
+                    Case NSDTextHeightStyle.Style_GetHeight
                         Dim Gyosu As Integer = StrVal_Text.Replace(ControlChars.CrLf, vbLf).Replace(ControlChars.Cr, ControlChars.Lf).Split(ControlChars.Lf).Length
                         Dim FontHeight As Single = Cls_Font.GetHeight(Clg)
                         SngRef_Height = FontHeight * Gyosu
-                    Case CYRIBEXTextHeightStyle.Style_MeasureStringHeight
+                    Case NSDTextHeightStyle.Style_MeasureStringHeight
                         SngRef_Height = Clg.MeasureString(StrVal_Text, Cls_Font).Height
                 End Select
                 '高さに余裕を持たせるため１ポイント伸ばしておく
@@ -757,7 +727,7 @@ Partial Public Class CYRIBEXPrintOut : Implements IDisposable
                                         , ByVal Val_TextRenderingHint As TextRenderingHint _
                                         , ByRef Ref_Bmp As Bitmap _
                                         , ByVal StrVal_FileName1 As String _
-                                        , Optional ByVal IntVal_ColorToneStyle As CYRIBEXColorTone = CYRIBEXColorTone.Normal _
+                                        , Optional ByVal IntVal_ColorToneStyle As NSDColorTone = NSDColorTone.Normal _
                                         , Optional ByVal Val_Ia As ImageAttributes = Nothing _
                                         ) As Boolean
         'クリッピングされた文字を描画
@@ -836,7 +806,7 @@ Partial Public Class CYRIBEXPrintOut : Implements IDisposable
 
 
                                     Select Case IntVal_ColorToneStyle
-                                        Case CYRIBEXColorTone.Normal
+                                        Case NSDColorTone.Normal
                                             ' With Normal, Val_Ia is applied as given, at the
                                             ' picture's pixel size and without DPI scaling.
                                             If Val_Ia Is Nothing Then

@@ -2,7 +2,7 @@ Option Explicit On
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Printing
 
-Partial Public Class CYRIBEXPrintOut
+Partial Public Class NSDPrintOut
     Implements IDisposable
 
 #Region "印刷実行（ビットマップへのテキスト印刷）"

@@ -8,13 +8,12 @@ Imports CYRIBEXPrintOut
 Imports CYRIBEXPrinterPrintInfo
 Imports SyneLin.DataConnect
 
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 
 #Region "○ 百貨店印字クラス"
-    Partial Public Class CYRIBEXSeikyu_Hyakaten01
+    Partial Public Class NSDSeikyu_Hyakaten01
         Implements IDisposable
-        Private Cls_SPrint As CYRIBEX_SeikyuPrint
 #Region "ラインイメージ定数"
         ''' <summary>
         ''' Fills ClsRef_LEntryItems with the fixed rules, boxes and shaded cells of the invoice.

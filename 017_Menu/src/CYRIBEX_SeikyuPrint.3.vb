@@ -3,10 +3,10 @@ Option Explicit On
 Imports CYRIBEXClass
 Imports System.Drawing.Drawing2D
 
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 
-    Partial Public Class CYRIBEXSeikyu_Kashi
+    Partial Public Class NSDSeikyu_Kashi
         Implements IDisposable
 
 

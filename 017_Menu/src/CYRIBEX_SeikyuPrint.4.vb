@@ -5,10 +5,10 @@ Option Explicit On
 Imports CYRIBEXClass
 Imports CYRIBEXPrinterPrintInfo
 
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 
-    Partial Class CYRIBEXSeikyu_Kashi
+    Partial Class NSDSeikyu_Kashi
         Implements IDisposable
 
 #Region "初期化"
@@ -148,7 +148,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
     ''' 行細印刷内付替伝票級
     ''' </summary>
     ''' <remarks></remarks>
-    Partial Class CYRIBEXSeikyu_Gyousai
+    Partial Class NSDSeikyu_Gyousai
         Implements IDisposable
 
         Private Const StrCstCls_MyName As String = "Gyousai"

@@ -4,10 +4,10 @@ Option Explicit On
 Imports System.Drawing.Printing
 Imports System.Drawing
 Imports CYRIBEXClass
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 
-    Partial Public Class CYRIBEXSeikyu_Gyousai
+    Partial Public Class NSDSeikyu_Gyousai
         Implements IDisposable
 #Region "--- 一頁目　頁計部分 ---"
         ''' <summary>
@@ -124,7 +124,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
     ''' 請求書(明細行綴り)用印刷クラス
     ''' </summary>
     ''' <remarks></remarks>
-    Partial Public Class CYRIBEXSeikyu_TypeC : Implements IDisposable
+    Partial Public Class NSDSeikyu_TypeC : Implements IDisposable
 #Region "クラス定数設定"
         Const StrCstCls_MyName As String = "TypeC"
         Dim Cls_SPrint As CYRIBEX_SeikyuPrint = Nothing

@@ -5,14 +5,14 @@ Imports SyneLin
 Imports CYRIBEXClass
 Imports Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintData_SouceDataStyle
 
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 	
 	''' <summary>
 	''' CYRIBEXSeikyu_TypeC クラス
 	''' </summary>
 	''' <remarks></remarks>
-	Partial Public Class CYRIBEXSeikyu_TypeC
+	Partial Public Class NSDSeikyu_TypeC
         Implements IDisposable
 
         '================================================================================
@@ -67,12 +67,12 @@ Partial Public Class CYRIBEX_SeikyuPrint
             Try
 
                 '初期処理
-                ReDim ClsRef_Info.Meisai_EntryItems(CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeC.CYRIBEX_Meisai_Index.MaxIndex, CYRIBEX_SeikyuPrint.CYRIBEX_Item_Index2Style.MaxIndex)  '明細項目定義配列をインスタンス化
-                ReDim ClsRef_Info.Int_MeisaiItemsStyle(CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeC.CYRIBEX_Meisai_Index.MaxIndex)            '明細項目配列をインスタンス化
+                ReDim ClsRef_Info.Meisai_EntryItems(CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.CYRIBEX_Meisai_Index.MaxIndex, CYRIBEX_SeikyuPrint.CYRIBEX_Item_Index2Style.MaxIndex)  '明細項目定義配列をインスタンス化
+                ReDim ClsRef_Info.Int_MeisaiItemsStyle(CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.CYRIBEX_Meisai_Index.MaxIndex)            '明細項目配列をインスタンス化
 
                 ' Typed as the enum so the Case labels compare directly. Option Strict Off lets
                 ' the loop start from the integer 0.
-                Dim InxItem As CYRIBEXSeikyu_TypeC.CYRIBEX_Meisai_Index         '明細項目
+                Dim InxItem As NSDSeikyu_TypeC.CYRIBEX_Meisai_Index         '明細項目
                 Dim InxItemStyle As CYRIBEX_SeikyuPrint.CYRIBEX_Item_Index2Style    '項目内部位置
 
                 ' Rows are taken from the array bound, not the enum, so the loop always matches
@@ -763,20 +763,17 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
     End Class
 
-    Partial Public Class CYRIBEXSeikyu_TypeE
+    Partial Public Class NSDSeikyu_TypeE
         Implements IDisposable
 
         '================================================================================
         '   クラス内変数宣言
         '================================================================================
-        Private Cls_SPrint As CYRIBEX_SeikyuPrint
-        Private Cls_OneDate As CYRIBEXDate
         Private Cls_CYRIBEXString As CYRIBEXClass.CYRIBEX_StringInfo
 
         '================================================================================
         '   クラス定数宣言
         '================================================================================
-        Private Const StrCstCls_MyName As String = "TypeE"
     End Class
 
 End Class

@@ -5,7 +5,7 @@ Imports System.Drawing.Font
 Imports System.Drawing.Drawing2D
 Imports Menu.CYRIBEXClass
 
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 
 
@@ -14,7 +14,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
     '////////////////////////////////////////////////////////////////////
 
 
-    Partial Public Class CYRIBEXSeikyu_TypeE
+    Partial Public Class NSDSeikyu_TypeE
         Implements IDisposable
 
         '//明細欄のインデックス列挙体
@@ -199,7 +199,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
     '
     '
     '************************************************************************************************
-    Public Partial Class CYRIBEXSeikyu_Sports
+    Public Partial Class NSDSeikyu_Sports
         Implements IDisposable
 
         Private Const StrCstCls_MyName As String = "Sport"

@@ -1,14 +1,9 @@
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
   Implements IDisposable
 
-  Partial Public Class CYRIBEXSeikyu_Turnaround
+  Partial Public Class NSDSeikyu_Turnaround
     Implements IDisposable
 
-    ''' <summary>
-    ''' Must be assigned before Init_Meisai runs, because every cell takes its font from StdFont
-    ''' on this object.
-    ''' </summary>
-    Private Cls_SPrint As CYRIBEX_SeikyuPrint
 
     ''' <summary>
     ''' Builds the caption cell and the data cell for every detail item: whether it prints, where,

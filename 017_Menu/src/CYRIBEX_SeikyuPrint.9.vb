@@ -1,9 +1,9 @@
 Imports CYRIBEXPrinterPrintInfo
 Imports CYRIBEXClass
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 
-    Partial Public Class CYRIBEXSeikyu_Turnaround
+    Partial Public Class NSDSeikyu_Turnaround
         Implements IDisposable
 
         ''' <summary>

@@ -1,6 +1,6 @@
 Imports SyneLin.CYRIBEXPrinterPrintInfo
 
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 
     ''' <summary>印刷 HTML色用の色クラス</summary>
@@ -8,7 +8,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
     ''' <summary>フォント定型クラス</summary>
     ''' <remarks>フォントは定型を使用する</remarks>
-    Private Cls_StdFont As CYRIBEXSeikyu_Std_Font = Nothing
+    Private Cls_StdFont As NSDSeikyu_Std_Font = Nothing
 
     ''' <summary>
     ''' The fields are always Nothing when the constructor runs, so both objects are created on
@@ -23,7 +23,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
             If Cls_StdFont Is Nothing Then
                 ' Init_MyCompany reads fonts from this object, so it has to exist before that
                 ' method is called.
-                Cls_StdFont = New CYRIBEXSeikyu_Std_Font
+                Cls_StdFont = New NSDSeikyu_Std_Font
             End If
         Catch ex As Exception
 
@@ -55,7 +55,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
     ''' <summary>
     ''' 定型フォントクラス
     ''' </summary>
-    Public ReadOnly Property StdFont() As CYRIBEXSeikyu_Std_Font
+    Public ReadOnly Property StdFont() As NSDSeikyu_Std_Font
         Get
             ' Returns Nothing if construction failed or after Dispose. Callers get the shared
             ' instance, not a copy.

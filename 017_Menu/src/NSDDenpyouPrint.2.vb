@@ -5,11 +5,6 @@ Imports System.Drawing.Printing
 
 Partial Public Class NSDDenpyouPrint : Implements IDisposable
 
-    Private IntCls_DenpyouKind As Integer                                     '伝票の種類 NSD_DenPrintKindIndex
-    Private IntCls_PrintPageNo As Integer                                     '連続印刷で現在印刷しているページ数
-
-    Private Cls_CustomerFileInfo As NSDDataFile.NSD_DataFileInfo              '顧客ファイル情報
-    Private Cls_GoodsFileInfo As NSDDataFile.NSD_DataFileInfo                 '製品ファイル情報
 
     '-----------------------------------------------------------------------------***
     '-機能         : 請求書の各ページの合計を設定します

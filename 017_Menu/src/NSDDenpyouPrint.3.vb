@@ -1,10 +1,5 @@
 Partial Public Class NSDDenpyouPrint
     Implements IDisposable
-    ''' <summary>
-    ''' Starting vertical offset for every entry in both methods. PrintSeikyuItem also adds it to
-    ''' the offset of the linked ruled lines.
-    ''' </summary>
-    Private IntCls_All_Hosei_Y As Integer
 
     ''' <summary>
     ''' Prints one layout item once per entry of Str_PrintData, each entry shifted from the last by

@@ -8,7 +8,6 @@ Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
     Partial Public Class NSDSeikyu_Sports
         Implements IDisposable
-        Private Cls_SPrint As NSD_SeikyuPrint
         ''' <summary>
         ''' Builds the detail grid: one row per NSD_Meisai_Index member, each with a title item at Y
         ''' 22.35 and a data item at Y 23.6, except where noted. An exception is caught and dropped,

@@ -20,11 +20,6 @@ Partial Public Class NSD_SeikyuPrint
   Partial Public Class NSDSeikyu_Gyousai
     Implements System.IDisposable
 
-    ''' <summary>
-    ''' Cls_SPrint must be assigned before Init_Meisai runs, because every font below is taken
-    ''' from its StdFont.
-    ''' </summary>
-    Private Cls_SPrint As NSD_SeikyuPrint
 
     ''' <summary>
     ''' Rebuilds the whole detail-line layout of ClsRef_Info: one title item and one data item per

@@ -4,8 +4,6 @@ Imports System.Drawing.Printing
 Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposable)
     Implements IDisposable
 
-    Private Cls_HColor As NSDHtmlColor
-    Private Cls_StdFont As NSD_SeikyuPrint.NSDSeikyu_Std_Font
 
     ''' <summary>
     ''' Builds the default customer address block: zip, address, name and customer number, each with

@@ -508,10 +508,7 @@ Partial Public Class NSD_SeikyuPrint
 
     Partial Public Class NSDSeikyu_Kashi
         Implements IDisposable
-        Private Const StrCstCls_MyName As String = "Kashi"
         'Disposable変数の定義------------------------------------------------------------------------------------------------------------------------
-        Private Cls_SPrint As NSD_SeikyuPrint                                   '印刷クラス
-        Private Cls_OneDate As NSDDate                                          '日付クラス
         Private Cls_NSDString As NSDClass.NSD_StringInfo                        '文字列クラス
     End Class
 End Class
