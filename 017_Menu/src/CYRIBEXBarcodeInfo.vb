@@ -188,15 +188,15 @@ Public Class CYRIBEXBarcodeInfo
         <XmlElement("BK")> _
         Public IntCls_BarcodeKind As CYRIBEX_BARCODE_KIND
         <XmlElement("B_NW7")> _
-        Public Cls_PrintInfo_NW7 As CYRIBEXCodabar.CYRIBEX_CODARBAR_INFO
+        Public Cls_PrintInfo_NW7 As CYRIBEXCodabar.NSD_CODARBAR_INFO
         <XmlElement("B_Code39")> _
         Public Cls_PrintInfo_Code39 As CYRIBEXCode39.CYRIBEX_CODE39_INFO
         <XmlElement("B_Code128")> _
-        Public Cls_PrintInfo_Code128 As CYRIBEXCode128.CYRIBEX_CODE128_INFO
+        Public Cls_PrintInfo_Code128 As CYRIBEXCode128.NSD_CODE128_INFO
         <XmlElement("B_JAN")> _
         Public Cls_PrintInfo_JAN As CYRIBEXCodeJAN.CYRIBEX_CODE_JAN_INFO
         <XmlElement("B_UPC")> _
-        Public Cls_PrintInfo_UPC As CYRIBEXCodeUPC.CYRIBEX_CODE_UPC_INFO
+        Public Cls_PrintInfo_UPC As CYRIBEXCodeUPC.NSD_CODE_UPC_INFO
         <XmlElement("B_ITF")> _
         Public Cls_PrintInfo_ITF As CYRIBEXCodeITF.CYRIBEX_CODE_ITF_INFO
         <XmlElement("B_Code25")> _
@@ -244,15 +244,15 @@ Public Class CYRIBEXBarcodeInfo
                 '渡されたKindによってメンバクラスに取り込みます。
                 Select Case IntCls_BarcodeKind
                     Case CYRIBEX_BARCODE_KIND.CODE_NW7
-                        Cls_PrintInfo_NW7 = New CYRIBEXCodabar.CYRIBEX_CODARBAR_INFO
+                        Cls_PrintInfo_NW7 = New CYRIBEXCodabar.NSD_CODARBAR_INFO
                     Case CYRIBEX_BARCODE_KIND.CODE_CODE39
                         Cls_PrintInfo_Code39 = New CYRIBEXCode39.CYRIBEX_CODE39_INFO
                     Case CYRIBEX_BARCODE_KIND.CODE_CODE128
-                        Cls_PrintInfo_Code128 = New CYRIBEXCode128.CYRIBEX_CODE128_INFO
+                        Cls_PrintInfo_Code128 = New CYRIBEXCode128.NSD_CODE128_INFO
                     Case CYRIBEX_BARCODE_KIND.CODE_JAN
                         Cls_PrintInfo_JAN = New CYRIBEXCodeJAN.CYRIBEX_CODE_JAN_INFO
                     Case CYRIBEX_BARCODE_KIND.CODE_UPC
-                        Cls_PrintInfo_UPC = New CYRIBEXCodeUPC.CYRIBEX_CODE_UPC_INFO
+                        Cls_PrintInfo_UPC = New CYRIBEXCodeUPC.NSD_CODE_UPC_INFO
                     Case CYRIBEX_BARCODE_KIND.CODE_ITF
                         Cls_PrintInfo_ITF = New CYRIBEXCodeITF.CYRIBEX_CODE_ITF_INFO
                     Case CYRIBEX_BARCODE_KIND.CODE_CODE25

@@ -17,7 +17,7 @@ Partial Public Class NSDDenpyouPrint
 	'戻り値　　　　　:True - 正常終了, False - 異常終了
 	'備考　　　　　　:
 	'**********************************************************************************
-    Public Function Set_Print_Seikyuusyo_Sample(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo, ByVal IntVal_ItemStyle As CYRIBEX_Seikyu_PrintItem_Style, ByVal IntVal_PageNo As Integer) As Boolean
+    Public Function Set_Print_Seikyuusyo_Sample(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo, ByVal IntVal_ItemStyle As NSD_Seikyu_PrintItem_Style, ByVal IntVal_PageNo As Integer) As Boolean
         ' The result stays False unless the end of the branch below is reached. A sample program
         ' run outside preview mode fills nothing and returns False. Any exception is caught and
         ' also returns False, with rows up to that point already filled.
@@ -32,11 +32,11 @@ Partial Public Class NSDDenpyouPrint
                 Dim ArrClsPPI_Item_Info(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo = Nothing                 'アイテム情報の配列
                 'アイテムの複数指定を認める                 
                 Select Case IntVal_ItemStyle
-                    Case Is = CYRIBEX_Seikyu_PrintItem_Style.Style_MyCompany                                           '自社情報
+                    Case Is = NSD_Seikyu_PrintItem_Style.Style_MyCompany                                           '自社情報
                         ArrClsPPI_Item_Info = ClsRef_SeikyuLayoutInfo.MyCompany_EntryItems
-                    Case Is = CYRIBEX_Seikyu_PrintItem_Style.Style_Customer                                            '顧客情報 
+                    Case Is = NSD_Seikyu_PrintItem_Style.Style_Customer                                            '顧客情報 
                         ArrClsPPI_Item_Info = ClsRef_SeikyuLayoutInfo.CustomerAddress_EntryItems
-                    Case Is = CYRIBEX_Seikyu_PrintItem_Style.Style_SeikyuMoney                                         '請求金額
+                    Case Is = NSD_Seikyu_PrintItem_Style.Style_SeikyuMoney                                         '請求金額
                         ArrClsPPI_Item_Info = ClsRef_SeikyuLayoutInfo.SeikyuMoney_EntryItems
                         ' The amounts object is created only once and then kept in the class
                         ' field, so its amounts carry over between calls. Page 2, and any page
@@ -129,9 +129,9 @@ Partial Public Class NSDDenpyouPrint
                         ' values. It runs before the loop below writes the print data of these
                         ' rows.
                         Set_Print_Seikyuusyo_SeikyuMoney_State(ClsRef_SeikyuLayoutInfo, ArrClsPPI_Item_Info)
-                    Case Is = CYRIBEX_Seikyu_PrintItem_Style.Style_Meisai                                              '明細
+                    Case Is = NSD_Seikyu_PrintItem_Style.Style_Meisai                                              '明細
                         ArrClsPPI_Item_Info = ClsRef_SeikyuLayoutInfo.Meisai_EntryItems
-                    Case Is = CYRIBEX_Seikyu_PrintItem_Style.Style_PageTotal                                           'ページ計(前月繰越金額等)
+                    Case Is = NSD_Seikyu_PrintItem_Style.Style_PageTotal                                           'ページ計(前月繰越金額等)
                         ArrClsPPI_Item_Info = ClsRef_SeikyuLayoutInfo.PageTotal_EntryItems
                 End Select
 
@@ -148,7 +148,7 @@ Partial Public Class NSDDenpyouPrint
                 For I As Integer = 0 To UBound(ArrClsPPI_Item_Info)
                     Select Case IntVal_ItemStyle
                         '自社
-                        Case Is = CYRIBEX_Seikyu_PrintItem_Style.Style_MyCompany
+                        Case Is = NSD_Seikyu_PrintItem_Style.Style_MyCompany
                             Dim [ENum] As CYRIBEX_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index = CType(I, CYRIBEX_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index)
                             Select Case ([ENum])
                                 Case Is = CYRIBEX_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.Index_PrintSimeDay
@@ -165,7 +165,7 @@ Partial Public Class NSDDenpyouPrint
                             End Select
 
                             '顧客
-                        Case Is = CYRIBEX_Seikyu_PrintItem_Style.Style_Customer
+                        Case Is = NSD_Seikyu_PrintItem_Style.Style_Customer
                             Dim [ENum] As CYRIBEX_SeikyuPrint.CYRIBEX_Customer_Index = CType(I, CYRIBEX_SeikyuPrint.CYRIBEX_Customer_Index)
                             Select Case ([ENum])
                                 Case Is = CYRIBEX_SeikyuPrint.CYRIBEX_Customer_Index.Index_ZipCode
@@ -181,7 +181,7 @@ Partial Public Class NSDDenpyouPrint
                             End Select
 
                             '請求金額等
-                        Case Is = CYRIBEX_Seikyu_PrintItem_Style.Style_SeikyuMoney
+                        Case Is = NSD_Seikyu_PrintItem_Style.Style_SeikyuMoney
                             Dim [ENum] As CYRIBEX_SeikyuPrint.CYRIBEX_SeikyuMoney_Index = CType(I, CYRIBEX_SeikyuPrint.CYRIBEX_SeikyuMoney_Index)
                             Select Case ([ENum])
                                 Case Is = CYRIBEX_SeikyuPrint.CYRIBEX_SeikyuMoney_Index.Index_BeforeSeikyuMoney           '前月請求額
@@ -226,11 +226,11 @@ Partial Public Class NSDDenpyouPrint
                                     ArrClsPPI_Item_Info(I, 1).Str_PrintData(0) = Cls_New_Tbl_Saiken.Int_UriageTax3.ToString
                             End Select
                             '明細
-                        Case Is = CYRIBEX_Seikyu_PrintItem_Style.Style_Meisai
+                        Case Is = NSD_Seikyu_PrintItem_Style.Style_Meisai
                             ArrClsPPI_Item_Info = ClsRef_SeikyuLayoutInfo.Meisai_EntryItems
 
                             'ページ計
-                        Case Is = CYRIBEX_Seikyu_PrintItem_Style.Style_PageTotal
+                        Case Is = NSD_Seikyu_PrintItem_Style.Style_PageTotal
                             Dim [ENum] As CYRIBEX_SeikyuPrint.CYRIBEX_PageTotal_Index = CType(I, CYRIBEX_SeikyuPrint.CYRIBEX_PageTotal_Index)
                             Select Case ([ENum])
                                 ' Only the first page-total row is filled, from its sample check
@@ -265,7 +265,7 @@ Partial Public Class NSDDenpyouPrint
 	'戻り値　　　　　:True - 正常終了, False - 異常終了
 	'備考　　　　　　:
 	'**********************************************************************************
-	Public Function Set_Print_Seikyuusyo_MyCompany(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo, ByVal DateVal_PrintSimeDay As Date, ByVal DateVal_PrintOutDay As Date) As Boolean
+	Public Function Set_Print_Seikyuusyo_MyCompany(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo, ByVal DateVal_PrintSimeDay As Date, ByVal DateVal_PrintOutDay As Date) As Boolean
 		Set_Print_Seikyuusyo_MyCompany = False
 		Dim Cls_CYRIBEXDate As CYRIBEXDate = Nothing
 		Try
@@ -320,7 +320,7 @@ Partial Public Class NSDDenpyouPrint
     '戻り値　　　　　:True - 正常終了, False - 異常終了
     '備考　　　　　　:
     '**********************************************************************************
-    Public Function Set_Print_Seikyuusyo_Customer(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo) As Boolean
+    Public Function Set_Print_Seikyuusyo_Customer(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo) As Boolean
         Set_Print_Seikyuusyo_Customer = False
         Try
             Dim ArrClsPPI_SeikyuItem_Info(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo = ClsRef_SeikyuLayoutInfo.CustomerAddress_EntryItems
@@ -361,7 +361,7 @@ Partial Public Class NSDDenpyouPrint
     '戻り値　　　　　:True - 正常終了, False - 異常終了
     '備考　　　　　　:
     '**********************************************************************************
-    Public Function Set_Print_Seikyuusyo_SeikyuMoney(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo) As Boolean
+    Public Function Set_Print_Seikyuusyo_SeikyuMoney(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo) As Boolean
         Set_Print_Seikyuusyo_SeikyuMoney = False
         Try
             ' The Tmp copy is made only while it is Nothing, so later calls keep the first copy.

@@ -16,7 +16,7 @@ Partial Public Class NSDDenpyouPrint
     ''' <param name="EntryItems">請求金額出力エントリーのポインター（パラメータにて渡される）</param>
     ''' <returns>TRUE（実行成功）・FALSE（実行失敗）</returns>
     ''' <remarks>請求金額集約・分散及び出力回避処理</remarks>
-    Public Function Set_Print_Seikyuusyo_SeikyuMoney_State(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo, ByRef EntryItems(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo) As Boolean
+    Public Function Set_Print_Seikyuusyo_SeikyuMoney_State(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo, ByRef EntryItems(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo) As Boolean
         Dim Ret As Boolean = False
 
         ' Any exception, including one from a Nothing Cls_New_Tbl_Saiken, is swallowed and False
@@ -243,7 +243,7 @@ Partial Public Class NSDDenpyouPrint
     ''' <remarks>Meisai_EntryItemsに設定されている「総合計」位置が「出力項目タイプ＝２：タイトル＋データ」の場合は
     '''          IntCls_Nyuukin_TotalLineCount に「１」を加算する
     ''' </remarks>
-    Public Function Check_Print_Seikyuusyo_NyuukinTotalLine(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo) As Boolean
+    Public Function Check_Print_Seikyuusyo_NyuukinTotalLine(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo) As Boolean
         Dim Ret As Boolean = False
 
         Try

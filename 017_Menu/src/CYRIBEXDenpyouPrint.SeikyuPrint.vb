@@ -7,7 +7,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
     '       : ClsVal_Info       入金伝票
     '   戻値: 成功：True  / 失敗：False
     '===================================================================================
-    Public Function Set_Print_Seikyuusyo_Nyuukin(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo, ByVal ClsVal_Info As CYRIBEX_NYUKIN_DENPYOU_INFO) As Boolean
+    Public Function Set_Print_Seikyuusyo_Nyuukin(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo, ByVal ClsVal_Info As NSD_NYUKIN_DENPYOU_INFO) As Boolean
         ' Writes one payment slip's values into the detail grid of a layout the caller has already
         ' prepared. Returns True when the values were written or when there is no grid. Returns
         ' False when any exception occurs; the exception is swallowed, not rethrown, so the caller
@@ -50,7 +50,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                         ' fills date, slip number, type name, amount and remarks. Style_Total
                         ' fills only the total column. Any other set style matches no branch here.
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_Day1
                                         ' When IsDateNothing reports no date, Str_SetData stays
@@ -74,7 +74,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_NyuukinTotal
                                         ' The total comes from Int_TotalMoney as supplied by the
@@ -87,7 +87,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                         End Select
                     Case 2  '百貨店
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
@@ -104,7 +104,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
@@ -116,7 +116,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
 
                     Case 3  '家具
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
@@ -133,7 +133,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
@@ -144,7 +144,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
 
                     Case 4
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
@@ -161,7 +161,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
@@ -172,7 +172,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
 
                     Case 5  '行祭
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
@@ -189,7 +189,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
@@ -200,7 +200,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
 
                     Case 6  '業務用C
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
@@ -217,7 +217,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
@@ -228,7 +228,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
 
                     Case 7  '業務用E
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
@@ -245,7 +245,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
@@ -256,7 +256,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
 
                     Case 8  'スポーツ
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.CYRIBEX_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
@@ -273,7 +273,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.CYRIBEX_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
@@ -284,7 +284,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
 
                     Case 9  'ターンアラウンド
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
@@ -301,7 +301,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
                                     Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString

@@ -555,7 +555,7 @@ Partial Public Class NSDDenpyouPrint
 
             Cls_PrintInfo.Cls_PPI = Nothing
             ' A new layout object is created here and then handed to e.PrinterPrintInfo.Copy.
-            Cls_PrintInfo.Cls_PPI = New CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo
+            Cls_PrintInfo.Cls_PPI = New CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo
 
             e.PrinterPrintInfo.Copy(Cls_PrintInfo.Cls_PPI)
 
@@ -702,7 +702,7 @@ Partial Public Class NSDDenpyouPrint
                                 ' wraps to 0 rather than overflowing.
                                 If IntCls_PrintPageNo >= Integer.MaxValue Then IntCls_PrintPageNo = 0 Else IntCls_PrintPageNo += 1
                             End If
-                            Dim hPrintEventArgs As New CYRIBEXPrintEventArgs
+                            Dim hPrintEventArgs As New NSDPrintEventArgs
 
                             ' Raises Event_PrintReadData until the handler reads data, asks to
                             ' skip or stop, or the page number reaches PrintMaxPageNo. The same

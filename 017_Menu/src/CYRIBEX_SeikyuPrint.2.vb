@@ -35,7 +35,7 @@ Partial Public Class NSD_SeikyuPrint
 
                     Dim ConstructorArguments() As Object = Nothing
 
-                    Dim ImageKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim ImageKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim MyLineNum As Integer = 0                                     ' 線のID
 
                     Dim MyLeft As Single = 0.0                                   '左
@@ -53,7 +53,7 @@ Partial Public Class NSD_SeikyuPrint
 
                             '1行(1～3項目目)
                             '*****************************************
-                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             ' Cls_SPrint must already be set. The shaded header cells (cases 0, 5
                             ' and 8) are the only entries whose colour comes from ChangeColor.
                             MyDrawColor = Cls_SPrint.ChangeColor(&HCCCCCC)
@@ -73,7 +73,7 @@ Partial Public Class NSD_SeikyuPrint
                         Case 2
 
                             '*****************************************
-                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             MyLeft = 9    '上部 左
                             MyRight = 60.5   '上部 右
                             MyTop = 18    '上
@@ -100,7 +100,7 @@ Partial Public Class NSD_SeikyuPrint
 
                             '4～6項目目
                             '*****************************************
-                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             MyDrawColor = Cls_SPrint.ChangeColor(&HCCCCCC)
                             MyLeft = 62   '上部 左
                             MyRight = 78   '上部 右
@@ -117,7 +117,7 @@ Partial Public Class NSD_SeikyuPrint
                         Case 7
 
                             '*****************************************
-                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             MyLeft = 62   '上部 左
                             MyRight = 78   '上部 右
                             MyTop = 18    '上
@@ -130,7 +130,7 @@ Partial Public Class NSD_SeikyuPrint
                             '10.適用項目
                             '11.契約番号
                             '***************************
-                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             MyDrawColor = Cls_SPrint.ChangeColor(&HCCCCCC)
                             MyLeft = 9    '上部 左
                             MyRight = 78   '上部 右
@@ -140,7 +140,7 @@ Partial Public Class NSD_SeikyuPrint
                         Case 9
 
                             '***************************
-                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             MyLeft = 9    '上部 左
                             MyRight = 78   '上部 右
                             MyTop = 23.5   '上
@@ -194,7 +194,7 @@ Partial Public Class NSD_SeikyuPrint
                         Case 15
 
                             '***************************
-                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             ' Left equals Right, so this is a vertical rule at 68. It runs down to
                             ' 63, past the frame bottom of 61.5, and so also splits the box of
                             ' case 11.
@@ -329,7 +329,7 @@ Ent_L:
 
                     Dim ConstructorArguments() As Object = Nothing
 
-                    Dim ImageKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim ImageKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim MyLineNum As Integer = 0                                     ' 線のID
 
                     Dim MyLeft As Single = 0.0                                   '左
@@ -345,7 +345,7 @@ Ent_L:
                         Case 0
 
                             '***************************
-                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                            ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                             ' This box covers 23.5–25.5. That band lies between the header rule of
                             ' case 9 (23.5) and the first row box of case 16 (25.5). It is the
                             ' only entry in either routine with a line ID other than 0.

@@ -108,7 +108,7 @@ Partial Public Class NSD_SeikyuPrint
         '                    (Set設定なのでByrefで渡しているが値は書き換わる)
         '   備考      :  なし
         '---------------------------------------------------------------------
-        Public Sub [Init_SeikyuLayOut](ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Public Sub [Init_SeikyuLayOut](ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
 
             ' Builds the layout in a fixed order: margin, rule lines, company, customer, amount,
             ' detail items, then page total. Exceptions are swallowed, so a failure leaves the
@@ -118,7 +118,7 @@ Partial Public Class NSD_SeikyuPrint
                 If ClsRef_Info Is Nothing Then
                     ' ByRef lets a Nothing argument be replaced by a new instance that the caller
                     ' then receives.
-                    ClsRef_Info = New CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo
+                    ClsRef_Info = New CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo
                 End If
 
                 '初期座標設定
@@ -156,7 +156,7 @@ Partial Public Class NSD_SeikyuPrint
         ''' rows. Any previous print data in the items is discarded. Any exception is swallowed, so
         ''' an error ends the fill partway without telling the caller.
         ''' </summary>
-        Public Sub [Set_Meisai_Sample](ByRef ClsRef_LayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo,
+        Public Sub [Set_Meisai_Sample](ByRef ClsRef_LayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo,
                                         ByVal [IntVal_MaxMeisaiCount] As Integer)
 
             Try
@@ -205,12 +205,12 @@ Partial Public Class NSD_SeikyuPrint
                                 If Int_ItemCount2 <= 1 Then
 
                                     '入金伝票行は[0]と[1]のみ
-                                    .Int_PrintDataKbn(Int_ItemCount2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                    .Int_PrintDataKbn(Int_ItemCount2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
 
                                 Else
 
                                     '上記以外は売上行
-                                    .Int_PrintDataKbn(Int_ItemCount2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                    .Int_PrintDataKbn(Int_ItemCount2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
 
                                 End If
 
@@ -235,7 +235,7 @@ Partial Public Class NSD_SeikyuPrint
 
 
                                 Select Case .Int_PrintDataKbn(Int_ItemCount2)
-                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
 
                                         '入金伝票用の内容設定
                                         Select Case Int_ItemCount2
@@ -271,7 +271,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     ' Every sales row gets the same sample text, so all rows from
                                     ' 2 onward look alike.
-                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
                                         '売上伝票用の内容設定
 
                                         Select Case CType(Int_ItemCount1, CYRIBEX_Meisai_Index)
@@ -381,7 +381,7 @@ Partial Public Class NSD_SeikyuPrint
                     Dim ObjAryTemp() As Object = Nothing
                     ' These are the defaults for every entry: a black, solid, weight-1 box on
                     ' layer 0 with no arrow cap. Each case overrides only what differs.
-                    Dim ImgKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim ImgKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim IntLayerNo As Integer = 0
                     Dim Sng_StX As Single = 0
                     Dim Sng_StY As Single = 0
@@ -396,7 +396,7 @@ Partial Public Class NSD_SeikyuPrint
                     Select Case IntCnt
                         Case 0
                             'ヘッダー背景
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             ' Cases 0, 5 and 8 pass the same value to ChangeColor. Changing only
                             ' one of them makes the header backgrounds differ.
                             EntryColor = Cls_SPrint.ChangeColor(13421772)
@@ -419,7 +419,7 @@ Partial Public Class NSD_SeikyuPrint
 
                         Case 2
                             '注釈用(未定)
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StX = 9
                             Sng_EdX = 60.5
                             Sng_StY = 18
@@ -445,7 +445,7 @@ Partial Public Class NSD_SeikyuPrint
 
                         Case 5
                             'ヘッダー背景
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             EntryColor = Cls_SPrint.ChangeColor(13421772)
                             ' Cases 5–7 repeat the pattern of cases 0–2 for the second block at X
                             ' 62–78.
@@ -465,7 +465,7 @@ Partial Public Class NSD_SeikyuPrint
 
                         Case 7
                             '注釈用(未定)
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StX = 62
                             Sng_EdX = 78
                             Sng_StY = 18
@@ -474,7 +474,7 @@ Partial Public Class NSD_SeikyuPrint
                         Case 8
                             'ヘッダー2(背景)
 
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             EntryColor = Cls_SPrint.ChangeColor(13421772)
                             ' The second header's fill band runs Y 22–23.5. Case 9 draws its lower
                             ' edge at 23.5, which is also where the box from
@@ -486,7 +486,7 @@ Partial Public Class NSD_SeikyuPrint
 
                         Case 9
                             '項目線
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StX = 9
                             Sng_EdX = 78
                             Sng_StY = 23.5
@@ -531,7 +531,7 @@ Partial Public Class NSD_SeikyuPrint
 
                         Case 15
                             'ヘッダー2(商品額)
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StX = 69
                             Sng_EdX = 69
                             Sng_StY = 22
@@ -650,7 +650,7 @@ Partial Public Class NSD_SeikyuPrint
 
                     '罫線用変数初期化
                     Dim ObjAryTemp() As Object = Nothing
-                    Dim ImgKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim ImgKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim IntLayerNo As Integer = 0
                     Dim Sng_StX As Single = 0
                     Dim Sng_StY As Single = 0
@@ -666,7 +666,7 @@ Partial Public Class NSD_SeikyuPrint
                         Case 0
 
                             '品名合併
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
 
                             Sng_StX = 9
                             Sng_EdX = 78

@@ -17,7 +17,7 @@ Partial Public Class NSD_SeikyuPrint
         ''' </summary>
         ''' <param name="ClsRef_Info"></param>
         ''' <remarks></remarks>
-        Private Sub Init_PageTotal(ByRef ClsRef_Info As CYRIBEX_Seikyu_LayoutInfo)
+        Private Sub Init_PageTotal(ByRef ClsRef_Info As NSD_Seikyu_LayoutInfo)
             ' Any exception here is swallowed, so a failure part-way leaves PageTotal_EntryItems
             ' only partly filled and the caller is not told.
             Try
@@ -43,7 +43,7 @@ Partial Public Class NSD_SeikyuPrint
                             End Select
                             ' This is set once per entry but rewritten on each pass of the inner
                             ' loop; the value is the same for both passes.
-                            ClsRef_Info.Int_PageTotalItemsStyle(i1) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                            ClsRef_Info.Int_PageTotalItemsStyle(i1) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
 
                             ' Only entry 0 is made printable and positioned. Any other entry keeps
                             ' Bln_Print = False and gets only the default font below.
@@ -203,11 +203,11 @@ Partial Public Class NSD_SeikyuPrint
         ''' </summary>
         ''' <param name="ClsRef_Info"></param>
         ''' <remarks></remarks>
-        Public Sub Init_SeikyuLayOut(ByRef ClsRef_Info As CYRIBEX_Seikyu_LayoutInfo)
+        Public Sub Init_SeikyuLayOut(ByRef ClsRef_Info As NSD_Seikyu_LayoutInfo)
             Try
 
                 ' The parameter is ByRef, so a layout created here is returned to the caller.
-                If ClsRef_Info Is Nothing = True Then ClsRef_Info = New CYRIBEX_Seikyu_LayoutInfo
+                If ClsRef_Info Is Nothing = True Then ClsRef_Info = New NSD_Seikyu_LayoutInfo
 
                 ' This is the top margin applied to the whole layout. All Y positions below are
                 ' given without it.
@@ -235,7 +235,7 @@ Partial Public Class NSD_SeikyuPrint
         ''' Rows 0 and 1 are payment rows and the rest are sales rows. For example, a count of 5
         ''' gives rows 0 and 1 as payment and rows 2 to 4 as sales.
         ''' </summary>
-        Public Sub Set_Meisai_Sample(ByRef ClsRef_LayoutInfo As CYRIBEX_Seikyu_LayoutInfo, ByVal IntVal_MaxMeisaiCount As Integer)
+        Public Sub Set_Meisai_Sample(ByRef ClsRef_LayoutInfo As NSD_Seikyu_LayoutInfo, ByVal IntVal_MaxMeisaiCount As Integer)
             Try
 
                 With ClsRef_LayoutInfo
@@ -265,9 +265,9 @@ Partial Public Class NSD_SeikyuPrint
                                 ' count. A count of 1 gives only one payment row and no sales
                                 ' rows.
                                 If ii <= 1 Then
-                                    .Int_PrintDataKbn(ii) = NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                    .Int_PrintDataKbn(ii) = NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
                                 Else
-                                    .Int_PrintDataKbn(ii) = NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                    .Int_PrintDataKbn(ii) = NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
                                 End If
 
                                 ' Items that print title and data together get no date. Every
@@ -284,7 +284,7 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
 
                                 Select Case .Int_PrintDataKbn(ii)
-                                    Case NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                    Case NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
                                         ' Row 0 carries the payment slip fields and row 1 carries
                                         ' only the payment total. Any further payment-kind rows
                                         ' would stay empty.
@@ -306,7 +306,7 @@ Partial Public Class NSD_SeikyuPrint
                                                         .Str_PrintData(ii) = .Str_SampleCheckData1
                                                 End Select
                                         End Select
-                                    Case NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                    Case NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
                                         Select Case CType(i, CYRIBEX_Meisai_Index)
                                             Case CYRIBEX_Meisai_Index.Index_DenpyouNo
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
@@ -361,7 +361,7 @@ Partial Public Class NSD_SeikyuPrint
 
                 Dim ParamArray_LineInfo() As Object = Nothing
 
-                Dim EnumIni_Kind As NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                Dim EnumIni_Kind As NSDPPI_Seikyu_LineInfo.NSD_ImageKind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                 Dim IntIni_KeisenGroup As Integer = 0
                 Dim SngIni_Row1Y As Single = Nothing
                 Dim SngIni_Row2Y As Single = Nothing
@@ -386,7 +386,7 @@ Partial Public Class NSD_SeikyuPrint
                     Erase ParamArray_LineInfo
                     SngIni_LineWidth = 1
                     ColorIni_LineColor = Color.Black
-                    EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
 
                     Select Case i
                         ' Cases 0 to 2 make a header block: a filled band from Y 16.5 to 18, an
@@ -394,7 +394,7 @@ Partial Public Class NSD_SeikyuPrint
                         ' Cases 5 to 7 repeat this at X 62 to 78.
                         Case 0
 
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             ColorIni_LineColor = Cls_SPrint.ChangeColor(&HCCCCCC)
                             SngIni_Row1X = 9
                             SngIni_Row2X = 60.5
@@ -409,7 +409,7 @@ Partial Public Class NSD_SeikyuPrint
                             SngIni_LineWidth = 5
                         Case 2
 
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             SngIni_Row1X = 9
                             SngIni_Row2X = 60.5
                             SngIni_Row1Y = 18
@@ -432,7 +432,7 @@ Partial Public Class NSD_SeikyuPrint
 
                         Case 5
 
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             ColorIni_LineColor = Cls_SPrint.ChangeColor(&HCCCCCC)
                             SngIni_Row1X = 62
                             SngIni_Row2X = 78
@@ -447,7 +447,7 @@ Partial Public Class NSD_SeikyuPrint
                             SngIni_LineWidth = 5
                         Case 7
 
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             SngIni_Row1X = 62
                             SngIni_Row2X = 78
                             SngIni_Row1Y = 18
@@ -456,7 +456,7 @@ Partial Public Class NSD_SeikyuPrint
                         Case 8
 
                             '御買上額の下の行上
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             ColorIni_LineColor = Cls_SPrint.ChangeColor(&HCCCCCC)
                             SngIni_Row1X = 9
                             SngIni_Row2X = 78
@@ -464,7 +464,7 @@ Partial Public Class NSD_SeikyuPrint
                             SngIni_Row2Y = 23.5
                         Case 9
 
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             SngIni_Row1X = 9
                             SngIni_Row2X = 78
                             SngIni_Row1Y = 23.5
@@ -500,7 +500,7 @@ Partial Public Class NSD_SeikyuPrint
                             SngIni_Row2Y = 61.5
                         Case 14
                             '数量の外枠左
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             SngIni_Row1X = 69
                             SngIni_Row2X = 69
                             SngIni_Row1Y = 22
@@ -608,7 +608,7 @@ Partial Public Class NSD_SeikyuPrint
 
                 Dim ParamArray_LineInfo() As Object = Nothing
 
-                Dim EnumIni_Kind As NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                Dim EnumIni_Kind As NSDPPI_Seikyu_LineInfo.NSD_ImageKind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                 Dim IntIni_KeisenGroup As Integer = 0
                 Dim SngIni_Row1Y As Single = Nothing
                 Dim SngIni_Row2Y As Single = Nothing
@@ -627,14 +627,14 @@ Partial Public Class NSD_SeikyuPrint
                     Erase ParamArray_LineInfo
                     SngIni_LineWidth = 1
                     ColorIni_LineColor = Color.Black
-                    EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
 
                     ' There is one entry, with group 1, which sets it apart from the group 0 lines
                     ' built by Init_Keisen. It is a box of width 3 from Y 23.5 to 25.5, one row
                     ' band high.
                     Select Case i
                         Case 0
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                             SngIni_Row1X = 9
                             SngIni_Row2X = 78
                             SngIni_Row1Y = 23.5

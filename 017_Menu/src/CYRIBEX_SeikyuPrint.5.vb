@@ -15,7 +15,7 @@ Partial Public Class NSD_SeikyuPrint
         ''' at 0 to 1, one slot for the title and one for the data. The loop starts at
         ''' Index_PageTotal, so any rows below that index are left Nothing.
         ''' </summary>
-        Private Sub Init_PageTotal(ByRef ClsRef_Info As Menu.CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Private Sub Init_PageTotal(ByRef ClsRef_Info As Menu.NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
             Try
                 '頁計部分
                 '項目数
@@ -39,7 +39,7 @@ Partial Public Class NSD_SeikyuPrint
                                     .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
                             End Select
                             '↓Add 20180427
-                            ClsRef_Info.Int_PageTotalItemsStyle(Cnt1) = CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                            ClsRef_Info.Int_PageTotalItemsStyle(Cnt1) = CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
 
                             If Cnt1 = CYRIBEX_PageTotal_Index.Index_PageTotal Then '頁計
                                 .Bln_Print = True
@@ -174,12 +174,12 @@ Partial Public Class NSD_SeikyuPrint
         ''' </summary>
         ''' <param name="ClsRef_Info">レイアウト情報オブジェクト</param>
         ''' <remarks></remarks>
-        Public Sub Init_SeikyuLayOut(ByRef ClsRef_Info As Menu.CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Public Sub Init_SeikyuLayOut(ByRef ClsRef_Info As Menu.NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
             Try
                 ' ByRef lets a Nothing argument be replaced with a new layout that the caller then
                 ' receives.
                 If ClsRef_Info Is Nothing Then
-                    ClsRef_Info = New CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo
+                    ClsRef_Info = New CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo
                 End If
 
                 '-----------------------------------
@@ -224,7 +224,7 @@ Partial Public Class NSD_SeikyuPrint
         ''' are payment rows and the rest are sales rows. For example, a count of 5 gives payment
         ''' rows 0 to 1 and sales rows 2 to 4. A count of 0 gives empty arrays and no rows.
         ''' </summary>
-        Public Sub Set_Meisai_Sample(ByRef ClsRef_LayoutInfo As Menu.CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo, ByVal IntVal_MaxMeisaiCount As Integer)
+        Public Sub Set_Meisai_Sample(ByRef ClsRef_LayoutInfo As Menu.NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo, ByVal IntVal_MaxMeisaiCount As Integer)
             Try
                 Dim ClsLoc_Entry(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo = Nothing
 
@@ -250,9 +250,9 @@ Partial Public Class NSD_SeikyuPrint
                             For Cnt2 As Integer = 0 To .Str_PrintData.Length - 1
                                 '↓↓2014/08/13 採番対応 ADD ------------------------------------------------------------------
                                 If Cnt2 <= 1 Then
-                                    .Int_PrintDataKbn(Cnt2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                    .Int_PrintDataKbn(Cnt2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
                                 Else
-                                    .Int_PrintDataKbn(Cnt2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                    .Int_PrintDataKbn(Cnt2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
                                 End If
                                 '↑↑2014/08/13 採番対応 ADD ------------------------------------------------------------------
                                 Select Case .Int_ItemStyle
@@ -269,7 +269,7 @@ Partial Public Class NSD_SeikyuPrint
                                 '↓↓2014/08/13 採番対応 ADD ------------------------------------------------------------------
                                 'NyuukinKbn
                                 Select Case .Int_PrintDataKbn(Cnt2)
-                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
                                         ' Row 0 carries the payment slip fields, and row 1 carries
                                         ' only the payment total.
                                         Select Case Cnt2
@@ -295,7 +295,7 @@ Partial Public Class NSD_SeikyuPrint
                                     ' fields stay Nothing on sales rows and sales fields stay
                                     ' Nothing on payment rows, so the preview shows each row as
                                     ' one kind only.
-                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
                                         Select Case CType(Cnt1, CYRIBEX_Meisai_Index)
                                             Case CYRIBEX_Meisai_Index.Index_DenpyouNo
                                                 .Str_PrintData(Cnt2) = .Str_SampleCheckData1
@@ -349,7 +349,7 @@ Partial Public Class NSD_SeikyuPrint
                 Dim IntLoc_ItemCount As Integer = 0
                 Do
                     'Reset
-                    Dim Int_PrintKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim Int_PrintKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim Int_Width As Integer = 0
                     Dim Sng_StartX As Single = 0
                     Dim Sng_EndX As Single = 0
@@ -364,7 +364,7 @@ Partial Public Class NSD_SeikyuPrint
                         ' 21) down to the divider of item 2 at 18, so only the header row is
                         ' shaded.
                         Case 0 '⑥項目行 品名範囲塗りつぶし
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
 
                             ' All three bytes of &HCCCCCC are equal, so the shade is a neutral
                             ' gray whichever byte order ChangeColor expects.
@@ -382,7 +382,7 @@ Partial Public Class NSD_SeikyuPrint
                             ' of 1.
                             Sng_Line_Width = 5
                         Case 2 '⑥枠 品名内 横
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StartX = 9
                             Sng_EndX = 60.5
                             Sng_StartY = 18
@@ -400,7 +400,7 @@ Partial Public Class NSD_SeikyuPrint
                             Sng_StartY = 16.5
                             Sng_EndY = 21
                         Case 5 '⑥項目行 数量範囲塗りつぶし
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
 
                             Color = Cls_SPrint.ChangeColor(&HCCCCCC)
                             Sng_StartX = 62
@@ -414,13 +414,13 @@ Partial Public Class NSD_SeikyuPrint
                             Sng_EndY = 21
                             Sng_Line_Width = 5
                         Case 7 '⑥枠 数量 横
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StartX = 62
                             Sng_EndX = 78
                             Sng_StartY = 18
                             Sng_EndY = 18
                         Case 8 '⑦項目行 摘要範囲塗りつぶし
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
 
                             Color = Cls_SPrint.ChangeColor(&HCCCCCC)
                             Sng_StartX = 9
@@ -428,7 +428,7 @@ Partial Public Class NSD_SeikyuPrint
                             Sng_StartY = 22
                             Sng_EndY = 23.5
                         Case 9 '⑦枠 摘要範囲 横
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StartX = 9
                             Sng_EndX = 78
                             Sng_StartY = 23.5
@@ -460,7 +460,7 @@ Partial Public Class NSD_SeikyuPrint
                         Case 14 '⑩枠 単価摘要
                             ' A vertical rule at X 69 runs from 22 through the page-total box to
                             ' 63. It splits the 53 to 78 area into 53–69 and 69–78.
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StartX = 69
                             Sng_EndX = 69
                             Sng_StartY = 22
@@ -568,7 +568,7 @@ Partial Public Class NSD_SeikyuPrint
                 Dim IntLoc_ItemCount As Integer = 0
                 Do
                     'Reset
-                    Dim Int_PrintKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim Int_PrintKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim Int_Width As Integer = 0
                     Dim Sng_StartX As Single = 0
                     Dim Sng_EndX As Single = 0
@@ -581,7 +581,7 @@ Partial Public Class NSD_SeikyuPrint
                     Select Case IntLoc_ItemCount
                         Case 0 '品名摘要連結
                             '請求項目行
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                             Sng_StartX = 9
                             Sng_EndX = 78
                             Sng_StartY = 23.5

@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports SyneLin
 Imports CYRIBEXClass
-Imports Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintData_SouceDataStyle
+Imports Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintData_SouceDataStyle
 
 Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
@@ -58,7 +58,7 @@ Partial Public Class NSD_SeikyuPrint
         ' 　　戻値：
         ' 　　注意：
         '================================================================================
-        Private Sub Init_Meisai(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Private Sub Init_Meisai(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
 
             ' Fills one title cell and one data cell for each detail column. The ReDims replace
             ' both arrays on ClsRef_Info and discard earlier entries. Upper bounds are inclusive,
@@ -102,7 +102,7 @@ Partial Public Class NSD_SeikyuPrint
                             .Int_SourceDataStyle = Style_Meisai
 
                             '使用方法
-                            ClsRef_Info.Int_MeisaiItemsStyle(InxItem) = CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                            ClsRef_Info.Int_MeisaiItemsStyle(InxItem) = CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
 
                             Select Case InxItem
 
@@ -667,7 +667,7 @@ Partial Public Class NSD_SeikyuPrint
         ' 　　戻値：
         ' 　　注意：
         '================================================================================
-        Private Sub Init_PageTotal(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Private Sub Init_PageTotal(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
 
             ' Same pattern as Init_Meisai, applied to the page-total arrays sized by
             ' CYRIBEX_PageTotal_Index.MaxIndex. Only Index_PageTotal gets positions and text.
@@ -700,7 +700,7 @@ Partial Public Class NSD_SeikyuPrint
                             End Select
 
                             '使用方法
-                            ClsRef_Info.Int_PageTotalItemsStyle(InxItem) = CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                            ClsRef_Info.Int_PageTotalItemsStyle(InxItem) = CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
 
                             Select Case InxItem
 

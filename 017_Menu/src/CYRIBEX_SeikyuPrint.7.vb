@@ -67,7 +67,7 @@ Partial Public Class NSD_SeikyuPrint
         '備考      :
         '
         '******************************************************************
-        Private Sub Init_PageTotal(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Private Sub Init_PageTotal(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
             ' Sizes are fixed at one page-total row and two columns (title and data). The loops
             ' below take their bounds from these arrays, so widening them here is what adds cells.
             Try
@@ -111,7 +111,7 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
 
                                 '//Ｙ軸タイトル行にあわせた印字フラグセット
-                                ClsRef_Info.Int_PageTotalItemsStyle(Index_PageTotal) = CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                                ClsRef_Info.Int_PageTotalItemsStyle(Index_PageTotal) = CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
 
                                 '//ここから各項目の初期値セット
 
@@ -281,12 +281,12 @@ Partial Public Class NSD_SeikyuPrint
         ''' ByRef, so a layout created here when the caller passes Nothing goes back to the caller.
         ''' Init_Meisai must run before Set_Meisai_Sample, which reads Meisai_EntryItems.
         ''' </summary>
-        Public Sub Init_SeikyuLayOut(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Public Sub Init_SeikyuLayOut(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
             '//請求書レイアウト構造定義
             Try
 
                 If ClsRef_Info Is Nothing = True Then
-                    ClsRef_Info = New CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo()
+                    ClsRef_Info = New CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo()
                 End If
 
                 '●上下左右の印字余白位置指定
@@ -332,7 +332,7 @@ Partial Public Class NSD_SeikyuPrint
 
         '返り値        :なし
         '************************************************************************************************
-        Public Sub Set_Meisai_Sample(ByRef ClsRef_LayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo _
+        Public Sub Set_Meisai_Sample(ByRef ClsRef_LayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo _
                    , ByVal IntVal_MaxMeisaiCount As Integer)
 
             Try
@@ -381,10 +381,10 @@ Partial Public Class NSD_SeikyuPrint
                             '//必要な品名等の要素にアサイン
                             If cntModelData <= 1 Then
 
-                                ClsRef_ItemInfo.Int_PrintDataKbn(cntModelData) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                ClsRef_ItemInfo.Int_PrintDataKbn(cntModelData) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
 
                             Else
-                                ClsRef_ItemInfo.Int_PrintDataKbn(cntModelData) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                ClsRef_ItemInfo.Int_PrintDataKbn(cntModelData) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
 
                             End If
 
@@ -409,7 +409,7 @@ Partial Public Class NSD_SeikyuPrint
 
                             '//下級優先で行種類別の格納データ判定
                             Select Case ClsRef_ItemInfo.Int_PrintDataKbn(cntModelData)
-                                Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
 
 
                                     '//入金行の格納データ
@@ -451,7 +451,7 @@ Partial Public Class NSD_SeikyuPrint
                                     End Select
 
 
-                                Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
 
                                     '//売上行の格納データ
                                     Select Case CType(cntIndex_Item, CYRIBEX_Meisai_Index)
@@ -535,7 +535,7 @@ Partial Public Class NSD_SeikyuPrint
                     ' Dim with an initializer runs again on every pass, so a case that leaves a
                     ' value unset gets these defaults (box, thickness 1.0, solid, black, FlagLine
                     ' 0), never the previous entry's values.
-                    Dim Kind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim Kind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim FlagLine As Integer = 0
                     Dim Start_X As Single = 0.0!
                     Dim Start_Y As Single = 0.0!
@@ -554,7 +554,7 @@ Partial Public Class NSD_SeikyuPrint
                             ' Shaded header fill covering the top 1.5 of the title block that case
                             ' 1 draws (Y 16.5 to 21.0). The rule of case 2 sits on its lower edge
                             ' at 18.0.
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             LineColor = Cls_SPrint.ChangeColor(&HCCCCCC)
 
                             Start_X = 9.0!
@@ -573,7 +573,7 @@ Partial Public Class NSD_SeikyuPrint
                             LineThick = 5.0!
 
                         Case 2  '//項目枠横罫線(線だけでいいので・・・・)
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             '//ヨコ罫線
                             Start_X = 9.0!
                             End_X = 60.5!
@@ -600,7 +600,7 @@ Partial Public Class NSD_SeikyuPrint
 
                         Case 5 '//項目枠
 
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             LineColor = Cls_SPrint.ChangeColor(&HCCCCCC)
 
                             ' Cases 5 to 7 repeat the fill, box and rule of cases 0 to 2 for the
@@ -620,7 +620,7 @@ Partial Public Class NSD_SeikyuPrint
                             LineThick = 5.0!
 
                         Case 7 '//項目枠横罫線(線だけでいいので・・・・)
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
 
                             Start_X = 62.0!
                             End_X = 78.0!
@@ -630,7 +630,7 @@ Partial Public Class NSD_SeikyuPrint
 
                             '↓ここから請求書データ
                         Case 8 '//明細部ヘッダー欄 (振込指定&備考)
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             LineColor = Cls_SPrint.ChangeColor(&HCCCCCC)
 
                             Start_X = 9.0!
@@ -640,7 +640,7 @@ Partial Public Class NSD_SeikyuPrint
 
 
                         Case 9 '//枠
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Start_X = 9.0!
                             End_X = 78.0!
                             Start_Y = 23.5!
@@ -803,7 +803,7 @@ Partial Public Class NSD_SeikyuPrint
 
                     '//用紙の設定1ー1-6
                     Dim obj_TempArray() As Object = Nothing
-                    Dim Kind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim Kind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim FlagLine As Integer = 0
                     Dim Start_X As Single = 0.0!
                     Dim Start_Y As Single = 0.0!
@@ -821,7 +821,7 @@ Partial Public Class NSD_SeikyuPrint
 
                         Case 0
 
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                             ' Box over Y 23.5 to 25.5. This is the first detail row, between the
                             ' header rule of Init_Keisen case 9 and the box of its case 15.
                             Start_X = 9.0!

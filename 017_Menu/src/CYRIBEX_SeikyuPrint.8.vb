@@ -10,7 +10,7 @@ Partial Public Class NSD_SeikyuPrint
     ''' and in which font and format. Captions sit on the Y 22.35 line. Data uses Y 23.6 for the
     ''' first line and Y 24.5 for the second, so pairs such as 品名 over 規格 share an X and stack.
     ''' </summary>
-    Private Sub Init_Meisai(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+    Private Sub Init_Meisai(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
       Try
         '明細項目
         ReDim ClsRef_Info.Meisai_EntryItems(18, 1)
@@ -37,10 +37,10 @@ Partial Public Class NSD_SeikyuPrint
               ' Every cell starts with the detail source. Rows that read from the header, or
               ' from no source, override it after their inner Select, so those overrides must
               ' stay below this line.
-              .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintData_SouceDataStyle.Style_Meisai
+              .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintData_SouceDataStyle.Style_Meisai
               ' Written once per column with the same value, so every row, printed or not, is
               ' marked as having both a caption and a data cell.
-              ClsRef_Info.Int_MeisaiItemsStyle(CInt(i_row)) = CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+              ClsRef_Info.Int_MeisaiItemsStyle(CInt(i_row)) = CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
               Select Case CType(i_row, CYRIBEX_Meisai_Index)
                 Case CYRIBEX_Meisai_Index.Index_Day1
                   .Bln_Print = True
@@ -64,7 +64,7 @@ Partial Public Class NSD_SeikyuPrint
                   End Select
                   ' Applies to both the caption and the data cell of this row, replacing the
                   ' detail source set above.
-                  .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintData_SouceDataStyle.Style_Header
+                  .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintData_SouceDataStyle.Style_Header
                 ' Caption and data use the same X and Y as 伝票番号 below, and both rows are set to
                 ' print.
                 Case CYRIBEX_Meisai_Index.Index_NDenpyouNo
@@ -83,7 +83,7 @@ Partial Public Class NSD_SeikyuPrint
                       .Str_SampleCheckData1 = "99999999999"
                       .Bln_CheckDenpyouKbn = True
                   End Select
-                  .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintData_SouceDataStyle.Style_Header
+                  .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintData_SouceDataStyle.Style_Header
                 ' The data cell here sits at the same X and Y as the ご入金額 caption below.
                 Case CYRIBEX_Meisai_Index.Index_NyuukinKbn
                   .Bln_Print = True
@@ -166,7 +166,7 @@ Partial Public Class NSD_SeikyuPrint
                   End Select
                   ' Neither cell of this row has a data source; this replaces the detail source
                   ' set above.
-                  .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintData_SouceDataStyle.Style_UnKnown
+                  .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintData_SouceDataStyle.Style_UnKnown
                 Case CYRIBEX_Meisai_Index.Index_DenpyouNo
                   .Bln_Print = True
                   .Str_ItemName = "伝票番号"
@@ -183,7 +183,7 @@ Partial Public Class NSD_SeikyuPrint
                       .Str_SampleCheckData1 = "99999999999"
                       .Bln_CheckDenpyouKbn = True
                   End Select
-                  .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintData_SouceDataStyle.Style_Header
+                  .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintData_SouceDataStyle.Style_Header
                 Case CYRIBEX_Meisai_Index.Index_HinName
                   .Bln_Print = True
                   .Str_ItemName = "品名"

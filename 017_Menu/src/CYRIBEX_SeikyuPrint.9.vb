@@ -9,7 +9,7 @@ Partial Public Class NSD_SeikyuPrint
         ''' <summary>
         ''' 請求書のレイアウト上の初期化
         ''' </summary>
-        Private Sub Init_PageTotal(ByRef ClsRef_Info As CYRIBEX_Seikyu_LayoutInfo)
+        Private Sub Init_PageTotal(ByRef ClsRef_Info As NSD_Seikyu_LayoutInfo)
             ' Keep this in step with CYRIBEX_PageTotal_Index. The rows are sized here, not by
             ' that enum's MaxIndex.
             Const CONST_PAGETOTAL_USE_ITEMS As Integer = 1
@@ -36,7 +36,7 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
                                 ' This is written once per column with the same value, so each row
                                 ' is always marked as title plus data.
-                                ClsRef_Info.Int_PageTotalItemsStyle(L_LoopIndex1) = CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                                ClsRef_Info.Int_PageTotalItemsStyle(L_LoopIndex1) = CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
 
                                 ' Only the Index_PageTotal row gets text, positions and print
                                 ' settings. Any other row keeps Bln_Print False.

@@ -67,7 +67,7 @@ Partial Public Class NSD_SeikyuPrint
     ''' プリントする項目のすべてを初期化します
     ''' </summary>
     ''' <param name="ClsRef_Info">レイアウトに渡す項目情報</param>
-    Public Sub Init_MyCompany(ByRef ClsRef_Info As CYRIBEX_Seikyu_LayoutInfo)
+    Public Sub Init_MyCompany(ByRef ClsRef_Info As NSD_Seikyu_LayoutInfo)
         ' A failure anywhere stops the fill at that item without telling the caller. Items already
         ' written keep their values, and later ones stay Nothing.
         Try
@@ -102,7 +102,7 @@ Partial Public Class NSD_SeikyuPrint
                         End Select
                         Select Case i_Index
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Title
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 ' This runs for both cells of the row, so the data cell is marked
                                 ' printable too. Only the title cell receives text, position and
                                 ' font.
@@ -124,7 +124,7 @@ Partial Public Class NSD_SeikyuPrint
                             Case CYRIBEX_MyCompanyInfo_Index.Index_PrintSimeDay
                                 ' TitleAndData marks a row that uses both cells: a fixed label in
                                 ' the title cell and a value in the data cell.
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "請求締日"
                                 Select Case i_I2index
@@ -148,7 +148,7 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
                                 '発行日
                             Case CYRIBEX_MyCompanyInfo_Index.Index_PrintDay
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "発行日"
                                 Select Case i_I2index
@@ -166,7 +166,7 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
                                 '頁No
                             Case CYRIBEX_MyCompanyInfo_Index.Index_PageNo
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "頁番号"
                                 Select Case i_I2index
@@ -188,7 +188,7 @@ Partial Public Class NSD_SeikyuPrint
                             Case CYRIBEX_MyCompanyInfo_Index.Index_ZipCode
                                 ' TitleOnly rows print only the fixed text of the title cell.
                                 ' Their data cell gets no text, position or font here.
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "郵便番号"
                                 Select Case i_I2index
@@ -202,7 +202,7 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
                                 '住所 
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Address
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True
                                 .Str_ItemName = "住所"
                                 Select Case i_I2index
@@ -216,7 +216,7 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
                                 '名前 
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Name
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "名前"
                                 Select Case i_I2index
@@ -230,7 +230,7 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
                                 '電話番号
                             Case CYRIBEX_MyCompanyInfo_Index.Index_TEL
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "電話番号"
                                 Select Case i_I2index
@@ -244,7 +244,7 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
                                 'ファックス番号
                             Case CYRIBEX_MyCompanyInfo_Index.Index_FAX
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "FAX番号"
                                 Select Case i_I2index
@@ -259,7 +259,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                 '取引銀行1
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Bank1
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "取引銀行1"
                                 Select Case i_I2index
@@ -273,7 +273,7 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
                                 '取引銀行2
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Bank2
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True
                                 .Str_ItemName = "取引銀行2"
                                 Select Case i_I2index
@@ -287,7 +287,7 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
 
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Bank3
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True
                                 .Str_ItemName = "取引銀行3"
                                 Select Case i_I2index
@@ -302,7 +302,7 @@ Partial Public Class NSD_SeikyuPrint
                                         .Cls_Font = Cls_StdFont.MS_GOSIKKU_11.Clone
                                 End Select
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Bank4
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "取引銀行4"
                                 Select Case i_I2index
                                     Case CYRIBEX_Item_Index2Style.Style_Data
@@ -314,7 +314,7 @@ Partial Public Class NSD_SeikyuPrint
                                         .Str_FixData = "　　　　　　銀行名　口座種類　口座番号"
                                 End Select
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Bank5
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "取引銀行5"
                                 Select Case i_I2index
                                     Case CYRIBEX_Item_Index2Style.Style_Data
@@ -325,7 +325,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                 'メッセージ１
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg1
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "メッセージ1(1枚目)"
                                 Select Case i_I2index
@@ -339,7 +339,7 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
                                 'メッセージ2
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg2
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True
                                 .Str_ItemName = "メッセージ2(1枚目)"
                                 Select Case i_I2index
@@ -353,32 +353,32 @@ Partial Public Class NSD_SeikyuPrint
                                 End Select
                                 'メッセージ3
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg3
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ3(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg4
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ4(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg5
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ5(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg6
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ6(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg7
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ7(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg8
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ8(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg9
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ9(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg10
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ10(1枚目)"
 
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg1
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True
                                 .Str_ItemName = "メッセージ1(2枚目以降)"
                                 Select Case i_I2index
@@ -393,36 +393,36 @@ Partial Public Class NSD_SeikyuPrint
                                         .Cls_Font = Cls_StdFont.MS_MINTYOU_11.Clone
                                 End Select
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg2
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ2(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg3
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ3(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg4
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ4(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg5
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ5(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg6
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ6(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg7
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ7(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg8
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ8(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg9
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ9(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg10
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ10(2枚目以降)"
 
                                 '登録番号 
                             Case CYRIBEX_MyCompanyInfo_Index.Index_RegistrationNumber
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "登録番号"
                                 Select Case i_I2index
                                     Case CYRIBEX_Item_Index2Style.Style_Data

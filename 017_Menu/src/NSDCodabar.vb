@@ -20,7 +20,7 @@ Public Class NSDCodabar
     ''' <summary>
     ''' バーコードの単位
     ''' </summary>
-    Private IntCls_Graphics_Unit As NSDBarcode.NSD_GRAPHICS_UNIT = NSDBarcode.NSD_GRAPHICS_UNIT.Millimeter
+    Private IntCls_Graphics_Unit As NSDBarcode.CYRIBEX_GRAPHICS_UNIT = NSDBarcode.CYRIBEX_GRAPHICS_UNIT.Millimeter
     ''' <summary>
     ''' コードバー（黒線のパターン）
     ''' </summary>
@@ -148,11 +148,11 @@ Public Class NSDCodabar
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property GUnit() As NSDBarcode.NSD_GRAPHICS_UNIT
+    Public Property GUnit() As NSDBarcode.CYRIBEX_GRAPHICS_UNIT
         Get
             Return IntCls_Graphics_Unit
         End Get
-        Set(ByVal value As NSDBarcode.NSD_GRAPHICS_UNIT)
+        Set(ByVal value As NSDBarcode.CYRIBEX_GRAPHICS_UNIT)
             IntCls_Graphics_Unit = value
         End Set
     End Property
@@ -457,18 +457,18 @@ Public Class NSDCodabar
                     Dim Int_Height As Int32
                     Dim Int_One_Pixel_mm_WideWidth As Int32
                     Select Case BarcodeStdInfo.Select_mmPixel
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                             '//プリンタのDpiを使用
                             BarcodeStdInfo.UsedDPIx = Cls_Graphics.DpiX
                             BarcodeStdInfo.UsedDPIy = Cls_Graphics.DpiY
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                             '//指定値のmm値とする
                             SngBorderWidth = BarcodeStdInfo.mmPixel
                             ' mmPixel is pixels per mm, so the equivalent DPI is 25.4 times it: 8
                             ' pixels per mm gives 203.2 dpi.
                             BarcodeStdInfo.UsedDPIx = 25.4 * BarcodeStdInfo.mmPixel
                             BarcodeStdInfo.UsedDPIy = 25.4 * BarcodeStdInfo.mmPixel
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                             '//指定されDPI値からmm変換を行う
                             BarcodeStdInfo.UsedDPIx = BarcodeStdInfo.DPIx
                             BarcodeStdInfo.UsedDPIy = BarcodeStdInfo.DPIy
@@ -533,14 +533,14 @@ Public Class NSDCodabar
                             If Cls_DATAINFO.Cls_Font IsNot Nothing Then
                                 Dim Cls_size As SizeF = Cls_Graphics.MeasureString("0", Cls_DATAINFO.Cls_Font)
                                 Select Case BarcodeStdInfo.Select_mmPixel
-                                    Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                                    Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                                         ' The text height is measured on the device and scaled to
                                         ' the chosen resolution. At 600 device dpi and mmPixel 8,
                                         ' it is multiplied by 203.2 / 600.
                                         Cls_size.Height = Cls_size.Height * ((25.4 * BarcodeStdInfo.mmPixel) / Cls_Graphics.DpiY)
-                                    Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                                    Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                                         Cls_size.Height = Cls_size.Height * (BarcodeStdInfo.DPIy / Cls_Graphics.DpiY)
-                                    Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                                    Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                                         '処理なし
                                 End Select
                                 Int_Height = Int_Height + (Cls_size.Height + Cls_DATAINFO.Int_SourceCodePrint_HoseiY)
@@ -703,16 +703,16 @@ Public Class NSDCodabar
                     Dim Int_Height As Int32
                     Dim Int_One_Pixel_mm_WideWidth As Int32
                     Select Case BarcodeStdInfo.Select_mmPixel
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                             '//プリンタのDpiを使用
                             BarcodeStdInfo.UsedDPIx = Cls_Graphics.DpiX
                             BarcodeStdInfo.UsedDPIy = Cls_Graphics.DpiY
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                             '//指定値のmm値とする
                             SngBorderWidth = BarcodeStdInfo.mmPixel
                             BarcodeStdInfo.UsedDPIx = 25.4 * BarcodeStdInfo.mmPixel
                             BarcodeStdInfo.UsedDPIy = 25.4 * BarcodeStdInfo.mmPixel
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                             '//指定されDPI値からmm変換を行う
                             BarcodeStdInfo.UsedDPIx = BarcodeStdInfo.DPIx
                             BarcodeStdInfo.UsedDPIy = BarcodeStdInfo.DPIy
@@ -956,19 +956,19 @@ Public Class NSDCodabar
             ' configured DPIx replaces the device value.
             Dim SngBorderWidth As Single = IntVal_DpiX / 25.4
             Select Case BarcodeStdInfo.Select_mmPixel
-                Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                     '//指定値のmm値とする
                     SngBorderWidth = BarcodeStdInfo.mmPixel
-                Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                     SngBorderWidth = BarcodeStdInfo.DPIx / 25.4
-                Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
             End Select
             Select Case Cls_DATAINFO.Int_Standard_Width
-                Case NSDBarcode.NSD_STANDARD_WIDTH.NARROW_WIDTH
+                Case NSDBarcode.CYRIBEX_STANDARD_WIDTH.NARROW_WIDTH
                     '//幅の狭い線の幅で指定された場合
                     '//その単位を変換する
                     ReturnValue = CInt(Fix(Cls_DATAINFO.Sng_NarrowLineWidth * SngBorderWidth + 0.9))
-                Case NSDBarcode.NSD_STANDARD_WIDTH.ALL_WIDTH
+                Case NSDBarcode.CYRIBEX_STANDARD_WIDTH.ALL_WIDTH
                     '//全体の幅で指定された場合
                     '要求サイズ(ピクセル)
                     Dim Int_RequestSize As Int32 = CInt(Fix(Cls_DATAINFO.Sng_AllWidth * SngBorderWidth))
@@ -1427,7 +1427,7 @@ Public Class NSDCodabar
         ''' 標準幅指定を設定します。
         ''' </summary>
         ''' <remarks></remarks>
-        <XmlElement("ISW")> Public Int_Standard_Width As NSDBarcode.NSD_STANDARD_WIDTH = NSDBarcode.NSD_STANDARD_WIDTH.NARROW_WIDTH
+        <XmlElement("ISW")> Public Int_Standard_Width As NSDBarcode.CYRIBEX_STANDARD_WIDTH = NSDBarcode.CYRIBEX_STANDARD_WIDTH.NARROW_WIDTH
         ''' <summary>
         ''' 標準幅指定が、全体の幅(mm)にする場合の値を取得または設定します。
         ''' </summary>
@@ -1467,7 +1467,7 @@ Public Class NSDCodabar
         ''' 使用する色
         ''' </summary>
         ''' <remarks></remarks>
-        <XmlElement("FCQZC")> Public FileColor_QuiteZoneColor As NSDBarcode.NSD_BarcodeFileColor
+        <XmlElement("FCQZC")> Public FileColor_QuiteZoneColor As NSDBarcode.CYRIBEX_BarcodeFileColor
 
         ''' <summary>
         ''' ソースコードを印刷する場合、Trueを取得または設定します。
@@ -1499,7 +1499,7 @@ Public Class NSDCodabar
         ''' バーコードのフォント情報
         ''' </summary>
         ''' <remarks></remarks>
-        <XmlElement("CFF")> Public Cls_FFont As NSDBarcode.NSD_BCodeFontInfo
+        <XmlElement("CFF")> Public Cls_FFont As NSDBarcode.CYRIBEX_BCodeFontInfo
         ''' <summary>
         ''' フォントサイズを自動変更する場合、Trueを設定します。
         ''' </summary>

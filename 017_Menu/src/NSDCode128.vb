@@ -16,7 +16,7 @@ Public Class NSDCode128
     ''' <summary>
     ''' Unit of the X and Y coordinates passed to Print.
     ''' </summary>
-    Private IntCls_Graphics_Unit As NSDBarcode.NSD_GRAPHICS_UNIT = NSDBarcode.NSD_GRAPHICS_UNIT.Millimeter ' 印字単位
+    Private IntCls_Graphics_Unit As NSDBarcode.CYRIBEX_GRAPHICS_UNIT = NSDBarcode.CYRIBEX_GRAPHICS_UNIT.Millimeter ' 印字単位
 
     ' 変数
     Private StrCls_CODE128_BitCode() As String = Nothing
@@ -62,7 +62,7 @@ Public Class NSDCode128
         ''' <summary>高さの再計算フラグ</summary>
         <XmlElement("BHRC")> Public Bln_HeightReCalculation As Boolean
         ''' <summary>幕サイズ</summary>
-        <XmlElement("ISW")> Public Int_Standard_Width As NSDBarcode.NSD_STANDARD_WIDTH
+        <XmlElement("ISW")> Public Int_Standard_Width As NSDBarcode.CYRIBEX_STANDARD_WIDTH
         ''' <summary>全幅（有効な幕数内から計算する為、実際に割り当てられる最大値の指定）</summary>
         <XmlElement("SAW")> Public Sng_AllWidth As Single
         ''' <summary>最小線幅（mm単位）</summary>
@@ -76,7 +76,7 @@ Public Class NSDCode128
         ''' <summary>クワイトゾーンの色を指定します（Colorはシリアル化されません）</summary>
         <XmlIgnore()> Public QuiteZoneColor As System.Drawing.Color
         ''' <summary>クワイトゾーンの色を指定します</summary>
-        <XmlElement("FCQZC")> Public FileColor_QuiteZoneColor As NSDBarcode.NSD_BarcodeFileColor
+        <XmlElement("FCQZC")> Public FileColor_QuiteZoneColor As NSDBarcode.CYRIBEX_BarcodeFileColor
         ''' <summary>ソースコードフラグ</summary>
         <XmlElement("BSCP")> Public Bln_SourceCodePrint As Boolean
         ''' <summary>ソースコードを印字位置</summary>
@@ -86,7 +86,7 @@ Public Class NSDCode128
         ''' <summary>バーコード値の印字に使用するフォント</summary>
         <XmlIgnore()> Public Cls_Font As System.Drawing.Font
         ''' <summary>バーコード値の印字に使用するフォント情報</summary>
-        <XmlElement("CFF")> Public Cls_FFont As NSDBarcode.NSD_BCodeFontInfo
+        <XmlElement("CFF")> Public Cls_FFont As NSDBarcode.CYRIBEX_BCodeFontInfo
         ''' <summary>印字スタイル</summary>
         <XmlElement("ISCPWS")> Public Int_SourceCodePrint_WidthStyle As NSD_CODE128_PRINT_SOURCECODE_WIDTH_STYLE
         ''' <summary>CODE128の印字コードセット</summary>
@@ -112,7 +112,7 @@ Public Class NSDCode128
             ' 15% of their width.
             Me.Sng_Height = 5.0F
             Me.Bln_HeightReCalculation = True
-            Me.Int_Standard_Width = NSDBarcode.NSD_STANDARD_WIDTH.NARROW_WIDTH
+            Me.Int_Standard_Width = NSDBarcode.CYRIBEX_STANDARD_WIDTH.NARROW_WIDTH
             Me.Sng_AllWidth = 100.0F
             Me.Sng_MinimumLineWidth = 0.1F
             Me.Int_BetweenCharctersWidth = 0
@@ -288,11 +288,11 @@ Public Class NSDCode128
 
     ''' <summary>印字単位を指定します。 プロパティ</summary>
     ''' <remarks></remarks>
-    Public Property GUnit() As NSDBarcode.NSD_GRAPHICS_UNIT
+    Public Property GUnit() As NSDBarcode.CYRIBEX_GRAPHICS_UNIT
         Get
             Return Me.IntCls_Graphics_Unit
         End Get
-        Set(ByVal value As NSDBarcode.NSD_GRAPHICS_UNIT)
+        Set(ByVal value As NSDBarcode.CYRIBEX_GRAPHICS_UNIT)
             Me.IntCls_Graphics_Unit = value
         End Set
     End Property
@@ -821,15 +821,15 @@ Public Class NSDCode128
                 ' Dpi / ミリメートル
                 Dim Dbl_mmPixelX As Single = cls_Gr.DpiY / 25.4
                 Select Case Me.BarcodeStdInfo.Select_mmPixel
-                    Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                    Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                         Me.BarcodeStdInfo.UsedDPIx = cls_Gr.DpiX
                         Me.BarcodeStdInfo.UsedDPIy = cls_Gr.DpiY
-                    Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                    Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                         ' pixelmm
                         Dbl_mmPixelX = Me.BarcodeStdInfo.mmPixel
                         Me.BarcodeStdInfo.UsedDPIx = 25.4 * Me.BarcodeStdInfo.mmPixel
                         Me.BarcodeStdInfo.UsedDPIy = 25.4 * Me.BarcodeStdInfo.mmPixel
-                    Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                    Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                         ' pixelmm
                         Dbl_mmPixelX = Me.BarcodeStdInfo.DPIy / 25.4
                         Me.BarcodeStdInfo.UsedDPIx = Me.BarcodeStdInfo.DPIx
@@ -912,14 +912,14 @@ Public Class NSDCode128
                         End Select
 
                         Select Case Me.BarcodeStdInfo.Select_mmPixel
-                            Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                            Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                                 ' Text height is measured at the graphics DPI and scaled to the
                                 ' chosen resolution. mmPixel 10 on a 96 dpi graphics gives 254 /
                                 ' 96 = 2.65.
                                 Size_Msg.Height = Size_Msg.Height * (25.4 * Me.BarcodeStdInfo.mmPixel / cls_Gr.DpiY)
-                            Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                            Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                                 Size_Msg.Height = Size_Msg.Height * (Me.BarcodeStdInfo.DPIy / cls_Gr.DpiY)
-                            Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                            Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                         End Select
 
                         ' Each display line adds its height plus HoseiY.
@@ -1008,15 +1008,15 @@ Public Class NSDCode128
                     ' Dpi / ミリメートル
                     Dim Dbl_mmPixelX As Single = cls_Gr.DpiY / 25.4
                     Select Case Me.BarcodeStdInfo.Select_mmPixel
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                             Me.BarcodeStdInfo.UsedDPIx = cls_Gr.DpiX
                             Me.BarcodeStdInfo.UsedDPIy = cls_Gr.DpiY
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                             ' pixelmm
                             Dbl_mmPixelX = Me.BarcodeStdInfo.mmPixel
                             Me.BarcodeStdInfo.UsedDPIx = 25.4 * Me.BarcodeStdInfo.mmPixel
                             Me.BarcodeStdInfo.UsedDPIy = 25.4 * Me.BarcodeStdInfo.mmPixel
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                             ' pixelmm
                             Me.BarcodeStdInfo.UsedDPIx = Me.BarcodeStdInfo.DPIx
                             Me.BarcodeStdInfo.UsedDPIy = Me.BarcodeStdInfo.DPIy
@@ -1327,19 +1327,19 @@ Public Class NSDCode128
         Try
             Dim Dbl_mmPixelX As Single = IntVal_DpiX / 25.4
             Select Case Me.BarcodeStdInfo.Select_mmPixel
-                Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                     Dbl_mmPixelX = Me.BarcodeStdInfo.mmPixel
-                Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                     Dbl_mmPixelX = Me.BarcodeStdInfo.DPIx / 25.4
-                Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
             End Select
 
             Select Case Me.DATAINFO.Int_Standard_Width
-                Case NSDBarcode.NSD_STANDARD_WIDTH.NARROW_WIDTH
+                Case NSDBarcode.CYRIBEX_STANDARD_WIDTH.NARROW_WIDTH
                     ' NARROW
                     ' Result = Pixel単位の Mimimum幅
                     Int_Result = CInt(Fix(Me.DATAINFO.Sng_MinimumLineWidth * Dbl_mmPixelX + 0.9))
-                Case NSDBarcode.NSD_STANDARD_WIDTH.ALL_WIDTH
+                Case NSDBarcode.CYRIBEX_STANDARD_WIDTH.ALL_WIDTH
                     ' ALL
                     ' Result = Pixel単位の Mimimum幅
                     Dim Int_AllWidth As Integer = CInt(Fix(Me.DATAINFO.Sng_AllWidth * Dbl_mmPixelX))

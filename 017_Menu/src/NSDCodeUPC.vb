@@ -15,7 +15,7 @@ Public Class NSDCodeUPC
         ''' <summary>スタイル</summary>
         <System.Xml.Serialization.XmlElementAttribute("ICS")> Public Int_CodeStyle As NSD_CODE_UPC_STYLE
         ''' <summary>標準幅</summary>
-        <System.Xml.Serialization.XmlElementAttribute("ISW")> Public Int_Standard_Width As NSDBarcode.NSD_STANDARD_WIDTH
+        <System.Xml.Serialization.XmlElementAttribute("ISW")> Public Int_Standard_Width As NSDBarcode.CYRIBEX_STANDARD_WIDTH
         ''' <summary>狭幅_最少太さ</summary>
         <System.Xml.Serialization.XmlElementAttribute("SMLW")> Public Sng_MinimumLineWidth As Single
         ''' <summary>全幅</summary>
@@ -40,7 +40,7 @@ Public Class NSDCodeUPC
         ''' </summary>
         Public Sub New()
             Int_CodeStyle = NSD_CODE_UPC_STYLE.UPC_A                      ' スタイル
-            Int_Standard_Width = NSDBarcode.NSD_STANDARD_WIDTH.ALL_WIDTH  ' 標準幅 
+            Int_Standard_Width = NSDBarcode.CYRIBEX_STANDARD_WIDTH.ALL_WIDTH  ' 標準幅 
             Sng_MinimumLineWidth = 0.33                                   ' 狭幅_最少太さの標準値 mm
             ' A value of 0 means the module count times 0.33 mm. Any other value is the total
             ' width in mm, quiet zones and add-on included.
@@ -147,7 +147,7 @@ Public Class NSDCodeUPC
     Private IntCls_UPC_STYLE As NSD_CODE_UPC_STYLE = NSD_CODE_UPC_STYLE.AUTO
 
     ''' <summary>使用単位プロパティー保管場所</summary>
-    Private IntCls_Graphics_Unit As NSDBarcode.NSD_GRAPHICS_UNIT = NSDBarcode.NSD_GRAPHICS_UNIT.Millimeter
+    Private IntCls_Graphics_Unit As NSDBarcode.CYRIBEX_GRAPHICS_UNIT = NSDBarcode.CYRIBEX_GRAPHICS_UNIT.Millimeter
 #End Region
 
 
@@ -380,11 +380,11 @@ Public Class NSDCodeUPC
     End Property
 
     ''' <summary>使用単位プロパティー</summary>
-    Public Property GUnit() As NSDBarcode.NSD_GRAPHICS_UNIT
+    Public Property GUnit() As NSDBarcode.CYRIBEX_GRAPHICS_UNIT
         Get
             Return IntCls_Graphics_Unit
         End Get
-        Set(ByVal Value As NSDBarcode.NSD_GRAPHICS_UNIT)
+        Set(ByVal Value As NSDBarcode.CYRIBEX_GRAPHICS_UNIT)
             IntCls_Graphics_Unit = Value
         End Set
     End Property
@@ -710,12 +710,12 @@ ChangeCheckEnd:
                     Dim SngRate As Single = CSng(g.DpiX / 25.4)
                     Dim SngRate_Y As Single = CSng(g.DpiY / 25.4)
                     Select Case Cls_BarCode.Select_mmPixel
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                             ' なにもしない
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                             SngRate_Y = Cls_BarCode.mmPixel
                             SngRate = Cls_BarCode.mmPixel
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                             SngRate_Y = Cls_BarCode.mmPixel
                             SngRate = Cls_BarCode.mmPixel
                     End Select
@@ -744,15 +744,15 @@ ChangeCheckEnd:
 
                     ' mm Pixel   フォントサイズ計測
                     Select Case Cls_BarCode.Select_mmPixel
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                             ' なにもしない
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                             ' The measured text is converted from device pixels to the selected
                             ' resolution. Example: 96 dpi with mmPixel 11.81 gives a factor of
                             ' 3.125.
                             RctStringSize.Height = RctStringSize.Height * (SngRate_Y / (g.DpiY / 25.4))
                             RctStringSize.Width = RctStringSize.Width * (SngRate / (g.DpiX / 25.4))
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                             RctStringSize.Height = RctStringSize.Height * (SngRate_Y / (g.DpiY / 25.4))
                             RctStringSize.Width = RctStringSize.Width * (SngRate / (g.DpiX / 25.4))
                     End Select
@@ -791,15 +791,15 @@ ChangeCheckEnd:
 
                     ' mm Pixel   フォントサイズ計測
                     Select Case Cls_BarCode.Select_mmPixel
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                             Cls_BarCode.UsedDPIx = g.DpiX
                             Cls_BarCode.UsedDPIy = g.DpiY
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                             RctStringSize.Height = RctStringSize.Height * (SngRate_Y / (g.DpiY / 25.4))
                             RctStringSize.Width = RctStringSize.Width * (SngRate / (g.DpiX / 25.4))
                             Cls_BarCode.UsedDPIx = 25.4 * Cls_BarCode.mmPixel
                             Cls_BarCode.UsedDPIy = 25.4 * Cls_BarCode.mmPixel
-                        Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                        Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                             RctStringSize.Height = RctStringSize.Height * (SngRate_Y / (g.DpiY / 25.4))
                             RctStringSize.Width = RctStringSize.Width * (SngRate / (g.DpiX / 25.4))
                             Cls_BarCode.UsedDPIx = Cls_BarCode.DPIx
@@ -1249,15 +1249,15 @@ ChangeCheckEnd:
                         ' mm. DRAW_DPI_SELECT uses DPIx and DPIy. The resolution actually used is
                         ' stored in UsedDPIx and UsedDPIy.
                         Select Case Cls_BarCode.Select_mmPixel
-                            Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                            Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                                 Cls_BarCode.UsedDPIx = g.DpiX
                                 Cls_BarCode.UsedDPIy = g.DpiY
-                            Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                            Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                                 SngRate_Y = Cls_BarCode.mmPixel
                                 SngRate = Cls_BarCode.mmPixel
                                 Cls_BarCode.UsedDPIx = 25.4 * Cls_BarCode.mmPixel
                                 Cls_BarCode.UsedDPIy = 25.4 * Cls_BarCode.mmPixel
-                            Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                            Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                                 Cls_BarCode.UsedDPIx = Cls_BarCode.DPIx
                                 Cls_BarCode.UsedDPIy = Cls_BarCode.DPIy
                                 SngRate = Cls_BarCode.DPIx / 25.4
@@ -1895,13 +1895,13 @@ ExitPoint:
 
                 ' mm Pixel   フォントサイズ計測
                 Select Case Cls_BarCode.Select_mmPixel
-                    Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                    Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                         ' なにもしない
-                    Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                    Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                         ' Only the height is converted to the selected resolution; the width stays
                         ' in device pixels.
                         StrSize.Height = StrSize.Height * ((25.4 * Cls_BarCode.mmPixel) / Ref_Gr.DpiY)
-                    Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                    Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                         StrSize.Height = StrSize.Height * (Cls_BarCode.DPIy / Ref_Gr.DpiY)
                 End Select
 
@@ -2068,21 +2068,21 @@ ExitPoint:
             ' The rate must use the same DPI source as the drawing code, or the module width will
             ' not match the heights.
             Select Case Cls_BarCode.Select_mmPixel
-                Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_AUTO
+                Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                     ' なにもしない
-                Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_SELECT
+                Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                     SngRate = Cls_BarCode.mmPixel
-                Case NSDBarcode.NSD_DRAW_mmPixel.DRAW_DPI_SELECT
+                Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                     SngRate = Cls_BarCode.DPIx / 25.4
             End Select
 
             Select Case Cls_DATAINFO.Int_Standard_Width
                 ' NARROW_WIDTH takes Sng_MinimumLineWidth directly and rounds it up. Example: 0.33
                 ' mm at 600 dpi is 7.79 + 0.9, so 8 px.
-                Case NSDBarcode.NSD_STANDARD_WIDTH.NARROW_WIDTH
+                Case NSDBarcode.CYRIBEX_STANDARD_WIDTH.NARROW_WIDTH
                     ' 幅が決まっている場合   
                     IntRet = CInt(Fix(Cls_DATAINFO.Sng_MinimumLineWidth * SngRate + 0.9))
-                Case NSDBarcode.NSD_STANDARD_WIDTH.ALL_WIDTH
+                Case NSDBarcode.CYRIBEX_STANDARD_WIDTH.ALL_WIDTH
                     ' 幅が決まっていない場合
                     Dim SngAllWith As Single = Cls_DATAINFO.Sng_AllWidth
                     If SngAllWith = 0 Then

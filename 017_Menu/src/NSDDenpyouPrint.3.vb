@@ -7,7 +7,7 @@ Partial Public Class NSDDenpyouPrint
     ''' each take their own branch below.
     ''' </summary>
     Public Sub PrintItem(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal ClsVal_PrintItem As NSDPrinterPrintInfo.NSDPPI_ItemInfo,
-                         ByVal SngVal_Margin_Left As Single, ByVal SngVal_Margin_Top As Single, ByVal ClsVal_BarcodeInfo() As NSDBarcodeInfo.NSD_BARCODE_DATAINFO, ByRef ClsRef_RunInfo As NSDPrinterInfo.RunInfoEntry)
+                         ByVal SngVal_Margin_Left As Single, ByVal SngVal_Margin_Top As Single, ByVal ClsVal_BarcodeInfo() As NSDBarcodeInfo.CYRIBEX_BARCODE_DATAINFO, ByRef ClsRef_RunInfo As NSDPrinterInfo.RunInfoEntry)
 
         ' Any exception stops the remaining entries of this item and is not passed to the caller.
         Try

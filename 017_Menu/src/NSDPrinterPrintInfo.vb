@@ -33,7 +33,7 @@ Imports System.Xml.Serialization
         ''' <summary>伝票出力用バーコード情報</summary>
         ''' <remarks></remarks>
         <XmlElement("BInfo")>
-        Public Cls_DenpyouBarcodeInfo() As NSDBarcodeInfo.NSD_BARCODE_DATAINFO
+        Public Cls_DenpyouBarcodeInfo() As NSDBarcodeInfo.CYRIBEX_BARCODE_DATAINFO
         ''' <summary>項目情報</summary>
         ''' <remarks></remarks>
         <XmlElement("Item")>
@@ -115,7 +115,7 @@ Imports System.Xml.Serialization
                 If Cls_DenpyouBarcodeInfo IsNot Nothing Then
                     ' Array.Clone gives the copy its own array, so resizing or replacing entries
                     ' in the copy leaves the source array unchanged.
-                    .Cls_DenpyouBarcodeInfo = CType(Cls_DenpyouBarcodeInfo.Clone(), NSDBarcodeInfo.NSD_BARCODE_DATAINFO())
+                    .Cls_DenpyouBarcodeInfo = CType(Cls_DenpyouBarcodeInfo.Clone(), NSDBarcodeInfo.CYRIBEX_BARCODE_DATAINFO())
                 Else
                     .Cls_DenpyouBarcodeInfo = Nothing
                 End If
@@ -283,7 +283,7 @@ Imports System.Xml.Serialization
         ''' <summary>バーコードスタイル</summary>
         ''' <remarks></remarks>
         <XmlElement("BCD_S")>
-        Public Int_BarcodeStyle As NSDBarcodeInfo.NSD_BARCODE_KIND
+        Public Int_BarcodeStyle As NSDBarcodeInfo.CYRIBEX_BARCODE_KIND
         ''' <summary>WIN OS バーコード情報レジストリ番号</summary>
         ''' <remarks></remarks>
         <XmlElement("BCD_IN")>
@@ -418,7 +418,7 @@ Imports System.Xml.Serialization
             Bln_StrikethroughLine = Nothing
 
             ''バーコードスタイル
-            Int_BarcodeStyle = NSDBarcodeInfo.NSD_BARCODE_KIND.CODE_UnKnown
+            Int_BarcodeStyle = NSDBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_UnKnown
             ''WIN OS バーコード情報レジストリ番号
             Int_BarcodeInfoNo = -1
             ''WIN OS バーコード情報項目値レジストリ番号
@@ -605,7 +605,7 @@ Imports System.Xml.Serialization
         ''' <summary>伝票出力用バーコード情報</summary>
         ''' <remarks></remarks>
         <XmlElement("BInfo")>
-        Public Cls_DenpyouBarcodeInfo() As NSDBarcodeInfo.NSD_BARCODE_DATAINFO
+        Public Cls_DenpyouBarcodeInfo() As NSDBarcodeInfo.CYRIBEX_BARCODE_DATAINFO
         ''' <summary>項目情報</summary>
         ''' <remarks></remarks>
         <XmlElement("Item")>
@@ -936,7 +936,7 @@ Imports System.Xml.Serialization
                 .Cls_AllFont = Cls_AllFont.Clone
                 ''伝票出力用バーコード情報
                 If Cls_DenpyouBarcodeInfo IsNot Nothing Then
-                    .Cls_DenpyouBarcodeInfo = CType(Cls_DenpyouBarcodeInfo.Clone(), NSDBarcodeInfo.NSD_BARCODE_DATAINFO())
+                    .Cls_DenpyouBarcodeInfo = CType(Cls_DenpyouBarcodeInfo.Clone(), NSDBarcodeInfo.CYRIBEX_BARCODE_DATAINFO())
                 Else
                     .Cls_DenpyouBarcodeInfo = Nothing
                 End If
@@ -1446,7 +1446,7 @@ Imports System.Xml.Serialization
         ''' <summary>バーコードスタイル</summary>
         ''' <remarks></remarks>
         <XmlElement("BCD_S")>
-        Public Int_BarcodeStyle As NSDBarcodeInfo.NSD_BARCODE_KIND
+        Public Int_BarcodeStyle As NSDBarcodeInfo.CYRIBEX_BARCODE_KIND
         ''' <summary>WIN OS バーコード情報レジストリ番号</summary>
         ''' <remarks></remarks>
         <XmlElement("BCD_IN")>
@@ -1653,7 +1653,7 @@ Imports System.Xml.Serialization
             Bln_StrikethroughLine = Nothing
 
             ''バーコードスタイル
-            Int_BarcodeStyle = NSDBarcodeInfo.NSD_BARCODE_KIND.CODE_UnKnown
+            Int_BarcodeStyle = NSDBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_UnKnown
             ''WIN OS バーコード情報レジストリ番号
             Int_BarcodeInfoNo = -1
 
