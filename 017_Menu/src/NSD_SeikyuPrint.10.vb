@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports SyneLin
 Imports SyneLin.NSDPrinterPrintInfo
-Imports SyneLin.NSDClass
+Imports Menu.NSDClass
 Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
     Partial Public Class NSDSeikyu_Sports

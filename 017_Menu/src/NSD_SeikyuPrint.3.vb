@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports NSDClass
+Imports Menu.NSDClass
 Imports NSDPrinterPrintInfo
 
 Partial Public Class NSD_SeikyuPrint : Implements IDisposable

@@ -1,4 +1,4 @@
-Imports NSDDataFile
+Imports Menu.NSDDataFile
 Imports NSD_DenpyoDataInfo
 Imports NSDSystemTable
 Imports NSD_PG_CtrlInfo
