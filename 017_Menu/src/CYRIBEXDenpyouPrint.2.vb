@@ -25,7 +25,7 @@ Partial Public Class NSDDenpyouPrint
         Dim Cls_Date As CYRIBEXDate = Nothing
         Try
             'サンプルプログラムの場合は、実行時のサンプル
-            If ClsRef_SeikyuLayoutInfo.Cls_RunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrintPreview OrElse BlnPub_SampleProgram = False Then
+            If ClsRef_SeikyuLayoutInfo.Cls_RunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview OrElse BlnPub_SampleProgram = False Then
 
                 Cls_Date = New CYRIBEXDate
 
@@ -231,7 +231,7 @@ Partial Public Class NSDDenpyouPrint
 
                             'ページ計
                         Case Is = NSD_Seikyu_PrintItem_Style.Style_PageTotal
-                            Dim [ENum] As CYRIBEX_SeikyuPrint.CYRIBEX_PageTotal_Index = CType(I, CYRIBEX_SeikyuPrint.CYRIBEX_PageTotal_Index)
+                            Dim [ENum] As CYRIBEX_SeikyuPrint.NSD_PageTotal_Index = CType(I, CYRIBEX_SeikyuPrint.NSD_PageTotal_Index)
                             Select Case ([ENum])
                                 ' Only the first page-total row is filled, from its sample check
                                 ' text.

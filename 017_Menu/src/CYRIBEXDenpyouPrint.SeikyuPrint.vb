@@ -52,7 +52,7 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                         Select Case ClsVal_Info.Int_SetStyle
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_Day1
                                         ' When IsDateNothing reports no date, Str_SetData stays
                                         ' Nothing while Bln_Chk is still True. The date slot is
                                         ' then overwritten with Nothing instead of keeping its
@@ -60,23 +60,23 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_NyuukinKin
                                         ' The amount is converted with ToString and no format
                                         ' string, so no grouping separator or currency sign is
                                         ' added here.
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_NyuukinTotal
                                         ' The total comes from Int_TotalMoney as supplied by the
                                         ' caller. This code never adds up the per-payment amounts,
                                         ' so the printed total is only as right as that field.
@@ -89,24 +89,24 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                         Select Case ClsVal_Info.Int_SetStyle
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -118,24 +118,24 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                         Select Case ClsVal_Info.Int_SetStyle
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -146,24 +146,24 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                         Select Case ClsVal_Info.Int_SetStyle
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -174,24 +174,24 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                         Select Case ClsVal_Info.Int_SetStyle
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -202,24 +202,24 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                         Select Case ClsVal_Info.Int_SetStyle
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -230,24 +230,24 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                         Select Case ClsVal_Info.Int_SetStyle
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -258,24 +258,24 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                         Select Case ClsVal_Info.Int_SetStyle
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -286,24 +286,24 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                         Select Case ClsVal_Info.Int_SetStyle
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
                             Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False

@@ -529,15 +529,15 @@ Partial Public Class NSDDenpyouPrint
         Try
             ' The run entry is taken from the table for the current DenpyouKind, so that property
             ' must be set before this call.
-            Dim Cls_Denpyou_SubRunInfo As CYRIBEXPrinterInfo.RunInfoEntry = ClsPub_Denpyou_PRunInfo(Me.IntCls_DenpyouKind).Cls_RunInfo.Item(e.PrintDataNo)
+            Dim Cls_Denpyou_SubRunInfo As CYRIBEXPrinterInfo.RunInfoEntry = ClsPub_Denpyou_PRunInfo(Me.IntCls_DenpyouKind).Cls_RunInfo(e.PrintDataNo)
 
             ' The mode is stored before any printing starts, because PrintPage_Start branches on
             ' it.
             Select Case e.PreviewShowDataStyle
                 Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_SampleCheck
-                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_SettingCheck
+                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck
                 Case Else
-                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrintPreview
+                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview
             End Select
             Cls_Denpyou_SubRunInfo.Int_DenpyouPictureNo = e.PriviewPictureNo
 
@@ -561,7 +561,7 @@ Partial Public Class NSDDenpyouPrint
 
             Select Case e.PreviewShowDataStyle
                 Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_SampleCheck
-                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_SettingCheck
+                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck
                     '**************************************************************************
                     '伝票印刷のプリント設定チェック
                     '**************************************************************************
@@ -584,7 +584,7 @@ Partial Public Class NSDDenpyouPrint
                     e.SettingCheckErrItem = Cls_Denpyou_SubRunInfo.Str_SettingErrItem
 
                 Case Else
-                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrintPreview
+                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview
                     Select Case e.PreviewShowDataStyle
                         Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_Input
                             ' Only Data_Input previews real input data; every other style previews
@@ -600,7 +600,7 @@ Partial Public Class NSDDenpyouPrint
                         Flm_PrintPreview.CancelKey = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_END
                         Flm_PrintPreview.Event_PrintPage = Cls_PrintInfo.Int_Instance_Event_PrintPage
                         ' The printer name is set only when one is given.
-                        If CYRIBEXIsNullOrEmpty(e.PrinterSetting.Str_PrinterName) = False Then
+                        If NSDIsNullOrEmpty(e.PrinterSetting.Str_PrinterName) = False Then
                             Flm_PrintPreview.PrinterName = e.PrinterSetting.Str_PrinterName
                         End If
                         Call SetPDocument(e.PrinterSetting, Flm_PrintPreview.PDocument)
@@ -629,7 +629,7 @@ Partial Public Class NSDDenpyouPrint
             '請求書データのProPic情報を取得します。
             Dim Cls_Seikyu_RunInfo As CYRIBEXPrinterInfo.RunInfoEntry = e.PrinterSeikyuLayoutInfo.Cls_RunInfo
             ' Invoice preview always runs in preview mode; no setting-check path exists here.
-            Cls_Seikyu_RunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrintPreview
+            Cls_Seikyu_RunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview
             Select Case e.PreviewShowDataStyle
                 Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_Input
                     Cls_Seikyu_RunInfo.Bln_PrintPreviewDataSample = False
@@ -643,7 +643,7 @@ Partial Public Class NSDDenpyouPrint
                 Flm_PrintPreview.MaxPageCount = 20
                 Flm_PrintPreview.CancelKey = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_END
                 Flm_PrintPreview.Event_PrintPage = e.PrinterSeikyuLayoutInfo.Int_Instance_Event_PrintPage
-                If CYRIBEXIsNullOrEmpty(e.PrinterSetting.Str_PrinterName) = False Then
+                If NSDIsNullOrEmpty(e.PrinterSetting.Str_PrinterName) = False Then
                     Flm_PrintPreview.PrinterName = e.PrinterSetting.Str_PrinterName
                 End If
                 Call SetPDocument(e.PrinterSetting, Flm_PrintPreview.PDocument)
@@ -689,7 +689,7 @@ Partial Public Class NSDDenpyouPrint
             BlnCls_PrintSkip = False
 
             Select Case hSubRunInfo.Int_Mode
-                Case CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrinterPrint
+                Case CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrinterPrint
                     '************************************************************************************
                     '実行時の印刷動作
                     '************************************************************************************
@@ -779,12 +779,12 @@ Partial Public Class NSDDenpyouPrint
                         End If
                     End If
 
-                Case CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrintPreview
+                Case CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview
                     ' Preview uses the sample-data choice that Denpyou_PrintPreview stored from
                     ' PreviewShowDataStyle.
-                    BlnRef_UseSampleData = Menu.ClsPub_Denpyou_PRunInfo(IntCls_DenpyouKind).Cls_RunInfo.Item(IntVal_DenpyouExclusiveNo).Bln_PrintPreviewDataSample
+                    BlnRef_UseSampleData = Menu.ClsPub_Denpyou_PRunInfo(IntCls_DenpyouKind).Cls_RunInfo(IntVal_DenpyouExclusiveNo).Bln_PrintPreviewDataSample
 
-                Case CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_SettingCheck
+                Case CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck
                     ' A setting check always prints with sample data.
                     BlnRef_UseSampleData = True
             End Select

@@ -222,8 +222,8 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Case Else
                                         '日付データの場合は伝票日付を設定する（連番で複数個のため）
-                                        Select Case CType(Int_ItemCount1, CYRIBEX_Meisai_Index)
-                                            Case CYRIBEX_Meisai_Index.Index_DenpyouDate
+                                        Select Case CType(Int_ItemCount1, NSD_Meisai_Index)
+                                            Case NSD_Meisai_Index.Index_DenpyouDate
 
                                                 ' The "yyyy/MM/dd" pattern gives a four-digit year
                                                 ' with a two-digit month and day, joined by slashes.
@@ -244,26 +244,26 @@ Partial Public Class NSD_SeikyuPrint
                                             ' these rows.
                                             Case 0
                                                 '入金伝票行
-                                                Select Case CType(Int_ItemCount1, CYRIBEX_Meisai_Index)
+                                                Select Case CType(Int_ItemCount1, NSD_Meisai_Index)
 
-                                                    Case CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                                    Case NSD_Meisai_Index.Index_NDenpyouNo
                                                         .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                                    Case NSD_Meisai_Index.Index_NyuukinKbn
                                                         .Str_PrintData(Int_ItemCount2) = "銀行振込"
 
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                                    Case NSD_Meisai_Index.Index_NyuukinKin
                                                         .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                                    Case NSD_Meisai_Index.Index_NyuukinBikou
                                                         .Str_PrintData(Int_ItemCount2) = "* - 入金伝票明細の備考 - *"
 
                                                 End Select
 
                                             Case 1
                                                 '入金伝票計行
-                                                Select Case CType(Int_ItemCount1, CYRIBEX_Meisai_Index)
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                                Select Case CType(Int_ItemCount1, NSD_Meisai_Index)
+                                                    Case NSD_Meisai_Index.Index_NyuukinTotal
                                                         .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
                                                 End Select
 
@@ -274,74 +274,74 @@ Partial Public Class NSD_SeikyuPrint
                                     Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
                                         '売上伝票用の内容設定
 
-                                        Select Case CType(Int_ItemCount1, CYRIBEX_Meisai_Index)
-                                            Case CYRIBEX_Meisai_Index.Index_DenpyouNo
+                                        Select Case CType(Int_ItemCount1, NSD_Meisai_Index)
+                                            Case NSD_Meisai_Index.Index_DenpyouNo
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_HinName
+                                            Case NSD_Meisai_Index.Index_HinName
                                                 .Str_PrintData(Int_ItemCount2) = "* ------- 品名1 ------- *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_CommonCode
-                                                .Str_PrintData(Int_ItemCount2) = Cls_CYRIBEXString.CYRIBEXJoin("*  共通1 *,*  共通2 *", vbNewLine)
+                                            Case NSD_Meisai_Index.Index_CommonCode
+                                                .Str_PrintData(Int_ItemCount2) = Cls_CYRIBEXString.NSDJoin("*  共通1 *,*  共通2 *", vbNewLine)
 
 
-                                            Case CYRIBEX_Meisai_Index.Index_Contents1
+                                            Case NSD_Meisai_Index.Index_Contents1
                                                 .Str_PrintData(Int_ItemCount2) = "* 内容1*"
 
-                                            Case CYRIBEX_Meisai_Index.Index_Contents2
+                                            Case NSD_Meisai_Index.Index_Contents2
                                                 .Str_PrintData(Int_ItemCount2) = "* 内容2*"
 
-                                            Case CYRIBEX_Meisai_Index.Index_Suu
+                                            Case NSD_Meisai_Index.Index_Suu
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_Tanka
+                                            Case NSD_Meisai_Index.Index_Tanka
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_Kin
+                                            Case NSD_Meisai_Index.Index_Kin
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_SiireDenpyouNo
+                                            Case NSD_Meisai_Index.Index_SiireDenpyouNo
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_OroshiDenpyouNo
+                                            Case NSD_Meisai_Index.Index_OroshiDenpyouNo
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_Bikou
+                                            Case NSD_Meisai_Index.Index_Bikou
                                                 .Str_PrintData(Int_ItemCount2) = "M1--------------1"
 
-                                            Case CYRIBEX_Meisai_Index.Index_TorihikiKbn
+                                            Case NSD_Meisai_Index.Index_TorihikiKbn
                                                 .Str_PrintData(Int_ItemCount2) = "* - 取引区分 - *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_SenyouDenpyouNo
+                                            Case NSD_Meisai_Index.Index_SenyouDenpyouNo
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_TeibanTokubaiKbn
+                                            Case NSD_Meisai_Index.Index_TeibanTokubaiKbn
                                                 .Str_PrintData(Int_ItemCount2) = "* 定番・特売  *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_MakerTeiseiDenpyouNo
+                                            Case NSD_Meisai_Index.Index_MakerTeiseiDenpyouNo
                                                 .Str_PrintData(Int_ItemCount2) = "* S TEISEI NO *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_OroshiTeiseiDenpyouNo
+                                            Case NSD_Meisai_Index.Index_OroshiTeiseiDenpyouNo
                                                 .Str_PrintData(Int_ItemCount2) = "* O TEISEI NO *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_Tekiyo1
-                                                .Str_PrintData(Int_ItemCount2) = Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 摘要1-1 ---------- *,* ---------- 摘要1-2 ---------- *", vbNewLine)
+                                            Case NSD_Meisai_Index.Index_Tekiyo1
+                                                .Str_PrintData(Int_ItemCount2) = Cls_CYRIBEXString.NSDJoin("* ---------- 摘要1-1 ---------- *,* ---------- 摘要1-2 ---------- *", vbNewLine)
 
 
-                                            Case CYRIBEX_Meisai_Index.Index_Tekiyo2
-                                                .Str_PrintData(Int_ItemCount2) = Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 摘要2-1 ---------- *,* ---------- 摘要2-2 ---------- *", vbNewLine)
+                                            Case NSD_Meisai_Index.Index_Tekiyo2
+                                                .Str_PrintData(Int_ItemCount2) = Cls_CYRIBEXString.NSDJoin("* ---------- 摘要2-1 ---------- *,* ---------- 摘要2-2 ---------- *", vbNewLine)
 
 
-                                            Case CYRIBEX_Meisai_Index.Index_TokuisakiName
+                                            Case NSD_Meisai_Index.Index_TokuisakiName
                                                 .Str_PrintData(Int_ItemCount2) = "* ------ 得意先名 ----- *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_3JitenName
+                                            Case NSD_Meisai_Index.Index_3JitenName
                                                 .Str_PrintData(Int_ItemCount2) = "* ------ 3次店名 ----- *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_OtodokesakiName
+                                            Case NSD_Meisai_Index.Index_OtodokesakiName
                                                 .Str_PrintData(Int_ItemCount2) = "* ------ お届先名 ----- *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_ChainName
+                                            Case NSD_Meisai_Index.Index_ChainName
                                                 .Str_PrintData(Int_ItemCount2) = "* ---- チェーン店名 --- *"
 
                                         End Select

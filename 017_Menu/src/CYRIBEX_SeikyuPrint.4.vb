@@ -29,16 +29,16 @@ Partial Public Class NSD_SeikyuPrint
 
                 ' The bounds come from UBound, so widening the ReDim above is enough to create and
                 ' default more entries; only entry 0 gets a position below.
-                For i1 As CYRIBEX_PageTotal_Index = CYRIBEX_PageTotal_Index.Index_PageTotal To UBound(ClsRef_Info.PageTotal_EntryItems, 1)
-                    For i2 As CYRIBEX_Item_Index2Style = CYRIBEX_Item_Index2Style.Style_Title To UBound(ClsRef_Info.PageTotal_EntryItems, 2)
+                For i1 As NSD_PageTotal_Index = NSD_PageTotal_Index.Index_PageTotal To UBound(ClsRef_Info.PageTotal_EntryItems, 1)
+                    For i2 As NSD_Item_Index2Style = NSD_Item_Index2Style.Style_Title To UBound(ClsRef_Info.PageTotal_EntryItems, 2)
                         ClsRef_Info.PageTotal_EntryItems(i1, i2) = New NSDPPI_Seikyu_ItemInfo
 
                         With ClsRef_Info.PageTotal_EntryItems(i1, i2)
                             .Bln_Print = False
                             Select Case i2
-                                Case CYRIBEX_Item_Index2Style.Style_Title
+                                Case NSD_Item_Index2Style.Style_Title
                                     .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_TitleName
-                                Case CYRIBEX_Item_Index2Style.Style_Data
+                                Case NSD_Item_Index2Style.Style_Data
                                     .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Data
                             End Select
                             ' This is set once per entry but rewritten on each pass of the inner
@@ -52,7 +52,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                 .Str_ItemName = "頁計"
                                 Select Case i2
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "頁計(御買上額)"
                                         ' The title and the data share Y 61.75, so they print on
                                         ' one row. The title starts at X 58 and the data at X
@@ -62,7 +62,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                         .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone
 
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Sng_Print_X = 66.5
                                         .Sng_Print_Y = 61.75
 
@@ -83,10 +83,10 @@ Partial Public Class NSD_SeikyuPrint
                             ' 0 already has its font, so this leaves it unchanged.
                             If .Cls_Font Is Nothing Then
                                 Select Case i2
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone
 
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Cls_Font = Cls_SPrint.StdFont.MS_MINTYOU_10.Clone
                                 End Select
                             End If
@@ -102,7 +102,7 @@ Partial Public Class NSD_SeikyuPrint
         ''' The members count up from 0 with no gaps, so Index_ChainName is 27. Code elsewhere casts
         ''' array positions to this enum, so inserting a member shifts every later index.
         ''' </summary>
-        Public Enum CYRIBEX_Meisai_Index
+        Public Enum NSD_Meisai_Index
             Index_Day1 = 0
             Index_NDenpyouNo
             Index_NyuukinKbn
@@ -277,8 +277,8 @@ Partial Public Class NSD_SeikyuPrint
                                     Case CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
                                         '何もしない
                                     Case Else
-                                        Select Case CType(i, CYRIBEX_Meisai_Index)
-                                            Case CYRIBEX_Meisai_Index.Index_Day1
+                                        Select Case CType(i, NSD_Meisai_Index)
+                                            Case NSD_Meisai_Index.Index_Day1
                                                 .Str_PrintData(ii) = Cls_OneDate.GetDay_DateFormat("yyyy/MM/dd", Now)
                                         End Select
                                 End Select
@@ -290,49 +290,49 @@ Partial Public Class NSD_SeikyuPrint
                                         ' would stay empty.
                                         Select Case ii
                                             Case 0
-                                                Select Case CType(i, CYRIBEX_Meisai_Index)
-                                                    Case CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                                Select Case CType(i, NSD_Meisai_Index)
+                                                    Case NSD_Meisai_Index.Index_NDenpyouNo
                                                         .Str_PrintData(ii) = .Str_SampleCheckData1
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                                    Case NSD_Meisai_Index.Index_NyuukinKbn
                                                         .Str_PrintData(ii) = "銀行振込"
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                                    Case NSD_Meisai_Index.Index_NyuukinKin
                                                         .Str_PrintData(ii) = .Str_SampleCheckData1
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                                    Case NSD_Meisai_Index.Index_NyuukinBikou
                                                         .Str_PrintData(ii) = "* - 入金伝票明細の備考 - *"
                                                 End Select
                                             Case 1
-                                                Select Case CType(i, CYRIBEX_Meisai_Index)
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                                Select Case CType(i, NSD_Meisai_Index)
+                                                    Case NSD_Meisai_Index.Index_NyuukinTotal
                                                         .Str_PrintData(ii) = .Str_SampleCheckData1
                                                 End Select
                                         End Select
                                     Case NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
-                                        Select Case CType(i, CYRIBEX_Meisai_Index)
-                                            Case CYRIBEX_Meisai_Index.Index_DenpyouNo
+                                        Select Case CType(i, NSD_Meisai_Index)
+                                            Case NSD_Meisai_Index.Index_DenpyouNo
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_GoodsNo
+                                            Case NSD_Meisai_Index.Index_GoodsNo
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_HinName
-                                                .Str_PrintData(ii) = Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 品名1 --------- *,* -------------- 品名2 --------------- *", vbCrLf)
-                                            Case CYRIBEX_Meisai_Index.Index_Suu
+                                            Case NSD_Meisai_Index.Index_HinName
+                                                .Str_PrintData(ii) = Cls_CYRIBEXString.NSDJoin("* ---------- 品名1 --------- *,* -------------- 品名2 --------------- *", vbCrLf)
+                                            Case NSD_Meisai_Index.Index_Suu
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Tanka
+                                            Case NSD_Meisai_Index.Index_Tanka
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Kin
+                                            Case NSD_Meisai_Index.Index_Kin
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Bikou
-                                                .Str_PrintData(ii) = Cls_CYRIBEXString.CYRIBEXJoin("M1---------------1,M2---------------2", vbCrLf)
+                                            Case NSD_Meisai_Index.Index_Bikou
+                                                .Str_PrintData(ii) = Cls_CYRIBEXString.NSDJoin("M1---------------1,M2---------------2", vbCrLf)
 
-                                            Case CYRIBEX_Meisai_Index.Index_OderNo
+                                            Case NSD_Meisai_Index.Index_OderNo
 
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_OderDay
+                                            Case NSD_Meisai_Index.Index_OderDay
 
                                                 .Str_PrintData(ii) = "9999/99/99"
-                                            Case CYRIBEX_Meisai_Index.Index_DenpyouKbn
+                                            Case NSD_Meisai_Index.Index_DenpyouKbn
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Tekiyo
-                                                .Str_PrintData(ii) = Cls_CYRIBEXString.CYRIBEXJoin("* --------------- 摘要1 -------------- *,* --------------- 摘要2 -------------- *,* --------------- 摘要3 -------------- *", vbCrLf)
+                                            Case NSD_Meisai_Index.Index_Tekiyo
+                                                .Str_PrintData(ii) = Cls_CYRIBEXString.NSDJoin("* --------------- 摘要1 -------------- *,* --------------- 摘要2 -------------- *,* --------------- 摘要3 -------------- *", vbCrLf)
                                         End Select
                                 End Select
 

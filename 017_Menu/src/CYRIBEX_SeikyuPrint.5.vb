@@ -19,13 +19,13 @@ Partial Public Class NSD_SeikyuPrint
             Try
                 '頁計部分
                 '項目数
-                ReDim ClsRef_Info.PageTotal_EntryItems(CType(CYRIBEX_PageTotal_Index.Index_PageTotal, Integer), 1)
+                ReDim ClsRef_Info.PageTotal_EntryItems(CType(NSD_PageTotal_Index.Index_PageTotal, Integer), 1)
                 ' The style array gets the same upper bound as the first dimension above, so Cnt1
                 ' indexes both.
-                ReDim ClsRef_Info.Int_PageTotalItemsStyle(CInt(CYRIBEX_PageTotal_Index.Index_PageTotal))
+                ReDim ClsRef_Info.Int_PageTotalItemsStyle(CInt(NSD_PageTotal_Index.Index_PageTotal))
 
-                For Cnt1 As CYRIBEX_PageTotal_Index = CYRIBEX_PageTotal_Index.Index_PageTotal To CType(UBound(ClsRef_Info.PageTotal_EntryItems, 1), CYRIBEX_PageTotal_Index)
-                    For Cnt2 As CYRIBEX_Item_Index2Style = CYRIBEX_Item_Index2Style.Style_Title To CType(UBound(ClsRef_Info.PageTotal_EntryItems, 2), CYRIBEX_Item_Index2Style)
+                For Cnt1 As NSD_PageTotal_Index = NSD_PageTotal_Index.Index_PageTotal To CType(UBound(ClsRef_Info.PageTotal_EntryItems, 1), NSD_PageTotal_Index)
+                    For Cnt2 As NSD_Item_Index2Style = NSD_Item_Index2Style.Style_Title To CType(UBound(ClsRef_Info.PageTotal_EntryItems, 2), NSD_Item_Index2Style)
                         '項目情報　個別設定
                         ClsRef_Info.PageTotal_EntryItems(CType(Cnt1, Integer), CType(Cnt2, Integer)) = New CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo
                         With ClsRef_Info.PageTotal_EntryItems(CType(Cnt1, Integer), CType(Cnt2, Integer))
@@ -33,19 +33,19 @@ Partial Public Class NSD_SeikyuPrint
                             ' below.
                             .Bln_Print = False
                             Select Case Cnt2
-                                Case CYRIBEX_Item_Index2Style.Style_Title
+                                Case NSD_Item_Index2Style.Style_Title
                                     .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleName
-                                Case CYRIBEX_Item_Index2Style.Style_Data
+                                Case NSD_Item_Index2Style.Style_Data
                                     .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
                             End Select
                             '↓Add 20180427
                             ClsRef_Info.Int_PageTotalItemsStyle(Cnt1) = CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
 
-                            If Cnt1 = CYRIBEX_PageTotal_Index.Index_PageTotal Then '頁計
+                            If Cnt1 = NSD_PageTotal_Index.Index_PageTotal Then '頁計
                                 .Bln_Print = True
                                 .Str_ItemName = "頁計"
                                 Select Case Cnt2
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "頁計(御買上額)"
                                         ' The title and the data share Y 61.75. That puts them
                                         ' inside the box from Init_Keisen item 11, which spans Y
@@ -54,7 +54,7 @@ Partial Public Class NSD_SeikyuPrint
                                         .Sng_Print_Y = 61.75
 
                                         .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Sng_Print_X = 66.5
                                         .Sng_Print_Y = 61.75
 
@@ -74,9 +74,9 @@ Partial Public Class NSD_SeikyuPrint
                             ' it prints.
                             If .Cls_Font Is Nothing = True Then
                                 Select Case Cnt2
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                                 End Select
                             End If
@@ -96,7 +96,7 @@ Partial Public Class NSD_SeikyuPrint
         ''' Inserting a member shifts every later value, and MaxIndex must be moved to the new last
         ''' member.
         ''' </summary>
-        Enum CYRIBEX_Meisai_Index
+        Enum NSD_Meisai_Index
             Index_Day1 = 0                  '年月日1
             Index_NDenpyouNo                '入金伝票№
             Index_NyuukinKbn               '入金区分
@@ -259,8 +259,8 @@ Partial Public Class NSD_SeikyuPrint
                                     ' The date goes on every row, payment and sales alike, but
                                     ' only for items whose style is not TitleNameAndData.
                                     Case Is <> CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
-                                        Select Case CType(Cnt1, CYRIBEX_Meisai_Index)
-                                            Case CYRIBEX_Meisai_Index.Index_Day1
+                                        Select Case CType(Cnt1, NSD_Meisai_Index)
+                                            Case NSD_Meisai_Index.Index_Day1
                                                 '↓↓2014/08/13 採番対応 UPD ------------------------------------------------------------------
                                                 .Str_PrintData(Cnt2) = Cls_OneDate.GetDay_DateFormat("yyyy/MM/dd", Now)
                                                 '↑↑2014/08/13 採番対応 UPD ------------------------------------------------------------------
@@ -274,19 +274,19 @@ Partial Public Class NSD_SeikyuPrint
                                         ' only the payment total.
                                         Select Case Cnt2
                                             Case 0
-                                                Select Case CType(Cnt1, CYRIBEX_Meisai_Index)
-                                                    Case CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                                Select Case CType(Cnt1, NSD_Meisai_Index)
+                                                    Case NSD_Meisai_Index.Index_NDenpyouNo
                                                         .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                                    Case NSD_Meisai_Index.Index_NyuukinKbn
                                                         .Str_PrintData(Cnt2) = "銀行振込"
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                                    Case NSD_Meisai_Index.Index_NyuukinKin
                                                         .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                                    Case NSD_Meisai_Index.Index_NyuukinBikou
                                                         .Str_PrintData(Cnt2) = "* - 入金伝票明細の備考 - *"
                                                 End Select
                                             Case 1
-                                                Select Case CType(Cnt1, CYRIBEX_Meisai_Index)
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                                Select Case CType(Cnt1, NSD_Meisai_Index)
+                                                    Case NSD_Meisai_Index.Index_NyuukinTotal
                                                         .Str_PrintData(Cnt2) = .Str_SampleCheckData1
                                                 End Select
                                             Case Else
@@ -296,27 +296,27 @@ Partial Public Class NSD_SeikyuPrint
                                     ' Nothing on payment rows, so the preview shows each row as
                                     ' one kind only.
                                     Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
-                                        Select Case CType(Cnt1, CYRIBEX_Meisai_Index)
-                                            Case CYRIBEX_Meisai_Index.Index_DenpyouNo
+                                        Select Case CType(Cnt1, NSD_Meisai_Index)
+                                            Case NSD_Meisai_Index.Index_DenpyouNo
                                                 .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_GoodsNo
+                                            Case NSD_Meisai_Index.Index_GoodsNo
                                                 .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_HinName
-                                                .Str_PrintData(Cnt2) = Cls_CYRIBEXString.CYRIBEXJoin("* --------- 品名1 ---------- *,* -------------- 品名2 --------------- *", vbCrLf)
-                                            Case CYRIBEX_Meisai_Index.Index_Suu
+                                            Case NSD_Meisai_Index.Index_HinName
+                                                .Str_PrintData(Cnt2) = Cls_CYRIBEXString.NSDJoin("* --------- 品名1 ---------- *,* -------------- 品名2 --------------- *", vbCrLf)
+                                            Case NSD_Meisai_Index.Index_Suu
                                                 .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Tanka
+                                            Case NSD_Meisai_Index.Index_Tanka
                                                 .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Kin
+                                            Case NSD_Meisai_Index.Index_Kin
                                                 .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Bikou
-                                                .Str_PrintData(Cnt2) = Cls_CYRIBEXString.CYRIBEXJoin("M1---------------------1,M2-----2", vbCrLf)
-                                            Case CYRIBEX_Meisai_Index.Index_BunruiA
+                                            Case NSD_Meisai_Index.Index_Bikou
+                                                .Str_PrintData(Cnt2) = Cls_CYRIBEXString.NSDJoin("M1---------------------1,M2-----2", vbCrLf)
+                                            Case NSD_Meisai_Index.Index_BunruiA
                                                 .Str_PrintData(Cnt2) = "* 分類コードA *"
-                                            Case CYRIBEX_Meisai_Index.Index_BunruiB
+                                            Case NSD_Meisai_Index.Index_BunruiB
                                                 .Str_PrintData(Cnt2) = "* 分類コードB *"
-                                            Case CYRIBEX_Meisai_Index.Index_Tekiyo
-                                                .Str_PrintData(Cnt2) = Cls_CYRIBEXString.CYRIBEXJoin("* ------------- 摘要1 ------------- *,* ------------- 摘要2 ------------- *,* ------------- 摘要3 ------------- *,* ------------- 摘要4 ------------- *", vbCrLf)
+                                            Case NSD_Meisai_Index.Index_Tekiyo
+                                                .Str_PrintData(Cnt2) = Cls_CYRIBEXString.NSDJoin("* ------------- 摘要1 ------------- *,* ------------- 摘要2 ------------- *,* ------------- 摘要3 ------------- *,* ------------- 摘要4 ------------- *", vbCrLf)
                                         End Select
                                 End Select
                                 'Denpyoukbn

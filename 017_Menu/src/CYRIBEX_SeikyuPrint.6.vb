@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports SyneLin
 Imports CYRIBEXClass
-Imports Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintData_SouceDataStyle
+Imports Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintData_SouceDataStyle
 
 Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
@@ -22,7 +22,7 @@ Partial Public Class NSD_SeikyuPrint
 		'================================================================================
         '   列挙型定義
         '================================================================================
-        Public Enum CYRIBEX_Meisai_Index
+        Public Enum NSD_Meisai_Index
 			''' <summary>
 			''' Values must run from 0 with no gaps, because Init_Meisai walks every row from 0 to
 			''' the array bound and matches each row number against these names in its Select Case.
@@ -67,20 +67,20 @@ Partial Public Class NSD_SeikyuPrint
             Try
 
                 '初期処理
-                ReDim ClsRef_Info.Meisai_EntryItems(CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.CYRIBEX_Meisai_Index.MaxIndex, CYRIBEX_SeikyuPrint.CYRIBEX_Item_Index2Style.MaxIndex)  '明細項目定義配列をインスタンス化
-                ReDim ClsRef_Info.Int_MeisaiItemsStyle(CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.CYRIBEX_Meisai_Index.MaxIndex)            '明細項目配列をインスタンス化
+                ReDim ClsRef_Info.Meisai_EntryItems(CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.MaxIndex, CYRIBEX_SeikyuPrint.NSD_Item_Index2Style.MaxIndex)  '明細項目定義配列をインスタンス化
+                ReDim ClsRef_Info.Int_MeisaiItemsStyle(CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.MaxIndex)            '明細項目配列をインスタンス化
 
                 ' Typed as the enum so the Case labels compare directly. Option Strict Off lets
                 ' the loop start from the integer 0.
-                Dim InxItem As NSDSeikyu_TypeC.CYRIBEX_Meisai_Index         '明細項目
-                Dim InxItemStyle As CYRIBEX_SeikyuPrint.CYRIBEX_Item_Index2Style    '項目内部位置
+                Dim InxItem As NSDSeikyu_TypeC.NSD_Meisai_Index         '明細項目
+                Dim InxItemStyle As CYRIBEX_SeikyuPrint.NSD_Item_Index2Style    '項目内部位置
 
                 ' Rows are taken from the array bound, not the enum, so the loop always matches
                 ' the ReDim above.
                 For InxItem = 0 To UBound(ClsRef_Info.Meisai_EntryItems, 1)
                     ' Columns start at Style_Title. Each pass creates a new item object, so no two
                     ' cells share an item.
-                    For InxItemStyle = CYRIBEX_Item_Index2Style.Style_Title To UBound(ClsRef_Info.Meisai_EntryItems, 2)
+                    For InxItemStyle = NSD_Item_Index2Style.Style_Title To UBound(ClsRef_Info.Meisai_EntryItems, 2)
 
                         ClsRef_Info.Meisai_EntryItems(InxItem, InxItemStyle) = New CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo()
 
@@ -91,9 +91,9 @@ Partial Public Class NSD_SeikyuPrint
                             .Bln_Print = False
                             '表示形式
                             Select Case InxItemStyle
-                                Case CYRIBEX_Item_Index2Style.Style_Title
+                                Case NSD_Item_Index2Style.Style_Title
                                     .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_TitleName
-                                Case CYRIBEX_Item_Index2Style.Style_Data
+                                Case NSD_Item_Index2Style.Style_Data
                                     .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Data
                             End Select
 
@@ -106,7 +106,7 @@ Partial Public Class NSD_SeikyuPrint
 
                             Select Case InxItem
 
-                                Case CYRIBEX_Meisai_Index.Index_Day1
+                                Case NSD_Meisai_Index.Index_Day1
 
                                     .Bln_Print = True
                                     '項目名称
@@ -114,7 +114,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = "日付"
                                             .Sng_Print_X = 10.0         '開始X位置（ミリ）(罫線単位)
@@ -124,7 +124,7 @@ Partial Public Class NSD_SeikyuPrint
                                             '表示フォント
                                             .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 9.5          '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 23.6         '開始Y位置（ミリ）(罫線単位)
@@ -148,7 +148,7 @@ Partial Public Class NSD_SeikyuPrint
                                     .Int_SourceDataStyle = Style_Header
 
 
-                                Case CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                Case NSD_Meisai_Index.Index_NDenpyouNo
 
                                     .Bln_Print = True
                                     '項目名称
@@ -156,7 +156,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = ""
                                             ' Shares X 14.0 and both Y positions with
@@ -167,7 +167,7 @@ Partial Public Class NSD_SeikyuPrint
                                             '表示フォント
                                             .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 14.0         '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 23.6         '開始Y位置（ミリ）(罫線単位)
@@ -184,7 +184,7 @@ Partial Public Class NSD_SeikyuPrint
                                     .Int_SourceDataStyle = Style_Header
 
 
-                                Case CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                Case NSD_Meisai_Index.Index_NyuukinKbn
 
                                     .Bln_Print = True
                                     '項目名称
@@ -192,7 +192,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = ""
                                             ' X 62.0 is also where the NyuukinTotal title starts,
@@ -204,7 +204,7 @@ Partial Public Class NSD_SeikyuPrint
                                             '表示フォント
                                             .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 62.0         '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 23.6         '開始Y位置（ミリ）(罫線単位)
@@ -214,7 +214,7 @@ Partial Public Class NSD_SeikyuPrint
                                     End Select
 
 
-                                Case CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                Case NSD_Meisai_Index.Index_NyuukinKin
 
                                     .Bln_Print = True
                                     '項目名称
@@ -222,7 +222,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = ""
                                             .Sng_Print_X = 66.5         '開始X位置（ミリ）(罫線単位)
@@ -237,7 +237,7 @@ Partial Public Class NSD_SeikyuPrint
                                             .Sng_Print_Width_Count = 11.0
                                             .Int_Print_Width_Align = CYRIBEX_HorizontalAlignment.Right
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 66.5         '開始X位置（ミリ）(罫線単位)
                                             ' The right-aligned detail amounts NyuukinKin, Suu,
@@ -254,14 +254,14 @@ Partial Public Class NSD_SeikyuPrint
                                             .Int_Print_Width_Align = CYRIBEX_HorizontalAlignment.Right
                                     End Select
 
-                                Case CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                Case NSD_Meisai_Index.Index_NyuukinBikou
 
                                     .Bln_Print = True
                                     '項目名称
                                     .Str_ItemName = "入金備考"
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = ""
                                             .Sng_Print_X = 27.0         '開始X位置（ミリ）(罫線単位)
@@ -269,7 +269,7 @@ Partial Public Class NSD_SeikyuPrint
                                             '表示フォント
                                             .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 22.75        '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 23.6         '開始Y位置（ミリ）(罫線単位)
@@ -279,7 +279,7 @@ Partial Public Class NSD_SeikyuPrint
                                     End Select
 
 
-                                Case CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                Case NSD_Meisai_Index.Index_NyuukinTotal
 
                                     .Bln_Print = True
                                     '項目名称
@@ -287,7 +287,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = "ご入金額"
                                             .Sng_Print_X = 62.0      '開始X位置（ミリ）(罫線単位)
@@ -297,7 +297,7 @@ Partial Public Class NSD_SeikyuPrint
                                             .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
                                             .Int_DataConnectedKeisenNo = 1
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 66.5         '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 23.6         '開始Y位置（ミリ）(罫線単位)
@@ -319,7 +319,7 @@ Partial Public Class NSD_SeikyuPrint
                                     .Int_SourceDataStyle = Style_UnKnown
 
 
-                                Case CYRIBEX_Meisai_Index.Index_DenpyouNo
+                                Case NSD_Meisai_Index.Index_DenpyouNo
 
 
                                     .Bln_Print = True
@@ -328,7 +328,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = "伝票番号"
                                             .Sng_Print_X = 14.0         '開始X位置（ミリ）(罫線単位)
@@ -336,7 +336,7 @@ Partial Public Class NSD_SeikyuPrint
                                             '表示フォント
                                             .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 14.0         '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 23.6         '開始Y位置（ミリ）(罫線単位)
@@ -351,7 +351,7 @@ Partial Public Class NSD_SeikyuPrint
                                     .Int_SourceDataStyle = Style_Header
 
 
-                                Case CYRIBEX_Meisai_Index.Index_GoodsNo
+                                Case NSD_Meisai_Index.Index_GoodsNo
 
                                     .Bln_Print = True
                                     '項目名称
@@ -359,7 +359,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = "商品コード・品名"
                                             ' The title text covers both code and item name.
@@ -369,7 +369,7 @@ Partial Public Class NSD_SeikyuPrint
                                             '表示フォント
                                             .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 22.75        '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 23.6         '開始Y位置（ミリ）(罫線単位)
@@ -381,7 +381,7 @@ Partial Public Class NSD_SeikyuPrint
                                     End Select
 
 
-                                Case CYRIBEX_Meisai_Index.Index_HinName
+                                Case NSD_Meisai_Index.Index_HinName
 
                                     .Bln_Print = True
                                     '項目名称
@@ -389,7 +389,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = ""
                                             .Sng_Print_X = 22.75        '開始X位置（ミリ）(罫線単位)
@@ -397,7 +397,7 @@ Partial Public Class NSD_SeikyuPrint
                                             '表示フォント
                                             .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 22.75        '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 23.6         '開始Y位置（ミリ）(罫線単位)
@@ -408,7 +408,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     End Select
 
-                                Case CYRIBEX_Meisai_Index.Index_Suu
+                                Case NSD_Meisai_Index.Index_Suu
 
                                     .Bln_Print = True
                                     '項目名称
@@ -416,7 +416,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = "数量"
                                             .Sng_Print_X = 51.5          '開始X位置（ミリ）(罫線単位)
@@ -428,7 +428,7 @@ Partial Public Class NSD_SeikyuPrint
                                             .Sng_Print_Width_Count = 7.0
                                             .Int_Print_Width_Align = CYRIBEX_HorizontalAlignment.Right
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 51.5          '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 24.5         '開始Y位置（ミリ）(罫線単位)
@@ -444,7 +444,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     End Select
 
-                                Case CYRIBEX_Meisai_Index.Index_Tanka
+                                Case NSD_Meisai_Index.Index_Tanka
 
                                     .Bln_Print = True
                                     '項目名称
@@ -452,7 +452,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = "単価"
                                             .Sng_Print_X = 58.5          '開始X位置（ミリ）(罫線単位)
@@ -464,7 +464,7 @@ Partial Public Class NSD_SeikyuPrint
                                             .Sng_Print_Width_Count = 10.0
                                             .Int_Print_Width_Align = CYRIBEX_HorizontalAlignment.Right
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 58.5          '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 24.5         '開始Y位置（ミリ）(罫線単位)
@@ -480,7 +480,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     End Select
 
-                                Case CYRIBEX_Meisai_Index.Index_Kin
+                                Case NSD_Meisai_Index.Index_Kin
 
                                     .Bln_Print = True
                                     '項目名称
@@ -488,7 +488,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = "金額"
                                             .Sng_Print_X = 66.5       '開始X位置（ミリ）(罫線単位)
@@ -500,7 +500,7 @@ Partial Public Class NSD_SeikyuPrint
                                             .Sng_Print_Width_Count = 11.0
                                             .Int_Print_Width_Align = CYRIBEX_HorizontalAlignment.Right
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 66.5       '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 24.5         '開始Y位置（ミリ）(罫線単位)
@@ -514,7 +514,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     End Select
 
-                                Case CYRIBEX_Meisai_Index.Index_Bikou
+                                Case NSD_Meisai_Index.Index_Bikou
 
                                     ' Left unprinted, though positions and fonts are still
                                     ' assigned. Index_Bikou, Index_BunruiA, Index_BunruiB and
@@ -527,7 +527,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = ""
                                             .Sng_Print_X = 25.0     '開始X位置（ミリ）(罫線単位)
@@ -535,7 +535,7 @@ Partial Public Class NSD_SeikyuPrint
                                             '表示フォント
                                             .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 25.0     '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 23.6         '開始Y位置（ミリ）(罫線単位)
@@ -544,7 +544,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     End Select
 
-                                Case CYRIBEX_Meisai_Index.Index_BunruiA
+                                Case NSD_Meisai_Index.Index_BunruiA
 
                                     ' Unprinted, with the same positions as Index_Bikou. The
                                     ' Style_Header source below still applies to both cells.
@@ -554,7 +554,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = ""
                                             .Sng_Print_X = 25.0     '開始X位置（ミリ）(罫線単位)
@@ -562,7 +562,7 @@ Partial Public Class NSD_SeikyuPrint
                                             '表示フォント
                                             .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 25.0     '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 23.6         '開始Y位置（ミリ）(罫線単位)
@@ -574,7 +574,7 @@ Partial Public Class NSD_SeikyuPrint
                                     .Int_SourceDataStyle = Style_Header
 
 
-                                Case CYRIBEX_Meisai_Index.Index_BunruiB
+                                Case NSD_Meisai_Index.Index_BunruiB
 
                                     ' Unprinted, with the same positions as Index_Bikou and
                                     ' Index_BunruiA.
@@ -584,7 +584,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = ""
                                             .Sng_Print_X = 25.0     '開始X位置（ミリ）(罫線単位)
@@ -592,7 +592,7 @@ Partial Public Class NSD_SeikyuPrint
                                             '表示フォント
                                             .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 25.0     '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 23.6         '開始Y位置（ミリ）(罫線単位)
@@ -604,7 +604,7 @@ Partial Public Class NSD_SeikyuPrint
                                     .Int_SourceDataStyle = Style_Header
 
 
-                                Case CYRIBEX_Meisai_Index.Index_Tekiyo
+                                Case NSD_Meisai_Index.Index_Tekiyo
 
                                     ' Unprinted, with the same positions as the other three hidden
                                     ' columns.
@@ -614,7 +614,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = ""
                                             .Sng_Print_X = 25.0     '開始X位置（ミリ）(罫線単位)
@@ -622,7 +622,7 @@ Partial Public Class NSD_SeikyuPrint
                                             '表示フォント
                                             .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 25.0     '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 23.6         '開始Y位置（ミリ）(罫線単位)
@@ -643,9 +643,9 @@ Partial Public Class NSD_SeikyuPrint
                                 ' added to the enum later. A style value other than Title or Data
                                 ' gets no font here either.
                                 Select Case InxItemStyle
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Cls_Font = Cls_SPrint.StdFont.MS_MINTYOU_10.Clone()
                                 End Select
                             End If
@@ -675,15 +675,15 @@ Partial Public Class NSD_SeikyuPrint
             Try
 
                 '初期処理
-                ReDim ClsRef_Info.PageTotal_EntryItems(CYRIBEX_SeikyuPrint.CYRIBEX_PageTotal_Index.MaxIndex, CYRIBEX_SeikyuPrint.CYRIBEX_Item_Index2Style.MaxIndex)  '明細項目定義配列をインスタンス化
-                ReDim ClsRef_Info.Int_PageTotalItemsStyle(CYRIBEX_SeikyuPrint.CYRIBEX_PageTotal_Index.MaxIndex)            '明細項目配列をインスタンス化
+                ReDim ClsRef_Info.PageTotal_EntryItems(CYRIBEX_SeikyuPrint.NSD_PageTotal_Index.MaxIndex, CYRIBEX_SeikyuPrint.NSD_Item_Index2Style.MaxIndex)  '明細項目定義配列をインスタンス化
+                ReDim ClsRef_Info.Int_PageTotalItemsStyle(CYRIBEX_SeikyuPrint.NSD_PageTotal_Index.MaxIndex)            '明細項目配列をインスタンス化
 
-                Dim InxItem As CYRIBEX_SeikyuPrint.CYRIBEX_PageTotal_Index         '項目
-                Dim InxItemStyle As CYRIBEX_SeikyuPrint.CYRIBEX_Item_Index2Style    '項目内部位置
+                Dim InxItem As CYRIBEX_SeikyuPrint.NSD_PageTotal_Index         '項目
+                Dim InxItemStyle As CYRIBEX_SeikyuPrint.NSD_Item_Index2Style    '項目内部位置
 
                 ' Rows come from the array bound, so the loop always matches the ReDim above.
                 For InxItem = 0 To UBound(ClsRef_Info.PageTotal_EntryItems, 1)
-                    For InxItemStyle = CYRIBEX_Item_Index2Style.Style_Title To UBound(ClsRef_Info.PageTotal_EntryItems, 2)
+                    For InxItemStyle = NSD_Item_Index2Style.Style_Title To UBound(ClsRef_Info.PageTotal_EntryItems, 2)
 
                         ClsRef_Info.PageTotal_EntryItems(InxItem, InxItemStyle) = New CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo()
 
@@ -693,9 +693,9 @@ Partial Public Class NSD_SeikyuPrint
                             .Bln_Print = False
                             '表示形式
                             Select Case InxItemStyle
-                                Case CYRIBEX_Item_Index2Style.Style_Title
+                                Case NSD_Item_Index2Style.Style_Title
                                     .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_TitleName
-                                Case CYRIBEX_Item_Index2Style.Style_Data
+                                Case NSD_Item_Index2Style.Style_Data
                                     .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Data
                             End Select
 
@@ -704,7 +704,7 @@ Partial Public Class NSD_SeikyuPrint
 
                             Select Case InxItem
 
-                                Case CYRIBEX_PageTotal_Index.Index_PageTotal
+                                Case NSD_PageTotal_Index.Index_PageTotal
 
                                     .Bln_Print = True
                                     '項目名称
@@ -712,7 +712,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                     Select Case InxItemStyle
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             '印字位置
                                             .Str_FixData = "頁計(御買上額)"
                                             ' The title starts at 56.0, left of the 66.5 data
@@ -722,7 +722,7 @@ Partial Public Class NSD_SeikyuPrint
                                             '表示フォント
                                             .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             '印字位置
                                             .Sng_Print_X = 66.5     '開始X位置（ミリ）(罫線単位)
                                             .Sng_Print_Y = 61.75         '開始Y位置（ミリ）(罫線単位)
@@ -743,9 +743,9 @@ Partial Public Class NSD_SeikyuPrint
                                 ' Only Index_PageTotal has a Case above, so any other page-total
                                 ' index up to its MaxIndex gets its font here and stays unprinted.
                                 Select Case InxItemStyle
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone()
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Cls_Font = Cls_SPrint.StdFont.MS_MINTYOU_10.Clone()
                                 End Select
                             End If

@@ -19,7 +19,7 @@ Partial Public Class NSD_SeikyuPrint
 
         '//明細欄のインデックス列挙体
         '//必要に応じ拡張(Max値のみ)
-        Public Enum CYRIBEX_Meisai_Index
+        Public Enum NSD_Meisai_Index
             ''' <summary>
             ''' Values run from 0 in declaration order. Set_Meisai_Sample casts the row number of
             ''' Meisai_EntryItems to this type, so the rows must follow this order, and inserting a
@@ -87,10 +87,10 @@ Partial Public Class NSD_SeikyuPrint
 
                     '//明細行要素ごとのスタイル(列数は項目スタイル数
                     '//要素数はオリジナルトータルレイアウト項目群 ENUM数(0を含めて)
-                    For Index_PageTotal As CYRIBEX_PageTotal_Index = CYRIBEX_PageTotal_Index.Index_PageTotal To UBound(.PageTotal_EntryItems, 1)
+                    For Index_PageTotal As NSD_PageTotal_Index = NSD_PageTotal_Index.Index_PageTotal To UBound(.PageTotal_EntryItems, 1)
                         '//縦(行スタイル(列数は項目スタイル数)
                         '//要素数はオリジナルトータルレイアウト項目群 ENUM数(0を含めて)
-                        For Index_Item As CYRIBEX_Item_Index2Style = CYRIBEX_Item_Index2Style.Style_Title To UBound(.PageTotal_EntryItems, 2)
+                        For Index_Item As NSD_Item_Index2Style = NSD_Item_Index2Style.Style_Title To UBound(.PageTotal_EntryItems, 2)
 
                             ' Every cell gets a new item, so anything set on it before is
                             ' replaced.
@@ -104,9 +104,9 @@ Partial Public Class NSD_SeikyuPrint
                                 '//見出し行と項目行の印字スタイル設定
 
                                 Select Case Index_Item
-                                    Case CYRIBEX_Item_Index2Style.Style_Title   '//項目行のスタイル
+                                    Case NSD_Item_Index2Style.Style_Title   '//項目行のスタイル
                                         .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_TitleName
-                                    Case CYRIBEX_Item_Index2Style.Style_Data    '//見出し行のスタイル
+                                    Case NSD_Item_Index2Style.Style_Data    '//見出し行のスタイル
                                         .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Data
                                 End Select
 
@@ -124,7 +124,7 @@ Partial Public Class NSD_SeikyuPrint
                                     .Str_ItemName = "頁計"
 
                                     Select Case Index_Item
-                                        Case CYRIBEX_Item_Index2Style.Style_Title   '//項目行のスタイル
+                                        Case NSD_Item_Index2Style.Style_Title   '//項目行のスタイル
                                             .Str_FixData = "頁計(御買上額)"
 
                                             ' Title and data share Y 61.75, which lies inside the
@@ -136,7 +136,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                             .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data    '//見出し行のスタイル
+                                        Case NSD_Item_Index2Style.Style_Data    '//見出し行のスタイル
                                             .Sng_Print_X = 66.75!
                                             .Sng_Print_Y = 61.75!
 
@@ -167,9 +167,9 @@ Partial Public Class NSD_SeikyuPrint
                                     ' font. With one row that block sets both cells, so this
                                     ' matters only once more rows are added.
                                     Select Case Index_Item
-                                        Case CYRIBEX_Item_Index2Style.Style_Title   '//項目行のスタイル
+                                        Case NSD_Item_Index2Style.Style_Title   '//項目行のスタイル
                                             .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                                        Case CYRIBEX_Item_Index2Style.Style_Data    '//見出し行のスタイル
+                                        Case NSD_Item_Index2Style.Style_Data    '//見出し行のスタイル
                                             .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                                     End Select
                                 End If
@@ -394,7 +394,7 @@ Partial Public Class NSD_SeikyuPrint
                                     'データがない
                                 Case Else
                                     '//明細欄の1〜N行目
-                                    Select Case CType(cntIndex_Item, CYRIBEX_Meisai_Index)
+                                    Select Case CType(cntIndex_Item, NSD_Meisai_Index)
                                         ' Case 0 matches Index_Day1, so every sample line of that
                                         ' row gets today's date, whether it is a payment or a
                                         ' sales line.
@@ -419,29 +419,29 @@ Partial Public Class NSD_SeikyuPrint
                                         ' it reads as the payment subtotal.
                                         Case 0
 
-                                            Select Case CType(cntIndex_Item, CYRIBEX_Meisai_Index)
-                                                Case CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                            Select Case CType(cntIndex_Item, NSD_Meisai_Index)
+                                                Case NSD_Meisai_Index.Index_NDenpyouNo
                                                     ' Sample values are the item's own
                                                     ' Str_SampleCheckData1, so each column shows the
                                                     ' check text preset on it.
                                                     ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                                     = ClsRef_ItemInfo.Str_SampleCheckData1
 
-                                                Case CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                                Case NSD_Meisai_Index.Index_NyuukinKbn
                                                     ClsRef_ItemInfo.Str_PrintData(cntModelData) = "銀行振込"
-                                                Case CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                                Case NSD_Meisai_Index.Index_NyuukinKin
                                                     ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                                        = ClsRef_ItemInfo.Str_SampleCheckData1
 
-                                                Case CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                                Case NSD_Meisai_Index.Index_NyuukinBikou
                                                     ClsRef_ItemInfo.Str_PrintData(cntModelData) = "* - 入金伝票明細の備考 - *"
 
 
                                             End Select
 
                                         Case 1  '/入金計のラインにフォーカス
-                                            Select Case CType(cntIndex_Item, CYRIBEX_Meisai_Index)
-                                                Case CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                            Select Case CType(cntIndex_Item, NSD_Meisai_Index)
+                                                Case NSD_Meisai_Index.Index_NyuukinTotal
                                                     ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                                     = ClsRef_ItemInfo.Str_SampleCheckData1
 
@@ -454,25 +454,25 @@ Partial Public Class NSD_SeikyuPrint
                                 Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
 
                                     '//売上行の格納データ
-                                    Select Case CType(cntIndex_Item, CYRIBEX_Meisai_Index)
+                                    Select Case CType(cntIndex_Item, NSD_Meisai_Index)
                                         ' Sales lines are filled the same way on every line from 2
                                         ' onward.
-                                        Case CYRIBEX_Meisai_Index.Index_DenpyouNo
+                                        Case NSD_Meisai_Index.Index_DenpyouNo
                                             ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                             = ClsRef_ItemInfo.Str_SampleCheckData1
 
-                                        Case CYRIBEX_Meisai_Index.Index_NoTaxMoney
+                                        Case NSD_Meisai_Index.Index_NoTaxMoney
                                             ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                                = ClsRef_ItemInfo.Str_SampleCheckData1
-                                        Case CYRIBEX_Meisai_Index.Index_TaxMoney
+                                        Case NSD_Meisai_Index.Index_TaxMoney
                                             ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                                = ClsRef_ItemInfo.Str_SampleCheckData1
 
-                                        Case CYRIBEX_Meisai_Index.Index_TotalMoney
+                                        Case NSD_Meisai_Index.Index_TotalMoney
                                             ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                             = ClsRef_ItemInfo.Str_SampleCheckData1
 
-                                        Case CYRIBEX_Meisai_Index.Index_Bikou
+                                        Case NSD_Meisai_Index.Index_Bikou
                                             ClsRef_ItemInfo.Str_PrintData(cntModelData) = ""
 
                                     End Select

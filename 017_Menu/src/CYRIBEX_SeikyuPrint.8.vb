@@ -19,8 +19,8 @@ Partial Public Class NSD_SeikyuPrint
         ReDim ClsRef_Info.Int_MeisaiItemsStyle(18)
         ' The row range comes from the array bound, not from the enum. A new row index above 18
         ' is never visited until the ReDim above is widened to match.
-        For i_row As CYRIBEX_Meisai_Index = CYRIBEX_Meisai_Index.Index_Day1 To CType(UBound(ClsRef_Info.Meisai_EntryItems, 1), CYRIBEX_Meisai_Index)
-          For i_colums As CYRIBEX_Item_Index2Style = CYRIBEX_Item_Index2Style.Style_Title To CType(UBound(ClsRef_Info.Meisai_EntryItems, 2), CYRIBEX_Item_Index2Style)
+        For i_row As NSD_Meisai_Index = NSD_Meisai_Index.Index_Day1 To CType(UBound(ClsRef_Info.Meisai_EntryItems, 1), NSD_Meisai_Index)
+          For i_colums As NSD_Item_Index2Style = NSD_Item_Index2Style.Style_Title To CType(UBound(ClsRef_Info.Meisai_EntryItems, 2), NSD_Item_Index2Style)
             ClsRef_Info.Meisai_EntryItems(CInt(i_row), CInt(i_colums)) = New CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo
             With ClsRef_Info.Meisai_EntryItems(CInt(i_row), CInt(i_colums))
               ' Default for cells whose row matches no Case below. 備考 and 商品コード also set it back
@@ -28,10 +28,10 @@ Partial Public Class NSD_SeikyuPrint
               .Bln_Print = False
               ' Column 0 is the caption and column 1 the data. Printed captions use Gothic 10
               ' and data uses Mincho 10, except the サイズ and ケース captions, which use Gothic 8.
-              Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                Case CYRIBEX_Item_Index2Style.Style_Title
+              Select Case CType(i_colums, NSD_Item_Index2Style)
+                Case NSD_Item_Index2Style.Style_Title
                   .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleName
-                Case CYRIBEX_Item_Index2Style.Style_Data
+                Case NSD_Item_Index2Style.Style_Data
                   .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
               End Select
               ' Every cell starts with the detail source. Rows that read from the header, or
@@ -41,17 +41,17 @@ Partial Public Class NSD_SeikyuPrint
               ' Written once per column with the same value, so every row, printed or not, is
               ' marked as having both a caption and a data cell.
               ClsRef_Info.Int_MeisaiItemsStyle(CInt(i_row)) = CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
-              Select Case CType(i_row, CYRIBEX_Meisai_Index)
-                Case CYRIBEX_Meisai_Index.Index_Day1
+              Select Case CType(i_row, NSD_Meisai_Index)
+                Case NSD_Meisai_Index.Index_Day1
                   .Bln_Print = True
                   .Str_ItemName = "日付"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "日付"
                       .Sng_Print_X = 10.0!
                       .Sng_Print_Y = 22.35!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 9.5!
                       .Sng_Print_Y = 23.6!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
@@ -67,16 +67,16 @@ Partial Public Class NSD_SeikyuPrint
                   .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintData_SouceDataStyle.Style_Header
                 ' Caption and data use the same X and Y as 伝票番号 below, and both rows are set to
                 ' print.
-                Case CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                Case NSD_Meisai_Index.Index_NDenpyouNo
                   .Bln_Print = True
                   .Str_ItemName = "入金伝票番号"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 14.0!
                       .Sng_Print_Y = 22.35!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 14.0!
                       .Sng_Print_Y = 23.6!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
@@ -85,27 +85,27 @@ Partial Public Class NSD_SeikyuPrint
                   End Select
                   .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintData_SouceDataStyle.Style_Header
                 ' The data cell here sits at the same X and Y as the ご入金額 caption below.
-                Case CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                Case NSD_Meisai_Index.Index_NyuukinKbn
                   .Bln_Print = True
                   .Str_ItemName = "入金区分"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 62.0!
                       .Sng_Print_Y = 22.35!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 62.0!
                       .Sng_Print_Y = 23.6!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                   End Select
                 ' The data cell shares X 66.5 and Y 24.5 with the 金額 data cell, so both amounts
                 ' fall in one right-aligned column.
-                Case CYRIBEX_Meisai_Index.Index_NyuukinKin
+                Case NSD_Meisai_Index.Index_NyuukinKin
                   .Bln_Print = True
                   .Str_ItemName = "入金金額"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 66.5!
                       .Sng_Print_Y = 22.35!
@@ -115,7 +115,7 @@ Partial Public Class NSD_SeikyuPrint
                       ' caption ends on the same edge as the amount under it.
                       .Sng_Print_Width_Count = 11.0!
                       .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 66.5!
                       .Sng_Print_Y = 24.5!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
@@ -126,26 +126,26 @@ Partial Public Class NSD_SeikyuPrint
                       .Sng_Print_Width_Count = 11.0!
                       .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
                   End Select
-                Case CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                Case NSD_Meisai_Index.Index_NyuukinBikou
                   .Bln_Print = True
                   .Str_ItemName = "入金備考"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 27.0!
                       .Sng_Print_Y = 22.35!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       ' The data starts at X 22.75, left of its caption at X 27.0.
                       .Sng_Print_X = 22.75!
                       .Sng_Print_Y = 23.6!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                   End Select
-                Case CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                Case NSD_Meisai_Index.Index_NyuukinTotal
                   .Bln_Print = True
                   .Str_ItemName = "ご入金額"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "ご入金額"
                       .Sng_Print_X = 62.0!
                       .Sng_Print_Y = 23.6!
@@ -155,7 +155,7 @@ Partial Public Class NSD_SeikyuPrint
                       ' (Y 23.6), not the caption line.
                       .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
                       .Int_DataConnectedKeisenNo = 1
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 66.5!
                       .Sng_Print_Y = 23.6!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
@@ -167,16 +167,16 @@ Partial Public Class NSD_SeikyuPrint
                   ' Neither cell of this row has a data source; this replaces the detail source
                   ' set above.
                   .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintData_SouceDataStyle.Style_UnKnown
-                Case CYRIBEX_Meisai_Index.Index_DenpyouNo
+                Case NSD_Meisai_Index.Index_DenpyouNo
                   .Bln_Print = True
                   .Str_ItemName = "伝票番号"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "伝票番号"
                       .Sng_Print_X = 14.0!
                       .Sng_Print_Y = 22.35!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 14.0!
                       .Sng_Print_Y = 23.6!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
@@ -184,62 +184,62 @@ Partial Public Class NSD_SeikyuPrint
                       .Bln_CheckDenpyouKbn = True
                   End Select
                   .Int_SourceDataStyle = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintData_SouceDataStyle.Style_Header
-                Case CYRIBEX_Meisai_Index.Index_HinName
+                Case NSD_Meisai_Index.Index_HinName
                   .Bln_Print = True
                   .Str_ItemName = "品名"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "品名・規格"
                       .Sng_Print_X = 23.0!
                       .Sng_Print_Y = 22.35!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 23.0!
                       .Sng_Print_Y = 23.6!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                   End Select
                 ' The caption is empty and shares X 23.0 with 品名・規格. The data drops to the
                 ' second line (Y 24.5) under the 品名 data.
-                Case CYRIBEX_Meisai_Index.Index_Kikaku
+                Case NSD_Meisai_Index.Index_Kikaku
                   .Bln_Print = True
                   .Str_ItemName = "規格"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 23.0!
                       .Sng_Print_Y = 22.35!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 23.0!
                       .Sng_Print_Y = 24.5!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                   End Select
-                Case CYRIBEX_Meisai_Index.Index_Color
+                Case NSD_Meisai_Index.Index_Color
                   .Bln_Print = True
                   .Str_ItemName = "色"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "色/入数"
                       .Sng_Print_X = 41.5!
                       .Sng_Print_Y = 22.35!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 41.5!
                       .Sng_Print_Y = 23.6!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                   End Select
                 ' The data drops to the second line under 色, starting at X 40.0 rather than
                 ' 41.5, and is right-aligned in width 7.
-                Case CYRIBEX_Meisai_Index.Index_Irisuu
+                Case NSD_Meisai_Index.Index_Irisuu
                   .Bln_Print = True
                   .Str_ItemName = "入数"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 41.5!
                       .Sng_Print_Y = 22.35!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 40.0!
                       .Sng_Print_Y = 24.5!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
@@ -251,11 +251,11 @@ Partial Public Class NSD_SeikyuPrint
                       .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
                       .Str_SampleCheckData1 = "999999.9"
                   End Select
-                Case CYRIBEX_Meisai_Index.Index_Size
+                Case NSD_Meisai_Index.Index_Size
                   .Bln_Print = True
                   .Str_ItemName = "サイズ"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       ' Half-width katakana in the 8-point font at Y 22.2. It pairs with the
                       ' /ｹｰｽ caption at Y 22.8, so the two small captions sit just above and
                       ' just below the 22.35 caption line.
@@ -263,21 +263,21 @@ Partial Public Class NSD_SeikyuPrint
                       .Sng_Print_X = 47.5!
                       .Sng_Print_Y = 22.2!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_8.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 47.5!
                       .Sng_Print_Y = 23.6!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                   End Select
-                Case CYRIBEX_Meisai_Index.Index_Case
+                Case NSD_Meisai_Index.Index_Case
                   .Bln_Print = True
                   .Str_ItemName = "ケース"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "/ｹｰｽ"
                       .Sng_Print_X = 49.0!
                       .Sng_Print_Y = 22.8!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_8.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       ' The data starts left of its caption (45.0 against 49.0) and is
                       ' right-aligned in width 7.
                       .Sng_Print_X = 45.0!
@@ -289,11 +289,11 @@ Partial Public Class NSD_SeikyuPrint
                       .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
                       .Str_SampleCheckData1 = "99999"
                   End Select
-                Case CYRIBEX_Meisai_Index.Index_Unit
+                Case NSD_Meisai_Index.Index_Unit
                   .Bln_Print = True
                   .Str_ItemName = "単位"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "単位"
                       ' Caption and data are both centered in width 3.5 at X 52.0, so they line
                       ' up on the same center.
@@ -302,18 +302,18 @@ Partial Public Class NSD_SeikyuPrint
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                       .Sng_Print_Width_Count = 3.5!
                       .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Center
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 52.0!
                       .Sng_Print_Y = 24.5!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                       .Sng_Print_Width_Count = 3.5!
                       .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Center
                   End Select
-                Case CYRIBEX_Meisai_Index.Index_Suu
+                Case NSD_Meisai_Index.Index_Suu
                   .Bln_Print = True
                   .Str_ItemName = "数量"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "数量"
                       .Sng_Print_X = 54.5!
                       .Sng_Print_Y = 22.35!
@@ -321,7 +321,7 @@ Partial Public Class NSD_SeikyuPrint
                       .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 7.0!
                       .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 54.5!
                       .Sng_Print_Y = 24.5!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
@@ -332,11 +332,11 @@ Partial Public Class NSD_SeikyuPrint
                       .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
                       .Str_SampleCheckData1 = "999999.9"
                   End Select
-                Case CYRIBEX_Meisai_Index.Index_Tanka
+                Case NSD_Meisai_Index.Index_Tanka
                   .Bln_Print = True
                   .Str_ItemName = "単価"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "単価"
                       .Sng_Print_X = 59.0!
                       .Sng_Print_Y = 22.35!
@@ -344,7 +344,7 @@ Partial Public Class NSD_SeikyuPrint
                       .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 10.0!
                       .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 59.0!
                       .Sng_Print_Y = 24.5!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
@@ -356,11 +356,11 @@ Partial Public Class NSD_SeikyuPrint
                       .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
                       .Str_SampleCheckData1 = "999999.99"
                   End Select
-                Case CYRIBEX_Meisai_Index.Index_Kin
+                Case NSD_Meisai_Index.Index_Kin
                   .Bln_Print = True
                   .Str_ItemName = "金額"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "金額"
                       .Sng_Print_X = 66.5!
                       .Sng_Print_Y = 22.35!
@@ -368,7 +368,7 @@ Partial Public Class NSD_SeikyuPrint
                       .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
                       .Sng_Print_Width_Count = 11.0!
                       .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 66.5!
                       .Sng_Print_Y = 24.5!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
@@ -377,32 +377,32 @@ Partial Public Class NSD_SeikyuPrint
                       .Sng_Print_Width_Count = 11.0!
                       .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
                   End Select
-                Case CYRIBEX_Meisai_Index.Index_Bikou
+                Case NSD_Meisai_Index.Index_Bikou
                   ' Positions and fonts are still filled in, so this flag alone decides whether
                   ' 備考 prints. The same holds for 商品コード below.
                   .Bln_Print = False
                   .Str_ItemName = "備考"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 25.0!
                       .Sng_Print_Y = 22.35!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 25.0!
                       .Sng_Print_Y = 23.6!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                   End Select
-                Case CYRIBEX_Meisai_Index.Index_GoodsCode
+                Case NSD_Meisai_Index.Index_GoodsCode
                   .Bln_Print = False
                   .Str_ItemName = "商品コード"
-                  Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                    Case CYRIBEX_Item_Index2Style.Style_Title
+                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                    Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 25.0!
                       .Sng_Print_Y = 22.35!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                    Case CYRIBEX_Item_Index2Style.Style_Data
+                    Case NSD_Item_Index2Style.Style_Data
                       .Sng_Print_X = 25.0!
                       .Sng_Print_Y = 23.6!
                       .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
@@ -412,10 +412,10 @@ Partial Public Class NSD_SeikyuPrint
               ' standard Gothic caption font or Mincho data font here, so no cell leaves this
               ' method with Cls_Font set to Nothing.
               If .Cls_Font Is Nothing Then
-                Select Case CType(i_colums, CYRIBEX_Item_Index2Style)
-                  Case CYRIBEX_Item_Index2Style.Style_Title
+                Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Case NSD_Item_Index2Style.Style_Title
                     .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                  Case CYRIBEX_Item_Index2Style.Style_Data
+                  Case NSD_Item_Index2Style.Style_Data
                     .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                 End Select
               End If

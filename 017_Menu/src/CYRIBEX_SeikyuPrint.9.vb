@@ -18,20 +18,20 @@ Partial Public Class NSD_SeikyuPrint
             Try
                 ' The array is 1 row by 2 columns. The row count comes from the constant above,
                 ' and the columns run from Style_Title through Style_Data, sized by MaxIndex.
-                ReDim ClsRef_Info.PageTotal_EntryItems(CONST_PAGETOTAL_USE_ITEMS - 1, CYRIBEX_Item_Index2Style.MaxIndex)
+                ReDim ClsRef_Info.PageTotal_EntryItems(CONST_PAGETOTAL_USE_ITEMS - 1, NSD_Item_Index2Style.MaxIndex)
                 ReDim ClsRef_Info.Int_PageTotalItemsStyle(CONST_PAGETOTAL_USE_ITEMS - 1)
 
                 '-- 頁計
                 With ClsRef_Info
-                    For L_LoopIndex1 As CYRIBEX_PageTotal_Index = CYRIBEX_PageTotal_Index.Index_PageTotal To UBound(ClsRef_Info.PageTotal_EntryItems, 1)
-                        For l_LoopIndex2 As CYRIBEX_Item_Index2Style = CYRIBEX_Item_Index2Style.Style_Title To UBound(ClsRef_Info.PageTotal_EntryItems, 2)
+                    For L_LoopIndex1 As NSD_PageTotal_Index = NSD_PageTotal_Index.Index_PageTotal To UBound(ClsRef_Info.PageTotal_EntryItems, 1)
+                        For l_LoopIndex2 As NSD_Item_Index2Style = NSD_Item_Index2Style.Style_Title To UBound(ClsRef_Info.PageTotal_EntryItems, 2)
                             ClsRef_Info.PageTotal_EntryItems(L_LoopIndex1, l_LoopIndex2) = New NSDPPI_Seikyu_ItemInfo
                             With ClsRef_Info.PageTotal_EntryItems(L_LoopIndex1, l_LoopIndex2)
                                 .Bln_Print = False
                                 Select Case l_LoopIndex2
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_TitleName
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Data
                                 End Select
                                 ' This is written once per column with the same value, so each row
@@ -40,17 +40,17 @@ Partial Public Class NSD_SeikyuPrint
 
                                 ' Only the Index_PageTotal row gets text, positions and print
                                 ' settings. Any other row keeps Bln_Print False.
-                                If L_LoopIndex1 = CYRIBEX_PageTotal_Index.Index_PageTotal Then
+                                If L_LoopIndex1 = NSD_PageTotal_Index.Index_PageTotal Then
                                     .Bln_Print = True
 
                                     .Str_ItemName = "頁計"
                                     Select Case l_LoopIndex2
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             .Str_FixData = "頁計(御買上額)"
                                             .Sng_Print_X = 58.0
                                             .Sng_Print_Y = 61.75
                                             .Cls_Font = DirectCast(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             ' This uses the same Y as the title, with X at 66.5
                                             ' against the title's 58.0, so the amount sits to the
                                             ' right on the same line.
@@ -76,9 +76,9 @@ Partial Public Class NSD_SeikyuPrint
                                 ' with a font.
                                 If .Cls_Font Is Nothing Then
                                     Select Case l_LoopIndex2
-                                        Case CYRIBEX_Item_Index2Style.Style_Title
+                                        Case NSD_Item_Index2Style.Style_Title
                                             .Cls_Font = DirectCast(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                                        Case CYRIBEX_Item_Index2Style.Style_Data
+                                        Case NSD_Item_Index2Style.Style_Data
                                             .Cls_Font = DirectCast(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
                                     End Select
                                 End If
@@ -90,7 +90,7 @@ Partial Public Class NSD_SeikyuPrint
             End Try
         End Sub
 
-        Public Enum CYRIBEX_Meisai_Index As Integer
+        Public Enum NSD_Meisai_Index As Integer
             Index_Day1 = 0
             Index_NDenpyouNo
             Index_NyuukinKbn
@@ -131,7 +131,7 @@ Partial Public Class NSD_SeikyuPrint
     ''' MaxIndex sizes the second dimension of PageTotal_EntryItems. A new style would add a column
     ''' that neither Select Case gives a style or font.
     ''' </summary>
-    Public Enum CYRIBEX_Item_Index2Style As Integer
+    Public Enum NSD_Item_Index2Style As Integer
         Style_Title
         Style_Data
         MaxIndex = Style_Data
@@ -144,7 +144,7 @@ Partial Public Class NSD_SeikyuPrint
     End Enum
 
 
-    Public Enum CYRIBEX_PageTotal_Index As Integer
+    Public Enum NSD_PageTotal_Index As Integer
         Index_PageTotal
         MaxIndex = Index_PageTotal
     End Enum

@@ -84,7 +84,7 @@ Partial Public Class NSD_SeikyuPrint
             ' by enum value. Any row number with no matching Case keeps only the defaults set
             ' before the Select.
             For i_Index As CYRIBEX_MyCompanyInfo_Index = 0 To UBound(ClsRef_Info.MyCompany_EntryItems, 1)
-                For i_I2index As CYRIBEX_Item_Index2Style = 0 To UBound(ClsRef_Info.MyCompany_EntryItems, 2)
+                For i_I2index As NSD_Item_Index2Style = 0 To UBound(ClsRef_Info.MyCompany_EntryItems, 2)
                     ClsRef_Info.MyCompany_EntryItems(i_Index, i_I2index) = New NSDPPI_Seikyu_ItemInfo
                     With ClsRef_Info.MyCompany_EntryItems(i_Index, i_I2index)
                         ' Every cell starts unprinted. Only the branches below that set Bln_Print
@@ -95,9 +95,9 @@ Partial Public Class NSD_SeikyuPrint
                         Select Case i_I2index
                             ' Column 0 or 1 of the second dimension decides whether a cell is the
                             ' title or the data part of its row.
-                            Case CYRIBEX_Item_Index2Style.Style_Title
+                            Case NSD_Item_Index2Style.Style_Title
                                 .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleName
-                            Case CYRIBEX_Item_Index2Style.Style_Data
+                            Case NSD_Item_Index2Style.Style_Data
                                 .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
                         End Select
                         Select Case i_Index
@@ -109,9 +109,9 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "請求書文字"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "ご請求書"
                                         .Sng_Print_X = 38
                                         .Sng_Print_Y = 1
@@ -128,12 +128,12 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "請求締日"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "請求締日"
                                         .Sng_Print_X = 59
                                         .Sng_Print_Y = 3
                                         .Cls_Font = Cls_StdFont.MS_GOSIKKU_11.Clone
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         ' Bln_DayChange marks this data cell for date formatting
                                         ' with the pattern on the next line. The caller supplies
                                         ' the actual date.
@@ -152,12 +152,12 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "発行日"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "発行日"
                                         .Sng_Print_X = 59
                                         .Sng_Print_Y = 4
                                         .Cls_Font = Cls_StdFont.MS_GOSIKKU_11.Clone
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Bln_DayChange = True
                                         .Str_DayChangeFormat = "yyyy年MM月dd日"
                                         .Sng_Print_X = 67
@@ -170,11 +170,11 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "頁番号"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         ' Overrides the row-level True set just above. For the
                                         ' page number, only the data cell prints.
                                         .Bln_Print = False
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         ' In .NET composite format, {0,3} right-aligns the value
                                         ' in three characters. Page 7 gives "頁№   7" and page 12
                                         ' gives "頁№  12". A page number of four digits widens the
@@ -192,9 +192,9 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "郵便番号"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "〒 000-0000"
                                         .Sng_Print_X = 59
                                         .Sng_Print_Y = 6
@@ -206,9 +206,9 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True
                                 .Str_ItemName = "住所"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "東京都見本区架空町1-2-3"
                                         .Sng_Print_X = 59
                                         .Sng_Print_Y = 7
@@ -220,9 +220,9 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "名前"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "サンプル商事"
                                         .Sng_Print_X = 59
                                         .Sng_Print_Y = 8
@@ -234,9 +234,9 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "電話番号"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "TEL:000-000-0000"
                                         .Sng_Print_X = 65
                                         .Sng_Print_Y = 10
@@ -248,9 +248,9 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "FAX番号"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "FAX:xxx-xxx-xxxx"
                                         .Sng_Print_X = 65
                                         .Sng_Print_Y = 11
@@ -263,9 +263,9 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "取引銀行1"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "取引先銀行"
                                         .Sng_Print_X = 48
                                         .Sng_Print_Y = 13.5
@@ -277,9 +277,9 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True
                                 .Str_ItemName = "取引銀行2"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "銀行名　口座種類　口座番号"
                                         .Sng_Print_X = 58
                                         .Sng_Print_Y = 13.5
@@ -291,9 +291,9 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True
                                 .Str_ItemName = "取引銀行3"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "銀行名　口座種類　口座番号"
                                         .Sng_Print_X = 58
                                         ' Same text as Bank2, one line lower at 14.5, so a second
@@ -305,9 +305,9 @@ Partial Public Class NSD_SeikyuPrint
                                 ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "取引銀行4"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         ' Only the text is set. The row stays unprinted and has no
                                         ' position, and the full-width spaces in front are kept as
                                         ' part of the fixed text.
@@ -317,9 +317,9 @@ Partial Public Class NSD_SeikyuPrint
                                 ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "取引銀行5"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "　　　　　　銀行名　口座種類　口座番号"
                                 End Select
 
@@ -329,9 +329,9 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "メッセージ1(1枚目)"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "毎度ありがとうございます｡"
                                         .Sng_Print_X = 9
                                         .Sng_Print_Y = 13.5
@@ -343,9 +343,9 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True
                                 .Str_ItemName = "メッセージ2(1枚目)"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "下記の通り御請求申し上げます｡"
                                         .Sng_Print_X = 9
                                         .Sng_Print_Y = 14.5
@@ -382,9 +382,9 @@ Partial Public Class NSD_SeikyuPrint
                                 .Bln_Print = True
                                 .Str_ItemName = "メッセージ1(2枚目以降)"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         ' The asterisks and spaces are part of the fixed text and
                                         ' print as they stand on pages after the first.
                                         .Str_FixData = "*******************    請求金額は1頁目に表示しています。          *******************"
@@ -425,9 +425,9 @@ Partial Public Class NSD_SeikyuPrint
                                 ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "登録番号"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         ' Unlike the other rows, Bln_Print is set only inside the
                                         ' title branch, so the data cell of this row stays
                                         ' unprinted.
@@ -444,9 +444,9 @@ Partial Public Class NSD_SeikyuPrint
                         ' switch them on without adding a font.
                         If .Cls_Font Is Nothing Then
                             Select Case i_I2index
-                                Case CYRIBEX_Item_Index2Style.Style_Title
+                                Case NSD_Item_Index2Style.Style_Title
                                     .Cls_Font = Cls_StdFont.MS_GOSIKKU_11.Clone
-                                Case CYRIBEX_Item_Index2Style.Style_Data
+                                Case NSD_Item_Index2Style.Style_Data
                                     .Cls_Font = Cls_StdFont.MS_MINTYOU_11.Clone
                             End Select
                         End If

@@ -1,4 +1,4 @@
-Imports NSDClass
+Imports Menu.NSDClass
 
 ''' <summary>
 ''' Modal dialog that edits FontInfo in place. The caller sets FontInfo, InitFontInfo and ItemName

@@ -1,4 +1,4 @@
-Imports NSDClass
+Imports Menu.NSDClass
 
 Public Class Dialog_SelectAddress
 

@@ -166,19 +166,19 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
 
                     Select Case IntVal_ItemStyle
                         Case NSD_Seikyu_PrintItem_Style.Style_MyCompany
-                            Select Case CType(RCnt, NSD_SeikyuPrint.NSD_MyCompanyInfo_Index)
-                                Case NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.HikaeText
+                            Select Case CType(RCnt, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index)
+                                Case NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.HikaeText
                                     If PrintHikaePage = True Then
                                         ' The suffix is written into column 0 of the row, not into
                                         ' the column being looped over. It is set only when the
                                         ' file-copy page is printing.
                                         ClsList_SeikyuEntrys(RCnt, 0).Str_Add_OneAfterString = "(控え)"
                                     End If
-                                Case NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem1, NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem2,
-                                     NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem3, NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem4,
-                                     NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem5, NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem6,
-                                     NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem7, NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem8,
-                                     NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem9, NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem10
+                                Case NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem1, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem2,
+                                     NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem3, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem4,
+                                     NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem5, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem6,
+                                     NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem7, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem8,
+                                     NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem9, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem10
                                     '写真のは再プレビューかを判定する
                                     Select Case IntVal_Mode
                                         Case 1

@@ -65,7 +65,7 @@ Partial Public Class NSDDenpyouPrint
                 ' Cls_MeisaiData and Cls_HeaerData. It must match the kind of slip data passed in.
                 ' The index constants in each branch belong to that style's own enum, so the same
                 ' i can mean different fields in different styles.
-                Select Case ClsRef_SeikyuLayoutInfo.Int_StyleNo()
+                Select Case ClsRef_SeikyuLayoutInfo.Int_StyleNo
 
                     Case 1
                         Dim ClsHyakkaProInfo As NSDSystemTable.NSDTbl_Uriage_Meisai_Hyakaten01_Info

@@ -159,13 +159,13 @@ Partial Public Class NSD_SeikyuPrint
                             Next IntLCnt01
 
                             '罫線フォントの色を戻す
-                            For IntLCnt01 As Integer = 0 To CType(NSD_SeikyuPrint.NSD_Keisen_Style.Style_DataConnected, Integer) 'データ連結
+                            For IntLCnt01 As Integer = 0 To CType(NSD_SeikyuPrint.CYRIBEX_Keisen_Style.Style_DataConnected, Integer) 'データ連結
                                 Dim TmpLineInfo() As NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo = Nothing
-                                Select Case CType(IntLCnt01, NSD_SeikyuPrint.NSD_Keisen_Style)
-                                    Case NSD_SeikyuPrint.NSD_Keisen_Style.Style_All
+                                Select Case CType(IntLCnt01, NSD_SeikyuPrint.CYRIBEX_Keisen_Style)
+                                    Case NSD_SeikyuPrint.CYRIBEX_Keisen_Style.Style_All
                                         TmpLineInfo = .LineEntryItems
 
-                                    Case NSD_SeikyuPrint.NSD_Keisen_Style.Style_DataConnected
+                                    Case NSD_SeikyuPrint.CYRIBEX_Keisen_Style.Style_DataConnected
                                         TmpLineInfo = .LineEntryDCItems
                                 End Select
 
@@ -244,13 +244,13 @@ Partial Public Class NSD_SeikyuPrint
                 Next IntLCnt01
 
                 '罫線フォントの色を保存
-                For IntLCnt01 As Integer = 0 To CType(NSD_SeikyuPrint.NSD_Keisen_Style.Style_DataConnected, Integer) 'データ連結
+                For IntLCnt01 As Integer = 0 To CType(NSD_SeikyuPrint.CYRIBEX_Keisen_Style.Style_DataConnected, Integer) 'データ連結
                     Dim TmpLineInfo() As NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo = Nothing
-                    Select Case CType(IntLCnt01, NSD_SeikyuPrint.NSD_Keisen_Style)
-                        Case NSD_SeikyuPrint.NSD_Keisen_Style.Style_All
+                    Select Case CType(IntLCnt01, NSD_SeikyuPrint.CYRIBEX_Keisen_Style)
+                        Case NSD_SeikyuPrint.CYRIBEX_Keisen_Style.Style_All
                             TmpLineInfo = .LineEntryItems
 
-                        Case NSD_SeikyuPrint.NSD_Keisen_Style.Style_DataConnected
+                        Case NSD_SeikyuPrint.CYRIBEX_Keisen_Style.Style_DataConnected
                             TmpLineInfo = .LineEntryDCItems
                     End Select
 

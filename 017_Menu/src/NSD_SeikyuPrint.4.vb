@@ -2,7 +2,7 @@ Option Explicit On
 Option Strict On
 
 
-Imports NSDClass
+Imports Menu.NSDClass
 Imports NSDDate
 
 

@@ -15,13 +15,13 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
 
             ' ReDim drops any earlier items. The upper bound is Index_CodeNo, so a new customer
             ' row placed after it in the enum is never created unless this bound changes too.
-            ReDim ClsRef_Info.CustomerAddress_EntryItems(NSD_Customer_Index.Index_CodeNo, NSD_Item_Index2Style.Style_Data)
+            ReDim ClsRef_Info.CustomerAddress_EntryItems(CYRIBEX_Customer_Index.Index_CodeNo, NSD_Item_Index2Style.Style_Data)
 
-            ReDim ClsRef_Info.Int_CustomerAddressItemsStyle(NSD_Customer_Index.Index_CodeNo)
+            ReDim ClsRef_Info.Int_CustomerAddressItemsStyle(CYRIBEX_Customer_Index.Index_CodeNo)
 
             With ClsRef_Info
                 ' Rows below Index_ZipCode, if the enum has any, are left as Nothing by this loop.
-                For Int_LP1 As Integer = NSD_Customer_Index.Index_ZipCode To UBound(.CustomerAddress_EntryItems, 1)
+                For Int_LP1 As Integer = CYRIBEX_Customer_Index.Index_ZipCode To UBound(.CustomerAddress_EntryItems, 1)
                     For Int_LP2 As Integer = NSD_Item_Index2Style.Style_Title To UBound(.CustomerAddress_EntryItems, 2)
 
                         .CustomerAddress_EntryItems(Int_LP1, Int_LP2) = New NSDPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo
@@ -41,7 +41,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
                             ' Every customer row is marked Style_DataOnly just above, even though
                             ' title cells are still created and flagged for printing.
                             Select Case Int_LP1
-                                Case NSD_Customer_Index.Index_ZipCode
+                                Case CYRIBEX_Customer_Index.Index_ZipCode
                                     .Bln_Print = True
                                     .Str_ItemName = "郵便番号"
                                     Select Case Int_LP2
@@ -57,7 +57,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
 
                                     End Select
 
-                                Case NSD_Customer_Index.Index_Address
+                                Case CYRIBEX_Customer_Index.Index_Address
                                     .Bln_Print = True
                                     .Str_ItemName = "住所"
                                     Select Case Int_LP2
@@ -70,7 +70,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
                                     End Select
 
 
-                                Case NSD_Customer_Index.Index_Name
+                                Case CYRIBEX_Customer_Index.Index_Name
                                     .Bln_Print = True
                                     .Str_ItemName = "名称"
                                     Select Case Int_LP2
@@ -84,7 +84,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
                                     End Select
 
 
-                                Case NSD_Customer_Index.Index_CodeNo
+                                Case CYRIBEX_Customer_Index.Index_CodeNo
                                     .Bln_Print = True
                                     .Str_ItemName = "取引先№"
                                     Select Case Int_LP2
@@ -135,12 +135,12 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
         Try
             ' ReDim drops any earlier items. The bound is Index_TaxMoney3, so that must stay the
             ' last money index or later rows are never allocated.
-            ReDim ClsRef_Info.SeikyuMoney_EntryItems(NSD_SeikyuMoney_Index.Index_TaxMoney3, NSD_Item_Index2Style.Style_Data)
+            ReDim ClsRef_Info.SeikyuMoney_EntryItems(CYRIBEX_SeikyuMoney_Index.Index_TaxMoney3, NSD_Item_Index2Style.Style_Data)
 
-            ReDim ClsRef_Info.Int_SeikyuMoneyItemsStyle(NSD_SeikyuMoney_Index.Index_TaxMoney3)
+            ReDim ClsRef_Info.Int_SeikyuMoneyItemsStyle(CYRIBEX_SeikyuMoney_Index.Index_TaxMoney3)
 
             With ClsRef_Info
-                For Int_LP1 As Integer = NSD_SeikyuMoney_Index.Index_BeforeSeikyuMoney To UBound(.SeikyuMoney_EntryItems, 1)
+                For Int_LP1 As Integer = CYRIBEX_SeikyuMoney_Index.Index_BeforeSeikyuMoney To UBound(.SeikyuMoney_EntryItems, 1)
                     For Int_LP2 As Integer = NSD_Item_Index2Style.Style_Title To UBound(.SeikyuMoney_EntryItems, 2)
 
                         .SeikyuMoney_EntryItems(Int_LP1, Int_LP2) = New NSDPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo
@@ -159,7 +159,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
                             ' Every money row is marked Style_TitleAndData just above, so each
                             ' amount is paired with its title cell.
                             Select Case Int_LP1
-                                Case NSD_SeikyuMoney_Index.Index_BeforeSeikyuMoney
+                                Case CYRIBEX_SeikyuMoney_Index.Index_BeforeSeikyuMoney
                                     .Bln_Print = True
                                     .Str_ItemName = "前回請求額"
                                     Select Case Int_LP2
@@ -183,7 +183,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
                                             .Int_Print_Width_Align = NSDClass.NSD_HorizontalAlignment.Right
                                     End Select
 
-                                Case NSD_SeikyuMoney_Index.Index_NyuukinMoney
+                                Case CYRIBEX_SeikyuMoney_Index.Index_NyuukinMoney
                                     .Bln_Print = True
                                     .Str_ItemName = "御入金額"
                                     Select Case Int_LP2
@@ -203,7 +203,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
 
                                     End Select
 
-                                Case NSD_SeikyuMoney_Index.Index_KurikosiMoney
+                                Case CYRIBEX_SeikyuMoney_Index.Index_KurikosiMoney
                                     .Bln_Print = True
                                     .Str_ItemName = "繰越金額"
                                     Select Case Int_LP2
@@ -222,7 +222,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
                                             .Int_Print_Width_Align = NSDClass.NSD_HorizontalAlignment.Right
                                     End Select
 
-                                Case NSD_SeikyuMoney_Index.Index_UriageMoney
+                                Case CYRIBEX_SeikyuMoney_Index.Index_UriageMoney
                                     .Bln_Print = True
                                     .Str_ItemName = "今回金額"
                                     Select Case Int_LP2
@@ -243,7 +243,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
                                             .Bln_DataZeroNotOut = True
                                     End Select
 
-                                Case NSD_SeikyuMoney_Index.Index_TaxMoney
+                                Case CYRIBEX_SeikyuMoney_Index.Index_TaxMoney
                                     .Bln_Print = True
                                     .Str_ItemName = "消費税額"
                                     Select Case Int_LP2
@@ -265,7 +265,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
                                             .Bln_DataZeroNotOut = True
                                     End Select
 
-                                Case NSD_SeikyuMoney_Index.Index_SeikyuMoney
+                                Case CYRIBEX_SeikyuMoney_Index.Index_SeikyuMoney
                                     .Bln_Print = True
                                     .Str_ItemName = "今回御請求額"
                                     Select Case Int_LP2
@@ -289,7 +289,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
                                 ' This row sets no row-wide Bln_Print. Its title stays hidden (it
                                 ' shares the 42.0 / 16.9 spot of the first sales title), and only
                                 ' the data prints.
-                                Case NSD_SeikyuMoney_Index.Index_UriageMoney2
+                                Case CYRIBEX_SeikyuMoney_Index.Index_UriageMoney2
                                     .Str_ItemName = "今回金額2"
                                     Select Case Int_LP2
                                         Case NSD_Item_Index2Style.Style_Title
@@ -315,7 +315,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
 
                                     End Select
 
-                                Case NSD_SeikyuMoney_Index.Index_TaxMoney2
+                                Case CYRIBEX_SeikyuMoney_Index.Index_TaxMoney2
                                     .Str_ItemName = "消費税額2"
                                     Select Case Int_LP2
                                         Case NSD_Item_Index2Style.Style_Title
@@ -339,7 +339,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
 
                                     End Select
 
-                                Case NSD_SeikyuMoney_Index.Index_UriageMoney3
+                                Case CYRIBEX_SeikyuMoney_Index.Index_UriageMoney3
                                     .Str_ItemName = "今回金額3"
                                     Select Case Int_LP2
                                         Case NSD_Item_Index2Style.Style_Title
@@ -362,7 +362,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
 
                                     End Select
 
-                                Case NSD_SeikyuMoney_Index.Index_TaxMoney3
+                                Case CYRIBEX_SeikyuMoney_Index.Index_TaxMoney3
                                     ' The row-wide True here is overridden to False for the title
                                     ' only, so just the data cell prints.
                                     .Bln_Print = True
