@@ -223,7 +223,7 @@ Partial Public Class NSD_SeikyuPrint
                                     Case Else
                                         '日付データの場合は伝票日付を設定する（連番で複数個のため）
                                         Select Case CType(Int_ItemCount1, NSD_Meisai_Index)
-                                            Case NSD_Meisai_Index.Index_DenpyouDate
+                                            Case NSD_Meisai_Index.Index_Day1
 
                                                 ' The "yyyy/MM/dd" pattern gives a four-digit year
                                                 ' with a two-digit month and day, joined by slashes.

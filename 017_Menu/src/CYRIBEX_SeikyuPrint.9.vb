@@ -201,6 +201,17 @@ Partial Public Class NSD_SeikyuPrint
         Index_After_Msg10
         Index_RegistrationNumber
         MaxIndex = Index_RegistrationNumber
+        ' 写真の項目（NSDDenpyouPrint が2ページ目以降にだけ印字する。既定のレイアウトに行は無い）
+        PhotoItem1 = MaxIndex + 1
+        PhotoItem2
+        PhotoItem3
+        PhotoItem4
+        PhotoItem5
+        PhotoItem6
+        PhotoItem7
+        PhotoItem8
+        PhotoItem9
+        PhotoItem10
     End Enum
 
 End Class

@@ -33,7 +33,7 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
                 ' order as that enum.
                 Select Case CType(RCnt, NSD_SeikyuPrint.NSD_PageTotal_Index)
                     '繰越
-                    Case NSD_SeikyuPrint.NSD_PageTotal_Index.Kuri
+                    Case NSD_SeikyuPrint.NSD_PageTotal_Index.Index_PageTotal
                         ' Only the carry-over row is filled. Its total goes into the first print
                         ' string of column 1, the data column, and the other page-total rows are
                         ' left as they are.
@@ -167,7 +167,7 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
                     Select Case IntVal_ItemStyle
                         Case NSD_Seikyu_PrintItem_Style.Style_MyCompany
                             Select Case CType(RCnt, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index)
-                                Case NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.HikaeText
+                                Case NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.Index_Title
                                     If PrintHikaePage = True Then
                                         ' The suffix is written into column 0 of the row, not into
                                         ' the column being looped over. It is set only when the

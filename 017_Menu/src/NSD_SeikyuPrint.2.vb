@@ -583,7 +583,7 @@ Partial Class NSD_SeikyuPrint
                                 End If
 
                                 ' The date is set before the row kind is checked, so every row,
-                                ' payment or sales, gets today's date in Index_NDenpyouDate. Items
+                                ' payment or sales, gets today's date in Index_Day1. Items
                                 ' with Style_TitleNameAndData are the exception.
                                 Select Case .Int_ItemStyle
                                     Case NSDClass.NSD_PrintOutItem_Style.Style_TitleNameAndData
@@ -593,7 +593,7 @@ Partial Class NSD_SeikyuPrint
                                         ' NSD_Meisai_Index, so the rows of that array must stay in
                                         ' enum order or the samples land in the wrong items.
                                         Select Case CType(IntCnt01, NSD_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index)
-                                            Case NSD_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_NDenpyouDate
+                                            Case NSD_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_Day1
                                                 .Str_PrintData(IntCnt02) = Me.Cls_OneDate.GetDay_DateFormat("yyyy/MM/dd", Now)
                                         End Select
                                 End Select

@@ -183,7 +183,7 @@ Partial Public Class NSD_SeikyuPrint
 
                                         Select Case CType(Idx, NSD_Meisai_Index)
 
-                                            Case NSD_Meisai_Index.Index_ShSakuseiBi
+                                            Case NSD_Meisai_Index.Index_Day1
 
                                                 ' Now is passed with the pattern yyyy/MM/dd, so the
                                                 ' preview always shows the current date.

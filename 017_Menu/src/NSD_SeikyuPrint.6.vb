@@ -100,7 +100,7 @@ Partial Public Class NSD_SeikyuPrint
                                         ' Inserting a row shifts every later sample value onto the
                                         ' wrong column.
                                         Select Case CType(Int_ForCnt, NSDSeikyu_Kagu.NSD_Meisai_Index)
-                                            Case NSD_Meisai_Index.Index_Date
+                                            Case NSD_Meisai_Index.Index_Day1
                                                 ClsRef_Items.Str_PrintData(Int_ForCnt2) _
                                                     = Cls_OneDate.GetDay_DateFormat("yyyy/MM/dd", Now)
                                         End Select

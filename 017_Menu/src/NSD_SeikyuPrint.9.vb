@@ -179,10 +179,10 @@ Partial Public Class NSD_SeikyuPrint
                                 Case Else
                                     ' The date is written to every print row, payment or sales.
                                     ' The kind-specific selects below have no case for
-                                    ' Index_HizukeTime, so they never overwrite it. Items with
+                                    ' Index_Day1, so they never overwrite it. Items with
                                     ' Style_TitleNameAndData get no date.
                                     Select Case CType(IntRow, NSD_Meisai_Index)
-                                        Case NSD_Meisai_Index.Index_HizukeTime
+                                        Case NSD_Meisai_Index.Index_Day1
                                             ObjEntryItem.Str_PrintData(IntCol) = Cls_OneDate.GetDay_DateFormat("yyyy/MM/dd", Now)
                                     End Select
                             End Select

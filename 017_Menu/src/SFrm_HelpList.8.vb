@@ -7,7 +7,7 @@ Partial Public Class SFrm_HelpList
     ''' Serialized with the type name and the values "0" and "1" instead of the member names.
     ''' </summary>
     <System.Xml.Serialization.XmlType("E_CYRIBEX_T_H_S")>
-    Enum CYRIBEX_HELPLIST_RESULT_STYLE
+    Enum NSD_HELPLIST_RESULT_STYLE
         <System.Xml.Serialization.XmlEnum("0")>
         Style_OK = 0 '閉じる
         <System.Xml.Serialization.XmlEnum("1")>
@@ -18,7 +18,7 @@ Partial Public Class SFrm_HelpList
         MAXINDEX = Style_Cancel
     End Enum
 
-    Public Delegate Sub HelpListResultEventHandler(ByVal sender As Object, ByVal e As CYRIBEX_HELPLIST_RESULT_STYLE)
+    Public Delegate Sub HelpListResultEventHandler(ByVal sender As Object, ByVal e As NSD_HELPLIST_RESULT_STYLE)
     Enum CYRIBEX_HELP_SEARCH_KIND_INDEX As Integer
         GET_EQUAL = 0
 
@@ -43,7 +43,7 @@ Partial Public Class SFrm_HelpList
 
     End Enum
 
-    Public Class CYRIBEX_PG_HelpList_SearchKind
+    Public Class NSD_PG_HelpList_SearchKind
         Public Name As String
         Public Int_GetStyle As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE
         Public Sub New(ByVal StrVal_Name As String, ByVal IntVal_GetStyle As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE)
@@ -64,7 +64,7 @@ Partial Public Class SFrm_HelpList
         End Function
     End Class
 
-    Public Class CYRIBEX_PG_HelpListButtonInfo
+    Public Class NSD_PG_HelpListButtonInfo
         '用途（ヘルプを呼ぶためのテーブル名）
         Public Int_TableNo As Integer
         '用途（ヘルプを呼ぶためのテーブルのフィールドNO）
@@ -79,7 +79,7 @@ Partial Public Class SFrm_HelpList
         End Sub
     End Class
 
-    Public Class CYRIBEX_PG_HelpList_LinkInfo
+    Public Class NSD_PG_HelpList_LinkInfo
         '元となるテーブルのフィールドデータ（１+２の場合２つのフィールド or ２つのフィールドの + 文字を含む）
         Public Str_SourceFields As String
         'リンク先のテーブルNO
@@ -94,7 +94,7 @@ Partial Public Class SFrm_HelpList
     End Class
 
     'オート検索用情報
-    Public Class CYRIBEX_PG_HelpList_AutoSearchInfo
+    Public Class NSD_PG_HelpList_AutoSearchInfo
         '入力された文字
         Public Str_InputString As String
         '検索文字列の種類
@@ -110,7 +110,7 @@ Partial Public Class SFrm_HelpList
     ''' <summary>
     ''' Stored in each list row's Tag, so the chosen row can be traced back to its record.
     ''' </summary>
-    Public Class CYRIBEX_PG_LV_ItemTagInfo
+    Public Class NSD_PG_LV_ItemTagInfo
         Public Cls_SearchKey As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo
         Public Int64_RecodeNo As Int64
         Public Sub New()
@@ -194,7 +194,7 @@ Partial Public Class SFrm_HelpList
                         If Not Cls_LinkInfo Is Nothing Then
                             Dim i As Integer
                             For i = 0 To Cls_LinkInfo.Count - 1
-                                Dim ClsInfo As CYRIBEX_PG_HelpList_LinkInfo = DirectCast(Cls_LinkInfo(i), CYRIBEX_PG_HelpList_LinkInfo)
+                                Dim ClsInfo As NSD_PG_HelpList_LinkInfo = DirectCast(Cls_LinkInfo(i), NSD_PG_HelpList_LinkInfo)
                                 Dim ii As Integer
                                 For ii = 0 To FieldAry_1.Length - 1
                                     If ClsInfo.Str_SourceFields = FieldAry_1(ii) Then
@@ -281,7 +281,7 @@ Partial Public Class SFrm_HelpList
                 ' No row is added when the record read fails or there are no display fields.
                 If LV_Item Is Nothing = False Then
                     'オブジェクト用情報
-                    Dim ClsItemTagInfo As New CYRIBEX_PG_LV_ItemTagInfo
+                    Dim ClsItemTagInfo As New NSD_PG_LV_ItemTagInfo
                     'データが特定できる様にするためにセット
                     ClsItemTagInfo.Cls_SearchKey = ObjRef_SearchKeyInfo
                     ClsItemTagInfo.Int64_RecodeNo = ObjRef_SearchKeyInfo.Int64_RecodeNo
@@ -637,7 +637,7 @@ Partial Public Class SFrm_HelpList
                 ' A HelpListTableNo above 0 marks a display field that is looked up in another
                 ' table. HelpValueField is split on "," into one entry per linked table.
                 If Cls_FileInfo.SearchHelpDispInfo(0).HelpListTableNo(i) > 0 Then
-                    Dim ClsLinkInfo As New CYRIBEX_PG_HelpList_LinkInfo
+                    Dim ClsLinkInfo As New NSD_PG_HelpList_LinkInfo
                     ClsLinkInfo.Str_SourceFields = Cls_FileInfo.SearchHelpDispInfo(0).FieldNames(i)
                     ClsLinkInfo.Int_TableNo = Cls_FileInfo.SearchHelpDispInfo(0).HelpListTableNo(i)
                     ClsLinkInfo.Str_LinkFields = Cls_FileInfo.SearchHelpDispInfo(0).HelpValueField(i).Split(","c)
