@@ -5,10 +5,10 @@ Option Explicit On
 Imports CYRIBEXClass
 Imports CYRIBEXPrinterPrintInfo
 
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 
-    Partial Class CYRIBEXSeikyu_Kashi
+    Partial Class NSDSeikyu_Kashi
         Implements IDisposable
 
 #Region "初期化"
@@ -17,7 +17,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
         ''' </summary>
         ''' <param name="ClsRef_Info"></param>
         ''' <remarks></remarks>
-        Private Sub Init_PageTotal(ByRef ClsRef_Info As CYRIBEX_Seikyu_LayoutInfo)
+        Private Sub Init_PageTotal(ByRef ClsRef_Info As NSD_Seikyu_LayoutInfo)
             ' Any exception here is swallowed, so a failure part-way leaves PageTotal_EntryItems
             ' only partly filled and the caller is not told.
             Try
@@ -29,21 +29,21 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                 ' The bounds come from UBound, so widening the ReDim above is enough to create and
                 ' default more entries; only entry 0 gets a position below.
-                For i1 As CYRIBEX_PageTotal_Index = CYRIBEX_PageTotal_Index.Index_PageTotal To UBound(ClsRef_Info.PageTotal_EntryItems, 1)
-                    For i2 As CYRIBEX_Item_Index2Style = CYRIBEX_Item_Index2Style.Style_Title To UBound(ClsRef_Info.PageTotal_EntryItems, 2)
+                For i1 As NSD_PageTotal_Index = NSD_PageTotal_Index.Index_PageTotal To UBound(ClsRef_Info.PageTotal_EntryItems, 1)
+                    For i2 As NSD_Item_Index2Style = NSD_Item_Index2Style.Style_Title To UBound(ClsRef_Info.PageTotal_EntryItems, 2)
                         ClsRef_Info.PageTotal_EntryItems(i1, i2) = New NSDPPI_Seikyu_ItemInfo
 
                         With ClsRef_Info.PageTotal_EntryItems(i1, i2)
                             .Bln_Print = False
                             Select Case i2
-                                Case CYRIBEX_Item_Index2Style.Style_Title
+                                Case NSD_Item_Index2Style.Style_Title
                                     .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_TitleName
-                                Case CYRIBEX_Item_Index2Style.Style_Data
+                                Case NSD_Item_Index2Style.Style_Data
                                     .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Data
                             End Select
                             ' This is set once per entry but rewritten on each pass of the inner
                             ' loop; the value is the same for both passes.
-                            ClsRef_Info.Int_PageTotalItemsStyle(i1) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                            ClsRef_Info.Int_PageTotalItemsStyle(i1) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
 
                             ' Only entry 0 is made printable and positioned. Any other entry keeps
                             ' Bln_Print = False and gets only the default font below.
@@ -52,7 +52,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                                 .Str_ItemName = "頁計"
                                 Select Case i2
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "頁計(御買上額)"
                                         ' The title and the data share Y 61.75, so they print on
                                         ' one row. The title starts at X 58 and the data at X
@@ -62,7 +62,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                                         .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone
 
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Sng_Print_X = 66.5
                                         .Sng_Print_Y = 61.75
 
@@ -83,10 +83,10 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             ' 0 already has its font, so this leaves it unchanged.
                             If .Cls_Font Is Nothing Then
                                 Select Case i2
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Cls_Font = Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone
 
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Cls_Font = Cls_SPrint.StdFont.MS_MINTYOU_10.Clone
                                 End Select
                             End If
@@ -102,7 +102,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
         ''' The members count up from 0 with no gaps, so Index_ChainName is 27. Code elsewhere casts
         ''' array positions to this enum, so inserting a member shifts every later index.
         ''' </summary>
-        Public Enum CYRIBEX_Meisai_Index
+        Public Enum NSD_Meisai_Index
             Index_Day1 = 0
             Index_NDenpyouNo
             Index_NyuukinKbn
@@ -148,7 +148,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
     ''' 行細印刷内付替伝票級
     ''' </summary>
     ''' <remarks></remarks>
-    Partial Class CYRIBEXSeikyu_Gyousai
+    Partial Class NSDSeikyu_Gyousai
         Implements IDisposable
 
         Private Const StrCstCls_MyName As String = "Gyousai"
@@ -203,11 +203,11 @@ Partial Public Class CYRIBEX_SeikyuPrint
         ''' </summary>
         ''' <param name="ClsRef_Info"></param>
         ''' <remarks></remarks>
-        Public Sub Init_SeikyuLayOut(ByRef ClsRef_Info As CYRIBEX_Seikyu_LayoutInfo)
+        Public Sub Init_SeikyuLayOut(ByRef ClsRef_Info As NSD_Seikyu_LayoutInfo)
             Try
 
                 ' The parameter is ByRef, so a layout created here is returned to the caller.
-                If ClsRef_Info Is Nothing = True Then ClsRef_Info = New CYRIBEX_Seikyu_LayoutInfo
+                If ClsRef_Info Is Nothing = True Then ClsRef_Info = New NSD_Seikyu_LayoutInfo
 
                 ' This is the top margin applied to the whole layout. All Y positions below are
                 ' given without it.
@@ -235,7 +235,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
         ''' Rows 0 and 1 are payment rows and the rest are sales rows. For example, a count of 5
         ''' gives rows 0 and 1 as payment and rows 2 to 4 as sales.
         ''' </summary>
-        Public Sub Set_Meisai_Sample(ByRef ClsRef_LayoutInfo As CYRIBEX_Seikyu_LayoutInfo, ByVal IntVal_MaxMeisaiCount As Integer)
+        Public Sub Set_Meisai_Sample(ByRef ClsRef_LayoutInfo As NSD_Seikyu_LayoutInfo, ByVal IntVal_MaxMeisaiCount As Integer)
             Try
 
                 With ClsRef_LayoutInfo
@@ -265,9 +265,9 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 ' count. A count of 1 gives only one payment row and no sales
                                 ' rows.
                                 If ii <= 1 Then
-                                    .Int_PrintDataKbn(ii) = NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                    .Int_PrintDataKbn(ii) = NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
                                 Else
-                                    .Int_PrintDataKbn(ii) = NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                    .Int_PrintDataKbn(ii) = NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
                                 End If
 
                                 ' Items that print title and data together get no date. Every
@@ -277,62 +277,62 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                     Case CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
                                         '何もしない
                                     Case Else
-                                        Select Case CType(i, CYRIBEX_Meisai_Index)
-                                            Case CYRIBEX_Meisai_Index.Index_Day1
+                                        Select Case CType(i, NSD_Meisai_Index)
+                                            Case NSD_Meisai_Index.Index_Day1
                                                 .Str_PrintData(ii) = Cls_OneDate.GetDay_DateFormat("yyyy/MM/dd", Now)
                                         End Select
                                 End Select
 
                                 Select Case .Int_PrintDataKbn(ii)
-                                    Case NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                    Case NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
                                         ' Row 0 carries the payment slip fields and row 1 carries
                                         ' only the payment total. Any further payment-kind rows
                                         ' would stay empty.
                                         Select Case ii
                                             Case 0
-                                                Select Case CType(i, CYRIBEX_Meisai_Index)
-                                                    Case CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                                Select Case CType(i, NSD_Meisai_Index)
+                                                    Case NSD_Meisai_Index.Index_NDenpyouNo
                                                         .Str_PrintData(ii) = .Str_SampleCheckData1
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                                    Case NSD_Meisai_Index.Index_NyuukinKbn
                                                         .Str_PrintData(ii) = "銀行振込"
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                                    Case NSD_Meisai_Index.Index_NyuukinKin
                                                         .Str_PrintData(ii) = .Str_SampleCheckData1
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                                    Case NSD_Meisai_Index.Index_NyuukinBikou
                                                         .Str_PrintData(ii) = "* - 入金伝票明細の備考 - *"
                                                 End Select
                                             Case 1
-                                                Select Case CType(i, CYRIBEX_Meisai_Index)
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                                Select Case CType(i, NSD_Meisai_Index)
+                                                    Case NSD_Meisai_Index.Index_NyuukinTotal
                                                         .Str_PrintData(ii) = .Str_SampleCheckData1
                                                 End Select
                                         End Select
-                                    Case NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
-                                        Select Case CType(i, CYRIBEX_Meisai_Index)
-                                            Case CYRIBEX_Meisai_Index.Index_DenpyouNo
+                                    Case NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
+                                        Select Case CType(i, NSD_Meisai_Index)
+                                            Case NSD_Meisai_Index.Index_DenpyouNo
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_GoodsNo
+                                            Case NSD_Meisai_Index.Index_GoodsNo
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_HinName
-                                                .Str_PrintData(ii) = Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 品名1 --------- *,* -------------- 品名2 --------------- *", vbCrLf)
-                                            Case CYRIBEX_Meisai_Index.Index_Suu
+                                            Case NSD_Meisai_Index.Index_HinName
+                                                .Str_PrintData(ii) = Cls_CYRIBEXString.NSDJoin("* ---------- 品名1 --------- *,* -------------- 品名2 --------------- *", vbCrLf)
+                                            Case NSD_Meisai_Index.Index_Suu
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Tanka
+                                            Case NSD_Meisai_Index.Index_Tanka
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Kin
+                                            Case NSD_Meisai_Index.Index_Kin
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Bikou
-                                                .Str_PrintData(ii) = Cls_CYRIBEXString.CYRIBEXJoin("M1---------------1,M2---------------2", vbCrLf)
+                                            Case NSD_Meisai_Index.Index_Bikou
+                                                .Str_PrintData(ii) = Cls_CYRIBEXString.NSDJoin("M1---------------1,M2---------------2", vbCrLf)
 
-                                            Case CYRIBEX_Meisai_Index.Index_OderNo
+                                            Case NSD_Meisai_Index.Index_OderNo
 
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_OderDay
+                                            Case NSD_Meisai_Index.Index_OderDay
 
                                                 .Str_PrintData(ii) = "9999/99/99"
-                                            Case CYRIBEX_Meisai_Index.Index_DenpyouKbn
+                                            Case NSD_Meisai_Index.Index_DenpyouKbn
                                                 .Str_PrintData(ii) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Tekiyo
-                                                .Str_PrintData(ii) = Cls_CYRIBEXString.CYRIBEXJoin("* --------------- 摘要1 -------------- *,* --------------- 摘要2 -------------- *,* --------------- 摘要3 -------------- *", vbCrLf)
+                                            Case NSD_Meisai_Index.Index_Tekiyo
+                                                .Str_PrintData(ii) = Cls_CYRIBEXString.NSDJoin("* --------------- 摘要1 -------------- *,* --------------- 摘要2 -------------- *,* --------------- 摘要3 -------------- *", vbCrLf)
                                         End Select
                                 End Select
 
@@ -361,7 +361,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                 Dim ParamArray_LineInfo() As Object = Nothing
 
-                Dim EnumIni_Kind As NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                Dim EnumIni_Kind As NSDPPI_Seikyu_LineInfo.NSD_ImageKind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                 Dim IntIni_KeisenGroup As Integer = 0
                 Dim SngIni_Row1Y As Single = Nothing
                 Dim SngIni_Row2Y As Single = Nothing
@@ -386,7 +386,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                     Erase ParamArray_LineInfo
                     SngIni_LineWidth = 1
                     ColorIni_LineColor = Color.Black
-                    EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
 
                     Select Case i
                         ' Cases 0 to 2 make a header block: a filled band from Y 16.5 to 18, an
@@ -394,7 +394,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                         ' Cases 5 to 7 repeat this at X 62 to 78.
                         Case 0
 
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             ColorIni_LineColor = Cls_SPrint.ChangeColor(&HCCCCCC)
                             SngIni_Row1X = 9
                             SngIni_Row2X = 60.5
@@ -409,7 +409,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             SngIni_LineWidth = 5
                         Case 2
 
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             SngIni_Row1X = 9
                             SngIni_Row2X = 60.5
                             SngIni_Row1Y = 18
@@ -432,7 +432,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                         Case 5
 
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             ColorIni_LineColor = Cls_SPrint.ChangeColor(&HCCCCCC)
                             SngIni_Row1X = 62
                             SngIni_Row2X = 78
@@ -447,7 +447,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             SngIni_LineWidth = 5
                         Case 7
 
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             SngIni_Row1X = 62
                             SngIni_Row2X = 78
                             SngIni_Row1Y = 18
@@ -456,7 +456,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                         Case 8
 
                             '御買上額の下の行上
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             ColorIni_LineColor = Cls_SPrint.ChangeColor(&HCCCCCC)
                             SngIni_Row1X = 9
                             SngIni_Row2X = 78
@@ -464,7 +464,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             SngIni_Row2Y = 23.5
                         Case 9
 
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             SngIni_Row1X = 9
                             SngIni_Row2X = 78
                             SngIni_Row1Y = 23.5
@@ -500,7 +500,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             SngIni_Row2Y = 61.5
                         Case 14
                             '数量の外枠左
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             SngIni_Row1X = 69
                             SngIni_Row2X = 69
                             SngIni_Row1Y = 22
@@ -608,7 +608,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                 Dim ParamArray_LineInfo() As Object = Nothing
 
-                Dim EnumIni_Kind As NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                Dim EnumIni_Kind As NSDPPI_Seikyu_LineInfo.NSD_ImageKind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                 Dim IntIni_KeisenGroup As Integer = 0
                 Dim SngIni_Row1Y As Single = Nothing
                 Dim SngIni_Row2Y As Single = Nothing
@@ -627,14 +627,14 @@ Partial Public Class CYRIBEX_SeikyuPrint
                     Erase ParamArray_LineInfo
                     SngIni_LineWidth = 1
                     ColorIni_LineColor = Color.Black
-                    EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
 
                     ' There is one entry, with group 1, which sets it apart from the group 0 lines
                     ' built by Init_Keisen. It is a box of width 3 from Y 23.5 to 25.5, one row
                     ' band high.
                     Select Case i
                         Case 0
-                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                            EnumIni_Kind = NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                             SngIni_Row1X = 9
                             SngIni_Row2X = 78
                             SngIni_Row1Y = 23.5

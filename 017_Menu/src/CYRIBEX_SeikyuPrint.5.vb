@@ -4,10 +4,10 @@ Option Explicit On
 Imports System.Drawing.Printing
 Imports System.Drawing
 Imports CYRIBEXClass
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 
-    Partial Public Class CYRIBEXSeikyu_Gyousai
+    Partial Public Class NSDSeikyu_Gyousai
         Implements IDisposable
 #Region "--- 一頁目　頁計部分 ---"
         ''' <summary>
@@ -15,17 +15,17 @@ Partial Public Class CYRIBEX_SeikyuPrint
         ''' at 0 to 1, one slot for the title and one for the data. The loop starts at
         ''' Index_PageTotal, so any rows below that index are left Nothing.
         ''' </summary>
-        Private Sub Init_PageTotal(ByRef ClsRef_Info As Menu.CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Private Sub Init_PageTotal(ByRef ClsRef_Info As Menu.NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
             Try
                 '頁計部分
                 '項目数
-                ReDim ClsRef_Info.PageTotal_EntryItems(CType(CYRIBEX_PageTotal_Index.Index_PageTotal, Integer), 1)
+                ReDim ClsRef_Info.PageTotal_EntryItems(CType(NSD_PageTotal_Index.Index_PageTotal, Integer), 1)
                 ' The style array gets the same upper bound as the first dimension above, so Cnt1
                 ' indexes both.
-                ReDim ClsRef_Info.Int_PageTotalItemsStyle(CInt(CYRIBEX_PageTotal_Index.Index_PageTotal))
+                ReDim ClsRef_Info.Int_PageTotalItemsStyle(CInt(NSD_PageTotal_Index.Index_PageTotal))
 
-                For Cnt1 As CYRIBEX_PageTotal_Index = CYRIBEX_PageTotal_Index.Index_PageTotal To CType(UBound(ClsRef_Info.PageTotal_EntryItems, 1), CYRIBEX_PageTotal_Index)
-                    For Cnt2 As CYRIBEX_Item_Index2Style = CYRIBEX_Item_Index2Style.Style_Title To CType(UBound(ClsRef_Info.PageTotal_EntryItems, 2), CYRIBEX_Item_Index2Style)
+                For Cnt1 As NSD_PageTotal_Index = NSD_PageTotal_Index.Index_PageTotal To CType(UBound(ClsRef_Info.PageTotal_EntryItems, 1), NSD_PageTotal_Index)
+                    For Cnt2 As NSD_Item_Index2Style = NSD_Item_Index2Style.Style_Title To CType(UBound(ClsRef_Info.PageTotal_EntryItems, 2), NSD_Item_Index2Style)
                         '項目情報　個別設定
                         ClsRef_Info.PageTotal_EntryItems(CType(Cnt1, Integer), CType(Cnt2, Integer)) = New CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo
                         With ClsRef_Info.PageTotal_EntryItems(CType(Cnt1, Integer), CType(Cnt2, Integer))
@@ -33,19 +33,19 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             ' below.
                             .Bln_Print = False
                             Select Case Cnt2
-                                Case CYRIBEX_Item_Index2Style.Style_Title
+                                Case NSD_Item_Index2Style.Style_Title
                                     .Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleName
-                                Case CYRIBEX_Item_Index2Style.Style_Data
+                                Case NSD_Item_Index2Style.Style_Data
                                     .Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data
                             End Select
                             '↓Add 20180427
-                            ClsRef_Info.Int_PageTotalItemsStyle(Cnt1) = CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                            ClsRef_Info.Int_PageTotalItemsStyle(Cnt1) = CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
 
-                            If Cnt1 = CYRIBEX_PageTotal_Index.Index_PageTotal Then '頁計
+                            If Cnt1 = NSD_PageTotal_Index.Index_PageTotal Then '頁計
                                 .Bln_Print = True
                                 .Str_ItemName = "頁計"
                                 Select Case Cnt2
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "頁計(御買上額)"
                                         ' The title and the data share Y 61.75. That puts them
                                         ' inside the box from Init_Keisen item 11, which spans Y
@@ -54,7 +54,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                         .Sng_Print_Y = 61.75
 
                                         .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Sng_Print_X = 66.5
                                         .Sng_Print_Y = 61.75
 
@@ -74,9 +74,9 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             ' it prints.
                             If .Cls_Font Is Nothing = True Then
                                 Select Case Cnt2
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                                 End Select
                             End If
@@ -96,7 +96,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
         ''' Inserting a member shifts every later value, and MaxIndex must be moved to the new last
         ''' member.
         ''' </summary>
-        Enum CYRIBEX_Meisai_Index
+        Enum NSD_Meisai_Index
             Index_Day1 = 0                  '年月日1
             Index_NDenpyouNo                '入金伝票№
             Index_NyuukinKbn               '入金区分
@@ -124,7 +124,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
     ''' 請求書(明細行綴り)用印刷クラス
     ''' </summary>
     ''' <remarks></remarks>
-    Partial Public Class CYRIBEXSeikyu_TypeC : Implements IDisposable
+    Partial Public Class NSDSeikyu_TypeC : Implements IDisposable
 #Region "クラス定数設定"
         Const StrCstCls_MyName As String = "TypeC"
         Dim Cls_SPrint As CYRIBEX_SeikyuPrint = Nothing
@@ -174,12 +174,12 @@ Partial Public Class CYRIBEX_SeikyuPrint
         ''' </summary>
         ''' <param name="ClsRef_Info">レイアウト情報オブジェクト</param>
         ''' <remarks></remarks>
-        Public Sub Init_SeikyuLayOut(ByRef ClsRef_Info As Menu.CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Public Sub Init_SeikyuLayOut(ByRef ClsRef_Info As Menu.NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
             Try
                 ' ByRef lets a Nothing argument be replaced with a new layout that the caller then
                 ' receives.
                 If ClsRef_Info Is Nothing Then
-                    ClsRef_Info = New CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo
+                    ClsRef_Info = New CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo
                 End If
 
                 '-----------------------------------
@@ -224,7 +224,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
         ''' are payment rows and the rest are sales rows. For example, a count of 5 gives payment
         ''' rows 0 to 1 and sales rows 2 to 4. A count of 0 gives empty arrays and no rows.
         ''' </summary>
-        Public Sub Set_Meisai_Sample(ByRef ClsRef_LayoutInfo As Menu.CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo, ByVal IntVal_MaxMeisaiCount As Integer)
+        Public Sub Set_Meisai_Sample(ByRef ClsRef_LayoutInfo As Menu.NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo, ByVal IntVal_MaxMeisaiCount As Integer)
             Try
                 Dim ClsLoc_Entry(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo = Nothing
 
@@ -250,17 +250,17 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             For Cnt2 As Integer = 0 To .Str_PrintData.Length - 1
                                 '↓↓2014/08/13 採番対応 ADD ------------------------------------------------------------------
                                 If Cnt2 <= 1 Then
-                                    .Int_PrintDataKbn(Cnt2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                    .Int_PrintDataKbn(Cnt2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
                                 Else
-                                    .Int_PrintDataKbn(Cnt2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                    .Int_PrintDataKbn(Cnt2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
                                 End If
                                 '↑↑2014/08/13 採番対応 ADD ------------------------------------------------------------------
                                 Select Case .Int_ItemStyle
                                     ' The date goes on every row, payment and sales alike, but
                                     ' only for items whose style is not TitleNameAndData.
                                     Case Is <> CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleNameAndData
-                                        Select Case CType(Cnt1, CYRIBEX_Meisai_Index)
-                                            Case CYRIBEX_Meisai_Index.Index_Day1
+                                        Select Case CType(Cnt1, NSD_Meisai_Index)
+                                            Case NSD_Meisai_Index.Index_Day1
                                                 '↓↓2014/08/13 採番対応 UPD ------------------------------------------------------------------
                                                 .Str_PrintData(Cnt2) = Cls_OneDate.GetDay_DateFormat("yyyy/MM/dd", Now)
                                                 '↑↑2014/08/13 採番対応 UPD ------------------------------------------------------------------
@@ -269,24 +269,24 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 '↓↓2014/08/13 採番対応 ADD ------------------------------------------------------------------
                                 'NyuukinKbn
                                 Select Case .Int_PrintDataKbn(Cnt2)
-                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
                                         ' Row 0 carries the payment slip fields, and row 1 carries
                                         ' only the payment total.
                                         Select Case Cnt2
                                             Case 0
-                                                Select Case CType(Cnt1, CYRIBEX_Meisai_Index)
-                                                    Case CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                                Select Case CType(Cnt1, NSD_Meisai_Index)
+                                                    Case NSD_Meisai_Index.Index_NDenpyouNo
                                                         .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                                    Case NSD_Meisai_Index.Index_NyuukinKbn
                                                         .Str_PrintData(Cnt2) = "銀行振込"
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                                    Case NSD_Meisai_Index.Index_NyuukinKin
                                                         .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                                    Case NSD_Meisai_Index.Index_NyuukinBikou
                                                         .Str_PrintData(Cnt2) = "* - 入金伝票明細の備考 - *"
                                                 End Select
                                             Case 1
-                                                Select Case CType(Cnt1, CYRIBEX_Meisai_Index)
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                                Select Case CType(Cnt1, NSD_Meisai_Index)
+                                                    Case NSD_Meisai_Index.Index_NyuukinTotal
                                                         .Str_PrintData(Cnt2) = .Str_SampleCheckData1
                                                 End Select
                                             Case Else
@@ -295,28 +295,28 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                     ' fields stay Nothing on sales rows and sales fields stay
                                     ' Nothing on payment rows, so the preview shows each row as
                                     ' one kind only.
-                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
-                                        Select Case CType(Cnt1, CYRIBEX_Meisai_Index)
-                                            Case CYRIBEX_Meisai_Index.Index_DenpyouNo
+                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
+                                        Select Case CType(Cnt1, NSD_Meisai_Index)
+                                            Case NSD_Meisai_Index.Index_DenpyouNo
                                                 .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_GoodsNo
+                                            Case NSD_Meisai_Index.Index_GoodsNo
                                                 .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_HinName
-                                                .Str_PrintData(Cnt2) = Cls_CYRIBEXString.CYRIBEXJoin("* --------- 品名1 ---------- *,* -------------- 品名2 --------------- *", vbCrLf)
-                                            Case CYRIBEX_Meisai_Index.Index_Suu
+                                            Case NSD_Meisai_Index.Index_HinName
+                                                .Str_PrintData(Cnt2) = Cls_CYRIBEXString.NSDJoin("* --------- 品名1 ---------- *,* -------------- 品名2 --------------- *", vbCrLf)
+                                            Case NSD_Meisai_Index.Index_Suu
                                                 .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Tanka
+                                            Case NSD_Meisai_Index.Index_Tanka
                                                 .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Kin
+                                            Case NSD_Meisai_Index.Index_Kin
                                                 .Str_PrintData(Cnt2) = .Str_SampleCheckData1
-                                            Case CYRIBEX_Meisai_Index.Index_Bikou
-                                                .Str_PrintData(Cnt2) = Cls_CYRIBEXString.CYRIBEXJoin("M1---------------------1,M2-----2", vbCrLf)
-                                            Case CYRIBEX_Meisai_Index.Index_BunruiA
+                                            Case NSD_Meisai_Index.Index_Bikou
+                                                .Str_PrintData(Cnt2) = Cls_CYRIBEXString.NSDJoin("M1---------------------1,M2-----2", vbCrLf)
+                                            Case NSD_Meisai_Index.Index_BunruiA
                                                 .Str_PrintData(Cnt2) = "* 分類コードA *"
-                                            Case CYRIBEX_Meisai_Index.Index_BunruiB
+                                            Case NSD_Meisai_Index.Index_BunruiB
                                                 .Str_PrintData(Cnt2) = "* 分類コードB *"
-                                            Case CYRIBEX_Meisai_Index.Index_Tekiyo
-                                                .Str_PrintData(Cnt2) = Cls_CYRIBEXString.CYRIBEXJoin("* ------------- 摘要1 ------------- *,* ------------- 摘要2 ------------- *,* ------------- 摘要3 ------------- *,* ------------- 摘要4 ------------- *", vbCrLf)
+                                            Case NSD_Meisai_Index.Index_Tekiyo
+                                                .Str_PrintData(Cnt2) = Cls_CYRIBEXString.NSDJoin("* ------------- 摘要1 ------------- *,* ------------- 摘要2 ------------- *,* ------------- 摘要3 ------------- *,* ------------- 摘要4 ------------- *", vbCrLf)
                                         End Select
                                 End Select
                                 'Denpyoukbn
@@ -349,7 +349,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                 Dim IntLoc_ItemCount As Integer = 0
                 Do
                     'Reset
-                    Dim Int_PrintKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim Int_PrintKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim Int_Width As Integer = 0
                     Dim Sng_StartX As Single = 0
                     Dim Sng_EndX As Single = 0
@@ -364,7 +364,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                         ' 21) down to the divider of item 2 at 18, so only the header row is
                         ' shaded.
                         Case 0 '⑥項目行 品名範囲塗りつぶし
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
 
                             ' All three bytes of &HCCCCCC are equal, so the shade is a neutral
                             ' gray whichever byte order ChangeColor expects.
@@ -382,7 +382,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             ' of 1.
                             Sng_Line_Width = 5
                         Case 2 '⑥枠 品名内 横
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StartX = 9
                             Sng_EndX = 60.5
                             Sng_StartY = 18
@@ -400,7 +400,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             Sng_StartY = 16.5
                             Sng_EndY = 21
                         Case 5 '⑥項目行 数量範囲塗りつぶし
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
 
                             Color = Cls_SPrint.ChangeColor(&HCCCCCC)
                             Sng_StartX = 62
@@ -414,13 +414,13 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             Sng_EndY = 21
                             Sng_Line_Width = 5
                         Case 7 '⑥枠 数量 横
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StartX = 62
                             Sng_EndX = 78
                             Sng_StartY = 18
                             Sng_EndY = 18
                         Case 8 '⑦項目行 摘要範囲塗りつぶし
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
 
                             Color = Cls_SPrint.ChangeColor(&HCCCCCC)
                             Sng_StartX = 9
@@ -428,7 +428,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             Sng_StartY = 22
                             Sng_EndY = 23.5
                         Case 9 '⑦枠 摘要範囲 横
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StartX = 9
                             Sng_EndX = 78
                             Sng_StartY = 23.5
@@ -460,7 +460,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                         Case 14 '⑩枠 単価摘要
                             ' A vertical rule at X 69 runs from 22 through the page-total box to
                             ' 63. It splits the 53 to 78 area into 53–69 and 69–78.
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StartX = 69
                             Sng_EndX = 69
                             Sng_StartY = 22
@@ -568,7 +568,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                 Dim IntLoc_ItemCount As Integer = 0
                 Do
                     'Reset
-                    Dim Int_PrintKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim Int_PrintKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim Int_Width As Integer = 0
                     Dim Sng_StartX As Single = 0
                     Dim Sng_EndX As Single = 0
@@ -581,7 +581,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                     Select Case IntLoc_ItemCount
                         Case 0 '品名摘要連結
                             '請求項目行
-                            Int_PrintKind = Menu.CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                            Int_PrintKind = Menu.NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                             Sng_StartX = 9
                             Sng_EndX = 78
                             Sng_StartY = 23.5

@@ -1,10 +1,5 @@
 Partial Public Class NSDDenpyouPrint
     Implements IDisposable
-    ''' <summary>
-    ''' Starting vertical offset for every entry in both methods. PrintSeikyuItem also adds it to
-    ''' the offset of the linked ruled lines.
-    ''' </summary>
-    Private IntCls_All_Hosei_Y As Integer
 
     ''' <summary>
     ''' Prints one layout item once per entry of Str_PrintData, each entry shifted from the last by
@@ -12,7 +7,7 @@ Partial Public Class NSDDenpyouPrint
     ''' each take their own branch below.
     ''' </summary>
     Public Sub PrintItem(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal ClsVal_PrintItem As NSDPrinterPrintInfo.NSDPPI_ItemInfo,
-                         ByVal SngVal_Margin_Left As Single, ByVal SngVal_Margin_Top As Single, ByVal ClsVal_BarcodeInfo() As NSDBarcodeInfo.NSD_BARCODE_DATAINFO, ByRef ClsRef_RunInfo As NSDPrinterInfo.RunInfoEntry)
+                         ByVal SngVal_Margin_Left As Single, ByVal SngVal_Margin_Top As Single, ByVal ClsVal_BarcodeInfo() As NSDBarcodeInfo.CYRIBEX_BARCODE_DATAINFO, ByRef ClsRef_RunInfo As NSDPrinterInfo.RunInfoEntry)
 
         ' Any exception stops the remaining entries of this item and is not passed to the caller.
         Try

@@ -159,13 +159,13 @@ Partial Public Class NSD_SeikyuPrint
                             Next IntLCnt01
 
                             '罫線フォントの色を戻す
-                            For IntLCnt01 As Integer = 0 To CType(NSD_SeikyuPrint.NSD_Keisen_Style.Style_DataConnected, Integer) 'データ連結
+                            For IntLCnt01 As Integer = 0 To CType(NSD_SeikyuPrint.CYRIBEX_Keisen_Style.Style_DataConnected, Integer) 'データ連結
                                 Dim TmpLineInfo() As NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo = Nothing
-                                Select Case CType(IntLCnt01, NSD_SeikyuPrint.NSD_Keisen_Style)
-                                    Case NSD_SeikyuPrint.NSD_Keisen_Style.Style_All
+                                Select Case CType(IntLCnt01, NSD_SeikyuPrint.CYRIBEX_Keisen_Style)
+                                    Case NSD_SeikyuPrint.CYRIBEX_Keisen_Style.Style_All
                                         TmpLineInfo = .LineEntryItems
 
-                                    Case NSD_SeikyuPrint.NSD_Keisen_Style.Style_DataConnected
+                                    Case NSD_SeikyuPrint.CYRIBEX_Keisen_Style.Style_DataConnected
                                         TmpLineInfo = .LineEntryDCItems
                                 End Select
 
@@ -244,13 +244,13 @@ Partial Public Class NSD_SeikyuPrint
                 Next IntLCnt01
 
                 '罫線フォントの色を保存
-                For IntLCnt01 As Integer = 0 To CType(NSD_SeikyuPrint.NSD_Keisen_Style.Style_DataConnected, Integer) 'データ連結
+                For IntLCnt01 As Integer = 0 To CType(NSD_SeikyuPrint.CYRIBEX_Keisen_Style.Style_DataConnected, Integer) 'データ連結
                     Dim TmpLineInfo() As NSDPrinterPrintInfo.NSDPPI_Seikyu_LineInfo = Nothing
-                    Select Case CType(IntLCnt01, NSD_SeikyuPrint.NSD_Keisen_Style)
-                        Case NSD_SeikyuPrint.NSD_Keisen_Style.Style_All
+                    Select Case CType(IntLCnt01, NSD_SeikyuPrint.CYRIBEX_Keisen_Style)
+                        Case NSD_SeikyuPrint.CYRIBEX_Keisen_Style.Style_All
                             TmpLineInfo = .LineEntryItems
 
-                        Case NSD_SeikyuPrint.NSD_Keisen_Style.Style_DataConnected
+                        Case NSD_SeikyuPrint.CYRIBEX_Keisen_Style.Style_DataConnected
                             TmpLineInfo = .LineEntryDCItems
                     End Select
 
@@ -583,7 +583,7 @@ Partial Class NSD_SeikyuPrint
                                 End If
 
                                 ' The date is set before the row kind is checked, so every row,
-                                ' payment or sales, gets today's date in Index_NDenpyouDate. Items
+                                ' payment or sales, gets today's date in Index_Day1. Items
                                 ' with Style_TitleNameAndData are the exception.
                                 Select Case .Int_ItemStyle
                                     Case NSDClass.NSD_PrintOutItem_Style.Style_TitleNameAndData
@@ -593,7 +593,7 @@ Partial Class NSD_SeikyuPrint
                                         ' NSD_Meisai_Index, so the rows of that array must stay in
                                         ' enum order or the samples land in the wrong items.
                                         Select Case CType(IntCnt01, NSD_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index)
-                                            Case NSD_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_NDenpyouDate
+                                            Case NSD_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_Day1
                                                 .Str_PrintData(IntCnt02) = Me.Cls_OneDate.GetDay_DateFormat("yyyy/MM/dd", Now)
                                         End Select
                                 End Select
