@@ -41,7 +41,7 @@ Public Class Dialog_SelectDenpyouKind
 #Region "手動 パラメータ"
     Private IntCls_SelectStyle As CYRIBEX_PG_SelectStyle = CYRIBEX_PG_SelectStyle.Style_OneDenpyouAnyStyle
 
-    Private Cls_DKind As CYRIBEX_DenpyouKindCtrlInfo = Nothing
+    Private Cls_DKind As NSD_DenpyouKindCtrlInfo = Nothing
 
     Private IntCls_FormStyle As CYRIBEX_PG_SelectPrnFormStyle = CYRIBEX_PG_SelectPrnFormStyle.Style_PrnCoord
 
@@ -80,11 +80,11 @@ Public Class Dialog_SelectDenpyouKind
     ''' <summary>
     ''' 保持クラス
     ''' </summary>
-    Public Property DKind() As CYRIBEX_DenpyouKindCtrlInfo
+    Public Property DKind() As NSD_DenpyouKindCtrlInfo
         Get
             Return Cls_DKind
         End Get
-        Set(ByVal value As CYRIBEX_DenpyouKindCtrlInfo)
+        Set(ByVal value As NSD_DenpyouKindCtrlInfo)
             Cls_DKind = value
         End Set
     End Property
@@ -205,7 +205,7 @@ Public Class Dialog_SelectDenpyouKind
                     ' The list rows were added in Cls_RunInfo order, so the row index is used
                     ' directly for both Cls_PrintInfo and Cls_RunInfo. Both arrays must keep that
                     ' order.
-                    Dim Cls_PInfoWk As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_PrintInfo = Me.Cls_DKind.Cls_PrintInfo(int_Index)
+                    Dim Cls_PInfoWk As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.NSD_PrintInfo = Me.Cls_DKind.Cls_PrintInfo(int_Index)
 
                     '選択されたデータを保持する
                     Me.DenpyouExclusiveNo = int_Index

@@ -106,7 +106,7 @@ Public Class Dialog_SeikyuPrnLayout
     Private IntCls_Event_PrintPage As System.Drawing.Printing.PrintPageEventHandler = Nothing
 
     ''' <summary>帳票種類</summary>
-    Private IntCls_DenpyouKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Unknown
+    Private IntCls_DenpyouKind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Unknown
     ''' <summary>帳票排他No</summary>
     Private IntCls_DenpyouExclusiveNo As Integer = 0
 
@@ -292,8 +292,8 @@ Public Class Dialog_SeikyuPrnLayout
     End Property
 
     ''' <summary>帳票種類</summary>
-    Public Property DenpyouKind() As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND
-        Set(ByVal value As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND)
+    Public Property DenpyouKind() As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND
+        Set(ByVal value As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND)
             IntCls_DenpyouKind = value
         End Set
         Get

@@ -6,7 +6,7 @@ Option Explicit On
 Public Class Dialog_SelectSeikyuDenpyouKind
     Private Cls_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo() = Nothing
     Private Cls_PrinterSettingInfo As CYRIBEXPrinterInfo.SettingInfo = Nothing
-    Private IntCls_SelectHeaderKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Unknown
+    Private IntCls_SelectHeaderKind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Unknown
     Private Cls_SPrinterInfo As CYRIBEXPrinterInfo = Nothing
     Private Cls_PrinterInfo As CYRIBEXClass.CYRIBEX_PrinterInfo = Nothing
     ''' <summary>
@@ -25,7 +25,7 @@ Public Class Dialog_SelectSeikyuDenpyouKind
         Style_PrnCoord = 0
         Style_SetPrinter = 1
     End Enum
-    Private Cls_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo = Nothing
+    Private Cls_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo = Nothing
     Private IntCls_FormStyle As CYRIBEX_PG_SelectPrnFormStyle = CYRIBEX_PG_SelectPrnFormStyle.Style_PrnCoord
     Private Cls_DenpyouInfoList As ArrayList = Nothing
     Private Cls_Form As Windows.Forms.Form = Nothing
@@ -76,7 +76,7 @@ Public Class Dialog_SelectSeikyuDenpyouKind
                     .PrinterInfo = Cls_PrinterInfo
                     ' Set before the event is raised so that handlers reading SelectHeaderKind see
                     ' the kind of the chosen layout.
-                    IntCls_SelectHeaderKind = CType(.SeikyuLayoutInfo.Int_StyleNo, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND)
+                    IntCls_SelectHeaderKind = CType(.SeikyuLayoutInfo.Int_StyleNo, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND)
 
                     RaiseEvent Event_ChangeDenpyou(Me, New System.EventArgs)
 
@@ -151,8 +151,8 @@ Public Class Dialog_SelectSeikyuDenpyouKind
         End Get
     End Property
 
-    Public Property SelectHeaderKind() As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND
-        Set(ByVal value As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND)
+    Public Property SelectHeaderKind() As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND
+        Set(ByVal value As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND)
             IntCls_SelectHeaderKind = value
         End Set
         Get
@@ -160,8 +160,8 @@ Public Class Dialog_SelectSeikyuDenpyouKind
         End Get
     End Property
 
-    Public Property DKind() As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
-        Set(ByVal value As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+    Public Property DKind() As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
+        Set(ByVal value As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
             Cls_DKind = value
         End Set
         Get

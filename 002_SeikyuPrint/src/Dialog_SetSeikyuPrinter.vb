@@ -30,7 +30,7 @@ Public Class Dialog_SetSeikyuPrinter
     'ページ作成開始時にこのイベントをcallする
     Private IntCls_Event_PrintPage As Drawing.Printing.PrintPageEventHandler = Nothing
 
-    Private IntCls_DenpyouKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Unknown
+    Private IntCls_DenpyouKind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Unknown
     Private IntCls_DenpyouExclusiveNo As Integer = 0
 
     <DllImport("shell32.dll", EntryPoint:="SHInvokePrinterCommand")>

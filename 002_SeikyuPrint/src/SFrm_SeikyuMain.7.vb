@@ -168,7 +168,7 @@ Partial Public Class SFrm_SeikyuMain
                         With FormLy
                             ' Must be set before ShowDialog: Event_PrintLayoutSet stores into the
                             ' slot chosen by this kind.
-                            IntCls_SeikyuCustomerHeaderKind = CType(Cls_OneSeikyuLayoutInfo.Int_StyleNo, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND)
+                            IntCls_SeikyuCustomerHeaderKind = CType(Cls_OneSeikyuLayoutInfo.Int_StyleNo, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND)
 
                             .SeikyuLayoutInfo = Cls_OneSeikyuLayoutInfo
                             .PrintSettingInfo = Cls_SeikyuPrinterInfo
@@ -375,7 +375,7 @@ Partial Public Class SFrm_SeikyuMain
 
 
     Public Class CYRIBEX_PG_DataType_Info
-        Public Int_HeaderKindNo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Unknown
+        Public Int_HeaderKindNo As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Unknown
         Public Str_Name As String = Nothing
 
         ''' <summary>
@@ -428,7 +428,7 @@ Partial Public Class SFrm_SeikyuMain
         Implements System.IDisposable
 
         Sub New()
-            Int_HeaderKindNo = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Unknown
+            Int_HeaderKindNo = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Unknown
             Int_DenpyouMaxCount = 0
             Int_DenpyouKindCount = Nothing
             Cls_DenpyouKindPrintList = Nothing
@@ -440,7 +440,7 @@ Partial Public Class SFrm_SeikyuMain
 
             End Try
         End Sub
-        Public Int_HeaderKindNo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND
+        Public Int_HeaderKindNo As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND
         Public Int_DenpyouMaxCount As Integer
         Public Int_DenpyouKindCount() As Integer
         Public Cls_DenpyouKindPrintList(,) As System.Collections.ArrayList

@@ -176,7 +176,7 @@ Partial Public Class SFrm_SeikyuMain
 
 
     '請求書ヘッダー項目
-    Private IntCls_SeikyuCustomerHeaderKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Unknown
+    Private IntCls_SeikyuCustomerHeaderKind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Unknown
 
     ''' <summary>
     ''' A System.Timers.Timer raises Elapsed on a thread-pool thread unless SynchronizingObject is

@@ -71,22 +71,22 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                     ' A layout with a footer always uses the header-detail-footer structure. This
                     ' must come before the list setup below, which depends on the structure.
                     If .BlnCls_Footer = True Then
-                        ClsRef_Info.Cls_Csv_Info.Int_DataStructure = CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiFooterData
+                        ClsRef_Info.Cls_Csv_Info.Int_DataStructure = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiFooterData
                     End If
 
                     ' For any other structure no list is created, and every item is dropped at the
                     ' list selection further down.
                     Select Case ClsRef_Info.Cls_Csv_Info.Int_DataStructure
-                        Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiEqualData
+                        Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiEqualData
                             OldDataSortList_Equal = New ArrayList
                             ObjaryData(0) = OldDataSortList_Equal
-                        Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiData
+                        Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiData
                             OldDataSortList_HdrMeisai = New ArrayList
                             ObjaryData(1) = OldDataSortList_HdrMeisai
 
                             OldDataSortList_HdrMeisaiFtr = New ArrayList
                             ObjaryData(3) = OldDataSortList_HdrMeisaiFtr
-                        Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiFooterData
+                        Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiFooterData
                             OldDataSortList_HdrFtr = New ArrayList
                             ObjaryData(2) = OldDataSortList_HdrFtr
 
@@ -154,11 +154,11 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                             If AryIndex(0) <> -1 Then
                                 '項目データを設定する
                                 Dim blnErrCheck As Boolean = False
-                                Dim NewData As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                                Dim NewData As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                                 If blnAddSet = True Then
-                                    NewData = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                                    NewData = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                                     With NewData
-                                        .ItemDataStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DATA_STYLE.Style_Dummy
+                                        .ItemDataStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_DATA_STYLE.Style_Dummy
                                         .Name = "ダミー"
                                     End With
                                     .ObjCls_NewData = NewData
@@ -170,9 +170,9 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                                     ' set.
                                     Select Case OldNo
                                         Case 0, 77, 78
-                                            NewData = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                                            NewData = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                                             With NewData
-                                                .ItemDataStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DATA_STYLE.Style_DataCheck
+                                                .ItemDataStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_DATA_STYLE.Style_DataCheck
                                                 .Name = "データ確認"
                                                 .DataCheckData = Cls_String.CYRIBEXTrim(OldData.Str_FixValue)
                                                 .DataCheck = True
@@ -188,7 +188,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                                                     ' on, old item 23 is also marked DataCheck.
                                                     If CBool2(ClsVal_OLD.Int32_CsvDenpyoDataCheck, False) = True Then
                                                         If OldNo = 23 Then
-                                                            NewData = DirectCast(.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item)
+                                                            NewData = DirectCast(.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item)
                                                             NewData.DataCheck = True
                                                         End If
                                                     End If
@@ -235,7 +235,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                                     Next
                                 End If
 
-                                Dim NewItemData As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = DirectCast(.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item)
+                                Dim NewItemData As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = DirectCast(.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item)
                                 ' With at most one used member there is nothing to merge, so the
                                 ' item is converted directly and the structure bookkeeping below
                                 ' is skipped.
@@ -253,9 +253,9 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                                 Select Case ClsVal_OLD.Int32_FileKind
                                     Case 0
                                         If AryStrStructureDataH.IndexOf(AryIndex(0)) <> -1 Then
-                                            Dim newData2 As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                                            Dim newData2 As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                                             With newData2
-                                                .ItemDataStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DATA_STYLE.Style_Dummy
+                                                .ItemDataStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_DATA_STYLE.Style_Dummy
                                                 .Name = "ダミー"
                                             End With
                                             .ObjCls_NewData = newData2
@@ -319,7 +319,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                                                 ReDim Preserve .Cls_AddStyle(iAdd)
                                                 .Cls_AddStyle(iAdd) = New CYRIBEX_DenpyoDataInfo.ItemInfo_ADDSTYLE()
                                                 With .Cls_AddStyle(iAdd)
-                                                    .IntCls_AddDataStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_ADD_DATA_BEFORESTYLE.Style_BeforeAdd_CrLf
+                                                    .IntCls_AddDataStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_ADD_DATA_BEFORESTYLE.Style_BeforeAdd_CrLf
                                                     ' The count grows by one for each unused member
                                                     ' skipped since the previous used one. Members A
                                                     ' (used), B (unused), C (used) give C a count of 2.
@@ -343,7 +343,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
 
                                                     Select Case ClsVal_OLD.Int32_FileKind
                                                         Case 0
-                                                            .GetNoStyle = CType(OldData3.Int16_Int_GetStyle0, CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_GET_NO_STYLE)
+                                                            .GetNoStyle = CType(OldData3.Int16_Int_GetStyle0, CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_GET_NO_STYLE)
                                                             .GetNo = OldData3.Int32_KetaSuu
                                                         Case 1
                                                             .IntCls_GetDataStyle = ConvertGetStyle(OldData3.Int16_Int_GetStyle0)
@@ -382,26 +382,26 @@ tugi_setei:
                         Dim item As New CYRIBEXSort.Item_Int32Sort(SortNo, ClsNew_Sort)
 
                         Select Case ClsRef_Info.Cls_Csv_Info.Int_DataStructure
-                            Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiEqualData
+                            Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiEqualData
                                 OldDataSortList_Equal.Add(item)
 
-                            Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiData
+                            Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiData
                                 ' In the header-detail structure, header and footer items share
                                 ' one list. Items with any other header style are not listed.
                                 Select Case ClsNew_Sort.IntCls_HeaderStyle
-                                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer, CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer, CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
                                         OldDataSortList_HdrMeisai.Add(item)
-                                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                                         OldDataSortList_HdrMeisaiFtr.Add(item)
                                 End Select
 
-                            Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiFooterData
+                            Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiFooterData
                                 Select Case ClsNew_Sort.IntCls_HeaderStyle
-                                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
                                         OldDataSortList_HdrFtr.Add(item)
-                                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                                         OldDataSortList_HdrMeisaiFtr.Add(item)
-                                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                         OldDataSortList_Ftr.Add(item)
                                 End Select
                         End Select
@@ -436,7 +436,7 @@ tugi_setei:
 
                                         Dim OldSort As CYRIBEX_OLD_DATA_SORT_ITEM = DirectCast(.Data, CYRIBEX_OLD_DATA_SORT_ITEM)
                                         If OldSort.ObjCls_NewData Is Nothing = False Then
-                                            Dim newData As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item)
+                                            Dim newData As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item)
                                             If newData.Cls_AddStyle Is Nothing = False Then
                                                 Dim IntSortCnt2 As Integer
                                                 For IntSortCnt2 = 0 To newData.Cls_AddStyle.Length - 1
@@ -482,7 +482,7 @@ tugi_setei:
                                     With DirectCast(LIst.Item(IntSortCnt1), CYRIBEXSort.Item_Int32Sort)
                                         Dim OldSort As CYRIBEX_OLD_DATA_SORT_ITEM = DirectCast(.Data, CYRIBEX_OLD_DATA_SORT_ITEM)
 
-                                        Dim newData As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item)
+                                        Dim newData As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item)
                                         If newData Is Nothing = False Then
                                             If newData.DataStateNo > IntMaxCnt Then
                                                 IntMaxCnt = newData.DataStateNo
@@ -490,7 +490,7 @@ tugi_setei:
                                         End If
                                     End With
                                 Next
-                                Dim Array() As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = Nothing
+                                Dim Array() As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = Nothing
                                 Select Case I
                                     Case 0
                                         ReDim ClsRef_Info.Cls_Csv_Info.Cls_DenpyouData_SelectedItemInfo(IntMaxCnt)
@@ -512,10 +512,10 @@ tugi_setei:
                                 For IntSortCnt1 = 0 To LIst.Count - 1
                                     With DirectCast(LIst.Item(IntSortCnt1), CYRIBEXSort.Item_Int32Sort)
                                         Dim OldSort As CYRIBEX_OLD_DATA_SORT_ITEM = DirectCast(.Data, CYRIBEX_OLD_DATA_SORT_ITEM)
-                                        Dim newData As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item)
+                                        Dim newData As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item)
                                         If newData Is Nothing = False Then
                                             If 0 <= newData.DataStateNo And newData.DataStateNo < Array.Length Then
-                                                Array(newData.DataStateNo) = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item)
+                                                Array(newData.DataStateNo) = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item)
                                             End If
                                         End If
                                     End With
@@ -524,9 +524,9 @@ tugi_setei:
                                 ' Array内でからのデータを設定する
                                 For IntSortCnt1 = 0 To Array.Length - 1
                                     If Array(IntSortCnt1) Is Nothing Then
-                                        Dim newData As New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                                        Dim newData As New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                                         With newData
-                                            .ItemDataStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DATA_STYLE.Style_Dummy
+                                            .ItemDataStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_DATA_STYLE.Style_Dummy
                                             .Name = "ダミー"
                                         End With
                                         Array(IntSortCnt1) = newData
@@ -542,7 +542,7 @@ tugi_setei:
                         For I = 0 To ObjaryData.Length - 1
                             If ObjaryData(I) Is Nothing = False Then
                                 Dim LIst As ArrayList = DirectCast(ObjaryData(I), ArrayList)
-                                Dim Array() As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = Nothing
+                                Dim Array() As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = Nothing
                                 Select Case I
                                     Case 0
                                         ReDim ClsRef_Info.Cls_Csv_Info.Cls_DenpyouData_SelectedItemInfo(LIst.Count - 1)
@@ -565,7 +565,7 @@ tugi_setei:
                                 For IntSortCnt = 0 To LIst.Count - 1
                                     With DirectCast(LIst.Item(IntSortCnt), CYRIBEXSort.Item_Int32Sort)
                                         Dim OldSort As CYRIBEX_OLD_DATA_SORT_ITEM = DirectCast(.Data, CYRIBEX_OLD_DATA_SORT_ITEM)
-                                        Array(IntSortCnt) = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item)
+                                        Array(IntSortCnt) = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item)
                                     End With
                                 Next
                             End If
@@ -605,7 +605,7 @@ tugi_setei:
                                     '計算項目でヘッダー項目ならヘッダーを優先とする
                                     If ClsVal_OLD_AllDataLayOutType(ClsVal_OLD.Int32_LayOutKind).BlnCls_Footer = False Then
                                         Select Case ClsRef_Info.Cls_Csv_Info.Int_DataStructure
-                                            Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiData
+                                            Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_HeaderMeisaiData
                                                 ' In a header-detail layout without a footer, a
                                                 ' total calculation item is always set to calculate.
                                                 If IsOldDataTotalCalc(idx(intRow)) = True Then
@@ -620,7 +620,7 @@ tugi_setei:
                         Next
                         If blnSetdata = True Then
                             'CSV付加データの設定
-                            Dim newData As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                            Dim newData As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                             newData = ClsRef_Info.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(intCol)
                             ' A value made only of line breaks and blanks is stored as Nothing;
                             ' for example, two empty members joined into a lone CrLf.
@@ -662,7 +662,7 @@ tugi_setei:
                                     If ryouAry(0) <> -1 Then
 
                                         If String.IsNullOrEmpty(.Str_JyouKen) = False Then
-                                            Dim newData As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                                            Dim newData As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                                             newData = ClsRef_Info.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ryouAry(0))
                                             ' New conditions are appended after any the item
                                             ' already has.
@@ -688,11 +688,11 @@ tugi_setei:
 
                                                         ReDim Preserve newData.Cls_Conditions(intconditionCnt)
 
-                                                        newData.Cls_Conditions(intconditionCnt) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item_Conditions
+                                                        newData.Cls_Conditions(intconditionCnt) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item_Conditions
                                                         With newData.Cls_Conditions(intconditionCnt)
 
                                                             .Str_Value = CloneStringValue(strAry(IntCnt1))
-                                                            .Int_FormulaNo = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_FORMULA_NO.NO_Equal
+                                                            .Int_FormulaNo = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_FORMULA_NO.NO_Equal
                                                             .Int_Change_No = AitiAry(0)
                                                             .Str_ChangeValue = OldData.Str_Vaule_0
 
@@ -707,10 +707,10 @@ tugi_setei:
 
                                                         ReDim Preserve newData.Cls_Conditions(intconditionCnt)
 
-                                                        newData.Cls_Conditions(intconditionCnt) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item_Conditions
+                                                        newData.Cls_Conditions(intconditionCnt) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item_Conditions
                                                         With newData.Cls_Conditions(intconditionCnt)
                                                             .Str_Value = CloneStringValue(strAry(IntCnt1))
-                                                            .Int_FormulaNo = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_FORMULA_NO.NO_Equal
+                                                            .Int_FormulaNo = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_FORMULA_NO.NO_Equal
                                                             .Int_Change_No = AitiAry(0)
                                                             .Str_ChangeValue = OldData.Str_Vaule_1
 
@@ -741,10 +741,10 @@ tugi_setei:
                     ' were set only on the first row. With IntCls_MaxMeisaiGyouCount of 1 or less
                     ' nothing is copied.
                     For intNo = ClsRef_Info.Cls_Csv_Info.IntCls_Meisai_1StartIndex To ClsRef_Info.Cls_Csv_Info.IntCls_Meisai_1EndIndex
-                        Dim items As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = ClsRef_Info.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(intNo)
+                        Dim items As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = ClsRef_Info.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(intNo)
                         Dim intMeisaiNo As Integer = 1
                         For intMeisaiNo = 1 To ClsRef_Info.Cls_Csv_Info.IntCls_MaxMeisaiGyouCount - 1
-                            Dim itemMeisai As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                            Dim itemMeisai As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                             itemMeisai = ClsRef_Info.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList((intNo) + (intMeisaiMax * intMeisaiNo))
                             With itemMeisai
                                 .Bln_AutoCalc = items.Bln_AutoCalc
@@ -775,7 +775,7 @@ tugi_setei:
                                     Dim intCndcnt As Integer = 0
 
                                     For intCndcnt = 0 To .Cls_Conditions.Length - 1
-                                        itemMeisai.Cls_Conditions(intCndcnt) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item_Conditions()
+                                        itemMeisai.Cls_Conditions(intCndcnt) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item_Conditions()
 
                                         With itemMeisai.Cls_Conditions(intCndcnt)
                                             .Str_Value = CloneStringValue(items.Cls_Conditions(intCndcnt).Str_Value)
@@ -784,9 +784,9 @@ tugi_setei:
                                             .Str_ChangeValue = CloneStringValue(items.Cls_Conditions(intCndcnt).Str_ChangeValue)
                                         End With
 
-                                        Dim items2 As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = ClsRef_Info.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(itemMeisai.Cls_Conditions(intCndcnt).Int_Change_No)
+                                        Dim items2 As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = ClsRef_Info.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(itemMeisai.Cls_Conditions(intCndcnt).Int_Change_No)
                                         Select Case items2.HeaderStyle
-                                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                                            Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                                                 ' A condition pointing at a detail item of the first
                                                 ' row is shifted by the same row offset, so each row
                                                 ' tests its own row's item. For example, target 11

@@ -462,12 +462,12 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
         ''' typed Object, so users must cast them back to the layout type they stored.
         ''' </summary>
         Public IntCls_IndexNo As Integer
-        Public IntCls_HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE
+        Public IntCls_HeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE
         Public ObjCls_OldData As Object
         Public ObjCls_NewData As Object
         Public Sub New()
             IntCls_IndexNo = Nothing
-            IntCls_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
+            IntCls_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
             ObjCls_OldData = Nothing
             ObjCls_NewData = Nothing
         End Sub

@@ -295,7 +295,7 @@ Partial Public Class Dialog_TankaWrite
     Private Sub SetTextBoxChangeBeforeValue()
 
         Try
-            Dim ClsWk_OneTableCtrl As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+            Dim ClsWk_OneTableCtrl As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
             ClsWk_OneTableCtrl = Cls_MainTableCtrlInfo
 
             If ClsWk_OneTableCtrl Is Nothing = False Then
@@ -343,7 +343,7 @@ Partial Public Class Dialog_TankaWrite
             Dim Bln_DataChange As Boolean
             Bln_DataChange = False
 
-            Dim ClsWk_OneTableCtrl As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+            Dim ClsWk_OneTableCtrl As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
             ClsWk_OneTableCtrl = Cls_MainTableCtrlInfo
             With ClsWk_OneTableCtrl
                 'テキストボックス

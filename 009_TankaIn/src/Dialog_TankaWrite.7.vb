@@ -705,7 +705,7 @@ Partial Public Class Dialog_TankaWrite
             Dim CtrlBuf As CYRIBEXCheckBox = DirectCast(sender, CYRIBEXCheckBox)
 
             Dim TextCls As CYRIBEX_PG_Text_MaintenanceInfo
-            Dim DILCls As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+            Dim DILCls As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
 
             If Not CtrlBuf.SetObject Is Nothing Then
                 TextCls = DirectCast(CtrlBuf.SetObject, CYRIBEX_PG_Text_MaintenanceInfo)
@@ -733,7 +733,7 @@ Partial Public Class Dialog_TankaWrite
                                     '条件の数だけ比較を行う
                                     For Conditions = 0 To DILCls.Cls_Conditions.Length - 1
                                         BlnHit = False
-                                        Dim DILCC As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item_Conditions = DILCls.Cls_Conditions(Conditions)
+                                        Dim DILCC As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item_Conditions = DILCls.Cls_Conditions(Conditions)
 
                                         If String.IsNullOrEmpty(DILCC.Str_Value) = True Then
                                             ' An empty value list still yields one element,
@@ -751,7 +751,7 @@ Partial Public Class Dialog_TankaWrite
 
                                         Select Case DILCC.Int_FormulaNo
                                             '条件の符号が等しい
-                                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_FORMULA_NO.NO_Equal
+                                            Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_FORMULA_NO.NO_Equal
                                                 For IntLoop = 0 To DestText.Length - 1
                                                     If Cls_CalcInfo.CBoolean(DestText(IntLoop)) = CtrlBuf.SetCheckBox.Checked Then
 
@@ -760,7 +760,7 @@ Partial Public Class Dialog_TankaWrite
                                                     End If
                                                 Next IntLoop
 
-                                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_FORMULA_NO.NO_NotEqual
+                                            Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_FORMULA_NO.NO_NotEqual
                                                 BlnDestLoop = False
 
                                                 For IntLoop = 0 To DestText.Length - 1

@@ -90,7 +90,7 @@ Partial Public Class Dialog_TankaWrite
     Public Class CYRIBEX_PG_SettingInfo
 
         Public Int_SelectNo As Integer
-        Public Int_DataFileStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouSettingFileInfo.CYRIBEX_DENPYOU_READ_DATA_FILE_STYLE
+        Public Int_DataFileStyle As CYRIBEX_DenpyoDataInfo.NSD_DenpyouSettingFileInfo.NSD_DENPYOU_READ_DATA_FILE_STYLE
 
         Public Sub New()
 
@@ -104,7 +104,7 @@ Partial Public Class Dialog_TankaWrite
     Public Class CYRIBEX_PG_MaintenanceCtrlSettingInfo
 
         Public Int_CStyle As CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style
-        Public Cls_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+        Public Cls_DKind As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
         Public Ctrl_TabPage As System.Windows.Forms.TabPage
         Public Int_MIndex As Integer
         Public Int_TxtBoxIndex As Integer
@@ -223,7 +223,7 @@ Partial Public Class Dialog_TankaWrite
     Public Class CYRIBEX_PG_Text_MaintenanceInfo
 
         ''' <summary>コントロールの種類</summary>
-        Public Int_CtrlStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE
+        Public Int_CtrlStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE
         ''' <summary>何項目目なのかの連番</summary>
         Public Int_ItemIndex As Integer
         ''' <summary>テキストボックス上にあるテキスト連番</summary>
@@ -233,11 +233,11 @@ Partial Public Class Dialog_TankaWrite
         ''' <summary>対象項目の全変更コントロールがあるか</summary>
         Public Cls_CtrlList As ArrayList
         ''' <summary>対象項目の変更対象アイテム</summary>
-        Public Cls_Item As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+        Public Cls_Item As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
 
         Public Sub New()
 
-            Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_Nothing
+            Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_Nothing
             ' Index values of -1 mark an item not yet assigned.
             Int_ItemIndex = -1
             Int_TextIndex = -1

@@ -142,7 +142,7 @@ Partial Public Class SFrm_Tanka
                             IntStyleNo = 0
                         End If
 
-                        Cls_InpuCommon.OneCtrlInfo = CType(CType(.Caller, CYRIBEXTextBox).ParentInfo, CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo)
+                        Cls_InpuCommon.OneCtrlInfo = CType(CType(.Caller, CYRIBEXTextBox).ParentInfo, CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo)
 
                     End With
 

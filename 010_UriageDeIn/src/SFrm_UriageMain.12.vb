@@ -12,7 +12,7 @@ Partial Public Class SFrm_UriageMain
     Inherits System.Windows.Forms.Form
 
 #Region "W­ú­¾u"
-    Private Sub InitControl_Gyousai(ByRef ClsRef_DKind As CYRIBEX_DenpyouKindCtrlInfo)
+    Private Sub InitControl_Gyousai(ByRef ClsRef_DKind As NSD_DenpyouKindCtrlInfo)
         Try
             ' PrintRei_Style picks this slip style's layout in every table lookup below.
             ' SearchRei_Style is used only for the cursor-move list.
@@ -43,7 +43,7 @@ Partial Public Class SFrm_UriageMain
             ' created default object is used for every date index set below.
             Dim DenpyouSakiKind = ClsRef_DKind.Get_DenpyouHeaderKind()
 
-            If DenpyouSakiKind <> CYRIBEX_DENPYOU_HEADER_KIND.D_Unknown Then
+            If DenpyouSakiKind <> NSD_DENPYOU_HEADER_KIND.D_Unknown Then
                 ClsCYRIBEX_DIndex = ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(DenpyouSakiKind)
             End If
 
@@ -483,7 +483,7 @@ Partial Public Class SFrm_UriageMain
             ' The detail index arrays are sized before the loop, because each row writes
             ' Int_MeisaiTextIndexList(row, column) and IntCls_MeisaiTaxMoneyIndex1_1(row).
             InitControl_MeisaiReDim(ClsRef_DKind, Me.IntCls_MaxMeisaiGyouCount(PrintRei_Style), Int_MeisaiAllFieldCount2)
-            ClsRef_DKind.Cls_MeisaiInfo = New CYRIBEX_DenpyouMeisaiCtrlInfo(Me.IntCls_MaxMeisaiGyouCount(PrintRei_Style))
+            ClsRef_DKind.Cls_MeisaiInfo = New NSD_DenpyouMeisaiCtrlInfo(Me.IntCls_MaxMeisaiGyouCount(PrintRei_Style))
 
             Dim Int_MeisaiTextIndex As Integer
             Dim Int_MeisaiCtrlNo As Integer
@@ -720,7 +720,7 @@ Partial Public Class SFrm_UriageMain
 
             ClsPgSettingInfo = New CYRIBEX_PG_DenpyouCtrlSettingInfo
             ClsPgSettingInfo.Cls_DKind = ClsRef_DKind
-            ClsMeisaiMoveInfo = ClsPub_SystemTableWrite.DenpyouMeisaiMoveInfo(CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai, CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, SearchRei_Style)
+            ClsMeisaiMoveInfo = ClsPub_SystemTableWrite.DenpyouMeisaiMoveInfo(NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai, CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, SearchRei_Style)
 
             ' This holds one counter per detail column, counting how often that column has
             ' appeared in the move list so far. It has Int_MeisaiAllFieldCount2 + 1 slots.

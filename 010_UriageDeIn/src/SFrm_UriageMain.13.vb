@@ -19,13 +19,13 @@ Partial Public Class SFrm_UriageMain
     ''' per field per detail line, then the cursor-move order. Every lookup below uses the same
     ''' HMStyle, so field counts, item lists and slot indexes all describe the same layout.
     ''' </summary>
-    Private Sub InitControl_TypeC(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+    Private Sub InitControl_TypeC(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
         Try
             Dim I As Integer
             Dim SIndex As Integer
             Dim InputCStyle As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE
             '伝票区分依存 伝票関連
-            Dim DenpyouKind_1 As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
+            Dim DenpyouKind_1 As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
             ' Passed to every table lookup in this method; changing it here alone would make the
             ' counts and the index tables disagree.
             Dim HMStyle As Integer = 6
@@ -42,10 +42,10 @@ Partial Public Class SFrm_UriageMain
             Dim Ctrl_Footer_TypeC1 As RalmeLia.NSDD_Footer_TypeC = Me.CyribexD_Footer_TypeC1
 
             Dim Cls_NowDay As New ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
-            Dim HeaderKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = ClsRef_DKind.Get_DenpyouHeaderKind()
+            Dim HeaderKind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = ClsRef_DKind.Get_DenpyouHeaderKind()
             ' With an unknown header kind, Cls_NowDay stays the fresh instance, and the date
             ' indexes set in cases 5 and 14 go into that instance instead.
-            If HeaderKind <> CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Unknown Then
+            If HeaderKind <> CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Unknown Then
                 Cls_NowDay = ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(HeaderKind)
             End If
 
@@ -357,7 +357,7 @@ Partial Public Class SFrm_UriageMain
             Dim MeisaiTopIndex As Integer = ClsRef_DKind.Cls_TextBoxList.Count
             'メイサイ数設定
             InitControl_MeisaiReDim(ClsRef_DKind, IntCls_MaxMeisaiGyouCount(HMStyle), AllMFMaxCount)
-            ClsRef_DKind.Cls_MeisaiInfo = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouMeisaiCtrlInfo(Me.IntCls_MaxMeisaiGyouCount(HMStyle))
+            ClsRef_DKind.Cls_MeisaiInfo = New CYRIBEX_DenpyoDataInfo.NSD_DenpyouMeisaiCtrlInfo(Me.IntCls_MaxMeisaiGyouCount(HMStyle))
 
             Do
                 If VCnt <= AllHFMaxCount + ((AllMFMaxCount + 1) * Me.IntCls_MaxMeisaiGyouCount(HMStyle)) Then
@@ -589,7 +589,7 @@ Partial Public Class SFrm_UriageMain
             End With
             ' Move order for type C sales slips, sort 0. Entries refer to field positions, not
             ' slots.
-            Dim CMInfo As CYRIBEXControlMove.CYRIBEX_CM_MoveInfo_List = ClsPub_SystemTableWrite.DenpyouMeisaiMoveInfo(CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C, CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, SortIndex)
+            Dim CMInfo As CYRIBEXControlMove.CYRIBEX_CM_MoveInfo_List = ClsPub_SystemTableWrite.DenpyouMeisaiMoveInfo(NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C, CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, SortIndex)
             ' Counts how often each detail field has appeared so far in the move list, which gives
             ' its line number, 1-based.
             Dim TableMGyouCnString(AllMFMaxCount) As Integer

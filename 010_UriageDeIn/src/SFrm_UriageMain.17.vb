@@ -26,7 +26,7 @@ Partial Public Class SFrm_UriageMain
     ''' 共通ヤマト運輸手数料明細コントロールの初期化
     ''' </summary>
     ''' <param name="ClsRef_DKind">伝票コントロール配列</param>
-    Private Sub InitControl_Galdenex(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+    Private Sub InitControl_Galdenex(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
         Try
         Catch e As Exception
         End Try
@@ -36,7 +36,7 @@ Partial Public Class SFrm_UriageMain
     ''' 共通佐川急便運賃明細コントロールの初期化
     ''' </summary>
     ''' <param name="ClsRef_DKind">伝票コントロール配列</param>
-    Private Sub InitControl_Sagawa(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+    Private Sub InitControl_Sagawa(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
         Try
         Catch e As Exception
         End Try
@@ -46,7 +46,7 @@ Partial Public Class SFrm_UriageMain
     ''' 共通西濃運輸運賃明細コントロールの初期化
     ''' </summary>
     ''' <param name="ClsRef_DKind">伝票コントロール配列</param>
-    Private Sub InitControl_Seinou(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+    Private Sub InitControl_Seinou(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
         Try
         Catch e As Exception
         End Try
@@ -56,7 +56,7 @@ Partial Public Class SFrm_UriageMain
     ''' 共通郵便運賃明細コントロールの初期化
     ''' </summary>
     ''' <param name="ClsRef_DKind">伝票コントロール配列</param>
-    Private Sub InitControl_Yubin(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+    Private Sub InitControl_Yubin(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
         Try
         Catch e As Exception
         End Try
@@ -77,7 +77,7 @@ Partial Public Class SFrm_UriageMain
     ''' <summary>
     ''' 共通郵便番号セット処理
     ''' </summary>
-    Private Sub Set_ZipButton(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, ByVal ClsVal_TableCtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo, ByRef BlnRef_ButtonImageSkip As Boolean, ByVal ClsVal_DateButton As Button, ByVal ClsVal_SetOtherTextBox As TextBox)
+    Private Sub Set_ZipButton(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, ByVal ClsVal_TableCtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo, ByRef BlnRef_ButtonImageSkip As Boolean, ByVal ClsVal_DateButton As Button, ByVal ClsVal_SetOtherTextBox As TextBox)
         Dim ObjText As CYRIBEXTextBox
         Try
             ObjText = ClsRef_DKind.Cls_TextBox(IntVal_SetIndex)
@@ -104,7 +104,7 @@ Partial Public Class SFrm_UriageMain
     ''' <summary>
     ''' 共通住所支援コントロールセット処理
     ''' </summary>
-    Private Sub Set_AddressToZipCode(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, ByVal ClsVal_SetOtherTextBox As TextBox, ByVal IntVal_AddressTextBoxCount As Integer)
+    Private Sub Set_AddressToZipCode(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, ByVal ClsVal_SetOtherTextBox As TextBox, ByVal IntVal_AddressTextBoxCount As Integer)
         Dim IntLoopCnst As Integer
         Dim ObjText As CYRIBEXTextBox
         Try
@@ -129,7 +129,7 @@ Partial Public Class SFrm_UriageMain
     ''' <summary>
     ''' 共通日付リスト設定処理
     ''' </summary>
-    Private Sub Set_DateButton(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal ClsVal_DateButton As Button)
+    Private Sub Set_DateButton(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal ClsVal_DateButton As Button)
         Dim ObjText As CYRIBEXTextBox
         Try
             ObjText = ClsRef_DKind.Cls_TextBox(IntVal_SetIndex)
@@ -147,7 +147,7 @@ Partial Public Class SFrm_UriageMain
     ''' <summary>
     ''' 共通住所リスト設定処理
     ''' </summary>
-    Private Sub Set_HelpList(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_TableNo As CYRIBEXSystemTable.TableNo, ByVal IntVal_ShiftTableNo As CYRIBEXSystemTable.TableNo, ByVal ClsVal_ListButton As Button, ByVal ClsVal_WritePgButton As Button, ByVal BlnVal_LostFocusDataChange As Boolean, ByVal BlnVal_AutoSearch As Boolean, Optional ByVal IntVal_LinkSourceTableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_Unknown, Optional ByVal BlnVal_SetOverlap As Boolean = False)
+    Private Sub Set_HelpList(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_TableNo As CYRIBEXSystemTable.TableNo, ByVal IntVal_ShiftTableNo As CYRIBEXSystemTable.TableNo, ByVal ClsVal_ListButton As Button, ByVal ClsVal_WritePgButton As Button, ByVal BlnVal_LostFocusDataChange As Boolean, ByVal BlnVal_AutoSearch As Boolean, Optional ByVal IntVal_LinkSourceTableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_Unknown, Optional ByVal BlnVal_SetOverlap As Boolean = False)
         Dim ObjText As CYRIBEXTextBox
         Dim IntTblIndex As Integer
         Try
@@ -193,7 +193,7 @@ Partial Public Class SFrm_UriageMain
         End Try
     End Sub
 
-    Private Sub Set_HelpList_CustomerHelp(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByRef ClsRef_HelpLabel As Label, ByVal IntVal_CtrlIndex As Integer)
+    Private Sub Set_HelpList_CustomerHelp(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByRef ClsRef_HelpLabel As Label, ByVal IntVal_CtrlIndex As Integer)
         Dim ClsTmp_LinkLabelInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_LINK_LABEL_INFO
         Dim ClsTmp_FieldInfo As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo
         Dim ObjText As CYRIBEXTextBox
@@ -247,7 +247,7 @@ Partial Public Class SFrm_UriageMain
     ''' <summary>
     ''' 単一テキストボックス初期化処理
     ''' </summary>
-    Private Sub InitControl_OneTextBox(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByVal IntVal_DataStyle As Integer, ByVal IntVal_TableNo As CYRIBEXSystemTable.TableNo)
+    Private Sub InitControl_OneTextBox(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByVal IntVal_DataStyle As Integer, ByVal IntVal_TableNo As CYRIBEXSystemTable.TableNo)
         Dim ObjText As CYRIBEXTextBox
         Dim ClsTmp_GeneralStyleNo As CYRIBEX_PG_TextBoxGeneralStyleNo
         Try
@@ -279,7 +279,7 @@ Partial Public Class SFrm_UriageMain
     ''' <summary>
     ''' 単一テキストボックスのアイテム情報設定処理
     ''' </summary>
-    Private Sub InitControl_OneTextBoxItem(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByVal ClsVal_TableItemInputInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo, ByVal BlnVal_ButtonImageSkip As Boolean)
+    Private Sub InitControl_OneTextBoxItem(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByVal ClsVal_TableItemInputInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo, ByVal BlnVal_ButtonImageSkip As Boolean)
         Dim ObjText As CYRIBEXTextBox
         Try
             ObjText = ClsRef_DKind.Cls_TextBox(IntVal_SetIndex)
@@ -338,7 +338,7 @@ Partial Public Class SFrm_UriageMain
     ''' <summary>
     ''' 単一チェックボックス初期化
     ''' </summary>
-    Private Sub InitControl_OneCheckBox(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByVal IntVal_DataStyle As Integer)
+    Private Sub InitControl_OneCheckBox(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByVal IntVal_DataStyle As Integer)
         Dim ObjCheck As CYRIBEXCheckBox
         Try
             ObjCheck = ClsRef_DKind.Cls_CheckBox(IntVal_SetIndex)
@@ -359,7 +359,7 @@ Partial Public Class SFrm_UriageMain
     ''' <param name="ClsRef_DKind">伝票コントロール情報</param>
     ''' <param name="ClsRef_AddChangeGetTextBoxList">連動テーブル番号リスト</param>
     ''' <param name="ClsVal_TableCtrlIndexInfo">テーブルコントロールインデックス情報</param>
-    Private Sub Set_AddChangeGetTextBox(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, ByVal ClsVal_TableCtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo)
+    Private Sub Set_AddChangeGetTextBox(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, ByVal ClsVal_TableCtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo)
         Dim IntLoopCtrol As Integer
         Dim IntLoopText As Integer
         Dim IntCtrlIndex As Integer
@@ -394,7 +394,7 @@ Partial Public Class SFrm_UriageMain
     ''' </summary>
     ''' <param name="ClsRef_DKind">伝票コントロール情報ポインタ</param>
     ''' <param name="ClsVal_DayPcDateInfo">伝票モードスタイル情報</param>
-    Private Sub InitControl_SetDayPcDateInfo(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal ClsVal_DayPcDateInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle)
+    Private Sub InitControl_SetDayPcDateInfo(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_DayPcDateInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle)
         Try
             With ClsRef_DKind
                 .Bln_DayPcDateTime = ClsVal_DayPcDateInfo.Bln_DayPcDateTime
@@ -485,7 +485,7 @@ Partial Public Class SFrm_UriageMain
     ''' 百貨店1伝票の印刷処理
     ''' </summary>
     Private Sub PrintPage_Hyakaten01(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-        Dim ClsTmp_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+        Dim ClsTmp_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
         Dim BlnTmp_UpDateStyle As Boolean
         Dim BlnTmp_IsPreviewNow As Boolean
         Dim BlnTmp_IsPrintPreview As Boolean
@@ -505,7 +505,7 @@ Partial Public Class SFrm_UriageMain
             BlnTmp_IsPreviewNow = ClsPub_DenpyouPrint.IsPrintPreview(IntCls_DenpyouExclusiveNo)
             ' If PrintPage_Start left ClsTmp_DKind as Nothing, this line throws. The exception is
             ' swallowed, and PrintPage_End is not called for this page.
-            Call ClsPub_UriageDenpyou_Hyakaten01.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Hyakaten01_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten01_Data, ClsTmp_DKind.Cls_PrintInfo(ClsTmp_DKind.Int_DenpyouExclusiveNo).Cls_PPI, BlnTmp_IsPrintPreview, BlnTmp_IsPreviewNow, CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
+            Call ClsPub_UriageDenpyou_Hyakaten01.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Hyakaten01_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten01_Data, ClsTmp_DKind.Cls_PrintInfo(ClsTmp_DKind.Int_DenpyouExclusiveNo).Cls_PPI, BlnTmp_IsPrintPreview, BlnTmp_IsPreviewNow, CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
             ClsPub_DenpyouPrint.PrintPage_End(sender, e, ClsTmp_DKind, BlnTmp_UpDateStyle, True)
         Catch ex As Exception
         End Try
@@ -515,7 +515,7 @@ Partial Public Class SFrm_UriageMain
     ''' 百貨店2伝票の印刷処理
     ''' </summary>
     Private Sub PrintPage_Hyakaten02(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-        Dim ClsTmp_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+        Dim ClsTmp_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
         Dim BlnTmp_UpDateStyle As Boolean
         Dim BlnTmp_IsPreviewNow As Boolean
         Dim BlnTmp_IsPrintPreview As Boolean
@@ -528,7 +528,7 @@ Partial Public Class SFrm_UriageMain
             Call SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle.STYLE_PREVIEW, ClsPub_UriageDenpyou_Header_Hyakaten02_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten02_Data, ClsTmp_DKind, 2)
             Call ClsPub_UriageDenpyou_Hyakaten02.GetGroupNo(ClsPub_UriageDenpyou_Header_Hyakaten02_Data.Str_CustomerLinkNo)
             BlnTmp_IsPreviewNow = ClsPub_DenpyouPrint.IsPrintPreview(IntCls_DenpyouExclusiveNo)
-            Call ClsPub_UriageDenpyou_Hyakaten02.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Hyakaten02_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten02_Data, ClsTmp_DKind.Cls_PrintInfo(ClsTmp_DKind.Int_DenpyouExclusiveNo).Cls_PPI, BlnTmp_IsPrintPreview, BlnTmp_IsPreviewNow, CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
+            Call ClsPub_UriageDenpyou_Hyakaten02.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Hyakaten02_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten02_Data, ClsTmp_DKind.Cls_PrintInfo(ClsTmp_DKind.Int_DenpyouExclusiveNo).Cls_PPI, BlnTmp_IsPrintPreview, BlnTmp_IsPreviewNow, CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
             ClsPub_DenpyouPrint.PrintPage_End(sender, e, ClsTmp_DKind, BlnTmp_UpDateStyle, True)
         Catch ex As Exception
         End Try

@@ -18,7 +18,7 @@ Partial Public Class SFrm_UriageMain
         Try
 
             Dim intLoop1 As Integer
-            Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+            Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
 
             Dim intセットtextbox As Integer
             Dim intMaxMeisaiGyouCount As Integer
@@ -28,7 +28,7 @@ Partial Public Class SFrm_UriageMain
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
 
-            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Gyousai, 0)
+            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai, 0)
 
             ' ByRef lets a header created here reach the caller. An existing header is kept as it
             ' is.
@@ -63,7 +63,7 @@ Partial Public Class SFrm_UriageMain
         Try
 
             Dim intLoop1 As Integer
-            Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+            Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
 
             Dim intセットtextbox As Integer
             Dim intMaxMeisaiGyouCount As Integer
@@ -73,7 +73,7 @@ Partial Public Class SFrm_UriageMain
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
 
-            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_C, 0)
+            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C, 0)
 
             If ClsRef_Header Is Nothing Then
                 ClsRef_Header = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info
@@ -102,7 +102,7 @@ Partial Public Class SFrm_UriageMain
         Try
 
             Dim intLoop1 As Integer
-            Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+            Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
 
             Dim intセットtextbox As Integer
             Dim intMaxMeisaiGyouCount As Integer
@@ -112,7 +112,7 @@ Partial Public Class SFrm_UriageMain
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
 
-            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_E, 0)
+            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E, 0)
 
             If ClsRef_Header Is Nothing Then
                 ClsRef_Header = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeE_Info
@@ -139,7 +139,7 @@ Partial Public Class SFrm_UriageMain
         Try
 
             Dim intLoop1 As Integer
-            Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+            Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
 
             Dim intセットtextbox As Integer
             Dim intMaxMeisaiGyouCount As Integer
@@ -149,7 +149,7 @@ Partial Public Class SFrm_UriageMain
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
 
-            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Sports, 0)
+            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports, 0)
 
             If ClsRef_Header Is Nothing Then
                 ClsRef_Header = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Sports_Info
@@ -176,7 +176,7 @@ Partial Public Class SFrm_UriageMain
         Try
 
             Dim intLoop1 As Integer
-            Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+            Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
 
             Dim intセットtextbox As Integer
             Dim intMaxMeisaiGyouCount As Integer
@@ -186,7 +186,7 @@ Partial Public Class SFrm_UriageMain
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
 
-            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Turnaround, 0)
+            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround, 0)
 
             If ClsRef_Header Is Nothing Then
                 ClsRef_Header = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info
@@ -213,7 +213,7 @@ Partial Public Class SFrm_UriageMain
     '''<param name="ClsVal_DKind">TextBoxコントロールバッファ</param>
     '''<param name="IntVal_DataNo">取得するデータ位置</param>
     Private Sub SetControlToBuff_Denpyou(ByVal IntVal_Style As CYRIBEXClass.CYRIBEX_PG_SetCtrlBuffStyle,
-                                         ByRef ClsRef_Obj As Object, ByVal ClsVal_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo,
+                                         ByRef ClsRef_Obj As Object, ByVal ClsVal_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo,
                                          ByVal IntVal_DataNo As Integer)
         '================================================
         'コントロールバッファへのデータセット

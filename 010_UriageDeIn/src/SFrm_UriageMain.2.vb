@@ -67,7 +67,7 @@ Partial Public Class SFrm_UriageMain
     ''' 現在の伝票個別名　※②
     ''' </summary>
     ''' <remarks></remarks>
-    Private IntCls_DenpyouKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
+    Private IntCls_DenpyouKind As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
 
     ''' <summary>
     ''' 印刷を行う時の開始ページ番号
@@ -85,7 +85,7 @@ Partial Public Class SFrm_UriageMain
     ''' 現在(今設定)されている設定ファイルのデータ
     ''' </summary>
     ''' <remarks></remarks>
-    Private Cls_NowSettingInfo As New CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouSettingFileInfo
+    Private Cls_NowSettingInfo As New CYRIBEX_DenpyoDataInfo.NSD_DenpyouSettingFileInfo
 
     ''' <summary>
     ''' 設定ファイルコンボボックスが変更されたか？

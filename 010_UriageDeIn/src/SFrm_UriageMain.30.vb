@@ -513,8 +513,8 @@ Partial Public Class SFrm_UriageMain
 
         Dim Obj_PG_Text_DenpyoInfo As CYRIBEX_PG_Text_DenpyoInfo
         Dim Ctrl_CheckBox As CYRIBEXCheckBox
-        Dim Cls_Item As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
-        Dim Cls_Condition As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item_Conditions
+        Dim Cls_Item As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
+        Dim Cls_Condition As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item_Conditions
         Dim Int_Index As Integer
         Dim BlnT_ChangeCheck As Boolean
         Dim Cls_CalcInfo As CYRIBEXClass.CYRIBEX_CalcInfo
@@ -576,7 +576,7 @@ Partial Public Class SFrm_UriageMain
                                 ' condition changes nothing.
                                 Select Case Cls_Condition.Int_FormulaNo
 
-                                    Case CYRIBEX_D_DDI_FORMULA_NO.NO_Equal
+                                    Case NSD_D_DDI_FORMULA_NO.NO_Equal
 
                                         ' NO_Equal applies the change if any listed value equals
                                         ' the new checked state.
@@ -588,7 +588,7 @@ Partial Public Class SFrm_UriageMain
                                             End If
                                         Next
 
-                                    Case CYRIBEX_D_DDI_FORMULA_NO.NO_NotEqual
+                                    Case NSD_D_DDI_FORMULA_NO.NO_NotEqual
 
                                         BlnT_WorkCheck = False
 

@@ -266,7 +266,7 @@ Partial Public Class SFrm_UriageMain
                             End If
 
                             'テキスト情報クラスのアドレス
-                            Cls_InpuCommon.OneDenpyouCtrlInfo = DirectCast(CType(.Caller, CYRIBEXTextBox).ParentInfo, CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+                            Cls_InpuCommon.OneDenpyouCtrlInfo = DirectCast(CType(.Caller, CYRIBEXTextBox).ParentInfo, CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
 
                             If CType(.Caller, CYRIBEXTextBox).TableInfo IsNot Nothing Then
 
@@ -307,7 +307,7 @@ Partial Public Class SFrm_UriageMain
 
     End Sub
 
-    Private Sub Init_Calc_HeaderInfo(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal IntVal_MaxIndex As Integer)
+    Private Sub Init_Calc_HeaderInfo(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_MaxIndex As Integer)
 
         Try
 
@@ -317,7 +317,7 @@ Partial Public Class SFrm_UriageMain
 
             For i As Integer = 0 To IntVal_MaxIndex
 
-                ClsRef_DKind.Cls_HeaderClacInfo(i) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouCalcInfo
+                ClsRef_DKind.Cls_HeaderClacInfo(i) = New CYRIBEX_DenpyoDataInfo.NSD_DenpyouCalcInfo
 
             Next
 
@@ -328,7 +328,7 @@ Partial Public Class SFrm_UriageMain
 
     End Sub
 
-    Private Sub Init_Calc_SetHeaderTotalTextInfo(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, _
+    Private Sub Init_Calc_SetHeaderTotalTextInfo(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, _
                                            ByVal IntVal_Style As Integer, _
                                            ByRef ClsRef_TextBox As CYRIBEXTextBox)
 
@@ -344,7 +344,7 @@ Partial Public Class SFrm_UriageMain
 
     End Sub
 
-    Private Sub Init_Calc_SetHeaderAddItemTextInfo(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, _
+    Private Sub Init_Calc_SetHeaderAddItemTextInfo(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, _
                                               ByVal IntVal_Style As Integer, _
                                               ByRef ClsRef_TextBox As CYRIBEXTextBox)
 
@@ -371,10 +371,10 @@ Partial Public Class SFrm_UriageMain
             ClsLocal_CYRIBEXDate = New CYRIBEXDate
             ClsLocal_CYRIBEXDateDiff = New CYRIBEXDate.CYRIBEXDateDiff
 
-            Dim ClsLocal_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+            Dim ClsLocal_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
             ' With no slip kind selected, this is Nothing and the exception is swallowed, so no
             ' tax field changes.
-            ClsLocal_DKind = DirectCast(Cmb_DenpyouKind.SelectedItem, CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+            ClsLocal_DKind = DirectCast(Cmb_DenpyouKind.SelectedItem, CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
 
             Dim ClsLocal_TaxInfo As ClsSystemMain.CYRIBEXPgSystemTaxItemInfo = New ClsSystemMain.CYRIBEXPgSystemTaxItemInfo
 

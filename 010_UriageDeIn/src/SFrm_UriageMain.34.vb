@@ -252,7 +252,7 @@ Partial Public Class SFrm_UriageMain
     ''' </summary>
     ''' <param name="ClsRef_DKind"></param>
     ''' <remarks></remarks>
-    Private Sub ClearAllDenpyouCtrl(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, _
+    Private Sub ClearAllDenpyouCtrl(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, _
                                     Optional ByVal IntVal_ClearGyouNo As Integer = -1)
         Dim IntLocal_StartNo As Integer
         Dim IntLocal_EndNo As Integer
@@ -350,7 +350,7 @@ Partial Public Class SFrm_UriageMain
     ''' </summary>
     ''' <param name="ClsVal_DKind"></param>
     ''' <remarks></remarks>
-    Private Sub SetFixData(ByVal ClsVal_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, _
+    Private Sub SetFixData(ByVal ClsVal_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, _
                            Optional ByVal IntVal_ClearGyouNo As Integer = -1, _
                            Optional ByVal BlnVal_SetDayOnly As Boolean = False, _
                            Optional ByVal BlnVal_SetCommon As Boolean = True)
@@ -366,7 +366,7 @@ Partial Public Class SFrm_UriageMain
         '共通項目かを判定(BlnVal_SetCommonがTrueの場合は、当該処理は行われない)
         Dim BlnLocal_SetCommonData As Boolean
         Dim IntLocal_CommonCount As Integer
-        Dim ClsLocal_Common As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
+        Dim ClsLocal_Common As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
 
         Try
             With ClsVal_DKind
@@ -384,7 +384,7 @@ Partial Public Class SFrm_UriageMain
                         If .Cls_TextBox(IntLocal_Text) Is Nothing = False Then
                             If .Cls_TextBox(IntLocal_Text).SetObject Is Nothing = False Then
                                 With CType(.Cls_TextBox(IntLocal_Text).SetObject, SFrm_UriageMain.CYRIBEX_PG_Text_DenpyoInfo)
-                                    If .Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_TextBox Then
+                                    If .Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox Then
                                         If Not .Cls_Item Is Nothing Then
                                             '標準値設定をされていた場合は、上書き
                                             If BlnVal_SetDayOnly = False Then
@@ -402,7 +402,7 @@ Partial Public Class SFrm_UriageMain
                                                     ClsVal_DKind.Cls_Common_TextBoxIndexs.Count > 0) Then
 
                                                     For IntLocal_CommonCount = 0 To ClsVal_DKind.Cls_Common_TextBoxIndexs.Count - 1
-                                                        ClsLocal_Common = CType(ClsVal_DKind.Cls_Common_TextBoxIndexs.Item(IntLocal_CommonCount), CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo)
+                                                        ClsLocal_Common = CType(ClsVal_DKind.Cls_Common_TextBoxIndexs.Item(IntLocal_CommonCount), CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo)
                                                         If ClsLocal_Common.Int_TextIndex = IntLocal_Text Then
                                                             BlnLocal_SetCommonData = False
                                                             Exit For
@@ -436,7 +436,7 @@ Partial Public Class SFrm_UriageMain
                                             ' Without an item record, only the D_NyukinDenpyou
                                             ' kind is marked for the date fill.
                                             Select Case ClsVal_DKind.Int_Kind
-                                                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_NyukinDenpyou
+                                                Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_NyukinDenpyou
                                                     BlnLocal_SetData = True
                                             End Select
                                         End If
@@ -495,7 +495,7 @@ Partial Public Class SFrm_UriageMain
 
                         If .Cls_CheckBox(IntLocal_Text).SetObject Is Nothing = False Then
                             With CType(.Cls_CheckBox(IntLocal_Text).SetObject, SFrm_UriageMain.CYRIBEX_PG_Text_DenpyoInfo)
-                                If .Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_CheckBox Then
+                                If .Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_CheckBox Then
                                     If Not .Cls_Item Is Nothing Then
                                         If BlnVal_SetDayOnly = False Then
                                             '標準値設定をされていた場合は、上書き
@@ -528,7 +528,7 @@ Partial Public Class SFrm_UriageMain
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function GetStartEndNo(ByVal IntVal_ControlKind As CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND, _
-                                   ByVal ClsVal_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, _
+                                   ByVal ClsVal_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, _
                                    ByVal IntVal_GyouNo As Integer, _
                                    ByRef IntRef_StartNo As Integer, _
                                    ByRef IntRef_EndNo As Integer) As Boolean
@@ -749,21 +749,21 @@ Partial Public Class SFrm_UriageMain
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub Cmb_DenpyouKind_SelectedIndexChanged_Sub()
-        Dim ClsLocal_SelectDenpyou As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+        Dim ClsLocal_SelectDenpyou As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
         Dim ClsLocal_SelectTextIndex As Integer
-        Dim ClsLocal_Common As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
+        Dim ClsLocal_Common As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
 
         Dim BlnLocal_CheckSameObject As Boolean
 
-        Dim ClsLocal_OneDenpyou As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+        Dim ClsLocal_OneDenpyou As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
         Dim IntLocal_SetCnt As Integer
         Dim IntLocal_SelectTextIndex As Integer
-        Dim ClsLocal_GCommon As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
+        Dim ClsLocal_GCommon As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
 
         Try
 
             '現在選択されているIndexの伝票を参照する。
-            IntCls_DenpyouKind = CType(Cmb_DenpyouKind.SelectedIndex + 1, CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO)
+            IntCls_DenpyouKind = CType(Cmb_DenpyouKind.SelectedIndex + 1, CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO)
 
             If IntCls_DenpyouKind > 0 Then
 
@@ -773,7 +773,7 @@ Partial Public Class SFrm_UriageMain
                 Cls_NowDenpyouKind = Nothing
                 With Cmb_DenpyouKind
                     Cls_NowDenpyouKind _
-                                    = CType(.Items.Item(.SelectedIndex), CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+                                    = CType(.Items.Item(.SelectedIndex), CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
 
 
                     If .Items.Count <> 0 Then
@@ -790,7 +790,7 @@ Partial Public Class SFrm_UriageMain
                             If .Cls_Common_TextBoxIndexs Is Nothing = False AndAlso _
                                .Cls_Common_TextBoxIndexs.Count > 0 Then
                                 For ClsLocal_SelectTextIndex = 0 To .Cls_Common_TextBoxIndexs.Count - 1
-                                    ClsLocal_Common = CType(.Cls_Common_TextBoxIndexs(ClsLocal_SelectTextIndex), CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo)
+                                    ClsLocal_Common = CType(.Cls_Common_TextBoxIndexs(ClsLocal_SelectTextIndex), CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo)
                                     '判定条件を初期化(値を残すと、3つの判定を行っているため、エラーが発生する)
                                     ClsLocal_SelectDenpyou.Cls_TextBox(ClsLocal_Common.Int_TextIndex).SetCheckObject = Nothing
                                     '移動情報を設定する
@@ -814,7 +814,7 @@ Partial Public Class SFrm_UriageMain
                                     Cls_GB_Denpyou(IntLocal_SelectTextIndex).Visible = False
 
                                     ClsLocal_OneDenpyou = Nothing
-                                    ClsLocal_OneDenpyou = CType(.Items.Item(IntLocal_SelectTextIndex), CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+                                    ClsLocal_OneDenpyou = CType(.Items.Item(IntLocal_SelectTextIndex), CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
 
                                     '共通項目以外を非表示設定にする。
                                     With ClsLocal_OneDenpyou
@@ -822,7 +822,7 @@ Partial Public Class SFrm_UriageMain
                                         If .Cls_Common_TextBoxIndexs Is Nothing = False AndAlso _
                                              .Cls_Common_TextBoxIndexs.Count > 0 Then
                                             For IntLocal_SetCnt = 0 To .Cls_Common_TextBoxIndexs.Count - 1
-                                                ClsLocal_GCommon = CType(.Cls_Common_TextBoxIndexs(IntLocal_SetCnt), CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo)
+                                                ClsLocal_GCommon = CType(.Cls_Common_TextBoxIndexs(IntLocal_SetCnt), CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo)
                                                 ' Shared text boxes on hidden slips get the not-run
                                                 ' condition value and are taken out of cursor
                                                 ' movement. The shown slip's shared boxes had their

@@ -27,7 +27,7 @@ Partial Public Class SFrm_UriageMain
     ''' they showed before. For example, a previous customer's delivery address stays if the new
     ''' record has none.
     ''' </summary>
-    Private Sub SetControl_CustomerInfo_Gyousai(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerGyousaiInfo)
+    Private Sub SetControl_CustomerInfo_Gyousai(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerGyousaiInfo)
         ' Any exception ends the fill silently. Fields written before it keep their new values,
         ' and later ones are left untouched.
         Try
@@ -238,7 +238,7 @@ Partial Public Class SFrm_UriageMain
     ''' Same pattern as the Gyousai routine, for layout C, covering four fields in cases 0 to 3.
     ''' Empty values leave the box unchanged, and any exception ends the fill silently.
     ''' </summary>
-    Private Sub SetControl_CustomerInfo_Type_C(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeCInfo)
+    Private Sub SetControl_CustomerInfo_Type_C(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeCInfo)
         Try
             Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeCInfo
             Dim ClsTableIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
@@ -316,7 +316,7 @@ Partial Public Class SFrm_UriageMain
     ''' Same pattern as the Gyousai routine, for layout E, covering ten fields in cases 0 to 9.
     ''' Empty values leave the box unchanged, and any exception ends the fill silently.
     ''' </summary>
-    Private Sub SetControl_CustomerInfo_Type_E(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeEInfo)
+    Private Sub SetControl_CustomerInfo_Type_E(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeEInfo)
         Try
             Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeEInfo
             Dim ClsTableIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
@@ -418,7 +418,7 @@ Partial Public Class SFrm_UriageMain
     ''' Same pattern as the Gyousai routine, for the Sports layout, covering eight fields in cases 0
     ''' to 7. Case 0 writes the slip style value into the sub kind field.
     ''' </summary>
-    Private Sub SetControl_CustomerInfo_Sports(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerSportsInfo)
+    Private Sub SetControl_CustomerInfo_Sports(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerSportsInfo)
         Try
             Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerSportsInfo
             Dim ClsTableIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
@@ -515,7 +515,7 @@ Partial Public Class SFrm_UriageMain
     ''' Same pattern as the Gyousai routine, for the Turnaround layout, covering twenty fields in
     ''' cases 0 to 19. Case 0 writes the slip style value into the sub kind field.
     ''' </summary>
-    Private Sub SetControl_CustomerInfo_Turnaround(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTurnaroundInfo)
+    Private Sub SetControl_CustomerInfo_Turnaround(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTurnaroundInfo)
         Try
             Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTurnaroundInfo
             Dim ClsTableIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
@@ -664,7 +664,7 @@ Partial Public Class SFrm_UriageMain
     ''' <param name="StrVal_SetData">string 設定する内容文字列</param>
     ''' <remarks></remarks>
     Private Sub SetControl_TextValue( _
-                        ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, _
+                        ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, _
                         ByVal IntVal_SetIndex As Integer, _
                         ByVal StrVal_SetData As String _
                                 )

@@ -36,45 +36,45 @@ Partial Public Class SFrm_UriageMain
             '伝票種別
             With Cmb_DenpyouKind
                 Dim DI As Integer
-                Dim DKCTag As CYRIBEX_DenpyouKindCtrlInfo
+                Dim DKCTag As NSD_DenpyouKindCtrlInfo
 
                 '単項目コントロールセット（自社情報は除く）
                 For DI = 0 To .Items.Count - 1
                     ' Reset first, so a failed cast cannot leave the previous item's object in
                     ' place.
                     DKCTag = Nothing
-                    DKCTag = CType(.Items(DI), CYRIBEX_DenpyouKindCtrlInfo)
+                    DKCTag = CType(.Items(DI), NSD_DenpyouKindCtrlInfo)
 
                     '伝票種別毎にコントロールをセット
                     With DKCTag
                         Select Case .Int_Kind
                             ' Each slip type is set up by its own routine. A kind not listed here
                             ' gets no controls.
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Hyakaten_01
+                            Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Hyakaten_01
                                 Call InitControl_Hyakaten01(DKCTag)
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Hyakaten_02
+                            Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Hyakaten_02
                                 Call InitControl_Hyakaten02(DKCTag)
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Kagu
+                            Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Kagu
                                 Call InitControl_Kagu(DKCTag)
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Kashi
+                            Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Kashi
                                 Call InitControl_Kashi(DKCTag)
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Gyousai
+                            Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Gyousai
                                 Call InitControl_Gyousai(DKCTag)
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Type_C
+                            Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Type_C
                                 Call InitControl_TypeC(DKCTag)
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Type_E
+                            Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Type_E
                                 Call InitControl_TypeE(DKCTag)
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Sports
+                            Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Sports
                                 Call InitControl_Sports(DKCTag)
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Turnaround
+                            Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Turnaround
                                 Call InitControl_Turnaround(DKCTag)
                         End Select
                     End With
@@ -109,12 +109,12 @@ Partial Public Class SFrm_UriageMain
 
             With Cmb_DenpyouKind
                 Dim DI As Integer
-                Dim DKCTag As CYRIBEX_DenpyouKindCtrlInfo
+                Dim DKCTag As NSD_DenpyouKindCtrlInfo
 
                 'TextBoxのフォントを標準にする
                 For DI = 0 To .Items.Count - 1
                     DKCTag = Nothing
-                    DKCTag = CType(.Items(DI), CYRIBEX_DenpyouKindCtrlInfo)
+                    DKCTag = CType(.Items(DI), NSD_DenpyouKindCtrlInfo)
 
                     Call RestTextStdFont(DKCTag)
                 Next
@@ -141,7 +141,7 @@ Partial Public Class SFrm_UriageMain
     ''' <summary>
     ''' The slip type is read here and never reassigned.
     ''' </summary>
-    Private Sub RestTextStdFont(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+    Private Sub RestTextStdFont(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
         Try
             With ClsRef_DKind
                 Dim MI As Integer
@@ -369,7 +369,7 @@ Partial Public Class SFrm_UriageMain
     ''' created on first use.
     ''' </summary>
     Private Sub InitControl_SetCommonTextBoxInfo( _
-    ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, _
+    ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, _
     ByVal BlnVal_Common As Boolean, _
     ByVal IntVal_Index As Integer)
         Try
@@ -384,8 +384,8 @@ Partial Public Class SFrm_UriageMain
                         .Cls_Common_TextBoxIndexs = New ArrayList
                     End If
 
-                    Dim ClsTextBoxInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
-                    ClsTextBoxInfo = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
+                    Dim ClsTextBoxInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
+                    ClsTextBoxInfo = New CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
                     ClsTextBoxInfo.Int_TextIndex = IntVal_Index
 
                     .Cls_Common_TextBoxIndexs.Add(ClsTextBoxInfo)
@@ -545,7 +545,7 @@ Partial Public Class SFrm_UriageMain
                         ' For a text box, the same index selects both the text box and the item in
                         ' Cls_ItemList.
                         ClsTextDeninfo.Int_ItemIndex = IntTextIndex
-                        ClsTextDeninfo.Int_CtrlStyle = CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
+                        ClsTextDeninfo.Int_CtrlStyle = NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
                         ClsTextDeninfo.Cls_TextList = .Cls_DKind.Cls_TextBoxList
 
                         '品目情報をもっている場合
@@ -569,11 +569,11 @@ Partial Public Class SFrm_UriageMain
                         'Common_TextBox関連
                         With .Cls_DKind
                             If .Cls_Common_TextBoxIndexs Is Nothing = False Then
-                                Dim ClsTextBoxInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
+                                Dim ClsTextBoxInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
 
                                 If .Cls_Common_TextBoxIndexs.Count > 0 Then
                                     For MI = 0 To .Cls_Common_TextBoxIndexs.Count - 1
-                                        ClsTextBoxInfo = CType(.Cls_Common_TextBoxIndexs(MI), CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo)
+                                        ClsTextBoxInfo = CType(.Cls_Common_TextBoxIndexs(MI), CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo)
 
                                         If ClsTextBoxInfo.Int_TextIndex = IntTextIndex Then
                                             ' EntryCount - 1 is the index of the move entry added
@@ -622,7 +622,7 @@ Partial Public Class SFrm_UriageMain
                             ' Int_MIndex, not from Int_CheckBoxIndex. Int_TextIndex is -1 because
                             ' there is no text box.
                             ClsTextDeninfo.Int_ItemIndex = .Int_MIndex
-                            ClsTextDeninfo.Int_CtrlStyle = CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_CheckBox
+                            ClsTextDeninfo.Int_CtrlStyle = NSD_D_DDI_ITEM_CTRL_STYLE.Style_CheckBox
                             ClsTextDeninfo.Cls_TextList = Nothing
                             ClsTextDeninfo.Cls_Item = .Cls_DKind.Cls_Read_FileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(.Int_MIndex)
                             ClsTextDeninfo.Cls_Item.Str_FixValue = ClsVal_Info.Str_InitValue
@@ -651,7 +651,7 @@ Partial Public Class SFrm_UriageMain
     ''' <summary>
     ''' Call this before filling per-row data, because it replaces all per-row arrays.
     ''' </summary>
-    Private Sub InitControl_MeisaiReDim(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, _
+    Private Sub InitControl_MeisaiReDim(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, _
     ByVal IntVal_MaxGyouCount As Integer, _
     ByVal IntVal_Meisai_MaxIndex As Integer)
         Try
@@ -685,7 +685,7 @@ Partial Public Class SFrm_UriageMain
     ''' Links one quantity text box with its correction-quantity text box and adds the pair to the
     ''' slip type's correction list. The list is created on first use.
     ''' </summary>
-    Private Sub InitControl_SetTeiseiSuu(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, _
+    Private Sub InitControl_SetTeiseiSuu(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, _
     ByRef IntRef_TeiseiSuuIndex As Integer, _
     ByRef IntRef_SuuIndex As Integer)
         Try
@@ -698,8 +698,8 @@ Partial Public Class SFrm_UriageMain
             End If
 
             '訂正数・数量の設定を行う
-            Dim Cls_TeiseiInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TeiseiInfo
-            Cls_TeiseiInfo = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TeiseiInfo
+            Dim Cls_TeiseiInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.NSD_TeiseiInfo
+            Cls_TeiseiInfo = New CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.NSD_TeiseiInfo
 
             With Cls_TeiseiInfo
                 .Cls_Text_Suu = ClsRef_DKind.Cls_TextBox(IntRef_SuuIndex)

@@ -145,7 +145,7 @@ Partial Public Class SFrm_UriageMain
 
 								If DirectCast(sender, CYRIBEXTextBox).TableInfo IsNot Nothing Then
 									Cls_InpuCommon.MainTableNo = DirectCast(DirectCast(sender, CYRIBEXTextBox).TableInfo, CYRIBEX_PG_TableInfo).TableNo
-									Cls_InpuCommon.OneDenpyouCtrlInfo = DirectCast(Text_Info.ParentInfo, CYRIBEX_DenpyouKindCtrlInfo)
+									Cls_InpuCommon.OneDenpyouCtrlInfo = DirectCast(Text_Info.ParentInfo, NSD_DenpyouKindCtrlInfo)
 									Cls_InpuCommon.SearchLinkData(Text_Info, WW_Tbl)
 								End If
 							End If
@@ -263,46 +263,46 @@ Partial Public Class SFrm_UriageMain
 								' product name as the edit-style key. Turnaround uses the product
 								' code instead. Kinds not listed leave the key as Nothing.
 								Select Case Cls_NowDenpyouKind.Int_Kind
-									Case CYRIBEX_DENPYOU_KIND.D_Hyakaten_01
+									Case NSD_DENPYOU_KIND.D_Hyakaten_01
 										P_Meisai_Hyakaten01.ScrollControlIntoView(Cls_InputMeisai_Hyakaten01(0))
 										WW_Focus = CyribexD_Footer_Hyakaten011.Ctrl_Txt(NSDD_Footer_Hyakaten01.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Hyakaten01.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Hyakaten_02
+									Case NSD_DENPYOU_KIND.D_Hyakaten_02
 										P_Meisai_Hyakaten02.ScrollControlIntoView(Cls_InputMeisai_Hyakaten02(0))
 
 										WW_Focus = CyribexD_Footer_Hyakaten02.Ctrl_Txt(NSDD_Footer_Hyakaten02.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Hyakaten02.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Kagu
+									Case NSD_DENPYOU_KIND.D_Kagu
 										P_Meisai_Kagu.ScrollControlIntoView(Cls_InputMeisai_Kagu(0))
 
 										WW_Focus = CyribexD_Footer_Kagu1.Ctrl_Txt(NSDD_Footer_Kagu.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Kagu.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Kashi
+									Case NSD_DENPYOU_KIND.D_Kashi
 										P_Meisai_Kashi.ScrollControlIntoView(Cls_InputMeisai_Kashi(0))
 
 										WW_Focus = CyribexD_Footer_Kashi1.Ctrl_Txt(NSDD_Footer_Kashi.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Kashi.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Gyousai
+									Case NSD_DENPYOU_KIND.D_Gyousai
 										P_Meisai_Gyousai.ScrollControlIntoView(Cls_InputMeisai_Gyousai(0))
 
 										WW_Focus = CyribexD_Footer_Gyousai1.Ctrl_Txt(NSDD_Footer_Gyousai.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Gyousai.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Type_C
+									Case NSD_DENPYOU_KIND.D_Type_C
 										P_Meisai_TypeC.ScrollControlIntoView(Cls_InputMeisai_TypeC(0))
 
 										WW_Focus = CyribexD_Footer_TypeC1.Ctrl_Txt(NSDD_Footer_TypeC.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_TypeC.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Type_E
+									Case NSD_DENPYOU_KIND.D_Type_E
 										P_Meisai_TypeE.ScrollControlIntoView(Cls_InputMeisai_TypeE(0))
 
 										WW_Focus = CyribexD_Footer_TypeE1.Ctrl_Txt(NSDD_Footer_TypeE.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_TypeE.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Sports
+									Case NSD_DENPYOU_KIND.D_Sports
 										P_Meisai_Sport.ScrollControlIntoView(Cls_InputMeisai_Sports(0))
 
 										WW_Focus = CyribexD_Footer_Sport1.Ctrl_Txt(NSDD_Footer_Sport.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Sport.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Turnaround
+									Case NSD_DENPYOU_KIND.D_Turnaround
 										P_Meisai_Turnaround.ScrollControlIntoView(Cls_InputMeisai_Turnaround(0))
 
 										WW_Focus = CyribexD_Footer_Turnaround1.Ctrl_Txt(NSDD_Footer_Turnaround.SyneLinIndex.IndxTxt_SyouhinCode).Text
@@ -343,21 +343,21 @@ Partial Public Class SFrm_UriageMain
 							Dim Index As Integer = -1
 
 							Select Case Cls_NowDenpyouKind.Int_Kind
-								Case CYRIBEX_DENPYOU_KIND.D_Hyakaten_01, CYRIBEX_DENPYOU_KIND.D_Hyakaten_02, _
-											CYRIBEX_DENPYOU_KIND.D_Kagu
+								Case NSD_DENPYOU_KIND.D_Hyakaten_01, NSD_DENPYOU_KIND.D_Hyakaten_02, _
+											NSD_DENPYOU_KIND.D_Kagu
 
-								Case CYRIBEX_DENPYOU_KIND.D_Kashi
+								Case NSD_DENPYOU_KIND.D_Kashi
 									If .SetObject IsNot Nothing Then
 										Dim ObjectInfo As CYRIBEX_PG_Text_DenpyoInfo = _
 											DirectCast(.SetObject, CYRIBEX_PG_Text_DenpyoInfo)
 
 										Index = ConvertSing(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(17), CYRIBEXTextBox).SetTextBox.Text)
 									End If
-								Case CYRIBEX_DENPYOU_KIND.D_Gyousai
-								Case CYRIBEX_DENPYOU_KIND.D_Type_C
-								Case CYRIBEX_DENPYOU_KIND.D_Type_E
-								Case CYRIBEX_DENPYOU_KIND.D_Sports
-								Case CYRIBEX_DENPYOU_KIND.D_Turnaround
+								Case NSD_DENPYOU_KIND.D_Gyousai
+								Case NSD_DENPYOU_KIND.D_Type_C
+								Case NSD_DENPYOU_KIND.D_Type_E
+								Case NSD_DENPYOU_KIND.D_Sports
+								Case NSD_DENPYOU_KIND.D_Turnaround
 							End Select
 
 							' Only the first detail row holding this box is handled.
@@ -404,7 +404,7 @@ Partial Public Class SFrm_UriageMain
 							Dim DenpyoInfo As CYRIBEX_PG_Text_DenpyoInfo = DirectCast(.SetObject, CYRIBEX_PG_Text_DenpyoInfo)
 							'訂正対象外・・・複写元がある場合
 
-							Dim WW_Item As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = DenpyoInfo.Cls_Item
+							Dim WW_Item As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = DenpyoInfo.Cls_Item
 							' An exception here skips the remaining conditions and copy rules
 							' without any message.
 							Try
@@ -413,7 +413,7 @@ Partial Public Class SFrm_UriageMain
 									If WW_Item.Cls_Conditions IsNot Nothing Then
 										Dim BlnKeyCheck As Boolean = False
 										For WW_Index = 0 To WW_Item.Cls_Conditions.Length - 1
-											Dim WW_Conditions As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item_Conditions = WW_Item.Cls_Conditions(WW_Index)
+											Dim WW_Conditions As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item_Conditions = WW_Item.Cls_Conditions(WW_Index)
 											BlnKeyCheck = False
 											Dim WW_Values() As String
 											' An empty condition value becomes a one-element array
@@ -428,7 +428,7 @@ Partial Public Class SFrm_UriageMain
 
 											Dim WW_Index2 As Integer = 0
 											Select Case WW_Conditions.Int_FormulaNo
-												Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_FORMULA_NO.NO_Equal
+												Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_FORMULA_NO.NO_Equal
 													For WW_Index2 = 0 To WW_Values.Length - 1
 														If WW_Values(WW_Index2) = .SetTextBox.Text Then
 															BlnKeyCheck = True
@@ -438,7 +438,7 @@ Partial Public Class SFrm_UriageMain
 
 												' Fires when the text matches none of the listed
 												' values. Formula numbers not listed never fire.
-												Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_FORMULA_NO.NO_NotEqual
+												Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_FORMULA_NO.NO_NotEqual
 													Dim BlnCheck1 As Boolean = False
 													For WW_Index2 = 0 To WW_Values.Length - 1
 														If WW_Values(WW_Index2) = .SetTextBox.Text Then
@@ -496,7 +496,7 @@ Partial Public Class SFrm_UriageMain
 
 							End Try
 
-							If Cls_NowDenpyouKind.Int_Kind = CYRIBEX_DENPYOU_KIND.D_Kashi Then
+							If Cls_NowDenpyouKind.Int_Kind = NSD_DENPYOU_KIND.D_Kashi Then
 								'空白でない場合
 								If DenpyoInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai AndAlso _
 									CYRIBEXIsNullOrEmpty(.SetTextBox.Text) = False Then
@@ -582,7 +582,7 @@ Partial Public Class SFrm_UriageMain
 								' (for example 5 and "5.0"), the correction is cleared. Only the
 								' first pair holding this box is checked.
 								For WW_CC As Integer = 0 To Cls_NowDenpyouKind.Cls_Ctrl_TeiseiList.Count - 1
-									With DirectCast(Cls_NowDenpyouKind.Cls_Ctrl_TeiseiList(WW_CC), CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TeiseiInfo)
+									With DirectCast(Cls_NowDenpyouKind.Cls_Ctrl_TeiseiList(WW_CC), CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.NSD_TeiseiInfo)
 										If Text_Info.Equals(.Cls_Text_Suu) OrElse Text_Info.Equals(.Cls_Text_Teisei_Suu) Then
 											Dim WW_S As Single = ConvertSing(.Cls_Text_Suu.SetTextBox.Text)
 											Dim WW_T As Single = ConvertSing(.Cls_Text_Teisei_Suu.SetTextBox.Text)

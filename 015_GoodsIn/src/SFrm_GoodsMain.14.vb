@@ -42,7 +42,7 @@ Partial Public Class SFrm_GoodsMain
             ' in both refers to the same field.
             Cls_TableCtrlIndex = Mdl_Common.ClsPub_SystemTableWrite.Get_TableCtrlIndex(_TableNo, IntDataStyleNo)
 
-            Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+            Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
             Cls_OneTableInfo = Me.Cls_MainCtrlInfo.Cls_OneTableInfo(IntVal_Index)
 
             '-----------------------------------------------------------------------------------------------
@@ -396,7 +396,7 @@ Partial Public Class SFrm_GoodsMain
             Cls_TableCtrlIndex = Mdl_Common.ClsPub_SystemTableWrite.Get_TableCtrlIndex(_TableNo, IntDataStyleNo)
 
 
-            Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+            Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
             Cls_OneTableInfo = Me.Cls_MainCtrlInfo.Cls_OneTableInfo(IntVal_Index)
 
             '-----------------------------------------------------------------------------------------------

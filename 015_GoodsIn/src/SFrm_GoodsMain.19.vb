@@ -355,7 +355,7 @@ Partial Public Class SFrm_GoodsMain
     Private Sub CheckBox_CheckedChanged_Sub(ByVal sender As Object)
 
         Dim Cls_CalcInfo As CYRIBEXClass.CYRIBEX_CalcInfo
-        Dim Cls_Item As CYRIBEX_DDI_DCI_Item
+        Dim Cls_Item As NSD_DDI_DCI_Item
         Dim IntCnt As Integer
 
         Try
@@ -415,7 +415,7 @@ Partial Public Class SFrm_GoodsMain
                                                 Select Case .Int_FormulaNo
                                                     ' Equal fires when any comma-separated value
                                                     ' converts to the current checked state.
-                                                    Case CYRIBEX_D_DDI_FORMULA_NO.NO_Equal
+                                                    Case NSD_D_DDI_FORMULA_NO.NO_Equal
 
                                                         For IntCnt1 = 0 To ArrStr_CheckValue.Length - 1
                                                             If Cls_CalcInfo.CBoolean(ArrStr_CheckValue(IntCnt1)) =
@@ -429,7 +429,7 @@ Partial Public Class SFrm_GoodsMain
 
                                                     ' NotEqual fires only when none of the listed values
                                                     ' matches the checked state.
-                                                    Case CYRIBEX_D_DDI_FORMULA_NO.NO_NotEqual
+                                                    Case NSD_D_DDI_FORMULA_NO.NO_NotEqual
 
                                                         Dim BlnWk_NotField As Boolean = False
 

@@ -319,7 +319,7 @@ Partial Public Class SFrm_GoodsMain
                         If IntWk_Kind = -1 Then
                             IntWk_Kind = 0
                         End If
-                        Cls_InpuCommon.OneCtrlInfo = CType(CType(.Caller, CYRIBEXTextBox).ParentInfo, CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo)
+                        Cls_InpuCommon.OneCtrlInfo = CType(CType(.Caller, CYRIBEXTextBox).ParentInfo, CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo)
                     End With
                     Cls_InpuCommon.SetData_AnyCtrl(Int64Wk_DataID, CInt(IntWk_TableNo), IntWk_Kind, IntWk_CtrlIndex, -1)
                 Case SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE.Style_Cancel
@@ -589,7 +589,7 @@ Partial Public Class SFrm_GoodsMain
     ''' <summary>コントロール汎用データ　テキスト検証用</summary>
     Public Class CYRIBEX_PG_Text_MaintenanceInfo
         ''' <summary>コントロールの種類</summary>
-        Public Int_CtrlStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_Nothing
+        Public Int_CtrlStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_Nothing
         ''' <summary>東C項目インデックス　ReadDataに表示しているもの</summary>
         Public Int_ItemIndex As Integer = -1
         ''' <summary>テキストボックス　テキストのインデックス</summary>
@@ -599,20 +599,20 @@ Partial Public Class SFrm_GoodsMain
         ''' <summary>設定用コントロールリスト</summary>
         Public Cls_CtrlList As ArrayList = Nothing
         ''' <summary>東C項目</summary>
-        Public Cls_Item As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = Nothing
+        Public Cls_Item As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = Nothing
     End Class
 
     ''' <summary>設定ファイル情報</summary>
     Public Class CYRIBEX_PG_SettingInfo
         Public Int_SelectNo As Int32 = 0
-        Public Int_DataFileStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouSettingFileInfo.CYRIBEX_DENPYOU_READ_DATA_FILE_STYLE
+        Public Int_DataFileStyle As CYRIBEX_DenpyoDataInfo.NSD_DenpyouSettingFileInfo.NSD_DENPYOU_READ_DATA_FILE_STYLE
     End Class
 
 
     ''' <summary>設定するすべての値のクラス</summary>
     Public Class CYRIBEX_PG_MaintenanceCtrlSettingInfo
         Public Int_CStyle As CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
-        Public Cls_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo = Nothing
+        Public Cls_DKind As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo = Nothing
         Public Ctrl_TabPage As TabPage = Nothing
         Public Int_MIndex As Integer = 0
         Public Int_TxtBoxIndex As Integer = 0

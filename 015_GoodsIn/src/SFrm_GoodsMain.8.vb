@@ -104,7 +104,7 @@ Partial Public Class SFrm_GoodsMain
             'レコード№確定後、表示用にコントロールテーブルデータを自動設定1
             If Cls_MainCtrlInfo Is Nothing Then
 
-                Cls_MainCtrlInfo = New CYRIBEX_AnyTableOneCtrlInfo()
+                Cls_MainCtrlInfo = New NSD_AnyTableOneCtrlInfo()
 
                 With Cls_MainCtrlInfo
 
@@ -128,14 +128,14 @@ Partial Public Class SFrm_GoodsMain
             For Int_Pg_TableCount = CType(0, CYRIBEX_PG_CtrlTableInfo) To CType(Cls_MainCtrlInfo.Cls_OneTableInfo.Length - 1, CYRIBEX_PG_CtrlTableInfo)
                 ' An existing entry keeps its Bln_Used value until it is overwritten further down.
                 If Cls_MainCtrlInfo.Cls_OneTableInfo(Int_Pg_TableCount) Is Nothing Then
-                    Cls_MainCtrlInfo.Cls_OneTableInfo(Int_Pg_TableCount) = New CYRIBEX_OneTableCtrlInfo()
+                    Cls_MainCtrlInfo.Cls_OneTableInfo(Int_Pg_TableCount) = New NSD_OneTableCtrlInfo()
                     Cls_MainCtrlInfo.Bln_Used(Int_Pg_TableCount) = False
                 End If
                 If Cls_MainCtrlInfo.Cls_LinkItemTextIndexNo(Int_Pg_TableCount) Is Nothing Then
                     Cls_MainCtrlInfo.Cls_LinkItemTextIndexNo(Int_Pg_TableCount) = New ArrayList()
                 End If
 
-                Dim Int_Djyouno As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
+                Dim Int_Djyouno As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
                 ' The common table has no slip kind, so Int_Djyouno stays D_Unknown and its
                 ' Bln_Used is not taken from the company info; it is forced on later. Both
                 ' department store tables map to D_Hyakaten.
@@ -144,47 +144,47 @@ Partial Public Class SFrm_GoodsMain
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsCommonInfo
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsHyakaten1Info
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsHyakaten1Info
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsHyakaten02Info
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsHyakaten02Info
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsKaguInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsKaguInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsKashiInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsKashiInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsGyousaiInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsGyousaiInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsTypeCInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsTypeCInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsTypeEInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsTypeEInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsSportsInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsSportsInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsTurnaroundInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsTurnaroundInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsGaldenexInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsGALDENEXInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Galdenex
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Galdenex
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsSagawaInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsSagawaInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sagawa
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sagawa
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsSeinouInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsSeinouInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Seinou
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Seinou
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsYubinInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsYubinInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Yupack
+                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Yupack
                 End Select
 
                 Select Case Int_Djyouno
-                    Case Is <> CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
+                    Case Is <> CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
                         ' Here Bln_Used follows BlnCls_LargeDenpyouUsed. The chain built below
                         ' reads LargeDenpyouUsed and sets Bln_Used to True for each table it
                         ' initialises.
@@ -281,7 +281,7 @@ Partial Public Class SFrm_GoodsMain
                     If .LargeDenpyouUsed(I) = True Then
                         Select Case I
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsHyakaten1Info
                                 Init_GoodsHyakaten1InfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
@@ -333,7 +333,7 @@ Partial Public Class SFrm_GoodsMain
                                 ' table rather than from the one before it.
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsKaguInfo
                                 Init_GoodsKaguInfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
@@ -351,7 +351,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Tab = TabKagu
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsKashiInfo
 
                                 Init_GoodsKashiInfoControl(Int_Pg_Table_s)
@@ -371,7 +371,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Tab = TabKashi
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsGyousaiInfo
 
                                 Init_GoodsGyousaiInfoControl(Int_Pg_Table_s)
@@ -391,7 +391,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Tab = TabGyousai
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsTypeCInfo
 
                                 Init_GoodsTypeCInfoControl(Int_Pg_Table_s)
@@ -411,7 +411,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Tab = TabCType
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsTypeEInfo
 
                                 Init_GoodsTypeEInfoControl(Int_Pg_Table_s)
@@ -431,7 +431,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Tab = TabEType
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsSportsInfo
 
                                 Init_GoodsSportsInfoControl(Int_Pg_Table_s)
@@ -451,7 +451,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Tab = TabSports
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsTurnaroundInfo
 
                                 Init_GoodsTurnaroundInfoControl(Int_Pg_Table_s)
@@ -475,7 +475,7 @@ Partial Public Class SFrm_GoodsMain
                             ' the next tab links to the table before it.
                             Case 9
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Galdenex
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Galdenex
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsGaldenexInfo
 
                                 Init_GoodsGaldenexInfoControl(Int_Pg_Table_s)
@@ -495,7 +495,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Tab = TabGaldenex
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sagawa
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sagawa
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsSagawaInfo
 
                                 Init_GoodsSagawaInfoControl(Int_Pg_Table_s)
@@ -515,7 +515,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Tab = TabSagawa
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Seinou
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Seinou
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsSeinouInfo
 
                                 Init_GoodsSeinouInfoControl(Int_Pg_Table_s)
@@ -535,7 +535,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Tab = TabSeinou
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
-                            Case CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Yupack
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Yupack
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsYubinInfo
 
                                 Init_GoodsYubinInfoControl(Int_Pg_Table_s)

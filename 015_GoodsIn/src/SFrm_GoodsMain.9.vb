@@ -24,7 +24,7 @@ Partial Public Class SFrm_GoodsMain
             '//マスタつながっている場合の呼び出し元情報を記憶するクラスのインスタンス
             Dim Cls_BerDenpyoInfo() As ArrayList
 
-            Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+            Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
             Dim Cls_PG_MCsInfo As CYRIBEX_PG_MaintenanceCtrlSettingInfo
 
             '//テーブルの情報

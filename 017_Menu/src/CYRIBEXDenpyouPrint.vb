@@ -33,7 +33,7 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     Private BlnCls_PrintUnitOneData As Boolean = True           'ユニットでできる印刷か（今であれば棚入力印刷以外)*
     Private Cls_KeysList As ArrayList = Nothing                 'すべて読み込み内容のキーリスト
-    Private Cls_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo = Nothing       '伝票管理情報
+    Private Cls_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo = Nothing       '伝票管理情報
 
     Private IntCls_All_Hosei_Y As Integer = 0                   '横方向全体の位置調整
 
@@ -273,11 +273,11 @@ Partial Public Class CYRIBEXDenpyouPrint
         End Set
     End Property
 
-    Public Property DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+    Public Property DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
         Get
             Return Cls_DKind
         End Get
-        Set(value As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+        Set(value As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
             Cls_DKind = value
         End Set
     End Property
@@ -541,7 +541,7 @@ Partial Public Class CYRIBEXDenpyouPrint
             End Select
             Cls_Denpyou_SubRunInfo.Int_DenpyouPictureNo = e.PriviewPictureNo
 
-            Dim Cls_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo = Nothing
+            Dim Cls_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo = Nothing
             If Cls_Denpyou_SubRunInfo.Obj_Info Is Nothing = False Then
                 Cls_DKind = Cls_Denpyou_SubRunInfo.Obj_Info
             End If
@@ -549,7 +549,7 @@ Partial Public Class CYRIBEXDenpyouPrint
             ' If the run entry has no control info, Cls_DKind is Nothing and this line throws. The
             ' empty Catch below then ends the method without opening a preview or running the
             ' check.
-            Dim Cls_PrintInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_PrintInfo = Cls_DKind.Cls_PrintInfo(e.PrintDataNo)
+            Dim Cls_PrintInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.NSD_PrintInfo = Cls_DKind.Cls_PrintInfo(e.PrintDataNo)
 
             '印刷物情報(伝票のレイアウト)をアプリケーション側で使えるように渡す
 
@@ -660,7 +660,7 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' tells the caller through BlnRef_NextPrint whether another page follows.
     ''' </summary>
     Public Sub PrintPage_Start(ByVal sender As Object, ByRef e As Drawing.Printing.PrintPageEventArgs, _
-         ByRef ClsRef_DKind As Menu.CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByRef BlnRef_NextPrint As Boolean, ByRef BlnRef_UseSampleData As Boolean, _
+         ByRef ClsRef_DKind As Menu.NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByRef BlnRef_NextPrint As Boolean, ByRef BlnRef_UseSampleData As Boolean, _
          ByVal IntVal_DenpyouExclusiveNo As Integer _
     )
         ' Any exception here is swallowed, leaving the out flags as set so far.
@@ -672,9 +672,9 @@ Partial Public Class CYRIBEXDenpyouPrint
             ' ClsRef_DKind is replaced only when the run entry holds control info. Otherwise the
             ' caller's value is used, and it must not be Nothing for the next line.
             If hSubRunInfo.Obj_Info Is Nothing = False Then
-                ClsRef_DKind = DirectCast(hSubRunInfo.Obj_Info, CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+                ClsRef_DKind = DirectCast(hSubRunInfo.Obj_Info, CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
             End If
-            Dim Cls_PrintInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_PrintInfo = ClsRef_DKind.Cls_PrintInfo(IntVal_DenpyouExclusiveNo)
+            Dim Cls_PrintInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.NSD_PrintInfo = ClsRef_DKind.Cls_PrintInfo(IntVal_DenpyouExclusiveNo)
 
             ClsRef_DKind.Int_DenpyouExclusiveNo = IntVal_DenpyouExclusiveNo
 

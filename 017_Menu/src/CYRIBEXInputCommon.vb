@@ -8,8 +8,8 @@ Public Class CYRIBEXInputCommon
     '空文字の初期値　通常は(未選択)である
     Public Const StrPubCst_NothigString As String = "未選択"
 
-    Private Cls_CtrlInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo = Nothing
-    Private Cls_DenpyouKindInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo = Nothing
+    Private Cls_CtrlInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo = Nothing
+    Private Cls_DenpyouKindInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo = Nothing
     Private Int32Cls_ChangeCount As Integer = 0
     Private Cls_SystemTableWrite As CYRIBEXSystemTableWrite = Nothing
 
@@ -71,22 +71,22 @@ Public Class CYRIBEXInputCommon
     '	引数：	なし
     '	戻値：	なし
     '-------------------------------------------------------------------------------
-    Public Property OneCtrlInfo() As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+    Public Property OneCtrlInfo() As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
         Get
             Return Cls_CtrlInfo
         End Get
-        Set(ByVal value As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo)
+        Set(ByVal value As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo)
             Cls_CtrlInfo = value
         End Set
     End Property
     '---------------------------------------------------------------
-    'CYRIBEX_DenpyouKindCtrlInfo
+    'NSD_DenpyouKindCtrlInfo
     '---------------------------------------------------------------
-    Public Property OneDenpyouCtrlInfo() As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+    Public Property OneDenpyouCtrlInfo() As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
         Get
             Return Cls_DenpyouKindInfo
         End Get
-        Set(ByVal value As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+        Set(ByVal value As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
             Cls_DenpyouKindInfo = value
         End Set
     End Property

@@ -515,7 +515,7 @@ Partial Public Class CYRIBEXSystemTable
     End Class
 
     Public Class CYRIBEXTbl_UriageCommonHeader : Implements ICloneable
-        <XmlElement("DKIND", Order:=0)> Public Int_DenpyouKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND
+        <XmlElement("DKIND", Order:=0)> Public Int_DenpyouKind As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND
         <XmlElement("JDNO", Order:=1)> Public Str_JisyaDenpyouNo As String
         <XmlElement("ADNO", Order:=2)> Public Str_AitesakiDenpyouNo As String
         <XmlElement("ADNO2", Order:=3)> Public Str_AitesakiDenpyouNo2 As String 'ver20210419
@@ -530,7 +530,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' style and input date.
         ''' </summary>
         <XmlElement("PRNT", Order:=1001)> Public Str_DenpyouPrint As String
-        <XmlElement("DWS", Order:=1002)> Public Int_DenpyouWriteStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_WRITE_DATA_STYLE
+        <XmlElement("DWS", Order:=1002)> Public Int_DenpyouWriteStyle As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_WRITE_DATA_STYLE
         <XmlElement("INPUTDATE", Order:=1003)> Public Date_DataInputLastDay As DateTime
 
         ''' <summary>
@@ -551,7 +551,7 @@ Partial Public Class CYRIBEXSystemTable
         <XmlIgnore> Public Str_TaxBaikaKin3 As String
 
         Public Sub New()
-            Int_DenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Unknown
+            Int_DenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Unknown
             Str_JisyaDenpyouNo = CStr(Nothing)
             Str_AitesakiDenpyouNo = CStr(Nothing)
             Str_AitesakiDenpyouNo2 = CStr(Nothing)  'ver20210419
@@ -564,7 +564,7 @@ Partial Public Class CYRIBEXSystemTable
             Date_SeikyuDay = CDate(Nothing)
             ' "0" is used rather than Nothing so that the PRNT element is always written.
             Str_DenpyouPrint = "0"
-            Int_DenpyouWriteStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_WRITE_DATA_STYLE.STYLE_INPUT_DATA
+            Int_DenpyouWriteStyle = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_WRITE_DATA_STYLE.STYLE_INPUT_DATA
             Date_DataInputLastDay = CDate(Nothing)
 
             Str_TotalGenka = CStr(Nothing)
@@ -595,7 +595,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' element names. Here, though, the customer link number is CuNO, not CLN01, and CLN02 sits
         ''' at Order 1004 after INPUTDATE.
         ''' </summary>
-        <XmlElement("DKIND", Order:=0)> Public Int_DenpyouKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND       '伝票種類
+        <XmlElement("DKIND", Order:=0)> Public Int_DenpyouKind As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND       '伝票種類
         <XmlElement("JDNO", Order:=1)> Public Str_JisyaDenpyouNo As String
         <XmlElement("CuNO", Order:=2)> Public Str_CustomerLinkNo As String
         <XmlElement("CuNAME", Order:=3)> Public Str_CustomerName As String
@@ -639,7 +639,7 @@ Partial Public Class CYRIBEXSystemTable
         <XmlElement("NM037", Order:=37)> Public Str_TaxBaikaKin2 As String      '非課税売上
         <XmlElement("NM038", Order:=38)> Public Str_TaxBaikaKin3 As String      '売上消費税額
         <XmlElement("PRNT", Order:=1000)> Public Str_DenpyouPrint As String     '印刷フラグ
-        <XmlElement("DWS", Order:=1001)> Public Int_DenpyouWriteStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_WRITE_DATA_STYLE
+        <XmlElement("DWS", Order:=1001)> Public Int_DenpyouWriteStyle As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_WRITE_DATA_STYLE
         ''' <summary>
         ''' XmlElement on an array writes one MID element per ID with no wrapper element, and a
         ''' Nothing array writes no MID element.

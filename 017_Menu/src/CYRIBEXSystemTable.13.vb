@@ -20,7 +20,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' added without renumbering the tail. Changing an ElementName stops existing XML from
         ''' being read into that field.
         ''' </summary>
-        <XmlElement(ElementName:="DKIND", Order:=0)> Public Int_DenpyouKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND
+        <XmlElement(ElementName:="DKIND", Order:=0)> Public Int_DenpyouKind As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND
         <XmlElement(ElementName:="JDNO", Order:=1)> Public Str_JisyaDenpyouNo As String
         <XmlElement(ElementName:="CuNO", Order:=2)> Public Str_CustomerLinkNo As String
         <XmlElement(ElementName:="CuNAME", Order:=3)> Public Str_CustomerName As String
@@ -84,7 +84,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' slip fields are.
         ''' </summary>
         <XmlElement(ElementName:="PRNT", Order:=1000)> Public Str_DenpyouPrint As String
-        <XmlElement(ElementName:="DWS", Order:=1001)> Public Int_DenpyouWriteStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_WRITE_DATA_STYLE
+        <XmlElement(ElementName:="DWS", Order:=1001)> Public Int_DenpyouWriteStyle As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_WRITE_DATA_STYLE
         ''' <summary>
         ''' With XmlElement on an array, each ID is written as its own MID element with no wrapper.
         ''' For example, IDs 5 and 8 become two consecutive MID elements. A Nothing array writes no
@@ -107,7 +107,7 @@ Partial Public Class CYRIBEXSystemTable
         Public Sub New()
             ' This class always starts as D_Turnaround. Deserialization overwrites the value only
             ' when the XML holds a DKIND element.
-            Int_DenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
+            Int_DenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
             Str_JisyaDenpyouNo = Nothing
             Str_CustomerLinkNo = Nothing
             Str_CustomerName = Nothing
@@ -155,7 +155,7 @@ Partial Public Class CYRIBEXSystemTable
             ' Starts as the text "0" rather than Nothing, so a new header writes a PRNT element
             ' even before anything sets it.
             Str_DenpyouPrint = "0"
-            Int_DenpyouWriteStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_WRITE_DATA_STYLE.STYLE_INPUT_DATA
+            Int_DenpyouWriteStyle = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_WRITE_DATA_STYLE.STYLE_INPUT_DATA
             Int64_MeisaiID = Nothing
             Date_DataInputLastDay = Date.MinValue
             Str_Customer_LinkNo2 = Nothing

@@ -76,7 +76,7 @@ Partial Public Class CYRIBEXSystemTable : Implements IDisposable
     ''' <summary>出力業者__帳票番号</summary>
     Public IntPub_UsedHeaderCount As Integer = 0
     ''' <summary>売上帳票データヘッダパターン</summary>
-    Public IntPub_OneHeaderKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Unknown
+    Public IntPub_OneHeaderKind As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Unknown
 
     ''' <summary>
     ''' Created together with the instance and never set to Nothing by Dispose, so it stays usable

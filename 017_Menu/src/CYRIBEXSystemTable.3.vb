@@ -466,7 +466,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' <param name="IntVal_No"></param>
         ''' <remarks></remarks>
         <System.Xml.Serialization.XmlIgnore()>
-        Default Public Property Used(IntVal_No As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO) As Boolean
+        Default Public Property Used(IntVal_No As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO) As Boolean
             Get
                 Dim StrLc_Used As String = Nothing
                 Select Case IntVal_No
@@ -492,7 +492,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' </summary>
         ''' <param name="IntVal_No"></param>
         ''' <remarks></remarks>
-        Public Property MyName(IntVal_No As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO) As String
+        Public Property MyName(IntVal_No As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO) As String
             Get
                 MyName = Nothing
                 Select Case IntVal_No
@@ -517,7 +517,7 @@ Partial Public Class CYRIBEXSystemTable
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property MyNameInfo(IntVal_No As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO) As CYRIBEXMyInfo_MyName
+        Public Property MyNameInfo(IntVal_No As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO) As CYRIBEXMyInfo_MyName
             Get
                 MyNameInfo = Nothing
                 Select Case IntVal_No
@@ -645,7 +645,7 @@ Partial Public Class CYRIBEXSystemTable
 
             ''' <summary> 大分類伝票の種類 </summary>
             <System.Xml.Serialization.XmlElement(ElementName:="NN01", Order:=1)>
-            Public IntCls_DenpyouLargeStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
+            Public IntCls_DenpyouLargeStyle As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
 
             ''' <summary> 自社名称(自社情報の名称) 20文字 </summary>
             <System.Xml.Serialization.XmlElement(ElementName:="NN02", Order:=2)>
@@ -665,11 +665,11 @@ Partial Public Class CYRIBEXSystemTable
 
             ''' <summary> 指定された用途に設定された大分類伝票がヘッダーを表示するものかを設定する値 </summary>
             <System.Xml.Serialization.XmlElement(ElementName:="NN06", Order:=6)>
-            Public IntCls_UriageDenpyouHeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Unknown
+            Public IntCls_UriageDenpyouHeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Unknown
 
             ''' <summary> 指定された用途の伝票スタイル番号 </summary>
             <System.Xml.Serialization.XmlElement(ElementName:="NN07", Order:=7)>
-            Public IntCls_DenpyouStyleNo As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO = CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO.D_Unknown
+            Public IntCls_DenpyouStyleNo As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.D_Unknown
 
             '自身データのコピー作成関数
             Public Shadows Function Clone() As CYRIBEXMyInfo_MyName
@@ -704,11 +704,11 @@ Partial Public Class CYRIBEXSystemTable
 
             ''' <summary> 大分類伝票の種類 </summary>
             <System.Xml.Serialization.XmlIgnore()>
-            Public Property DenpyouLargeStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO
+            Public Property DenpyouLargeStyle As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO
                 Get
                     Return IntCls_DenpyouLargeStyle
                 End Get
-                Set(value As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO)
+                Set(value As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO)
                     IntCls_DenpyouLargeStyle = value
                 End Set
             End Property
@@ -751,22 +751,22 @@ Partial Public Class CYRIBEXSystemTable
 
             ''' <summary> 指定された用途に設定された大分類伝票がヘッダーを表示するものかを設定する値 </summary>
             <System.Xml.Serialization.XmlIgnore()>
-            Public Property UriageDenpyouHeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND
+            Public Property UriageDenpyouHeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND
                 Get
                     Return IntCls_UriageDenpyouHeaderStyle
                 End Get
-                Set(value As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND)
+                Set(value As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND)
                     IntCls_UriageDenpyouHeaderStyle = value
                 End Set
             End Property
 
             ''' <summary> 指定された用途の伝票スタイル番号 </summary>
             <System.Xml.Serialization.XmlIgnore()>
-            Public Property DenpyouStyleNo As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO
+            Public Property DenpyouStyleNo As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO
                 Get
                     Return IntCls_DenpyouStyleNo
                 End Get
-                Set(value As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO)
+                Set(value As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO)
                     IntCls_DenpyouStyleNo = value
                 End Set
             End Property

@@ -371,7 +371,7 @@ Partial Public Class CYRIBEXSystemTable
         Public Bln_CheckTeiseiEqualSuu As Boolean
         Public Bln_Check_Setting_Money_Bikou As Boolean
         Public Int_Setting_Money_Bikou As CYRIBEX_TEISEI_BIKOU_SETTING_NO
-        Public IntCls_HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND
+        Public IntCls_HeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND
 
         ''' <summary>
         ''' SETTING_UNKNOWN is -1, so 0 is a real choice (money), not an unset marker.
@@ -406,7 +406,7 @@ Partial Public Class CYRIBEXSystemTable
             Bln_CheckTeiseiEqualSuu = True
             Bln_Check_Setting_Money_Bikou = False
             Int_Setting_Money_Bikou = CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
-            IntCls_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Unknown
+            IntCls_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Unknown
         End Sub
         ''' <summary>
         ''' MemberwiseClone copies the Boolean fields by value, so the clone's flags can change

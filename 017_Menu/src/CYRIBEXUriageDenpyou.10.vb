@@ -1,11 +1,11 @@
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements System.ICloneable
 
 #Region "伝票ひな形ごとのクラス - Sport"
 
-    Partial Public Class CYRIBEXUriage_Sport : Implements System.IDisposable
+    Partial Public Class NSDUriage_Sport : Implements System.IDisposable
 
-        Private Cls_Item As CYRIBEXUriageItemInfo '品目別アイテムクラス
+        Private Cls_Item As NSDUriageItemInfo '品目別アイテムクラス
         Private Cls_UriageDenpyou As CYRIBEXUriageDenpyou '売上伝票クラス
         ''' <summary>
         ''' Only Init_DenpyouStyleNo sets this, and Init_Item reads it to pick the layout number.
@@ -141,7 +141,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                             ' clears it, MyInfoPrint replaces it, and DenpyoMyInfo fills it only
                             ' when the read name is empty.
                             Select Case .Int_CustomerNameStyle
-                                Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown
+                                Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown
                                     StrRtn_ResultStr = .Cls_HeaderData.Str_TorihikisakiName
 
                                     With Mdl_Common.ClsPub_Table.MyCompanyInfo
@@ -163,7 +163,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                                 ' The management table goes first, and the name read from the slip
                                 ' is used only when the table gives an empty result.
-                                Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_KanriTbl
+                                Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_KanriTbl
                                     With Mdl_Common.ClsPub_Table.MyCompanyInfo
                                         StrRtn_ResultStr = Cls_UriageDenpyou.GetTokuisaki(.Cls_MyName(ClsRef_ValueInfo.Int_MyIndex))
                                         If String.IsNullOrEmpty(StrRtn_ResultStr) = True Then StrRtn_ResultStr = ClsRef_ValueInfo.Cls_HeaderData.Str_TorihikisakiName
@@ -173,7 +173,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 ' This is the reverse of STYLE_KanriTbl: the name read from the
                                 ' slip goes first, and the own-company table fills it only when it
                                 ' is empty.
-                                Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_ReadData
+                                Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_ReadData
                                     StrRtn_ResultStr = .Cls_HeaderData.Str_TorihikisakiName
                                     If String.IsNullOrEmpty(StrRtn_ResultStr) = True Then
                                         With Mdl_Common.ClsPub_Table.MyCompanyInfo
@@ -466,7 +466,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                 ' The bound passed is the upper index, not the length, so the array holds one
                 ' entry per enum value, 42 in all.
-                ClsRef_PPI.EntryItems = New CYRIBEXPrinterPrintInfo.NSDPPI_ItemInfo(CYRIBEXUriage_Sport.CYRIBEX_UriageDenpyou_Data_PrintState_Index.MaxIndex) {}
+                ClsRef_PPI.EntryItems = New CYRIBEXPrinterPrintInfo.NSDPPI_ItemInfo(NSDUriage_Sport.CYRIBEX_UriageDenpyou_Data_PrintState_Index.MaxIndex) {}
 
                 ' The loop stops at the first entry for which Set_Item returns False, and later
                 ' entries are not passed to Set_Item.
@@ -557,19 +557,19 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' <param name="IntVal_HeaderStyleCtrlIndex"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetSampleData(ByVal IntVal_HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE _
+        Public Function GetSampleData(ByVal IntVal_HeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE _
                             , ByVal IntVal_HeaderStyleCtrlIndex As Integer) As String
             Dim StrRtn_ResultData As String = Nothing
 
             Try
                 Select Case IntVal_HeaderStyle
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
 
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
 
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
 
 
                 End Select
@@ -598,16 +598,16 @@ Partial Public Class CYRIBEXUriageDenpyou
             Friend Bln_SampleDataSet As Boolean
 
             Friend Bln_Preview As Boolean
-            Friend Int_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE
+            Friend Int_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE
 
             ''' <summary>
             ''' This index selects the own-company entry in MyCompanyInfo.Cls_MyName for the
             ''' customer-name items.
             ''' </summary>
-            Friend Int_MyIndex As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO
+            Friend Int_MyIndex As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO
 
             Friend Cls_CalcInfo As CYRIBEXSystemTable.CYRIBEXCalcPrintInfo
-            Friend Cls_PrintInfo As CYRIBEXOneItemPrintInfo = Nothing
+            Friend Cls_PrintInfo As NSDOneItemPrintInfo = Nothing
             Friend OneDate As CYRIBEXDate = Nothing
 
         End Class
@@ -620,13 +620,13 @@ Partial Public Class CYRIBEXUriageDenpyou
 
     ''' <summary>タンロクの伝票クラス</summary>
     ''' <remarks>20130925 GUP012 id:IDSetGup012_002876</remarks>
-    Partial Public Class CYRIBEXUriage_Turnaround : Implements System.IDisposable
+    Partial Public Class NSDUriage_Turnaround : Implements System.IDisposable
 
         ''' <summary>クラス名</summary>
         Private Const StrCstCls_MyName = "Turnaround"
 
         ''' <summary>品目別アイテムクラス</summary>
-        Private Cls_Item As CYRIBEXUriageItemInfo = Nothing
+        Private Cls_Item As NSDUriageItemInfo = Nothing
         ''' <summary>売上伝票クラス</summary>
         Private Cls_UriageDenpyou As CYRIBEXUriageDenpyou = Nothing
         ''' <summary>伝票スタイル番号</summary>
@@ -640,8 +640,8 @@ Partial Public Class CYRIBEXUriageDenpyou
             Try
                 ' If either creation throws, the field stays Nothing, and every property below
                 ' then fails on access.
-                Cls_Item = New CYRIBEXUriageItemInfo(CYRIBEXUriageDenpyou.CYRIBEXUriage_D_Style.Style_D_Turnaround, _
-                                                 CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Turnaround, _
+                Cls_Item = New NSDUriageItemInfo(CYRIBEXUriageDenpyou.NSDUriage_D_Style.Style_D_Turnaround, _
+                                                 CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround, _
                                                  StrCstCls_MyName)
                 Cls_UriageDenpyou = New CYRIBEXUriageDenpyou
             Catch ex As Exception

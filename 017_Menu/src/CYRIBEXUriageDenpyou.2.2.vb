@@ -1,11 +1,11 @@
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements System.ICloneable
 
     ''' <summary>
     ''' 売上伝票類
     ''' </summary>
     ''' <remarks></remarks>
-    Partial Public Class CYRIBEXUriage_Gyousai
+    Partial Public Class NSDUriage_Gyousai
         Implements IDisposable
 
         '--------------------------------------------------------------------------
@@ -25,7 +25,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' 項目クラス
         ''' </summary>
         ''' <remarks></remarks>
-        Private Cls_Item As CYRIBEXUriageItemInfo = Nothing
+        Private Cls_Item As NSDUriageItemInfo = Nothing
 
         ''' <summary>
         ''' 売上伝票
@@ -48,7 +48,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         Public Sub New()
             Try
                 '自クラス作成
-                Cls_Item = New CYRIBEXUriageItemInfo(CYRIBEXUriage_D_Style.Style_D_Gyousai, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Gyousai, StrCstCls_MyName)
+                Cls_Item = New NSDUriageItemInfo(NSDUriage_D_Style.Style_D_Gyousai, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai, StrCstCls_MyName)
 
                 '売上伝票クラス作成
                 Cls_UriageDenpyou = New CYRIBEXUriageDenpyou
@@ -129,7 +129,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         Public ReadOnly Property PrintStateMaxIndex() As Integer
             Get
                 ' Inclusive bound, so a list covering every item needs this value + 1 entries.
-                Return CYRIBEX_UriageDenpyou_Data_PrintState_Index.MaxIndex
+                Return NSD_UriageDenpyou_Data_PrintState_Index.MaxIndex
             End Get
         End Property
 
@@ -203,7 +203,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     '------------------------------------------------------------------------------------
                     'ヘッダー情報
                     '------------------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.HeaderInfo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.HeaderInfo
                         ' Group heading: a named entry with Style_Name that is never printed.
                         BlnW_Print = False
                         IntW_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Name
@@ -211,7 +211,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '得意先№
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiNo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiNo
                         StrW_Name = "得意先№"
                         SngW_PrintPX = 10.0!
                         SngW_PrintPY = 1
@@ -223,7 +223,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '得意先
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiName
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiName
                         StrW_Name = "得意先"
                         SngW_PrintPX = 20
                         SngW_PrintPY = 1
@@ -236,7 +236,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         'お届先コード
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeNo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeNo
                         StrW_Name = "お届先コード"
                         SngW_PrintPX = 10
                         SngW_PrintPY = 5
@@ -246,7 +246,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         'お届先名
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeName
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeName
                         StrW_Name = "お届先名"
                         SngW_PrintPX = 20
                         SngW_PrintPY = 5
@@ -255,7 +255,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         'お届先住所
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeAddress
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeAddress
                         StrW_Name = "お届先住所"
                         SngW_PrintPX = 20
                         SngW_PrintPY = 6
@@ -268,7 +268,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '取引先
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName
                         StrW_Name = "取引先"
                         SngW_PrintPX = 81
                         SngW_PrintPY = 0.8
@@ -282,7 +282,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '取引区分
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TorihikiKbn
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TorihikiKbn
                         StrW_Name = "取引区分"
                         SngW_PrintPX = 52.8
                         SngW_PrintPY = 6.8
@@ -291,7 +291,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '発注番号
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_HacchuNo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_HacchuNo
                         StrW_Name = "発注番号"
                         SngW_PrintPX = 56.5
                         SngW_PrintPY = 6.8
@@ -300,7 +300,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '発注日
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_HacchuDay
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_HacchuDay
                         StrW_Name = "発注日"
                         SngW_PrintPX = 63.8
                         SngW_PrintPY = 6.8
@@ -313,7 +313,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '分類コード
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OrosiCode
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OrosiCode
                         StrW_Name = "分類コード"
                         SngW_PrintPX = 70.2
                         SngW_PrintPY = 6.8
@@ -322,7 +322,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '伝票区分
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_DenpyouKbn
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_DenpyouKbn
                         StrW_Name = "伝票区分"
                         SngW_PrintPX = 76
                         SngW_PrintPY = 6.8
@@ -331,7 +331,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '取引先コード
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikiCode
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_TorihikiCode
                         StrW_Name = "取引先コード"
                         SngW_PrintPX = 79.5
                         SngW_PrintPY = 6.8
@@ -340,7 +340,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '伝票番号
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_DenpyouNo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_DenpyouNo
                         StrW_Name = "伝票番号"
                         SngW_PrintPX = 87.5
                         SngW_PrintPY = 6.8
@@ -349,7 +349,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '年月日
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_DenpyouDay
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_DenpyouDay
                         StrW_Name = "年月日"
                         SngW_PrintPX = 98.8
                         SngW_PrintPY = 6.8
@@ -362,7 +362,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '実納品日
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_JitsuNouhinDay
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_JitsuNouhinDay
                         StrW_Name = "実納品日"
                         SngW_PrintPX = 106.8
                         SngW_PrintPY = 6.8
@@ -374,7 +374,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '明細備考名
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_MeisaiBikouMei
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_MeisaiBikouMei
                         StrW_Name = "明細備考名"
                         SngW_PrintPX = 97
                         SngW_PrintPY = 8.0!
@@ -383,7 +383,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '伝票種類名
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_Type_Mei
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Type_Mei
                         StrW_Name = "伝票種類名"
                         SngW_PrintPX = 52.8
                         SngW_PrintPY = 3
@@ -394,14 +394,14 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '------------------------------------------------------------------------------------
                         '明細情報
                         '------------------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.MeisaiInfo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.MeisaiInfo
                         BlnW_Print = False
                         IntW_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Name
                         StrW_Name = "明細情報"
                         '---------------------------------------------------------------------------
                         '商品№
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsNo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsNo
                         StrW_Name = "商品№"
                         SngW_PrintPX = 11
                         SngW_PrintPY = 9
@@ -415,7 +415,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '品名
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsName
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsName
                         StrW_Name = "品名"
                         SngW_PrintPX = 18
                         SngW_PrintPY = 9
@@ -430,7 +430,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '入数
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_IrisuSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_IrisuSuu
                         StrW_Name = "入数"
                         ' At one unit per character the columns follow each other without overlap:
                         ' 50.9 + 5 = 55.9 (ケース数), 55.9 + 5 = 60.9 (数量), 68.9 + 7 = 75.9 (単価), 75.9
@@ -452,7 +452,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         'ケース数
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_CaseSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_CaseSuu
                         StrW_Name = "ケース数"
                         SngW_PrintPX = 55.9
                         SngW_PrintPY = 10
@@ -466,7 +466,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '数量
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BallSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_BallSuu
                         StrW_Name = "数量"
                         SngW_PrintPX = 60.9
                         SngW_PrintPY = 10
@@ -482,7 +482,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '納品数量
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaraSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_BaraSuu
                         StrW_Name = "納品数量"
                         SngW_PrintPX = 68.9
                         SngW_PrintPY = 10
@@ -496,7 +496,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '引合
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Hikiai
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Hikiai
                         StrW_Name = "引合"
                         SngW_PrintPX = 76
                         ' Covers the same X range as 単価 but on Y 9, the line above the price.
@@ -508,7 +508,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '単価
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_NoTaxTanka
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_NoTaxTanka
                         StrW_Name = "単価"
                         SngW_PrintPX = 75.9
                         SngW_PrintPY = 10
@@ -522,7 +522,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '金額
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_NoTaxKin
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_NoTaxKin
                         StrW_Name = "金額"
                         SngW_PrintPX = 85.9
                         SngW_PrintPY = 10
@@ -536,7 +536,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '明細備考
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_MeisaiBikou
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_MeisaiBikou
                         StrW_Name = "明細備考"
                         SngW_PrintPX = 97
                         SngW_PrintPY = 9
@@ -551,14 +551,14 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '------------------------------------------------------------------------------------
                         'フッター情報
                         '------------------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.FooterInfo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.FooterInfo
                         BlnW_Print = False
                         IntW_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Name
                         StrW_Name = "フッター情報"
                         '---------------------------------------------------------------------------
                         '摘要
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Tekiyo1
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_Tekiyo1
                         StrW_Name = "摘要"
                         SngW_PrintPX = 12
                         ' Footer items start at Y 26, below the last detail row.
@@ -573,7 +573,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '合計ケース数
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalCaseSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalCaseSuu
                         StrW_Name = "合計ケース数"
                         SngW_PrintPX = 56
                         SngW_PrintPY = 26
@@ -585,7 +585,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '------------------------------------------------------------------------------------
                         '合計数量
                         '------------------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalBallSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalBallSuu
                         StrW_Name = "合計数量"
                         ' X 60.9 and 68.9 match the detail 数量 and 納品数量 columns, so totals print
                         ' under their rows.
@@ -599,7 +599,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '------------------------------------------------------------------------------------
                         '合計納品数量
                         '------------------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalBaraSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalBaraSuu
                         StrW_Name = "合計納品数量"
                         SngW_PrintPX = 68.9
                         SngW_PrintPY = 26
@@ -611,7 +611,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '------------------------------------------------------------------------------------
                         '合計金額
                         '------------------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalBakiaKin
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalBakiaKin
                         StrW_Name = "合計金額"
                         ' Twelve digits from 83.9 end at 95.9, the same right edge as the 10-digit
                         ' 金額 column (85.9 + 10).
@@ -625,14 +625,14 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '------------------------------------------------------------------------------------
                         'その他情報
                         '------------------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.OtherInfo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.OtherInfo
                         BlnW_Print = False
                         IntW_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Name
                         StrW_Name = "その他情報"
                         '---------------------------------------------------------------------------
                         '自社伝票№
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Other_JisyaDenpyouNo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Other_JisyaDenpyouNo
                         ' Kept in the layout but not printed by default. Its two-line sample
                         ' matches RowCount 2.
                         BlnW_Print = False
@@ -646,7 +646,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         '---------------------------------------------------------------------------
                         '請求日
                         '---------------------------------------------------------------------------
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_SeikyuDay
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_SeikyuDay
                         BlnW_Print = False
                         StrW_Name = "請求日"
                         SngW_PrintPX = 104

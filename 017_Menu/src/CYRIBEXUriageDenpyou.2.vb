@@ -1,4 +1,4 @@
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements ICloneable
 
 #Region "売上計上伝票"
@@ -47,16 +47,16 @@ Partial Public Class CYRIBEXUriageDenpyou
 
             '伝票種別が不明な場合は、以後の処理を行わない
             '-----------------------------------
-            Dim _StrDenpyouKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Unknown
+            Dim _StrDenpyouKind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Unknown
             ' Int_DenpyouKind is read through late binding, so any header object exposing that
             ' member gets this far. If the header is Nothing or lacks the member, an exception is
             ' raised and the Catch turns it into False. The kind decides both the concrete types
             ' the header and details are cast to and the settings that are looked up.
             Select Case CType(ObjVal_SourceHeader, Object).Int_DenpyouKind
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
                     ' The sales-slip kind is translated into the general slip kind because the
                     ' per-format settings below are looked up by the general kind.
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten01
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     ' The settings are fetched per format, so each format can use its own
                     ' Int_TaxTaisyouDay value.
@@ -115,8 +115,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten02
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten02
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten02
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info)
@@ -155,8 +155,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kagu
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info)
@@ -197,8 +197,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kashi
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kashi_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kashi_Info)
@@ -244,8 +244,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Gyousai
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Gyousai_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Gyousai_Info)
@@ -295,8 +295,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Type_C
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_C
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_C
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info)
@@ -339,8 +339,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Type_E
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_E
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_E
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeE_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeE_Info)
@@ -382,8 +382,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Sports
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Sports
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Sports
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Sports_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Sports_Info)
@@ -425,9 +425,9 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
                     'ターンアラウンド
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Turnaround
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround
                     Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info)

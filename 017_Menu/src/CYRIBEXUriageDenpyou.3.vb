@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports CYRIBEXDllCommon.CYRIBEXClass
 
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements System.ICloneable
 
 #Region " 百貨店統一伝票"
@@ -12,7 +12,7 @@ Partial Public Class CYRIBEXUriageDenpyou
     ''' 百貨店統一伝票OBJ
     ''' </summary>
     ''' <remarks></remarks>
-    Partial Public Class CYRIBEXUriage_Hyakaten01
+    Partial Public Class NSDUriage_Hyakaten01
         Implements IDisposable
 
 #Region " 項目プロパティ・設定 "

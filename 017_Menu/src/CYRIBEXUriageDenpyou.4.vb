@@ -1,11 +1,9 @@
 Option Explicit On
 
-Partial Public Class CYRIBEXUriageDenpyou
-    Partial Public Class CYRIBEXUriage_Hyakaten02
+Partial Public Class NSDUriageDenpyou
+    Partial Public Class NSDUriage_Hyakaten02
         Implements System.IDisposable
 
-        Private Cls_Item As CYRIBEXUriageItemInfo
-        Private Cls_UriageDenpyou As CYRIBEXUriageDenpyou
 
         ''' <summary>
         ''' Builds the layout entry for one field, where IntVal_Index runs from 0 to 52. It returns
@@ -583,7 +581,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' Cls_UriageDenpyou must be set. Any exception ends the fill silently, and fields already
         ''' handed to SetPrintData stay as they are.
         ''' </summary>
-        Public Sub SetReadDataToPrintData(ByVal ClsVal_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info, ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten02_Info, ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, Optional ByVal BlnVal_SampleDataSet As Boolean = False, Optional ByVal BlnVal_Preview As Boolean = False, Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
+        Public Sub SetReadDataToPrintData(ByVal ClsVal_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info, ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten02_Info, ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, Optional ByVal BlnVal_SampleDataSet As Boolean = False, Optional ByVal BlnVal_Preview As Boolean = False, Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
             Dim ClsVal_DataValue As CYRIBEX_DATA_VALUE_INFO = Nothing
             Try
                 Dim IntVal_TeiseiSuu As Integer = 0
@@ -598,8 +596,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                     .Int_CustomerNameStyle = IntVal_CustomerNameStyle
                     ' The style number and the calculation settings are looked up once per slip
                     ' and shared by all fields.
-                    .Int_MyIndex = Cls_UriageDenpyou.GetExclusiveDenpyouStyleNo(CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten02, CType(.Cls_PPI.Int_LayoutNo, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND))
-                    .Cls_CalcInfo = Cls_UriageDenpyou.GetCalcInfo(.Cls_HeaderData.Str_CustomerLinkNo, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten02)
+                    .Int_MyIndex = Cls_UriageDenpyou.GetExclusiveDenpyouStyleNo(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02, CType(.Cls_PPI.Int_LayoutNo, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND))
+                    .Cls_CalcInfo = Cls_UriageDenpyou.GetCalcInfo(.Cls_HeaderData.Str_CustomerLinkNo, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02)
 
                     ' One correction-quantity slot per detail record. A Nothing detail array
                     ' throws here, and the Catch then ends the fill before any field is printed.
@@ -639,7 +637,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' on in the caller's layout and printed. The change stays in ClsRef_PPI
                         ' after this call.
                         If Not .Cls_PPI.EntryItems(.Int_ItemIndex).Bln_Print Then
-                            If Mdl_ProgramRegKeyCheck.BlnPub_SampleProgram OrElse Not (.Int_ItemIndex = CYRIBEXUriage_Hyakaten02.CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName) Then
+                            If Mdl_ProgramRegKeyCheck.BlnPub_SampleProgram OrElse Not (.Int_ItemIndex = NSDUriage_Hyakaten02.CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName) Then
                                 .Int_ItemIndex += 1
                                 Continue Do
                             Else
@@ -650,7 +648,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' A fresh print info is sized to this field's data slot count. It is
                         ' disposed and cleared after each field, so the next field never reuses a
                         ' wrongly sized one.
-                        If .Cls_PrintInfo Is Nothing Then .Cls_PrintInfo = New CYRIBEXOneItemPrintInfo(.Cls_PPI.EntryItems(.Int_ItemIndex).Int_MaxPrintDataCount)
+                        If .Cls_PrintInfo Is Nothing Then .Cls_PrintInfo = New NSDOneItemPrintInfo(.Cls_PPI.EntryItems(.Int_ItemIndex).Int_MaxPrintDataCount)
                         .Cls_PrintInfo.BlnCls_SampleDataSet = .Bln_SampleDataSet
                         ' Strikethrough flags are cleared for every field, and the line style
                         ' comes from the group setting, so nothing carries over from the previous

@@ -2,21 +2,19 @@ Option Explicit On
 
 Imports SyneLin
 
-Imports Menu.CYRIBEX_Denpyou_CSV_Info
+Imports Menu.NSD_Denpyou_CSV_Info
 Imports Menu.CYRIBEXSystemTable
-Imports Menu.CYRIBEXUriageDenpyou.CYRIBEXUriage_Hyakaten02
+Imports Menu.NSDUriageDenpyou.NSDUriage_Hyakaten02
 
 Imports System.Runtime.CompilerServices
 
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements System.ICloneable
 
-    Partial Public Class CYRIBEXUriage_Hyakaten02
+    Partial Public Class NSDUriage_Hyakaten02
         Implements IDisposable
 
 #Region "●領域"
-        Private Cls_Item As CYRIBEXUriageItemInfo
-        Private Cls_UriageDenpyou As CYRIBEXUriageDenpyou
 #End Region
 
 #Region "●データ値取得 GetDataValue(ByRef ClsRef_ValueInfo As CYRIBEX_DATA_VALUE_INFO) As String"
@@ -98,7 +96,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName
                             Select Case .Int_CustomerNameStyle
 
-                                Case CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown
+                                Case NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown
                                     ' *****CSVファイル取引先名　スタイルが不明
                                     With .Cls_HeaderData
                                         ' Under an unknown style, the slip name is the starting
@@ -137,7 +135,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 ' This is the reverse of STYLE_ReadData. The master name comes
                                 ' first, and the slip name is used only when the master gives
                                 ' Nothing or empty.
-                                Case CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_KanriTbl
+                                Case NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_KanriTbl
                                     ' *****CSVファイル取引先名　スタイルが管理マスタの取引先名を優先
                                     With ClsPub_Table.MyCompanyInfo
                                         StrInfo = Cls_UriageDenpyou.GetTokuisaki(.Cls_MyName(ClsRef_ValueInfo.Int_MyIndex))
@@ -149,7 +147,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                                 ' The slip name comes first, and the master name is used only when
                                 ' the slip name is Nothing or empty.
-                                Case CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_ReadData
+                                Case NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_ReadData
                                     ' *****CSVファイル取引先名　スタイルが読込データの取引先名優先
                                     With .Cls_HeaderData
                                         StrInfo = .Str_TorihikisakiName
@@ -258,7 +256,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_GoodsCode
 
                                 ' *****定性ゼロ持ちならば、打ち消し線を引く
-                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = CYRIBEXUriage_TeiseiSuuStyle.Style_Zero Then
+                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = NSDUriage_TeiseiSuuStyle.Style_Zero Then
                                     ' The strike decision reads
                                     ' ClsRef_ValueInfo.Str_TeiseiSuu(ii), not the line's own
                                     ' Cls_MeisaiData(ii).Str_TeiseiSuu. The strike element is
@@ -282,7 +280,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_HinName
 
                                 ' *****定性ゼロ持ちならば、打ち消し線を引く
-                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = CYRIBEXUriage_TeiseiSuuStyle.Style_Zero Then
+                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = NSDUriage_TeiseiSuuStyle.Style_Zero Then
                                     .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(1)
                                 End If
 
@@ -308,7 +306,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 ' *****定性に応じた打ち消し線を引く
                                 Select Case Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii))
 
-                                    Case CYRIBEXUriage_TeiseiSuuStyle.Style_Zero
+                                    Case NSDUriage_TeiseiSuuStyle.Style_Zero
                                         ' *****定性がゼロ
                                         .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(2)
 
@@ -316,7 +314,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                     ' quantity, using Bln_Line_Teisei_NotZero index 0 for order
                                     ' quantity, 1 for cost amount and 2 for sales amount. Any
                                     ' other style leaves the element unchanged.
-                                    Case CYRIBEXUriage_TeiseiSuuStyle.Style_Number
+                                    Case NSDUriage_TeiseiSuuStyle.Style_Number
                                         ' *****定性がゼロ以外の数値
                                         .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_NotZero(0)
 
@@ -343,7 +341,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_Unit
 
                                 ' *****定性ゼロ持ちならば、打ち消し線を引く
-                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = CYRIBEXUriage_TeiseiSuuStyle.Style_Zero Then
+                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = NSDUriage_TeiseiSuuStyle.Style_Zero Then
                                     .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(3)
                                 End If
 
@@ -365,7 +363,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 .Cls_PrintInfo.BlnCls_CutDesimalMark = True             ' *****小数点の表示を指定
 
                                 ' *****定性ゼロ持ちならば、打ち消し線を引く
-                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = CYRIBEXUriage_TeiseiSuuStyle.Style_Zero Then
+                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = NSDUriage_TeiseiSuuStyle.Style_Zero Then
                                     .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(5)
                                 End If
 
@@ -382,7 +380,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_Syougou
 
                                 ' *****定性ゼロ持ちならば、打ち消し線を引く
-                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = CYRIBEXUriage_TeiseiSuuStyle.Style_Zero Then
+                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = NSDUriage_TeiseiSuuStyle.Style_Zero Then
                                     .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(4)
                                 End If
 
@@ -401,7 +399,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 .Cls_PrintInfo.StrCls_Data(ii) = Cls_UriageDenpyou.SetDecimal(.Cls_PrintInfo.StrCls_Data(ii), 2, .Cls_CalcInfo.Int_CheckTankaDecimalPointZeroStyle)       ' *****小数点以下のゼロの有り無しを設定する
 
                                 ' *****定性ゼロ持ちならば、打ち消し線を引く
-                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = CYRIBEXUriage_TeiseiSuuStyle.Style_Zero Then
+                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = NSDUriage_TeiseiSuuStyle.Style_Zero Then
                                     .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(6)
                                 End If
 
@@ -416,7 +414,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_TeiseiGenkaKin
 
                                 ' *****定性ゼロ持ちならば、打ち消し線を引く
-                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = CYRIBEXUriage_TeiseiSuuStyle.Style_Zero Then
+                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = NSDUriage_TeiseiSuuStyle.Style_Zero Then
                                     .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(8)
                                 End If
 
@@ -433,11 +431,11 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 ' *****定性に応じた打ち消し線を引く
                                 Select Case Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii))
 
-                                    Case CYRIBEXUriage_TeiseiSuuStyle.Style_Zero
+                                    Case NSDUriage_TeiseiSuuStyle.Style_Zero
                                         ' *****定性がゼロ
                                         .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(7)
 
-                                    Case CYRIBEXUriage_TeiseiSuuStyle.Style_Number
+                                    Case NSDUriage_TeiseiSuuStyle.Style_Number
                                         ' *****定性がゼロ以外の数値
                                         .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_NotZero(1)
 
@@ -462,7 +460,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_BaikaTanka
 
                                 ' *****定性ゼロ持ちならば、打ち消し線を引く
-                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = CYRIBEXUriage_TeiseiSuuStyle.Style_Zero Then
+                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = NSDUriage_TeiseiSuuStyle.Style_Zero Then
                                     .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(9)
                                 End If
 
@@ -477,7 +475,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_TeiseiBaikaKin
 
                                 ' *****定性ゼロ持ちならば、打ち消し線を引く
-                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = CYRIBEXUriage_TeiseiSuuStyle.Style_Zero Then
+                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = NSDUriage_TeiseiSuuStyle.Style_Zero Then
                                     .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(11)
                                 End If
 
@@ -494,11 +492,11 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 ' *****定性に応じた打ち消し線を引く
                                 Select Case Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii))
 
-                                    Case CYRIBEXUriage_TeiseiSuuStyle.Style_Zero
+                                    Case NSDUriage_TeiseiSuuStyle.Style_Zero
                                         ' *****定性がゼロ
                                         .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(10)
 
-                                    Case CYRIBEXUriage_TeiseiSuuStyle.Style_Number
+                                    Case NSDUriage_TeiseiSuuStyle.Style_Number
                                         ' *****定性がゼロ以外の数値
                                         .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_NotZero(2)
 
@@ -526,7 +524,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_Bikou
 
                                 ' *****定性ゼロ持ちならば、打ち消し線を引く
-                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = CYRIBEXUriage_TeiseiSuuStyle.Style_Zero Then
+                                If Cls_UriageDenpyou.GetTeiseiStyle(.Str_TeiseiSuu(ii)) = NSDUriage_TeiseiSuuStyle.Style_Zero Then
                                     .Cls_PrintInfo.BlnCls_StrikethroughLine(ii) = Cls_Item.Cls_GroupItem.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(12)
                                 End If
                             Next

@@ -1,10 +1,10 @@
 Option Explicit On
 
-Imports Menu.CYRIBEXUriageDenpyou.CYRIBEXMeisaiDataConnection.CYRIBEXMeisaiData.CYRIBEXMeisaiDataInfo
-Imports Menu.CYRIBEX_DenpyoDataInfo
+Imports Menu.NSDUriageDenpyou.CYRIBEXMeisaiDataConnection.CYRIBEXMeisaiData.CYRIBEXMeisaiDataInfo
+Imports Menu.NSD_DenpyoDataInfo
 
 
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements ICloneable
 
 
@@ -12,22 +12,22 @@ Partial Public Class CYRIBEXUriageDenpyou
 
 #Region " 商品 "
 
-    Partial Public Class CYRIBEXUriage_Kagu
+    Partial Public Class NSDUriage_Kagu
         Implements IDisposable
 
         ''' <summary>
         ''' サンプルデータ取得
         ''' </summary>
-        Public Function GetSampleData(ByVal IntVal_HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE, ByVal IntVal_HeaderStyleCtrlIndex As Integer) As String
+        Public Function GetSampleData(ByVal IntVal_HeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE, ByVal IntVal_HeaderStyleCtrlIndex As Integer) As String
 
             GetSampleData = Nothing
             Try
                 Select Case IntVal_HeaderStyle
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
 
                 End Select
             Catch Exp As Exception
@@ -46,13 +46,13 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' <summary>
         ''' 内部使用変数群
         ''' </summary>
-        Private Class CYRIBEX_DATA_VALUE_INFO
+        Private Class NSD_DATA_VALUE_INFO
             ''' <summary>印刷終わるか</summary>
             Friend Bln_Exit As Boolean = False
             ''' <summary>印刷するデータがあるか</summary>
             Friend Bln_NotDataSet As Boolean = False
             ''' <summary>内部Code</summary>
-            Friend Int_ItemIndex As CYRIBEX_UriageDenpyou_Data_PrintState_Index = CYRIBEX_UriageDenpyou_Data_PrintState_Index.HeaderInfo
+            Friend Int_ItemIndex As NSD_UriageDenpyou_Data_PrintState_Index = NSD_UriageDenpyou_Data_PrintState_Index.HeaderInfo
 
             '------商品型
             ''' <summary>ヘッダー情報</summary>
@@ -71,10 +71,10 @@ Partial Public Class CYRIBEXUriageDenpyou
             Friend Bln_Preview As Boolean = False
 
             ''' <summary>得意先名スタイル</summary>
-            Friend Int_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE
+            Friend Int_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE
 
             ''' <summary>伝票スタイル</summary>
-            Friend Int_MyIndex As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO
+            Friend Int_MyIndex As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO
 
             ''' <summary>今回集計データ</summary>
             Friend Cls_CalcInfo As CYRIBEXSystemTable.CYRIBEXCalcPrintInfo
@@ -91,7 +91,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             ''' <summary>集計データに取り消し線を付けるか(売価金額)</summary>
             Friend Bln_Total_BykaKin_StrikethroughLine As Boolean = False
 
-            Friend Cls_PrintInfo As CYRIBEXOneItemPrintInfo = Nothing
+            Friend Cls_PrintInfo As NSDOneItemPrintInfo = Nothing
 
             Friend OneDate As CYRIBEXDate = Nothing
 
@@ -102,7 +102,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' <summary>
         ''' サーチ用挿入方法
         ''' </summary>
-        Public Enum CYRIBEX_UriageDenpyou_Data_PrintState_Index As Integer
+        Public Enum NSD_UriageDenpyou_Data_PrintState_Index As Integer
 
             ''' <summary>ヘッダー情報</summary>
             HeaderInfo = 0 ' 0
@@ -247,7 +247,7 @@ Partial Public Class CYRIBEXUriageDenpyou
     ''' <summary>
     ''' 伝票出力部とのインターフェース部分(代理クラス)
     ''' </summary>
-    Partial Public Class CYRIBEXUriage_Kashi
+    Partial Public Class NSDUriage_Kashi
         Implements IDisposable
 
 
@@ -255,7 +255,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         Private Const StrCstCls_MyName As String = "Kashi"
 
         ''' <summary>保持アイテムデータ</summary>
-        Private Cls_Item As CYRIBEXUriageItemInfo = Nothing
+        Private Cls_Item As NSDUriageItemInfo = Nothing
 
         ''' <summary>売上伝票型</summary>
         Private Cls_UriageDenpyou As CYRIBEXUriageDenpyou = Nothing
@@ -283,7 +283,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             Try
                 ' Cls_Item and Cls_UriageDenpyou are both created before Init_CustomerInfo runs,
                 ' so that call can already reach them.
-                Cls_Item = New CYRIBEXUriageItemInfo(CYRIBEXUriage_D_Style.Style_D_Kashi, CYRIBEX_DENPYOU_HEADER_KIND.D_Kashi, StrCstCls_MyName)
+                Cls_Item = New NSDUriageItemInfo(NSDUriage_D_Style.Style_D_Kashi, NSD_DENPYOU_HEADER_KIND.D_Kashi, StrCstCls_MyName)
                 Cls_UriageDenpyou = New CYRIBEXUriageDenpyou()
                 Call Init_CustomerInfo()
             Catch Exp As Exception

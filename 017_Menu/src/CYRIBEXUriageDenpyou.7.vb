@@ -6,10 +6,10 @@ Imports SyneLin.CYRIBEXStr
 Imports SyneLin.NSDFSO
 Imports SyneLin.CYRIBEXCsv
 
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements ICloneable
 
-    Partial Public Class CYRIBEXUriage_Kashi
+    Partial Public Class NSDUriage_Kashi
         Implements IDisposable
 
         ''' <summary>
@@ -126,7 +126,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 ' MyInfoPrint always replaces it, and DenpyoMyInfo replaces it
                                 ' only when the read name is empty. Any other print style keeps
                                 ' the read name.
-                                Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown
+                                Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown
                                     GetDataValue = .Cls_HeaderData.Str_TorihikisakiName
                                     With Mdl_Common.ClsPub_Table.MyCompanyInfo
                                         ' Int_MyIndex must be a valid index into Cls_MyName, or
@@ -148,7 +148,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                                 ' Setting name first, read name only as a fallback. This is the
                                 ' reverse order of STYLE_ReadData.
-                                Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_KanriTbl
+                                Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_KanriTbl
                                     '取引先名称整形処理なしの場合、系情報から取引先に対する設定名をセットする
                                     With Mdl_Common.ClsPub_Table.MyCompanyInfo
                                         GetDataValue = Cls_UriageDenpyou.GetTokuisaki( _
@@ -160,7 +160,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                     End With
 
                                 ' Read name first, setting name only when the read name is empty.
-                                Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_ReadData
+                                Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_ReadData
                                     GetDataValue = .Cls_HeaderData.Str_TorihikisakiName
                                     If String.IsNullOrEmpty(GetDataValue) Then
                                         With Mdl_Common.ClsPub_Table.MyCompanyInfo

@@ -1,10 +1,10 @@
 Option Explicit On
 
 Imports System.IO
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements System.ICloneable
 
-    Partial Public Class CYRIBEXUriage_Kashi
+    Partial Public Class NSDUriage_Kashi
         Implements IDisposable
 
         ''' <summary>
@@ -164,13 +164,13 @@ Partial Public Class CYRIBEXUriageDenpyou
             ''' 生成-CSVファイルの得意先名出力スタイル
             ''' </summary>
             ''' <remarks></remarks>
-            Friend Int_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE
+            Friend Int_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE
 
             ''' <summary>
             ''' 基本データインデックス
             ''' </summary>
             ''' <remarks></remarks>
-            Friend Int_MyIndex As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO
+            Friend Int_MyIndex As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO
 
             ''' <summary>
             ''' 計算データクラス
@@ -182,7 +182,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             ''' 1項目のデータ
             ''' </summary>
             ''' <remarks></remarks>
-            Friend Cls_PrintInfo As CYRIBEXOneItemPrintInfo = Nothing
+            Friend Cls_PrintInfo As NSDOneItemPrintInfo = Nothing
 
             '---得意先
             Friend Cls_Customer1 As CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo = Nothing
@@ -352,13 +352,13 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' <param name="IntVal_HeaderStyleCtrlIndex">ヘッダー情報のときは0より上の値、フッター情報のときは-1以下のインデックス</param>
         ''' <returns>サンプルデータ</returns>
         ''' <remarks></remarks>
-        Public Function GetSampleData(ByVal IntVal_HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE, ByVal IntVal_HeaderStyleCtrlIndex As Integer) As String
+        Public Function GetSampleData(ByVal IntVal_HeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE, ByVal IntVal_HeaderStyleCtrlIndex As Integer) As String
             GetSampleData = Nothing
             Try
                 Select Case IntVal_HeaderStyle
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                 End Select
             Catch ex As Exception
             End Try

@@ -5,7 +5,7 @@ Imports System.Security.AccessControl
 
 Imports System.Globalization 'アメリカ時制用
 
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements ICloneable
 
 
@@ -16,14 +16,14 @@ Partial Public Class CYRIBEXUriageDenpyou
     ''' 行債かんりclass
     ''' </summary>
     ''' <remarks></remarks>
-    Partial Public Class CYRIBEXUriage_Gyousai
+    Partial Public Class NSDUriage_Gyousai
         Implements IDisposable
 
         ''' <summary>
         ''' 売上伝票出力クラスのり列挙体（内部処理用）
         ''' </summary>
         ''' <remarks></remarks>
-        Public Enum CYRIBEX_UriageDenpyou_Data_PrintState_Index
+        Public Enum NSD_UriageDenpyou_Data_PrintState_Index
             ''' <summary>
             ''' Members are numbered automatically from 0 in the order written, so HeaderInfo is 0
             ''' and Other_SeikyuDay is 37. Inserting or reordering a member shifts every later index
@@ -94,17 +94,17 @@ Partial Public Class CYRIBEXUriageDenpyou
     ''' スタイルD TypeCクラス
     ''' </summary>
     ''' <remarks></remarks>
-    Partial Public Class CYRIBEXUriage_TypeC
+    Partial Public Class NSDUriage_TypeC
         Implements IDisposable
 
 
 #Region "クラス変数定義"
         ''' <summary>
-        ''' Passed to CYRIBEXUriageItemInfo together with the D style and the D_Type_C header kind,
+        ''' Passed to NSDUriageItemInfo together with the D style and the D_Type_C header kind,
         ''' so this class only lays out TypeC slips.
         ''' </summary>
         Private Const StrCstCls_MyName As String = "TypeC"
-        Private Cls_Item As CYRIBEXUriageItemInfo
+        Private Cls_Item As NSDUriageItemInfo
         Private Cls_UriageDenpyou As CYRIBEXUriageDenpyou
         Private IntCls_StyleNo As Integer
 #End Region
@@ -118,7 +118,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             ' Any failure here is swallowed and Cls_Item can stay Nothing. Every property and
             ' Set_Item then reads a null Cls_Item.
             Try
-                Cls_Item = New CYRIBEXUriageItemInfo(CYRIBEXUriage_D_Style.Style_D_TypeC, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_C, StrCstCls_MyName)
+                Cls_Item = New NSDUriageItemInfo(NSDUriage_D_Style.Style_D_TypeC, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C, StrCstCls_MyName)
                 Cls_UriageDenpyou = New CYRIBEXUriageDenpyou()
             Catch ex As Exception
             End Try
@@ -206,7 +206,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             Get
                 ' This is the highest index, not a count. A layout holding every item needs
                 ' MaxIndex + 1 = 38 entries.
-                Return CInt(CYRIBEX_UriageDenpyou_Data_PrintState_Index.MaxIndex)
+                Return CInt(NSD_UriageDenpyou_Data_PrintState_Index.MaxIndex)
             End Get
         End Property
 
@@ -262,11 +262,11 @@ Partial Public Class CYRIBEXUriageDenpyou
                 Select Case IntVal_Index
                     ' The *Info members are group headings in the item list. They are name-style
                     ' entries and are never printed.
-                    Case CInt(CYRIBEX_UriageDenpyou_Data_PrintState_Index.HeaderInfo)
+                    Case CInt(NSD_UriageDenpyou_Data_PrintState_Index.HeaderInfo)
                         BlnLocal_PrintCheck = False
                         IntLocal_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Name
                         StrLocal_ItemName = "ヘッダー情報"
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiNo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiNo
                         StrLocal_ItemName = "得意先№"
                         SngLocal_Print_X = 20
                         SngLocal_Print_Y = 3
@@ -275,7 +275,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' sized for, so a preview shows the full width in use.
                         StrLocal_SampleData = "99999"
                         SngLocal_Print_Width_Count = 10
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiName
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiName
                         StrLocal_ItemName = "お得意先"
                         SngLocal_Print_X = 20
                         SngLocal_Print_Y = 4
@@ -286,7 +286,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngLocal_Print_Row_Count = 6
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
                         SngLocal_Print_Width_Count = 31
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_Torihikisaki
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Torihikisaki
                         StrLocal_ItemName = "取引先"
                         SngLocal_Print_X = 74
                         SngLocal_Print_Y = 1
@@ -295,7 +295,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngLocal_Print_Row_Count = 5
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
                         SngLocal_Print_Width_Count = 31
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_BunruiCode
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_BunruiCode
                         StrLocal_ItemName = "分類コードA"
                         SngLocal_Print_X = 54
                         ' Y may be fractional. The header code row sits at 8.5, between whole
@@ -304,14 +304,14 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                         StrLocal_SampleData = "* ---- A ---- *"
                         SngLocal_Print_Width_Count = 15
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_DenpyouKbn
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_DenpyouKbn
                         StrLocal_ItemName = "分類コードB"
                         SngLocal_Print_X = 69
                         SngLocal_Print_Y = 8.5
 
                         StrLocal_SampleData = "* ---- B ---- *"
                         SngLocal_Print_Width_Count = 15
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_YMD
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_YMD
                         StrLocal_ItemName = "年月日"
                         SngLocal_Print_X = 84.5
                         SngLocal_Print_Y = 8.5
@@ -327,7 +327,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Bln_DayChange makes the printed value go through this format string
                         ' before printing.
                         ObjLocal_DayChangeFormat = "yy MM dd"
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_DenpyouNo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_DenpyouNo
                         StrLocal_ItemName = "伝票番号"
                         SngLocal_Print_X = 95
                         SngLocal_Print_Y = 8.5
@@ -335,12 +335,12 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrLocal_SampleData = "9999999999"
                         SngLocal_Print_Width_Count = 10
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.MeisaiInfo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.MeisaiInfo
                         BlnLocal_PrintCheck = False
                         IntLocal_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Name
                         StrLocal_ItemName = "明細情報"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsNo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsNo
                         StrLocal_ItemName = "商品№"
                         SngLocal_Print_X = 12
                         SngLocal_Print_Y = 13
@@ -352,7 +352,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                         StrLocal_SampleData = "99999"
                         SngLocal_Print_Width_Count = 9
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsName
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsName
                         StrLocal_ItemName = "品名"
                         SngLocal_Print_X = 21
                         SngLocal_Print_Y = 13
@@ -366,7 +366,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngLocal_Print_Row_Count = 2
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
                         SngLocal_Print_Width_Count = 30
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Suu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Suu
                         StrLocal_ItemName = "数量"
                         SngLocal_Print_X = 51
                         ' Numeric details sit at Y 14, the second row of each two-row line, level
@@ -383,7 +383,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         IntLocal_Print_FixCount_Align = CYRIBEX_HorizontalAlignment.Right
                         IntLocal_Print_FixCount = 7
                         SngLocal_Print_Width_Space = 1
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Hikiai
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Hikiai
                         StrLocal_ItemName = "引合"
                         SngLocal_Print_X = 58
                         SngLocal_Print_Y = 13
@@ -397,7 +397,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngLocal_Print_Row_Count = 2
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
                         SngLocal_Print_Width_Count = 2
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Tanka
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Tanka
                         StrLocal_ItemName = "単価"
                         SngLocal_Print_X = 60
                         SngLocal_Print_Y = 14
@@ -409,7 +409,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         IntLocal_Print_FixCount_Align = CYRIBEX_HorizontalAlignment.Right
                         IntLocal_Print_FixCount = 9
                         SngLocal_Print_Width_Space = 1
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Kin
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Kin
                         StrLocal_ItemName = "金額"
                         SngLocal_Print_X = 69
                         SngLocal_Print_Y = 14
@@ -422,7 +422,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         IntLocal_Print_FixCount = 9
                         SngLocal_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaikaTanka
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_BaikaTanka
                         StrLocal_ItemName = "売単価"
                         SngLocal_Print_X = 87
                         SngLocal_Print_Y = 14
@@ -434,7 +434,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         IntLocal_Print_FixCount_Align = CYRIBEX_HorizontalAlignment.Right
                         IntLocal_Print_FixCount = 7
                         SngLocal_Print_Width_Space = 1
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaikaKin
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_BaikaKin
                         StrLocal_ItemName = "売金額"
                         SngLocal_Print_X = 94
                         SngLocal_Print_Y = 14
@@ -447,7 +447,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         IntLocal_Print_FixCount = 9
                         SngLocal_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_MeisaiBikou
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_MeisaiBikou
                         StrLocal_ItemName = "明細備考"
                         SngLocal_Print_X = 79
                         SngLocal_Print_Y = 13
@@ -461,11 +461,11 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngLocal_Print_Row_Count = 2
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
                         SngLocal_Print_Width_Count = 24
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.FooterInfo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.FooterInfo
                         BlnLocal_PrintCheck = False
                         IntLocal_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Name
                         StrLocal_ItemName = "フッター情報"
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Tekiyo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_Tekiyo
                         StrLocal_ItemName = "摘要"
                         SngLocal_Print_X = 12
                         SngLocal_Print_Y = 25
@@ -475,7 +475,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngLocal_Print_Row_Count = 4
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
                         SngLocal_Print_Width_Count = 37
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalSuu
                         StrLocal_ItemName = "合計数量"
                         SngLocal_Print_X = 51
                         ' Footer totals use the same X and digit counts as their detail columns
@@ -487,7 +487,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         IntLocal_Print_FixCount_Align = CYRIBEX_HorizontalAlignment.Right
                         IntLocal_Print_FixCount = 7
                         SngLocal_Print_Width_Space = 1
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalKin
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalKin
                         StrLocal_ItemName = "合計金額"
                         SngLocal_Print_X = 69
                         SngLocal_Print_Y = 26
@@ -498,7 +498,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         IntLocal_Print_FixCount = 9
                         SngLocal_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_VanTotalKin
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_VanTotalKin
                         StrLocal_ItemName = "合計売価金額"
                         SngLocal_Print_X = 94
                         SngLocal_Print_Y = 26
@@ -509,12 +509,12 @@ Partial Public Class CYRIBEXUriageDenpyou
                         IntLocal_Print_FixCount = 9
                         SngLocal_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.OtherInfo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.OtherInfo
                         BlnLocal_PrintCheck = False
 
                         IntLocal_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Name
                         StrLocal_ItemName = "その他情報"
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Other_JisyaDenpyouNo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Other_JisyaDenpyouNo
                         ' These extra fields are set up but switched off by default, so they print
                         ' only if the layout turns them on.
                         BlnLocal_PrintCheck = False
@@ -528,7 +528,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngLocal_Print_Row_Count = 2
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Bottom
                         SngLocal_Print_Width_Count = 5
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Other_SeikyuDay
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Other_SeikyuDay
                         BlnLocal_PrintCheck = False
 
                         StrLocal_ItemName = "請求日"
@@ -610,11 +610,11 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' <param name="ClsRef_PPI">印字管理情報構造体</param>
         ''' <param name="BlnVal_SampleDataSet">サンプルデータを印字データにセットする場合True</param>
         ''' <remarks></remarks>
-        Public Sub SetReadDataToPrintData(ByVal ClsVal_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info, ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeC_Info, ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, Optional ByVal BlnVal_SampleDataSet As Boolean = False, Optional ByVal BlnVal_Preview As Boolean = False, Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
-            Dim ClsLocalData As CYRIBEX_DATA_VALUE_INFO = Nothing
+        Public Sub SetReadDataToPrintData(ByVal ClsVal_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info, ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeC_Info, ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, Optional ByVal BlnVal_SampleDataSet As Boolean = False, Optional ByVal BlnVal_Preview As Boolean = False, Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
+            Dim ClsLocalData As NSD_DATA_VALUE_INFO = Nothing
 
             Try
-                ClsLocalData = New CYRIBEX_DATA_VALUE_INFO
+                ClsLocalData = New NSD_DATA_VALUE_INFO
                 With ClsLocalData
                     .Cls_HeaderData = ClsVal_HeaderData
                     .Cls_MeisaiData = ClsVal_MeisaiData
@@ -624,22 +624,22 @@ Partial Public Class CYRIBEXUriageDenpyou
                     .Int_CustomerNameStyle = IntVal_CustomerNameStyle
                     ' The layout number of the print layout picks the exclusive style number that
                     ' GetDataValue reads through Int_MyIndex.
-                    .Int_MyIndex = Cls_UriageDenpyou.GetExclusiveDenpyouStyleNo(CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_C, CType(.Cls_PPI.Int_LayoutNo, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND))       'Add 2011/05/25
+                    .Int_MyIndex = Cls_UriageDenpyou.GetExclusiveDenpyouStyleNo(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C, CType(.Cls_PPI.Int_LayoutNo, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND))       'Add 2011/05/25
                     ' The calculation settings follow the customer link number of this slip's
                     ' header, so each slip can differ.
-                    .Cls_CalcInfo = Cls_UriageDenpyou.GetCalcInfo(.Cls_HeaderData.Str_CustomerLinkNo, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_C) 'Add 2011/07/22   'Add 2011/07/25
+                    .Cls_CalcInfo = Cls_UriageDenpyou.GetCalcInfo(.Cls_HeaderData.Str_CustomerLinkNo, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C) 'Add 2011/07/22   'Add 2011/07/25
                     .OneDate = New CYRIBEXDate          'Add 2011/07/23
                 End With
 
                 '印字情報構造体参照の取得
-                While ClsLocalData.Int_ItemIndex <= CYRIBEX_UriageDenpyou_Data_PrintState_Index.MaxIndex
+                While ClsLocalData.Int_ItemIndex <= NSD_UriageDenpyou_Data_PrintState_Index.MaxIndex
 
                     ' Items switched off in the layout are skipped without calling GetDataValue.
                     If ClsLocalData.Cls_PPI.EntryItems(CInt(ClsLocalData.Int_ItemIndex)).Bln_Print = False Then     'Add 2008/06/29
                         ' Outside the sample program, the trading-partner field is forced on. The
                         ' flag is written back into the layout entry, so it stays on after this
                         ' call.
-                        If Mdl_ProgramRegKeyCheck.BlnPub_SampleProgram = False AndAlso ClsLocalData.Int_ItemIndex = CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_Torihikisaki Then        'Add 2008/06/27
+                        If Mdl_ProgramRegKeyCheck.BlnPub_SampleProgram = False AndAlso ClsLocalData.Int_ItemIndex = NSD_UriageDenpyou_Data_PrintState_Index.Header_Torihikisaki Then        'Add 2008/06/27
                             ClsLocalData.Cls_PPI.EntryItems(CInt(ClsLocalData.Int_ItemIndex)).Bln_Print = True
                         Else
                             ' The index must be advanced before Continue While, or the same entry
@@ -653,7 +653,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     If ClsLocalData.Cls_PrintInfo Is Nothing Then
                         ' A new print info is sized to this item's own data count. It is disposed
                         ' at the end of each pass, so the next item gets one sized for itself.
-                        ClsLocalData.Cls_PrintInfo = New CYRIBEXOneItemPrintInfo(ClsLocalData.Cls_PPI.EntryItems(CInt(ClsLocalData.Int_ItemIndex)).Int_MaxPrintDataCount)   'Add 2011/05/30
+                        ClsLocalData.Cls_PrintInfo = New NSDOneItemPrintInfo(ClsLocalData.Cls_PPI.EntryItems(CInt(ClsLocalData.Int_ItemIndex)).Int_MaxPrintDataCount)   'Add 2011/05/30
                     End If                                                                                      'Add 2011/05/30
                     ClsLocalData.Cls_PrintInfo.BlnCls_SampleDataSet = ClsLocalData.Bln_SampleDataSet            'Add 2011/05/30
 

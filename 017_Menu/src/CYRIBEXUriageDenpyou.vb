@@ -1,4 +1,4 @@
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements ICloneable
 
     ''' <summary>
@@ -64,7 +64,7 @@ Partial Public Class CYRIBEXUriageDenpyou
     ''' <returns>明細のシリアル総数</returns>
     ''' <remarks>
     ''' </remarks>
-    Public Function GetMeisaiGyouMaxIndex(ByVal ObjVal_Meisai() As Object, ByVal ClsVal_PrintInfo As CYRIBEXOneItemPrintInfo) As Integer
+    Public Function GetMeisaiGyouMaxIndex(ByVal ObjVal_Meisai() As Object, ByVal ClsVal_PrintInfo As NSDOneItemPrintInfo) As Integer
 
         ' If the item data is missing the result stays 0. If only the detail array is missing it
         ' stays at the item's upper bound, because the exception is swallowed after the first

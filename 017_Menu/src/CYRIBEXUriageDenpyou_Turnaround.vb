@@ -5,9 +5,9 @@ Imports Microsoft.VisualBasic
 Imports System
 Imports CYRIBEXIchiran
 
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
 
-    Partial Public Class CYRIBEXUriage_Turnaround
+    Partial Public Class NSDUriage_Turnaround
         Implements IDisposable
 
 #Region "クラス変数"
@@ -22,14 +22,14 @@ Partial Public Class CYRIBEXUriageDenpyou
                                           ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo,
                                           Optional BlnVal_SampleDataSet As Boolean = False,
                                           Optional BlnVal_Preview As Boolean = False,
-                                          Optional IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
-            Dim ClsLocal_NowDataValueInfo As CYRIBEX_DATA_VALUE_INFO = Nothing
+                                          Optional IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
+            Dim ClsLocal_NowDataValueInfo As NSD_DATA_VALUE_INFO = Nothing
 
             Try
                 Dim IntLocal_XDecCnt As Integer = 0
 
                 '初期処理中の処理
-                ClsLocal_NowDataValueInfo = New CYRIBEX_DATA_VALUE_INFO
+                ClsLocal_NowDataValueInfo = New NSD_DATA_VALUE_INFO
 
                 With ClsLocal_NowDataValueInfo
                     .Cls_HeaderData = ClsVal_HeaderData
@@ -39,8 +39,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                     .Bln_Preview = BlnVal_Preview
                     .Int_CustomerNameStyle = IntVal_CustomerNameStyle
 
-                    .Int_MyIndex = Cls_UriageDenpyou.GetExclusiveDenpyouStyleNo(CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Turnaround, CType(.Cls_PPI.Int_LayoutNo, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND))
-                    .Cls_CalcInfo = Cls_UriageDenpyou.GetCalcInfo(.Cls_HeaderData.Str_CustomerLinkNo, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Turnaround)
+                    .Int_MyIndex = Cls_UriageDenpyou.GetExclusiveDenpyouStyleNo(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround, CType(.Cls_PPI.Int_LayoutNo, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND))
+                    .Cls_CalcInfo = Cls_UriageDenpyou.GetCalcInfo(.Cls_HeaderData.Str_CustomerLinkNo, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround)
                     ' An empty detail array gives an empty quantity array, so neither loop below
                     ' runs.
                     ReDim .Str_TeiseiSuu(.Cls_MeisaiData.Length - 1)
@@ -77,7 +77,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                             If Not (ClsLocal_NowDataValueInfo.Cls_PPI.EntryItems(ClsLocal_NowDataValueInfo.Int_ItemIndex).Bln_Print) Then
 
                                 'サンプル設定時は取引先名を必ず印刷対象とする
-                                If (Not Mdl_ProgramRegKeyCheck.BlnPub_SampleProgram) AndAlso (ClsLocal_NowDataValueInfo.Int_ItemIndex = CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName) Then
+                                If (Not Mdl_ProgramRegKeyCheck.BlnPub_SampleProgram) AndAlso (ClsLocal_NowDataValueInfo.Int_ItemIndex = NSD_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName) Then
                                     ' Outside the sample program a disabled customer-name item is
                                     ' switched on in the layout's own entry, so it prints even
                                     ' though the layout turned it off.
@@ -97,7 +97,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                             If (ClsLocal_NowDataValueInfo.Cls_PrintInfo Is Nothing) Then
                                 'CYRIBEXOneItemPrintInfoをセット
                                 '項目の最大印刷可能データ数を入れてインスタンスを作成
-                                ClsLocal_NowDataValueInfo.Cls_PrintInfo = New CYRIBEXOneItemPrintInfo(ClsLocal_NowDataValueInfo.Cls_PPI.EntryItems(ClsLocal_NowDataValueInfo.Int_ItemIndex).Int_MaxPrintDataCount)
+                                ClsLocal_NowDataValueInfo.Cls_PrintInfo = New NSDOneItemPrintInfo(ClsLocal_NowDataValueInfo.Cls_PPI.EntryItems(ClsLocal_NowDataValueInfo.Int_ItemIndex).Int_MaxPrintDataCount)
                             End If
 
                             ClsLocal_NowDataValueInfo.Cls_PrintInfo.BlnCls_SampleDataSet = ClsLocal_NowDataValueInfo.Bln_SampleDataSet

@@ -3,7 +3,7 @@ Imports System.Xml
 Imports System.Xml.Serialization
 
 
-Partial Public Class CYRIBEX_DenpyoDataInfo
+Partial Public Class NSD_DenpyoDataInfo
     '伝票PDF作成ソフトウェアで使用する情報を記録する為のクラス
 
     Private CstClsStr_ReadDataInfoFileName As String = "D_ReadDataInfo"          'シリアライズデータを保存するファイル名

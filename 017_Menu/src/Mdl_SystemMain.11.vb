@@ -18,7 +18,7 @@ Partial Module Mdl_SystemMain
         ' failure stay set, and the rest keep whatever they held before.
         Try
             '什器ロジスティック伝票
-            Dim HeaderKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
+            Dim HeaderKind As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
             'テーブルの番号
             Dim NowTableNo1 As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
             Dim NowTableNo2 As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
@@ -47,8 +47,8 @@ Partial Module Mdl_SystemMain
             Dim ItemID, FieldID, tmpControlIndex As Integer
             Dim tmpSampleData, tmpComment As String
             Dim tmpDataCheck As Boolean
-            Dim tmpControlStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE
-            Dim tmpHeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE
+            Dim tmpControlStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE
+            Dim tmpHeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE
             Dim tmpDispStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE
             ' Remains -1 on an item only if no case has matched up to that point.
             FieldID = -1
@@ -66,14 +66,14 @@ Partial Module Mdl_SystemMain
             tmpComment = Nothing
             tmpDataCheck = False
             ' Never changed in this routine, so all items share the text box counter slot.
-            tmpControlStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
+            tmpControlStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
             tmpControlIndex = 0
             ' Holds the index within the current part, which is converted to the header or detail
             ' field enum below.
             Dim NowTableNo As Integer
             ' Overwritten by the first Select on every pass, so this starting value never reaches
             ' an item.
-            tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
+            tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
 
             ' Set again at the top of every pass, and only that reset decides each item's default.
             tmpDispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
@@ -92,18 +92,18 @@ Partial Module Mdl_SystemMain
                         ' Header indexes equal G directly, so header enum values must match the
                         ' item positions from 0.
                         NowTableNo = G
-                        tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                        tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
                     Case Else  'HeaderMaxCount + 1 To MaxCount - 1
                         ' Rebases the detail part to start at 0, so NowTableNo becomes the index
                         ' within the detail enum rather than the loop position.
                         NowTableNo = G - (HeaderMaxCount + 1)
-                        tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                        tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                 End Select
 
                 'ヘッダースタイルごとに分ける
                 Select Case tmpHeaderStyle
                 'ヘッダースタイル
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header, CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header, CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                         ' Cases are matched by value, so their listed order has no effect. An
                         ' item's position comes from G alone, and the enum value that G maps to
                         ' decides which case runs. An index with no matching member converts
@@ -200,59 +200,59 @@ Partial Module Mdl_SystemMain
                                 ' item. The outer Select has already chosen the header branch, and
                                 ' the next pass sets the style back to Header at the top of the
                                 ' loop. Every footer case must therefore set Footer itself.
-                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 tmpControlIndex = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_Tekiyo1
                                 FieldID = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_Tekiyo1
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_Tekiyo2 ' 17
                                 tmpComment = "摘要2"
                                 tmpSampleData = "* --------- 摘要2(\CHK0-9) --------- *"
-                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 tmpControlIndex = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_Tekiyo2
                                 FieldID = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_Tekiyo2
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalSuu ' 18
                                 tmpComment = "数量合計"
                                 tmpSampleData = "99999"
-                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
 
                                 tmpControlIndex = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalSuu
                                 FieldID = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalSuu
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalTeiseiSuu ' 19
                                 tmpComment = "訂正数量合計"
                                 tmpSampleData = "99999"
-                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
 
                                 tmpControlIndex = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalTeiseiSuu
                                 FieldID = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalTeiseiSuu
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalGenka ' 20
                                 tmpComment = "金額合計"
                                 tmpSampleData = "99999999"
-                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 tmpControlIndex = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalGenka
                                 FieldID = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalGenka
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalTeiseiGenka ' 21
                                 tmpComment = "訂正金額合計"
                                 tmpSampleData = "99999999"
-                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 tmpControlIndex = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalTeiseiGenka
                                 FieldID = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalTeiseiGenka
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalBaika ' 22
                                 tmpComment = "売価金額合計"
                                 tmpSampleData = "99999999"
-                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 tmpControlIndex = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalBaika
                                 FieldID = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalBaika
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalTeiseiBaika ' 23
                                 tmpComment = "訂正売価金額合計"
                                 tmpSampleData = "99999999"
-                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 tmpControlIndex = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalTeiseiBaika
                                 FieldID = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TotalTeiseiBaika
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_JyuryouDay ' 24
                                 tmpComment = "受領年月日"
                                 tmpSampleData = "9999/99/99"
-                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 tmpControlIndex = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_JyuryouDay
                                 FieldID = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_JyuryouDay
                             ' This is a footer item that is also Style_NotDispPerfect. Unlike the
@@ -261,7 +261,7 @@ Partial Module Mdl_SystemMain
                                 tmpComment = "請求日"
                                 tmpSampleData = "9999/99/99"
                                 tmpDispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
-                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                tmpHeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 tmpControlIndex = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_SeikyuDay
                                 FieldID = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_SeikyuDay
 
@@ -323,7 +323,7 @@ Partial Module Mdl_SystemMain
                                 FieldID = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_DataInputLastDay
                         End Select
                     '明細スタイル
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                         ' Detail enum values must start at 0 and follow the detail field order,
                         ' because NowTableNo is rebased to 0 for this part.
                         Select Case CType(NowTableNo, CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex)
@@ -460,7 +460,7 @@ Partial Module Mdl_SystemMain
                 ' MaxCount - 1. Existing items are reused and every property below is overwritten,
                 ' so calling this again refreshes the same objects in place.
                 If ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ItemID) Is Nothing Then
-                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ItemID) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ItemID) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                 End If
                 With ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ItemID)
                     .Name = tmpComment

@@ -19,7 +19,7 @@ Partial Module Mdl_SystemMain
         Try
             ' Both tables are queried with the D_Kashi pattern, so the field counts are those of
             ' the credit-side slip rather than the other slip kinds that share these tables.
-            Dim Ptn_Kind As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
+            Dim Ptn_Kind As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
             Dim Head_TableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
             Dim Meisai_TableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
             ' The two counts are used as last indices, not as lengths. The header range below is 0
@@ -53,13 +53,13 @@ Partial Module Mdl_SystemMain
             Dim W_DataCheck As Boolean = False
             ' Every item in this list is stored with the text-box control style, because nothing
             ' in the loop changes this value.
-            Dim W_CtrlStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
+            Dim W_CtrlStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
             ' These are per-control-style counters, indexed by the enum value of W_CtrlStyle, so
             ' that value must stay within 0 to 4. They start as Nothing and are late-bound (Option
             ' Strict Off), so the first item of a style receives the empty starting value and each
             ' later one receives the incremented count.
             Dim W_CtrlStyleIndex(4) As Object
-            Dim W_HeaderItem As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
+            Dim W_HeaderItem As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
             Dim w_DispStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
             ' There is one pass per item. All header and footer fields come first, in table field
             ' order, then all line-item fields, so the item's ID (its combined index) matches its
@@ -74,20 +74,20 @@ Partial Module Mdl_SystemMain
                     ' header index. The first line item is W_HEAD_TBL_MAX_INDEX + 1.
                     Case 0 To W_HEAD_TBL_MAX_INDEX
                         W_ItemIndex = W_TotalIndex
-                        W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                        W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
                     Case Else
                         ' This rebases to the line-item table's own field index. With a header
                         ' last index of 64, combined index 65 becomes line-item field 0 and 105
                         ' becomes field 40.
                         W_ItemIndex = W_TotalIndex - (W_HEAD_TBL_MAX_INDEX + 1)
-                        W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                        W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                 End Select
 
                 ' W_HeaderItem is only Header or Meisai at this point. Footer is assigned inside
                 ' the header branch for fields that belong to the slip footer, and those fields
                 ' still come from the header table.
                 Select Case W_HeaderItem
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header, CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header, CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                         ' The rebased index is matched against the header field enum. An index
                         ' with no matching member runs no case and keeps the previous item's name,
                         ' sample and position.
@@ -184,43 +184,43 @@ Partial Module Mdl_SystemMain
                                 ' Fields from here on come from the header table but are tagged as
                                 ' footer. That tag is what goes into HeaderStyle, while ID still
                                 ' counts them as header-table fields.
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 19
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TeibanTokubaiKbn
                                 W_ItemName = "定番・特売区分"
                                 W_ItemSampleData = "*定番・特売区分"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 22
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_SenyouDenpyoDay
                                 W_ItemName = "専用伝票日付"
                                 W_ItemSampleData = "9999/99/99"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 20
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_SenyouDenpyoNo
                                 W_ItemName = "専用伝票№"
                                 W_ItemSampleData = "999999999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 21
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_MakerTeiseiDay
                                 W_ItemName = "メーカー【仕入先】訂正元伝票日"
                                 W_ItemSampleData = "9999/99/99"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 23
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_MakerTeiseiDNo
                                 W_ItemName = "メーカー【仕入先】訂正元伝票№"
                                 W_ItemSampleData = "999999999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 24
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_OroshiTeiseiDay
                                 W_ItemName = "卸【得意先】訂正元伝票日"
                                 W_ItemSampleData = "9999/99/99"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 25
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_OroshiTeiseiDNo
                                 W_ItemName = "卸【得意先】訂正元伝票№"
                                 W_ItemSampleData = "999999999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 26
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_Tekiyou1
@@ -229,18 +229,18 @@ Partial Module Mdl_SystemMain
                                 ' written. Keep them byte-for-byte if these samples are compared
                                 ' elsewhere.
                                 W_ItemSampleData = "* --------- 摘要1(\CHK0-9) -------- *"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 27
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_Tekiyou2
                                 W_ItemName = "摘要2"
                                 W_ItemSampleData = "* --------- 摘要2(\CHK0-9) -------- *"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 28
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TotalCaseSuu
                                 W_ItemName = "ケース数合計"
                                 W_ItemSampleData = "99999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 ' The paired totals swap positions: case count is 30 and the
                                 ' mixed-packing count is 29, and likewise ball count is 32 and
                                 ' mixed odd count is 31. The mixed-packing count is always shown
@@ -249,57 +249,57 @@ Partial Module Mdl_SystemMain
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TotalNiawaseCaseSuu
                                 W_ItemName = "荷合包装合計数"
                                 W_ItemSampleData = "99999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 29
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TotalBallSuu
                                 W_ItemName = "ボール数合計"
                                 W_ItemSampleData = "99999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 32
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TotalNiawaseBallSuu
                                 W_ItemName = "荷合端数合計"
                                 W_ItemSampleData = "99999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 31
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TotalBaraSuu
                                 W_ItemName = "バラ総数合計"
                                 W_ItemSampleData = "9999999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 33
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TotalKin
                                 W_ItemName = "税別金額合計"
                                 W_ItemSampleData = "999999999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 34
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TotalTeiseiKin
                                 W_ItemName = "訂正税別金額合計"
                                 W_ItemSampleData = "999999999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 35
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TotalBakiaKin
                                 W_ItemName = "正味金額合計"
                                 W_ItemSampleData = "999999999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 36
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TotalBakiaTax
                                 W_ItemName = "消費税額合計"
                                 W_ItemSampleData = "999999999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 37
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TotalTeiseiBakiaKin
                                 W_ItemName = "訂正正味金額合計"
                                 W_ItemSampleData = "999999999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 38
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TotalTeiseiBakiaTax
                                 W_ItemName = "訂正消費税額合計"
                                 W_ItemSampleData = "999999999"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 W_InfoDispIndex = 39
 
                             ' The billing date is a footer field but takes position 7, between the
@@ -307,7 +307,7 @@ Partial Module Mdl_SystemMain
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_SeikyuDay
                                 W_ItemName = "請求日"
                                 W_ItemSampleData = "9999/99/99"
-                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                W_HeaderItem = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 w_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 W_InfoDispIndex = 7
 
@@ -427,7 +427,7 @@ Partial Module Mdl_SystemMain
 
                     ' Line-item positions are numbered separately from header positions and start
                     ' again at 0. They cover 0 to 40, each exactly once.
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                         ' The rebased index is matched against the line-item field enum, so the
                         ' header and line-item enums must each start at field 0.
                         Select Case CType(W_ItemIndex, CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex)
@@ -625,7 +625,7 @@ Partial Module Mdl_SystemMain
                 If ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(W_GroupIndex) Is Nothing Then
                     ' An existing item object is reused and only the fields set below are
                     ' overwritten, so any other state it holds survives a second call.
-                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(W_GroupIndex) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item()
+                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(W_GroupIndex) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item()
                 End If
 
                 With ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(W_GroupIndex)

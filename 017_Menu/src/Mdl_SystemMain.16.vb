@@ -11,7 +11,7 @@ Partial Module Mdl_SystemMain
             ' D_Gyousai picks this slip kind for the field counts below. The Gyousai TextIndex
             ' enums in the loop must describe the same layout, or positions will not match their
             ' cases.
-            Dim DenpyoHeaderKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
+            Dim DenpyoHeaderKind As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
             Dim UriageDenpyoTable_No As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
             Dim UriageMeisaiTable_No As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
 
@@ -37,11 +37,11 @@ Partial Module Mdl_SystemMain
             Dim SamleDataWk As String = Nothing
             Dim NameWk As String = Nothing
             Dim DataCheckStyle As Boolean = False
-            Dim CtrlStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
+            Dim CtrlStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
             ' One running counter per control style, indexed by the CtrlStyle enum value. The enum
             ' must therefore stay within 0 to 4. The elements start as Nothing.
             Dim CtrlIndexCnt(4) As Object
-            Dim HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
+            Dim HeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
             Dim DispStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
 
             For setCnt = 0 To SetMaxCnt - 1
@@ -64,7 +64,7 @@ Partial Module Mdl_SystemMain
 
                     ' Default section for this branch. Only the footer cases below change it to
                     ' Style_Footer.
-                    HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                    HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
 
                     Select Case IDcnt
                         Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex.Txt_JisyaDenpyouNo
@@ -191,37 +191,37 @@ Partial Module Mdl_SystemMain
                             SamleDataWk = "* ------------- 摘要 -------------- *"
                             ' Footer fields share one numbering with the header fields. 摘要
                             ' continues at 24, and 請求日 takes 7.
-                            HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                            HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                             NameCntWk = 24
 
                         Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex.Txt_TotalCaseSuu
                             NameWk = "合計ケース数"
                             SamleDataWk = "99999"
-                            HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                            HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                             NameCntWk = 25
 
                         Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex.Txt_TotalSuu
                             NameWk = "合計数量"
                             SamleDataWk = "9999999"
-                            HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                            HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                             NameCntWk = 26
 
                         Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex.Txt_TotalNouhinSuu
                             NameWk = "合計納品数量"
                             SamleDataWk = "9999999"
-                            HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                            HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                             NameCntWk = 27
 
                         Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex.Txt_TotalKin
                             NameWk = "合計金額"
                             SamleDataWk = "999999999999"
-                            HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                            HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                             NameCntWk = 28
 
                         Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex.Txt_SeikyuDay
                             NameWk = "請求日"
                             SamleDataWk = "9999/99/99"
-                            HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                            HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 7
 
@@ -281,7 +281,7 @@ Partial Module Mdl_SystemMain
 #Region "明細のアイテムを読み込む"
                 Else
 
-                    HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                    HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
 
                     ' Rebases the position so that the first line field is 0. In the example,
                     ' setCnt 39 gives IDcnt 0 and setCnt 58 gives 19.
@@ -399,7 +399,7 @@ Partial Module Mdl_SystemMain
                 ' The list must already have at least SetMaxCnt slots. Only empty slots get a new
                 ' item; existing objects are kept and overwritten below.
                 If ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ListCnt) Is Nothing Then
-                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ListCnt) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ListCnt) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                 End If
 
                 With ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ListCnt)

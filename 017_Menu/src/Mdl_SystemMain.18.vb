@@ -51,15 +51,15 @@ Partial Module Mdl_SystemMain
             Dim CtrlIndex() As Object = New Object(4) {}
             Dim HeaderStyle As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE =
                 NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
-            Dim DispStyle As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE =
-                NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
+            Dim DispStyle As NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE =
+                NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
 
             While LC < Count  '//全ての項目を定義
                 ' Only DispStyle and DataCheck are reset for each item. Name, SampleData and
                 ' ItemIndex keep the previous item's values. So a case that sets no SampleData, as
                 ' most hidden items do, stores the sample of the item before it, and a FromID with
                 ' no matching case repeats the previous item's name and index.
-                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
+                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 DataCheck = False
 
                 '/////////////////////////////////////////////////////////////////////////////////////////////////
@@ -85,7 +85,7 @@ Partial Module Mdl_SystemMain
                         Select Case CType(FromID, NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex)
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_JisyaDenpyouNo
                                 Name = "自社伝票№"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 0
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_CustomerLinkNo
                                 Name = "得意先№"
@@ -97,7 +97,7 @@ Partial Module Mdl_SystemMain
                                 ItemIndex = 2
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_DenpyouSubKind
                                 Name = "伝票種類"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 3
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_AitesakiDenpyouNo
                                 Name = "伝票番号"
@@ -149,7 +149,7 @@ Partial Module Mdl_SystemMain
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_SeikyuDay
                                 Name = "請求日"
                                 SampleData = "9999/99/99"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 ' ItemIndex 6 fills the gap between 年月日 (5) and お得意先 (7) even
                                 ' though this item is stored as a footer. Header ItemIndex values
@@ -157,50 +157,50 @@ Partial Module Mdl_SystemMain
                                 ItemIndex = 6
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_TaxGenkaKin1
                                 Name = "原価又は訂正原価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 15
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_TaxGenkaKin2
                                 Name = "原価又は訂正原価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 16
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_TaxGenkaKin3
                                 Name = "原価又は訂正原価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 17
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_TaxBaikaKin1
                                 Name = "売価金額又は訂正売価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 18
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_TaxBaikaKin2
                                 Name = "売価金額又は訂正売価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 19
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_TaxBaikaKin3
                                 Name = "売価金額又は訂正売価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 20
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_DenpyouPrint
                                 Name = "発行フラグ"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 21
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_DenpyouWriteStyle
                                 Name = "伝票の書き込みスタイル"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 22
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_MeisaiID
                                 Name = "明細ID"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 23
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_DataInputLastDay
                                 Name = "更新日"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 24
                         End Select
                     Case NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                         Select Case CType(FromID, NSDSystemTableWrite.NSD_Uriage_Meisai_TypeC_Info_TextIndex)
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeC_Info_TextIndex.Txt_DAtamagaki_LinkNo
                                 Name = "伝票ID"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 0
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeC_Info_TextIndex.Txt_GyouNo
                                 Name = "行番号"
@@ -244,35 +244,35 @@ Partial Module Mdl_SystemMain
                                 ItemIndex = 10
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeC_Info_TextIndex.Txt_TaxGenkaKin1
                                 Name = "原価又は訂正原価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 11
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeC_Info_TextIndex.Txt_TaxGenkaKin2
                                 Name = "原価又は訂正原価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 12
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeC_Info_TextIndex.Txt_TaxGenkaKin3
                                 Name = "原価又は訂正原価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 13
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeC_Info_TextIndex.Txt_TaxBaikaKin1
                                 Name = "売価金額又は訂正売価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 14
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeC_Info_TextIndex.Txt_TaxBaikaKin2
                                 Name = "売価金額又は訂正売価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 15
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeC_Info_TextIndex.Txt_TaxBaikaKin3
                                 Name = "売価金額又は訂正売価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 16
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeC_Info_TextIndex.Txt_Memo
                                 Name = "メモ"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 17
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeC_Info_TextIndex.Txt_DataInputLastDay
                                 Name = "更新日"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 ItemIndex = 18
                         End Select
                 End Select

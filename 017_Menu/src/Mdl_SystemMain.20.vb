@@ -67,12 +67,12 @@ Partial Module Mdl_SystemMain
             Dim CtrlStyle As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
             Dim CtrlStyleCount(4) As Object
             Dim HeaderStyle As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
-            Dim DispStyle As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
+            Dim DispStyle As NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
 
             For Cnt = 0 To DI_Item_Count - 1
                 '項目データ毎の初期化(DI = DataInfoの略)
 
-                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
+                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 ' Only DispStyle and DefaultCheck return to their defaults for each item.
                 ' NameData, DefalutData and IdNo carry over, so a Case that leaves one unset keeps
                 ' the previous item's value, and an index with no matching Case takes all three
@@ -107,7 +107,7 @@ Partial Module Mdl_SystemMain
                         Select Case CType(Mno, NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex)
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_JisyaDenpyouNo 'HEADヘッダーの10番目
                                 NameData = "自社伝票№"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 0
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_CustomerLinkNo
                                 '得意先№
@@ -218,33 +218,33 @@ Partial Module Mdl_SystemMain
                                 DefalutData = "9999/99/99"
                                 ' The request day is both hidden completely and moved to the
                                 ' footer.
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IdNo = 6
 
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_TaxGenkaKin1
                                 NameData = "原価又は訂正原価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 23
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_TaxGenkaKin2
                                 NameData = "原価又は訂正原価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 24
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_TaxGenkaKin3
                                 NameData = "原価又は訂正原価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 25
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_TaxBaikaKin1
                                 NameData = "売価金額又は訂正売価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 26
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_TaxBaikaKin2
                                 NameData = "売価金額又は訂正売価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 27
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_TaxBaikaKin3
                                 NameData = "売価金額又は訂正売価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 28
 
                                 '当面EとCだけで終わらせる
@@ -252,23 +252,23 @@ Partial Module Mdl_SystemMain
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_DenpyouPrint
                                 '伝票書き込み件数(2個目の行に数字が入っているので)
                                 NameData = "発行フラグ"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 29
 
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_DenpyouWriteStyle
                                 '伝票の書き込みスタイル
                                 NameData = "伝票の書き込みスタイル"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 30
 
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_MeisaiID
                                 NameData = "明細ID"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 31
 
                             Case NSDSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_DataInputLastDay
                                 NameData = "更新日"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 32   '仮置き
 
                         End Select
@@ -278,7 +278,7 @@ Partial Module Mdl_SystemMain
                         Select Case CType(Mno, NSDSystemTableWrite.NSD_Uriage_Meisai_TypeE_Info_TextIndex)
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeE_Info_TextIndex.Txt_DAtamagaki_LinkNo
                                 NameData = "伝票ID"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 0
 
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeE_Info_TextIndex.Txt_GyouNo
@@ -332,36 +332,36 @@ Partial Module Mdl_SystemMain
                                 IdNo = 11
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeE_Info_TextIndex.Txt_TaxGenkaKin1
                                 NameData = "原価又は訂正原価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 12
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeE_Info_TextIndex.Txt_TaxGenkaKin2
                                 NameData = "原価又は訂正原価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 13
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeE_Info_TextIndex.Txt_TaxGenkaKin3
                                 NameData = "原価又は訂正原価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 14
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeE_Info_TextIndex.Txt_TaxBaikaKin1
                                 NameData = "売価金額又は訂正売価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 15
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeE_Info_TextIndex.Txt_TaxBaikaKin2
                                 NameData = "売価金額又は訂正売価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 16
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeE_Info_TextIndex.Txt_TaxBaikaKin3
                                 NameData = "売価金額又は訂正売価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 17
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeE_Info_TextIndex.Txt_Memo
                                 NameData = "メモ"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 18
 
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_TypeE_Info_TextIndex.Txt_DataInputLastDay
                                 NameData = "更新日"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 IdNo = 19
 
                         End Select

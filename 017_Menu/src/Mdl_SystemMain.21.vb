@@ -30,7 +30,7 @@ Partial Module Mdl_SystemMain
             Const CYRIBEX_MAX_INDEX_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount
             Const CYRIBEX_MAX_HEADER_FOOTER_INDEX_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal
 
-            Const CYRIBEX_DENPYOU_KIND_HEADER = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Sports
+            Const CYRIBEX_DENPYOU_KIND_HEADER = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports
 
             ' The total item count is header + detail × rows + extra fields. For example, 30 + 20
             ' * 5 + 10 = 140.
@@ -80,13 +80,13 @@ Partial Module Mdl_SystemMain
     '
     '   備考　：
     ' ******************************************************************************
-    Public Sub Init_SetAutoCalcInfo_Sports( ByRef ClsRef_CSV_FileInfo As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_CSV_FileInfo, _
+    Public Sub Init_SetAutoCalcInfo_Sports( ByRef ClsRef_CSV_FileInfo As CYRIBEX_Denpyou_CSV_Info.NSD_CSV_FileInfo, _
                                      ByVal IntVal_CalcSet As CYRIBEX_AutoCalc_SettingInfo )
         ' An exception here stops the loop part way, so later items get no auto-calc settings and
         ' the source indexes are not re-set.
         Try
             '伝票種類
-            Const CYRIBEX_DENPYOU_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Sports
+            Const CYRIBEX_DENPYOU_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports
             ' This must stay the same as the kind used in Init_Sports_ReadData_Info, so both
             ' methods compute the same field counts.
             Const CYRIBEX_DENPYOU_KIND_8 As Integer = 8
@@ -139,7 +139,7 @@ Partial Module Mdl_SystemMain
                 If ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList( ItemCount ) Is Nothing Then
                     ' Empty slots are filled here so that the With block below can always assign
                     ' to them.
-                    ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList( ItemCount ) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                    ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList( ItemCount ) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                 End If
                 Dim IntVal_Table As Integer = 0
                 Dim IntVal_Gyou As Integer = 0
@@ -218,7 +218,7 @@ Partial Module Mdl_SystemMain
                                         'Menu.CYRIBEX_D_DDI_ITEM_FormulaNoを参考
                                         If IntVal_ItemCount <> (.Int_AutoCalcItemIndex.Length - 1) Then
                                             '最後以外 => +(加算)
-                                            .Int_AutoCalcItemFormulaNo(IntVal_ItemCount) = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Plus
+                                            .Int_AutoCalcItemFormulaNo(IntVal_ItemCount) = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Plus
                                         End If
 
                                         ' Item n of row r sits at START_INDEX + r * MEISAI_MAXCNT
@@ -256,7 +256,7 @@ Partial Module Mdl_SystemMain
                                     ' detail offsets.
                                     Dim IntVal_Index As Integer = 18
                                     .Int_AutoCalcItemIndex(0) = IntVal_Index
-                                    .Int_AutoCalcItemFormulaNo(0) = Menu.CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Plus
+                                    .Int_AutoCalcItemFormulaNo(0) = Menu.NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Plus
 
                                     '自動計算項目の情報を設定する
 
@@ -293,15 +293,15 @@ Partial Module Mdl_SystemMain
                                     ' 12 of this same row, so every row adds up its own four
                                     ' fields. Only the first three entries set an operator.
                                     .Int_AutoCalcItemIndex(0) = IntVal_Index + (CYRIBEX_DIL_TABLE_MEISAI_START_INDEX + ((IntVal_Gyou) * CYRIBEX_DIL_TABLE_MEISAI_MAXCNT) - 1)
-                                    .Int_AutoCalcItemFormulaNo(0) = Menu.CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Plus '計算式：加算
+                                    .Int_AutoCalcItemFormulaNo(0) = Menu.NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Plus '計算式：加算
                                     '休憩時間２
                                     IntVal_Index = 8
                                     .Int_AutoCalcItemIndex(1) = IntVal_Index + (CYRIBEX_DIL_TABLE_MEISAI_START_INDEX + ((IntVal_Gyou) * CYRIBEX_DIL_TABLE_MEISAI_MAXCNT) - 1)
-                                    .Int_AutoCalcItemFormulaNo(1) = Menu.CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Plus '計算式：加算
+                                    .Int_AutoCalcItemFormulaNo(1) = Menu.NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Plus '計算式：加算
                                     '作業時間１
                                     IntVal_Index = 10
                                     .Int_AutoCalcItemIndex(2) = IntVal_Index + (CYRIBEX_DIL_TABLE_MEISAI_START_INDEX + ((IntVal_Gyou) * CYRIBEX_DIL_TABLE_MEISAI_MAXCNT) - 1)
-                                    .Int_AutoCalcItemFormulaNo(2) = Menu.CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Plus '計算式：加算
+                                    .Int_AutoCalcItemFormulaNo(2) = Menu.NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Plus '計算式：加算
                                     '作業時間２
                                     IntVal_Index = 12
                                     .Int_AutoCalcItemIndex(3) = IntVal_Index + (CYRIBEX_DIL_TABLE_MEISAI_START_INDEX + ((IntVal_Gyou) * CYRIBEX_DIL_TABLE_MEISAI_MAXCNT) - 1)
@@ -329,7 +329,7 @@ Partial Module Mdl_SystemMain
                                     ' Item 13 of this row is multiplied by item 17 of the same
                                     ' row. The second entry sets no operator.
                                     .Int_AutoCalcItemIndex(0) = IntVal_Index + (CYRIBEX_DIL_TABLE_MEISAI_START_INDEX + ((IntVal_Gyou) * CYRIBEX_DIL_TABLE_MEISAI_MAXCNT) - 1)
-                                    .Int_AutoCalcItemFormulaNo(0) = Menu.CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Multiplication
+                                    .Int_AutoCalcItemFormulaNo(0) = Menu.NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Multiplication
 
                                     '消費税金額
                                     IntVal_Index = 17
@@ -365,7 +365,7 @@ Partial Module Mdl_SystemMain
     ' 
     '   備考　：
     ' ******************************************************************************
-    Public Sub Init_ReadDataInfo_Sports( ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo )
+    Public Sub Init_ReadDataInfo_Sports( ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo )
         ' This forwards the read-file info held by the kind control object.
         Init_ReadDataInfo_Sports( ClsRef_DKind.Cls_Read_FileInfo )
     End Sub

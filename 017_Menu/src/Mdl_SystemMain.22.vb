@@ -41,13 +41,13 @@ Partial Module Mdl_SystemMain
             ' Control style values must therefore stay within 0 to 4.
             Dim CtrlStyle As Object() = New Object(4) {}
             Dim hoge_Header_Style As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
-            Dim DispStyle As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
+            Dim DispStyle As NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
             While Int_LoopCnt < Int_ItemCount
                 ' DispStyle is reset on every pass, so only the fields that set
                 ' Style_NotDispPerfect themselves are marked that way. IsDataCheck is reset to
                 ' False and nothing in this method sets it, so every item is stored with DataCheck
                 ' False.
-                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
+                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 IsDataCheck = False
                 ' Header positions run from 0 up to and including Int_Uriage_Denpyou_ColCount.
                 ' Every later position belongs to the line-item table.
@@ -69,7 +69,7 @@ Partial Module Mdl_SystemMain
                                 Str_Name = "自社伝票№"
                                 ' Fields marked Style_NotDispPerfect are still written to the list
                                 ' with a name and a slot, the same as displayed fields.
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 0
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_CustomerLinkNo
                                 Str_Name = "得意先№"
@@ -167,7 +167,7 @@ Partial Module Mdl_SystemMain
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_SeikyuDay
                                 Str_Name = "請求日"
                                 Str_SampleStr = "9999/99/99"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 ' HeaderStyleCtrlIndex is the position in the layout, not the
                                 ' field index. 請求日 takes slot 6, between 年月日 (5) and お得意先 (7),
@@ -176,43 +176,43 @@ Partial Module Mdl_SystemMain
                                 Int_HeaderIndex = 6
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_TaxGenkaKin1
                                 Str_Name = "原価又は訂正原価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 22
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_TaxGenkaKin2
                                 Str_Name = "原価又は訂正原価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 23
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_TaxGenkaKin3
                                 Str_Name = "原価又は訂正原価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 24
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_TaxBaikaKin1
                                 Str_Name = "売価金額又は訂正売価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 25
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_TaxBaikaKin2
                                 Str_Name = "売価金額又は訂正売価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 26
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_TaxBaikaKin3
                                 Str_Name = "売価金額又は訂正売価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 27
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_DenpyouPrint
                                 Str_Name = "発行フラグ"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 28
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_DenpyouWriteStyle
                                 Str_Name = "伝票の書き込みスタイル"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 29
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_MeisaiID
                                 Str_Name = "明細ID"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 30
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_DataInputLastDay
                                 Str_Name = "更新日"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 31
                         End Select
 
@@ -220,7 +220,7 @@ Partial Module Mdl_SystemMain
                         Select Case Int_FieldIndex
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_DAtamagaki_LinkNo
                                 Str_Name = "伝票ID"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 0
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_GyouNo
                                 Str_Name = "行番号"
@@ -302,35 +302,35 @@ Partial Module Mdl_SystemMain
                                 Int_HeaderIndex = 19
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_TaxGenkaKin1
                                 Str_Name = "原価又は訂正原価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 20
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_TaxGenkaKin2
                                 Str_Name = "原価又は訂正原価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 21
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_TaxGenkaKin3
                                 Str_Name = "原価又は訂正原価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 22
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_TaxBaikaKin1
                                 Str_Name = "売価金額又は訂正売価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 23
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_TaxBaikaKin2
                                 Str_Name = "売価金額又は訂正売価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 24
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_TaxBaikaKin3
                                 Str_Name = "売価金額又は訂正売価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 25
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_Memo
                                 Str_Name = "メモ"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 26
                             Case NSDSystemTableWrite.NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_DataInputLastDay
                                 Str_Name = "更新日"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_HeaderIndex = 27
                         End Select
 

@@ -17,7 +17,7 @@ Partial Module Mdl_SystemMain
 
             '------------------------------------------------------------------------------------------------------------------------
 
-            Dim ConstVal_HeaderType As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
+            Dim ConstVal_HeaderType As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
             Dim ConstVal_TableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
             Dim ConstVal_MeisaiTableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
 
@@ -53,9 +53,9 @@ Partial Module Mdl_SystemMain
             Dim StrVal_ItemLength As String = Nothing
             Dim StrVal_HeaderText As String = Nothing
             Dim Bln_DispDirFlag As Boolean
-            Dim Cst_CtrlStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE
+            Dim Cst_CtrlStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE
             Dim IntArray_CtrlIDNo() As Object
-            Dim Cst_HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE
+            Dim Cst_HeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE
             Dim Cst_DispStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE
 
             ' This starts at -1 and is incremented before use, so the first entry lands in slot 0
@@ -63,12 +63,12 @@ Partial Module Mdl_SystemMain
             IntVal_HeaderTextIndex = -1
             IntVal_TextIndexFormulaNo = -1
 
-            Cst_CtrlStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
+            Cst_CtrlStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
             ' This holds one running counter per control style, indexed by the enum value, so the
             ' style values must lie within 0 to 4. Elements start as Nothing.
             ReDim IntArray_CtrlIDNo(4)
 
-            Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
+            Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
             Cst_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
 
             Do While (IntVal_Counter < IntVal_DataItemSuu)
@@ -86,7 +86,7 @@ Partial Module Mdl_SystemMain
                     ' field is at counter n + 1.
                     Case 0 To ConstVal_HeaderFooterCount '----- ヘッダー、フッター項目
                         IntVal_DispDirItemNo = IntVal_Counter
-                        Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                        Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
 
                     ' Detail numbering restarts at 0. With ConstVal_HeaderFooterCount 47, counter
                     ' 48 becomes detail field 0 and counter 77 becomes detail field 29.
@@ -95,7 +95,7 @@ Partial Module Mdl_SystemMain
                         '差数し引き
                         '(for文のために0始まり設計であるという事で、1つ後に処理する)
                         IntVal_DispDirItemNo = IntVal_Counter - (ConstVal_HeaderFooterCount + 1)
-                        Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                        Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
 
                 End Select
 
@@ -107,7 +107,7 @@ Partial Module Mdl_SystemMain
                     ' The first Select only ever yields Style_Header or Style_Meisai, so
                     ' Style_Footer never arrives here from it. Footer status is assigned per field
                     ' inside this branch.
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header, CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer  'ヘッダー、フッター項目
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header, CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer  'ヘッダー、フッター項目
 
                         ' The formula numbers assigned below are positions of their own and do not
                         ' follow the field order. For example, 伝票区分 gets 12 while 発注日 gets 5.
@@ -237,92 +237,92 @@ Partial Module Mdl_SystemMain
                                 ' even though they come from the header/footer table. The tax,
                                 ' print flag, write style, detail ID and update date fields keep
                                 ' Style_Header, which the first Select sets on every pass.
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 31
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_Field_G
                                 StrVal_HeaderText = "G欄"
                                 StrVal_ItemLength = "*-----G-----*"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 32
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_Field_H
                                 StrVal_HeaderText = "H欄"
                                 StrVal_ItemLength = "*---H---*"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 34
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_Field_I
                                 StrVal_HeaderText = "I欄"
                                 StrVal_ItemLength = "*I*"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 35
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_Field_J
                                 StrVal_HeaderText = "J欄"
                                 StrVal_ItemLength = "*J*"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 36
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_Field_K
                                 StrVal_HeaderText = "K欄"
                                 StrVal_ItemLength = "*K*"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 33
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_Field_L
                                 StrVal_HeaderText = "L欄"
                                 StrVal_ItemLength = "*--------L--------*"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 37
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_TotalCaseSuu
                                 StrVal_HeaderText = "ケース数量合計"
                                 StrVal_ItemLength = "999"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 20
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_TotalSuu
                                 StrVal_HeaderText = "数量合計"
                                 StrVal_ItemLength = "999999"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 19
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_TotalTeiseiSuu
                                 StrVal_HeaderText = "訂正後数量合計欄"
                                 StrVal_ItemLength = "999999"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 23
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_TotalGenka
                                 StrVal_HeaderText = "原価金額合計"
                                 StrVal_ItemLength = "999999999"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 21
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_TotalTeiseiGenka
                                 StrVal_HeaderText = "訂正後原価金額合計"
                                 StrVal_ItemLength = "999999999"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 24
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_TotalSellPrice
                                 StrVal_HeaderText = "売価金額合計"
                                 StrVal_ItemLength = "999999999"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 22
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_TotalTeiseiSellPrice
                                 StrVal_HeaderText = "訂正後売価金額合計"
                                 StrVal_ItemLength = "999999999"
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 25
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_SeikyuDay
                                 StrVal_HeaderText = "請求日"
                                 StrVal_ItemLength = "9999/99/99"
                                 Cst_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
-                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Cst_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 IntVal_TextIndexFormulaNo = 7
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex.Txt_TaxGenkaKin1
@@ -379,7 +379,7 @@ Partial Module Mdl_SystemMain
 
                     ' Detail formula numbers run 0 to 29 and overlap the header/footer numbers 0
                     ' to 47. A formula number identifies a field only together with HeaderStyle.
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai '明細項目
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai '明細項目
 
                         Select Case IntVal_DispDirItemNo
 
@@ -545,7 +545,7 @@ Partial Module Mdl_SystemMain
                 ' beyond it raises an exception that the Catch swallows. An existing entry is
                 ' reused, so fields not assigned below, such as its auto-calc settings, are kept.
                 If (ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(IntVal_HeaderTextIndex) Is Nothing) Then
-                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(IntVal_HeaderTextIndex) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(IntVal_HeaderTextIndex) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                 End If
 
                 With ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(IntVal_HeaderTextIndex)
@@ -586,7 +586,7 @@ Partial Module Mdl_SystemMain
     ''' 読込データの管理情報内のアイテム数リスト要素に、使用される自動計算用バッファを指定する
     ''' </summary>
     ''' <param name="ClsRef_Item">当該読込データアイテム情報が格納されているクラスの参照</param>
-    Private Sub CreateAutoCalcBuff(ByRef ClsRef_Item As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item, ByVal IntVal_DimSize As Integer)
+    Private Sub CreateAutoCalcBuff(ByRef ClsRef_Item As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item, ByVal IntVal_DimSize As Integer)
 
         ' ReDim x(n) gives n + 1 elements, so IntVal_DimSize is the highest index, not a count; 2
         ' yields indexes 0 to 2. ReDim without Preserve discards any values already held, so this
@@ -621,7 +621,7 @@ Partial Module Mdl_SystemMain
     ''' <summary>
     ''' 自動計算用 定義されている自動計算キー内に含まれる計算要素内容から、ソース項目No配列の追記を行う。
     ''' </summary>
-    Private Sub Init_SetAutoCalcSourceIndex(ByRef ClsRef_DataChangeInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DataChangeInfo)
+    Private Sub Init_SetAutoCalcSourceIndex(ByRef ClsRef_DataChangeInfo As CYRIBEX_DenpyoDataInfo.NSD_DDI_DataChangeInfo)
 
         ' Int_AutoCalcSourceIndexNo is never cleared before appending, so running this pass twice
         ' on the same list records every link twice. Any exception ends the pass with only the

@@ -15,46 +15,46 @@ Partial Module Mdl_SystemMain
     '            IntVal_Kind           :伝票種別
     '************************************************************************************************
     Public Sub Init_SetAutoCalcInfo_MeisaiIndex( _
-                  ByRef ClsRef_CSV_FileInfo As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_CSV_FileInfo, _
-                  ByVal IntVal_Kind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND _
+                  ByRef ClsRef_CSV_FileInfo As CYRIBEX_Denpyou_CSV_Info.NSD_CSV_FileInfo, _
+                  ByVal IntVal_Kind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND _
                     )
 
         ' Any exception ends set-up silently. Fields already assigned keep their values and the
         ' caller gets no error.
         Try
 
-            Dim D_KIND As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten01
+            Dim D_KIND As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01
             Dim INT_PAPER_MAX_COUNT As Integer = 1
 
             ' A kind not listed keeps the defaults set above: header kind D_Hyakaten01 and paper
             ' count 1.
             Select Case IntVal_Kind
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Hyakaten_01
-                    D_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten01
+                Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Hyakaten_01
+                    D_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01
                     INT_PAPER_MAX_COUNT = 1
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Hyakaten_02
-                    D_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten02
+                Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Hyakaten_02
+                    D_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02
                     INT_PAPER_MAX_COUNT = 2
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Kagu
-                    D_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kagu
+                Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Kagu
+                    D_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu
                     INT_PAPER_MAX_COUNT = 3
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Kashi
-                    D_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kashi
+                Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Kashi
+                    D_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi
                     INT_PAPER_MAX_COUNT = 4
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Gyousai
-                    D_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Gyousai
+                Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Gyousai
+                    D_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai
                     INT_PAPER_MAX_COUNT = 5
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Type_C
-                    D_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_C
+                Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Type_C
+                    D_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C
                     INT_PAPER_MAX_COUNT = 6
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Type_E
-                    D_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_E
+                Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Type_E
+                    D_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E
                     INT_PAPER_MAX_COUNT = 7
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Sports
-                    D_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Sports
+                Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Sports
+                    D_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports
                     INT_PAPER_MAX_COUNT = 8
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Turnaround
-                    D_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Turnaround
+                Case CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Turnaround
+                    D_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround
                     INT_PAPER_MAX_COUNT = 9
             End Select
 
@@ -106,7 +106,7 @@ Partial Module Mdl_SystemMain
                 ' Empty slots are filled before the range test. After the loop every slot is
                 ' non-null, including those beyond the detail range.
                 If ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(xx) Is Nothing Then
-                    ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(xx) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                    ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(xx) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
 
                 End If
                 Dim int_layoutindex As Integer = 0
@@ -154,7 +154,7 @@ Partial Module Mdl_SystemMain
     '
     '引数      :  ByRef ClsRef_DKind　   : 伝票種別制御情報
     '=========================================================================================
-    Private Sub Init_DenpyouKind(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+    Private Sub Init_DenpyouKind(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
 
         Try
 
@@ -183,7 +183,7 @@ Partial Module Mdl_SystemMain
     '
     '引数      :  ByRef ClsRef_DKind　   : 伝票種別制御情報
     '=========================================================================================
-    Public Sub Write_DenpyouKindInfo(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+    Public Sub Write_DenpyouKindInfo(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
 
         Try
 
@@ -258,10 +258,10 @@ Partial Module Mdl_SystemMain
 
             End If
 
-            ClsRef_DRDInfo.Cls_Csv_Info = New CYRIBEX_Denpyou_CSV_Info.CYRIBEX_CSV_FileInfo
-            ClsRef_DRDInfo.Cls_Csv_Info.Int_DataStructure = CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_OneLineOneData
+            ClsRef_DRDInfo.Cls_Csv_Info = New CYRIBEX_Denpyou_CSV_Info.NSD_CSV_FileInfo
+            ClsRef_DRDInfo.Cls_Csv_Info.Int_DataStructure = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_DATA_STRUCTURE_STYLE.STYLE_OneLineOneData
 
-            ClsRef_DRDInfo.Cls_Csv_Info.Cls_DataChangeInfo = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DataChangeInfo
+            ClsRef_DRDInfo.Cls_Csv_Info.Cls_DataChangeInfo = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DataChangeInfo
             ' A max index of -1 gives a zero-length list. Slots are left Nothing here;
             ' Init_SetAutoCalcInfo_MeisaiIndex fills them.
             ReDim ClsRef_DRDInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(IntVal_ItemMaxIndex)
@@ -292,31 +292,31 @@ Partial Module Mdl_SystemMain
                 ' The style number is matched against the sales header kinds. For any other
                 ' number, Int_CustomerStyle is not set here.
                 Select Case IntVal_DStyleNo
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
+                    Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
                         .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_Hyakaten1Info
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten02
+                    Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten02
                         .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_Hyakaten02Info
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
+                    Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
                         .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_KaguInfo
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
+                    Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
                         .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_KashiInfo
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
+                    Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
                         .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_GyousaiInfo
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Type_C
+                    Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_C
                         .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_TypeCInfo
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Type_E
+                    Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_E
                         .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_TypeEInfo
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Sports
+                    Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Sports
                         .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_SportsInfo
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
+                    Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
                         .Int_CustomerStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_TurnaroundInfo
 
                     Case Else

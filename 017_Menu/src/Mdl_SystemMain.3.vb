@@ -397,7 +397,7 @@ Partial Module Mdl_SystemMain
     ''' is dropped and leaves whatever was already done in place.
     ''' </summary>
     Public Sub Init_NyukinDenpyou( _
-                                   ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+                                   ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
         Try
             Dim IntDStyle As Integer
             Dim Cls_DenpyoDataInfo As New CYRIBEX_DenpyoDataInfo

@@ -12,14 +12,14 @@ Partial Module Mdl_SystemMain
     ''' <param name="ClsRef_CSV_FileInfo">CSVファイル情報(返値)</param>
     ''' <remarks></remarks>
     '''=========================================================================
-    Public Sub Init_SetAutoCalcInfo_Hyakaten01(ByRef ClsRef_CSV_FileInfo As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_CSV_FileInfo, _
+    Public Sub Init_SetAutoCalcInfo_Hyakaten01(ByRef ClsRef_CSV_FileInfo As CYRIBEX_Denpyou_CSV_Info.NSD_CSV_FileInfo, _
                                             ByVal IntVal_CalcSet As CYRIBEX_AutoCalc_SettingInfo)
         ' Every field of the slip is addressed by one flat index: header first, then
         ' MaxMeisaiCount line rows of MeisaiItemCount fields each, then footer. Each rule below
         ' stores the flat indexes of the fields it reads.
         Try
             Dim intLoopCount_01 As Integer
-            Dim Kind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten01
+            Dim Kind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01
             Dim TableNo As CYRIBEXSystemTable.TableNo
             Dim BikouTableNo As CYRIBEXSystemTable.TableNo
             Dim ShouhinTableNo As CYRIBEXSystemTable.TableNo
@@ -63,7 +63,7 @@ Partial Module Mdl_SystemMain
             ' new item, so every field can carry rules.
             For intLoopCount_01 = 0 To ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList.Length - 1 Step 1
                 If ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(intLoopCount_01) Is Nothing Then
-                    ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(intLoopCount_01) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                    ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(intLoopCount_01) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                 End If
 
                 Dim CalciItemKind As Integer = 0
@@ -139,7 +139,7 @@ Partial Module Mdl_SystemMain
                                     ' each earlier one is joined to the next with Plus.
                                     For intMeisaiIndex = 0 To .Int_AutoCalcItemIndex.Length - 1
                                         If intMeisaiIndex <> .Int_AutoCalcItemIndex.Length - 1 Then
-                                            .Int_AutoCalcItemFormulaNo(intMeisaiIndex) = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Plus
+                                            .Int_AutoCalcItemFormulaNo(intMeisaiIndex) = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Plus
                                         End If
                                         ' Sums column 7 of every line row. The item and the sub
                                         ' item point at the same field.
@@ -169,7 +169,7 @@ Partial Module Mdl_SystemMain
                                     CreateAutoCalcBuff(ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(intLoopCount_01), MaxMeisaiCount - 1)
                                     For intMeisaiIndex = 0 To .Int_AutoCalcItemIndex.Length - 1
                                         If intMeisaiIndex <> .Int_AutoCalcItemIndex.Length - 1 Then
-                                            .Int_AutoCalcItemFormulaNo(intMeisaiIndex) = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Plus
+                                            .Int_AutoCalcItemFormulaNo(intMeisaiIndex) = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Plus
                                         End If
                                         ' The item sums column 6 and the sub item sums column 7 of
                                         ' each row. Headers 28 and 30 use the same pairing, with
@@ -198,7 +198,7 @@ Partial Module Mdl_SystemMain
                                     CreateAutoCalcBuff(ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(intLoopCount_01), MaxMeisaiCount - 1)
                                     For intMeisaiIndex = 0 To .Int_AutoCalcItemIndex.Length - 1
                                         If intMeisaiIndex <> .Int_AutoCalcItemIndex.Length - 1 Then
-                                            .Int_AutoCalcItemFormulaNo(intMeisaiIndex) = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Plus
+                                            .Int_AutoCalcItemFormulaNo(intMeisaiIndex) = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Plus
                                         End If
                                         ' Sums column 11, which is set up under line case 11 as
                                         ' column 7 times column 9 of its own row.
@@ -226,7 +226,7 @@ Partial Module Mdl_SystemMain
                                     CreateAutoCalcBuff(ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(intLoopCount_01), MaxMeisaiCount - 1)
                                     For intMeisaiIndex = 0 To .Int_AutoCalcItemIndex.Length - 1
                                         If intMeisaiIndex <> .Int_AutoCalcItemIndex.Length - 1 Then
-                                            .Int_AutoCalcItemFormulaNo(intMeisaiIndex) = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Plus
+                                            .Int_AutoCalcItemFormulaNo(intMeisaiIndex) = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Plus
                                         End If
                                         ' The item sums column 10 (column 6 times column 9), and
                                         ' the sub item sums column 11 (column 7 times column 9).
@@ -254,7 +254,7 @@ Partial Module Mdl_SystemMain
                                     CreateAutoCalcBuff(ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(intLoopCount_01), MaxMeisaiCount - 1)
                                     For intMeisaiIndex = 0 To .Int_AutoCalcItemIndex.Length - 1
                                         If intMeisaiIndex <> .Int_AutoCalcItemIndex.Length - 1 Then
-                                            .Int_AutoCalcItemFormulaNo(intMeisaiIndex) = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Plus
+                                            .Int_AutoCalcItemFormulaNo(intMeisaiIndex) = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Plus
                                         End If
                                         ' Sums column 15, which is set up under line case 15 as
                                         ' column 7 times column 13 of its own row.
@@ -282,7 +282,7 @@ Partial Module Mdl_SystemMain
                                     CreateAutoCalcBuff(ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(intLoopCount_01), MaxMeisaiCount - 1)
                                     For intMeisaiIndex = 0 To .Int_AutoCalcItemIndex.Length - 1
                                         If intMeisaiIndex <> .Int_AutoCalcItemIndex.Length - 1 Then
-                                            .Int_AutoCalcItemFormulaNo(intMeisaiIndex) = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Plus
+                                            .Int_AutoCalcItemFormulaNo(intMeisaiIndex) = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Plus
                                         End If
                                         ' The item sums column 14 (column 6 times column 13), and
                                         ' the sub item sums column 15 (column 7 times column 13).
@@ -342,7 +342,7 @@ Partial Module Mdl_SystemMain
                                     ' Column 7 times column 9 of the same row. CalciItemGyou keeps
                                     ' both references inside the row being set up.
                                     .Int_AutoCalcItemIndex(0) = intMeisaiItemIndex
-                                    .Int_AutoCalcItemFormulaNo(0) = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Multiplication
+                                    .Int_AutoCalcItemFormulaNo(0) = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Multiplication
 
                                     intMeisaiItemIndex = 9
                                     intMeisaiItemIndex += HeaderEndIndex + CalciItemGyou * MeisaiItemCount - 1
@@ -369,7 +369,7 @@ Partial Module Mdl_SystemMain
                                     intMeisaiItemIndex = 6
                                     intMeisaiItemIndex += HeaderEndIndex + CalciItemGyou * MeisaiItemCount - 1
                                     .Int_AutoCalcItemIndex(0) = intMeisaiItemIndex
-                                    .Int_AutoCalcItemFormulaNo(0) = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Multiplication
+                                    .Int_AutoCalcItemFormulaNo(0) = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Multiplication
 
                                     intMeisaiItemIndex = 9
                                     intMeisaiItemIndex += HeaderEndIndex + CalciItemGyou * MeisaiItemCount - 1
@@ -392,7 +392,7 @@ Partial Module Mdl_SystemMain
                                     intMeisaiItemIndex = 7
                                     intMeisaiItemIndex += HeaderEndIndex + CalciItemGyou * MeisaiItemCount - 1
                                     .Int_AutoCalcItemIndex(0) = intMeisaiItemIndex
-                                    .Int_AutoCalcItemFormulaNo(0) = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Multiplication
+                                    .Int_AutoCalcItemFormulaNo(0) = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Multiplication
 
                                     intMeisaiItemIndex = 13
                                     intMeisaiItemIndex += HeaderEndIndex + CalciItemGyou * MeisaiItemCount - 1
@@ -417,7 +417,7 @@ Partial Module Mdl_SystemMain
                                     intMeisaiItemIndex = 6
                                     intMeisaiItemIndex += HeaderEndIndex + CalciItemGyou * MeisaiItemCount - 1
                                     .Int_AutoCalcItemIndex(0) = intMeisaiItemIndex
-                                    .Int_AutoCalcItemFormulaNo(0) = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_FormulaNo.Formula_Multiplication
+                                    .Int_AutoCalcItemFormulaNo(0) = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Multiplication
 
                                     intMeisaiItemIndex = 13
                                     intMeisaiItemIndex += HeaderEndIndex + CalciItemGyou * MeisaiItemCount - 1
@@ -456,7 +456,7 @@ Partial Module Mdl_SystemMain
     ''' <param name="ClsRef_DKind">伝票種類情報</param>
     ''' <remarks></remarks>
     '''=========================================================================
-    Public Sub Init_ReadDataInfo_Hyakaten01(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+    Public Sub Init_ReadDataInfo_Hyakaten01(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
 
         ' Forwards only the read-file info of this slip kind.
         Init_ReadDataInfo_Hyakaten01(ClsRef_DKind.Cls_Read_FileInfo)

@@ -15,7 +15,7 @@ Partial Module Mdl_SystemMain
         Try
             ' The same format value selects the field counts for both the header table and the
             ' line-item table.
-            Dim Enum_Struct_Header As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
+            Dim Enum_Struct_Header As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
 
             'ヘッダテーブル・明細テーブル情報取得
             Dim Enum_Table_Uriage_Header As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
@@ -44,14 +44,14 @@ Partial Module Mdl_SystemMain
             Dim Flg_CheckData As Boolean = False
 
             'デフォルト値
-            Dim Enum_CtrlStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
+            Dim Enum_CtrlStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
             ' Five slots hold one running counter per control style, indexed by the enum value, so
             ' any style used here must have a value from 0 to 4. Slots start as Nothing, and CInt
             ' turns Nothing into 0 on first use.
             Dim Int_CtrlIndex(4) As Object
             ' Style_Nothing never reaches an item, because the first Select inside the loop
             ' assigns a style on every pass.
-            Dim Enum_HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
+            Dim Enum_HeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
             Dim Enum_DispStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
             For Int_Count = 0 To Int_MaxCount_OneSet_All - 1
                 'リセット
@@ -68,13 +68,13 @@ Partial Module Mdl_SystemMain
                     ' because this range includes its upper bound.
                     Case 0 To Int_MaxCount_OneSet_Uriage_Header
                         Int_TableIndex = Int_Count
-                        Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                        Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
                     Case Else
                         ' The first line-item position, header count + 1, maps to line-item index
                         ' 0. With a header count of 41, position 42 becomes 0 and the last
                         ' position, 66, becomes 24.
                         Int_TableIndex = Int_Count - (Int_MaxCount_OneSet_Uriage_Header + 1)
-                        Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                        Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                 End Select
 
                 '内容制作
@@ -82,7 +82,7 @@ Partial Module Mdl_SystemMain
                     ' On entry the first Select yields only header or line-item style, so this
                     ' branch is always reached as Style_Header. Footer fields share the header
                     ' enum and become footer items only inside their cases.
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header, CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header, CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                         '販売伝票ヘッダー
                         Select Case CType(Int_TableIndex, CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex)
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_JisyaDenpyouNo
@@ -242,63 +242,63 @@ Partial Module Mdl_SystemMain
                                 ' update-date fields after them are header items again, because
                                 ' the first Select sets Style_Header on every pass in the header
                                 ' range.
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 23
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Field_C
                                 '----- C欄 -----
                                 Str_Name = "C欄"
                                 Str_SampleData = "*C\CHK0-9 *"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 24
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Tekiyo
                                 '----- 摘要 -----
                                 Str_Name = "摘要"
                                 Str_SampleData = "* ------ 摘要(\CHK0-9) ------- *"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 25
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TotalSuu
                                 '----- 納品合計数 -----
                                 Str_Name = "納品合計数"
                                 Str_SampleData = "999999"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 26
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TeiseiTotalSuu
                                 '----- 納品訂正合計数 -----
                                 Str_Name = "納品訂正合計数"
                                 Str_SampleData = "999999"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 27
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TotalGenka
                                 '----- 合計原価金額 -----
                                 Str_Name = "合計原価金額"
                                 Str_SampleData = "999999999"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 28
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TeiseiTotalGenka
                                 '----- 合計訂正原価金額 -----
                                 Str_Name = "合計訂正原価金額"
                                 Str_SampleData = "999999999"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 29
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TotalBaika
                                 '----- 合計売価金額 -----
                                 Str_Name = "合計売価金額"
                                 Str_SampleData = "999999999"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 30
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TeiseiTotalBaika
                                 '----- 合計訂正売価金額 -----
                                 Str_Name = "合計訂正売価金額"
                                 Str_SampleData = "999999999"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 31
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin1
@@ -362,7 +362,7 @@ Partial Module Mdl_SystemMain
                                 Int_ItemInfo_Index = 41
                         End Select
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                         '販売伝票明細
                         Select Case CType(Int_TableIndex, CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex)
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_DAtamagaki_LinkNo
@@ -527,7 +527,7 @@ Partial Module Mdl_SystemMain
                 ' Existing entries are reused rather than replaced, so any property not assigned
                 ' in the block below keeps its earlier value.
                 If ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(Int_ItemList_Index) Is Nothing Then
-                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(Int_ItemList_Index) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(Int_ItemList_Index) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                 End If
                 With ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(Int_ItemList_Index)
                     .Name = Str_Name

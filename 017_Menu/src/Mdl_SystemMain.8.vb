@@ -69,14 +69,14 @@ Partial Module Mdl_SystemMain
             ' start as Nothing, and CInt turns an unset slot into 0.
             Dim CtrlIndex(4) As Object
             Dim HeaderMeisaiName As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
-            Dim DispStyle As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
+            Dim DispStyle As NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
             ' There is one pass per item, header items first and then detail items, for MaxCol
             ' passes in total.
             Do While i < MaxCol
 
                 '　表示形式を初期化
                 '　　表示する・データ必須
-                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
+                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 ' Only DispStyle and DefaultDataChanged are reset for each item. DefaultDispTxt,
                 ' DefaultDataCheck and List_ID keep the last value assigned. A case that sets no
                 ' sample data therefore stores whatever sample was assigned last. An index that
@@ -116,7 +116,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "自社伝票№"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 List_ID = 0
 
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten02_Info_TextIndex.Txt_CustomerLinkNo
@@ -127,7 +127,7 @@ Partial Module Mdl_SystemMain
                                 '　　サンプルデータ
                                 DefaultDataCheck = "99999999"
 
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDisp
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDisp
                                 List_ID = 1
 
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten02_Info_TextIndex.Txt_CustomerName
@@ -149,7 +149,7 @@ Partial Module Mdl_SystemMain
                                 '　　初期設定
                                 DefaultDispTxt = "伝票種類"
 
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 List_ID = 3
 
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten02_Info_TextIndex.Txt_AitesakiDenpyouNo
@@ -497,7 +497,7 @@ Partial Module Mdl_SystemMain
                                 DefaultDataCheck = "9999/99/99"
                                 ' This is stored as a footer item but takes List_ID 7, the gap
                                 ' between the header dates (6) and IDCode (8).
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 HeaderMeisaiName = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 List_ID = 7
 
@@ -509,7 +509,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "原価又は訂正原価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 37
 
@@ -518,7 +518,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "原価又は訂正原価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 38
 
@@ -527,7 +527,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "原価又は訂正原価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 39
 
@@ -536,7 +536,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "売価金額又は訂正売価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 40
 
@@ -545,7 +545,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "売価金額又は訂正売価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 41
 
@@ -554,7 +554,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "売価金額又は訂正売価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 42
 
@@ -563,7 +563,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "発行フラグ"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 43
 
@@ -572,7 +572,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "伝票の書き込みスタイル"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 44
 
@@ -581,7 +581,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "明細ID"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 45
 
@@ -593,7 +593,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　サンプルデータ
                                 DefaultDataCheck = "9999/99/99"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 46
 
@@ -612,7 +612,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "伝票ID"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 0
 
@@ -782,7 +782,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "原価又は訂正原価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 16
 
@@ -791,7 +791,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "原価又は訂正原価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 17
 
@@ -800,7 +800,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "原価又は訂正原価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 18
 
@@ -809,7 +809,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "売価金額又は訂正売価金額の外税額1"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 19
 
@@ -818,7 +818,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "売価金額又は訂正売価金額の外税額2"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 20
 
@@ -827,7 +827,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "売価金額又は訂正売価金額の外税額3"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 21
 
@@ -836,7 +836,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "メモ"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 22
 
@@ -845,7 +845,7 @@ Partial Module Mdl_SystemMain
 
                                 '　　初期設定
                                 DefaultDispTxt = "更新日"
-                                DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
+                                DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
 
                                 List_ID = 23
 

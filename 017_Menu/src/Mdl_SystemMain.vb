@@ -142,7 +142,7 @@ Partial Module Mdl_SystemMain
     Public IntPub64_DataVersion_Build = 0
 
     Public StrPub_DenpyouReadDataSettingPath As String = Nothing
-    Public ClsPub_DenpyouSettingFileList As New NSD_DenpyoDataInfo.NSD_DenpyouSettingFileListInfo
+    Public ClsPub_DenpyouSettingFileList As New NSD_DenpyoDataInfo.CYRIBEX_DenpyouSettingFileListInfo
 
     'クライアント情報ファイル名
     Private StrMdl_ClientFileName As String = "ClientInfo.NSD"

@@ -658,12 +658,6 @@ Partial Public Class NSDUriageDenpyou
         '自クラスの名前
         Private Const StrCstCls_MyName As String = "Sport"
 
-        '項目情報クラス
-        Private Cls_Item As NSDUriageDenpyou.NSDUriageItemInfo = Nothing
-        '売上伝票クラス
-        Private Cls_UriageDenpyou As NSDUriageDenpyou = Nothing
-        '伝票スタイル番号
-        Private IntCls_StyleNo As Integer = 0
 
         ''' -----------------------------------------------------------------------------
         ''' <summary>

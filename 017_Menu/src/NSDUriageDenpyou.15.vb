@@ -7,11 +7,6 @@ Partial Public Class NSDUriageDenpyou
 
 #Region "表の項目"
 
-        ''' <summary>表のエリア[売上伝票データ(ターンアラウンド型)]</summary>
-        Private Cls_Item As NSDUriageItemInfo
-
-        ''' <summary>使用しているスタイルNo</summary>
-        Private IntCls_StyleNo As Integer
 
 #End Region
 

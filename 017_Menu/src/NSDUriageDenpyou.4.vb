@@ -121,23 +121,23 @@ Partial Public Class NSDUriageDenpyou
         End Sub
 
         '行数の取得
-        Public Function GetLineNo(ByVal IntVal_StyleNo As NSD_DenpyouStyleNo) As NSD_DenpyouLineNo
+        Public Function GetLineNo(ByVal IntVal_StyleNo As CYRIBEX_DenpyouStyleNo) As CYRIBEX_DenpyouLineNo
             ' Any value not listed below, including an out-of-range cast, gives five lines.
-            GetLineNo = NSD_DenpyouLineNo.Line_5
+            GetLineNo = CYRIBEX_DenpyouLineNo.Line_5
             Try
                 Select Case IntVal_StyleNo
-                    Case NSD_DenpyouStyleNo.D_Hyakaten_Kaitori_5Line,
-                         NSD_DenpyouStyleNo.D_Hyakaten_Itaku_5Line,
-                         NSD_DenpyouStyleNo.D_Hyakaten_Kaitori_5Line_GaiMoji_Nothing,
-                         NSD_DenpyouStyleNo.D_Hyakaten_Itaku_5Line_GaiMoji_Nothing,
-                         NSD_DenpyouStyleNo.D_Hyakaten_Kaitori_5Line_GaiMoji
-                        GetLineNo = NSD_DenpyouLineNo.Line_5
+                    Case CYRIBEX_DenpyouStyleNo.D_Hyakaten_Kaitori_5Line,
+                         CYRIBEX_DenpyouStyleNo.D_Hyakaten_Itaku_5Line,
+                         CYRIBEX_DenpyouStyleNo.D_Hyakaten_Kaitori_5Line_GaiMoji_Nothing,
+                         CYRIBEX_DenpyouStyleNo.D_Hyakaten_Itaku_5Line_GaiMoji_Nothing,
+                         CYRIBEX_DenpyouStyleNo.D_Hyakaten_Kaitori_5Line_GaiMoji
+                        GetLineNo = CYRIBEX_DenpyouLineNo.Line_5
 
-                    Case NSD_DenpyouStyleNo.D_Hyakaten_Itaku_6Line,
-                         NSD_DenpyouStyleNo.D_Hyakaten_Kaitori_6Line,
-                         NSD_DenpyouStyleNo.D_Hyakaten_6Line,
-                         NSD_DenpyouStyleNo.D_Hyakaten_Tegaki6Line
-                        GetLineNo = NSD_DenpyouLineNo.Line_6
+                    Case CYRIBEX_DenpyouStyleNo.D_Hyakaten_Itaku_6Line,
+                         CYRIBEX_DenpyouStyleNo.D_Hyakaten_Kaitori_6Line,
+                         CYRIBEX_DenpyouStyleNo.D_Hyakaten_6Line,
+                         CYRIBEX_DenpyouStyleNo.D_Hyakaten_Tegaki6Line
+                        GetLineNo = CYRIBEX_DenpyouLineNo.Line_6
 
                 End Select
             Catch ex As Exception
@@ -194,7 +194,7 @@ Partial Public Class NSDUriageDenpyou
         ''' <summary>
         ''' The values equal the real line counts, so a member can be used directly as a count.
         ''' </summary>
-        Public Enum NSD_DenpyouLineNo
+        Public Enum CYRIBEX_DenpyouLineNo
             Line_5 = 5
             Line_6 = 6
         End Enum
@@ -204,7 +204,7 @@ Partial Public Class NSDUriageDenpyou
         ''' These values (0 to 8) belong to a separate enum from NSD_DENPYOU_KIND_STYLE_NO, which
         ''' Init_Item uses.
         ''' </summary>
-        Public Enum NSD_DenpyouStyleNo
+        Public Enum CYRIBEX_DenpyouStyleNo
             D_Hyakaten_Kaitori_5Line = 0
             D_Hyakaten_Itaku_5Line = 1
             D_Hyakaten_Itaku_6Line = 2

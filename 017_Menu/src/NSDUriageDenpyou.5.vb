@@ -29,7 +29,7 @@ Partial Public Class NSDUriageDenpyou
 
                 ' ReDim takes the upper bound, so the array gets MaxIndex + 1 entries, one per
                 ' enum value from HeaderInfo (0) to Other_SeikyuDay (52).
-                ReDim ClsRef_PPI.EntryItems(NSD_UriageDenpyou_Data_PrintState_Index.MaxIndex)
+                ReDim ClsRef_PPI.EntryItems(CYRIBEX_UriageDenpyou_Data_PrintState_Index.MaxIndex)
                 ' The loop bound follows the array length, so it always matches MaxIndex + 1.
                 For i As Integer = 0 To ClsRef_PPI.EntryItems.Length - 1
                     ' The loop stops at the first index Set_Item rejects, and entries after it
@@ -146,11 +146,11 @@ Partial Public Class NSDUriageDenpyou
         ''' Working state for filling one print item from header and detail data. New sets every
         ''' flag False and starts the index at HeaderInfo.
         ''' </summary>
-        Private Class NSD_DATA_VALUE_INFO
+        Private Class CYRIBEX_DATA_VALUE_INFO
 
             Friend Bln_Exit As Boolean
             Friend Bln_NotDataSet As Boolean
-            Friend Int_ItemIndex As NSD_UriageDenpyou_Data_PrintState_Index
+            Friend Int_ItemIndex As CYRIBEX_UriageDenpyou_Data_PrintState_Index
 
             Friend Cls_HeaderData As NSDSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info
             Friend Cls_MeisaiData() As NSDSystemTable.NSDTbl_Uriage_Meisai_Hyakaten02_Info
@@ -183,7 +183,7 @@ Partial Public Class NSDUriageDenpyou
             Public Sub New()
                 Bln_Exit = False
                 Bln_NotDataSet = False
-                Int_ItemIndex = NSD_UriageDenpyou_Data_PrintState_Index.HeaderInfo
+                Int_ItemIndex = CYRIBEX_UriageDenpyou_Data_PrintState_Index.HeaderInfo
                 Bln_SampleDataSet = False
                 Bln_Preview = False
                 Cls_PrintInfo = Nothing
@@ -212,7 +212,7 @@ Partial Public Class NSDUriageDenpyou
         ''' Member order is the array index used by Init_Item and Set_Item, with values running 0 to
         ''' 52. Inserting a member shifts every later index.
         ''' </summary>
-        Public Enum NSD_UriageDenpyou_Data_PrintState_Index
+        Public Enum CYRIBEX_UriageDenpyou_Data_PrintState_Index
             HeaderInfo      'ヘッダー情報
             Header_TokuisakiNo  '得意先№
             Header_IDCode       'ID
@@ -471,7 +471,7 @@ Partial Public Class NSDUriageDenpyou
                 Dim MeisaiCount As Integer = Cls_Item.IntCls_MaxMeisaiCount
                 ' D_Hyakaten_Type2 has the value 0, so a style number of 0 forces 6 rows
                 ' regardless of IntCls_MaxMeisaiCount.
-                If Cls_Item.IntCls_DenpyouStyleNo = NSDUriageDenpyou.NSDUriage_Hyakaten02.NSD_DenpyouStyleNo.D_Hyakaten_Type2 Then   'タイトルを含める場合に6
+                If Cls_Item.IntCls_DenpyouStyleNo = NSDUriageDenpyou.NSDUriage_Hyakaten02.CYRIBEX_DenpyouStyleNo.D_Hyakaten_Type2 Then   'タイトルを含める場合に6
                     MeisaiCount = 6
                 End If
 

@@ -15,9 +15,6 @@ Partial Public Class NSDUriageDenpyou
     Partial Public Class NSDUriage_Gyousai
         Implements IDisposable
 
-        Private Cls_Item As NSDUriageDenpyou.NSDUriageItemInfo
-        Private Cls_UriageDenpyou As NSDUriageDenpyou
-        Private IntCls_StyleNo As Integer
 
 #Region "構造体"                                                          '05.01.27_New_Appened_Line_start
         ''' <summary>

@@ -18,11 +18,6 @@ Partial Public Class NSDUriageDenpyou
     Partial Public Class NSDUriage_TypeC
         Implements System.IDisposable
 
-        Private Cls_Item As NSDUriageDenpyou.NSDUriageItemInfo
-
-        Private Cls_UriageDenpyou As NSDUriageDenpyou
-
-        Private IntCls_StyleNo As Integer
 
 #Region "印刷データ取得処理（保留中）"
 

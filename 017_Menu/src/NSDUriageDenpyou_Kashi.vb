@@ -12,17 +12,6 @@ Partial Public Class NSDUriageDenpyou
 
 #Region "クラス内定数・変数定義"
 
-        ''' <summary>売上明細リスト</summary>
-        Private Cls_Item As NSDUriageItemInfo
-
-        ''' <summary>売上伝票の情報クラス</summary>
-        Private Cls_UriageDenpyou As NSDUriageDenpyou
-
-        ''' <summary>得意先マスターのファイルNo</summary>
-        Private IntCls_CustomerTableFileNoList() As NSDDataFile.NSD_FILE_NO
-
-        ''' <summary>得意先データのリンク情報格納位置</summary>
-        Private IntCls_CustomerLinkDataIDInfo() As Integer
 
 
 #End Region
@@ -38,12 +27,12 @@ Partial Public Class NSDUriageDenpyou
                                            Optional ByVal BlnVal_Preview As Boolean = False, _
                                            Optional ByVal IntVal_CustomerNameStyle As NSD_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = _
                                            NSD_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
-            Dim ClsLoc_Data As NSD_DATA_VALUE_INFO = Nothing
+            Dim ClsLoc_Data As CYRIBEX_DATA_VALUE_INFO = Nothing
 
             ' Any exception ends the loop quietly, and items already passed to SetPrintData stay
             ' as they are.
             Try
-                ClsLoc_Data = New NSD_DATA_VALUE_INFO
+                ClsLoc_Data = New CYRIBEX_DATA_VALUE_INFO
 
                 With ClsLoc_Data
                     .Cls_HeaderData = ClsVal_HeaderData
@@ -158,7 +147,7 @@ Partial Public Class NSDUriageDenpyou
                         ' when it is not printed. Its entry's print flag is set to True here so it
                         ' takes the normal path below.
                         If BlnPub_SampleProgram = False AndAlso _
-                        ClsLoc_Data.Int_ItemIndex = NSD_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName Then
+                        ClsLoc_Data.Int_ItemIndex = CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName Then
                             'プログラム登録の場合は、取引先名（ヘッダー）は売上区分で非印字にしていても、表示する場合があるので
                             '非印字の場合でもデータを取り出す
                             ClsLoc_Data.Cls_PPI.EntryItems(ClsLoc_Data.Int_ItemIndex).Bln_Print = True

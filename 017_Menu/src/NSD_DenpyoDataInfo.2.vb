@@ -311,7 +311,7 @@ Partial Public Class NSD_DenpyoDataInfo
 
 #Region "読込設定ファイル操作"
     <XmlRoot("NSD_DSFLI")>
-    Public Class NSD_DenpyouSettingFileListInfo
+    Public Class CYRIBEX_DenpyouSettingFileListInfo
         Implements ICloneable
 
         ''' <summary>

@@ -4,47 +4,6 @@ Partial Public Class NSD_DenpyoDataInfo
     Partial Public Class NSD_DenpyouSettingFileInfo
         Implements ICloneable
 
-#Region "データファイル"
-        ''' <summary>
-        ''' The XmlElement names are the names used in stored setting files. Renaming one means
-        ''' existing files no longer fill that field.
-        ''' </summary>
-        <System.Xml.Serialization.XmlElement("DFNAME")> _
-        Public Str_DataFileName As String           'データファイル名
-#End Region
-
-#Region "読込ファイル情報"
-        <System.Xml.Serialization.XmlElement("RFI_F_V")> _
-        Public Str_ReadFileInfo_Fix_Value As String    '読込ファイル一定文字列
-        ''' <summary>
-        ''' 1-based position in the file name (without folder) where Str_ReadFileInfo_Fix_Value must
-        ''' appear. It is used only when that text is set.
-        ''' </summary>
-        <System.Xml.Serialization.XmlElement("RFI_F_SN")> _
-        Public Int_ReadFileInfo_Fix_StartNo As Integer '読込ファイルスタートNo
-        '----
-        <System.Xml.Serialization.XmlElement("RFI_D_C")> _
-        Public Bln_ReadFileInfo_Date_Contained As Boolean       '日付情報
-        ''' <summary>
-        ''' Index 0–15 into the format table of NSD_DenpyouSetting_ReadFileNameInfo.
-        ''' </summary>
-        <System.Xml.Serialization.XmlElement("RFI_D_F")> _
-        Public Int_ReadFileInfo_Date_Format As Integer          'フォーマット
-        ''' <summary>
-        ''' 0 counts StartNo from the front of the name, 1 from its end.
-        ''' </summary>
-        <System.Xml.Serialization.XmlElement("RFI_D_CS")> _
-        Public Int_ReadFileInfo_Date_CheckStyle As Integer      'チェックタイプ
-        <System.Xml.Serialization.XmlElement("RFI_D_CSN")> _
-        Public Int_ReadFileInfo_Date_Check_StartNo As Integer   'チェックスタートNo
-        ''' <summary>
-        ''' Comma-separated list of extensions. When it is empty, files of every extension are
-        ''' accepted.
-        ''' </summary>
-        <System.Xml.Serialization.XmlElement("RFI_D_EN")> _
-        Public Str_ReadFileInfo_Date_ExeName As String    '実行ファイル名
-#End Region
-
 #Region "ファイル名取得"
         ''' <summary>
         ''' ファイル名取得
@@ -661,7 +620,7 @@ Partial Public Class NSD_DenpyoDataInfo
     ''' </summary>
     ''' <remarks></remarks>
     <System.Xml.Serialization.XmlRootAttribute("NSD_PIC_FILE")> _
-    Public Class NSD_PicFileListInfo
+    Public Class CYRIBEX_PicFileListInfo
         ''' <summary>
         ''' XmlSerializer needs a public parameterless constructor.
         ''' </summary>
@@ -707,7 +666,7 @@ Partial Public Class NSD_DenpyoDataInfo
         <System.Xml.Serialization.XmlIgnore()> _
             Private IntCls_HeaderStyle As NSD_D_DDI_ITEM_HEADER_STYLE = NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing     'データヘッダー
         <System.Xml.Serialization.XmlIgnore()> _
-            Private IntCls_DispStyle As NSD_D_DDI_ITEM_DISP_STYLE = NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp              '表示情報
+            Private IntCls_DispStyle As CYRIBEX_D_DDI_ITEM_DISP_STYLE = CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp              '表示情報
         '-----------------------------------------------------------------------
         '内部情報
         '-----------------------------------------------------------------------
@@ -868,11 +827,11 @@ Partial Public Class NSD_DenpyoDataInfo
         ''' <returns></returns>
         ''' <remarks></remarks>
         <System.Xml.Serialization.XmlElement("I07")> _
-        Public Property DispStyle() As NSD_D_DDI_ITEM_DISP_STYLE
+        Public Property DispStyle() As CYRIBEX_D_DDI_ITEM_DISP_STYLE
             Get
                 Return IntCls_DispStyle
             End Get
-            Set(ByVal value As NSD_D_DDI_ITEM_DISP_STYLE)
+            Set(ByVal value As CYRIBEX_D_DDI_ITEM_DISP_STYLE)
                 IntCls_DispStyle = value
             End Set
         End Property

@@ -58,7 +58,7 @@ Partial Public Class NSD_DenpyoDataInfo
         '複写
         <System.Xml.Serialization.XmlElement("I06_1")> Public Bln_Copy As Boolean
         <System.Xml.Serialization.XmlElement("I06_2")> Public Int_CopyItemIndex() As Integer
-        <System.Xml.Serialization.XmlElement("I06_3")> Public Int_CopyItemCopyNo() As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_CopyNo
+        <System.Xml.Serialization.XmlElement("I06_3")> Public Int_CopyItemCopyNo() As NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CopyNo
         '消費税計算
         <System.Xml.Serialization.XmlElement("I07_1")> Public Bln_TaxCalc As Boolean
         '数値切替
@@ -87,7 +87,7 @@ Partial Public Class NSD_DenpyoDataInfo
         'コントロールスタイル
         <System.Xml.Serialization.XmlElement("II01_5")> Public IntCls_HeaderStyle As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE
         '表示・非表示
-        <System.Xml.Serialization.XmlElement("II01_6")> Public IntCls_DispStyle As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE
+        <System.Xml.Serialization.XmlElement("II01_6")> Public IntCls_DispStyle As NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE
         'データチェック
         <System.Xml.Serialization.XmlElement("II01_7")> Public BlnCls_DataCheck As Boolean
         'アイテム名称
@@ -193,7 +193,7 @@ Partial Public Class NSD_DenpyoDataInfo
             'コントロールスタイル
             IntCls_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
             '表示・非表示
-            IntCls_DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
+            IntCls_DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
             'データチェック
             BlnCls_DataCheck = False
 
@@ -351,11 +351,11 @@ Partial Public Class NSD_DenpyoDataInfo
         ''' 表示非表示
         ''' </summary>
         ''' <remarks></remarks>
-        <System.Xml.Serialization.XmlIgnore()> Public Property DispStyle() As NSD_D_DDI_ITEM_DISP_STYLE
+        <System.Xml.Serialization.XmlIgnore()> Public Property DispStyle() As CYRIBEX_D_DDI_ITEM_DISP_STYLE
             Get
                 Return IntCls_DispStyle
             End Get
-            Set(ByVal Value As NSD_D_DDI_ITEM_DISP_STYLE)
+            Set(ByVal Value As CYRIBEX_D_DDI_ITEM_DISP_STYLE)
                 IntCls_DispStyle = Value
             End Set
         End Property

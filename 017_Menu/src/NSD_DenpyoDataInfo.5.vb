@@ -120,7 +120,7 @@ Partial Public Class NSD_DenpyoDataInfo
         ''' TextBox共通情報クラス
         ''' </summary>
         ''' <remarks></remarks>
-        Public Class NSD_TextBoxCommonInfo
+        Public Class CYRIBEX_TextBoxCommonInfo
 
 #Region "変数定義"
             ''' <summary>

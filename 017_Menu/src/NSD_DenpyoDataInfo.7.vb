@@ -507,7 +507,7 @@ Partial Public Class NSD_DenpyoDataInfo
     ' アイテムデータコピーナンバー
     '==================================================
     <XmlType("E_NSD_DDI_I_Copy")>
-    Public Enum NSD_D_DDI_ITEM_CopyNo
+    Public Enum CYRIBEX_D_DDI_ITEM_CopyNo
         <XmlEnum("0")> Style_NothingCopy = 0
         <XmlEnum("1")> StyleZeroOrNothingCopy = 1
         <XmlEnum("2")> StyleAllCopy = 2
@@ -534,7 +534,7 @@ Partial Public Class NSD_DenpyoDataInfo
     ' アイテム表示スタイル
     '==================================================
     <XmlType("E_NSD_D_DDI_IDS")>
-    Public Enum NSD_D_DDI_ITEM_DISP_STYLE
+    Public Enum CYRIBEX_D_DDI_ITEM_DISP_STYLE
         <XmlEnum("0")> Style_Disp = 0
         <XmlEnum("1")> Style_NotDisp = 1
         <XmlEnum("2")> Style_NotDispPerfect = 2

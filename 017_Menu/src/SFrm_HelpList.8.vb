@@ -649,7 +649,7 @@ Partial Public Class SFrm_HelpList
             Next
 
             If Cls_CtrlInfo Is Nothing Then
-                Cls_CtrlInfo = New CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+                Cls_CtrlInfo = New CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
             End If
 
             'ベース用の検索キー画面表示を作成

@@ -7,17 +7,17 @@ Partial Module Mdl_SystemMain
     ''' The slip kind object is filled in place. The print settings, read data objects and auto-calc
     ''' settings are built from the furniture slip tables.
     ''' </summary>
-    Public Sub Init_Kagu(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo, ByVal StrVal_ImageFileName() As String)
+    Public Sub Init_Kagu(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal StrVal_ImageFileName() As String)
         Dim ClsLoc_CYRIBEXDenpyou As CYRIBEX_DenpyoDataInfo
         Try
             ClsLoc_CYRIBEXDenpyou = New CYRIBEX_DenpyoDataInfo
 
             Dim IntLoc_PrintDenpyouNo As Integer = 3
-            Dim CyribexLoc_DenpyouHeaderKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kagu
+            Dim CyribexLoc_DenpyouHeaderKind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu
             Dim StrLoc_PrinterInfoFileName As String
 
             If ClsPub_UriageDenpyou_Kagu Is Nothing Then
-                ClsPub_UriageDenpyou_Kagu = New CYRIBEXUriageDenpyou.CYRIBEXUriage_Kagu
+                ClsPub_UriageDenpyou_Kagu = New CYRIBEXUriageDenpyou.NSDUriage_Kagu
             End If
 
             'メニュー表示のため伝票種類クラスのイニシャライズ
@@ -25,7 +25,7 @@ Partial Module Mdl_SystemMain
             '処理区分による情報読込フォルダの退避
             '変数初期化のため伝票種類クラスのイニシャライズで情報読込フォルダを初期化するため
             ClsRef_DKind.Str_DenpyoReadStructureInformationFolder = ClsPub_UriageDenpyou_Kagu.DenpyoReadStructureInformationFolder
-            ClsRef_DKind.Int_Kind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND.D_Kagu
+            ClsRef_DKind.Int_Kind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Kagu
             ClsRef_DKind.Int_SaikenStyle = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage      '再建スタイルを登録する
 
             'メニュー表示のため伝票種類クラスのイニシャライズ
@@ -59,7 +59,7 @@ Partial Module Mdl_SystemMain
                     ReDim ClsPub_Denpyou_PRunInfo(IntLoc_PrintDenpyouNo).Cls_RunInfo(ArrLoc_DenpyouExcName.Count - 1)
 
                     For IntCnt As Integer = 0 To .Cls_PrintInfo.Length - 1
-                        .Cls_PrintInfo(IntCnt) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_PrintInfo
+                        .Cls_PrintInfo(IntCnt) = New CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.NSD_PrintInfo
                         With .Cls_PrintInfo(IntCnt)
                             If .Cls_PPI_InitData Is Nothing Then
                                 .Cls_PPI_InitData = New CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo
@@ -69,10 +69,10 @@ Partial Module Mdl_SystemMain
                             ReDim Preserve .Cls_PPI_List(10)
                             ReDim Preserve .Cls_Printer_SettingInfoList(10)
 
-                            Dim ClsLoc_UriageDenpyou As CYRIBEXUriageDenpyou.CYRIBEXUriage_Kagu
+                            Dim ClsLoc_UriageDenpyou As CYRIBEXUriageDenpyou.NSDUriage_Kagu
                             Dim ClsLoc_PrinterInfo As CYRIBEXPrinterInfo
 
-                            ClsLoc_UriageDenpyou = New CYRIBEXUriageDenpyou.CYRIBEXUriage_Kagu
+                            ClsLoc_UriageDenpyou = New CYRIBEXUriageDenpyou.NSDUriage_Kagu
                             ' The style number is set before PrinterInformationFolder and
                             ' Init_Item are used for this paper index.
                             ClsLoc_UriageDenpyou.Init_DenpyouStyleNo(IntCnt)
@@ -210,7 +210,7 @@ Partial Module Mdl_SystemMain
         Try
             Dim ClsLoc_CYRIBEXDenpyou As New CYRIBEX_DenpyoDataInfo
             Dim IntLoc_PrintDenpyouNo As Integer = 3
-            Dim CyribexLoc_DenpyouHeaderKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kagu
+            Dim CyribexLoc_DenpyouHeaderKind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu
 
             Dim CYRIBEXHeaderTableNo As CYRIBEXSystemTable.TableNo
             Dim CYRIBEXMeisaiTableNo As CYRIBEXSystemTable.TableNo

@@ -229,7 +229,7 @@ Partial Public Class SFrm_CustomerMain
                         Dim ClsPGTexboxMITI As New CYRIBEX_PG_Text_MaintenanceInfo
                         ClsPGTexboxMITI.Int_TextIndex = .Int_TxtBoxIndex
                         ClsPGTexboxMITI.Int_ItemIndex = .Int_MIndex
-                        ClsPGTexboxMITI.Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
+                        ClsPGTexboxMITI.Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
                         ClsPGTexboxMITI.Cls_TextList = .Cls_DKind.Cls_TextBoxList
                         .Cls_DKind.Cls_TextBox(.Int_TxtBoxIndex).SetObject = ClsPGTexboxMITI
                         .Cls_DKind.Cls_CtrlList.Add(.Cls_DKind.Cls_TextBox(.Int_TxtBoxIndex))
@@ -248,7 +248,7 @@ Partial Public Class SFrm_CustomerMain
                         ' -1 and a Nothing text list mark an entry that has no text box behind it.
                         ClsPGTexboxMITI.Int_TextIndex = -1
                         ClsPGTexboxMITI.Int_ItemIndex = .Int_MIndex
-                        ClsPGTexboxMITI.Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_CheckBox
+                        ClsPGTexboxMITI.Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_CheckBox
                         ClsPGTexboxMITI.Cls_TextList = Nothing
                         .Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex).SetObject = ClsPGTexboxMITI
                         .Cls_DKind.Cls_CtrlList.Add(.Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex))
@@ -295,7 +295,7 @@ Partial Public Class SFrm_CustomerMain
     ''' </summary>
     ''' <param name="ClsRef_CtrlInfo">ボタンの一覧情報</param>
     ''' <param name="IntVal_SetIndex">操作するボタンコントロールのテキストボックス番号</param>
-    Private Sub InitControl_OneTextBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo,
+    Private Sub InitControl_OneTextBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo,
                                        IntVal_SetIndex As Integer, IntVal_Index As Integer, IntVal_TableNo As CYRIBEXSystemTable.TableNo)
         Try
             ' IntVal_SetIndex chooses which text box is set up. IntVal_Index is only stored as its
@@ -333,7 +333,7 @@ Partial Public Class SFrm_CustomerMain
     ''' </summary>
     ''' <param name="ClsRef_CtrlInfo">ボタンの一覧情報</param>
     ''' <param name="IntVal_SetIndex">操作するチェックボックスのコントロールのテキストボックス番号</param>
-    Private Sub InitControl_OneCheckBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo, IntVal_SetIndex As Integer, IntVal_Index As Integer)
+    Private Sub InitControl_OneCheckBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo, IntVal_SetIndex As Integer, IntVal_Index As Integer)
         Try
             With ClsRef_CtrlInfo.Cls_CheckBox(IntVal_SetIndex)
                 .GetCursorKeyEvents = True          'チェックボックスのイベント
@@ -513,7 +513,7 @@ Partial Public Class SFrm_CustomerMain
     ''' <param name="ClsRef_CtrlInfo">コントロール設定情報</param>
     ''' <param name="ClsRef_AddChangeGetTextBoxList">指定番号のコントロールの連結１覧</param>
     ''' <param name="ClsVal_TableCtrlIndexInfo">コントロールとテーブルの対応情報</param>
-    Private Sub Set_AddChangeGetTextBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo,
+    Private Sub Set_AddChangeGetTextBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo,
                                         ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, 'リンクするコントロール一覧（判別燃え番号が指定）
                                         ByVal ClsVal_TableCtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo)
         Try

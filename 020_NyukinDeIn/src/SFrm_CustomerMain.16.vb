@@ -787,7 +787,7 @@ Partial Public Class SFrm_CustomerMain
         Try
             Dim Con_CYRIBEXCheckBox As CYRIBEXCheckBox = sender
             Dim WriteNyukin_Info As CYRIBEX_PG_Text_MaintenanceInfo
-            Dim WriteNyukin_Item As CYRIBEX_DDI_DCI_Item
+            Dim WriteNyukin_Item As NSD_DDI_DCI_Item
             Dim IntLoopCnt As Integer
             If Not Con_CYRIBEXCheckBox.SetObject Is Nothing Then
 
@@ -808,7 +808,7 @@ Partial Public Class SFrm_CustomerMain
                                     Con_CYRIBEXCheckBox.SetCheckObject = CstIntCls_ConditionsCheck
 
                                     Dim BlnFlg As Boolean = False
-                                    Dim Cls_Conditions_Item As CYRIBEX_DDI_DCI_Item_Conditions
+                                    Dim Cls_Conditions_Item As NSD_DDI_DCI_Item_Conditions
                                     Dim IntComparisonLoopCnt As Integer
                                     Dim StrList() As String
 
@@ -826,7 +826,7 @@ Partial Public Class SFrm_CustomerMain
                                         IntComparisonLoopCnt = 0
 
                                         Select Case Cls_Conditions_Item.Int_FormulaNo
-                                            Case CYRIBEX_D_DDI_FORMULA_NO.NO_Equal
+                                            Case NSD_D_DDI_FORMULA_NO.NO_Equal
                                                 For IntComparisonLoopCnt = 0 To StrList.Length - 1
                                                     If Cls_CalcInfo.CBoolean(StrList(IntComparisonLoopCnt)) = _
                                                                 Con_CYRIBEXCheckBox.SetCheckBox.Checked Then
@@ -834,7 +834,7 @@ Partial Public Class SFrm_CustomerMain
                                                         Exit For
                                                     End If
                                                 Next
-                                            Case CYRIBEX_D_DDI_FORMULA_NO.NO_NotEqual
+                                            Case NSD_D_DDI_FORMULA_NO.NO_NotEqual
                                                 Dim BlnNotFlg As Boolean = False
                                                 For IntComparisonLoopCnt = 0 To StrList.Length - 1
                                                     If Cls_CalcInfo.CBoolean(StrList(IntComparisonLoopCnt)) = _

@@ -7,7 +7,7 @@ Imports CyribexSySInfo.ClsSystemFKey
 Imports CYRIBEXSystemTable.CYRIBEXSystemTypeInfo
 Imports CYRIBEXSystemFuncModule.Mdl_CYRIBEXSystemInputTextInfo
 Imports NSDACPModule
-Imports CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+Imports CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
 Imports Nyukin_DeIn.SFrm_CustomerMain.CYRIBEX_PG_CtrlTableInfo
 Imports CYRIBEXSystemFuncModule
 Imports CYRIBEXSystemTable

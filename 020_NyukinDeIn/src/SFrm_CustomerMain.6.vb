@@ -411,7 +411,7 @@ Partial Public Class SFrm_CustomerMain
 
             For I As Integer = 0 To Cls_MainCtrlInfo.Cls_OneTableInfo.Length - 1
                 If Cls_MainCtrlInfo.Bln_Used(I) Then
-                    Dim TableInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo = Cls_MainCtrlInfo.Cls_OneTableInfo(I)
+                    Dim TableInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo = Cls_MainCtrlInfo.Cls_OneTableInfo(I)
                     ' For the delivery-list table, text boxes are not examined. The table counts
                     ' as changed whenever the 停止 list view's Tag is set.
                     If Cls_MainCtrlInfo.Int_TableNo(I) = CYRIBEXSystemTable.TableNo.Tbl_CustomerOtodokeListInfo Then
@@ -664,10 +664,10 @@ Partial Public Class SFrm_CustomerMain
 
         Try
             With ClsPub_Table.MyCompanyInfo
-                If .LargeDenpyouUsed(CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu) Then
+                If .LargeDenpyouUsed(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu) Then
                     CyribexC_Kagu1.Ctrl_Button(VelveNex.NSDC_Kagu.CYRIBEXButtonKind.PB__EIGYOUSYOLIST, VelveNex.NSDC_Kagu.SyneLinIndex.PB__Size2).Enabled = BlnVal_Used
                 End If
-                If .LargeDenpyouUsed(CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai) Then
+                If .LargeDenpyouUsed(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai) Then
                     CyribexC_Gyousai1.Ctrl_Button(VelveNex.NSDC_Gyousai.CYRIBEXButtonKind.PB__EIGYOUSYOLIST, VelveNex.NSDC_Gyousai.SyneLinIndex.PB__Size2).Enabled = BlnVal_Used
                 End If
             End With

@@ -41,7 +41,7 @@ Partial Public Class SFrm_CustomerMain
             '使用変数
             Dim IsMouseSetInfo As Boolean '46311追対応 追加時のコントロールの作成 20180301
             Dim ChangeGetTextBox() As ArrayList '変換後取得項目用
-            Dim CtrlInfo As CYRIBEX_OneTableCtrlInfo
+            Dim CtrlInfo As NSD_OneTableCtrlInfo
             Dim MainCtrlSetInfo As CYRIBEX_PG_MaintenanceCtrlSettingInfo
             Dim OneItemIndexInfo As CYRIBEXTableItemIndexInfo
             Dim OneItemInputInfo As CYRIBEXTableItemInputInfo
@@ -316,7 +316,7 @@ Partial Public Class SFrm_CustomerMain
             '使用変数
             Dim IsMouseSetInfo As Boolean '46311追対応 追加時のコントロールの作成 20180301
             Dim ChangeGetTextBox() As ArrayList '変換後取得項目用
-            Dim CtrlInfo As CYRIBEX_OneTableCtrlInfo
+            Dim CtrlInfo As NSD_OneTableCtrlInfo
             Dim MainCtrlSetInfo As CYRIBEX_PG_MaintenanceCtrlSettingInfo
             Dim OneItemIndexInfo As CYRIBEXTableItemIndexInfo
             Dim OneItemInputInfo As CYRIBEXTableItemInputInfo
@@ -359,9 +359,9 @@ Partial Public Class SFrm_CustomerMain
                     .Items.Clear()
 
                     '初期値登録
-                    For CNT As CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO = CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO.D_Hyakaten_Kaitori_5Line To CType(9, CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO)
+                    For CNT As NSD_EXCLUSIVE_DENPYOU_STYLE_NO = NSD_EXCLUSIVE_DENPYOU_STYLE_NO.D_Hyakaten_Kaitori_5Line To CType(9, NSD_EXCLUSIVE_DENPYOU_STYLE_NO)
                         Dim LsDenpyouShortName As String = Nothing
-                        Dim LsDenpyouName As String = ClsCYRIBEX_DenpyoDataInfo.GetDenpyouName(CNT, CYRIBEX_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten, LsDenpyouShortName, False)
+                        Dim LsDenpyouName As String = ClsCYRIBEX_DenpyoDataInfo.GetDenpyouName(CNT, NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten, LsDenpyouShortName, False)
                         .Items.Add(LsDenpyouName)
                     Next
                 End With

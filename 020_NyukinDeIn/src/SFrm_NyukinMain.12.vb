@@ -34,7 +34,7 @@ Partial Public Class SFrm_NyukinMain
         Public Int_SelectNo As Integer = 0
 
         ''' <summary>選択された設定のデータ読込種別</summary>
-        Public Int_DataFileStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouSettingFileInfo.CYRIBEX_DENPYOU_READ_DATA_FILE_STYLE
+        Public Int_DataFileStyle As CYRIBEX_DenpyoDataInfo.NSD_DenpyouSettingFileInfo.NSD_DENPYOU_READ_DATA_FILE_STYLE
     End Class
 
     ''' <summary>
@@ -47,7 +47,7 @@ Partial Public Class SFrm_NyukinMain
         Public Int_CStyle As CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
 
         ''' <summary>処理対象の伝票種別情報クラス</summary>
-        Public Cls_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo = Nothing
+        Public Cls_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo = Nothing
 
         ''' <summary>伝票を描画するタブページ</summary>
         Public Ctrl_TabPage As TabPage = Nothing
@@ -124,7 +124,7 @@ Partial Public Class SFrm_NyukinMain
     Public Class CYRIBEX_PG_Text_DenpyoInfo
 
         ''' <summary>テキストのコントロールスタイル</summary>
-        Public Int_CtrlStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_Nothing
+        Public Int_CtrlStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_Nothing
 
         ''' <summary>テキストがセットされているコントロールの配列位置(添字)</summary>
         ''' <remarks>主に取消情報読込時使用</remarks>
@@ -140,7 +140,7 @@ Partial Public Class SFrm_NyukinMain
         Public Cls_CtrlList As ArrayList = Nothing
 
         ''' <summary>各コントロールの詳細情報クラス</summary>
-        Public Cls_Item As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = Nothing
+        Public Cls_Item As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = Nothing
 
         ''' <summary>伝票情報等更新用テーブルカラムの情報</summary>
         Public Cls_FieldInfo As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo = Nothing

@@ -32,7 +32,7 @@ Partial Public Class SFrm_NyukinMain
             '画面のコントロールを全てDisabled
             SetControl(True)
 
-            Dim TmpClassRef_DKISyuItem As CYRIBEX_DenpyouKindCtrlInfo = Nothing
+            Dim TmpClassRef_DKISyuItem As NSD_DenpyouKindCtrlInfo = Nothing
 
             '振込入金伝票 の初期化
             TmpClassRef_DKISyuItem = Cmb_DenpyouKind.Items(0)
@@ -89,7 +89,7 @@ Partial Public Class SFrm_NyukinMain
     '* @return         なし
     '* @詳細           CYRIBEX_DenpyouKindCtrlInfoクラス　のテキストボックス3個のサイズ初期化 
     '******************************************************************************
-    Private Sub RestTextStdFont(ByRef ClsRef_DKind As CYRIBEX_DenpyouKindCtrlInfo)
+    Private Sub RestTextStdFont(ByRef ClsRef_DKind As NSD_DenpyouKindCtrlInfo)
 
         Dim IntCount As Integer
 
@@ -399,7 +399,7 @@ Partial Public Class SFrm_NyukinMain
                         ' For text boxes, the text index and the item index are the same value.
                         ClsTmp_Info.Int_TextIndex = IntTmp_Tag
                         ClsTmp_Info.Int_ItemIndex = IntTmp_Tag
-                        ClsTmp_Info.Int_CtrlStyle = CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
+                        ClsTmp_Info.Int_CtrlStyle = NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
                         ClsTmp_Info.Cls_TextList = .Cls_DKind.Cls_TextBoxList
 
                         ClsTmp_Info.Cls_FieldInfo = New CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo
@@ -424,7 +424,7 @@ Partial Public Class SFrm_NyukinMain
                                 If .Cls_Common_TextBoxIndexs.Count > 0 Then
 
                                     Dim IntCount As Integer
-                                    Dim TmpCls_TBox As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
+                                    Dim TmpCls_TBox As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
 
                                     For IntCount = 0 To .Cls_Common_TextBoxIndexs.Count - 1
 
@@ -478,7 +478,7 @@ Partial Public Class SFrm_NyukinMain
                             ' move index instead.
                             ClsTmp_Info_Chk.Int_TextIndex = -1
                             ClsTmp_Info_Chk.Int_ItemIndex = .Int_MIndex
-                            ClsTmp_Info_Chk.Int_CtrlStyle = CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_CheckBox
+                            ClsTmp_Info_Chk.Int_CtrlStyle = NSD_D_DDI_ITEM_CTRL_STYLE.Style_CheckBox
                             ClsTmp_Info_Chk.Cls_TextList = Nothing
 
                             .Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex).SetObject = ClsTmp_Info_Chk

@@ -4,10 +4,10 @@ Option Explicit On
 Imports SyneLin.CYRIBEXDataCalc
 
 
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
 
     Implements System.ICloneable
-    Partial Class CYRIBEXUriage_Hyakaten01
+    Partial Class NSDUriage_Hyakaten01
         Implements IDisposable
 
 #Region "内部使用値"
@@ -25,9 +25,9 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, _
                     Optional ByVal BlnVal_SampleDataSet As Boolean = False, _
                     Optional ByVal BlnVal_Preview As Boolean = False, _
-                    Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
+                    Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
 
-            Dim DataVal As CYRIBEX_DATA_VALUE_INFO = Nothing
+            Dim DataVal As NSD_DATA_VALUE_INFO = Nothing
 
             Try
                 Dim i As Integer
@@ -36,7 +36,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                 Dim IntMyIndex As Integer
 
                 i = 0
-                DataVal = New CYRIBEX_DATA_VALUE_INFO
+                DataVal = New NSD_DATA_VALUE_INFO
                 With DataVal
                     .Cls_HeaderData = ClsVal_HeaderData
                     .Cls_MeisaiData = ClsVal_MeisaiData
@@ -47,10 +47,10 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                     '各データ独自の計算をするため、着目する情報のインデックスを取得しておく
                     '同一帳票タイプで２行目のデータがあるので
-                    .Int_MyIndex = Cls_UriageDenpyou.GetExclusiveDenpyouStyleNo((CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten01), .Cls_PPI.Int_LayoutNo)
+                    .Int_MyIndex = Cls_UriageDenpyou.GetExclusiveDenpyouStyleNo((CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01), .Cls_PPI.Int_LayoutNo)
 
                     ' Calculation settings are looked up by the header's customer link number.
-                    .Cls_CalcInfo = Cls_UriageDenpyou.GetCalcInfo(.Cls_HeaderData.Str_CustomerLinkNo, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten01)
+                    .Cls_CalcInfo = Cls_UriageDenpyou.GetCalcInfo(.Cls_HeaderData.Str_CustomerLinkNo, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01)
 
                     '可変長データ作成
                     ReDim .Str_TeiseiSuu(0 To (.Cls_MeisaiData.Length - 1))
@@ -83,7 +83,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     If (DataVal.Cls_PPI.EntryItems(DataVal.Int_ItemIndex).Bln_Print = False) Then
 
                         '仮の処理：得意先項目をサンプルに表示しない
-                        If ((Mdl_ProgramRegKeyCheck.BlnPub_SampleProgram = False) AndAlso (DataVal.Int_ItemIndex = CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName)) Then
+                        If ((Mdl_ProgramRegKeyCheck.BlnPub_SampleProgram = False) AndAlso (DataVal.Int_ItemIndex = NSD_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName)) Then
                             ' Outside the sample program, the customer name item is always
                             ' printed, even when the layout has it switched off; this changes the
                             ' shared layout entry itself.
@@ -101,7 +101,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     '上端・下端ラインの印刷サンプル以外は、ライン座標は同じ（印刷条件を引き継ぐ）
                     If (DataVal.Cls_PrintInfo Is Nothing = True) Then
                         ' Only created when nothing is carried over from the previous item.
-                        DataVal.Cls_PrintInfo = New CYRIBEXOneItemPrintInfo(DataVal.Cls_PPI.EntryItems(DataVal.Int_ItemIndex).Int_MaxPrintDataCount)
+                        DataVal.Cls_PrintInfo = New NSDOneItemPrintInfo(DataVal.Cls_PPI.EntryItems(DataVal.Int_ItemIndex).Int_MaxPrintDataCount)
                     End If
                     'サンプル表示するかしないか
                     DataVal.Cls_PrintInfo.BlnCls_SampleDataSet = DataVal.Bln_SampleDataSet
