@@ -3,7 +3,7 @@ Option Explicit On
 Imports SyneLin
 
 Imports Menu.NSD_Denpyou_CSV_Info
-Imports Menu.CYRIBEXSystemTable
+Imports Menu.NSDSystemTable
 Imports Menu.NSDUriageDenpyou.NSDUriage_Hyakaten02
 
 Imports System.Runtime.CompilerServices

@@ -1,5 +1,5 @@
-Imports NSDSystemTable
-Imports NSDClass
+Imports Menu.NSDSystemTable
+Imports Menu.NSDClass
 
 Partial Public Class NSDUriageDenpyou
     Implements ICloneable
