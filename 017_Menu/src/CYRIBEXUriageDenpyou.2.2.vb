@@ -236,7 +236,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         'お届先コード
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeNo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OtodokesakiCode
                         StrW_Name = "お届先コード"
                         SngW_PrintPX = 10
                         SngW_PrintPY = 5
@@ -246,7 +246,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         'お届先名
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeName
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OtodokesakiName
                         StrW_Name = "お届先名"
                         SngW_PrintPX = 20
                         SngW_PrintPY = 5
@@ -255,7 +255,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         'お届先住所
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeAddress
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OtodokesakiAddress
                         StrW_Name = "お届先住所"
                         SngW_PrintPX = 20
                         SngW_PrintPY = 6
@@ -282,7 +282,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '取引区分
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TorihikiKbn
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_TorihikiKbn
                         StrW_Name = "取引区分"
                         SngW_PrintPX = 52.8
                         SngW_PrintPY = 6.8
@@ -291,7 +291,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '発注番号
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_HacchuNo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OderNo
                         StrW_Name = "発注番号"
                         SngW_PrintPX = 56.5
                         SngW_PrintPY = 6.8
@@ -300,7 +300,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '発注日
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_HacchuDay
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OderDay
                         StrW_Name = "発注日"
                         SngW_PrintPX = 63.8
                         SngW_PrintPY = 6.8
@@ -313,7 +313,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '分類コード
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OrosiCode
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_BunruiCode
                         StrW_Name = "分類コード"
                         SngW_PrintPX = 70.2
                         SngW_PrintPY = 6.8
@@ -322,7 +322,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '伝票区分
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_DenpyouKbn
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_DenpyouKbn
                         StrW_Name = "伝票区分"
                         SngW_PrintPX = 76
                         SngW_PrintPY = 6.8
@@ -331,7 +331,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '取引先コード
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_TorihikiCode
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiCode
                         StrW_Name = "取引先コード"
                         SngW_PrintPX = 79.5
                         SngW_PrintPY = 6.8
@@ -349,7 +349,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '年月日
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_DenpyouDay
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_YMD
                         StrW_Name = "年月日"
                         SngW_PrintPX = 98.8
                         SngW_PrintPY = 6.8
@@ -362,7 +362,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '実納品日
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_JitsuNouhinDay
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_JituNouhinDay
                         StrW_Name = "実納品日"
                         SngW_PrintPX = 106.8
                         SngW_PrintPY = 6.8
@@ -374,7 +374,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '明細備考名
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_MeisaiBikouMei
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_MeisaiBikouName
                         StrW_Name = "明細備考名"
                         SngW_PrintPX = 97
                         SngW_PrintPY = 8.0!
@@ -383,7 +383,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '伝票種類名
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Type_Mei
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_DenpyouKindName
                         StrW_Name = "伝票種類名"
                         SngW_PrintPX = 52.8
                         SngW_PrintPY = 3
@@ -430,7 +430,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '入数
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_IrisuSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_IriSuu
                         StrW_Name = "入数"
                         ' At one unit per character the columns follow each other without overlap:
                         ' 50.9 + 5 = 55.9 (ケース数), 55.9 + 5 = 60.9 (数量), 68.9 + 7 = 75.9 (単価), 75.9
@@ -466,7 +466,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '数量
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_BallSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Suu
                         StrW_Name = "数量"
                         SngW_PrintPX = 60.9
                         SngW_PrintPY = 10
@@ -482,7 +482,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '納品数量
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_BaraSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_NouhinSuu
                         StrW_Name = "納品数量"
                         SngW_PrintPX = 68.9
                         SngW_PrintPY = 10
@@ -508,7 +508,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '単価
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_NoTaxTanka
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Tanka
                         StrW_Name = "単価"
                         SngW_PrintPX = 75.9
                         SngW_PrintPY = 10
@@ -522,7 +522,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '金額
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_NoTaxKin
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Kin
                         StrW_Name = "金額"
                         SngW_PrintPX = 85.9
                         SngW_PrintPY = 10
@@ -558,7 +558,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '摘要
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_Tekiyo1
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_Tekiyo
                         StrW_Name = "摘要"
                         SngW_PrintPX = 12
                         ' Footer items start at Y 26, below the last detail row.
@@ -585,7 +585,7 @@ Partial Public Class NSDUriageDenpyou
                         '------------------------------------------------------------------------------------
                         '合計数量
                         '------------------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalBallSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalSuu
                         StrW_Name = "合計数量"
                         ' X 60.9 and 68.9 match the detail 数量 and 納品数量 columns, so totals print
                         ' under their rows.
@@ -599,7 +599,7 @@ Partial Public Class NSDUriageDenpyou
                         '------------------------------------------------------------------------------------
                         '合計納品数量
                         '------------------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalBaraSuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalNouhinSuu
                         StrW_Name = "合計納品数量"
                         SngW_PrintPX = 68.9
                         SngW_PrintPY = 26
@@ -611,7 +611,7 @@ Partial Public Class NSDUriageDenpyou
                         '------------------------------------------------------------------------------------
                         '合計金額
                         '------------------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalBakiaKin
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalKin
                         StrW_Name = "合計金額"
                         ' Twelve digits from 83.9 end at 95.9, the same right edge as the 10-digit
                         ' 金額 column (85.9 + 10).
@@ -646,7 +646,7 @@ Partial Public Class NSDUriageDenpyou
                         '---------------------------------------------------------------------------
                         '請求日
                         '---------------------------------------------------------------------------
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_SeikyuDay
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Other_SeikyuDay
                         BlnW_Print = False
                         StrW_Name = "請求日"
                         SngW_PrintPX = 104

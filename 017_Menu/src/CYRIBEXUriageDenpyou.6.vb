@@ -142,9 +142,19 @@ Partial Public Class NSDUriageDenpyou
 
             ''' <summary>ヘッダー情報 伝票№</summary>
             Header_DenpyouNo ' 12
+            Header_IDCode 'ID
+            Header_HyakatenCode '百店コード
+            Header_MiseCode '店コード
+            Header_HyakatenName '店名
+            Header_ShiireKeitai '仕入形態
+            Header_HinbetuBangou '品別番号
+            Header_Field_A '‖A
+            Header_Nefuda 'ネ札
+            Header_TaxKind '税区分
+            Header_NefudaHouhou 'ネ札方法
 
             ''' <summary>明細情報(繰り返し)</summary>
-            MeisaiInfo  'Array 13
+            MeisaiInfo  'Array 23
 
             ''' <summary>明細情報 商品No</summary>
             Meisai_GoodsNo
@@ -184,6 +194,12 @@ Partial Public Class NSDUriageDenpyou
 
             ''' <summary>明細情報 明細行備考</summary>
             Meisai_MeisaiBikou
+            Meisai_GoodsCode '商品コード
+            Meisai_HinName '品名
+            Meisai_OderSuu 'オーダー数
+            Meisai_Unit '単位
+            Meisai_Syougou '正号
+            Meisai_GentaTanka '原単価
 
 
             ''' <summary>フッター情報</summary>
@@ -216,6 +232,12 @@ Partial Public Class NSDUriageDenpyou
 
             ''' <summary>フッター情報 入荷年月日</summary>
             Footer_JyuryouYMD
+            Footer_Field_B '‖B
+            Footer_Field_C '‖C
+            Footer_TotalOderSuu '合計オーダー数
+            Footer_TeiseiTotalOderSuu '訂正合計オーダー数
+            Footer_TotalTaxKin '合計消費額
+            Footer_Field_D '‖D
 
 
             ''' <summary>その他情報</summary>

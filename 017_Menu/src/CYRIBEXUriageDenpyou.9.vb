@@ -295,7 +295,7 @@ Partial Public Class NSDUriageDenpyou
                         SngLocal_Print_Row_Count = 5
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
                         SngLocal_Print_Width_Count = 31
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_BunruiCode
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_BunruiCodeA
                         StrLocal_ItemName = "分類コードA"
                         SngLocal_Print_X = 54
                         ' Y may be fractional. The header code row sits at 8.5, between whole
@@ -304,7 +304,7 @@ Partial Public Class NSDUriageDenpyou
 
                         StrLocal_SampleData = "* ---- A ---- *"
                         SngLocal_Print_Width_Count = 15
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_DenpyouKbn
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_BunruiCodeB
                         StrLocal_ItemName = "分類コードB"
                         SngLocal_Print_X = 69
                         SngLocal_Print_Y = 8.5
@@ -352,7 +352,7 @@ Partial Public Class NSDUriageDenpyou
 
                         StrLocal_SampleData = "99999"
                         SngLocal_Print_Width_Count = 9
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsName
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_HinName
                         StrLocal_ItemName = "品名"
                         SngLocal_Print_X = 21
                         SngLocal_Print_Y = 13
@@ -397,7 +397,7 @@ Partial Public Class NSDUriageDenpyou
                         SngLocal_Print_Row_Count = 2
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
                         SngLocal_Print_Width_Count = 2
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Tanka
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_GenkaTanka
                         StrLocal_ItemName = "単価"
                         SngLocal_Print_X = 60
                         SngLocal_Print_Y = 14
@@ -409,7 +409,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLocal_Print_FixCount_Align = CYRIBEX_HorizontalAlignment.Right
                         IntLocal_Print_FixCount = 9
                         SngLocal_Print_Width_Space = 1
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Kin
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_GenkaKin
                         StrLocal_ItemName = "金額"
                         SngLocal_Print_X = 69
                         SngLocal_Print_Y = 14
@@ -487,7 +487,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLocal_Print_FixCount_Align = CYRIBEX_HorizontalAlignment.Right
                         IntLocal_Print_FixCount = 7
                         SngLocal_Print_Width_Space = 1
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalKin
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalGenkaKin
                         StrLocal_ItemName = "合計金額"
                         SngLocal_Print_X = 69
                         SngLocal_Print_Y = 26
@@ -498,7 +498,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLocal_Print_FixCount = 9
                         SngLocal_Print_Width_Space = 1
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_VanTotalKin
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalBaikaKin
                         StrLocal_ItemName = "合計売価金額"
                         SngLocal_Print_X = 94
                         SngLocal_Print_Y = 26

@@ -82,12 +82,12 @@ Partial Public Class NSDUriageDenpyou
                 Select Case IntVal_Index
                     ' Group headings only label a section. They are named, marked as Style_Name
                     ' and not printed, and they keep every position at zero.
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.HEAD
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.HeaderInfo
                         OneBln_Data = False
                         OneInt_Style = NSDClass.NSD_PrintOutItem_Style.Style_Name   '帳票上に表示する情報の意味合い
                         OneStr_Item = "ヘッダー情報"
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Tokuisakibangou
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiNo
                         OneStr_Item = "得意先№"     '項目名称
 
                         ''項目の表示位置
@@ -99,7 +99,7 @@ Partial Public Class NSDUriageDenpyou
                         'プリントアウト時の横幅
                         OneSng_Print_Width_Count = 10           'プリントアウト時の横幅(文字数の時)
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Tokuisakimei
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiName
                         OneStr_Item = "得意先"      '項目名称
 
                         ''項目の表示位置
@@ -111,7 +111,7 @@ Partial Public Class NSDUriageDenpyou
                         'プリントアウト時の横幅
                         OneSng_Print_Width_Count = 30           'プリントアウト時の横幅(文字数の時)
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Nouhinbasyo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_NouhinArea
                         OneStr_Item = "納品場所"        '項目名称
 
                         ''項目の表示位置
@@ -136,7 +136,7 @@ Partial Public Class NSDUriageDenpyou
                         ' in the middle of its four-row box.
                         OneInt_Print_Row_Align = NSDClass.NSD_VerticalAlignment.Center   'プリントアウト時の縦揃えの設定
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Torihikisakicode
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiCode
                         OneStr_Item = "取引先コード"        '項目名称
 
                         ''項目の表示位置
@@ -148,7 +148,7 @@ Partial Public Class NSDUriageDenpyou
                         'プリントアウト時の横幅
                         OneSng_Print_Width_Count = 10           'プリントアウト時の横幅(文字数の時)
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Day
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_SyukkaDay
                         OneStr_Item = "出荷日"      '項目名称
 
                         ''項目の表示位置
@@ -191,7 +191,7 @@ Partial Public Class NSDUriageDenpyou
 
                         OneInt_Print_Row_Align = NSDClass.NSD_VerticalAlignment.Center   'プリントアウト時の縦揃えの設定
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Seikyuutsuki
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_SeikyuMonth
                         OneStr_Item = "請求月"      '項目名称
 
                         ''項目の表示位置
@@ -207,7 +207,7 @@ Partial Public Class NSDUriageDenpyou
                         ' three-character box.
                         OneInt_Print_Width_Align = NSDClass.NSD_HorizontalAlignment.Center   'プリントアウト時の横揃えの設定
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Hatyuusya
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OderName
                         OneStr_Item = "発注者"      '項目名称
 
                         ''項目の表示位置
@@ -219,7 +219,7 @@ Partial Public Class NSDUriageDenpyou
                         'プリントアウト時の横幅
                         OneSng_Print_Width_Count = 9           'プリントアウト時の横幅(文字数の時)
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Hatyuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OderNo
                         OneStr_Item = "発注№"      '項目名称
 
                         ''項目の表示位置
@@ -231,7 +231,7 @@ Partial Public Class NSDUriageDenpyou
                         'プリントアウト時の横幅
                         OneSng_Print_Width_Count = 9           'プリントアウト時の横幅(文字数の時)
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Nouhinkubun
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_NouhinKbn
                         OneStr_Item = "納品区分"        '項目名称
 
                         ''項目の表示位置
@@ -243,7 +243,7 @@ Partial Public Class NSDUriageDenpyou
                         'プリントアウト時の横幅
                         OneSng_Print_Width_Count = 5           'プリントアウト時の横幅(文字数の時)
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Hatyuutencode
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OderShopCode
                         OneStr_Item = "発注店コード"        '項目名称
 
                         ''項目の表示位置
@@ -255,7 +255,7 @@ Partial Public Class NSDUriageDenpyou
                         'プリントアウト時の横幅
                         OneSng_Print_Width_Count = 7           'プリントアウト時の横幅(文字数の時)
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Hatyuutenmei
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_OderShopName
                         OneStr_Item = "発注店名"        '項目名称
 
                         ''項目の表示位置
@@ -267,7 +267,7 @@ Partial Public Class NSDUriageDenpyou
                         'プリントアウト時の横幅
                         OneSng_Print_Width_Count = 19           'プリントアウト時の横幅(文字数の時)
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_Denpyouno
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Header_DenpyouNo
                         OneStr_Item = "伝票番号"        '項目名称
 
                         ''項目の表示位置
@@ -295,12 +295,12 @@ Partial Public Class NSDUriageDenpyou
 
                     ' Heading for the detail section. The fields after it repeat once per detail
                     ' row.
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.MEISAI
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.MeisaiInfo
                         OneBln_Data = False
                         OneInt_Style = NSDClass.NSD_PrintOutItem_Style.Style_Name   '帳票上に表示する情報の意味合い
                         OneStr_Item = "明細情報"
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Syouhin_No
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsNo
                         OneStr_Item = "商品№"       '項目名称
 
                         ''項目の表示位置
@@ -318,7 +318,7 @@ Partial Public Class NSDUriageDenpyou
                         ' zero.
                         OneSng_Print_AddY = 2
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Hatyuu
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_OderNo
                         OneStr_Item = "発注№"      '項目名称
 
                         ''項目の表示位置
@@ -340,7 +340,7 @@ Partial Public Class NSDUriageDenpyou
                         OneInt_Print_Row_Align = NSDClass.NSD_VerticalAlignment.Center   'プリントアウト時の縦揃えの設定
                         OneSng_Print_AddY = 2
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Syouhincode
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsCode
 
                         OneStr_Item = "商品コード"      '項目名称
 
@@ -365,7 +365,7 @@ Partial Public Class NSDUriageDenpyou
                         OneSng_Print_Width_Space = 1     'プリントアウト時の左上座標(突き出し文字数)
                         OneSng_Print_AddY = 2
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Syouhinmei
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsName
                         OneStr_Item = "商品名"      '項目名称
 
                         ''項目の表示位置
@@ -379,7 +379,7 @@ Partial Public Class NSDUriageDenpyou
                         OneSng_Print_Width_Count = 24           'プリントアウト時の横幅(文字数の時)
                         OneSng_Print_AddY = 2
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Katiban
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_KataBan
                         OneStr_Item = "型番"      '項目名称
 
                         ''項目の表示位置
@@ -393,7 +393,7 @@ Partial Public Class NSDUriageDenpyou
                         OneSng_Print_Width_Count = 24           'プリントアウト時の横幅(文字数の時)
                         OneSng_Print_AddY = 2
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Suuryou
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Suu
                         OneStr_Item = "数量"        '項目名称
 
                         ''項目の表示位置
@@ -427,7 +427,7 @@ Partial Public Class NSDUriageDenpyou
                         OneSng_Print_Width_Space = 1
                         OneSng_Print_AddY = 2
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Kingaku
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Kin
                         OneStr_Item = "金額"        '項目名称
 
                         ''項目の表示位置
@@ -444,7 +444,7 @@ Partial Public Class NSDUriageDenpyou
                         OneSng_Print_Width_Space = 1
                         OneSng_Print_AddY = 2
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Check
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_MeisaiCheck
                         OneStr_Item = "明細チェック"        '項目名称
 
                         ''項目の表示位置
@@ -464,7 +464,7 @@ Partial Public Class NSDUriageDenpyou
                         OneInt_Print_Row_Align = NSDClass.NSD_VerticalAlignment.Center   'プリントアウト時の縦揃えの設定
                         OneSng_Print_AddY = 2
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_Tekiyo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Meisai_MeisaiTekiyo
                         OneStr_Item = "明細摘要"        '項目名称
 
                         ''項目の表示位置
@@ -486,12 +486,12 @@ Partial Public Class NSDUriageDenpyou
 
                         OneSng_Print_AddY = 2
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.FOOT
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.FooterInfo
                         OneBln_Data = False
                         OneInt_Style = NSDClass.NSD_PrintOutItem_Style.Style_Name   '帳票上に表示する情報の意味合い
                         OneStr_Item = "フッター情報"
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footter_Tekiyou
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_Tekiyo
                         OneStr_Item = "摘要"        '項目名称
 
                         ''項目の表示位置
@@ -513,7 +513,7 @@ Partial Public Class NSDUriageDenpyou
 
                         OneInt_Print_Row_Align = NSDClass.NSD_VerticalAlignment.Center   'プリントアウト時の縦揃えの設定
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footter_Suuryous
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalSuu
                         OneStr_Item = "合計数量"        '項目名称
 
                         ''項目の表示位置
@@ -528,7 +528,7 @@ Partial Public Class NSDUriageDenpyou
                         OneInt_Print_FixCount_Align = NSDClass.NSD_HorizontalAlignment.Right    'プリントアウト時の横幅(数量指定)の横揃え指定
                         OneSng_Print_Width_Space = 1
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footter_Kingakutotal
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TotalKin
                         OneStr_Item = "合計金額"        '項目名称
 
                         ''項目の表示位置
@@ -543,7 +543,7 @@ Partial Public Class NSDUriageDenpyou
                         OneInt_Print_FixCount_Align = NSDClass.NSD_HorizontalAlignment.Right    'プリントアウト時の横幅(数量指定)の横揃え指定
                         OneSng_Print_Width_Space = 1
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footter_JyuryouKakuninCode
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_JyuryoKakuninCode
                         OneStr_Item = "受領確認コード"      '項目名称
 
                         ''項目の表示位置
@@ -555,7 +555,7 @@ Partial Public Class NSDUriageDenpyou
                         'プリントアウト時の横幅
                         OneSng_Print_Width_Count = 12           'プリントアウト時の横幅(文字数の時)
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footter_JyuryouKakuninnnnsya
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_JyuryoKakuninName
                         OneStr_Item = "受領確認者"      '項目名称
 
                         ''項目の表示位置
@@ -568,12 +568,12 @@ Partial Public Class NSDUriageDenpyou
                         OneSng_Print_Width_Count = 12           'プリントアウト時の横幅(文字数の時)
 
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Other
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.OtherInfo
                         OneBln_Data = False
                         OneInt_Style = NSDClass.NSD_PrintOutItem_Style.Style_Name   '帳票上に表示する情報の意味合い
                         OneStr_Item = "その他情報"
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Other_Jigyousyo
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Other_JisyaDenpyouNo
                         ' Positioned and sampled but not printed by default.
                         OneBln_Data = False
                         OneStr_Item = "自社伝票№"       '項目名称
@@ -592,7 +592,7 @@ Partial Public Class NSDUriageDenpyou
 
                         OneInt_Print_Row_Align = NSDClass.NSD_VerticalAlignment.Bottom   'プリントアウト時の縦揃えの設定
 
-                    Case NSD_UriageDenpyou_Data_PrintState_Index.Other_Seikyuubi
+                    Case NSD_UriageDenpyou_Data_PrintState_Index.Other_SeikyuDay
                         ' Positioned and sampled but not printed by default.
                         OneBln_Data = False
                         OneStr_Item = "請求日"      '項目名称
@@ -730,7 +730,7 @@ Partial Public Class NSDUriageDenpyou
                 End With
 
                 '各項目
-                Do While (OneCls_Data.Int_ItemIndex <= NSD_UriageDenpyou_Data_PrintState_Index.Other_Seikyuubi)        'ここは使っているところに応じて変更する
+                Do While (OneCls_Data.Int_ItemIndex <= NSD_UriageDenpyou_Data_PrintState_Index.Other_SeikyuDay)        'ここは使っているところに応じて変更する
                     ' A skipped entry must advance the index before Continue, or the loop would
                     ' repeat the same index.
                     If OneCls_Data.Cls_PPI.EntryItems(CInt(OneCls_Data.Int_ItemIndex)).Bln_Print = False Then

@@ -71,7 +71,7 @@ Partial Public Class NSDUriageDenpyou
                 End Select
 
                 Select Case IntVal_Index
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.HeaderInfo
                         ' Section heading entries (Header, Meisai, Footer, Other) are names only
                         ' and are off by default. Fields that also clear BlnLoc_Info start off and
                         ' must be switched on in the layout before they print.
@@ -89,7 +89,7 @@ Partial Public Class NSDUriageDenpyou
                         SngLoc_Y = 2
                         StrLoc_SampleData = "99999"
                         SngLoc_WidthCount = 10
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_Tokuisaki
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiName
                         StrLoc_Name = "お得意先"
                         SngLoc_X = 11
                         SngLoc_Y = 1
@@ -102,14 +102,14 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_Print_Row_Align = NSD_VerticalAlignment.Center
                         SngLoc_WidthCount = 31
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_HonnninChangeTitle_a
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_Field_A_Titol
                         StrLoc_Name = "a欄のタイトル"
                         SngLoc_X = 44
                         SngLoc_Y = 4
                         StrLoc_SampleData = "a欄タイトル"
                         SngLoc_WidthCount = 11
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_HonnninChangeDetail_a
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_Field_A
                         StrLoc_Name = "a欄の内容"
                         SngLoc_X = 44
                         SngLoc_Y = 5.5
@@ -133,7 +133,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_Print_Row_Align = NSD_VerticalAlignment.Center
                         SngLoc_WidthCount = 26
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_NengappiNum
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_YMD
                         StrLoc_Name = "年月日"
                         SngLoc_X = 56
                         SngLoc_Y = 5.5
@@ -143,20 +143,20 @@ Partial Public Class NSDUriageDenpyou
                         ' which matches the width of 10 and the 9999/99/99 sample.
                         BlnLoc_DayChange = True
                         Obj_DayChangeFormat = "yyyy/MM/dd"
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_DenpyouBangou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_DenpyouNo
                         StrLoc_Name = "伝票番号"
                         SngLoc_X = 66.5
                         SngLoc_Y = 5.5
                         StrLoc_SampleData = "9999999999"
                         SngLoc_WidthCount = 10
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.MeisaiInfo
                         BlnLoc_Info = False
                         IntLoc_ItemStyle = NSD_PrintOutItem_Style.Style_Name
 
                         StrLoc_Name = "明細情報"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_ShouhinNo
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsNo
                         StrLoc_Name = "商品№"
                         ' There is no Case Else here. For a style other than 0 or 1, the field
                         ' keeps X and Y at 0, has no sample text and zero width, yet is still
@@ -181,7 +181,7 @@ Partial Public Class NSDUriageDenpyou
                         ' 7 × 2 = 23 and ends on row 24, just above the footer fields at Y 25.
                         SngLoc_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Hinmei
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsName
                         StrLoc_Name = "品名"
                         Select Case Cls_Item.IntCls_DenpyouStyleNo
                             Case 0
@@ -222,7 +222,7 @@ Partial Public Class NSDUriageDenpyou
                     ' The name depends on the style. Style 1 has four size and quantity pairs at X
                     ' 40, 47, 54 and 61, each 7 wide, and this field is the first of them. Style 0
                     ' has a single size column at X 61.
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Size
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Size1
                         Select Case Cls_Item.IntCls_DenpyouStyleNo
                             Case 0
                                 StrLoc_Name = "サイズ"
@@ -257,7 +257,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_MaxPrintDataCount = CountHi
                         SngLoc_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_SuryouDanInput1
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Suu1
                         Select Case Cls_Item.IntCls_DenpyouStyleNo
                             Case 0
                                 ' Style 0 has a single size and quantity column, so the four
@@ -294,7 +294,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_MaxPrintDataCount = CountHi
                         SngLoc_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_SuryouDanInput2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Suu2
                         StrLoc_Name = "数量②"
                         Select Case Cls_Item.IntCls_DenpyouStyleNo
                             Case 0
@@ -325,7 +325,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_MaxPrintDataCount = CountHi
                         SngLoc_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_SuryouDanInput3
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Suu3
                         StrLoc_Name = "数量③"
                         Select Case Cls_Item.IntCls_DenpyouStyleNo
                             Case 0
@@ -356,7 +356,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_MaxPrintDataCount = CountHi
                         SngLoc_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_SuryouDanInput4
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Suu4
                         StrLoc_Name = "数量④"
                         Select Case Cls_Item.IntCls_DenpyouStyleNo
                             Case 0
@@ -376,7 +376,7 @@ Partial Public Class NSDUriageDenpyou
                     ' In style 0 this is the only quantity column, because the per-size quantities
                     ' are hidden, so it is labelled 数量. In style 1 it keeps 数量計 and sits beside
                     ' the four per-size quantities.
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_SuryouKei
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_TotalSuu
                         StrLoc_Name = "数量計"
                         Select Case Cls_Item.IntCls_DenpyouStyleNo
                             Case 0
@@ -400,7 +400,7 @@ Partial Public Class NSDUriageDenpyou
                         SngLoc_AddY = 2
 
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Tani
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Unit
                         StrLoc_Name = "単位"
                         Select Case Cls_Item.IntCls_DenpyouStyleNo
                             Case 0
@@ -420,7 +420,7 @@ Partial Public Class NSDUriageDenpyou
                         SngLoc_AddY = 2
 
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Kuhaku
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Space
                         StrLoc_Name = "空欄"
                         Select Case Cls_Item.IntCls_DenpyouStyleNo
                             Case 0
@@ -446,7 +446,7 @@ Partial Public Class NSDUriageDenpyou
                         SngLoc_AddY = 2
 
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_NounyuuTanka
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_NonyuTanka
                         StrLoc_Name = "納入単価"
                         Select Case Cls_Item.IntCls_DenpyouStyleNo
                             Case 0
@@ -469,7 +469,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_MaxPrintDataCount = CountHi
                         SngLoc_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Kingaku
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Kin
                         StrLoc_Name = "金額"
                         Select Case Cls_Item.IntCls_DenpyouStyleNo
                             Case 0
@@ -491,7 +491,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_MaxPrintDataCount = CountHi
                         SngLoc_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Bikou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_MeisaiBikou
                         StrLoc_Name = "明細備考"
                         Select Case Cls_Item.IntCls_DenpyouStyleNo
                             Case 0
@@ -517,13 +517,13 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_MaxPrintDataCount = CountHi
                         SngLoc_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.FooterInfo
                         BlnLoc_Info = False
                         IntLoc_ItemStyle = NSD_PrintOutItem_Style.Style_Name
 
                         StrLoc_Name = "フッター情報"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_SendSakiBikou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_OkuriaskiBikou
                         StrLoc_Name = "送り先・備考"
 
                         SngLoc_X = 11
@@ -539,14 +539,14 @@ Partial Public Class NSDUriageDenpyou
                         SngLoc_Y = 25.8
                         StrLoc_SampleData = "* -運送方法-*"
                         SngLoc_WidthCount = 13
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_d
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Field_D
                         StrLoc_Name = "d欄"
                         SngLoc_X = 62
                         SngLoc_Y = 27.8
                         StrLoc_SampleData = "* -- d欄 ---*"
                         SngLoc_WidthCount = 13
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Sho_Koko
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Syogakari
                         StrLoc_Name = "諸掛"
                         SngLoc_X = 74
                         SngLoc_Y = 25.8
@@ -556,7 +556,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_FixCount = 6
 
                         SngLoc_HorizontalSpace = 1
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Koko
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Kosuu
                         StrLoc_Name = "個数"
                         SngLoc_X = 74
                         SngLoc_Y = 27.8
@@ -566,7 +566,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_FixCount = 6
 
                         SngLoc_HorizontalSpace = 1
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Unchin
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Untin
                         StrLoc_Name = "運賃"
                         SngLoc_X = 80
                         SngLoc_Y = 25.8
@@ -575,7 +575,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_FixCount_Align = NSD_HorizontalAlignment.Right
                         IntLoc_FixCount = 7
                         SngLoc_HorizontalSpace = 1
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_UnchinKubun
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_UntinKbn
                         StrLoc_Name = "運賃区分"
                         SngLoc_X = 80
                         SngLoc_Y = 27.8
@@ -584,7 +584,7 @@ Partial Public Class NSDUriageDenpyou
 
                     ' Footer amounts follow the same fixed-count rule: 品代合計 has 9 digits, 消費税等 has
                     ' 8 and 総合計 has 10, each matching its sample.
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_HinshiroGoukei
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalGoodsKin
                         StrLoc_Name = "品代合計"
                         SngLoc_X = 87
                         SngLoc_Y = 25.8
@@ -594,7 +594,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_FixCount = 9
 
                         SngLoc_HorizontalSpace = 1
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_ShouhiZei
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Tax
                         StrLoc_Name = "消費税等"
                         SngLoc_X = 96
                         SngLoc_Y = 25.8
@@ -604,7 +604,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_FixCount = 8
 
                         SngLoc_HorizontalSpace = 1
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_SougouKei
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalKin
                         StrLoc_Name = "総合計"
                         SngLoc_X = 104
                         SngLoc_Y = 25.8
@@ -615,13 +615,13 @@ Partial Public Class NSDUriageDenpyou
 
                         SngLoc_HorizontalSpace = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Other
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.OtherInfo
                         BlnLoc_Info = False
                         IntLoc_ItemStyle = NSD_PrintOutItem_Style.Style_Name
 
                         StrLoc_Name = "その他情報"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Other_JisyaDenpyou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Other_JisyaDenpyouNo
                         BlnLoc_Info = False
                         StrLoc_Name = "自社伝票№"
                         SngLoc_X = 5
@@ -633,7 +633,7 @@ Partial Public Class NSDUriageDenpyou
                         IntLoc_Print_Row_Align = NSD_VerticalAlignment.Bottom
                         SngLoc_WidthCount = 5
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Other_SeikyuuNengappi
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Other_SeikyuDay
                         BlnLoc_Info = False
 
                         StrLoc_Name = "請求日"
@@ -750,7 +750,7 @@ Partial Public Class NSDUriageDenpyou
 
                 ' Other_SeikyuuNengappi must stay the last index, because any index added after it
                 ' would never be filled.
-                While CInt(ClsLoc_Value.Int_ItemIndex) <= CYRIBEX_UriageDenpyou_Data_PrintState_Index.Other_SeikyuuNengappi
+                While CInt(ClsLoc_Value.Int_ItemIndex) <= CYRIBEX_UriageDenpyou_Data_PrintState_Index.Other_SeikyuDay
 
                     '印刷周りデータの初期化
                     If (ClsLoc_Value.Cls_PPI.EntryItems(CInt(ClsLoc_Value.Int_ItemIndex)).Bln_Print = False) Then
