@@ -142,19 +142,9 @@ Partial Public Class NSDUriageDenpyou
 
             ''' <summary>ヘッダー情報 伝票№</summary>
             Header_DenpyouNo ' 12
-            Header_IDCode 'ID
-            Header_HyakatenCode '百店コード
-            Header_MiseCode '店コード
-            Header_HyakatenName '店名
-            Header_ShiireKeitai '仕入形態
-            Header_HinbetuBangou '品別番号
-            Header_Field_A '‖A
-            Header_Nefuda 'ネ札
-            Header_TaxKind '税区分
-            Header_NefudaHouhou 'ネ札方法
 
             ''' <summary>明細情報(繰り返し)</summary>
-            MeisaiInfo  'Array 23
+            MeisaiInfo  'Array 13
 
             ''' <summary>明細情報 商品No</summary>
             Meisai_GoodsNo
@@ -194,12 +184,6 @@ Partial Public Class NSDUriageDenpyou
 
             ''' <summary>明細情報 明細行備考</summary>
             Meisai_MeisaiBikou
-            Meisai_GoodsCode '商品コード
-            Meisai_HinName '品名
-            Meisai_OderSuu 'オーダー数
-            Meisai_Unit '単位
-            Meisai_Syougou '正号
-            Meisai_GentaTanka '原単価
 
 
             ''' <summary>フッター情報</summary>
@@ -232,12 +216,6 @@ Partial Public Class NSDUriageDenpyou
 
             ''' <summary>フッター情報 入荷年月日</summary>
             Footer_JyuryouYMD
-            Footer_Field_B '‖B
-            Footer_Field_C '‖C
-            Footer_TotalOderSuu '合計オーダー数
-            Footer_TeiseiTotalOderSuu '訂正合計オーダー数
-            Footer_TotalTaxKin '合計消費額
-            Footer_Field_D '‖D
 
 
             ''' <summary>その他情報</summary>
@@ -248,13 +226,35 @@ Partial Public Class NSDUriageDenpyou
 
             ''' <summary>その他情報 請求日データ</summary>
             Other_SeikyuDay
+            Header_IDCode 'ID
+            Header_HyakatenCode '百店コード
+            Header_MiseCode '店コード
+            Header_HyakatenName '店名
+            Header_ShiireKeitai '仕入形態
+            Header_HinbetuBangou '品別番号
+            Header_Field_A '‖A
+            Header_Nefuda 'ネ札
+            Header_TaxKind '税区分
+            Header_NefudaHouhou 'ネ札方法
+            Meisai_GoodsCode '商品コード
+            Meisai_HinName '品名
+            Meisai_OderSuu 'オーダー数
+            Meisai_Unit '単位
+            Meisai_Syougou '正号
+            Meisai_GentaTanka '原単価
+            Footer_Field_B '‖B
+            Footer_Field_C '‖C
+            Footer_TotalOderSuu '合計オーダー数
+            Footer_TeiseiTotalOderSuu '訂正合計オーダー数
+            Footer_TotalTaxKin '合計消費額
+            Footer_Field_D '‖D
 
 
             ''' <summary>開始場所</summary>
             StartIndex = HeaderInfo
 
             ''' <summary>最大場所</summary>
-            MaxIndex = Other_SeikyuDay
+            MaxIndex = Footer_Field_D
 
         End Enum
 
@@ -494,14 +494,14 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "* -------- 得意先名 -------- *"
                         Sng_Print_Width_Count = 30
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_EigyousyoCode
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiECode
                         Str_ItemName = "得意先eコード" '旧:営業所コード
                         Sng_Print_X = 45
                         Sng_Print_Y = 5
                         Str_SampleData = "*TECode*" '旧:*EECode*
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OderNo
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_1CodeNo
                         Str_ItemName = "請求先№"
 
                         Sng_Print_X = 11
@@ -509,7 +509,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "SNo99999"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OderName
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_1CodeName
                         Str_ItemName = "請求先名"
 
                         Sng_Print_X = 20
@@ -517,7 +517,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "* -------- 請求先名 -------- *"
                         Sng_Print_Width_Count = 30
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiCode
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_1CodeECode
                         Str_ItemName = "請求先eコード"
 
                         Sng_Print_X = 45
@@ -525,7 +525,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "*SECode*"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_3CodeNo
                         Str_ItemName = "三次店№"
 
                         Sng_Print_X = 11
@@ -533,7 +533,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "3No99999"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_MeisaiBikouName
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_3CodeName
                         Str_ItemName = "三次店名"
 
                         Sng_Print_X = 20
@@ -541,7 +541,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "*- 三次店名 -*"
                         Sng_Print_Width_Count = 15
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_HakouYMD
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_3CodeECode
                         Str_ItemName = "三次店eコード"
 
                         Sng_Print_X = 36
@@ -549,7 +549,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "*3ECode*"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_DenpyouNo
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeNo
                         Str_ItemName = "お届先№"
 
                         Sng_Print_X = 11
@@ -557,7 +557,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "ONo99999"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikiKbn
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeName
                         Str_ItemName = "お届先名"
 
                         Sng_Print_X = 20
@@ -565,7 +565,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "* -------- お届先名 -------- *"
                         Sng_Print_Width_Count = 30
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OderNameKana
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeECode
                         Str_ItemName = "お届先eコード"
 
                         Sng_Print_X = 45
@@ -573,7 +573,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "*OECode*"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_JyuryouYMD
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeAddress
                         Str_ItemName = "お届先住所"
 
                         Sng_Print_X = 15
@@ -581,28 +581,28 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "*---------------------- お届先住所 ----------------------*"
                         Sng_Print_Width_Count = 59
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_MaxCustomerCount
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeTEL
                         Str_ItemName = "お届先電話番号"
                         Sng_Print_X = 74
                         Sng_Print_Y = 7
                         Str_SampleData = "000-(000)-0000"
                         Sng_Print_Width_Count = 14
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_CustomerBikou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ChainCodeNo
                         Str_ItemName = "チェーン店№"
                         Sng_Print_X = 11
                         Sng_Print_Y = 7
                         Str_SampleData = "CNo99999"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_DenpyouTekiyou2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ChainCodeName
                         Str_ItemName = "チェーン店名"
                         Sng_Print_X = 26
                         Sng_Print_Y = 7
                         Str_SampleData = "*ﾁｪｰﾝ店名"
                         Sng_Print_Width_Count = 9
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikiBikou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ChainCodeECode
                         Str_ItemName = "チェーン店eコード"
                         Sng_Print_X = 36
                         Sng_Print_Y = 7
@@ -612,7 +612,7 @@ Partial Public Class NSDUriageDenpyou
                     ' This code and the maker code and purchase date and slip number to its right
                     ' share Y 4.7. They sit below the three-line name block above, which covers Y
                     ' 0.6 to 3.6.
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireMakerBikou '取引先コード
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiCode '取引先コード
                         Str_ItemName = "取引先コード"
 
                         Sng_Print_X = 74.5
@@ -620,7 +620,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "99999"
                         Sng_Print_Width_Count = 5
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiInfo '取引先名
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName '取引先名
                         Str_ItemName = "取引先名"
 
                         ' Three rows from Y 0.6 reach Y 3.6, which stays clear of the Y 4.7 line
@@ -639,7 +639,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         Sng_Print_Width_Count = 38
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireSyukka
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_MakerCode
                         Str_ItemName = "メーカーコード"
 
                         Sng_Print_X = 81
@@ -647,7 +647,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "*MakerCode"
                         Sng_Print_Width_Count = 10
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireSyukka2 '仕入年月日と伝票№
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireYMD '仕入年月日と伝票№
 
                         Str_ItemName = "仕入年月日"
 
@@ -662,7 +662,7 @@ Partial Public Class NSDUriageDenpyou
                         Bln_DayChange = True '曜日変換するか(日付系に対応)
                         Str_DayChangeFormat = "yyyy.MM.dd" '曜日変換時表示フォーマット(曜日変換時必須)
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireSyukka2_2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireDenpyouNo
 
                         Str_ItemName = "仕入先伝票№"
 
@@ -671,7 +671,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "9999999999"
                         Sng_Print_Width_Count = 10
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_Orosi1
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OroshiYMD
                         Str_ItemName = "卸年月日"
 
                         Sng_Print_X = 92
@@ -681,7 +681,7 @@ Partial Public Class NSDUriageDenpyou
                         Bln_DayChange = True
                         Str_DayChangeFormat = "yyyy.MM.dd"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_Orosi1_2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OroshiDenpyouNo
 
                         Str_ItemName = "卸伝票№"
 
@@ -714,7 +714,7 @@ Partial Public Class NSDUriageDenpyou
                         ' next entry. Rows therefore start at Y 11, 13, 15 and so on.
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_RenrakujouNo
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_OrosiNewDay
                         Str_ItemName = "卸最新在庫日付"
                         Sng_Print_X = 33
                         Sng_Print_Y = 11
@@ -737,7 +737,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Kikaku
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_CommonCode
                         Str_ItemName = "共通コード"
                         ' Two rows from Y 11 cover both lines of one detail row, so this item
                         ' fills the row height by itself.
@@ -752,7 +752,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_TeiseiSuu
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Contents1
                         Str_ItemName = "荷合入数内容"
 
                         ' The pack contents use a two-line split: the fractional-pack text goes at
@@ -768,7 +768,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_Add_BeforeString = "("
                         Str_Add_AfterString = ")"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Suu
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Contents2
                         Str_ItemName = "商品入数内容"
 
                         Sng_Print_X = 52.5
@@ -778,7 +778,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Hikiai
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_NiawaseCaseSuu
                         Str_ItemName = "荷合梱包"
 
                         ' The bracketed value is right-aligned in 5 columns. The "<...>" column at
@@ -797,7 +797,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_Add_BeforeString = "("
                         Str_Add_AfterString = ")"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_GenkaTanka
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_CaseSuu
                         Str_ItemName = "ケース数"
 
                         ' This pairs with the bracketed column above at X 60. The box-count totals
@@ -818,7 +818,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaikaTanka
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_NiawaseBallSuu
                         Str_ItemName = "荷合端数"
 
                         Sng_Print_X = 65
@@ -837,7 +837,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_Add_BeforeString = "<"
                         Str_Add_AfterString = ">"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaikaKin
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BallSuu
                         Str_ItemName = "ボール数"
 
                         Sng_Print_X = 65
@@ -850,7 +850,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_SeikyuUragaku
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaraSuu
                         Str_ItemName = "バラ総数"
 
                         Sng_Print_X = 70
@@ -864,7 +864,7 @@ Partial Public Class NSDUriageDenpyou
                         Sng_Print_AddY = 2
 
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Payhokei
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Hikiai
                         Str_ItemName = "引合"
 
                         Sng_Print_X = 77
@@ -877,7 +877,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Bikou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_NoTaxTanka
                         Str_ItemName = "税別単価"
 
                         Sng_Print_X = 79
@@ -890,7 +890,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_TourokuNo
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_NoTaxKin
                         Str_ItemName = "税別金額"
 
                         Sng_Print_X = 87
@@ -903,7 +903,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_ZeiKbn
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaikaTanka
                         Str_ItemName = "売価単価"
 
                         Sng_Print_X = 96
@@ -916,7 +916,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_MeisaiBikou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaikaKin
                         Str_ItemName = "正味金額"
 
                         Sng_Print_X = 104
@@ -931,7 +931,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_HindoKbn
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_SyoumiDay
                         Str_ItemName = "賞味期限"
 
                         ' The format "賞 yyMM" keeps "賞" and the space as literal text, because
@@ -947,7 +947,7 @@ Partial Public Class NSDUriageDenpyou
                         Bln_DayChange = True
                         Str_DayChangeFormat = "賞 yyMM"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_TeiseiMeisaiBikou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_MeisaiBikou
                         Str_ItemName = "明細備考"
 
                         Sng_Print_X = 97
@@ -966,7 +966,7 @@ Partial Public Class NSDUriageDenpyou
 
                         Str_ItemName = "フッター情報"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_PriceHasuu1 '取引区分
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TorihikiKbn '取引区分
                         Str_ItemName = "取引区分"
 
                         Sng_Print_X = 10
@@ -974,7 +974,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "* --取引区分-- *"
                         Sng_Print_Width_Count = 16
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_PriceHasuu2 '伝票日付
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_SenyouDenpyoDay '伝票日付
                         Str_ItemName = "専用伝票日付"
 
                         Sng_Print_X = 17
@@ -984,7 +984,7 @@ Partial Public Class NSDUriageDenpyou
                         Bln_DayChange = True '曜日変換するか(日付系に対応)
                         Str_DayChangeFormat = "yy.MM.dd" '曜日変換時表示フォーマット(曜日変換時必須)
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_UriageKin1 '伝票№
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_SenyouDenpyoNo '伝票№
                         Str_ItemName = "専用伝票№"
 
                         Sng_Print_X = 10
@@ -992,7 +992,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "* -専用伝票No-*"
                         Sng_Print_Width_Count = 15
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_ShouhizeiHasuuHoho1 '定番・特売区分
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TeibanTokubai '定番・特売区分
                         Str_ItemName = "定番・特売区分"
 
                         Sng_Print_X = 10
@@ -1000,7 +1000,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "*定番・特売区分"
                         Sng_Print_Width_Count = 15
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Seikyuutuki '仕入先訂正元伝票
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_MakerTeiseiDay '仕入先訂正元伝票
                         Str_ItemName = "メーカー【仕入先】訂正元伝票日"
 
                         Sng_Print_X = 26
@@ -1010,7 +1010,7 @@ Partial Public Class NSDUriageDenpyou
                         Bln_DayChange = True '曜日変換するか(日付系に対応)
                         Str_DayChangeFormat = "MM.dd" '曜日変換時表示フォーマット(曜日変換時必須)
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Seikyuutuki2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_MakerTeiseiDNo
                         Str_ItemName = "メーカー【仕入先】訂正元伝票№"
 
                         Sng_Print_X = 32
@@ -1018,7 +1018,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_SampleData = "999999999"
                         Sng_Print_Width_Count = 9
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Orosi2_2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_OroshiTeiseiDay
                         Str_ItemName = "卸【得意先】訂正元伝票"
 
                         Sng_Print_X = 42
@@ -1028,7 +1028,7 @@ Partial Public Class NSDUriageDenpyou
                         Bln_DayChange = True '曜日変換するか(日付系に対応)
                         Str_DayChangeFormat = "MM.dd" '曜日変換時表示フォーマット(曜日変換時必須)
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Orosi2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_OroshiTeiseiDNo
                         Str_ItemName = "卸【得意先】訂正元伝票№"
 
                         Sng_Print_X = 48
@@ -1066,7 +1066,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         Sng_Print_Width_Count = 33
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalSuu
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalNiawaseCaseSuu
                         Str_ItemName = "" & "荷合包装合計数" & ""
 
                         ' Footer totals reuse the detail columns' X and brackets (60 with "()", 65
@@ -1083,7 +1083,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_Add_BeforeString = "("
                         Str_Add_AfterString = ")"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TeiseiTotalSuu
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalCaseSuu
                         Str_ItemName = "ケース数合計"
 
                         ' The fixed-count totals copy their detail column's slot count: 5 here, 7
@@ -1096,7 +1096,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_Print_FixCount = 5
                         Sng_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Hosyo1
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalNiawaseBallSuu
                         Str_ItemName = "荷合端数合計"
 
                         Sng_Print_X = 65
@@ -1110,7 +1110,7 @@ Partial Public Class NSDUriageDenpyou
                         Str_Add_BeforeString = "<"
                         Str_Add_AfterString = ">"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Hosyo2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalBallSuu
                         Str_ItemName = "ボール数合計"
 
                         Sng_Print_X = 65
@@ -1121,7 +1121,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_Print_FixCount = 5
                         Sng_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Zei1
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalBaraSuu
                         Str_ItemName = "バラ総数合計"
 
                         Sng_Print_X = 70
@@ -1133,7 +1133,7 @@ Partial Public Class NSDUriageDenpyou
                         Sng_Print_Width_Space = 1
 
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Zei2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalNoTaxKin
                         Str_ItemName = "税別金額合計"
 
                         ' X 87 and 9 slots match the detail field for the amount before tax, so
@@ -1146,7 +1146,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Zei2_2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TeiseiTotalNoTaxKin
                         Str_ItemName = "訂正税別金額合計"
 
                         Sng_Print_X = 87
@@ -1158,7 +1158,7 @@ Partial Public Class NSDUriageDenpyou
                         Sng_Print_Width_Space = 1
 
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_UriageKin2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalBakiaKin
                         Str_ItemName = "正味金額合計"
 
                         ' This shares X 104 and 9 slots with the detail net amount. The four
@@ -1171,7 +1171,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_UriageKinTotal
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalBakiaTax
                         Str_ItemName = "消費税額合計"
 
                         Sng_Print_X = 104
@@ -1182,7 +1182,7 @@ Partial Public Class NSDUriageDenpyou
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_UriageKinTotal_4
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalTeiseiBakiaKin
                         Str_ItemName = "訂正正味金額合計"
 
                         Sng_Print_X = 104
@@ -1194,7 +1194,7 @@ Partial Public Class NSDUriageDenpyou
                         Sng_Print_Width_Space = 1
 
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_UriageKinTotal_5
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalTeiseiBakiaTax
                         Str_ItemName = "訂正消費税額合計"
 
                         Sng_Print_X = 104

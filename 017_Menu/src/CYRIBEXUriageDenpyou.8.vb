@@ -49,26 +49,6 @@ Partial Public Class NSDUriageDenpyou
             Header_ShiireDenpyouNo                  '23.仕入伝票№	
             Header_OroshiYMD                        '24.卸売上日付	
             Header_OroshiDenpyouNo                  '25.卸売上伝票№	
-            Header_EigyousyoCode '得意先eコード
-            Header_OderNo '請求先№
-            Header_OderName '請求先名
-            Header_MeisaiBikouName '三次店名
-            Header_HakouYMD '三次店eコード
-            Header_DenpyouNo 'お届先№
-            Header_TorihikiKbn 'お届先名
-            Header_OderNameKana 'お届先eコード
-            Header_JyuryouYMD 'お届先住所
-            Header_MaxCustomerCount 'お届先電話番号
-            Header_CustomerBikou 'チェーン店№
-            Header_DenpyouTekiyou2 'チェーン店名
-            Header_TorihikiBikou 'チェーン店eコード
-            Header_ShiireMakerBikou '取引先コード
-            Header_TorihikisakiInfo '取引先名
-            Header_ShiireSyukka 'メーカーコード
-            Header_ShiireSyukka2 '仕入年月日と伝票№
-            Header_ShiireSyukka2_2 '仕入先伝票№
-            Header_Orosi1 '卸年月日
-            Header_Orosi1_2 '卸伝票№
             MeisaiInfo                              '26.明細情報	
             Meisai_GoodsNo                          '27.商品№	
             Meisai_OrosiNewDay                      '28.卸しN価日付	
@@ -88,18 +68,6 @@ Partial Public Class NSDUriageDenpyou
             Meisai_BaikaKin                         '42.売上金額	
             Meisai_SyoumiDay                        '43.賞味期限	
             Meisai_MeisaiBikou                      '44.明細備考	
-            Meisai_RenrakujouNo '卸最新在庫日付
-            Meisai_Kikaku '共通コード
-            Meisai_TeiseiSuu '荷合入数内容
-            Meisai_Suu '商品入数内容
-            Meisai_GenkaTanka 'ケース数
-            Meisai_SeikyuUragaku 'バラ総数
-            Meisai_Payhokei '引合
-            Meisai_Bikou '税別単価
-            Meisai_TourokuNo '税別金額
-            Meisai_ZeiKbn '売価単価
-            Meisai_HindoKbn '賞味期限
-            Meisai_TeiseiMeisaiBikou '明細備考
             FooterInfo                              '45.フッター情報	
             Footer_TorihikiKbn                      '46.取引区分	
             Footer_SenyouDenpyoDay                  '47.専用伝票Day	
@@ -122,25 +90,6 @@ Partial Public Class NSDUriageDenpyou
             Footer_TotalBakiaTax                    '64.合計消費税	
             Footer_TotalTeiseiBakiaKin              '65.訂正合計売上金額	
             Footer_TotalTeiseiBakiaTax              '66.訂正合計消費税	
-            Footer_PriceHasuu1 '取引区分
-            Footer_PriceHasuu2 '伝票日付
-            Footer_UriageKin1 '伝票№
-            Footer_ShouhizeiHasuuHoho1 '定番・特売区分
-            Footer_Seikyuutuki '仕入先訂正元伝票
-            Footer_Seikyuutuki2 'メーカー【仕入先】訂正元伝票№
-            Footer_Orosi2_2 '卸【得意先】訂正元伝票
-            Footer_Orosi2 '卸【得意先】訂正元伝票№
-            Footer_TotalSuu
-            Footer_TeiseiTotalSuu 'ケース数合計
-            Footer_Hosyo1 '荷合端数合計
-            Footer_Hosyo2 'ボール数合計
-            Footer_Zei1 'バラ総数合計
-            Footer_Zei2 '税別金額合計
-            Footer_Zei2_2 '訂正税別金額合計
-            Footer_UriageKin2 '正味金額合計
-            Footer_UriageKinTotal '消費税額合計
-            Footer_UriageKinTotal_4 '訂正正味金額合計
-            Footer_UriageKinTotal_5 '訂正消費税額合計
             OtherInfo                               '67.その他Info	
             Other_JisyaDenpyouNo                    '68.自社伝票№	
             Other_SeikyuDay                         '69.請求日付	
