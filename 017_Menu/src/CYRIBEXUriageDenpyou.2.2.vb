@@ -193,7 +193,7 @@ Partial Public Class NSDUriageDenpyou
 
                     ' This style always prints 8 detail rows, while every other style takes
                     ' IntCls_MaxMeisaiCount.
-                    Case CYRIBEXUriage_D_Gyousai_Style.Style_TeitanDentyouDefault
+                    Case NSDUriage_D_Gyousai_Style.Style_TeitanDentyouDefault
                         IntW_MeisaiMaxCount = 8
                     Case Else
 
@@ -227,7 +227,7 @@ Partial Public Class NSDUriageDenpyou
                         StrW_Name = "得意先"
                         SngW_PrintPX = 20
                         SngW_PrintPY = 1
-                        StrW_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin( _
+                        StrW_SampleData = Cls_Item.Cls_NSDString.NSDJoin( _
                                                 "* ------ 得意先(1) -------- *," & _
                                                 "* ------ 得意先(2) -------- *", vbNewLine)
                         SngW_PrintRowCount = 3
@@ -259,7 +259,7 @@ Partial Public Class NSDUriageDenpyou
                         StrW_Name = "お届先住所"
                         SngW_PrintPX = 20
                         SngW_PrintPY = 6
-                        StrW_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin( _
+                        StrW_SampleData = Cls_Item.Cls_NSDString.NSDJoin( _
                                                 "* ----- お届先住所(1) ----- *," & _
                                                 "* ----- お届先住所(2) ----- *", vbNewLine)
                         SngW_PrintRowCount = 2
@@ -272,7 +272,7 @@ Partial Public Class NSDUriageDenpyou
                         StrW_Name = "取引先"
                         SngW_PrintPX = 81
                         SngW_PrintPY = 0.8
-                        StrW_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin( _
+                        StrW_SampleData = Cls_Item.Cls_NSDString.NSDJoin( _
                                                 "* ----- 取引先(1) ------ *," & _
                                                 "* ----- 取引先(2) ------ *," & _
                                                 "* ----- 取引先(3) ------ *", vbNewLine)
@@ -419,7 +419,7 @@ Partial Public Class NSDUriageDenpyou
                         StrW_Name = "品名"
                         SngW_PrintPX = 18
                         SngW_PrintPY = 9
-                        StrW_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin( _
+                        StrW_SampleData = Cls_Item.Cls_NSDString.NSDJoin( _
                                             "* -------------- 品名(1) ------------- *," & _
                                             "* -------------- 品名(2) ------------- *", vbNewLine)
                         SngW_PrintRowCount = 2
@@ -540,7 +540,7 @@ Partial Public Class NSDUriageDenpyou
                         StrW_Name = "明細備考"
                         SngW_PrintPX = 97
                         SngW_PrintPY = 9
-                        StrW_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin( _
+                        StrW_SampleData = Cls_Item.Cls_NSDString.NSDJoin( _
                                             "* --- 備考(1) -- *," & _
                                             "* --- 備考(2) -- *", vbNewLine)
                         SngW_PrintRowCount = 2
@@ -563,7 +563,7 @@ Partial Public Class NSDUriageDenpyou
                         SngW_PrintPX = 12
                         ' Footer items start at Y 26, below the last detail row.
                         SngW_PrintPY = 26
-                        StrW_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin( _
+                        StrW_SampleData = Cls_Item.Cls_NSDString.NSDJoin( _
                                             "* ------------- 摘要(1) -------------- *," & _
                                             "* ------------- 摘要(2) -------------- *," & _
                                             "* ------------- 摘要(3) -------------- *", vbNewLine)

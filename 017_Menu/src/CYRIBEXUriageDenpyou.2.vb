@@ -73,15 +73,15 @@ Partial Public Class NSDUriageDenpyou
                     ' billing date here but the delivery date for Gyousai and Turnaround.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
                     ' The billing date is copied whatever the setting is, so when the setting
                     ' selects the billing date, both header dates end up equal.
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ObjRef_StdHeader.Str_TeiseiTotalGenka = CloneStringValue(_Uriage_Header.Str_TeiseiTotalGenka)
                     ObjRef_StdHeader.Str_TotalBaika = CloneStringValue(_Uriage_Header.Str_TotalBaika)
@@ -122,13 +122,13 @@ Partial Public Class NSDUriageDenpyou
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ObjRef_StdHeader.Str_TeiseiTotalGenka = CloneStringValue(_Uriage_Header.Str_TotalTeiseiGenka)
                     ObjRef_StdHeader.Str_TotalBaika = CloneStringValue(_Uriage_Header.Str_TotalBaika)
@@ -162,15 +162,15 @@ Partial Public Class NSDUriageDenpyou
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
                             ' For this format the second option is Date_JyuryouDay rather than
                             ' Date_Day02.
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JyuryouDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JyuryouDay
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ObjRef_StdHeader.Str_TeiseiTotalGenka = CloneStringValue(_Uriage_Header.Str_TotalTeiseiGenka)
                     ObjRef_StdHeader.Str_TotalBaika = CloneStringValue(_Uriage_Header.Str_TotalBaika)
@@ -204,13 +204,13 @@ Partial Public Class NSDUriageDenpyou
                     Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kashi_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kashi_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ' This format names its totals Str_TotalKin, Str_TotalTeiseiKin,
                     ' Str_TotalBakiaKin and Str_TotalTeiseiBakiaKin, and they are mapped onto the
                     ' standard cost and selling totals in that order.
@@ -253,15 +253,15 @@ Partial Public Class NSDUriageDenpyou
                     ' date moves to 3.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JitunouhinDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JitunouhinDay
                         Case 3
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ' Only one total exists, so it fills both the cost and the selling total. For
                     ' example, a Str_TotalKin of "10800" appears in both Str_TotalGenka and
                     ' Str_TotalBaika.
@@ -304,11 +304,11 @@ Partial Public Class NSDUriageDenpyou
                     ' or 3 leaves Date_Day01 unchanged.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ' TypeC keeps separate cost and selling totals but has no corrected totals, so
                     ' only the corrected fields are cleared.
@@ -347,11 +347,11 @@ Partial Public Class NSDUriageDenpyou
                     ' Like TypeC, only 0 and 1 are recognised, and 1 means the billing date.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ' As with Gyousai, the single Str_TotalKin fills both the cost and the selling
                     ' total.
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalKin)
@@ -390,11 +390,11 @@ Partial Public Class NSDUriageDenpyou
                     ' Only 0 and 1 are recognised, and 1 means the billing date.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ' The single Str_TotalKin fills both the cost and the selling total, and the
                     ' corrected totals are cleared.
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalKin)
@@ -435,15 +435,15 @@ Partial Public Class NSDUriageDenpyou
                     ' and 3 the billing date.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JituNouhinDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JituNouhinDay
                         Case 3
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ObjRef_StdHeader.Str_TeiseiTotalGenka = CloneStringValue(_Uriage_Header.Str_TotalTeiseiGenka)
                     ' Selling totals come from Str_TotalSellPrice and Str_TotalTeiseiSellPrice.

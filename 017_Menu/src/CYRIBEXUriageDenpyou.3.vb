@@ -119,7 +119,7 @@ Partial Public Class NSDUriageDenpyou
                         strItemName = "百貨店コード"
                         ' The two-row sample, centred rows and width 4.0 set here are the
                         ' defaults. Style 8 replaces the sample and width and adds extra spacing.
-                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* 1*,* 2*", vbCrLf)
+                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* 1*,* 2*", vbCrLf)
                         sngRowCount = 2.0F
                         intRowAlign = CYRIBEX_VerticalAlignment.Center
                         sngWidthCount = 4.0F
@@ -136,7 +136,7 @@ Partial Public Class NSDUriageDenpyou
                                         ' Style 8 uses a narrower sample, a width of 3.0 and a
                                         ' spacing of 1.5, the spacing it also uses for most of its
                                         ' numeric and code fields.
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1*,*2*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*1*,*2*", vbCrLf)
                                         sngX = 5.2F
                                         sngY = 4.2F
                                         sngWidthCount = 3.0F
@@ -152,17 +152,17 @@ Partial Public Class NSDUriageDenpyou
                             Case CYRIBEX_DenpyouLineNo.Line_5
                                 sngX = 9.5F
                                 sngY = 6.35F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*--1--*,*--2--*", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*--1--*,*--2--*", vbCrLf)
                                 sngWidthCount = 7.0F
                             Case CYRIBEX_DenpyouLineNo.Line_6
                                 Select Case Cls_Item.IntCls_DenpyouStyleNo
                                     Case 7
                                         sngX = 9.5F
                                         sngY = 5.35F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*--1--*,*--2--*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*--1--*,*--2--*", vbCrLf)
                                         sngWidthCount = 7.0F
                                     Case 8
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1,*2", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*1,*2", vbCrLf)
                                         sngX = 11.0F
                                         sngY = 4.2F
                                         sngWidthCount = 2.2F
@@ -170,7 +170,7 @@ Partial Public Class NSDUriageDenpyou
                                     Case Else
                                         sngX = 12.2F
                                         sngY = 4.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1*,*2*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*1*,*2*", vbCrLf)
                                         sngWidthCount = 3.0F
                                 End Select
                         End Select
@@ -184,24 +184,24 @@ Partial Public Class NSDUriageDenpyou
                             Case CYRIBEX_DenpyouLineNo.Line_5
                                 sngX = 17.0F
                                 sngY = 6.35F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*- 百貨店名(1) -*,*- 百貨店名(2) -*", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*- 百貨店名(1) -*,*- 百貨店名(2) -*", vbCrLf)
                                 sngWidthCount = 18.0F
                             Case CYRIBEX_DenpyouLineNo.Line_6
                                 Select Case Cls_Item.IntCls_DenpyouStyleNo
                                     Case 7
                                         sngX = 17.0F
                                         sngY = 5.35F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*- 百貨店名(1) -*,*- 百貨店名(2) -*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*- 百貨店名(1) -*,*- 百貨店名(2) -*", vbCrLf)
                                         sngWidthCount = 18.0F
                                     Case 8
                                         sngX = 16.0F
                                         sngY = 4.2F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*- 百貨店名(1) --*,*- 百貨店名(2) --*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*- 百貨店名(1) --*,*- 百貨店名(2) --*", vbCrLf)
                                         sngWidthCount = 19.0F
                                     Case Else
                                         sngX = 16.0F
                                         sngY = 4.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*- 百貨店名(1) --*,*- 百貨店名(2) --*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*- 百貨店名(1) --*,*- 百貨店名(2) --*", vbCrLf)
                                         sngWidthCount = 19.0F
                                 End Select
                         End Select
@@ -215,25 +215,25 @@ Partial Public Class NSDUriageDenpyou
                             Case CYRIBEX_DenpyouLineNo.Line_5
                                 sngX = 35.0F
                                 sngY = 6.35F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -- (1) -- *,* -- (2) -- *", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* -- (1) -- *,* -- (2) -- *", vbCrLf)
                                 sngWidthCount = 13.0F
                             Case CYRIBEX_DenpyouLineNo.Line_6
                                 Select Case Cls_Item.IntCls_DenpyouStyleNo
                                     Case 7
                                         sngX = 35.0F
                                         sngY = 5.35F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -- (1) -- *,* -- (2) -- *", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* -- (1) -- *,* -- (2) -- *", vbCrLf)
                                         sngWidthCount = 13.0F
                                     Case 8
                                         sngX = 33.45F
                                         sngY = 4.2F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -1- *,* -2- *", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* -1- *,* -2- *", vbCrLf)
                                         sngWidthCount = 7.0F
                                         sngWidthSpace = 1.5F
                                     Case Else
                                         sngX = 36.0F
                                         sngY = 4.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -(1) - *,* -(2) - *", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* -(1) - *,* -(2) - *", vbCrLf)
                                         sngWidthCount = 10.0F
                                 End Select
                         End Select
@@ -247,7 +247,7 @@ Partial Public Class NSDUriageDenpyou
                             Case CYRIBEX_DenpyouLineNo.Line_5
                                 sngX = 54.0F
                                 sngY = 6.35F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*--1--*,*--2--*", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*--1--*,*--2--*", vbCrLf)
                                 sngRowCount = 2.0F
                                 intRowAlign = CYRIBEX_VerticalAlignment.Center
                             Case CYRIBEX_DenpyouLineNo.Line_6
@@ -260,11 +260,11 @@ Partial Public Class NSDUriageDenpyou
                                     Case 8
                                         sngX = 55.0F
                                         sngY = 4.2F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*--1--*,*--2--*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*--1--*,*--2--*", vbCrLf)
                                     Case Else
                                         sngX = 57.0F
                                         sngY = 4.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*--1--*,*--2--*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*--1--*,*--2--*", vbCrLf)
                                 End Select
                                 sngRowCount = 2.0F
                                 intRowAlign = CYRIBEX_VerticalAlignment.Center
@@ -288,7 +288,7 @@ Partial Public Class NSDUriageDenpyou
                             Case 7
                                 sngX = 58.0F
                                 sngY = 5.35F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-1-*,*-2-*", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*-1-*,*-2-*", vbCrLf)
                                 sngWidthCount = 5.0F
                             Case Else
                                 intItemStyle = CYRIBEX_PrintOutItem_Style.Style_NotVisible
@@ -301,7 +301,7 @@ Partial Public Class NSDUriageDenpyou
                             Case 7
                                 sngX = 64.0F
                                 sngY = 5.35F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("01,02", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("01,02", vbCrLf)
                                 sngWidthCount = 2.0F
                             Case Else
                                 intItemStyle = CYRIBEX_PrintOutItem_Style.Style_NotVisible
@@ -310,7 +310,7 @@ Partial Public Class NSDUriageDenpyou
                         strItemName = "取引先コード"
                         ' The sample, two centred rows and width 8.0 are the defaults. Only style
                         ' 8 replaces the sample and narrows the width to 6.0 with 1.5 spacing.
-                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*--(1)-*,*--(2)-*", vbCrLf)
+                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*--(1)-*,*--(2)-*", vbCrLf)
                         sngRowCount = 2.0F
                         intRowAlign = CYRIBEX_VerticalAlignment.Center
                         sngWidthCount = 8.0F
@@ -324,7 +324,7 @@ Partial Public Class NSDUriageDenpyou
                                         sngX = 68.0F
                                         sngY = 5.35F
                                     Case 8
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*- 1-*,*- 2-*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*- 1-*,*- 2-*", vbCrLf)
                                         sngX = 63.2F
                                         sngY = 4.2F
                                         sngWidthCount = 6.0F
@@ -344,7 +344,7 @@ Partial Public Class NSDUriageDenpyou
                                 ' sample: three here, and two for style 8 and the Case Else
                                 ' layout. The same holds for every multi-row sample in this
                                 ' method, so adding or removing a row means changing both.
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* --- 取引先名(1) --- *,* --- 取引先名(2) --- *,* --- 取引先名(3) --- *", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* --- 取引先名(1) --- *,* --- 取引先名(2) --- *,* --- 取引先名(3) --- *", vbCrLf)
                                 sngRowCount = 3.0F
                                 ' 取引先名 aligns its rows to the bottom in every layout, unlike the
                                 ' centred code fields beside it.
@@ -355,21 +355,21 @@ Partial Public Class NSDUriageDenpyou
                                     Case 7
                                         sngX = 64.0F
                                         sngY = 1.0F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* --- 取引先名(1) --- *,* --- 取引先名(2) --- *,* --- 取引先名(3) --- *", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* --- 取引先名(1) --- *,* --- 取引先名(2) --- *,* --- 取引先名(3) --- *", vbCrLf)
                                         sngRowCount = 3.0F
                                         intRowAlign = CYRIBEX_VerticalAlignment.Bottom
                                         sngWidthCount = 23.0F
                                     Case 8
                                         sngX = 75.0F
                                         sngY = 4.2F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---- 取引先名(1) ----- *,* ---- 取引先名(2) ----- *", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* ---- 取引先名(1) ----- *,* ---- 取引先名(2) ----- *", vbCrLf)
                                         sngRowCount = 2.0F
                                         intRowAlign = CYRIBEX_VerticalAlignment.Bottom
                                         sngWidthCount = 26.0F
                                     Case Else
                                         sngX = 75.0F
                                         sngY = 4.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---- 取引先名(1) ----- *,* ---- 取引先名(2) ----- *", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* ---- 取引先名(1) ----- *,* ---- 取引先名(2) ----- *", vbCrLf)
                                         sngRowCount = 2.0F
                                         intRowAlign = CYRIBEX_VerticalAlignment.Bottom
                                         sngWidthCount = 26.0F
@@ -426,7 +426,7 @@ Partial Public Class NSDUriageDenpyou
                                 ' single row.
                                 sngX = 11.0F
                                 sngY = 20.8F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -  納品場所(1) - *,* -  納品場所(2) - *", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* -  納品場所(1) - *,* -  納品場所(2) - *", vbCrLf)
                                 sngWidthCount = 20.0F
                                 sngRowCount = 2.0F
                                 intRowAlign = CYRIBEX_VerticalAlignment.Center
@@ -456,7 +456,7 @@ Partial Public Class NSDUriageDenpyou
                                 ' below 納品場所 (22.8 against 20.8).
                                 sngX = 11.0F
                                 sngY = 22.8F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -  店出場所(1) - *,* -  店出場所(2) - *", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* -  店出場所(1) - *,* -  店出場所(2) - *", vbCrLf)
                                 sngWidthCount = 20.0F
                                 sngRowCount = 2.0F
                                 intRowAlign = CYRIBEX_VerticalAlignment.Center
@@ -785,25 +785,25 @@ Partial Public Class NSDUriageDenpyou
                             Case CYRIBEX_DenpyouLineNo.Line_5
                                 sngX = 10.0F
                                 sngY = 10.4F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*----(A1)---*,*----(A2)---*", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*----(A1)---*,*----(A2)---*", vbCrLf)
                                 sngWidthCount = 13.0F
                             Case CYRIBEX_DenpyouLineNo.Line_6
                                 Select Case Cls_Item.IntCls_DenpyouStyleNo
                                     Case 7
                                         sngX = 10.0F
                                         sngY = 9.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*----(A1)---*,*----(A2)---*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*----(A1)---*,*----(A2)---*", vbCrLf)
                                         sngWidthCount = 13.0F
                                     Case 8
                                         sngX = 5.3F
                                         sngY = 8.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*--(A1)--*,*--(A2)--*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*--(A1)--*,*--(A2)--*", vbCrLf)
                                         sngWidthCount = 10.0F
                                         sngWidthSpace = 1.5F
                                     Case Else
                                         sngX = 7.0F
                                         sngY = 8.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-----(A1)----*,*-----(A2)----*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*-----(A1)----*,*-----(A2)----*", vbCrLf)
                                         sngWidthCount = 15.0F
                                 End Select
                         End Select
@@ -819,24 +819,24 @@ Partial Public Class NSDUriageDenpyou
                             Case CYRIBEX_DenpyouLineNo.Line_5
                                 sngX = 24.0F
                                 sngY = 10.4F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*---(1)---*,*---(2)---*", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*---(1)---*,*---(2)---*", vbCrLf)
                                 sngWidthCount = 11.0F
                             Case CYRIBEX_DenpyouLineNo.Line_6
                                 Select Case Cls_Item.IntCls_DenpyouStyleNo
                                     Case 7
                                         sngX = 24.0F
                                         sngY = 9.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*---(1)---*,*---(2)---*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*---(1)---*,*---(2)---*", vbCrLf)
                                         sngWidthCount = 11.0F
                                     Case 8
                                         sngX = 21.0F
                                         sngY = 8.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*----(1)----*,*----(2)----*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*----(1)----*,*----(2)----*", vbCrLf)
                                         sngWidthCount = 14.0F
                                     Case Else
                                         sngX = 23.0F
                                         sngY = 8.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*---(1)----*,*---(2)----*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*---(1)----*,*---(2)----*", vbCrLf)
                                         sngWidthCount = 12.0F
                                 End Select
                         End Select
@@ -848,7 +848,7 @@ Partial Public Class NSDUriageDenpyou
                         strItemName = "発注数量"
                         ' Each detail line shows two five-digit quantities, one per row, matching
                         ' sngRowCount 2. This field sets no width spacing, so it stays 0.
-                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("99999,99999", vbCrLf)
+                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("99999,99999", vbCrLf)
                         intHorizontalStyle = CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
                         intFixCountAlign = CYRIBEX_HorizontalAlignment.Right
                         ' Fixed-count fields take their width from intFixCount, not sngWidthCount,
@@ -1083,24 +1083,24 @@ Partial Public Class NSDUriageDenpyou
                             Case CYRIBEX_DenpyouLineNo.Line_5
                                 sngX = 78.3F
                                 sngY = 10.4F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*H1-*,*H2-*", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*H1-*,*H2-*", vbCrLf)
                                 sngWidthCount = 5.0F
                             Case CYRIBEX_DenpyouLineNo.Line_6
                                 Select Case Cls_Item.IntCls_DenpyouStyleNo
                                     Case 7
                                         sngX = 78.3F
                                         sngY = 9.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*H1-*,*H2-*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*H1-*,*H2-*", vbCrLf)
                                         sngWidthCount = 5.0F
                                     Case 8
                                         sngX = 65.0F
                                         sngY = 8.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*H1--*,*H2--*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*H1--*,*H2--*", vbCrLf)
                                         sngWidthCount = 6.0F
                                     Case Else
                                         sngX = 66.2F
                                         sngY = 8.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*H1--*,*H2--*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*H1--*,*H2--*", vbCrLf)
                                         sngWidthCount = 6.0F
                                 End Select
                         End Select
@@ -1215,21 +1215,21 @@ Partial Public Class NSDUriageDenpyou
                             Case CYRIBEX_DenpyouLineNo.Line_5
                                 sngX = 83.3F
                                 sngY = 10.4F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-1-*,*-2-*", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*-1-*,*-2-*", vbCrLf)
                             Case CYRIBEX_DenpyouLineNo.Line_6
                                 Select Case Cls_Item.IntCls_DenpyouStyleNo
                                     Case 7
                                         sngX = 83.3F
                                         sngY = 9.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*D1-*,*D2-*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*D1-*,*D2-*", vbCrLf)
                                     Case 8
                                         sngX = 93.2F
                                         sngY = 8.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-1-*,*-2-*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*-1-*,*-2-*", vbCrLf)
                                     Case Else
                                         sngX = 95.2F
                                         sngY = 8.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-1-*,*-2-*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*-1-*,*-2-*", vbCrLf)
                                 End Select
                         End Select
                         sngRowCount = 2.0F
@@ -1249,7 +1249,7 @@ Partial Public Class NSDUriageDenpyou
                             Case CYRIBEX_DenpyouLineNo.Line_5
                                 sngX = 14.0F
                                 sngY = 20.4F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*---B(1)----*,*---B(2)----*", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*---B(1)----*,*---B(2)----*", vbCrLf)
                                 sngRowCount = 2.0F
                                 intRowAlign = CYRIBEX_VerticalAlignment.Center
                                 sngWidthCount = 13.0F
@@ -1258,7 +1258,7 @@ Partial Public Class NSDUriageDenpyou
                                     Case 7
                                         sngX = 14.0F
                                         sngY = 21.4F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*---B(1)----*,*---B(2)----*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*---B(1)----*,*---B(2)----*", vbCrLf)
                                         sngRowCount = 2.0F
                                         intRowAlign = CYRIBEX_VerticalAlignment.Center
                                         sngWidthCount = 13.0F
@@ -1269,14 +1269,14 @@ Partial Public Class NSDUriageDenpyou
                                         ' narrow rows of width 7.0 at X 41.7 to 42.7. The
                                         ' five-line layout and style 7 use two rows of width 13.0
                                         ' at X 14.0.
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*B(1)-*,*B(2)-*,*B(3)-*,*B(4)-*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*B(1)-*,*B(2)-*,*B(3)-*,*B(4)-*", vbCrLf)
                                         sngRowCount = 4.0F
                                         intRowAlign = CYRIBEX_VerticalAlignment.Center
                                         sngWidthCount = 7.0F
                                     Case Else
                                         sngX = 42.7F
                                         sngY = 20.3F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*B(1)-*,*B(2)-*,*B(3)-*,*B(4)-*", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*B(1)-*,*B(2)-*,*B(3)-*,*B(4)-*", vbCrLf)
                                         sngRowCount = 4.0F
                                         intRowAlign = CYRIBEX_VerticalAlignment.Center
                                         sngWidthCount = 7.0F
@@ -1288,7 +1288,7 @@ Partial Public Class NSDUriageDenpyou
                             Case CYRIBEX_DenpyouLineNo.Line_5
                                 sngX = 78.3F
                                 sngY = 25.5F
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*C1 *,*C2 *,*C3 *", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*C1 *,*C2 *,*C3 *", vbCrLf)
                                 sngRowCount = 3.0F
                                 sngWidthCount = 5.0F
                             Case CYRIBEX_DenpyouLineNo.Line_6
@@ -1296,19 +1296,19 @@ Partial Public Class NSDUriageDenpyou
                                     Case 7
                                         sngX = 78.3F
                                         sngY = 26.0F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*C1 *,*C2 *,*C3 *", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*C1 *,*C2 *,*C3 *", vbCrLf)
                                         sngRowCount = 3.0F
                                         sngWidthCount = 5.0F
                                     Case 8
                                         sngX = 66.0F
                                         sngY = 20.3F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* - C(1) - *,* - C(2) - *,* - C(3) - *,* - C(4) - *", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* - C(1) - *,* - C(2) - *,* - C(3) - *,* - C(4) - *", vbCrLf)
                                         sngRowCount = 4.0F
                                         sngWidthCount = 12.0F
                                     Case Else
                                         sngX = 67.0F
                                         sngY = 20.3F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* - C(1) - *,* - C(2) - *,* - C(3) - *,* - C(4) - *", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* - C(1) - *,* - C(2) - *,* - C(3) - *,* - C(4) - *", vbCrLf)
                                         sngRowCount = 4.0F
                                         sngWidthCount = 12.0F
                                 End Select
@@ -1325,7 +1325,7 @@ Partial Public Class NSDUriageDenpyou
                         sngY = 25.2F
                         Select Case GetLineNo(CType(Cls_Item.IntCls_DenpyouStyleNo, CYRIBEX_DenpyouStyleNo))
                             Case CYRIBEX_DenpyouLineNo.Line_5
-                                strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ------ 摘要(1) ------- *,* ------ 摘要(2) ------- *,* ------ 摘要(3) ------- *", vbCrLf)
+                                strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* ------ 摘要(1) ------- *,* ------ 摘要(2) ------- *,* ------ 摘要(3) ------- *", vbCrLf)
                                 sngRowCount = 3.0F
                                 sngWidthCount = 25.0F
                             Case CYRIBEX_DenpyouLineNo.Line_6
@@ -1333,13 +1333,13 @@ Partial Public Class NSDUriageDenpyou
                                     Case 7
                                         sngX = 53.0F
                                         sngY = 26.0F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ------ 摘要(1) ------- *,* ------ 摘要(2) ------- *,* ------ 摘要(3) ------- *", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* ------ 摘要(1) ------- *,* ------ 摘要(2) ------- *,* ------ 摘要(3) ------- *", vbCrLf)
                                         sngRowCount = 3.0F
                                         sngWidthCount = 25.0F
                                     Case Else
                                         sngX = 54.2F
                                         sngY = 25.2F
-                                        strSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ------------- 摘要(1) -------------- *,* ------------- 摘要(2) -------------- *,* ------------- 摘要(3) -------------- *", vbCrLf)
+                                        strSampleData = Cls_Item.Cls_NSDString.NSDJoin("* ------------- 摘要(1) -------------- *,* ------------- 摘要(2) -------------- *,* ------------- 摘要(3) -------------- *", vbCrLf)
                                         sngRowCount = 3.0F
                                         sngWidthCount = 40.0F
                                 End Select

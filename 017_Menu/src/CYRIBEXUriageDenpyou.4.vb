@@ -78,7 +78,7 @@ Partial Public Class NSDUriageDenpyou
                         SngVal_Print_Y = 6
                         ' Two sample parts for two rows, centred vertically in the field. Every
                         ' two-row field below follows the same pattern.
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*ID-1*,*ID-2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*ID-1*,*ID-2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 6
@@ -86,7 +86,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "百貨店コード"
                         SngVal_Print_X = 16
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1*,*2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*1*,*2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 3
@@ -94,7 +94,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "店コード"
                         SngVal_Print_X = 19
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1,*2", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*1,*2", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 2
@@ -102,7 +102,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "百貨店名"
                         SngVal_Print_X = 22
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-百貨店名(1)-*,*-百貨店名(2)-*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*-百貨店名(1)-*,*-百貨店名(2)-*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 15
@@ -110,7 +110,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "仕入形態"
                         SngVal_Print_X = 36.5
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-S1-*,*-S2-*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*-S1-*,*-S2-*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 6
@@ -118,7 +118,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "品別番号"
                         SngVal_Print_X = 42.5
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*HIN-1*,*HIN-2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*HIN-1*,*HIN-2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 7
@@ -126,7 +126,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "A(百貨店用)"
                         SngVal_Print_X = 49.5
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*百貨店用1*,*百貨店用2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*百貨店用1*,*百貨店用2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 11
@@ -134,7 +134,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "値札"
                         SngVal_Print_X = 60
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1*,*2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*1*,*2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 3
@@ -142,7 +142,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "税種"
                         SngVal_Print_X = 64
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* 税種(1)*,* 税種(2)*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* 税種(1)*,* 税種(2)*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 10
@@ -164,7 +164,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "取引先コード"
                         SngVal_Print_X = 74.5
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*TCode1*,*TCode2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*TCode1*,*TCode2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 8
@@ -172,7 +172,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "BR"
                         SngVal_Print_X = 82
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1,*2", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*1,*2", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 2
@@ -180,7 +180,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "取引先名"
                         SngVal_Print_X = 85
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* - 取引先名(1) -*,* - 取引先名(2) -*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* - 取引先名(1) -*,* - 取引先名(2) -*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 18
@@ -255,7 +255,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "商品コード"
                         SngVal_Print_X = 11
                         SngVal_Print_Y = 9.9
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -- 商品コード(1) --- *,* -- 商品コード(2) --- *", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* -- 商品コード(1) --- *,* -- 商品コード(2) --- *", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 24
@@ -265,7 +265,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "品名"
                         SngVal_Print_X = 35
                         SngVal_Print_Y = 9.9
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*---品名(1)---*,*---品名(2)---*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*---品名(1)---*,*---品名(2)---*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 15
@@ -309,7 +309,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "照合"
                         SngVal_Print_X = 64.5
                         SngVal_Print_Y = 9.9
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-S1-*,*-S2-*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*-S1-*,*-S2-*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 6
@@ -388,7 +388,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "明細備考"
                         SngVal_Print_X = 108.5
                         SngVal_Print_Y = 9.9
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*MB-1*,*MB-2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*MB-1*,*MB-2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 6
@@ -403,7 +403,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "B欄"
                         SngVal_Print_X = 34
                         SngVal_Print_Y = 29.9
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -- B(1) - *,* -- B(2) - *,* -- B(3) - *,* -- B(4) - *,* -- B(5) - *", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* -- B(1) - *,* -- B(2) - *,* -- B(3) - *,* -- B(4) - *,* -- B(5) - *", vbCrLf)
                         SngVal_Print_Row_Count = 5
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 13
@@ -411,7 +411,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "C欄"
                         SngVal_Print_X = 48
                         SngVal_Print_Y = 28.9
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---- C(1) ----- *,* ---- C(2) ----- *,* ---- C(3) ----- *", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* ---- C(1) ----- *,* ---- C(2) ----- *,* ---- C(3) ----- *", vbCrLf)
                         SngVal_Print_Row_Count = 3
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 19
@@ -493,7 +493,7 @@ Partial Public Class NSDUriageDenpyou
                         StrVal_Name = "D欄"
                         SngVal_Print_X = 68
                         SngVal_Print_Y = 31.4
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ------------------- D(1) ------------------- *,* ------------------- D(2) ------------------- *,* ------------------- D(3) ------------------- *,* ------------------- D(4) ------------------- *", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* ------------------- D(1) ------------------- *,* ------------------- D(2) ------------------- *,* ------------------- D(3) ------------------- *,* ------------------- D(4) ------------------- *", vbCrLf)
                         SngVal_Print_Row_Count = 4
                         IntVal_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 48

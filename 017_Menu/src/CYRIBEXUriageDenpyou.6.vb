@@ -630,7 +630,7 @@ Partial Public Class NSDUriageDenpyou
 
                         ' The comma-separated sample has three parts, matching Sng_Print_Row_Count
                         ' 3 below. Keep the part count and the row count equal.
-                        Str_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin(
+                        Str_SampleData = Cls_Item.Cls_NSDString.NSDJoin(
                         "* ---------- 取引先名(1) ----------- *,* ---------- 取引先名(2) ----------- *,* ---------- 取引先名(3) ----------- *",
                         vbCrLf)
 
@@ -745,7 +745,7 @@ Partial Public Class NSDUriageDenpyou
                         Sng_Print_Y = 11
 
                         ' Two comma-separated parts match Sng_Print_Row_Count 2.
-                        Str_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-共通(1)*,*-共通(2)*", vbCrLf)
+                        Str_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*-共通(1)*,*-共通(2)*", vbCrLf)
                         Sng_Print_Row_Count = 2
                         Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         Sng_Print_Width_Count = 10
@@ -869,7 +869,7 @@ Partial Public Class NSDUriageDenpyou
 
                         Sng_Print_X = 77
                         Sng_Print_Y = 11
-                        Str_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1,*2", vbCrLf)
+                        Str_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*1,*2", vbCrLf)
                         Sng_Print_Row_Count = 2
                         Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
                         Sng_Print_Width_Count = 2
@@ -1043,7 +1043,7 @@ Partial Public Class NSDUriageDenpyou
                         ' Changing either row count or Y moves that boundary.
                         Sng_Print_X = 25
                         Sng_Print_Y = 24.8
-                        Str_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin(
+                        Str_SampleData = Cls_Item.Cls_NSDString.NSDJoin(
                         "* ---------- 摘要1(1) --------- *,* ---------- 摘要1(2) --------- *",
                         vbCrLf)
 
@@ -1058,7 +1058,7 @@ Partial Public Class NSDUriageDenpyou
                         ' Three rows from Y 26.8 reach Y 29.8, the lowest extent in this layout.
                         Sng_Print_X = 25
                         Sng_Print_Y = 26.8
-                        Str_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin(
+                        Str_SampleData = Cls_Item.Cls_NSDString.NSDJoin(
                         "* --------- 摘要2(1) ---------- *,* --------- 摘要2(2) ---------- *,* --------- 摘要2(3) ---------- *",
                         vbCrLf)
 

@@ -282,7 +282,7 @@ Partial Public Class NSDUriageDenpyou
 
                         ' Six comma-separated sample entries, matching Row_Count 6 below, so the
                         ' preview fills every row of the block.
-                        StrLocal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -------- 得意先(1) -------- *,* -------- 得意先(2) -------- *,* -------- 得意先(3) -------- *,* -------- 得意先(4) -------- *,* -------- 得意先(5) -------- *,* -------- 得意先(6) -------- *", vbNewLine)
+                        StrLocal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* -------- 得意先(1) -------- *,* -------- 得意先(2) -------- *,* -------- 得意先(3) -------- *,* -------- 得意先(4) -------- *,* -------- 得意先(5) -------- *,* -------- 得意先(6) -------- *", vbNewLine)
                         SngLocal_Print_Row_Count = 6
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
                         SngLocal_Print_Width_Count = 31
@@ -291,7 +291,7 @@ Partial Public Class NSDUriageDenpyou
                         SngLocal_Print_X = 74
                         SngLocal_Print_Y = 1
 
-                        StrLocal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -------- 取引先(1) -------- *,* -------- 取引先(2) -------- *,* -------- 取引先(3) -------- *,* -------- 取引先(4) -------- *,* -------- 取引先(5) -------- *", vbNewLine)
+                        StrLocal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* -------- 取引先(1) -------- *,* -------- 取引先(2) -------- *,* -------- 取引先(3) -------- *,* -------- 取引先(4) -------- *,* -------- 取引先(5) -------- *", vbNewLine)
                         SngLocal_Print_Row_Count = 5
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
                         SngLocal_Print_Width_Count = 31
@@ -361,7 +361,7 @@ Partial Public Class NSDUriageDenpyou
 
                         ' Two sample entries, matching Row_Count 2. The goods name takes both rows
                         ' of a line, Y 13 and 14.
-                        StrLocal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -------- 品名(1) --------- *,* -------- 品名(2) --------- *", vbNewLine)
+                        StrLocal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* -------- 品名(1) --------- *,* -------- 品名(2) --------- *", vbNewLine)
 
                         SngLocal_Print_Row_Count = 2
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
@@ -392,7 +392,7 @@ Partial Public Class NSDUriageDenpyou
 
                         ' Two sample entries for the two rows of the field, each 2 characters
                         ' wide.
-                        StrLocal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("**,**", vbNewLine)
+                        StrLocal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("**,**", vbNewLine)
 
                         SngLocal_Print_Row_Count = 2
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
@@ -456,7 +456,7 @@ Partial Public Class NSDUriageDenpyou
 
                         ' The second sample entry is shorter than the first, so the preview shows
                         ' rows of unequal length.
-                        StrLocal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ----- 備考(1) ------ *,*備考-2*", vbNewLine)
+                        StrLocal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* ----- 備考(1) ------ *,*備考-2*", vbNewLine)
 
                         SngLocal_Print_Row_Count = 2
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
@@ -471,7 +471,7 @@ Partial Public Class NSDUriageDenpyou
                         SngLocal_Print_Y = 25
 
                         ' Four sample entries match Row_Count 4.
-                        StrLocal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ------------ 摘要(1) ------------ *,* ------------ 摘要(2) ------------ *,* ------------ 摘要(3) ------------ *,* ------------ 摘要(4) ------------ *", vbNewLine)
+                        StrLocal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* ------------ 摘要(1) ------------ *,* ------------ 摘要(2) ------------ *,* ------------ 摘要(3) ------------ *,* ------------ 摘要(4) ------------ *", vbNewLine)
                         SngLocal_Print_Row_Count = 4
                         IntLocal_Print_Row_Align = CYRIBEX_VerticalAlignment.Center
                         SngLocal_Print_Width_Count = 37

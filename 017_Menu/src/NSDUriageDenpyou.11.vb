@@ -1,4 +1,4 @@
-Imports SyneLin.NSDClass
+Imports Menu.NSDClass
 Imports System.IO
 
 Partial Public Class NSDUriageDenpyou

@@ -1,5 +1,5 @@
-Imports SyneLin.NSDClass.NSD_FontInfo
-Imports SyneLin.NSDClass
+Imports Menu.NSDClass.NSD_FontInfo
+Imports Menu.NSDClass
 
 Partial Public Class NSDUriageDenpyou
     Implements System.ICloneable

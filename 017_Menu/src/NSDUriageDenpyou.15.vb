@@ -810,6 +810,14 @@ Partial Public Class NSDUriageDenpyou
         Style_D_Turnaround
 
     End Enum
+
+    ''' <summary>
+    ''' 業務型の伝票スタイル(IntCls_DenpyouStyleNo の値)
+    ''' </summary>
+    Public Enum NSDUriage_D_Gyousai_Style
+        ''' <summary>定番伝票(標準)。NSDUriage_Gyousai.NSD_DenpyouStyleNo.D_Gyousai と同じ値</summary>
+        Style_TeitanDentyouDefault = NSDUriage_Gyousai.NSD_DenpyouStyleNo.D_Gyousai
+    End Enum
 End Class
 
 ''' <summary>コンボボックス用クラス</summary>

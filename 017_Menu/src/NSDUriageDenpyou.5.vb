@@ -471,7 +471,7 @@ Partial Public Class NSDUriageDenpyou
                 Dim MeisaiCount As Integer = Cls_Item.IntCls_MaxMeisaiCount
                 ' D_Hyakaten_Type2 has the value 0, so a style number of 0 forces 6 rows
                 ' regardless of IntCls_MaxMeisaiCount.
-                If Cls_Item.IntCls_DenpyouStyleNo = NSDUriageDenpyou.NSDUriage_Hyakaten02.CYRIBEX_DenpyouStyleNo.D_Hyakaten_Type2 Then   'タイトルを含める場合に6
+                If Cls_Item.IntCls_DenpyouStyleNo = NSDUriageDenpyou.NSDUriage_Hyakaten02.NSD_DenpyouStyleNo.D_Hyakaten_Type2 Then   'タイトルを含める場合に6
                     MeisaiCount = 6
                 End If
 
