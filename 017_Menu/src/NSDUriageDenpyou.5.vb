@@ -360,7 +360,7 @@ Partial Public Class NSDUriageDenpyou
                 ' holds the new value while Cls_GroupItem keeps the old item. There is no Try
                 ' here, so the exception reaches the caller.
                 Cls_Item.IntCls_GroupNo = value
-                Cls_Item.Cls_GroupItem = ClsPub_Table.MyCustomerGroupInfo.Cls_Item.Item(value)
+                Cls_Item.Cls_GroupItem = ClsPub_Table.MyCustomerGroupInfo.Cls_Item(value)
             End Set
         End Property
 #End Region
