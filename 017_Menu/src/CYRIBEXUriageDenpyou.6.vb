@@ -226,35 +226,13 @@ Partial Public Class NSDUriageDenpyou
 
             ''' <summary>その他情報 請求日データ</summary>
             Other_SeikyuDay
-            Header_IDCode 'ID
-            Header_HyakatenCode '百店コード
-            Header_MiseCode '店コード
-            Header_HyakatenName '店名
-            Header_ShiireKeitai '仕入形態
-            Header_HinbetuBangou '品別番号
-            Header_Field_A '‖A
-            Header_Nefuda 'ネ札
-            Header_TaxKind '税区分
-            Header_NefudaHouhou 'ネ札方法
-            Meisai_GoodsCode '商品コード
-            Meisai_HinName '品名
-            Meisai_OderSuu 'オーダー数
-            Meisai_Unit '単位
-            Meisai_Syougou '正号
-            Meisai_GentaTanka '原単価
-            Footer_Field_B '‖B
-            Footer_Field_C '‖C
-            Footer_TotalOderSuu '合計オーダー数
-            Footer_TeiseiTotalOderSuu '訂正合計オーダー数
-            Footer_TotalTaxKin '合計消費額
-            Footer_Field_D '‖D
 
 
             ''' <summary>開始場所</summary>
             StartIndex = HeaderInfo
 
             ''' <summary>最大場所</summary>
-            MaxIndex = Footer_Field_D
+            MaxIndex = Other_SeikyuDay
 
         End Enum
 
