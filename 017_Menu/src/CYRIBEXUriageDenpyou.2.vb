@@ -1,4 +1,4 @@
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements ICloneable
 
 #Region "売上計上伝票"
@@ -47,16 +47,16 @@ Partial Public Class CYRIBEXUriageDenpyou
 
             '伝票種別が不明な場合は、以後の処理を行わない
             '-----------------------------------
-            Dim _StrDenpyouKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Unknown
+            Dim _StrDenpyouKind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Unknown
             ' Int_DenpyouKind is read through late binding, so any header object exposing that
             ' member gets this far. If the header is Nothing or lacks the member, an exception is
             ' raised and the Catch turns it into False. The kind decides both the concrete types
             ' the header and details are cast to and the settings that are looked up.
             Select Case CType(ObjVal_SourceHeader, Object).Int_DenpyouKind
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
                     ' The sales-slip kind is translated into the general slip kind because the
                     ' per-format settings below are looked up by the general kind.
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten01
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01
                     Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     ' The settings are fetched per format, so each format can use its own
                     ' Int_TaxTaisyouDay value.
@@ -73,15 +73,15 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ' billing date here but the delivery date for Gyousai and Turnaround.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
                     ' The billing date is copied whatever the setting is, so when the setting
                     ' selects the billing date, both header dates end up equal.
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ObjRef_StdHeader.Str_TeiseiTotalGenka = CloneStringValue(_Uriage_Header.Str_TeiseiTotalGenka)
                     ObjRef_StdHeader.Str_TotalBaika = CloneStringValue(_Uriage_Header.Str_TotalBaika)
@@ -115,20 +115,20 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten02
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten02
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten02
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02
                     Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ObjRef_StdHeader.Str_TeiseiTotalGenka = CloneStringValue(_Uriage_Header.Str_TotalTeiseiGenka)
                     ObjRef_StdHeader.Str_TotalBaika = CloneStringValue(_Uriage_Header.Str_TotalBaika)
@@ -155,22 +155,22 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kagu
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu
                     Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kagu_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kagu_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
                             ' For this format the second option is Date_JyuryouDay rather than
                             ' Date_Day02.
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JyuryouDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JyuryouDay
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ObjRef_StdHeader.Str_TeiseiTotalGenka = CloneStringValue(_Uriage_Header.Str_TotalTeiseiGenka)
                     ObjRef_StdHeader.Str_TotalBaika = CloneStringValue(_Uriage_Header.Str_TotalBaika)
@@ -197,20 +197,20 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kashi
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi
                     Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kashi_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kashi_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ' This format names its totals Str_TotalKin, Str_TotalTeiseiKin,
                     ' Str_TotalBakiaKin and Str_TotalTeiseiBakiaKin, and they are mapped onto the
                     ' standard cost and selling totals in that order.
@@ -244,8 +244,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Gyousai
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai
                     Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Gyousai_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Gyousai_Info)
@@ -253,15 +253,15 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ' date moves to 3.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JitunouhinDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JitunouhinDay
                         Case 3
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ' Only one total exists, so it fills both the cost and the selling total. For
                     ' example, a Str_TotalKin of "10800" appears in both Str_TotalGenka and
                     ' Str_TotalBaika.
@@ -295,8 +295,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Type_C
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_C
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_C
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C
                     Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info)
@@ -304,11 +304,11 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ' or 3 leaves Date_Day01 unchanged.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ' TypeC keeps separate cost and selling totals but has no corrected totals, so
                     ' only the corrected fields are cleared.
@@ -339,19 +339,19 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Type_E
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_E
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_E
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E
                     Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeE_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeE_Info)
                     ' Like TypeC, only 0 and 1 are recognised, and 1 means the billing date.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ' As with Gyousai, the single Str_TotalKin fills both the cost and the selling
                     ' total.
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalKin)
@@ -382,19 +382,19 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Sports
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Sports
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Sports
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports
                     Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Sports_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Sports_Info)
                     ' Only 0 and 1 are recognised, and 1 means the billing date.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ' The single Str_TotalKin fills both the cost and the selling total, and the
                     ' corrected totals are cleared.
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalKin)
@@ -425,9 +425,9 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
                     'ターンアラウンド
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Turnaround
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround
                     Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info)
@@ -435,15 +435,15 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ' and 3 the billing date.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JituNouhinDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JituNouhinDay
                         Case 3
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ObjRef_StdHeader.Str_TeiseiTotalGenka = CloneStringValue(_Uriage_Header.Str_TotalTeiseiGenka)
                     ' Selling totals come from Str_TotalSellPrice and Str_TotalTeiseiSellPrice.

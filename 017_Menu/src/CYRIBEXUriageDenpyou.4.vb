@@ -1,11 +1,9 @@
 Option Explicit On
 
-Partial Public Class CYRIBEXUriageDenpyou
-    Partial Public Class CYRIBEXUriage_Hyakaten02
+Partial Public Class NSDUriageDenpyou
+    Partial Public Class NSDUriage_Hyakaten02
         Implements System.IDisposable
 
-        Private Cls_Item As CYRIBEXUriageItemInfo
-        Private Cls_UriageDenpyou As CYRIBEXUriageDenpyou
 
         ''' <summary>
         ''' Builds the layout entry for one field, where IntVal_Index runs from 0 to 52. It returns
@@ -80,7 +78,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngVal_Print_Y = 6
                         ' Two sample parts for two rows, centred vertically in the field. Every
                         ' two-row field below follows the same pattern.
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*ID-1*,*ID-2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*ID-1*,*ID-2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 6
@@ -88,7 +86,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "百貨店コード"
                         SngVal_Print_X = 16
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1*,*2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*1*,*2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 3
@@ -96,7 +94,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "店コード"
                         SngVal_Print_X = 19
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1,*2", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*1,*2", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 2
@@ -104,7 +102,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "百貨店名"
                         SngVal_Print_X = 22
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-百貨店名(1)-*,*-百貨店名(2)-*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*-百貨店名(1)-*,*-百貨店名(2)-*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 15
@@ -112,7 +110,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "仕入形態"
                         SngVal_Print_X = 36.5
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-S1-*,*-S2-*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*-S1-*,*-S2-*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 6
@@ -120,7 +118,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "品別番号"
                         SngVal_Print_X = 42.5
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*HIN-1*,*HIN-2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*HIN-1*,*HIN-2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 7
@@ -128,7 +126,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "A(百貨店用)"
                         SngVal_Print_X = 49.5
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*百貨店用1*,*百貨店用2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*百貨店用1*,*百貨店用2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 11
@@ -136,7 +134,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "値札"
                         SngVal_Print_X = 60
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1*,*2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*1*,*2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 3
@@ -144,7 +142,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "税種"
                         SngVal_Print_X = 64
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* 税種(1)*,* 税種(2)*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* 税種(1)*,* 税種(2)*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 10
@@ -166,7 +164,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "取引先コード"
                         SngVal_Print_X = 74.5
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*TCode1*,*TCode2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*TCode1*,*TCode2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 8
@@ -174,7 +172,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "BR"
                         SngVal_Print_X = 82
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1,*2", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*1,*2", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 2
@@ -182,7 +180,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "取引先名"
                         SngVal_Print_X = 85
                         SngVal_Print_Y = 6
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* - 取引先名(1) -*,* - 取引先名(2) -*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* - 取引先名(1) -*,* - 取引先名(2) -*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 18
@@ -257,7 +255,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "商品コード"
                         SngVal_Print_X = 11
                         SngVal_Print_Y = 9.9
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -- 商品コード(1) --- *,* -- 商品コード(2) --- *", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* -- 商品コード(1) --- *,* -- 商品コード(2) --- *", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 24
@@ -267,7 +265,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "品名"
                         SngVal_Print_X = 35
                         SngVal_Print_Y = 9.9
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*---品名(1)---*,*---品名(2)---*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*---品名(1)---*,*---品名(2)---*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 15
@@ -311,7 +309,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "照合"
                         SngVal_Print_X = 64.5
                         SngVal_Print_Y = 9.9
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-S1-*,*-S2-*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*-S1-*,*-S2-*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 6
@@ -390,7 +388,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "明細備考"
                         SngVal_Print_X = 108.5
                         SngVal_Print_Y = 9.9
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*MB-1*,*MB-2*", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*MB-1*,*MB-2*", vbCrLf)
                         SngVal_Print_Row_Count = 2
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 6
@@ -405,7 +403,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "B欄"
                         SngVal_Print_X = 34
                         SngVal_Print_Y = 29.9
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* -- B(1) - *,* -- B(2) - *,* -- B(3) - *,* -- B(4) - *,* -- B(5) - *", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* -- B(1) - *,* -- B(2) - *,* -- B(3) - *,* -- B(4) - *,* -- B(5) - *", vbCrLf)
                         SngVal_Print_Row_Count = 5
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 13
@@ -413,7 +411,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "C欄"
                         SngVal_Print_X = 48
                         SngVal_Print_Y = 28.9
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---- C(1) ----- *,* ---- C(2) ----- *,* ---- C(3) ----- *", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* ---- C(1) ----- *,* ---- C(2) ----- *,* ---- C(3) ----- *", vbCrLf)
                         SngVal_Print_Row_Count = 3
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 19
@@ -495,7 +493,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrVal_Name = "D欄"
                         SngVal_Print_X = 68
                         SngVal_Print_Y = 31.4
-                        StrVal_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ------------------- D(1) ------------------- *,* ------------------- D(2) ------------------- *,* ------------------- D(3) ------------------- *,* ------------------- D(4) ------------------- *", vbCrLf)
+                        StrVal_SampleData = Cls_Item.Cls_NSDString.NSDJoin("* ------------------- D(1) ------------------- *,* ------------------- D(2) ------------------- *,* ------------------- D(3) ------------------- *,* ------------------- D(4) ------------------- *", vbCrLf)
                         SngVal_Print_Row_Count = 4
                         IntVal_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngVal_Print_Width_Count = 48
@@ -583,7 +581,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' Cls_UriageDenpyou must be set. Any exception ends the fill silently, and fields already
         ''' handed to SetPrintData stay as they are.
         ''' </summary>
-        Public Sub SetReadDataToPrintData(ByVal ClsVal_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info, ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten02_Info, ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, Optional ByVal BlnVal_SampleDataSet As Boolean = False, Optional ByVal BlnVal_Preview As Boolean = False, Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
+        Public Sub SetReadDataToPrintData(ByVal ClsVal_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info, ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten02_Info, ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, Optional ByVal BlnVal_SampleDataSet As Boolean = False, Optional ByVal BlnVal_Preview As Boolean = False, Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
             Dim ClsVal_DataValue As CYRIBEX_DATA_VALUE_INFO = Nothing
             Try
                 Dim IntVal_TeiseiSuu As Integer = 0
@@ -598,8 +596,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                     .Int_CustomerNameStyle = IntVal_CustomerNameStyle
                     ' The style number and the calculation settings are looked up once per slip
                     ' and shared by all fields.
-                    .Int_MyIndex = Cls_UriageDenpyou.GetExclusiveDenpyouStyleNo(CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten02, CType(.Cls_PPI.Int_LayoutNo, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KIND))
-                    .Cls_CalcInfo = Cls_UriageDenpyou.GetCalcInfo(.Cls_HeaderData.Str_CustomerLinkNo, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten02)
+                    .Int_MyIndex = Cls_UriageDenpyou.GetExclusiveDenpyouStyleNo(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02, CType(.Cls_PPI.Int_LayoutNo, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_KIND))
+                    .Cls_CalcInfo = Cls_UriageDenpyou.GetCalcInfo(.Cls_HeaderData.Str_CustomerLinkNo, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02)
 
                     ' One correction-quantity slot per detail record. A Nothing detail array
                     ' throws here, and the Catch then ends the fill before any field is printed.
@@ -639,7 +637,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' on in the caller's layout and printed. The change stays in ClsRef_PPI
                         ' after this call.
                         If Not .Cls_PPI.EntryItems(.Int_ItemIndex).Bln_Print Then
-                            If Mdl_ProgramRegKeyCheck.BlnPub_SampleProgram OrElse Not (.Int_ItemIndex = CYRIBEXUriage_Hyakaten02.CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName) Then
+                            If Mdl_ProgramRegKeyCheck.BlnPub_SampleProgram OrElse Not (.Int_ItemIndex = NSDUriage_Hyakaten02.CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName) Then
                                 .Int_ItemIndex += 1
                                 Continue Do
                             Else
@@ -650,7 +648,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' A fresh print info is sized to this field's data slot count. It is
                         ' disposed and cleared after each field, so the next field never reuses a
                         ' wrongly sized one.
-                        If .Cls_PrintInfo Is Nothing Then .Cls_PrintInfo = New CYRIBEXOneItemPrintInfo(.Cls_PPI.EntryItems(.Int_ItemIndex).Int_MaxPrintDataCount)
+                        If .Cls_PrintInfo Is Nothing Then .Cls_PrintInfo = New NSDOneItemPrintInfo(.Cls_PPI.EntryItems(.Int_ItemIndex).Int_MaxPrintDataCount)
                         .Cls_PrintInfo.BlnCls_SampleDataSet = .Bln_SampleDataSet
                         ' Strikethrough flags are cleared for every field, and the line style
                         ' comes from the group setting, so nothing carries over from the previous
