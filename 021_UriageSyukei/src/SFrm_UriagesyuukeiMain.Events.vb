@@ -367,6 +367,306 @@ Partial Public Class SFrm_UriagesyuukeiMain
 
 #End Region
 
+#Region "売上集計"
+
+    ''' <summary>
+    ''' 請求日の範囲の売上伝票を検索し、グループ・〆日(請求日)・取引先ごとの金額を集計して、画面またはExcelに出力する
+    ''' </summary>
+    ''' <returns>出力した明細の件数</returns>
+    Private Function GetSearchDataList() As Integer
+        GetSearchDataList = 0
+        ' Re-entrant calls (possible through DoEvents during the search) return at once.
+        If BlnCls_Searching Then Exit Function
+        BlnCls_Searching = True
+
+        '検索停止確認フラグOFF
+        BlnCls_SearchStopCheck = False
+        '検索停止フラグOFF
+        BlnCls_SearchStop = False
+
+        Call SetEnabled_SearchCtrl(False)
+        Call SetWaiteAnime(True)
+        Cls_ServerTimer.Enabled = True
+
+        ' One progress step per status message: search and totals, then Excel's own steps.
+        IntCls_ProgressBarCount = 0
+        Dim IntLocal_ProgressBarMaxValue As Integer = 2
+        If Cmb_OutStyle.SelectedIndex = 1 Then
+            IntLocal_ProgressBarMaxValue = 6
+            If RB_Ornament02.Checked Then IntLocal_ProgressBarMaxValue = 7
+        End If
+        Call SetProgressBar(0, IntLocal_ProgressBarMaxValue)
+        Call SetStatusLabel("データ検索中...")
+
+        ' While searching, the output key reads "中止" and END and help are off; Finally restores them.
+        Dim BlnLocal_HelpListFlg As Boolean = Cls_KeyInfo(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList)
+        Cls_KeyInfo.ChangeKeyString(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Print, "中止")
+        Cls_KeyInfo(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = False
+        Cls_KeyInfo(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_END) = False
+
+        Try
+            '請求日の範囲で売上伝票を検索する(指定のない側は範囲の端まで)
+            Dim ClsLocal_ArgInfo As New NSD_PG_SetSearchArgumentInfo
+            With ClsLocal_ArgInfo
+                .IntCls_SearchInfoNo = NSDSystemTable.NSDSearch_UriageCommonHeader.NSD_SearchIndexNo.Index_SeikyuDay
+                .Cls_FileInfo = Cls_UriageDenpyouHeaderFileInfo
+                ReDim .StrCls_StartData(0)
+                .StrCls_StartData(0) = StrCls_SeikyuYMD(NSD_SE_Index.Index_Start)
+                ReDim .StrCls_EndData(0)
+                .StrCls_EndData(0) = StrCls_SeikyuYMD(NSD_SE_Index.Index_End)
+            End With
+            Call SetSearchArgumentInfo(ClsLocal_ArgInfo, True)
+
+            Dim BlnLocal_Check As Boolean = False
+            Dim IntLocal_GetCount As Integer = 0
+            With ClsLocal_ArgInfo
+                ReDim .IntCls_GetEndStyle(.IntCls_GetStyle.Length - 1)
+                For i As Integer = 0 To .IntCls_GetEndStyle.Length - 1
+                    .IntCls_GetEndStyle(i) = NSDDataFile.NSD_SEARCH_GET_STYLE.GET_LT_EQUAL
+                Next
+
+                AddHandler ClsPub_DataFile.Event_SearchOneDataCheck, AddressOf SearchOneDataCheckEventHandler
+                AddHandler ClsPub_DataFile.Event_SearchGetOneData, AddressOf SearchGetOneDataEventHandler
+                Try
+                    BlnLocal_Check = ClsPub_DataFile.GetInputSearchKeyData(.Cls_SearchArgumentInfo, .IntCls_GetStyle, .IntCls_GetEndStyle, .Cls_FSearchInfo, _
+                                                                           .IntCls_SearchInfoNo, .Cls_SearchKeyList, IntLocal_GetCount, _
+                                                                           NSDDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False)
+                Catch ex As Exception
+                Finally
+                    ' Removed in Finally so a failed search leaves no handler attached.
+                    RemoveHandler ClsPub_DataFile.Event_SearchGetOneData, AddressOf SearchGetOneDataEventHandler
+                    RemoveHandler ClsPub_DataFile.Event_SearchOneDataCheck, AddressOf SearchOneDataCheckEventHandler
+                End Try
+            End With
+
+            If IsStop() Then Exit Try
+
+            If BlnLocal_Check = False OrElse ClsLocal_ArgInfo.Cls_SearchKeyList Is Nothing OrElse ClsLocal_ArgInfo.Cls_SearchKeyList.Length = 0 Then
+                Call NSDMsgBox("指定された範囲のデータが見つかりません。" & vbCrLf & "検索の内容を変更して、再度出力してください。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Me)
+                Exit Try
+            End If
+
+            Call SetStatusLabel("データ集計中...")
+
+            Dim EnmLocal_OutColNo As NSD_PG_OutColNo = CType(Cmb_Pattern.SelectedItem, NSD_PG_OutColNoInfo).IntCls_OutColNo
+
+            ' 集計区分ごとに、伝票ヘッダーから取引先を取るフィールド
+            Dim StrLocal_LinkField As String = "Str_CustomerLinkNo"
+            Select Case IntCls_CustomerTotalStyle
+                Case NSD_PG_CustomerTotalStyle.Style_Seikyusaki
+                    StrLocal_LinkField = "Str_1Code"
+                Case NSD_PG_CustomerTotalStyle.Style_3Jiten
+                    StrLocal_LinkField = "Str_3Code"
+                Case NSD_PG_CustomerTotalStyle.Style_Otodoke
+                    StrLocal_LinkField = "Str_OtodokeCode"
+                Case NSD_PG_CustomerTotalStyle.Style_Chain
+                    StrLocal_LinkField = "Str_ChainCode"
+            End Select
+
+            ' One entry per group + 〆日 + customer; the key also gives the output order.
+            Dim ClsLocal_Total As New System.Collections.Hashtable
+            Dim ClsLocal_SortList As New System.Collections.ArrayList
+            Dim ClsLocal_DenData As New NSD_DenpyoDataInfo
+            Dim ClsLocal_Uriage As New CYRIBEXUriageDenpyou
+
+            For Each ClsLocal_Key As NSDDataFile.NSD_DATA_SearchKeyInfo In ClsLocal_ArgInfo.Cls_SearchKeyList
+                If IsStop() Then Exit Try
+
+                Dim ClsLocal_Denpyou As NSDDataFile.NSD_DENPYOU_DATA_STYLE_INFO = Nothing
+                If ClsLocal_DenData.ReadDenpyouData(ClsLocal_Key.Int64_RecodeNo, NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, ClsLocal_Denpyou) = False Then Continue For
+
+                ' 伝票の種類ごとのヘッダーを共通の形にして、請求日と売価合計を取る
+                Dim ClsLocal_StdHeader As CYRIBEXSystemTable.CYRIBEXTbl_UriageCommonHeader = Nothing
+                Dim ClsLocal_StdMeisai() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Common_Info = Nothing
+                If ClsLocal_Uriage.ChangeStdDenpyou(ClsLocal_Denpyou.Cls_HeaerData(0), ClsLocal_Denpyou.Cls_MeisaiData, ClsLocal_StdHeader, ClsLocal_StdMeisai) = False Then Continue For
+
+                '取引先の指定(得意先)
+                Dim Int64Local_CustomerID As Long = ConvertInt64(ClsLocal_StdHeader.Str_CustomerLinkNo)
+                If IntCls_CustomerID <> 0 AndAlso IntCls_CustomerID <> Int64Local_CustomerID Then Continue For
+
+                'グループの指定(得意先のグループ、0は全て)
+                Dim ClsLocal_Customer As NSDSystemTable.NSDTbl_CustomerCommonInfo = GetCustomerData(Int64Local_CustomerID)
+                If ClsLocal_Customer Is Nothing Then Continue For
+                If IntCls_GetGroupNo <> 0 AndAlso IntCls_GetGroupNo <> ClsLocal_Customer.Int_GroupNo Then Continue For
+
+                '集計区分の取引先(得意先以外は伝票ヘッダーのコードから)
+                Dim ClsLocal_TotalCustomer As NSDSystemTable.NSDTbl_CustomerCommonInfo = ClsLocal_Customer
+                If StrLocal_LinkField <> "Str_CustomerLinkNo" Then
+                    Dim ClsLocal_Field As System.Reflection.FieldInfo = ClsLocal_Denpyou.Cls_HeaerData(0).GetType.GetField(StrLocal_LinkField)
+                    ClsLocal_TotalCustomer = Nothing
+                    If ClsLocal_Field IsNot Nothing Then
+                        ClsLocal_TotalCustomer = GetCustomerData(ConvertInt64(ClsLocal_Field.GetValue(ClsLocal_Denpyou.Cls_HeaerData(0))))
+                    End If
+                    If ClsLocal_TotalCustomer Is Nothing Then Continue For
+                End If
+
+                Dim StrLocal_Day As String = Cls_Date.GetDay_DateFormat("yyyy/MM/dd", ClsLocal_StdHeader.Date_SeikyuDay)
+                Dim StrLocal_Key As String = ClsLocal_Customer.Int_GroupNo.ToString.PadLeft(10, "0"c)
+                Select Case EnmLocal_OutColNo
+                    Case NSD_PG_OutColNo.ColNo_Group_Customer_SeikyuDay
+                        StrLocal_Key &= vbTab & ClsLocal_TotalCustomer.Str_No & vbTab & StrLocal_Day
+                    Case Else
+                        StrLocal_Key &= vbTab & StrLocal_Day & vbTab & ClsLocal_TotalCustomer.Str_No
+                End Select
+
+                Dim ClsLocal_Info As NSD_PG_UriageSyuukeiInfo = CType(ClsLocal_Total(StrLocal_Key), NSD_PG_UriageSyuukeiInfo)
+                If ClsLocal_Info Is Nothing Then
+                    ClsLocal_Info = New NSD_PG_UriageSyuukeiInfo
+                    With ClsLocal_Info
+                        .IntCls_TotalStyle = NSDTotalStyle.Style_TotalNothing
+                        .IntCls_Group = ClsLocal_Customer.Int_GroupNo
+                        .StrCls_CustomerNo = ClsLocal_TotalCustomer.Str_No
+                        .DateCls_EndDay = ClsLocal_StdHeader.Date_SeikyuDay
+                        ReDim .Cls_OutData(NSDColumnsNo.MaxIndex)
+                        For EnmLocal_Col As NSDColumnsNo = NSDColumnsNo.Columns_GroupName To NSDColumnsNo.MaxIndex
+                            .Cls_OutData(EnmLocal_Col) = New NSD_PG_UriageSyuukeiDataInfo
+                        Next
+                        If .IntCls_Group = 0 Then
+                            .Cls_OutData(NSDColumnsNo.Columns_GroupName).StrCls_OutData = "グループ指定なし"
+                        Else
+                            .Cls_OutData(NSDColumnsNo.Columns_GroupName).StrCls_OutData = ClsPub_Table.MyCustomerGroupInfo.Cls_Item(.IntCls_Group).Str_Name
+                        End If
+                        ' The pattern decides which of columns 1 and 2 holds the day and which the customer.
+                        Select Case EnmLocal_OutColNo
+                            Case NSD_PG_OutColNo.ColNo_Group_Customer_SeikyuDay
+                                .Cls_OutData(NSDColumnsNo.Columns_SeikyuDay).StrCls_OutData = ClsLocal_TotalCustomer.Str_RName
+                                .Cls_OutData(NSDColumnsNo.Columns_CustomerName).StrCls_OutData = StrLocal_Day
+                            Case Else
+                                .Cls_OutData(NSDColumnsNo.Columns_SeikyuDay).StrCls_OutData = StrLocal_Day
+                                .Cls_OutData(NSDColumnsNo.Columns_CustomerName).StrCls_OutData = ClsLocal_TotalCustomer.Str_RName
+                        End Select
+                    End With
+                    ClsLocal_Total.Add(StrLocal_Key, ClsLocal_Info)
+                    ClsLocal_SortList.Add(New NSDSort.Item_StringSort(StrLocal_Key, ClsLocal_Info))
+                End If
+                ClsLocal_Info.IntCls_Money += ConvertInt64(ClsLocal_StdHeader.Str_TotalBaika)
+            Next
+
+            If ClsLocal_SortList.Count = 0 Then
+                Call NSDMsgBox("指定された範囲のデータが見つかりません。" & vbCrLf & "検索の内容を変更して、再度出力してください。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Me)
+                Exit Try
+            End If
+
+            'グループ・〆日・取引先の順(出力列順)に並べる
+            Dim ClsLocal_Sort As New NSDSort.NSDArrayListDataSort
+            ClsLocal_Sort.List = ClsLocal_SortList
+            ClsLocal_Sort.ShellSort_ItemStringSort()
+            ClsLocal_Sort.Dispose()
+
+            ' One list per group. With 集計あり a total row follows each day/customer block and each
+            ' group, and the grand total ends the last group's list.
+            Dim BlnLocal_Total As Boolean = RB_Ornament02.Checked
+            Dim ClsLocal_Groups As New System.Collections.ArrayList
+            Dim ClsLocal_GroupList As System.Collections.ArrayList = Nothing
+            Dim ClsLocal_TotalInfo As New NSD_PG_OutTotalInfo
+            Dim StrLocal_BeforeBlock As String = Nothing
+            Dim IntLocal_BeforeGroup As Integer = -1
+            For Each ClsLocal_Item As NSDSort.Item_StringSort In ClsLocal_SortList
+                Dim ClsLocal_Info As NSD_PG_UriageSyuukeiInfo = CType(ClsLocal_Item.Data, NSD_PG_UriageSyuukeiInfo)
+                ' The block is the key without its last part: group + day, or group + customer.
+                Dim StrLocal_Block As String = ClsLocal_Item.No.Substring(0, ClsLocal_Item.No.LastIndexOf(vbTab))
+
+                If BlnLocal_Total AndAlso StrLocal_BeforeBlock IsNot Nothing AndAlso StrLocal_Block <> StrLocal_BeforeBlock Then
+                    ClsLocal_GroupList.Add(GetTotalRow(NSDTotalStyle.Style_DayOrCustomer, ClsLocal_TotalInfo.Int64_CustomerMoney))
+                    ClsLocal_TotalInfo.Int64_CustomerMoney = 0
+                End If
+                If ClsLocal_Info.IntCls_Group <> IntLocal_BeforeGroup Then
+                    If BlnLocal_Total AndAlso ClsLocal_GroupList IsNot Nothing Then
+                        ClsLocal_GroupList.Add(GetTotalRow(NSDTotalStyle.Style_Group, ClsLocal_TotalInfo.Int64_GroupTotalMoney))
+                        ClsLocal_TotalInfo.Int64_GroupTotalMoney = 0
+                    End If
+                    ClsLocal_GroupList = New System.Collections.ArrayList
+                    ClsLocal_Groups.Add(ClsLocal_GroupList)
+                    IntLocal_BeforeGroup = ClsLocal_Info.IntCls_Group
+                End If
+
+                ClsLocal_Info.Cls_OutData(NSDColumnsNo.Columns_Money).StrCls_OutData = ClsLocal_Info.IntCls_Money.ToString("#,0")
+                ClsLocal_GroupList.Add(ClsLocal_Item)
+                GetSearchDataList += 1
+
+                ClsLocal_TotalInfo.Int64_CustomerMoney += ClsLocal_Info.IntCls_Money
+                ClsLocal_TotalInfo.Int64_GroupTotalMoney += ClsLocal_Info.IntCls_Money
+                ClsLocal_TotalInfo.Int64_TotalMoney += ClsLocal_Info.IntCls_Money
+                StrLocal_BeforeBlock = StrLocal_Block
+            Next
+            If BlnLocal_Total Then
+                ClsLocal_GroupList.Add(GetTotalRow(NSDTotalStyle.Style_DayOrCustomer, ClsLocal_TotalInfo.Int64_CustomerMoney))
+                ClsLocal_GroupList.Add(GetTotalRow(NSDTotalStyle.Style_Group, ClsLocal_TotalInfo.Int64_GroupTotalMoney))
+                ClsLocal_GroupList.Add(GetTotalRow(NSDTotalStyle.Style_Total, ClsLocal_TotalInfo.Int64_TotalMoney))
+            End If
+            Cls_GroupTotalList = CType(ClsLocal_Groups.ToArray(GetType(System.Collections.ArrayList)), System.Collections.ArrayList())
+
+            If IsStop() Then Exit Try
+
+            Select Case Cmb_OutStyle.SelectedIndex
+                Case 0
+                    '画面に表示
+                    Call SetWaiteAnime(False)
+                    Using ClsLocal_Dialog As New Dialog_UriagesyuukeiOutData
+                        With ClsLocal_Dialog
+                            .GroupTotalList = Cls_GroupTotalList
+                            .OutColNo = EnmLocal_OutColNo
+                            .CheckTotal = BlnLocal_Total
+                            .ShowDialog(Me)
+                        End With
+                    End Using
+
+                Case 1
+                    'Excelに出力(試用状態では出力しない)
+                    If Mdl_ProgramRegKeyCheck.BlnPub_SampleProgram = False Then
+                        Call NSDMsgBox("試用状態では、Excelに出力はできません。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, Me)
+                        Exit Try
+                    End If
+                    Call OutSearchDataToExcel()
+            End Select
+
+        Catch ex As Exception
+        Finally
+            Call SetProgressBar(0, 0)
+
+            Call SetEnabled_SearchCtrl(True)
+            Call SetWaiteAnime(False)
+
+            Cls_ServerTimer.Enabled = False
+
+            Cls_KeyInfo.ChangeKeyString(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Print, "出力")
+            Cls_KeyInfo(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = BlnLocal_HelpListFlg
+            Cls_KeyInfo(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_END) = True
+
+            ToolStripStatusLabel1.Text = Nothing
+
+            ' The search is released only after keys, controls and the timer are restored.
+            BlnCls_Searching = False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' 合計行(合計・グループ合計・総合計)を作る。見出しの列は出力画面の合計行(AddTotalRow)と同じ。
+    ''' </summary>
+    Private Function GetTotalRow(ByVal IntVal_Style As NSDTotalStyle, ByVal Int64Val_Money As Long) As NSDSort.Item_StringSort
+        Dim ClsLocal_Info As New NSD_PG_UriageSyuukeiInfo
+        With ClsLocal_Info
+            .IntCls_TotalStyle = IntVal_Style
+            .IntCls_Money = Int64Val_Money
+            ReDim .Cls_OutData(NSDColumnsNo.MaxIndex)
+            For EnmLocal_Col As NSDColumnsNo = NSDColumnsNo.Columns_GroupName To NSDColumnsNo.MaxIndex
+                .Cls_OutData(EnmLocal_Col) = New NSD_PG_UriageSyuukeiDataInfo
+            Next
+            Select Case IntVal_Style
+                Case NSDTotalStyle.Style_DayOrCustomer
+                    .Cls_OutData(NSDColumnsNo.Columns_CustomerName).StrCls_OutData = "合　計"
+                Case NSDTotalStyle.Style_Group
+                    .Cls_OutData(NSDColumnsNo.Columns_SeikyuDay).StrCls_OutData = "グループ合計"
+                Case NSDTotalStyle.Style_Total
+                    .Cls_OutData(NSDColumnsNo.Columns_GroupName).StrCls_OutData = "総　合　計"
+            End Select
+            .Cls_OutData(NSDColumnsNo.Columns_Money).StrCls_OutData = Int64Val_Money.ToString("#,0")
+        End With
+        Return New NSDSort.Item_StringSort(Nothing, ClsLocal_Info)
+    End Function
+
+#End Region
+
 #Region "サブフォーム・検索共通"
 
     ''' <summary>
