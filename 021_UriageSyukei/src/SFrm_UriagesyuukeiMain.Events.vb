@@ -551,6 +551,8 @@ Partial Public Class SFrm_UriagesyuukeiMain
             Dim ClsLocal_Sort As New NSDSort.NSDArrayListDataSort
             ClsLocal_Sort.List = ClsLocal_SortList
             ClsLocal_Sort.ShellSort_ItemStringSort()
+            ' The list is sorted in place; it is detached so Dispose leaves it intact.
+            ClsLocal_Sort.List = Nothing
             ClsLocal_Sort.Dispose()
 
             ' One list per group. With 集計あり a total row follows each day/customer block and each
