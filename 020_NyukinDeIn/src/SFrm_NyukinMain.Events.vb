@@ -141,6 +141,44 @@ Partial Public Class SFrm_NyukinMain
 
 #End Region
 
+#Region "画面表示"
+
+    ''' <summary>
+    ''' 伝票の登録状況(新規/編集)をラベルに表示する
+    ''' </summary>
+    Private Sub SetLbl_EditKind()
+        Try
+            Dim ClsLocal_1Text As NSDTextBox = Nothing
+            If Cls_NowDenpyouKind IsNot Nothing AndAlso Cls_NowDenpyouKind.Cls_TextBox(IntCls_TextIndex_NoInput) IsNot Nothing Then
+                ClsLocal_1Text = Cls_NowDenpyouKind.Cls_TextBox(IntCls_TextIndex_NoInput)
+            End If
+
+            ' A new slip allows entering the slip number; a loaded slip keeps its number.
+            If IntCls64_ReadDataID = 0 Then
+                Lbl_EditKind.ForeColor = Color.Red
+                Lbl_EditKind.Text = "新規"
+                If ClsLocal_1Text IsNot Nothing Then ClsLocal_1Text.SetTextBox.ReadOnly = False
+            Else
+                Lbl_EditKind.ForeColor = Color.Blue
+                Lbl_EditKind.Text = "編集"
+                If ClsLocal_1Text IsNot Nothing Then ClsLocal_1Text.SetTextBox.ReadOnly = True
+            End If
+
+            'ボーダーカラーを再適用する(フォーカスのあるときのみ強調)
+            If ClsLocal_1Text IsNot Nothing Then
+                If ActiveControl Is Nothing Then
+                    ClsLocal_1Text.ChangeColor(False)
+                Else
+                    ClsLocal_1Text.ChangeColor(ActiveControl.Equals(ClsLocal_1Text.SetTextBox))
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+#End Region
+
 #Region "伝票種類の選択ボックス"
 
     Private Sub Cmb_DenpyouKind_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles Cmb_DenpyouKind.GotFocus
