@@ -123,7 +123,7 @@ Partial Public Class SFrm_UriageMain
             End If
             Cls_InpuCommon.MainTableNo = IntCls_MainHeaderTableNo
             Cls_InpuCommon.SystemTableWrite = ClsPub_SystemTableWrite
-            Cls_InpuCommon.CtrlTableStyle = NSDInputCommon.NSD_CtrlTableStyle.Style_Denpyou
+            Cls_InpuCommon.CtrlTableStyle = NSDInputCommon.CYRIBEX_CtrlTableStyle.Style_Denpyou
 
             '債権(請求〆)確認用
             If Cls_Saiken Is Nothing Then

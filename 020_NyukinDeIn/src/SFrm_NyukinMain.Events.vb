@@ -202,7 +202,7 @@ Partial Public Class SFrm_NyukinMain
     ''' 選択されている伝票種類を現在の伝票とし、新規入力状態にする
     ''' </summary>
     Private Sub Cmb_DenpyouKind_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Cmb_DenpyouKind.SelectedIndexChanged
-        Dim ClsLocal_Common As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.NSD_TextBoxCommonInfo
+        Dim ClsLocal_Common As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.CYRIBEX_TextBoxCommonInfo
         Dim IntLocal_I As Integer
 
         Try

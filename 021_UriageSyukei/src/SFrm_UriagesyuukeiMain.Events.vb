@@ -477,7 +477,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
 
                 ' 伝票の種類ごとのヘッダーを共通の形にして、請求日と売価合計を取る
                 Dim ClsLocal_StdHeader As CYRIBEXSystemTable.CYRIBEXTbl_UriageCommonHeader = Nothing
-                Dim ClsLocal_StdMeisai() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Common_Info = Nothing
+                Dim ClsLocal_StdMeisai() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Common_Info = Nothing
                 If ClsLocal_Uriage.ChangeStdDenpyou(ClsLocal_Denpyou.Cls_HeaerData(0), ClsLocal_Denpyou.Cls_MeisaiData, ClsLocal_StdHeader, ClsLocal_StdMeisai) = False Then Continue For
 
                 '取引先の指定(得意先)
