@@ -2,7 +2,7 @@
 ''' Rental input panel. Fields, labels, help labels and buttons all share one SyneLinIndex
 ''' numbering.
 ''' </summary>
-Public Class MELRERA_Kashi
+Public Class NSDC_Kashi
 
     ' 入力項目番号
     Public Enum SyneLinIndex
@@ -29,6 +29,22 @@ Public Class MELRERA_Kashi
         ''' scan.
         ''' </summary>
         MaxIndex = Index_DataInputLastDay
+        ' フォームで使われる項目名
+        NsdC_Txt_1 = Index_No
+        NsdC_Txt_2 = Index_Name
+        NsdC_Txt_3 = Index_ECode
+        NsdC_Txt_4 = Index_1Code
+        NsdC_Txt_5 = Index_3Code
+        NsdC_Txt_6 = Index_OtodokeCode
+        NsdC_Txt_7 = Index_ChainCode
+        NsdC_Txt_8 = Index_TCode
+        NsdC_Txt_9 = Index_TName
+        NsdC_Txt_10 = Index_MakerCode
+        NsdC_Txt_11 = Index_CalcStyle
+        NsdC_Txt_12 = Index_Memo
+        NsdC_Txt_13 = Index_UseKind
+        NsdC_Txt_14 = Index_LinkDataParentID
+        NsdC_Txt_15 = Index_DataInputLastDay
     End Enum
     ' 取得コントロール
     Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
@@ -75,6 +91,11 @@ Public Class MELRERA_Kashi
         Button_Help
         Button_Write
     End Enum
+    ' CYRIBEXButtonKind の別名 (フォームからの呼び出し用)
+    Public Enum NSDButtonKind
+        NsdC_But_2 = CYRIBEXButtonKind.Button_Help
+        NsdC_But_3 = CYRIBEXButtonKind.Button_Write
+    End Enum
     Public Property Ctrl_Button(ByVal IntVal_ButtonKind As CYRIBEXButtonKind, ByVal IntVal_Index As SyneLinIndex) As System.Windows.Forms.Button
         Set(ByVal value As System.Windows.Forms.Button)
             Dim a_temButton As System.Windows.Forms.Button = Nothing
@@ -85,15 +106,18 @@ Public Class MELRERA_Kashi
         End Get
     End Property
     ' 方向指定
-    Public Enum CYRIBEXDirectionIndex
+    Public Enum NSDDirectionIndex
         First_Last = 0
         Last_First
+        ' フォームで使われる項目名
+        First = First_Last
+        Last = Last_First
     End Enum
 
     ''' <summary>
     ''' Finds the first enabled text box going forward, or the last going backward (14 down to 0).
     ''' </summary>
-    Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As SyneLinIndex
+    Function GetUsedTextIndex(ByVal IntVal_Direction As NSDDirectionIndex) As SyneLinIndex
         ' Stays Index_No if nothing is enabled or any exception is swallowed below.
         Dim a_temIndex As SyneLinIndex = SyneLinIndex.Index_No
         Try
@@ -102,9 +126,9 @@ Public Class MELRERA_Kashi
             Dim a_temIndex_MAX As Integer = SyneLinIndex.MaxIndex
             Dim a_temStep As Integer = 1
             Select Case IntVal_Direction
-                Case CYRIBEXDirectionIndex.First_Last
+                Case NSDDirectionIndex.First_Last
 
-                Case CYRIBEXDirectionIndex.Last_First
+                Case NSDDirectionIndex.Last_First
                     a_temIndex_No = SyneLinIndex.MaxIndex
                     a_temIndex_MAX = 0
                     a_temStep = -1

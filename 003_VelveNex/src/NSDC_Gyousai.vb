@@ -33,6 +33,23 @@ Public Class NSDC_Gyousai
         ''' Must equal the highest row index; a row added above it is never reached by the scan.
         ''' </summary>
         MaxIndex = 14
+        ' フォームで使われる項目名
+        NsdC_Txt_1 = Index_No
+        NsdC_Txt_2 = Index_Name
+        NsdC_Txt_3 = Index_OtodokeCode
+        NsdC_Txt_4 = Index_OtodokeName
+        NsdC_Txt_5 = Index_OtodokeAddress
+        NsdC_Txt_6 = Index_TName
+        NsdC_Txt_7 = Index_TKbn
+        NsdC_Txt_8 = Index_BunruiCode
+        NsdC_Txt_9 = Index_DenpyouKbn
+        NsdC_Txt_10 = Index_TCode
+        NsdC_Txt_11 = Index_MeisaiBikou
+        NsdC_Txt_12 = Index_Memo
+        NsdC_Txt_13 = Index_UseKind
+        NsdC_Txt_14 = Index_LinkDataParentID
+        NsdC_Txt_15 = Index_DataInputLastDay
+        PB__Size2 = Index_OtodokeCode
     End Enum
 #End Region
 #Region "ボタン用定数"
@@ -43,18 +60,28 @@ Public Class NSDC_Gyousai
         Button_Unknown = 0
         Button_Help = 1
         Button_Write = 2
+        ' フォームで使われる項目名
+        PB__EIGYOUSYOLIST = Button_Help
+    End Enum
+    ' CYRIBEXButtonKind の別名 (フォームからの呼び出し用)
+    Public Enum NSDButtonKind
+        NsdC_But_2 = CYRIBEXButtonKind.Button_Help
+        NsdC_But_3 = CYRIBEXButtonKind.Button_Write
     End Enum
 #End Region
 #Region "コピー用定数"
     ''' <summary> 
     ''' コピー用定数
     ''' </summary>
-    Public Enum CYRIBEXDirectionIndex
+    Public Enum NSDDirectionIndex
         ''' <summary>
         ''' Declared without values, so First_Last is 0 and is what an unset direction means.
         ''' </summary>
         First_Last
         Last_First
+        ' フォームで使われる項目名
+        First = First_Last
+        Last = Last_First
     End Enum
 #End Region
 #End Region
@@ -134,7 +161,7 @@ Public Class NSDC_Gyousai
     ''' 使用していたインデックス値
     ''' 無ければ0
     ''' </returns>
-    Public Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As SyneLinIndex
+    Public Function GetUsedTextIndex(ByVal IntVal_Direction As NSDDirectionIndex) As SyneLinIndex
         ' Index_No also serves as the not-found result, so 0 cannot tell "row 0 enabled" from "no
         ' row enabled".
         Dim Ret_Index As SyneLinIndex = SyneLinIndex.Index_No  '' 戻り値を設定
@@ -148,11 +175,11 @@ Public Class NSDC_Gyousai
             ' A direction other than these two leaves Low, High and STP at 0, 0 and 1, so only row
             ' 0 is checked.
             Select Case IntVal_Direction
-                Case CYRIBEXDirectionIndex.First_Last
+                Case NSDDirectionIndex.First_Last
                     Low = 0 '' ループ開始
                     High = SyneLinIndex.MaxIndex '' ループ終了
                     STP = 1 '' ループ増分
-                Case CYRIBEXDirectionIndex.Last_First
+                Case NSDDirectionIndex.Last_First
                     Low = SyneLinIndex.MaxIndex '' ループ開始
                     High = 0 '' ループ終了
                     STP = -1 '' ループ増分

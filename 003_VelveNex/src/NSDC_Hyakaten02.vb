@@ -46,6 +46,35 @@ Public Class NSDC_Hyakaten02
         ''' Must equal the highest row index; a row added above it is never reached by the scan.
         ''' </summary>
         MaxIndex = 27
+        ' フォームで使われる項目名
+        Txt_No = Index_No
+        Txt_Name = Index_Name
+        Txt_IDCode = Index_IDCode
+        Txt_HCode = Index_HCode
+        Txt_MiseCode = Index_MiseCode
+        Txt_SiireKeitai = Index_SiireKeitai
+        Txt_HinbetuNo = Index_HinbetuNo
+        Txt_A = Index_A
+        Txt_Nefuda = Index_Nefuda
+        Txt_TaxKind = Index_TaxKind
+        Txt_TCode = Index_TCode
+        Txt_BR = Index_BR
+        Txt_TName = Index_TName
+        Txt_NouhinArea = Index_NouhinArea
+        Txt_MisedashiArea = Index_MisedashiArea
+        Txt_UribaName = Index_UribaName
+        Txt_NaisenNo = Index_NaisenNo
+        Txt_Tantousya = Index_Tantousya
+        Txt_NefudaHouHou = Index_NefudaHouHou
+        Txt_ColumnB = Index_ColumnB
+        Txt_ColumnC = Index_ColumnC
+        Txt_ColumnD = Index_ColumnD
+        Txt_Memo = Index_Memo
+        Txt_UseKind = Index_UseKind
+        Txt_LinkDataParentID = Index_LinkDataParentID
+        Txt_DataInputLastDay = Index_DataInputLastDay
+        TaxCalc1 = Index_TaxCalc1
+        TaxCalc2 = Index_TaxCalc2
     End Enum
 #End Region
 #Region "ボタン用定数"
@@ -62,12 +91,15 @@ Public Class NSDC_Hyakaten02
     ''' <summary> 
     ''' コピー用定数
     ''' </summary>
-    Public Enum CYRIBEXDirectionIndex
+    Public Enum NSDDirectionIndex
         ''' <summary>
         ''' Declared without values, so First_Last is 0 and is what an unset direction means.
         ''' </summary>
         First_Last
         Last_First
+        ' フォームで使われる項目名
+        First = First_Last
+        Last = Last_First
     End Enum
 #End Region
 #End Region
@@ -139,7 +171,7 @@ Public Class NSDC_Hyakaten02
     ''' 使用していたインデックス値
     ''' 無ければ0
     ''' </returns>
-    Public Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As SyneLinIndex
+    Public Function GetUsedTextIndex(ByVal IntVal_Direction As NSDDirectionIndex) As SyneLinIndex
         ' Index_No also serves as the not-found result, so 0 cannot tell "row 0 enabled" from "no
         ' row enabled".
         Dim Ret_Index As SyneLinIndex = SyneLinIndex.Index_No  '' 戻り値を設定
@@ -153,11 +185,11 @@ Public Class NSDC_Hyakaten02
             ' A direction other than these two leaves Low, High and STP at 0, 0 and 1, so only row
             ' 0 is checked.
             Select Case IntVal_Direction
-                Case CYRIBEXDirectionIndex.First_Last
+                Case NSDDirectionIndex.First_Last
                     Low = 0 '' ループ開始
                     High = SyneLinIndex.MaxIndex '' ループ終了
                     STP = 1 '' ループ増分
-                Case CYRIBEXDirectionIndex.Last_First
+                Case NSDDirectionIndex.Last_First
                     Low = SyneLinIndex.MaxIndex '' ループ開始
                     High = 0 '' ループ終了
                     STP = -1 '' ループ増分

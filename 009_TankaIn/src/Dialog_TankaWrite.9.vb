@@ -21,7 +21,7 @@ Partial Public Class Dialog_TankaWrite
         ''' <summary>各テーブルCls_DataUnitの内容を取得する</summary>
         Friend Obj_ClsData() As Object
         ''' <summary>Iniファイルに記述されているDataの場所</summary>
-        Friend Int_TableFileNoList() As CYRIBEXDataFile.CYRIBEX_FILE_NO
+        Friend Int_TableFileNoList() As CYRIBEXDataFile.NSD_FILE_NO
         ''' <summary>各ファイルの読み込み時の信息用（現状ファイル番号のみ必要）</summary>
         Friend Int_CtrlTableInfoList() As CYRIBEX_PG_CtrlTableInfo
         ''' <summary>商品台帳のリンク情報</summary>
@@ -90,7 +90,7 @@ Partial Public Class Dialog_TankaWrite
     Public Class CYRIBEX_PG_SettingInfo
 
         Public Int_SelectNo As Integer
-        Public Int_DataFileStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouSettingFileInfo.CYRIBEX_DENPYOU_READ_DATA_FILE_STYLE
+        Public Int_DataFileStyle As CYRIBEX_DenpyoDataInfo.NSD_DenpyouSettingFileInfo.NSD_DENPYOU_READ_DATA_FILE_STYLE
 
         Public Sub New()
 
@@ -104,7 +104,7 @@ Partial Public Class Dialog_TankaWrite
     Public Class CYRIBEX_PG_MaintenanceCtrlSettingInfo
 
         Public Int_CStyle As CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style
-        Public Cls_DKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+        Public Cls_DKind As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
         Public Ctrl_TabPage As System.Windows.Forms.TabPage
         Public Int_MIndex As Integer
         Public Int_TxtBoxIndex As Integer
@@ -223,7 +223,7 @@ Partial Public Class Dialog_TankaWrite
     Public Class CYRIBEX_PG_Text_MaintenanceInfo
 
         ''' <summary>コントロールの種類</summary>
-        Public Int_CtrlStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE
+        Public Int_CtrlStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE
         ''' <summary>何項目目なのかの連番</summary>
         Public Int_ItemIndex As Integer
         ''' <summary>テキストボックス上にあるテキスト連番</summary>
@@ -233,11 +233,11 @@ Partial Public Class Dialog_TankaWrite
         ''' <summary>対象項目の全変更コントロールがあるか</summary>
         Public Cls_CtrlList As ArrayList
         ''' <summary>対象項目の変更対象アイテム</summary>
-        Public Cls_Item As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+        Public Cls_Item As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
 
         Public Sub New()
 
-            Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_Nothing
+            Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_Nothing
             ' Index values of -1 mark an item not yet assigned.
             Int_ItemIndex = -1
             Int_TextIndex = -1
@@ -388,7 +388,7 @@ Partial Public Class Dialog_TankaWrite
                             ' The display position is reset to 0 before the record count is shown
                             ' for the newly chosen table.
                             .Value = 0
-                            SetLbl_MaxDataCount(ClsPub_DataFile.GetDataCount(Cls_FileInfo, CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK))
+                            SetLbl_MaxDataCount(ClsPub_DataFile.GetDataCount(Cls_FileInfo, CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK))
                         End With
 
                         ' The list name comes from the table opposite the source basis. Source

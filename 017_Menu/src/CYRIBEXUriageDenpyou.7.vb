@@ -6,10 +6,10 @@ Imports SyneLin.CYRIBEXStr
 Imports SyneLin.NSDFSO
 Imports SyneLin.CYRIBEXCsv
 
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements ICloneable
 
-    Partial Public Class CYRIBEXUriage_Kashi
+    Partial Public Class NSDUriage_Kashi
         Implements IDisposable
 
         ''' <summary>
@@ -126,19 +126,19 @@ Partial Public Class CYRIBEXUriageDenpyou
                                 ' MyInfoPrint always replaces it, and DenpyoMyInfo replaces it
                                 ' only when the read name is empty. Any other print style keeps
                                 ' the read name.
-                                Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown
+                                Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown
                                     GetDataValue = .Cls_HeaderData.Str_TorihikisakiName
                                     With Mdl_Common.ClsPub_Table.MyCompanyInfo
                                         ' Int_MyIndex must be a valid index into Cls_MyName, or
                                         ' the Catch below swallows the error and the field stays
                                         ' as already set.
                                         Select Case .Cls_MyName(ClsRef_ValueInfo.Int_MyIndex).MyPrintStyle
-                                            Case CYRIBEXSystemTable.CYRIBEXMyCompany_Info.CYRIBEXMyNamePrintStyle.Style_NoPrint
+                                            Case CYRIBEXSystemTable.NSDMyCompany_Info.NSDMyNamePrintStyle.Style_NoPrint
                                                 GetDataValue = Nothing
-                                            Case CYRIBEXSystemTable.CYRIBEXMyCompany_Info.CYRIBEXMyNamePrintStyle.Style_MyInfoPrint
+                                            Case CYRIBEXSystemTable.NSDMyCompany_Info.NSDMyNamePrintStyle.Style_MyInfoPrint
                                                 GetDataValue = Cls_UriageDenpyou.GetTokuisaki( _
                                                             .Cls_MyName(ClsRef_ValueInfo.Int_MyIndex))
-                                            Case CYRIBEXSystemTable.CYRIBEXMyCompany_Info.CYRIBEXMyNamePrintStyle.Style_DenpyoMyInfo
+                                            Case CYRIBEXSystemTable.NSDMyCompany_Info.NSDMyNamePrintStyle.Style_DenpyoMyInfo
                                                 If String.IsNullOrEmpty(GetDataValue) Then
                                                     GetDataValue = Cls_UriageDenpyou.GetTokuisaki( _
                                                                 .Cls_MyName(ClsRef_ValueInfo.Int_MyIndex))
@@ -148,7 +148,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                                 ' Setting name first, read name only as a fallback. This is the
                                 ' reverse order of STYLE_ReadData.
-                                Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_KanriTbl
+                                Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_KanriTbl
                                     '取引先名称整形処理なしの場合、系情報から取引先に対する設定名をセットする
                                     With Mdl_Common.ClsPub_Table.MyCompanyInfo
                                         GetDataValue = Cls_UriageDenpyou.GetTokuisaki( _
@@ -160,7 +160,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                                     End With
 
                                 ' Read name first, setting name only when the read name is empty.
-                                Case CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_ReadData
+                                Case CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_ReadData
                                     GetDataValue = .Cls_HeaderData.Str_TorihikisakiName
                                     If String.IsNullOrEmpty(GetDataValue) Then
                                         With Mdl_Common.ClsPub_Table.MyCompanyInfo
@@ -406,14 +406,14 @@ BTTTT:
                                 Dim Bln_Set As Boolean = True
 
                                 Select Case .Cls_CalcInfo.Int_Setting_Money_Bikou
-                                    Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
+                                    Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
                                         Bln_Set = True
-                                    Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_BIKOU
+                                    Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_BIKOU
                                         If String.IsNullOrEmpty(.Cls_MeisaiData(Int_i). _
                                                 Str_Bikou) = False Then
                                             Bln_Set = False
                                         End If
-                                    Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY_AND_BIKOU
+                                    Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY_AND_BIKOU
                                         Bln_Set = True
                                 End Select
 
@@ -453,15 +453,15 @@ BZBZBZ:
                                 ' both setting values, each row shows either the date or the
                                 ' remark, never both.
                                 Select Case .Cls_CalcInfo.Int_Setting_Money_Bikou
-                                    Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
+                                    Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
                                         If .OneDate. _
                                                 IsDateNothing(.Cls_MeisaiData(Int_i). _
                                                               Date_SyoumiDay) = False Then
                                             Bln_Set = False
                                         End If
-                                    Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_BIKOU
+                                    Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_BIKOU
                                         Bln_Set = True
-                                    Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY_AND_BIKOU
+                                    Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY_AND_BIKOU
                                         Bln_Set = True
                                 End Select
 

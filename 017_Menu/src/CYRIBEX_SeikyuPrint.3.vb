@@ -3,10 +3,10 @@ Option Explicit On
 Imports CYRIBEXClass
 Imports System.Drawing.Drawing2D
 
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 
-    Partial Public Class CYRIBEXSeikyu_Kashi
+    Partial Public Class NSDSeikyu_Kashi
         Implements IDisposable
 
 
@@ -29,7 +29,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
         'プリント共通処理（クラス）
         Private Cls_OneDate As CYRIBEXDate = Nothing '日付クラス
-        Private Cls_CYRIBEXString As CYRIBEXClass.CYRIBEX_StringInfo = Nothing '文字列関連クラス
+        Private Cls_CYRIBEXString As CYRIBEXClass.NSD_StringInfo = Nothing '文字列関連クラス
 
         '---------------------------------------------------------------------
         '   機能      :  初期処理
@@ -47,7 +47,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                 '日付クラス初期化
                 Cls_OneDate = New CYRIBEXDate
-                Cls_CYRIBEXString = New CYRIBEXClass.CYRIBEX_StringInfo
+                Cls_CYRIBEXString = New CYRIBEXClass.NSD_StringInfo
 
             Catch ex As Exception
 
@@ -108,7 +108,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
         '                    (Set設定なのでByrefで渡しているが値は書き換わる)
         '   備考      :  なし
         '---------------------------------------------------------------------
-        Public Sub [Init_SeikyuLayOut](ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Public Sub [Init_SeikyuLayOut](ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
 
             ' Builds the layout in a fixed order: margin, rule lines, company, customer, amount,
             ' detail items, then page total. Exceptions are swallowed, so a failure leaves the
@@ -118,7 +118,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                 If ClsRef_Info Is Nothing Then
                     ' ByRef lets a Nothing argument be replaced by a new instance that the caller
                     ' then receives.
-                    ClsRef_Info = New CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo
+                    ClsRef_Info = New CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo
                 End If
 
                 '初期座標設定
@@ -156,7 +156,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
         ''' rows. Any previous print data in the items is discarded. Any exception is swallowed, so
         ''' an error ends the fill partway without telling the caller.
         ''' </summary>
-        Public Sub [Set_Meisai_Sample](ByRef ClsRef_LayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo,
+        Public Sub [Set_Meisai_Sample](ByRef ClsRef_LayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo,
                                         ByVal [IntVal_MaxMeisaiCount] As Integer)
 
             Try
@@ -205,12 +205,12 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 If Int_ItemCount2 <= 1 Then
 
                                     '入金伝票行は[0]と[1]のみ
-                                    .Int_PrintDataKbn(Int_ItemCount2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                    .Int_PrintDataKbn(Int_ItemCount2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
 
                                 Else
 
                                     '上記以外は売上行
-                                    .Int_PrintDataKbn(Int_ItemCount2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                    .Int_PrintDataKbn(Int_ItemCount2) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
 
                                 End If
 
@@ -222,8 +222,8 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                                     Case Else
                                         '日付データの場合は伝票日付を設定する（連番で複数個のため）
-                                        Select Case CType(Int_ItemCount1, CYRIBEX_Meisai_Index)
-                                            Case CYRIBEX_Meisai_Index.Index_DenpyouDate
+                                        Select Case CType(Int_ItemCount1, NSD_Meisai_Index)
+                                            Case NSD_Meisai_Index.Index_Day1
 
                                                 ' The "yyyy/MM/dd" pattern gives a four-digit year
                                                 ' with a two-digit month and day, joined by slashes.
@@ -235,7 +235,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
 
                                 Select Case .Int_PrintDataKbn(Int_ItemCount2)
-                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
 
                                         '入金伝票用の内容設定
                                         Select Case Int_ItemCount2
@@ -244,26 +244,26 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                             ' these rows.
                                             Case 0
                                                 '入金伝票行
-                                                Select Case CType(Int_ItemCount1, CYRIBEX_Meisai_Index)
+                                                Select Case CType(Int_ItemCount1, NSD_Meisai_Index)
 
-                                                    Case CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                                    Case NSD_Meisai_Index.Index_NDenpyouNo
                                                         .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                                    Case NSD_Meisai_Index.Index_NyuukinKbn
                                                         .Str_PrintData(Int_ItemCount2) = "銀行振込"
 
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                                    Case NSD_Meisai_Index.Index_NyuukinKin
                                                         .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                                    Case NSD_Meisai_Index.Index_NyuukinBikou
                                                         .Str_PrintData(Int_ItemCount2) = "* - 入金伝票明細の備考 - *"
 
                                                 End Select
 
                                             Case 1
                                                 '入金伝票計行
-                                                Select Case CType(Int_ItemCount1, CYRIBEX_Meisai_Index)
-                                                    Case CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                                Select Case CType(Int_ItemCount1, NSD_Meisai_Index)
+                                                    Case NSD_Meisai_Index.Index_NyuukinTotal
                                                         .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
                                                 End Select
 
@@ -271,77 +271,77 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                                     ' Every sales row gets the same sample text, so all rows from
                                     ' 2 onward look alike.
-                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                    Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
                                         '売上伝票用の内容設定
 
-                                        Select Case CType(Int_ItemCount1, CYRIBEX_Meisai_Index)
-                                            Case CYRIBEX_Meisai_Index.Index_DenpyouNo
+                                        Select Case CType(Int_ItemCount1, NSD_Meisai_Index)
+                                            Case NSD_Meisai_Index.Index_DenpyouNo
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_HinName
+                                            Case NSD_Meisai_Index.Index_HinName
                                                 .Str_PrintData(Int_ItemCount2) = "* ------- 品名1 ------- *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_CommonCode
-                                                .Str_PrintData(Int_ItemCount2) = Cls_CYRIBEXString.CYRIBEXJoin("*  共通1 *,*  共通2 *", vbNewLine)
+                                            Case NSD_Meisai_Index.Index_CommonCode
+                                                .Str_PrintData(Int_ItemCount2) = Cls_CYRIBEXString.NSDJoin("*  共通1 *,*  共通2 *", vbNewLine)
 
 
-                                            Case CYRIBEX_Meisai_Index.Index_Contents1
+                                            Case NSD_Meisai_Index.Index_Contents1
                                                 .Str_PrintData(Int_ItemCount2) = "* 内容1*"
 
-                                            Case CYRIBEX_Meisai_Index.Index_Contents2
+                                            Case NSD_Meisai_Index.Index_Contents2
                                                 .Str_PrintData(Int_ItemCount2) = "* 内容2*"
 
-                                            Case CYRIBEX_Meisai_Index.Index_Suu
+                                            Case NSD_Meisai_Index.Index_Suu
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_Tanka
+                                            Case NSD_Meisai_Index.Index_Tanka
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_Kin
+                                            Case NSD_Meisai_Index.Index_Kin
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_SiireDenpyouNo
+                                            Case NSD_Meisai_Index.Index_SiireDenpyouNo
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_OroshiDenpyouNo
+                                            Case NSD_Meisai_Index.Index_OroshiDenpyouNo
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_Bikou
+                                            Case NSD_Meisai_Index.Index_Bikou
                                                 .Str_PrintData(Int_ItemCount2) = "M1--------------1"
 
-                                            Case CYRIBEX_Meisai_Index.Index_TorihikiKbn
+                                            Case NSD_Meisai_Index.Index_TorihikiKbn
                                                 .Str_PrintData(Int_ItemCount2) = "* - 取引区分 - *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_SenyouDenpyouNo
+                                            Case NSD_Meisai_Index.Index_SenyouDenpyouNo
                                                 .Str_PrintData(Int_ItemCount2) = .Str_SampleCheckData1
 
-                                            Case CYRIBEX_Meisai_Index.Index_TeibanTokubaiKbn
+                                            Case NSD_Meisai_Index.Index_TeibanTokubaiKbn
                                                 .Str_PrintData(Int_ItemCount2) = "* 定番・特売  *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_MakerTeiseiDenpyouNo
+                                            Case NSD_Meisai_Index.Index_MakerTeiseiDenpyouNo
                                                 .Str_PrintData(Int_ItemCount2) = "* S TEISEI NO *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_OroshiTeiseiDenpyouNo
+                                            Case NSD_Meisai_Index.Index_OroshiTeiseiDenpyouNo
                                                 .Str_PrintData(Int_ItemCount2) = "* O TEISEI NO *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_Tekiyo1
-                                                .Str_PrintData(Int_ItemCount2) = Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 摘要1-1 ---------- *,* ---------- 摘要1-2 ---------- *", vbNewLine)
+                                            Case NSD_Meisai_Index.Index_Tekiyo1
+                                                .Str_PrintData(Int_ItemCount2) = Cls_CYRIBEXString.NSDJoin("* ---------- 摘要1-1 ---------- *,* ---------- 摘要1-2 ---------- *", vbNewLine)
 
 
-                                            Case CYRIBEX_Meisai_Index.Index_Tekiyo2
-                                                .Str_PrintData(Int_ItemCount2) = Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 摘要2-1 ---------- *,* ---------- 摘要2-2 ---------- *", vbNewLine)
+                                            Case NSD_Meisai_Index.Index_Tekiyo2
+                                                .Str_PrintData(Int_ItemCount2) = Cls_CYRIBEXString.NSDJoin("* ---------- 摘要2-1 ---------- *,* ---------- 摘要2-2 ---------- *", vbNewLine)
 
 
-                                            Case CYRIBEX_Meisai_Index.Index_TokuisakiName
+                                            Case NSD_Meisai_Index.Index_TokuisakiName
                                                 .Str_PrintData(Int_ItemCount2) = "* ------ 得意先名 ----- *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_3JitenName
+                                            Case NSD_Meisai_Index.Index_3JitenName
                                                 .Str_PrintData(Int_ItemCount2) = "* ------ 3次店名 ----- *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_OtodokesakiName
+                                            Case NSD_Meisai_Index.Index_OtodokesakiName
                                                 .Str_PrintData(Int_ItemCount2) = "* ------ お届先名 ----- *"
 
-                                            Case CYRIBEX_Meisai_Index.Index_ChainName
+                                            Case NSD_Meisai_Index.Index_ChainName
                                                 .Str_PrintData(Int_ItemCount2) = "* ---- チェーン店名 --- *"
 
                                         End Select
@@ -381,7 +381,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                     Dim ObjAryTemp() As Object = Nothing
                     ' These are the defaults for every entry: a black, solid, weight-1 box on
                     ' layer 0 with no arrow cap. Each case overrides only what differs.
-                    Dim ImgKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim ImgKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim IntLayerNo As Integer = 0
                     Dim Sng_StX As Single = 0
                     Dim Sng_StY As Single = 0
@@ -396,7 +396,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                     Select Case IntCnt
                         Case 0
                             'ヘッダー背景
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             ' Cases 0, 5 and 8 pass the same value to ChangeColor. Changing only
                             ' one of them makes the header backgrounds differ.
                             EntryColor = Cls_SPrint.ChangeColor(13421772)
@@ -419,7 +419,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                         Case 2
                             '注釈用(未定)
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StX = 9
                             Sng_EdX = 60.5
                             Sng_StY = 18
@@ -445,7 +445,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                         Case 5
                             'ヘッダー背景
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             EntryColor = Cls_SPrint.ChangeColor(13421772)
                             ' Cases 5–7 repeat the pattern of cases 0–2 for the second block at X
                             ' 62–78.
@@ -465,7 +465,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                         Case 7
                             '注釈用(未定)
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StX = 62
                             Sng_EdX = 78
                             Sng_StY = 18
@@ -474,7 +474,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                         Case 8
                             'ヘッダー2(背景)
 
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             EntryColor = Cls_SPrint.ChangeColor(13421772)
                             ' The second header's fill band runs Y 22–23.5. Case 9 draws its lower
                             ' edge at 23.5, which is also where the box from
@@ -486,7 +486,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                         Case 9
                             '項目線
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StX = 9
                             Sng_EdX = 78
                             Sng_StY = 23.5
@@ -531,7 +531,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                         Case 15
                             'ヘッダー2(商品額)
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Sng_StX = 69
                             Sng_EdX = 69
                             Sng_StY = 22
@@ -650,7 +650,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                     '罫線用変数初期化
                     Dim ObjAryTemp() As Object = Nothing
-                    Dim ImgKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim ImgKind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim IntLayerNo As Integer = 0
                     Dim Sng_StX As Single = 0
                     Dim Sng_StY As Single = 0
@@ -666,7 +666,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                         Case 0
 
                             '品名合併
-                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                            ImgKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
 
                             Sng_StX = 9
                             Sng_EdX = 78

@@ -5,11 +5,6 @@ Imports System.Drawing.Printing
 
 Partial Public Class NSDDenpyouPrint : Implements IDisposable
 
-    Private IntCls_DenpyouKind As Integer                                     '伝票の種類 NSD_DenPrintKindIndex
-    Private IntCls_PrintPageNo As Integer                                     '連続印刷で現在印刷しているページ数
-
-    Private Cls_CustomerFileInfo As NSDDataFile.NSD_DataFileInfo              '顧客ファイル情報
-    Private Cls_GoodsFileInfo As NSDDataFile.NSD_DataFileInfo                 '製品ファイル情報
 
     '-----------------------------------------------------------------------------***
     '-機能         : 請求書の各ページの合計を設定します
@@ -38,7 +33,7 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
                 ' order as that enum.
                 Select Case CType(RCnt, NSD_SeikyuPrint.NSD_PageTotal_Index)
                     '繰越
-                    Case NSD_SeikyuPrint.NSD_PageTotal_Index.Kuri
+                    Case NSD_SeikyuPrint.NSD_PageTotal_Index.Index_PageTotal
                         ' Only the carry-over row is filled. Its total goes into the first print
                         ' string of column 1, the data column, and the other page-total rows are
                         ' left as they are.
@@ -171,19 +166,19 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
 
                     Select Case IntVal_ItemStyle
                         Case NSD_Seikyu_PrintItem_Style.Style_MyCompany
-                            Select Case CType(RCnt, NSD_SeikyuPrint.NSD_MyCompanyInfo_Index)
-                                Case NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.HikaeText
+                            Select Case CType(RCnt, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index)
+                                Case NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.Index_Title
                                     If PrintHikaePage = True Then
                                         ' The suffix is written into column 0 of the row, not into
                                         ' the column being looped over. It is set only when the
                                         ' file-copy page is printing.
                                         ClsList_SeikyuEntrys(RCnt, 0).Str_Add_OneAfterString = "(控え)"
                                     End If
-                                Case NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem1, NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem2,
-                                     NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem3, NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem4,
-                                     NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem5, NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem6,
-                                     NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem7, NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem8,
-                                     NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem9, NSD_SeikyuPrint.NSD_MyCompanyInfo_Index.PhotoItem10
+                                Case NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem1, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem2,
+                                     NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem3, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem4,
+                                     NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem5, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem6,
+                                     NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem7, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem8,
+                                     NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem9, NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.PhotoItem10
                                     '写真のは再プレビューかを判定する
                                     Select Case IntVal_Mode
                                         Case 1

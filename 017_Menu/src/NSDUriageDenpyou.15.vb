@@ -7,11 +7,6 @@ Partial Public Class NSDUriageDenpyou
 
 #Region "表の項目"
 
-        ''' <summary>表のエリア[売上伝票データ(ターンアラウンド型)]</summary>
-        Private Cls_Item As NSDUriageItemInfo
-
-        ''' <summary>使用しているスタイルNo</summary>
-        Private IntCls_StyleNo As Integer
 
 #End Region
 
@@ -814,6 +809,14 @@ Partial Public Class NSDUriageDenpyou
         ''' <summary>ターンアラウンド</summary>
         Style_D_Turnaround
 
+    End Enum
+
+    ''' <summary>
+    ''' 業務型の伝票スタイル(IntCls_DenpyouStyleNo の値)
+    ''' </summary>
+    Public Enum NSDUriage_D_Gyousai_Style
+        ''' <summary>定番伝票(標準)。NSDUriage_Gyousai.NSD_DenpyouStyleNo.D_Gyousai と同じ値</summary>
+        Style_TeitanDentyouDefault = NSDUriage_Gyousai.NSD_DenpyouStyleNo.D_Gyousai
     End Enum
 End Class
 
