@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Sports goods input panel. Fields are reached by SyneLinIndex number.
 ''' </summary>
-Public Class MELRERA_Sport
+Public Class NSDC_Sport
 
     ' 入力項目番号
     Public Enum SyneLinIndex
@@ -25,6 +25,8 @@ Public Class MELRERA_Sport
         ''' Equals 12, the last field, so 13 fields; keep it on the final entry when adding fields.
         ''' </summary>
         MaxIndex = Index_DataInputLastDay
+        ' フォームで使われる項目名
+        Cmb_Denpyou_Style = Index_Denpyou_Style
     End Enum
     ' 取得コントロール
     Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
@@ -72,15 +74,18 @@ Public Class MELRERA_Sport
         End Get
     End Property
     ' 方向指定
-    Public Enum CYRIBEXDirectionIndex
+    Public Enum NSDDirectionIndex
         First_Last = 0
         Last_First
+        ' フォームで使われる項目名
+        First = First_Last
+        Last = Last_First
     End Enum
 
     ''' <summary>
     ''' Returns the first enabled text box; Last_First walks 12 down to 0 instead.
     ''' </summary>
-    Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As SyneLinIndex
+    Function GetUsedTextIndex(ByVal IntVal_Direction As NSDDirectionIndex) As SyneLinIndex
         ' Index_No is returned when none is enabled or an exception is caught and ignored.
         Dim a_temIndex As SyneLinIndex = SyneLinIndex.Index_No
         Try
@@ -89,9 +94,9 @@ Public Class MELRERA_Sport
             Dim a_temIndex_MAX As Integer = SyneLinIndex.MaxIndex
             Dim a_temStep As Integer = 1
             Select Case IntVal_Direction
-                Case CYRIBEXDirectionIndex.First_Last
+                Case NSDDirectionIndex.First_Last
 
-                Case CYRIBEXDirectionIndex.Last_First
+                Case NSDDirectionIndex.Last_First
                     a_temIndex_No = SyneLinIndex.MaxIndex
                     a_temIndex_MAX = 0
                     a_temStep = -1

@@ -52,7 +52,7 @@ Partial Public Class SFrm_UriageMain
 							If Equals(Cls_OtodokesakiCodeTextBox, Text_Info) Then
 								Dim WW_TableNo As TableNo
 								WW_TableNo = TableNo.Tbl_OtodokeInfo
-								Dim Fileinfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+								Dim Fileinfo As CYRIBEXDataFile.NSD_DataFileInfo
 								Fileinfo = ClsPub_DataFile.GetFileInfo(WW_TableNo)
 
 								Dim FieldCount As Integer = 0
@@ -61,11 +61,11 @@ Partial Public Class SFrm_UriageMain
 
 								' One GET_EQUAL per key field, so every key field of search index
 								' 0 must match exactly.
-								Dim Keys(FieldCount - 1) As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE
+								Dim Keys(FieldCount - 1) As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE
 
 								Dim GetKeyCount As Integer
 								For GetKeyCount = 0 To Keys.Length - 1
-									Keys(GetKeyCount) = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_EQUAL
+									Keys(GetKeyCount) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
 								Next
 
 								' Called before the key is built, so the key uses the box text as
@@ -78,12 +78,12 @@ Partial Public Class SFrm_UriageMain
 								SeardhKeyData(0) = Convert.ToString(10).PadLeft(2, "0"c)
 								SeardhKeyData(1) = Convert.ToString(11).PadLeft(2, "0"c)
 
-								Dim SetSearchKeys(0) As CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
-								SetSearchKeys(0) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+								Dim SetSearchKeys(0) As CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
+								SetSearchKeys(0) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
 								With SetSearchKeys(0)
 									ReDim .Item(FieldCount - 1)
 									For Count As Integer = 0 To FieldCount - 1
-										.Item(Count) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+										.Item(Count) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
 										With .Item(Count)
 											.FieldName = CStr(Fileinfo.SearchInfo(SearchInfoIndex).FieldNames(Count).Clone)
 											ReDim .SearchData(0)
@@ -101,19 +101,19 @@ Partial Public Class SFrm_UriageMain
 								Dim SarcchKeyData(0) As Object
 								SarcchKeyData(0) = ClsPub_DataFile.SetDataClassSearchKeyData(Fileinfo, SetSearchKeys(0))
 
-								Dim ArgumentInfo As New CYRIBEXDataFile.CYRIBEX_SEARCH_ARGUMENT_INFO
-								Dim SearchInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_DATA_NAME_INFO
+								Dim ArgumentInfo As New CYRIBEXDataFile.NSD_SEARCH_ARGUMENT_INFO
+								Dim SearchInfo As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO
 								SearchInfo = Fileinfo.SearchInfo(SearchInfoIndex)
 								ArgumentInfo = ClsPub_DataFile.GetArgumentInfo(Fileinfo, SearchInfoIndex, 0, SarcchKeyData(0), SearchInfo, Nothing, -1)
 
 								Dim SeardhDataCount As Integer = 1
 
-								Dim KeyInfo() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing
+								Dim KeyInfo() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing
 
 								Dim strr As Boolean = False
 								' A failed search is treated the same as no match.
 								Try
-									strr = ClsPub_DataFile.GetInputSearchKeyData(ArgumentInfo, Keys, SearchInfo, SearchInfoIndex, KeyInfo, SeardhDataCount, CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False)
+									strr = ClsPub_DataFile.GetInputSearchKeyData(ArgumentInfo, Keys, SearchInfo, SearchInfoIndex, KeyInfo, SeardhDataCount, CYRIBEXDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False)
 								Catch ex As Exception
 								End Try
 								If strr AndAlso KeyInfo IsNot Nothing Then
@@ -145,7 +145,7 @@ Partial Public Class SFrm_UriageMain
 
 								If DirectCast(sender, CYRIBEXTextBox).TableInfo IsNot Nothing Then
 									Cls_InpuCommon.MainTableNo = DirectCast(DirectCast(sender, CYRIBEXTextBox).TableInfo, CYRIBEX_PG_TableInfo).TableNo
-									Cls_InpuCommon.OneDenpyouCtrlInfo = DirectCast(Text_Info.ParentInfo, CYRIBEX_DenpyouKindCtrlInfo)
+									Cls_InpuCommon.OneDenpyouCtrlInfo = DirectCast(Text_Info.ParentInfo, NSD_DenpyouKindCtrlInfo)
 									Cls_InpuCommon.SearchLinkData(Text_Info, WW_Tbl)
 								End If
 							End If
@@ -244,7 +244,7 @@ Partial Public Class SFrm_UriageMain
 														DirectCast(.GeneralStyleNo, CYRIBEX_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo <> TCode Then
 										'得意先詳細・・・
 										Dim WW_CustomerInfo As Object = Nothing
-										Dim FileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerInfo)
+										Dim FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerInfo)
 										Dim WW_DataLength As Integer = 0
 										If ClsPub_DataFile.Read_DataFile(WW_CustomerInfo, WW_DataLength, FileInfo.FileNo, TCode, Nothing) = True Then
 											' The customer ID is updated only on a successful
@@ -263,46 +263,46 @@ Partial Public Class SFrm_UriageMain
 								' product name as the edit-style key. Turnaround uses the product
 								' code instead. Kinds not listed leave the key as Nothing.
 								Select Case Cls_NowDenpyouKind.Int_Kind
-									Case CYRIBEX_DENPYOU_KIND.D_Hyakaten_01
+									Case NSD_DENPYOU_KIND.D_Hyakaten_01
 										P_Meisai_Hyakaten01.ScrollControlIntoView(Cls_InputMeisai_Hyakaten01(0))
 										WW_Focus = CyribexD_Footer_Hyakaten011.Ctrl_Txt(NSDD_Footer_Hyakaten01.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Hyakaten01.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Hyakaten_02
+									Case NSD_DENPYOU_KIND.D_Hyakaten_02
 										P_Meisai_Hyakaten02.ScrollControlIntoView(Cls_InputMeisai_Hyakaten02(0))
 
 										WW_Focus = CyribexD_Footer_Hyakaten02.Ctrl_Txt(NSDD_Footer_Hyakaten02.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Hyakaten02.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Kagu
+									Case NSD_DENPYOU_KIND.D_Kagu
 										P_Meisai_Kagu.ScrollControlIntoView(Cls_InputMeisai_Kagu(0))
 
 										WW_Focus = CyribexD_Footer_Kagu1.Ctrl_Txt(NSDD_Footer_Kagu.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Kagu.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Kashi
+									Case NSD_DENPYOU_KIND.D_Kashi
 										P_Meisai_Kashi.ScrollControlIntoView(Cls_InputMeisai_Kashi(0))
 
 										WW_Focus = CyribexD_Footer_Kashi1.Ctrl_Txt(NSDD_Footer_Kashi.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Kashi.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Gyousai
+									Case NSD_DENPYOU_KIND.D_Gyousai
 										P_Meisai_Gyousai.ScrollControlIntoView(Cls_InputMeisai_Gyousai(0))
 
 										WW_Focus = CyribexD_Footer_Gyousai1.Ctrl_Txt(NSDD_Footer_Gyousai.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Gyousai.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Type_C
+									Case NSD_DENPYOU_KIND.D_Type_C
 										P_Meisai_TypeC.ScrollControlIntoView(Cls_InputMeisai_TypeC(0))
 
 										WW_Focus = CyribexD_Footer_TypeC1.Ctrl_Txt(NSDD_Footer_TypeC.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_TypeC.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Type_E
+									Case NSD_DENPYOU_KIND.D_Type_E
 										P_Meisai_TypeE.ScrollControlIntoView(Cls_InputMeisai_TypeE(0))
 
 										WW_Focus = CyribexD_Footer_TypeE1.Ctrl_Txt(NSDD_Footer_TypeE.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_TypeE.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Sports
+									Case NSD_DENPYOU_KIND.D_Sports
 										P_Meisai_Sport.ScrollControlIntoView(Cls_InputMeisai_Sports(0))
 
 										WW_Focus = CyribexD_Footer_Sport1.Ctrl_Txt(NSDD_Footer_Sport.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Sport.SyneLinIndex.IndxTxt_SyouhinName
-									Case CYRIBEX_DENPYOU_KIND.D_Turnaround
+									Case NSD_DENPYOU_KIND.D_Turnaround
 										P_Meisai_Turnaround.ScrollControlIntoView(Cls_InputMeisai_Turnaround(0))
 
 										WW_Focus = CyribexD_Footer_Turnaround1.Ctrl_Txt(NSDD_Footer_Turnaround.SyneLinIndex.IndxTxt_SyouhinCode).Text
@@ -343,21 +343,21 @@ Partial Public Class SFrm_UriageMain
 							Dim Index As Integer = -1
 
 							Select Case Cls_NowDenpyouKind.Int_Kind
-								Case CYRIBEX_DENPYOU_KIND.D_Hyakaten_01, CYRIBEX_DENPYOU_KIND.D_Hyakaten_02, _
-											CYRIBEX_DENPYOU_KIND.D_Kagu
+								Case NSD_DENPYOU_KIND.D_Hyakaten_01, NSD_DENPYOU_KIND.D_Hyakaten_02, _
+											NSD_DENPYOU_KIND.D_Kagu
 
-								Case CYRIBEX_DENPYOU_KIND.D_Kashi
+								Case NSD_DENPYOU_KIND.D_Kashi
 									If .SetObject IsNot Nothing Then
 										Dim ObjectInfo As CYRIBEX_PG_Text_DenpyoInfo = _
 											DirectCast(.SetObject, CYRIBEX_PG_Text_DenpyoInfo)
 
 										Index = ConvertSing(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(17), CYRIBEXTextBox).SetTextBox.Text)
 									End If
-								Case CYRIBEX_DENPYOU_KIND.D_Gyousai
-								Case CYRIBEX_DENPYOU_KIND.D_Type_C
-								Case CYRIBEX_DENPYOU_KIND.D_Type_E
-								Case CYRIBEX_DENPYOU_KIND.D_Sports
-								Case CYRIBEX_DENPYOU_KIND.D_Turnaround
+								Case NSD_DENPYOU_KIND.D_Gyousai
+								Case NSD_DENPYOU_KIND.D_Type_C
+								Case NSD_DENPYOU_KIND.D_Type_E
+								Case NSD_DENPYOU_KIND.D_Sports
+								Case NSD_DENPYOU_KIND.D_Turnaround
 							End Select
 
 							' Only the first detail row holding this box is handled.
@@ -371,7 +371,7 @@ Partial Public Class SFrm_UriageMain
 
 										'得意先詳細・・・
 										Dim WW_Customer As Object = Nothing
-										Dim FileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerInfo)
+										Dim FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerInfo)
 										Dim WW_DataLength As Integer = 0
 										' A successful read only updates Int64Prv_CustomerID; the
 										' record itself is not used here.
@@ -385,7 +385,7 @@ Partial Public Class SFrm_UriageMain
 										' The number is stored even if the read fails.
 										If .GeneralStyleNo IsNot Nothing AndAlso DirectCast(.GeneralStyleNo, CYRIBEX_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo <> WW_GoodsInfoID Then
 											Dim data As Object = Nothing
-											Dim FileInfo1 As CYRIBEXDataFile.CYRIBEX_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_GoodsInfo)
+											Dim FileInfo1 As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_GoodsInfo)
 											Dim WW_DataLength1 As Integer = 0
 											If ClsPub_DataFile.Read_DataFile(data, WW_DataLength1, FileInfo1.FileNo, WW_GoodsInfoID, Nothing) = True Then
 												Int64Prv_GoodsID = WW_GoodsInfoID
@@ -404,7 +404,7 @@ Partial Public Class SFrm_UriageMain
 							Dim DenpyoInfo As CYRIBEX_PG_Text_DenpyoInfo = DirectCast(.SetObject, CYRIBEX_PG_Text_DenpyoInfo)
 							'訂正対象外・・・複写元がある場合
 
-							Dim WW_Item As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item = DenpyoInfo.Cls_Item
+							Dim WW_Item As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = DenpyoInfo.Cls_Item
 							' An exception here skips the remaining conditions and copy rules
 							' without any message.
 							Try
@@ -413,7 +413,7 @@ Partial Public Class SFrm_UriageMain
 									If WW_Item.Cls_Conditions IsNot Nothing Then
 										Dim BlnKeyCheck As Boolean = False
 										For WW_Index = 0 To WW_Item.Cls_Conditions.Length - 1
-											Dim WW_Conditions As CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item_Conditions = WW_Item.Cls_Conditions(WW_Index)
+											Dim WW_Conditions As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item_Conditions = WW_Item.Cls_Conditions(WW_Index)
 											BlnKeyCheck = False
 											Dim WW_Values() As String
 											' An empty condition value becomes a one-element array
@@ -428,7 +428,7 @@ Partial Public Class SFrm_UriageMain
 
 											Dim WW_Index2 As Integer = 0
 											Select Case WW_Conditions.Int_FormulaNo
-												Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_FORMULA_NO.NO_Equal
+												Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_FORMULA_NO.NO_Equal
 													For WW_Index2 = 0 To WW_Values.Length - 1
 														If WW_Values(WW_Index2) = .SetTextBox.Text Then
 															BlnKeyCheck = True
@@ -438,7 +438,7 @@ Partial Public Class SFrm_UriageMain
 
 												' Fires when the text matches none of the listed
 												' values. Formula numbers not listed never fire.
-												Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_FORMULA_NO.NO_NotEqual
+												Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_FORMULA_NO.NO_NotEqual
 													Dim BlnCheck1 As Boolean = False
 													For WW_Index2 = 0 To WW_Values.Length - 1
 														If WW_Values(WW_Index2) = .SetTextBox.Text Then
@@ -496,7 +496,7 @@ Partial Public Class SFrm_UriageMain
 
 							End Try
 
-							If Cls_NowDenpyouKind.Int_Kind = CYRIBEX_DENPYOU_KIND.D_Kashi Then
+							If Cls_NowDenpyouKind.Int_Kind = NSD_DENPYOU_KIND.D_Kashi Then
 								'空白でない場合
 								If DenpyoInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai AndAlso _
 									CYRIBEXIsNullOrEmpty(.SetTextBox.Text) = False Then
@@ -582,7 +582,7 @@ Partial Public Class SFrm_UriageMain
 								' (for example 5 and "5.0"), the correction is cleared. Only the
 								' first pair holding this box is checked.
 								For WW_CC As Integer = 0 To Cls_NowDenpyouKind.Cls_Ctrl_TeiseiList.Count - 1
-									With DirectCast(Cls_NowDenpyouKind.Cls_Ctrl_TeiseiList(WW_CC), CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo.CYRIBEX_TeiseiInfo)
+									With DirectCast(Cls_NowDenpyouKind.Cls_Ctrl_TeiseiList(WW_CC), CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.NSD_TeiseiInfo)
 										If Text_Info.Equals(.Cls_Text_Suu) OrElse Text_Info.Equals(.Cls_Text_Teisei_Suu) Then
 											Dim WW_S As Single = ConvertSing(.Cls_Text_Suu.SetTextBox.Text)
 											Dim WW_T As Single = ConvertSing(.Cls_Text_Teisei_Suu.SetTextBox.Text)

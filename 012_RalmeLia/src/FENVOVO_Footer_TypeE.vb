@@ -2,7 +2,7 @@
 ''' Footer panel whose fields are addressed by SyneLinIndex. The enum order is also the order
 ''' GetUsedTextIndex walks when choosing a field to focus.
 ''' </summary>
-Public Class FENVOVO_Footer_TypeE
+Public Class NSDD_Footer_TypeE
     ''' <summary>Ctrl_Label Index</summary>
     Public Enum SyneLinIndex
         ''' <summary>
@@ -49,6 +49,8 @@ Public Class FENVOVO_Footer_TypeE
         ''' MaxIndex moved with it, or the scans in GetUsedTextIndex will skip it.
         ''' </summary>
         MaxIndex = Txt_DataInputLastDay
+        ' フォームで使われる項目名
+        Kind_Txt_NouDay = Txt_SeikyuDay
     End Enum
 
     ''' <summary>

@@ -11,7 +11,7 @@ Partial Public Class SFrm_GoodsMain
     ''' positions in CyribexG_Turnaround1, and registers every item for keyboard movement.
     ''' </summary>
     Private Sub Init_GoodsTurnaroundInfoControl(ByVal IntVal_Index As CYRIBEX_PG_CtrlTableInfo)
-        Dim Cls_CToBuffer As CYRIBEXClass.CYRIBEX_ControlToBuffer_Info = Nothing
+        Dim Cls_CToBuffer As CYRIBEXClass.NSD_ControlToBuffer_Info = Nothing
 
         Try
 
@@ -42,7 +42,7 @@ Partial Public Class SFrm_GoodsMain
             ' in both refers to the same field.
             Cls_TableCtrlIndex = Mdl_Common.ClsPub_SystemTableWrite.Get_TableCtrlIndex(_TableNo, IntDataStyleNo)
 
-            Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+            Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
             Cls_OneTableInfo = Me.Cls_MainCtrlInfo.Cls_OneTableInfo(IntVal_Index)
 
             '-----------------------------------------------------------------------------------------------
@@ -51,7 +51,7 @@ Partial Public Class SFrm_GoodsMain
 
             ' The buffer holds the per-table context that InitControl_OneTextBoxItem needs for
             ' each text box. It is disposed in Finally.
-            Cls_CToBuffer = New CYRIBEXClass.CYRIBEX_ControlToBuffer_Info()
+            Cls_CToBuffer = New CYRIBEXClass.NSD_ControlToBuffer_Info()
 
             With Cls_CToBuffer
                 .SetTableNo = _TableNo
@@ -360,7 +360,7 @@ Partial Public Class SFrm_GoodsMain
     ''' CyribexG_GALDENEX1. The Cool combo is filled first.
     ''' </summary>
     Private Sub Init_GoodsGaldenexInfoControl(ByVal IntVal_Index As CYRIBEX_PG_CtrlTableInfo)
-        Dim Cls_CToBuffer As CYRIBEXClass.CYRIBEX_ControlToBuffer_Info = Nothing
+        Dim Cls_CToBuffer As CYRIBEXClass.NSD_ControlToBuffer_Info = Nothing
 
         Try
             Dim IntDataStyleNo As Integer
@@ -396,14 +396,14 @@ Partial Public Class SFrm_GoodsMain
             Cls_TableCtrlIndex = Mdl_Common.ClsPub_SystemTableWrite.Get_TableCtrlIndex(_TableNo, IntDataStyleNo)
 
 
-            Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+            Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
             Cls_OneTableInfo = Me.Cls_MainCtrlInfo.Cls_OneTableInfo(IntVal_Index)
 
             '-----------------------------------------------------------------------------------------------
             'コントロールのインスタンスを作成
             ReDim Cls_OneTableInfo.Cls_TextBox(IntMaxControlCount - 1)
 
-            Cls_CToBuffer = New CYRIBEXClass.CYRIBEX_ControlToBuffer_Info()
+            Cls_CToBuffer = New CYRIBEXClass.NSD_ControlToBuffer_Info()
 
             With Cls_CToBuffer
                 .SetTableNo = _TableNo

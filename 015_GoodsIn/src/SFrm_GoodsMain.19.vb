@@ -354,8 +354,8 @@ Partial Public Class SFrm_GoodsMain
 
     Private Sub CheckBox_CheckedChanged_Sub(ByVal sender As Object)
 
-        Dim Cls_CalcInfo As CYRIBEXClass.CYRIBEX_CalcInfo
-        Dim Cls_Item As CYRIBEX_DDI_DCI_Item
+        Dim Cls_CalcInfo As CYRIBEXClass.NSD_CalcInfo
+        Dim Cls_Item As NSD_DDI_DCI_Item
         Dim IntCnt As Integer
 
         Try
@@ -379,7 +379,7 @@ Partial Public Class SFrm_GoodsMain
                                 ' back here. The marker stops this check box from running its
                                 ' conditions twice.
                                 If .SetCheckObject Is Nothing Then
-                                    Cls_CalcInfo = New CYRIBEXClass.CYRIBEX_CalcInfo
+                                    Cls_CalcInfo = New CYRIBEXClass.NSD_CalcInfo
 
                                     Try
                                         Dim BlnWk_ConditionsExecution As Boolean
@@ -415,7 +415,7 @@ Partial Public Class SFrm_GoodsMain
                                                 Select Case .Int_FormulaNo
                                                     ' Equal fires when any comma-separated value
                                                     ' converts to the current checked state.
-                                                    Case CYRIBEX_D_DDI_FORMULA_NO.NO_Equal
+                                                    Case NSD_D_DDI_FORMULA_NO.NO_Equal
 
                                                         For IntCnt1 = 0 To ArrStr_CheckValue.Length - 1
                                                             If Cls_CalcInfo.CBoolean(ArrStr_CheckValue(IntCnt1)) =
@@ -429,7 +429,7 @@ Partial Public Class SFrm_GoodsMain
 
                                                     ' NotEqual fires only when none of the listed values
                                                     ' matches the checked state.
-                                                    Case CYRIBEX_D_DDI_FORMULA_NO.NO_NotEqual
+                                                    Case NSD_D_DDI_FORMULA_NO.NO_NotEqual
 
                                                         Dim BlnWk_NotField As Boolean = False
 
@@ -808,7 +808,7 @@ Partial Public Class SFrm_GoodsMain
 
                 Case TypeOf ObjWk_Ctrl Is CYRIBEXCheckBox
 
-                    Dim ClsWk_CalcInfo As CYRIBEXClass.CYRIBEX_CalcInfo = New CYRIBEXClass.CYRIBEX_CalcInfo
+                    Dim ClsWk_CalcInfo As CYRIBEXClass.NSD_CalcInfo = New CYRIBEXClass.NSD_CalcInfo
 
                     With CType(ClsRef_DInfo.Cls_CtrlList(IntVal_ChangeNo), CYRIBEXCheckBox)
                         ' CheckedChanged fires only if the value really changes, and that then

@@ -1,4 +1,4 @@
-Partial Public Class CYRIBEXSystemTable
+Partial Public Class NSDSystemTable
     Implements IDisposable
 
 #Region "テーブルファイル名"
@@ -6,7 +6,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' This array stays Nothing until a caller assigns it, so check it before indexing it or
     ''' reading Length.
     ''' </summary>
-    Public IntPub_TableFileNo As CYRIBEXDataFile.CYRIBEX_FILE_NO()
+    Public IntPub_TableFileNo As CYRIBEXDataFile.NSD_FILE_NO()
 #End Region
 
 #Region "画面出力情報リスト"
@@ -21,7 +21,7 @@ Partial Public Class CYRIBEXSystemTable
     ''' <summary>
     ''' Stays Nothing until assigned, like the table file number array above.
     ''' </summary>
-    Public ClsPub_WriteTableItemListInfo As Menu.CYRIBEXSystemTable.CYRIBEXWrite_ItemNames()
+    Public ClsPub_WriteTableItemListInfo As Menu.NSDSystemTable.NSDWrite_ItemNames()
 #End Region
 
 #Region "伝票数関連"

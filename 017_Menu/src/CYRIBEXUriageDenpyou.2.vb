@@ -1,4 +1,4 @@
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements ICloneable
 
 #Region "売上計上伝票"
@@ -13,7 +13,7 @@ Partial Public Class CYRIBEXUriageDenpyou
     ''' <remarks>税率適用対象日付を元に、消費税税率が適用される変更後の伝票から変更前の伝票を作成する</remarks>
     Public Function ChangeStdDenpyou(ByVal ObjVal_SourceHeader As Object, ByVal ObjVal_SourceMeisai() As Object, _
                                          ByRef ObjRef_StdHeader As CYRIBEXSystemTable.CYRIBEXTbl_UriageCommonHeader, _
-                                         ByRef ObjRef_StdMeisai() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Common_Info _
+                                         ByRef ObjRef_StdMeisai() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Common_Info _
                                         ) As Boolean
 
         ' Returns True only when the source kind is one of the handled formats and every cast and
@@ -39,7 +39,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             If ObjRef_StdMeisai Is Nothing = True Then
                 ReDim ObjRef_StdMeisai(ObjVal_SourceMeisai.Length - 1)
                 For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                    ObjRef_StdMeisai(_IntI) = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Common_Info
+                    ObjRef_StdMeisai(_IntI) = New CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Common_Info
                 Next _IntI
             End If
             '-----------------------------------
@@ -47,24 +47,24 @@ Partial Public Class CYRIBEXUriageDenpyou
 
             '伝票種別が不明な場合は、以後の処理を行わない
             '-----------------------------------
-            Dim _StrDenpyouKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Unknown
+            Dim _StrDenpyouKind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Unknown
             ' Int_DenpyouKind is read through late binding, so any header object exposing that
             ' member gets this far. If the header is Nothing or lacks the member, an exception is
             ' raised and the Catch turns it into False. The kind decides both the concrete types
             ' the header and details are cast to and the settings that are looked up.
             Select Case CType(ObjVal_SourceHeader, Object).Int_DenpyouKind
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
                     ' The sales-slip kind is translated into the general slip kind because the
                     ' per-format settings below are looked up by the general kind.
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten01
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     ' The settings are fetched per format, so each format can use its own
                     ' Int_TaxTaisyouDay value.
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
                     ' If the header object is not of the type that matches its own kind value,
                     ' this cast throws and False is returned. No field of the header has been
                     ' changed by this branch yet at that point.
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten01_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten01_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten01_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten01_Info)
                     ' Int_TaxTaisyouDay chooses which source date becomes Date_Day01, the date the
                     ' tax rates are judged by. A value with no matching Case leaves Date_Day01 as
                     ' it was, which is the default of a new header or whatever a reused header
@@ -73,15 +73,15 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ' billing date here but the delivery date for Gyousai and Turnaround.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
                     ' The billing date is copied whatever the setting is, so when the setting
                     ' selects the billing date, both header dates end up equal.
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ObjRef_StdHeader.Str_TeiseiTotalGenka = CloneStringValue(_Uriage_Header.Str_TeiseiTotalGenka)
                     ObjRef_StdHeader.Str_TotalBaika = CloneStringValue(_Uriage_Header.Str_TotalBaika)
@@ -101,7 +101,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
                         ' Each detail element must be of this format's detail type. A mismatched
                         ' or Nothing element throws, leaving the rows before it already converted.
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten01_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten01_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten01_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten01_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ObjRef_StdMeisai(_IntI).Str_TeiseiGenkaKin = CloneStringValue(_Uriage_Meisai.Str_TeiseiGenkaKin)
                         ObjRef_StdMeisai(_IntI).Str_GenkaKin = CloneStringValue(_Uriage_Meisai.Str_GenkaKin)
@@ -115,20 +115,20 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten02
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Hyakaten02
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten02
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ObjRef_StdHeader.Str_TeiseiTotalGenka = CloneStringValue(_Uriage_Header.Str_TotalTeiseiGenka)
                     ObjRef_StdHeader.Str_TotalBaika = CloneStringValue(_Uriage_Header.Str_TotalBaika)
@@ -141,7 +141,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten02_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten02_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten02_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten02_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ObjRef_StdMeisai(_IntI).Str_TeiseiGenkaKin = CloneStringValue(_Uriage_Meisai.Str_TeiseiGenkaKin)
                         ObjRef_StdMeisai(_IntI).Str_GenkaKin = CloneStringValue(_Uriage_Meisai.Str_GenkaKin)
@@ -155,22 +155,22 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kagu
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kagu_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kagu_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
                             ' For this format the second option is Date_JyuryouDay rather than
                             ' Date_Day02.
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JyuryouDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JyuryouDay
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ObjRef_StdHeader.Str_TeiseiTotalGenka = CloneStringValue(_Uriage_Header.Str_TotalTeiseiGenka)
                     ObjRef_StdHeader.Str_TotalBaika = CloneStringValue(_Uriage_Header.Str_TotalBaika)
@@ -183,7 +183,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kagu_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kagu_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kagu_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kagu_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ObjRef_StdMeisai(_IntI).Str_TeiseiGenkaKin = CloneStringValue(_Uriage_Meisai.Str_TeiseiGenkaKin)
                         ObjRef_StdMeisai(_IntI).Str_GenkaKin = CloneStringValue(_Uriage_Meisai.Str_GenkaKin)
@@ -197,20 +197,20 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kashi
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kashi_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kashi_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kashi_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kashi_Info)
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ' This format names its totals Str_TotalKin, Str_TotalTeiseiKin,
                     ' Str_TotalBakiaKin and Str_TotalTeiseiBakiaKin, and they are mapped onto the
                     ' standard cost and selling totals in that order.
@@ -226,7 +226,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kashi_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kashi_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kashi_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kashi_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ' These details carry no corrected amounts, so both corrected fields are
                         ' set to Nothing explicitly. Without this, a reused destination row would
@@ -244,24 +244,24 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Gyousai
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Gyousai_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Gyousai_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Gyousai_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Gyousai_Info)
                     ' This format has four options: 2 selects Date_JitunouhinDay and the billing
                     ' date moves to 3.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JitunouhinDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JitunouhinDay
                         Case 3
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ' Only one total exists, so it fills both the cost and the selling total. For
                     ' example, a Str_TotalKin of "10800" appears in both Str_TotalGenka and
                     ' Str_TotalBaika.
@@ -279,7 +279,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Gyousai_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Gyousai_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Gyousai_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Gyousai_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ObjRef_StdMeisai(_IntI).Str_TeiseiGenkaKin = Nothing
                         ' Each row has a single amount, which is copied into both the cost and the
@@ -295,20 +295,20 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Type_C
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_C
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_C
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info)
                     ' Only two options exist here: 1 selects the billing date, and a setting of 2
                     ' or 3 leaves Date_Day01 unchanged.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ' TypeC keeps separate cost and selling totals but has no corrected totals, so
                     ' only the corrected fields are cleared.
@@ -323,7 +323,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeC_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeC_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeC_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeC_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ' The detail rows likewise have no corrected amounts, so the corrected
                         ' fields are cleared.
@@ -339,19 +339,19 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Type_E
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Type_E
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_E
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeE_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeE_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeE_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeE_Info)
                     ' Like TypeC, only 0 and 1 are recognised, and 1 means the billing date.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ' As with Gyousai, the single Str_TotalKin fills both the cost and the selling
                     ' total.
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalKin)
@@ -366,7 +366,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeE_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeE_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeE_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeE_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ObjRef_StdMeisai(_IntI).Str_TeiseiGenkaKin = Nothing
                         ' The single row amount is copied into both the cost and the selling
@@ -382,19 +382,19 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Sports
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Sports
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Sports
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Sports_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Sports_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Sports_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Sports_Info)
                     ' Only 0 and 1 are recognised, and 1 means the billing date.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ' The single Str_TotalKin fills both the cost and the selling total, and the
                     ' corrected totals are cleared.
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalKin)
@@ -409,7 +409,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Sports_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Sports_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Sports_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Sports_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ObjRef_StdMeisai(_IntI).Str_TeiseiGenkaKin = Nothing
                         ' The single row amount is copied into both the cost and the selling
@@ -425,25 +425,25 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ObjRef_StdMeisai(_IntI).Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Meisai.Str_TaxBaikaKin3)
                         _Uriage_Meisai = Nothing
                     Next
-                Case CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
+                Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
                     'ターンアラウンド
-                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Turnaround
-                    Dim _SystemInfo As ClsSystemMain.CYRIBEXPgSystemInfo_DenpyouStyle
+                    _StrDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround
+                    Dim _SystemInfo As ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
                     _SystemInfo = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(_StrDenpyouKind)
-                    Dim _Uriage_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info)
+                    Dim _Uriage_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info = CType(ObjVal_SourceHeader, CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info)
                     ' This format has four options like Gyousai, with 2 reading Date_JituNouhinDay
                     ' and 3 the billing date.
                     Select Case _SystemInfo.Int_TaxTaisyouDay
                         Case 0
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day01
                         Case 1
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_Day02
                         Case 2
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JituNouhinDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_JituNouhinDay
                         Case 3
-                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay()
+                            ObjRef_StdHeader.Date_Day01 = _Uriage_Header.Date_SeikyuDay
                     End Select
-                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay()
+                    ObjRef_StdHeader.Date_SeikyuDay = _Uriage_Header.Date_SeikyuDay
                     ObjRef_StdHeader.Str_TotalGenka = CloneStringValue(_Uriage_Header.Str_TotalGenka)
                     ObjRef_StdHeader.Str_TeiseiTotalGenka = CloneStringValue(_Uriage_Header.Str_TotalTeiseiGenka)
                     ' Selling totals come from Str_TotalSellPrice and Str_TotalTeiseiSellPrice.
@@ -457,7 +457,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ObjRef_StdHeader.Str_TaxBaikaKin3 = CloneStringValue(_Uriage_Header.Str_TaxBaikaKin3)
                     _Uriage_Header = Nothing
                     For _IntI = 0 To ObjRef_StdMeisai.Length - 1
-                        Dim _Uriage_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Turnaround_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Turnaround_Info)
+                        Dim _Uriage_Meisai As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Turnaround_Info = CType(ObjVal_SourceMeisai(_IntI), CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Turnaround_Info)
                         ObjRef_StdMeisai(_IntI).Str_Goods_LinkNo = CloneStringValue(_Uriage_Meisai.Str_Goods_LinkNo)
                         ' These details carry corrected amounts, so all four cost and selling
                         ' fields are copied from the source.

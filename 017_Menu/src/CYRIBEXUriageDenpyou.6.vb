@@ -1,10 +1,10 @@
 Option Explicit On
 
-Imports Menu.CYRIBEXUriageDenpyou.CYRIBEXMeisaiDataConnection.CYRIBEXMeisaiData.CYRIBEXMeisaiDataInfo
-Imports Menu.CYRIBEX_DenpyoDataInfo
+Imports Menu.NSDUriageDenpyou.CYRIBEXMeisaiDataConnection.CYRIBEXMeisaiData.CYRIBEXMeisaiDataInfo
+Imports Menu.NSD_DenpyoDataInfo
 
 
-Partial Public Class CYRIBEXUriageDenpyou
+Partial Public Class NSDUriageDenpyou
     Implements ICloneable
 
 
@@ -12,22 +12,22 @@ Partial Public Class CYRIBEXUriageDenpyou
 
 #Region " 商品 "
 
-    Partial Public Class CYRIBEXUriage_Kagu
+    Partial Public Class NSDUriage_Kagu
         Implements IDisposable
 
         ''' <summary>
         ''' サンプルデータ取得
         ''' </summary>
-        Public Function GetSampleData(ByVal IntVal_HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE, ByVal IntVal_HeaderStyleCtrlIndex As Integer) As String
+        Public Function GetSampleData(ByVal IntVal_HeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE, ByVal IntVal_HeaderStyleCtrlIndex As Integer) As String
 
             GetSampleData = Nothing
             Try
                 Select Case IntVal_HeaderStyle
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
 
                 End Select
             Catch Exp As Exception
@@ -46,19 +46,19 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' <summary>
         ''' 内部使用変数群
         ''' </summary>
-        Private Class CYRIBEX_DATA_VALUE_INFO
+        Private Class NSD_DATA_VALUE_INFO
             ''' <summary>印刷終わるか</summary>
             Friend Bln_Exit As Boolean = False
             ''' <summary>印刷するデータがあるか</summary>
             Friend Bln_NotDataSet As Boolean = False
             ''' <summary>内部Code</summary>
-            Friend Int_ItemIndex As CYRIBEX_UriageDenpyou_Data_PrintState_Index = CYRIBEX_UriageDenpyou_Data_PrintState_Index.HeaderInfo
+            Friend Int_ItemIndex As NSD_UriageDenpyou_Data_PrintState_Index = NSD_UriageDenpyou_Data_PrintState_Index.HeaderInfo
 
             '------商品型
             ''' <summary>ヘッダー情報</summary>
-            Friend Cls_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Kagu_Info
+            Friend Cls_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Kagu_Info
             ''' <summary>詳細情報</summary>
-            Friend Cls_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Kagu_Info
+            Friend Cls_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Kagu_Info
             '------/商品型
 
             ''' <summary>出力情報</summary>
@@ -71,13 +71,13 @@ Partial Public Class CYRIBEXUriageDenpyou
             Friend Bln_Preview As Boolean = False
 
             ''' <summary>得意先名スタイル</summary>
-            Friend Int_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE
+            Friend Int_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE
 
             ''' <summary>伝票スタイル</summary>
-            Friend Int_MyIndex As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO
+            Friend Int_MyIndex As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO
 
             ''' <summary>今回集計データ</summary>
-            Friend Cls_CalcInfo As CYRIBEXSystemTable.CYRIBEXCalcPrintInfo
+            Friend Cls_CalcInfo As CYRIBEXSystemTable.NSDCalcPrintInfo
 
             ''' <summary>訂正数</summary>
             Friend Str_TeiseiSuu() As String = Nothing
@@ -91,7 +91,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             ''' <summary>集計データに取り消し線を付けるか(売価金額)</summary>
             Friend Bln_Total_BykaKin_StrikethroughLine As Boolean = False
 
-            Friend Cls_PrintInfo As CYRIBEXOneItemPrintInfo = Nothing
+            Friend Cls_PrintInfo As NSDOneItemPrintInfo = Nothing
 
             Friend OneDate As CYRIBEXDate = Nothing
 
@@ -102,7 +102,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' <summary>
         ''' サーチ用挿入方法
         ''' </summary>
-        Public Enum CYRIBEX_UriageDenpyou_Data_PrintState_Index As Integer
+        Public Enum NSD_UriageDenpyou_Data_PrintState_Index As Integer
 
             ''' <summary>ヘッダー情報</summary>
             HeaderInfo = 0 ' 0
@@ -247,7 +247,7 @@ Partial Public Class CYRIBEXUriageDenpyou
     ''' <summary>
     ''' 伝票出力部とのインターフェース部分(代理クラス)
     ''' </summary>
-    Partial Public Class CYRIBEXUriage_Kashi
+    Partial Public Class NSDUriage_Kashi
         Implements IDisposable
 
 
@@ -255,7 +255,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         Private Const StrCstCls_MyName As String = "Kashi"
 
         ''' <summary>保持アイテムデータ</summary>
-        Private Cls_Item As CYRIBEXUriageItemInfo = Nothing
+        Private Cls_Item As NSDUriageItemInfo = Nothing
 
         ''' <summary>売上伝票型</summary>
         Private Cls_UriageDenpyou As CYRIBEXUriageDenpyou = Nothing
@@ -264,7 +264,7 @@ Partial Public Class CYRIBEXUriageDenpyou
         Private IntCls_StyleNo As Integer = 0
 
         ''' <summary>連動ファイルNo</summary>
-        Private IntCls_CustomerTableFileNoList() As CYRIBEXDataFile.CYRIBEX_FILE_NO = Nothing
+        Private IntCls_CustomerTableFileNoList() As CYRIBEXDataFile.NSD_FILE_NO = Nothing
 
         ''' <summary>連動ファイルデータInfo</summary>
         Private IntCls_CustomerLinkDataIDInfo() As Integer = Nothing
@@ -283,7 +283,7 @@ Partial Public Class CYRIBEXUriageDenpyou
             Try
                 ' Cls_Item and Cls_UriageDenpyou are both created before Init_CustomerInfo runs,
                 ' so that call can already reach them.
-                Cls_Item = New CYRIBEXUriageItemInfo(CYRIBEXUriage_D_Style.Style_D_Kashi, CYRIBEX_DENPYOU_HEADER_KIND.D_Kashi, StrCstCls_MyName)
+                Cls_Item = New NSDUriageItemInfo(NSDUriage_D_Style.Style_D_Kashi, NSD_DENPYOU_HEADER_KIND.D_Kashi, StrCstCls_MyName)
                 Cls_UriageDenpyou = New CYRIBEXUriageDenpyou()
                 Call Init_CustomerInfo()
             Catch Exp As Exception
@@ -398,27 +398,27 @@ Partial Public Class CYRIBEXUriageDenpyou
                 ' differs, and anything a Case leaves alone is written to the item as the default
                 ' shown here.
                 Dim Str_ItemName As String = Nothing                  '印刷項目名
-                Dim Int_ItemStyle As CYRIBEXClass.CYRIBEX_PrintOutItem_Style = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data '項目区分(明細項目と具だし、それ以外)
+                Dim Int_ItemStyle As CYRIBEXClass.NSD_PrintOutItem_Style = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data '項目区分(明細項目と具だし、それ以外)
                 Dim Sng_Print_X As Single = 0                  'X位置
                 Dim Sng_Print_Y As Single = 0                  'Y位置
-                Dim Int_HorizontalSettingStyle As CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width '横文字揃え片寄せスタイル
+                Dim Int_HorizontalSettingStyle As CYRIBEXClass.NSD_Print_Horizontal_Setting_Style = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width '横文字揃え片寄せスタイル
                 Dim Sng_Print_Width_Count As Single = 0       'X方向幅 文字単位
-                Dim Int_Print_Width_Align As CYRIBEXClass.CYRIBEX_HorizontalAlignment = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left '横文字揃え
+                Dim Int_Print_Width_Align As CYRIBEXClass.NSD_HorizontalAlignment = CYRIBEXClass.NSD_HorizontalAlignment.Left '横文字揃え
                 Dim Int_Print_FixCount As Integer = 0          '入力文字数
-                Dim Int_Print_FixCount_Align As CYRIBEXClass.CYRIBEX_HorizontalAlignment = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left '入力文字数横揃え
+                Dim Int_Print_FixCount_Align As CYRIBEXClass.NSD_HorizontalAlignment = CYRIBEXClass.NSD_HorizontalAlignment.Left '入力文字数横揃え
                 Dim Sng_Print_Width_Space As Single = 0       '入力文字間隔(文字単位)
                 Dim Int_HorizontalMaxCount As Integer = 0      '横方向半角文字の数(文字数を少なくする為の文字数)
                 Dim Sng_Print_Row_Count As Single = 1         'Y方向行数 行指定ではなくセル単位
-                Dim Int_Print_Row_Align As CYRIBEXClass.CYRIBEX_VerticalAlignment = CYRIBEXClass.CYRIBEX_VerticalAlignment.Top '行数指定がある場合の揃え位置
+                Dim Int_Print_Row_Align As CYRIBEXClass.NSD_VerticalAlignment = CYRIBEXClass.NSD_VerticalAlignment.Top '行数指定がある場合の揃え位置
                 Dim Int_VerticalMaxCount As Integer = 0        '縦方向半角文字の数(文字数を少なくする為の文字数)
                 Dim Sng_Print_Hosei_X As Single = 0            '補正X位置
                 Dim Sng_Print_Hosei_Y As Single = 0            '補正Y位置
-                Dim Cls_Font As CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo = Nothing                    'フォント情報
+                Dim Cls_Font As CYRIBEXClass.NSD_FontInfo.NSDFontInfo = Nothing                    'フォント情報
                 ' Header and footer items keep 1, so their data arrays get a single slot at index
                 ' 0.
                 Dim Int_MaxPrintDataCount As Integer = 1       '印刷データ件数
                 Dim Str_SampleData As String = Nothing                          'サンプルデータ
-                Dim Int_SampleDataStyle As CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal 'サンプルデータ表示スタイル
+                Dim Int_SampleDataStyle As CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle = CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle.Style_Normal 'サンプルデータ表示スタイル
                 Dim Sng_Print_AddX As Single = 0               '位置追加X位置(次の文字開始位置が決定していて開始位置を加算したいときに使用)
                 Dim Sng_Print_AddY As Single = 0               '位置追加Y位置(次の文字開始位置が決定していて開始位置を加算したいときに使用)
                 Dim Str_Add_BeforeString As String = Nothing                       '印刷データの前に文字があるときに使用
@@ -449,7 +449,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.HeaderInfo
                         Bln_Print = False
 
-                        Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
 
                         Str_ItemName = "ヘッダー情報"
 
@@ -472,14 +472,14 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "* -------- 得意先名 -------- *"
                         Sng_Print_Width_Count = 30
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_EigyousyoCode
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TokuisakiECode
                         Str_ItemName = "得意先eコード" '旧:営業所コード
                         Sng_Print_X = 45
                         Sng_Print_Y = 5
                         Str_SampleData = "*TECode*" '旧:*EECode*
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OderNo
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_1CodeNo
                         Str_ItemName = "請求先№"
 
                         Sng_Print_X = 11
@@ -487,7 +487,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "SNo99999"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OderName
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_1CodeName
                         Str_ItemName = "請求先名"
 
                         Sng_Print_X = 20
@@ -495,7 +495,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "* -------- 請求先名 -------- *"
                         Sng_Print_Width_Count = 30
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiCode
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_1CodeECode
                         Str_ItemName = "請求先eコード"
 
                         Sng_Print_X = 45
@@ -503,7 +503,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "*SECode*"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_3CodeNo
                         Str_ItemName = "三次店№"
 
                         Sng_Print_X = 11
@@ -511,7 +511,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "3No99999"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_MeisaiBikouName
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_3CodeName
                         Str_ItemName = "三次店名"
 
                         Sng_Print_X = 20
@@ -519,7 +519,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "*- 三次店名 -*"
                         Sng_Print_Width_Count = 15
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_HakouYMD
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_3CodeECode
                         Str_ItemName = "三次店eコード"
 
                         Sng_Print_X = 36
@@ -527,7 +527,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "*3ECode*"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_DenpyouNo
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeNo
                         Str_ItemName = "お届先№"
 
                         Sng_Print_X = 11
@@ -535,7 +535,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "ONo99999"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikiKbn
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeName
                         Str_ItemName = "お届先名"
 
                         Sng_Print_X = 20
@@ -543,7 +543,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "* -------- お届先名 -------- *"
                         Sng_Print_Width_Count = 30
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OderNameKana
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeECode
                         Str_ItemName = "お届先eコード"
 
                         Sng_Print_X = 45
@@ -551,7 +551,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "*OECode*"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_JyuryouYMD
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeAddress
                         Str_ItemName = "お届先住所"
 
                         Sng_Print_X = 15
@@ -559,28 +559,28 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "*---------------------- お届先住所 ----------------------*"
                         Sng_Print_Width_Count = 59
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_MaxCustomerCount
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OtodokeCodeTEL
                         Str_ItemName = "お届先電話番号"
                         Sng_Print_X = 74
                         Sng_Print_Y = 7
                         Str_SampleData = "000-(000)-0000"
                         Sng_Print_Width_Count = 14
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_CustomerBikou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ChainCodeNo
                         Str_ItemName = "チェーン店№"
                         Sng_Print_X = 11
                         Sng_Print_Y = 7
                         Str_SampleData = "CNo99999"
                         Sng_Print_Width_Count = 8
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_DenpyouTekiyou2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ChainCodeName
                         Str_ItemName = "チェーン店名"
                         Sng_Print_X = 26
                         Sng_Print_Y = 7
                         Str_SampleData = "*ﾁｪｰﾝ店名"
                         Sng_Print_Width_Count = 9
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikiBikou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ChainCodeECode
                         Str_ItemName = "チェーン店eコード"
                         Sng_Print_X = 36
                         Sng_Print_Y = 7
@@ -590,7 +590,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ' This code and the maker code and purchase date and slip number to its right
                     ' share Y 4.7. They sit below the three-line name block above, which covers Y
                     ' 0.6 to 3.6.
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireMakerBikou '取引先コード
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiCode '取引先コード
                         Str_ItemName = "取引先コード"
 
                         Sng_Print_X = 74.5
@@ -598,7 +598,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "99999"
                         Sng_Print_Width_Count = 5
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiInfo '取引先名
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_TorihikisakiName '取引先名
                         Str_ItemName = "取引先名"
 
                         ' Three rows from Y 0.6 reach Y 3.6, which stays clear of the Y 4.7 line
@@ -608,16 +608,16 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                         ' The comma-separated sample has three parts, matching Sng_Print_Row_Count
                         ' 3 below. Keep the part count and the row count equal.
-                        Str_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin(
+                        Str_SampleData = Cls_Item.Cls_NSDString.NSDJoin(
                         "* ---------- 取引先名(1) ----------- *,* ---------- 取引先名(2) ----------- *,* ---------- 取引先名(3) ----------- *",
                         vbCrLf)
 
 
                         Sng_Print_Row_Count = 3
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 38
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireSyukka
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_MakerCode
                         Str_ItemName = "メーカーコード"
 
                         Sng_Print_X = 81
@@ -625,7 +625,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "*MakerCode"
                         Sng_Print_Width_Count = 10
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireSyukka2 '仕入年月日と伝票№
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireYMD '仕入年月日と伝票№
 
                         Str_ItemName = "仕入年月日"
 
@@ -640,7 +640,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Bln_DayChange = True '曜日変換するか(日付系に対応)
                         Str_DayChangeFormat = "yyyy.MM.dd" '曜日変換時表示フォーマット(曜日変換時必須)
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireSyukka2_2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_ShiireDenpyouNo
 
                         Str_ItemName = "仕入先伝票№"
 
@@ -649,7 +649,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "9999999999"
                         Sng_Print_Width_Count = 10
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_Orosi1
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OroshiYMD
                         Str_ItemName = "卸年月日"
 
                         Sng_Print_X = 92
@@ -659,7 +659,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Bln_DayChange = True
                         Str_DayChangeFormat = "yyyy.MM.dd"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_Orosi1_2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Header_OroshiDenpyouNo
 
                         Str_ItemName = "卸伝票№"
 
@@ -671,7 +671,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.MeisaiInfo
                         Bln_Print = False
 
-                        Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
 
                         Str_ItemName = "明細情報"
 
@@ -692,7 +692,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' next entry. Rows therefore start at Y 11, 13, 15 and so on.
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_RenrakujouNo
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_OrosiNewDay
                         Str_ItemName = "卸最新在庫日付"
                         Sng_Print_X = 33
                         Sng_Print_Y = 11
@@ -715,7 +715,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Kikaku
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_CommonCode
                         Str_ItemName = "共通コード"
                         ' Two rows from Y 11 cover both lines of one detail row, so this item
                         ' fills the row height by itself.
@@ -723,14 +723,14 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_Y = 11
 
                         ' Two comma-separated parts match Sng_Print_Row_Count 2.
-                        Str_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*-共通(1)*,*-共通(2)*", vbCrLf)
+                        Str_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*-共通(1)*,*-共通(2)*", vbCrLf)
                         Sng_Print_Row_Count = 2
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 10
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_TeiseiSuu
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Contents1
                         Str_ItemName = "荷合入数内容"
 
                         ' The pack contents use a two-line split: the fractional-pack text goes at
@@ -746,7 +746,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_Add_BeforeString = "("
                         Str_Add_AfterString = ")"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Suu
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Contents2
                         Str_ItemName = "商品入数内容"
 
                         Sng_Print_X = 52.5
@@ -756,7 +756,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Hikiai
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_NiawaseCaseSuu
                         Str_ItemName = "荷合梱包"
 
                         ' The bracketed value is right-aligned in 5 columns. The "<...>" column at
@@ -764,10 +764,10 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 60
                         Sng_Print_Y = 11
                         Str_SampleData = "99999"
-                        Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Sng_Print_Width_Count = 5
                         Int_HorizontalMaxCount = 5
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
 
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
@@ -775,7 +775,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_Add_BeforeString = "("
                         Str_Add_AfterString = ")"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_GenkaTanka
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_CaseSuu
                         Str_ItemName = "ケース数"
 
                         ' This pairs with the bracketed column above at X 60. The box-count totals
@@ -785,8 +785,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "99999"
                         ' With the fixed-count style, the width comes from Int_Print_FixCount and
                         ' Sng_Print_Width_Space, so Sng_Print_Width_Count stays 0.
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         ' Per the declarations above, this gives 5 input slots, 1 column apart,
                         ' right-aligned: "123" fills the last three slots. The sample has exactly
                         ' 5 digits to show every slot. The 7-, 8- and 9-digit fields below follow
@@ -796,16 +796,16 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaikaTanka
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_NiawaseBallSuu
                         Str_ItemName = "荷合端数"
 
                         Sng_Print_X = 65
                         Sng_Print_Y = 11
                         Str_SampleData = "99999"
-                        Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Sng_Print_Width_Count = 5
                         Int_HorizontalMaxCount = 5
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
 
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
@@ -815,101 +815,101 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_Add_BeforeString = "<"
                         Str_Add_AfterString = ">"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaikaKin
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BallSuu
                         Str_ItemName = "ボール数"
 
                         Sng_Print_X = 65
                         Sng_Print_Y = 12
                         Str_SampleData = "99999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 5
                         Sng_Print_Width_Space = 1
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_SeikyuUragaku
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaraSuu
                         Str_ItemName = "バラ総数"
 
                         Sng_Print_X = 70
                         Sng_Print_Y = 12
                         Str_SampleData = "9999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 7
                         Sng_Print_Width_Space = 1
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Payhokei
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Hikiai
                         Str_ItemName = "引合"
 
                         Sng_Print_X = 77
                         Sng_Print_Y = 11
-                        Str_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1,*2", vbCrLf)
+                        Str_SampleData = Cls_Item.Cls_NSDString.NSDJoin("*1,*2", vbCrLf)
                         Sng_Print_Row_Count = 2
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 2
 
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Bikou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_NoTaxTanka
                         Str_ItemName = "税別単価"
 
                         Sng_Print_X = 79
                         Sng_Print_Y = 12
                         Str_SampleData = "99999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 8
                         Sng_Print_Width_Space = 1
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_TourokuNo
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_NoTaxKin
                         Str_ItemName = "税別金額"
 
                         Sng_Print_X = 87
                         Sng_Print_Y = 12
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_ZeiKbn
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaikaTanka
                         Str_ItemName = "売価単価"
 
                         Sng_Print_X = 96
                         Sng_Print_Y = 11
                         Str_SampleData = "99999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 8
                         Sng_Print_Width_Space = 1
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_MeisaiBikou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_BaikaKin
                         Str_ItemName = "正味金額"
 
                         Sng_Print_X = 104
                         Sng_Print_Y = 11
 
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_HindoKbn
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_SyoumiDay
                         Str_ItemName = "賞味期限"
 
                         ' The format "賞 yyMM" keeps "賞" and the space as literal text, because
@@ -925,14 +925,14 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Bln_DayChange = True
                         Str_DayChangeFormat = "賞 yyMM"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_TeiseiMeisaiBikou
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_MeisaiBikou
                         Str_ItemName = "明細備考"
 
                         Sng_Print_X = 97
                         Sng_Print_Y = 12
                         Str_SampleData = "* ---- 1 ------ *"
                         Sng_Print_Row_Count = 1
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 17
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
@@ -940,11 +940,11 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.FooterInfo
                         Bln_Print = False
 
-                        Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
 
                         Str_ItemName = "フッター情報"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_PriceHasuu1 '取引区分
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TorihikiKbn '取引区分
                         Str_ItemName = "取引区分"
 
                         Sng_Print_X = 10
@@ -952,7 +952,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "* --取引区分-- *"
                         Sng_Print_Width_Count = 16
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_PriceHasuu2 '伝票日付
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_SenyouDenpyoDay '伝票日付
                         Str_ItemName = "専用伝票日付"
 
                         Sng_Print_X = 17
@@ -962,7 +962,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Bln_DayChange = True '曜日変換するか(日付系に対応)
                         Str_DayChangeFormat = "yy.MM.dd" '曜日変換時表示フォーマット(曜日変換時必須)
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_UriageKin1 '伝票№
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_SenyouDenpyoNo '伝票№
                         Str_ItemName = "専用伝票№"
 
                         Sng_Print_X = 10
@@ -970,7 +970,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "* -専用伝票No-*"
                         Sng_Print_Width_Count = 15
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_ShouhizeiHasuuHoho1 '定番・特売区分
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TeibanTokubai '定番・特売区分
                         Str_ItemName = "定番・特売区分"
 
                         Sng_Print_X = 10
@@ -978,7 +978,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "*定番・特売区分"
                         Sng_Print_Width_Count = 15
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Seikyuutuki '仕入先訂正元伝票
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_MakerTeiseiDay '仕入先訂正元伝票
                         Str_ItemName = "メーカー【仕入先】訂正元伝票日"
 
                         Sng_Print_X = 26
@@ -988,7 +988,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Bln_DayChange = True '曜日変換するか(日付系に対応)
                         Str_DayChangeFormat = "MM.dd" '曜日変換時表示フォーマット(曜日変換時必須)
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Seikyuutuki2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_MakerTeiseiDNo
                         Str_ItemName = "メーカー【仕入先】訂正元伝票№"
 
                         Sng_Print_X = 32
@@ -996,7 +996,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Str_SampleData = "999999999"
                         Sng_Print_Width_Count = 9
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Orosi2_2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_OroshiTeiseiDay
                         Str_ItemName = "卸【得意先】訂正元伝票"
 
                         Sng_Print_X = 42
@@ -1006,7 +1006,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Bln_DayChange = True '曜日変換するか(日付系に対応)
                         Str_DayChangeFormat = "MM.dd" '曜日変換時表示フォーマット(曜日変換時必須)
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Orosi2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_OroshiTeiseiDNo
                         Str_ItemName = "卸【得意先】訂正元伝票№"
 
                         Sng_Print_X = 48
@@ -1021,13 +1021,13 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Changing either row count or Y moves that boundary.
                         Sng_Print_X = 25
                         Sng_Print_Y = 24.8
-                        Str_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin(
+                        Str_SampleData = Cls_Item.Cls_NSDString.NSDJoin(
                         "* ---------- 摘要1(1) --------- *,* ---------- 摘要1(2) --------- *",
                         vbCrLf)
 
                         ' This must equal the two comma-separated parts of the sample.
                         Sng_Print_Row_Count = 2
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 33
 
                     Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Tekiyo2
@@ -1036,15 +1036,15 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Three rows from Y 26.8 reach Y 29.8, the lowest extent in this layout.
                         Sng_Print_X = 25
                         Sng_Print_Y = 26.8
-                        Str_SampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin(
+                        Str_SampleData = Cls_Item.Cls_NSDString.NSDJoin(
                         "* --------- 摘要2(1) ---------- *,* --------- 摘要2(2) ---------- *,* --------- 摘要2(3) ---------- *",
                         vbCrLf)
 
                         Sng_Print_Row_Count = 3
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Center
                         Sng_Print_Width_Count = 33
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalSuu
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalNiawaseCaseSuu
                         Str_ItemName = "" & "荷合包装合計数" & ""
 
                         ' Footer totals reuse the detail columns' X and brackets (60 with "()", 65
@@ -1053,15 +1053,15 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 60
                         Sng_Print_Y = 22.8
                         Str_SampleData = "99999"
-                        Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Sng_Print_Width_Count = 5
                         Int_HorizontalMaxCount = 5
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
 
                         Str_Add_BeforeString = "("
                         Str_Add_AfterString = ")"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TeiseiTotalSuu
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalCaseSuu
                         Str_ItemName = "ケース数合計"
 
                         ' The fixed-count totals copy their detail column's slot count: 5 here, 7
@@ -1069,49 +1069,49 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 60
                         Sng_Print_Y = 23.8
                         Str_SampleData = "99999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 5
                         Sng_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Hosyo1
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalNiawaseBallSuu
                         Str_ItemName = "荷合端数合計"
 
                         Sng_Print_X = 65
                         Sng_Print_Y = 22.8
                         Str_SampleData = "99999"
-                        Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Sng_Print_Width_Count = 5
                         Int_HorizontalMaxCount = 5
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
 
                         Str_Add_BeforeString = "<"
                         Str_Add_AfterString = ">"
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Hosyo2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalBallSuu
                         Str_ItemName = "ボール数合計"
 
                         Sng_Print_X = 65
                         Sng_Print_Y = 23.8
                         Str_SampleData = "99999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 5
                         Sng_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Zei1
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalBaraSuu
                         Str_ItemName = "バラ総数合計"
 
                         Sng_Print_X = 70
                         Sng_Print_Y = 23.8
                         Str_SampleData = "9999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 7
                         Sng_Print_Width_Space = 1
 
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Zei2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalNoTaxKin
                         Str_ItemName = "税別金額合計"
 
                         ' X 87 and 9 slots match the detail field for the amount before tax, so
@@ -1119,24 +1119,24 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 87
                         Sng_Print_Y = 23.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_Zei2_2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TeiseiTotalNoTaxKin
                         Str_ItemName = "訂正税別金額合計"
 
                         Sng_Print_X = 87
                         Sng_Print_Y = 25.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_UriageKin2
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalBakiaKin
                         Str_ItemName = "正味金額合計"
 
                         ' This shares X 104 and 9 slots with the detail net amount. The four
@@ -1144,42 +1144,42 @@ Partial Public Class CYRIBEXUriageDenpyou
                         Sng_Print_X = 104
                         Sng_Print_Y = 22.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_UriageKinTotal
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalBakiaTax
                         Str_ItemName = "消費税額合計"
 
                         Sng_Print_X = 104
                         Sng_Print_Y = 23.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_UriageKinTotal_4
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalTeiseiBakiaKin
                         Str_ItemName = "訂正正味金額合計"
 
                         Sng_Print_X = 104
                         Sng_Print_Y = 24.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
 
-                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_UriageKinTotal_5
+                    Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Footer_TotalTeiseiBakiaTax
                         Str_ItemName = "訂正消費税額合計"
 
                         Sng_Print_X = 104
                         Sng_Print_Y = 25.8
                         Str_SampleData = "999999999"
-                        Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        Int_Print_FixCount_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        Int_Print_FixCount_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         Int_Print_FixCount = 9
                         Sng_Print_Width_Space = 1
 
@@ -1187,7 +1187,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.OtherInfo
                         Bln_Print = False
 
-                        Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
 
                         Str_ItemName = "その他情報"
 
@@ -1201,7 +1201,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Two lines joined with vbCrLf match Sng_Print_Row_Count 2.
                         Str_SampleData = "0000" & vbCrLf & "0001"
                         Sng_Print_Row_Count = 2
-                        Int_Print_Row_Align = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        Int_Print_Row_Align = CYRIBEXClass.NSD_VerticalAlignment.Bottom
 
                         Sng_Print_Width_Count = 5
 

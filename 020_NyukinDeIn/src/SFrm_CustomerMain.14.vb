@@ -19,7 +19,7 @@ Partial Public Class SFrm_CustomerMain
             ' The image is fetched once and cached. Later calls reuse it until Init_End_StdControl
             ' clears it.
             If Cls_DropDownComboButtonImage Is Nothing Then
-                Dim ClsDropDownComboButtonImage As New CYRIBEXClass.CYRIBEX_ControlInfo
+                Dim ClsDropDownComboButtonImage As New CYRIBEXClass.NSD_ControlInfo
                 Cls_DropDownComboButtonImage = ClsDropDownComboButtonImage.GetDropDownComboButtonImage
                 ClsDropDownComboButtonImage = Nothing
             End If
@@ -42,9 +42,9 @@ Partial Public Class SFrm_CustomerMain
             TSMI_InputTxtSize_06.Tag = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_05
 
             'Help-Size変更用
-            TSMI_Size_Normal.Tag = CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STATE_NORMAL
-            TSMI_Size_Middle.Tag = CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STATE_MIDDLE
-            TSMI_Size_Large.Tag = CYRIBEXClass.CYRIBEX_ControlStateInfo.CYRIBEX_CONTROL_STATE_STYLE.STATE_LARGE
+            TSMI_Size_Normal.Tag = CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_NORMAL
+            TSMI_Size_Middle.Tag = CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_MIDDLE
+            TSMI_Size_Large.Tag = CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_LARGE
         Catch ex As Exception
         End Try
     End Sub
@@ -76,9 +76,9 @@ Partial Public Class SFrm_CustomerMain
                 .Items.Clear()
                 ' The item order sets the index: 0 is USE_OK, 1 is USE_STOP, 2 is USE_DELETE. So
                 ' SelectedIndex 0 starts the box on "in use".
-                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("使用中", CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_OK))
-                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("停止中", CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_STOP))
-                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("削除", CYRIBEXDataFile.CYRIBEX_DATA_USE_KIND.USE_DELETE))
+                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("使用中", CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK))
+                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("停止中", CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_STOP))
+                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("削除", CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_DELETE))
                 .SelectedIndex = 0
             End With
         Catch ex As Exception
@@ -103,7 +103,7 @@ Partial Public Class SFrm_CustomerMain
             End If
             ' Calling this twice for the same combo box adds a second entry and attaches every
             ' handler a second time.
-            Cls_CmbBoxList.Add(New CYRIBEXClass.CYRIBEX_Combobox_Info(ClsRef_Cmb, ClsRef_ParentBColorChange, ClsRef_TabControl))
+            Cls_CmbBoxList.Add(New CYRIBEXClass.NSD_Combobox_Info(ClsRef_Cmb, ClsRef_ParentBColorChange, ClsRef_TabControl))
             AddHandler ClsRef_Cmb.GotFocus, AddressOf Cmb_GotFocus
             AddHandler ClsRef_Cmb.LostFocus, AddressOf Cmb_LostFocus
             AddHandler ClsRef_Cmb.SelectedIndexChanged, AddressOf Cmb_SelectedIndexChanged
@@ -229,7 +229,7 @@ Partial Public Class SFrm_CustomerMain
                         Dim ClsPGTexboxMITI As New CYRIBEX_PG_Text_MaintenanceInfo
                         ClsPGTexboxMITI.Int_TextIndex = .Int_TxtBoxIndex
                         ClsPGTexboxMITI.Int_ItemIndex = .Int_MIndex
-                        ClsPGTexboxMITI.Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
+                        ClsPGTexboxMITI.Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
                         ClsPGTexboxMITI.Cls_TextList = .Cls_DKind.Cls_TextBoxList
                         .Cls_DKind.Cls_TextBox(.Int_TxtBoxIndex).SetObject = ClsPGTexboxMITI
                         .Cls_DKind.Cls_CtrlList.Add(.Cls_DKind.Cls_TextBox(.Int_TxtBoxIndex))
@@ -248,7 +248,7 @@ Partial Public Class SFrm_CustomerMain
                         ' -1 and a Nothing text list mark an entry that has no text box behind it.
                         ClsPGTexboxMITI.Int_TextIndex = -1
                         ClsPGTexboxMITI.Int_ItemIndex = .Int_MIndex
-                        ClsPGTexboxMITI.Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_CheckBox
+                        ClsPGTexboxMITI.Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_CheckBox
                         ClsPGTexboxMITI.Cls_TextList = Nothing
                         .Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex).SetObject = ClsPGTexboxMITI
                         .Cls_DKind.Cls_CtrlList.Add(.Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex))
@@ -295,7 +295,7 @@ Partial Public Class SFrm_CustomerMain
     ''' </summary>
     ''' <param name="ClsRef_CtrlInfo">ボタンの一覧情報</param>
     ''' <param name="IntVal_SetIndex">操作するボタンコントロールのテキストボックス番号</param>
-    Private Sub InitControl_OneTextBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo,
+    Private Sub InitControl_OneTextBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo,
                                        IntVal_SetIndex As Integer, IntVal_Index As Integer, IntVal_TableNo As CYRIBEXSystemTable.TableNo)
         Try
             ' IntVal_SetIndex chooses which text box is set up. IntVal_Index is only stored as its
@@ -333,7 +333,7 @@ Partial Public Class SFrm_CustomerMain
     ''' </summary>
     ''' <param name="ClsRef_CtrlInfo">ボタンの一覧情報</param>
     ''' <param name="IntVal_SetIndex">操作するチェックボックスのコントロールのテキストボックス番号</param>
-    Private Sub InitControl_OneCheckBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo, IntVal_SetIndex As Integer, IntVal_Index As Integer)
+    Private Sub InitControl_OneCheckBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo, IntVal_SetIndex As Integer, IntVal_Index As Integer)
         Try
             With ClsRef_CtrlInfo.Cls_CheckBox(IntVal_SetIndex)
                 .GetCursorKeyEvents = True          'チェックボックスのイベント
@@ -513,7 +513,7 @@ Partial Public Class SFrm_CustomerMain
     ''' <param name="ClsRef_CtrlInfo">コントロール設定情報</param>
     ''' <param name="ClsRef_AddChangeGetTextBoxList">指定番号のコントロールの連結１覧</param>
     ''' <param name="ClsVal_TableCtrlIndexInfo">コントロールとテーブルの対応情報</param>
-    Private Sub Set_AddChangeGetTextBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo,
+    Private Sub Set_AddChangeGetTextBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo,
                                         ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, 'リンクするコントロール一覧（判別燃え番号が指定）
                                         ByVal ClsVal_TableCtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo)
         Try
