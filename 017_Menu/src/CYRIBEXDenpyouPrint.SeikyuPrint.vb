@@ -1,4 +1,4 @@
-Partial Public Class CYRIBEXDenpyouPrint '請求書 納品書
+Partial Public Class NSDDenpyouPrint '請求書 納品書
 
 #Region " 請求書出力:入金 行追加 "
     '===================================================================================
@@ -7,7 +7,7 @@ Partial Public Class CYRIBEXDenpyouPrint '請求書 納品書
     '       : ClsVal_Info       入金伝票
     '   戻値: 成功：True  / 失敗：False
     '===================================================================================
-    Public Function Set_Print_Seikyuusyo_Nyuukin(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo, ByVal ClsVal_Info As CYRIBEX_NYUKIN_DENPYOU_INFO) As Boolean
+    Public Function Set_Print_Seikyuusyo_Nyuukin(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo, ByVal ClsVal_Info As NSD_NYUKIN_DENPYOU_INFO) As Boolean
         ' Writes one payment slip's values into the detail grid of a layout the caller has already
         ' prepared. Returns True when the values were written or when there is no grid. Returns
         ' False when any exception occurs; the exception is swallowed, not rethrown, so the caller
@@ -50,9 +50,9 @@ Partial Public Class CYRIBEXDenpyouPrint '請求書 納品書
                         ' fills date, slip number, type name, amount and remarks. Style_Total
                         ' fills only the total column. Any other set style matches no branch here.
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_Day1
                                         ' When IsDateNothing reports no date, Str_SetData stays
                                         ' Nothing while Bln_Chk is still True. The date slot is
                                         ' then overwritten with Nothing instead of keeping its
@@ -60,23 +60,23 @@ Partial Public Class CYRIBEXDenpyouPrint '請求書 納品書
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_NyuukinKin
                                         ' The amount is converted with ToString and no format
                                         ' string, so no grouping separator or currency sign is
                                         ' added here.
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten01.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_NyuukinTotal
                                         ' The total comes from Int_TotalMoney as supplied by the
                                         ' caller. This code never adds up the per-payment amounts,
                                         ' so the printed total is only as right as that field.
@@ -87,26 +87,26 @@ Partial Public Class CYRIBEXDenpyouPrint '請求書 納品書
                         End Select
                     Case 2  '百貨店
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten02.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -116,26 +116,26 @@ Partial Public Class CYRIBEXDenpyouPrint '請求書 納品書
 
                     Case 3  '家具
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kagu.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -144,26 +144,26 @@ Partial Public Class CYRIBEXDenpyouPrint '請求書 納品書
 
                     Case 4
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kashi.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -172,26 +172,26 @@ Partial Public Class CYRIBEXDenpyouPrint '請求書 納品書
 
                     Case 5  '行祭
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Gyousai.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -200,26 +200,26 @@ Partial Public Class CYRIBEXDenpyouPrint '請求書 納品書
 
                     Case 6  '業務用C
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeC.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -228,26 +228,26 @@ Partial Public Class CYRIBEXDenpyouPrint '請求書 納品書
 
                     Case 7  '業務用E
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeE.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -256,26 +256,26 @@ Partial Public Class CYRIBEXDenpyouPrint '請求書 納品書
 
                     Case 8  'スポーツ
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Sports.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Sports.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Sports.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Sports.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Sports.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Sports.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Sports.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False
@@ -284,26 +284,26 @@ Partial Public Class CYRIBEXDenpyouPrint '請求書 納品書
 
                     Case 9  'ターンアラウンド
                         Select Case ClsVal_Info.Int_SetStyle
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai  '明細設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai  '明細設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_Day1
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_Day1
                                         If ClsLocal_Date.IsDateNothing(ClsVal_Info.Date_Day) = False Then
                                             Str_SetData = ClsLocal_Date.GetDay_DateFormat("yyyy/MM/dd", ClsVal_Info.Date_Day)
                                         End If
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_NDenpyouNo
                                         Str_SetData = ClsVal_Info.Str_DenpyouNo
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_NyuukinKbn
                                         Str_SetData = ClsVal_Info.Str_KbnName
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_NyuukinKin
                                         Str_SetData = ClsVal_Info.Int_Money.ToString
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_NyuukinBikou
                                         Str_SetData = ClsVal_Info.Str_Bikou
                                     Case Else
                                         Bln_Chk = False
                                 End Select
-                            Case CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total     '合計設定
+                            Case NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total     '合計設定
                                 Select Case nLoopCol
-                                    Case CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Turnaround.CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                    Case CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_NyuukinTotal
                                         Str_SetData = ClsVal_Info.Int_TotalMoney.ToString
                                     Case Else
                                         Bln_Chk = False

@@ -5,7 +5,7 @@ Imports System
 
 Imports System.Math
 
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
     Implements IDisposable
 
     '****************************************************************
@@ -18,7 +18,7 @@ Partial Public Class CYRIBEXSystemTableWrite
     '****************************************************************
     Private Function GetFieldName_Uriage_Header_Sports_Info( _
                                                   ByVal IntVal_FieldNo As Integer, _
-                                                  ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo _
+                                                  ByRef ClsRef_Info As NSD_PG_TableFieldInfo _
                                                   ) _
                                                             As String
         ' Returns the internal field name for IntVal_FieldNo and fills ClsRef_Info with that
@@ -32,10 +32,10 @@ Partial Public Class CYRIBEXSystemTableWrite
                 ' header text box that does not move. All other members are only ever assigned,
                 ' never cleared, so the caller must pass an info whose other members already hold
                 ' their defaults.
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                 ' Every footer case below overrides this with Style_Footer. Any case that does not
                 ' is placed in the header.
-                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
+                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header
 
                 ' Only the cases that set Bln_Move to True take part in moving. Bln_NothingMove is
                 ' set to True only in footer cases that also set Bln_Move to True.
@@ -67,7 +67,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' With Option Strict Off, the Integer from Convert.ToInt32 is converted
                         ' implicitly to the type of Str_LinkFieldNo.
                         .Str_LinkFieldNo = Convert.ToInt32(Field_Kind.Str_JisyaDenpyouNo)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Bln_Move = True
                     End With
                 Case Field_Kind.Str_CustomerName
@@ -81,7 +81,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' 得意先名 links on 得意先№, while 得意先№ links on 自社伝票№. This gives a chain of
                         ' three fields within link table 3.
                         .Str_LinkFieldNo = Convert.ToInt32(Field_Kind.Str_CustomerLinkNo)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         ' The user cannot type into this field. It is the only read-only field
                         ' among the header fields that are visible.
                         .Txt_ReadOnly = True
@@ -126,7 +126,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
                         ' 請求日 is a date like 年月日, but it is placed in the footer and skip group 3
                         ' rather than the header group.
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                     End With
@@ -176,7 +176,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "送り先・備考"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         ' The footer text fields from 送り先・備考 to 運賃区分, and also 個数, set both
@@ -189,7 +189,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "運送方法"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         .Bln_NothingMove = True
@@ -200,7 +200,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "d欄"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         .Bln_NothingMove = True
@@ -211,7 +211,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "諸掛"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         .Bln_NothingMove = True
@@ -222,7 +222,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "個数"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         .Bln_NothingMove = True
@@ -235,7 +235,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' Unlike 個数, 運賃 accepts INPUT_STRING.ALL rather than Number, and its IME
                         ' is off.
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         .Bln_NothingMove = True
@@ -246,7 +246,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "運賃区分"
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
                         .Bln_NothingMove = True
@@ -259,7 +259,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "品代合計"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     End With
                 Case Field_Kind.Str_TotalTax
@@ -268,7 +268,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "消費税等"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     End With
                 Case Field_Kind.Str_Total
@@ -277,7 +277,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "総合計"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                     End With
                 ' The six tax amount fields (原価 1 to 3 and 売価 1 to 3) are identical except for
@@ -290,9 +290,9 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Str_TaxGenkaKin2
                     Str_RetVal = "Str_TaxGenkaKin2"
@@ -301,9 +301,9 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Str_TaxGenkaKin3
                     Str_RetVal = "Str_TaxGenkaKin3"
@@ -312,9 +312,9 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Str_TaxBaikaKin1
                     Str_RetVal = "Str_TaxBaikaKin1"
@@ -323,9 +323,9 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Str_TaxBaikaKin2
                     Str_RetVal = "Str_TaxBaikaKin2"
@@ -334,9 +334,9 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Str_TaxBaikaKin3
                     Str_RetVal = "Str_TaxBaikaKin3"
@@ -345,9 +345,9 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Str_DenpyouPrint
                     Str_RetVal = "Str_DenpyouPrint"
@@ -356,9 +356,9 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' This repeats the default control kind. No IME mode or input string is
                         ' set for this case, so those keep the values the caller's info already
                         ' held.
-                        .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                        .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Int_DenpyouWriteStyle
                     Str_RetVal = "Int_DenpyouWriteStyle"
@@ -367,7 +367,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Int64_MeisaiID
                     Str_RetVal = "Int64_MeisaiID"
@@ -379,7 +379,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' other hidden footer fields, it is not shown on the input screen.
                         .Bln_CtrlDataInput = False
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
                 Case Field_Kind.Date_DataInputLastDay
                     ' This name comes from the shared member StrPub_Field_Name_DataInputLastDay,
@@ -391,7 +391,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
                         .Bln_InputPgVisible = False
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     End With
             End Select
 

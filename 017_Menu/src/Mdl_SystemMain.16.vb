@@ -11,14 +11,14 @@ Partial Module Mdl_SystemMain
             ' D_Gyousai picks this slip kind for the field counts below. The Gyousai TextIndex
             ' enums in the loop must describe the same layout, or positions will not match their
             ' cases.
-            Dim DenpyoHeaderKind As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
+            Dim DenpyoHeaderKind As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
             Dim UriageDenpyoTable_No As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
             Dim UriageMeisaiTable_No As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
 
             '伝票ヘッダのレコード数を取得
-            Dim HeaderFooterSetMaxCnt As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(UriageDenpyoTable_No, DenpyoHeaderKind, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim HeaderFooterSetMaxCnt As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(UriageDenpyoTable_No, DenpyoHeaderKind, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             '伝票明細のレコード数を取得
-            Dim MeisaiSetMaxCnt As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(UriageMeisaiTable_No, DenpyoHeaderKind, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim MeisaiSetMaxCnt As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(UriageMeisaiTable_No, DenpyoHeaderKind, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             ' Both counts act as highest indexes, not item counts. Header and footer fields take
             ' positions 0 to HeaderFooterSetMaxCnt, and line fields take 0 to MeisaiSetMaxCnt, so
             ' each section adds one. For example, 38 and 19 give 39 + 20 = 59 entries.
@@ -37,11 +37,11 @@ Partial Module Mdl_SystemMain
             Dim SamleDataWk As String = Nothing
             Dim NameWk As String = Nothing
             Dim DataCheckStyle As Boolean = False
-            Dim CtrlStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
+            Dim CtrlStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
             ' One running counter per control style, indexed by the CtrlStyle enum value. The enum
             ' must therefore stay within 0 to 4. The elements start as Nothing.
             Dim CtrlIndexCnt(4) As Object
-            Dim HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
+            Dim HeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
             Dim DispStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
 
             For setCnt = 0 To SetMaxCnt - 1
@@ -64,7 +64,7 @@ Partial Module Mdl_SystemMain
 
                     ' Default section for this branch. Only the footer cases below change it to
                     ' Style_Footer.
-                    HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                    HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
 
                     Select Case IDcnt
                         Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex.Txt_JisyaDenpyouNo
@@ -191,37 +191,37 @@ Partial Module Mdl_SystemMain
                             SamleDataWk = "* ------------- 摘要 -------------- *"
                             ' Footer fields share one numbering with the header fields. 摘要
                             ' continues at 24, and 請求日 takes 7.
-                            HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                            HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                             NameCntWk = 24
 
                         Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex.Txt_TotalCaseSuu
                             NameWk = "合計ケース数"
                             SamleDataWk = "99999"
-                            HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                            HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                             NameCntWk = 25
 
                         Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex.Txt_TotalSuu
                             NameWk = "合計数量"
                             SamleDataWk = "9999999"
-                            HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                            HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                             NameCntWk = 26
 
                         Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex.Txt_TotalNouhinSuu
                             NameWk = "合計納品数量"
                             SamleDataWk = "9999999"
-                            HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                            HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                             NameCntWk = 27
 
                         Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex.Txt_TotalKin
                             NameWk = "合計金額"
                             SamleDataWk = "999999999999"
-                            HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                            HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                             NameCntWk = 28
 
                         Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex.Txt_SeikyuDay
                             NameWk = "請求日"
                             SamleDataWk = "9999/99/99"
-                            HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                            HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 7
 
@@ -281,111 +281,111 @@ Partial Module Mdl_SystemMain
 #Region "明細のアイテムを読み込む"
                 Else
 
-                    HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                    HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
 
                     ' Rebases the position so that the first line field is 0. In the example,
                     ' setCnt 39 gives IDcnt 0 and setCnt 58 gives 19.
                     IDcnt = setCnt - (HeaderFooterSetMaxCnt + 1)
 
                     Select Case IDcnt
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_DAtamagaki_LinkNo
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_DAtamagaki_LinkNo
                             NameWk = "伝票ID"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             ' Line fields restart their section index at 0, independent of the
                             ' header and footer numbering.
                             NameCntWk = 0
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_GyouNo
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_GyouNo
                             NameWk = "行番号"
                             SamleDataWk = "9"
                             NameCntWk = 1
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Goods_LinkNo
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Goods_LinkNo
                             NameWk = "商品№"
                             SamleDataWk = "99999999"
                             NameCntWk = 2
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_HinName
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_HinName
                             NameWk = "品名"
                             SamleDataWk = "* -------------- 品名 ------------- *"
                             NameCntWk = 3
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_IriSuu
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_IriSuu
                             NameWk = "入数"
                             SamleDataWk = "99999"
                             NameCntWk = 4
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_CaseSuu
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_CaseSuu
                             NameWk = "ケース数"
                             SamleDataWk = "99999"
                             NameCntWk = 5
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Suu
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Suu
                             NameWk = "数量"
                             SamleDataWk = "9999999"
                             NameCntWk = 6
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_NouhinSuu
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_NouhinSuu
                             NameWk = "納品数量"
                             SamleDataWk = "9999999"
                             NameCntWk = 7
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Hikiai
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Hikiai
                             NameWk = "引合"
                             SamleDataWk = "**"
                             NameCntWk = 8
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Tanka
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Tanka
                             NameWk = "単価"
                             SamleDataWk = "9999999999"
                             NameCntWk = 9
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Kin
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Kin
                             NameWk = "金額"
                             SamleDataWk = "9999999999"
                             NameCntWk = 10
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Bikou
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Bikou
                             NameWk = "明細備考"
                             SamleDataWk = "* --- 備考 -- *"
                             NameCntWk = 11
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxGenkaKin1
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxGenkaKin1
                             NameWk = "原価又は訂正原価金額の外税額1"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 12
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxGenkaKin2
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxGenkaKin2
                             NameWk = "原価又は訂正原価金額の外税額2"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 13
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxGenkaKin3
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxGenkaKin3
                             NameWk = "原価又は訂正原価金額の外税額3"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 14
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxBaikaKin1
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxBaikaKin1
                             NameWk = "売価金額又は訂正売価金額の外税額1"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 15
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxBaikaKin2
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxBaikaKin2
                             NameWk = "売価金額又は訂正売価金額の外税額2"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 16
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxBaikaKin3
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_TaxBaikaKin3
                             NameWk = "売価金額又は訂正売価金額の外税額3"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 17
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Memo
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_Memo
                             NameWk = "メモ"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 18
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_DataInputLastDay
+                        Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Gyousai_Info_TextIndex.Txt_DataInputLastDay
                             NameWk = "更新日"
                             DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                             NameCntWk = 19
@@ -399,7 +399,7 @@ Partial Module Mdl_SystemMain
                 ' The list must already have at least SetMaxCnt slots. Only empty slots get a new
                 ' item; existing objects are kept and overwritten below.
                 If ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ListCnt) Is Nothing Then
-                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ListCnt) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ListCnt) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                 End If
 
                 With ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ListCnt)
