@@ -108,8 +108,6 @@ Module Mdl_Common
     Public BlnPub_DebugOn As Boolean = False                'ヘルスチェック　デバッグログ
     Public BlnPub_DebugOn2 As Boolean = False               'ヘルスチェック　デバッグログ２
 
-    Public IntPub_FileReadWriteRetryCount As Integer = 5    'ファイル書き込み上限リトライ回数
-    Public IntPub_FileReadWriteRetryTime As Integer = 10    'ファイル書き込みリトライ時間
 
 #End Region
 

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports NSD
-Imports NSDClass
+Imports Menu.NSDClass
 Imports NSD.NSD_DenpyoDataInfo
 Imports NSD.NSDSystemTable
 Imports NSD.NSDSystemTableWrite

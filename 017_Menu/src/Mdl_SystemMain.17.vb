@@ -1,7 +1,7 @@
-Imports NSDSystemTable
-Imports NSDSystemTableWrite
+Imports Menu.NSDSystemTable
+Imports Menu.NSDSystemTableWrite
 
-Imports NSD_Denpyou_CSV_Info
+Imports Menu.NSD_Denpyou_CSV_Info
 
 Partial Module Mdl_SystemMain
 

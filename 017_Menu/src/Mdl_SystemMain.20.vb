@@ -8,8 +8,8 @@ Imports Microsoft.VisualBasic
 Imports System.Math
 Imports System.Runtime.InteropServices
 Imports System.Xml
-Imports NSDUriageDenpyou
-Imports NSDClass
+Imports Menu.NSDUriageDenpyou
+Imports Menu.NSDClass
 Imports NSDParentsID
 #End Region
 

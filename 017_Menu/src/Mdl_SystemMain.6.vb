@@ -3,8 +3,8 @@ Option Compare Text
 Imports System.Drawing.Printing
 Imports Microsoft.VisualBasic.ApplicationServices
 Imports Microsoft.VisualBasic.Logging
-Imports NSDClass.NSD_PrinterInfo.NSD_PrinterLayoutStdInfo
-Imports NSDClass.NSD_StdInfo
+Imports Menu.NSDClass.NSD_PrinterInfo.NSD_PrinterLayoutStdInfo
+Imports Menu.NSDClass.NSD_StdInfo
 Imports SyneLin.NSD_DenpyoDataInfo
 Imports SyneLin.NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
 Imports SyneLin.NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.NSD_PrintInfo

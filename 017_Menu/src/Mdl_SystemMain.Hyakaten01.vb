@@ -1,9 +1,9 @@
 Imports NSDExceptionClass
-Imports NSDSystemTable
-Imports NSDSystemTableWrite
+Imports Menu.NSDSystemTable
+Imports Menu.NSDSystemTableWrite
 Imports NSDDenpyoImport
-Imports NSDUriageDenpyou
-Imports NSDPrinterPrintInfo
+Imports Menu.NSDUriageDenpyou
+Imports Menu.NSDPrinterPrintInfo
 Imports NSDSystemCommonFunction
 Imports NSDFrm_Class
 

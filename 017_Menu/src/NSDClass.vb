@@ -962,12 +962,12 @@ Partial Public Class NSDClass
                     ReDim Preserve NSDSplit(FoundCount)
                     If (SearchInt = -1) Then
                         '見つかった区切り文字がない場合
-                        NSDSplit(FoundCount) = Rest
+                        NSDSplit.SetValue(Rest, FoundCount)
                         Exit Do
                     Else
                         '見つかった区切り文字がある場合、指定件数取り出し
                         ReDim Preserve NSDSplit(FoundCount)
-                        NSDSplit(FoundCount) = Rest.Substring(0, SearchInt)
+                        NSDSplit.SetValue(Rest.Substring(0, SearchInt), FoundCount)
                         ' Rest drops both the piece and the divider, so a divider of several
                         ' characters such as "::" is removed whole.
                         Rest = Rest.Substring(SearchInt + StrVal_Division.Length)
@@ -1051,7 +1051,7 @@ Partial Public Class NSDClass
                     If SearchInt = -1 Then
                         '見つかった区切り文字がない場合
                         ReDim Preserve NSDSplit(FoundCount)
-                        NSDSplit(FoundCount) = Rest
+                        NSDSplit.SetValue(Rest, FoundCount)
                         Exit Do
                     Else
 
@@ -1101,7 +1101,7 @@ Partial Public Class NSDClass
                             If Hit_End = 0 Then
                                 '違う場合とりあえず切断
                                 ReDim Preserve NSDSplit(FoundCount)
-                                NSDSplit(FoundCount) = Rest.Substring(0, SearchInt)
+                                NSDSplit.SetValue(Rest.Substring(0, SearchInt), FoundCount)
                                 Rest = Rest.Substring(SearchInt + StrVal_Division.Length)
                                 Hit_End = 0
                                 FoundCount += 1
@@ -1111,7 +1111,7 @@ Partial Public Class NSDClass
                             'スキップ目次がないか、スキップされなかったもの
                             '見つかった区切り文字がある場合、指定件数取り出し
                             ReDim Preserve NSDSplit(FoundCount)
-                            NSDSplit(FoundCount) = Rest.Substring(0, SearchInt)
+                            NSDSplit.SetValue(Rest.Substring(0, SearchInt), FoundCount)
                             Rest = Rest.Substring(SearchInt + StrVal_Division.Length)
                             ' Reset because Rest has just been shortened. A non-zero value here
                             ' would also turn off block checks for the next piece.

@@ -565,6 +565,15 @@ Partial Public Class NSDClass
                 End If
             End Set
         End Property
+        ''' <summary>ファンクションキー項目の表示、非表示(KeyEnabled と同じ)</summary>
+        Public Property Item(ByVal IntVal_Key As Keys) As Boolean
+            Get
+                Return KeyEnabled(IntVal_Key)
+            End Get
+            Set(ByVal value As Boolean)
+                KeyEnabled(IntVal_Key) = value
+            End Set
+        End Property
         ''' <summary>[Key]から、現在設定中の[KeyCLS]のインデックスNo.を取得する</summary>
         ''' <param name="IntVal_Key">対象KEYコード</param>
         ''' <returns>-1:該当なし 上記以外 適合するデータのインデックス番号</returns>
