@@ -60,6 +60,44 @@ Module Mdl_FileFolder
         Return StrRtn
     End Function
 
+    ''' <summary>フォルダーを中身(サブフォルダーを含む)ごとコピーする</summary>
+    ''' <param name="BlnVal_OverWrite">True=同名のファイルを上書きする</param>
+    Public Function CopyFolder(ByVal StrVal_SourceFolder As String, ByVal StrVal_DestFolder As String, ByVal BlnVal_OverWrite As Boolean) As Boolean
+        Dim BlnRtn As Boolean = False
+        Try
+            CreateFolder(StrVal_DestFolder)
+            For Each StrLocal_File As String In Directory.GetFiles(StrVal_SourceFolder)
+                Dim StrLocal_Dest As String = Path.Combine(StrVal_DestFolder, Path.GetFileName(StrLocal_File))
+                If BlnVal_OverWrite OrElse File.Exists(StrLocal_Dest) = False Then
+                    File.Copy(StrLocal_File, StrLocal_Dest, BlnVal_OverWrite)
+                End If
+            Next
+            BlnRtn = True
+            For Each StrLocal_Folder As String In Directory.GetDirectories(StrVal_SourceFolder)
+                If CopyFolder(StrLocal_Folder, Path.Combine(StrVal_DestFolder, Path.GetFileName(StrLocal_Folder)), BlnVal_OverWrite) = False Then
+                    BlnRtn = False
+                End If
+            Next
+        Catch ex As Exception
+            BlnRtn = False
+        End Try
+        Return BlnRtn
+    End Function
+
+    ''' <summary>ファイルを移動(名前を変更)する。移動先に同名のファイルがあれば置き換える</summary>
+    Public Function MoveFile(ByVal StrVal_SourceFile As String, ByVal StrVal_DestFile As String) As Boolean
+        Dim BlnRtn As Boolean = False
+        Try
+            If File.Exists(StrVal_DestFile) Then
+                File.Delete(StrVal_DestFile)
+            End If
+            File.Move(StrVal_SourceFile, StrVal_DestFile)
+            BlnRtn = True
+        Catch ex As Exception
+        End Try
+        Return BlnRtn
+    End Function
+
     ''' <summary>フォルダー内のファイル(フォルダー)の一覧</summary>
     ''' <param name="StrVal_Folder">フォルダー</param>
     ''' <param name="IntVal_Attribute">取得するファイルの属性(Normal はすべてのファイル)</param>
