@@ -379,7 +379,7 @@ Partial Public Class NSDDataFile
     'CYRIBEX_DATA_TABLE_STYLE.
     Enum NSD_DATA_TABLE_STYLE
         ''' <summary>
-        ''' The XmlEnum strings equal the implicit numbers 0 to 9, so a member that is added or
+        ''' The XmlEnum strings equal the implicit numbers 0 to 11, so a member that is added or
         ''' moved must keep the text and the number in step.
         ''' </summary>
         <XmlEnum("0")> STYLE_UNKNOWN = 0    'テーブルスタイル（不明2017/08/09
@@ -392,6 +392,8 @@ Partial Public Class NSDDataFile
         <XmlEnum("7")> STYLE_LINK_MASTER    '伝票用マスタ
         <XmlEnum("8")> STYLE_MASTER_SOURCE  'テーブルスタイル（マスター基本)
         <XmlEnum("9")> STYLE_DENPYOU_MEISAI  'テーブルスタイル（伝票)
+        <XmlEnum("10")> STYLE_LINK_MASTER_SOURCE 'テーブルスタイル（伝票用マスタ基本)
+        <XmlEnum("11")> STYLE_LINK_MASTER_SUB    'テーブルスタイル（伝票用マスタサブキー)
     End Enum
 
     'CYRIBEX_DENPYOU_DATA_STYLE.

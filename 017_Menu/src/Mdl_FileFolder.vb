@@ -98,6 +98,19 @@ Module Mdl_FileFolder
         Return BlnRtn
     End Function
 
+    ''' <summary>ファイルを削除する(無い場合は何もしない)</summary>
+    Public Function DeleteFile(ByVal StrVal_FileName As String) As Boolean
+        Dim BlnRtn As Boolean = False
+        Try
+            If File.Exists(StrVal_FileName) Then
+                File.Delete(StrVal_FileName)
+            End If
+            BlnRtn = True
+        Catch ex As Exception
+        End Try
+        Return BlnRtn
+    End Function
+
     ''' <summary>フォルダー内のファイル(フォルダー)の一覧</summary>
     ''' <param name="StrVal_Folder">フォルダー</param>
     ''' <param name="IntVal_Attribute">取得するファイルの属性(Normal はすべてのファイル)</param>
