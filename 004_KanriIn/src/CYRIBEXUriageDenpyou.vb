@@ -181,7 +181,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                 ' when this lookup fails.
                 IntCls_GroupNo = 0
                 Cls_GroupItem = Nothing
-                If Not CYRIBEXIsNullOrEmpty(StrVal_CustomerLinkNo) Then
+                If Not NSDIsNullOrEmpty(StrVal_CustomerLinkNo) Then
 
                     '  200703 v6.1.5 add STR
                     ObjVal_Customer = Nothing

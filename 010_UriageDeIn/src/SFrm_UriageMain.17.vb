@@ -314,7 +314,7 @@ Partial Public Class SFrm_UriageMain
             End If
             ObjText.LostFocusColor = Color.White
             ' The suffix is added only to a non-empty name. For example, 得意先 becomes 得意先を入力します。
-            If (CYRIBEXIsNullOrEmpty(ObjText.InputCustomMsg) = False) Then
+            If (NSDIsNullOrEmpty(ObjText.InputCustomMsg) = False) Then
                 ObjText.InputCustomMsg += "を入力します。"
             End If
             If (ObjText.SetTextBox IsNot Nothing) Then

@@ -226,7 +226,7 @@ Partial Public Class SFrm_UriageMain
                                 For Int_TempRowsIndex = 0 To Cls_TableItemInputInfo.Items.Length - 1 '0はコード
 
                                     If Cls_TableItemInputInfo.Items(Ctrl_TextBoxs.IndexNo).Int_GroupNo = Cls_TableItemInputInfo.Items(Int_TempRowsIndex).Int_GroupNo AndAlso _
-                                        CYRIBEXIsNullOrEmpty(Cls_TableItemInputInfo.Items(Int_TempRowsIndex).Str_LinkFieldNo) = False Then
+                                        NSDIsNullOrEmpty(Cls_TableItemInputInfo.Items(Int_TempRowsIndex).Str_LinkFieldNo) = False Then
 
                                         '同グループでリンクフィールドへの書き込みの場合
 
@@ -561,7 +561,7 @@ Partial Public Class SFrm_UriageMain
 
                                 ' An empty Str_Value still yields one element, Nothing, so the
                                 ' comparison runs once against it.
-                                If CYRIBEXIsNullOrEmpty(Cls_Condition.Str_Value) = True Then
+                                If NSDIsNullOrEmpty(Cls_Condition.Str_Value) = True Then
                                     ReDim StrAry_EquelValue(0)
                                 Else
                                     ' Values are a comma list with no trimming. For example,

@@ -420,7 +420,7 @@ Partial Public Class SFrm_UriageMain
 											' holding Nothing, which equals "" in VB. So an empty
 											' condition matches an empty box. Example: "A,B"
 											' matches "A" or "B".
-											If CYRIBEXIsNullOrEmpty(WW_Conditions.Str_Value) Then
+											If NSDIsNullOrEmpty(WW_Conditions.Str_Value) Then
 												ReDim WW_Values(0)
 											Else
 												WW_Values = WW_Conditions.Str_Value.Split(","c)
@@ -469,13 +469,13 @@ Partial Public Class SFrm_UriageMain
 											Dim WW_Check As Boolean = False
 											Select Case WW_Item.Int_CopyItemCopyNo(Count)
 												Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CopyNo.Style_NothingCopy
-													WW_Check = CYRIBEXIsNullOrEmpty(WW_Value)
+													WW_Check = NSDIsNullOrEmpty(WW_Value)
 
 												' Also overwrites numeric zero, such as "0" or
 												' "0.00". Style_NothingCopy overwrites only empty
 												' targets, and StyleAllCopy always overwrites.
 												Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CopyNo.StyleZeroOrNothingCopy
-													If CYRIBEXIsNullOrEmpty(WW_Value) Then
+													If NSDIsNullOrEmpty(WW_Value) Then
 														WW_Check = True
 													ElseIf IsNumeric(WW_Value) AndAlso _
 														CDec(WW_Value) = 0 Then
@@ -499,7 +499,7 @@ Partial Public Class SFrm_UriageMain
 							If Cls_NowDenpyouKind.Int_Kind = NSD_DENPYOU_KIND.D_Kashi Then
 								'空白でない場合
 								If DenpyoInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai AndAlso _
-									CYRIBEXIsNullOrEmpty(.SetTextBox.Text) = False Then
+									NSDIsNullOrEmpty(.SetTextBox.Text) = False Then
 									'「ケース数」・・「ボール数」・・「バラ数」の変更の場合
 									If DenpyoInfo.Cls_FieldInfo.Int_FieldNo = 9 OrElse DenpyoInfo.Cls_FieldInfo.Int_FieldNo = 10 OrElse _
 									  DenpyoInfo.Cls_FieldInfo.Int_FieldNo = 7 Then

@@ -260,7 +260,7 @@ Partial Public Class SFrm_GoodsMain
                     With Cls_OneTableInfo.Cls_CheckBox(IntIndex)
                         ' The fixed ending is appended only to a non-empty message, so an empty
                         ' CustomMsg stays empty instead of becoming the bare ending.
-                        If CYRIBEXIsNullOrEmpty(.CustomMsg) = False Then
+                        If NSDIsNullOrEmpty(.CustomMsg) = False Then
                             .CustomMsg &= "の場合はチェックを付けます。"
                         End If
                     End With
@@ -568,7 +568,7 @@ Partial Public Class SFrm_GoodsMain
                     End If
 
                     With Cls_OneTableInfo.Cls_CheckBox(IntIndex)
-                        If CYRIBEXIsNullOrEmpty(.CustomMsg) = False Then
+                        If NSDIsNullOrEmpty(.CustomMsg) = False Then
                             .CustomMsg &= "の場合はチェックを付けます。"
                         End If
                     End With

@@ -705,7 +705,7 @@ Partial Public Class SFrm_GoodsMain
                         With Cls_OneTableInfo.Cls_CheckBox(Int_CheckBoxIndex)
                             ' A non-empty message gets the suffix "の場合はチェックを付けます。" appended. An
                             ' empty one stays empty, so no suffix-only message appears.
-                            If CYRIBEXIsNullOrEmpty(.CustomMsg) = False Then
+                            If NSDIsNullOrEmpty(.CustomMsg) = False Then
                                 .CustomMsg &= "の場合はチェックを付けます。"
                             End If
                         End With

@@ -177,15 +177,15 @@ Public Class CYRIBEXInputCommon
                     Select Case LinkInfo.IntCls_SettingStyle
                         Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
                         Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL
-                            If Mdl_Common.CYRIBEXIsNullOrEmpty(StrInputData) Then
+                            If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                                 BlnLocal_NothingFlag = True
                             End If
                         Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
-                            If Mdl_Common.CYRIBEXIsNullOrEmpty(StrInputData) Then
+                            If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                                 BlnLocal_NothingFlag = True
                             End If
                         Case Else
-                            If Mdl_Common.CYRIBEXIsNullOrEmpty(StrInputData) Then
+                            If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                                 BlnLocal_NothingFlag = True
                             End If
                     End Select
@@ -207,7 +207,7 @@ Public Class CYRIBEXInputCommon
                         ' already holds text.
                         If ClsRef_TextBox.ChangeOtherTextNotInputString Then
                             For i As Integer = 0 To ClsRef_TextBox.SetOtherTextBoxs.Length - 1
-                                If Not Mdl_Common.CYRIBEXIsNullOrEmpty(ClsRef_TextBox.SetOtherTextBoxs(i).Text) Then
+                                If Not Mdl_Common.NSDIsNullOrEmpty(ClsRef_TextBox.SetOtherTextBoxs(i).Text) Then
                                     GoTo EndProc
                                 End If
                             Next
@@ -218,13 +218,13 @@ Public Class CYRIBEXInputCommon
                     'はいの場合の処理
                     '
                     If LinkInfo.IntCls_SettingStyle = CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR Then
-                        If Mdl_Common.CYRIBEXIsNullOrEmpty(StrInputData) Then
+                        If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                             SetData_AnyCtrlClear(ClsRef_TextBox.StyleNo, ClsRef_TextBox.IndexNo)
                             GoTo EndProc
                         End If
                     End If
                     '
-                    If Mdl_Common.CYRIBEXIsNullOrEmpty(StrInputData) Then
+                    If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                         BlnLocal_NothingFlag = True
                     Else
                         '
@@ -458,7 +458,7 @@ EndProc:
                         Case CYRIBEX_CtrlTableStyle.Style_Denpyou
                             ClsLocal_Text = Cls_DenpyouKindInfo.Cls_TextBox(CtrlIndexInfo.Items(i) + IntCls_StdIndex)
                     End Select
-                    If BaseIndexInfo.Items(IntVal_IndexNo).Int_GroupNo = BaseIndexInfo.Items(i).Int_GroupNo AndAlso Not Mdl_Common.CYRIBEXIsNullOrEmpty(BaseIndexInfo.Items(i).Str_LinkFieldNo) Then
+                    If BaseIndexInfo.Items(IntVal_IndexNo).Int_GroupNo = BaseIndexInfo.Items(i).Int_GroupNo AndAlso Not Mdl_Common.NSDIsNullOrEmpty(BaseIndexInfo.Items(i).Str_LinkFieldNo) Then
                         ' Str_LinkFieldNo is a list of alternatives split on the letter "O". Each
                         ' alternative is a "+"-joined list of field numbers or the tokens "[CrLf]"
                         ' and "[NoNothing CrLf]". The first alternative that yields non-empty text
@@ -471,13 +471,13 @@ EndProc:
                         For k As Integer = 0 To LinkAnyFieldData.Length - 1
                             Dim LinkFieldData() As String = LinkAnyFieldData(k).Split("+")
                             For j As Integer = 0 To LinkFieldData.Length - 1
-                                If Not Mdl_Common.CYRIBEXIsNullOrEmpty(LinkFieldData(j)) Then
+                                If Not Mdl_Common.NSDIsNullOrEmpty(LinkFieldData(j)) Then
                                     If Not IsNumeric(LinkFieldData(j)) Then
                                         Select Case LinkFieldData(j)
                                             Case "[CrLf]"
                                                 LinkAnyData = LinkAnyData & vbCrLf
                                             Case "[NoNothing CrLf]"
-                                                If Not Mdl_Common.CYRIBEXIsNullOrEmpty(LinkAnyData) Then
+                                                If Not Mdl_Common.NSDIsNullOrEmpty(LinkAnyData) Then
                                                     LinkAnyData = LinkAnyData & vbCrLf
                                                 End If
                                         End Select
@@ -491,7 +491,7 @@ EndProc:
                                     End If
                                 End If
                             Next
-                            If Not Mdl_Common.CYRIBEXIsNullOrEmpty(LinkAnyData) Then Exit For
+                            If Not Mdl_Common.NSDIsNullOrEmpty(LinkAnyData) Then Exit For
                         Next
 
                         ' STYLE_ADD_Unit keeps only the digits, ".", "," and "-" of the current
@@ -619,7 +619,7 @@ EndProc:
                     End Select
                     ' Only items with a link field spec are cleared. Their labels get
                     ' StrCls_NothigString whatever table they link to.
-                    If Not Mdl_Common.CYRIBEXIsNullOrEmpty(BaseIndexInfo.Items(i).Str_LinkFieldNo) Then
+                    If Not Mdl_Common.NSDIsNullOrEmpty(BaseIndexInfo.Items(i).Str_LinkFieldNo) Then
                         ClsLocal_Text.SetTextBox.Text = Nothing
                         If BaseIndexInfo.Items(i).Int_Specially_InputStyle = CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then
                             ClsLocal_Text.SetTextBox.Tag = Nothing

@@ -225,7 +225,7 @@ Partial Public Class SFrm_CustomerMain
                     End If
 
                     With CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index)
-                        If Not Mdl_Common.CYRIBEXIsNullOrEmpty(.CustomMsg) Then .CustomMsg &= "の場合はチェックを付けます。"
+                        If Not Mdl_Common.NSDIsNullOrEmpty(.CustomMsg) Then .CustomMsg &= "の場合はチェックを付けます。"
                     End With
 
                     ' The check box is enabled only when the system table field is not marked
@@ -590,7 +590,7 @@ Partial Public Class SFrm_CustomerMain
                     End If
 
                     With CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index)
-                        If Not Mdl_Common.CYRIBEXIsNullOrEmpty(.CustomMsg) Then .CustomMsg &= "の場合はチェックを付けます。"
+                        If Not Mdl_Common.NSDIsNullOrEmpty(.CustomMsg) Then .CustomMsg &= "の場合はチェックを付けます。"
                     End With
 
                     CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index).SetCheckBox.Enabled = (OneItemInputInfo.Items(TableItemFieldIndex).Txt_ReadOnly = False)
