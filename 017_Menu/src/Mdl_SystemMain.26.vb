@@ -3,6 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.DateAndTime
 Imports System.Reflection
+Imports SyneLin
 
 
 Partial Module Mdl_SystemMain

@@ -1,3 +1,4 @@
+Imports SyneLin
 Partial Public Class NSDClass
 
 #Region "      操作情報格納クラス領域                                                  "
