@@ -68,15 +68,18 @@ Public Class CoreDataTests
         Dim ClsSame As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = "000123", .Str_RName = "別の店"}
         Dim LngNewNo As Long = 0
         Dim IntNewChange As Integer = 0
+        ClsPub_DataFile.NOTSET_ERR_SUCCESS = True
+        ClsPub_DataFile.ErrNo = NSDDataFile.NSD_DATAFILE_ERROR_NO.ERR_SUCCESS
         Assert.False(ClsPub_DataFile.Write_DataFile(ClsSame, IntNewChange, IntFileNo, LngNewNo))
         Assert.Equal(NSDDataFile.NSD_DATAFILE_ERROR_NO.ERR_DUPLICATION_DATA, ClsPub_DataFile.ErrNo)
+        ClsPub_DataFile.NOTSET_ERR_SUCCESS = False
 
         Assert.True(ClsPub_DataFile.Delete_DataFile(IntFileNo, LngNo))
         Assert.Empty(SearchByKey(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo, "000123"))
     End Sub
 
     <Fact>
-    Public Sub GoodsRecordIsWrittenAndAMissingOneIsNotRead()
+    Public Sub GoodsRecordIsWrittenAndAMissingOneReadsEmpty()
         NewDataFolder()
         Dim IntFileNo As NSDDataFile.NSD_FILE_NO = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo)
         Dim ClsGoods As Object = New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "A-01", .Str_RName = "机"}
@@ -86,8 +89,12 @@ Public Class CoreDataTests
         Assert.Equal(New Long() {LngNo}, SearchByKey(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo, "A-01"))
         Assert.Empty(SearchByKey(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo, "B-02"))
 
+        ' A record number past the last one reads back an empty record with ID 0.
         Dim ObjMissing As Object = New NSDSystemTable.NSDTbl_GoodsCommonInfo
-        Assert.False(ClsPub_DataFile.Read_DataFile(ObjMissing, IntChange, IntFileNo, LngNo + 100))
+        Dim LngIds() As Long = Nothing
+        Assert.True(ClsPub_DataFile.Read_DataFile(ObjMissing, IntChange, IntFileNo, LngNo + 100, LngIds))
+        Assert.Equal(0L, LngIds(0))
+        Assert.True(String.IsNullOrEmpty(CType(ObjMissing, NSDSystemTable.NSDTbl_GoodsCommonInfo).Str_No))
     End Sub
 
     <Fact>
