@@ -31,6 +31,12 @@ Public Class ClsSystemMain
         Public Str_SystemClientDataFolder As String = Nothing       'クライアント毎のデータフォルダー
         Public Str_SystemPrinterInfoFolder As String = Nothing      '印刷情報フォルダー
         Public Cls_SystemInfo As New NSDPgSystemInfo                'システム設定
+        <XmlIgnore()> Public Cls_SystemProgramName As New NSDPgSystemProgramName 'メッセージに出すプログラム名
+    End Class
+
+    ''' <summary>メッセージに出すプログラム(台帳)名</summary>
+    Public Class NSDPgSystemProgramName
+        Public K_Mst As String = "管理台帳"                         '管理台帳(KanriIn)
     End Class
 
     ''' <summary>システム設定情報(データフォルダーのシステム設定ファイル)</summary>
