@@ -113,6 +113,7 @@ Module Mdl_Common
 
 #Region "システムテーブル関係"
 
+    Public StrPub_DataFileExt_NSD As String = "NSD"   'データファイルの拡張子
     ''' <summary>テータベース上のフィールド名</summary>
     Public StrPub_Field_Name_No As String = "Str_No"
     ''' <summary>テータベース上のフィールド名</summary>

@@ -17,6 +17,24 @@ Module Mdl_FileFolder
         Return StrRtn
     End Function
 
+    ''' <summary>ファイルがあるか</summary>
+    Public Function IsFile(ByVal StrVal_FileName As String) As Boolean
+        Try
+            Return (String.IsNullOrEmpty(StrVal_FileName) = False AndAlso File.Exists(StrVal_FileName))
+        Catch ex As Exception
+        End Try
+        Return False
+    End Function
+
+    ''' <summary>フォルダーがあるか</summary>
+    Public Function IsFolder(ByVal StrVal_Folder As String) As Boolean
+        Try
+            Return (String.IsNullOrEmpty(StrVal_Folder) = False AndAlso Directory.Exists(StrVal_Folder))
+        Catch ex As Exception
+        End Try
+        Return False
+    End Function
+
     ''' <summary>フォルダーが無ければ作成する(途中のフォルダーも作る)</summary>
     ''' <returns>フォルダーがある(作成できた)場合 True</returns>
     Public Function CreateFolder(ByVal StrVal_Folder As String) As Boolean
