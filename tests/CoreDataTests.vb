@@ -47,7 +47,7 @@ Public Class CoreDataTests
     Public Sub CustomerRecordIsWrittenFoundUpdatedAndDeleted()
         NewDataFolder()
         Dim IntFileNo As NSDDataFile.NSD_FILE_NO = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
-        Dim ClsCustomer As New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = "000123", .Str_RName = "山田商店"}
+        Dim ClsCustomer As New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = "000123", .Str_RName = "山田商店", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
         Dim IntChange As Integer = 0
         Dim LngNo As Long = 0
         Assert.True(ClsPub_DataFile.Write_DataFile(CObj(ClsCustomer), IntChange, IntFileNo, LngNo))
@@ -65,7 +65,7 @@ Public Class CoreDataTests
         Assert.Equal("山田商事", CType(ObjAgain, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_RName)
 
         ' A second customer with the same number is refused as a duplicate.
-        Dim ClsSame As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = "000123", .Str_RName = "別の店"}
+        Dim ClsSame As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = "000123", .Str_RName = "別の店", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
         Dim LngNewNo As Long = 0
         Dim IntNewChange As Integer = 0
         ClsPub_DataFile.NOTSET_ERR_SUCCESS = True
@@ -82,7 +82,7 @@ Public Class CoreDataTests
     Public Sub GoodsRecordIsWrittenAndAMissingOneReadsEmpty()
         NewDataFolder()
         Dim IntFileNo As NSDDataFile.NSD_FILE_NO = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo)
-        Dim ClsGoods As Object = New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "A-01", .Str_RName = "机"}
+        Dim ClsGoods As Object = New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "A-01", .Str_RName = "机", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
         Dim IntChange As Integer = 0
         Dim LngNo As Long = 0
         Assert.True(ClsPub_DataFile.Write_DataFile(ClsGoods, IntChange, IntFileNo, LngNo))
