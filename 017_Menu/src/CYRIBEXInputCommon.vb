@@ -170,22 +170,22 @@ Public Class CYRIBEXInputCommon
         Try
             Ret = True
             If ClsRef_TextBox.SetLinkInfoObject IsNot Nothing Then
-                Dim LinkInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo = ClsRef_TextBox.SetLinkInfoObject
+                Dim LinkInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo = ClsRef_TextBox.SetLinkInfoObject
                 If LinkInfo.BlnCls_AutoSearch Then
                     Dim StrInputData As String = ClsRef_TextBox.SetTextBox.Text
 
                     Select Case LinkInfo.IntCls_SettingStyle
-                        Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
-                        Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL
-                            If Mdl_Common.CYRIBEXIsNullOrEmpty(StrInputData) Then
+                        Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
+                        Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL
+                            If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                                 BlnLocal_NothingFlag = True
                             End If
-                        Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
-                            If Mdl_Common.CYRIBEXIsNullOrEmpty(StrInputData) Then
+                        Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
+                            If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                                 BlnLocal_NothingFlag = True
                             End If
                         Case Else
-                            If Mdl_Common.CYRIBEXIsNullOrEmpty(StrInputData) Then
+                            If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                                 BlnLocal_NothingFlag = True
                             End If
                     End Select
@@ -207,7 +207,7 @@ Public Class CYRIBEXInputCommon
                         ' already holds text.
                         If ClsRef_TextBox.ChangeOtherTextNotInputString Then
                             For i As Integer = 0 To ClsRef_TextBox.SetOtherTextBoxs.Length - 1
-                                If Not Mdl_Common.CYRIBEXIsNullOrEmpty(ClsRef_TextBox.SetOtherTextBoxs(i).Text) Then
+                                If Not Mdl_Common.NSDIsNullOrEmpty(ClsRef_TextBox.SetOtherTextBoxs(i).Text) Then
                                     GoTo EndProc
                                 End If
                             Next
@@ -217,14 +217,14 @@ Public Class CYRIBEXInputCommon
                     '
                     'はいの場合の処理
                     '
-                    If LinkInfo.IntCls_SettingStyle = CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR Then
-                        If Mdl_Common.CYRIBEXIsNullOrEmpty(StrInputData) Then
+                    If LinkInfo.IntCls_SettingStyle = CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR Then
+                        If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                             SetData_AnyCtrlClear(ClsRef_TextBox.StyleNo, ClsRef_TextBox.IndexNo)
                             GoTo EndProc
                         End If
                     End If
                     '
-                    If Mdl_Common.CYRIBEXIsNullOrEmpty(StrInputData) Then
+                    If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                         BlnLocal_NothingFlag = True
                     Else
                         '
@@ -254,7 +254,7 @@ Public Class CYRIBEXInputCommon
                         Dim StrLocal_NoHead As String = Convert.ToString(10).PadLeft(2, "0")
                         Dim SearchKeyData As New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
                         ReDim SearchKeyData.Item(KeyLen - 1)
-                        Dim LocalCls_SearchInfo() As SFrm_HelpList.CYRIBEX_PG_HelpList_AutoSearchInfo = Nothing
+                        Dim LocalCls_SearchInfo() As SFrm_HelpList.NSD_PG_HelpList_AutoSearchInfo = Nothing
                         If ClsRef_TextBox.SearchInfo IsNot Nothing Then
                             ' This grows the text box's own SearchInfo array, and the change stays
                             ' after this call. The new slots are Nothing, so they use the typed
@@ -264,7 +264,7 @@ Public Class CYRIBEXInputCommon
                             End If
                             ReDim LocalCls_SearchInfo(KeyLen - 1)
                             For i As Integer = 0 To KeyLen - 1
-                                LocalCls_SearchInfo(i) = New SFrm_HelpList.CYRIBEX_PG_HelpList_AutoSearchInfo
+                                LocalCls_SearchInfo(i) = New SFrm_HelpList.NSD_PG_HelpList_AutoSearchInfo
                                 SearchKeyData.Item(i) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
                                 With SearchKeyData.Item(i)
                                     .FieldName = FileInfo.SearchInfo(IntLocal_CodeIDPlayNo).FieldNames(i).Clone
@@ -297,7 +297,7 @@ Public Class CYRIBEXInputCommon
                             Next
                         Else
                             ReDim LocalCls_SearchInfo(0)
-                            LocalCls_SearchInfo(0) = New SFrm_HelpList.CYRIBEX_PG_HelpList_AutoSearchInfo
+                            LocalCls_SearchInfo(0) = New SFrm_HelpList.NSD_PG_HelpList_AutoSearchInfo
                             If StrInputData IsNot Nothing Then
                                 LocalCls_SearchInfo(0).Str_InputString = StrInputData.Clone
                             End If
@@ -356,9 +356,9 @@ Public Class CYRIBEXInputCommon
                         If BlnLocal_AutoSearchResult Then
                             Select Case LinkInfo.IntCls_SettingStyle
                                 ' Styles not listed here do nothing on a single hit.
-                                Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
+                                Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL, CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
                                     Call SetData_AnyCtrl(SearchKeyInfo(0).Int64_RecodeNo, LinkInfo.IntCls_LinkTableNo, ClsRef_TextBox.StyleNo, ClsRef_TextBox.IndexNo, IntVal_MainTableNo)
-                                Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
+                                Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
                                     Dim LocalCls_SettingInfo As CYRIBEXDataFile.CYRIBEX_READ_AND_SETTING_CONTROL_INFO = LinkInfo.Cls_SettingObject
                                     LocalCls_SettingInfo.Int64_ReadRecodeNo = SearchKeyInfo(0).Int64_RecodeNo
                                     Mdl_Common.ClsPub_DataFile.Read_DataFileAndSetCtrl(LocalCls_SettingInfo)
@@ -458,7 +458,7 @@ EndProc:
                         Case CYRIBEX_CtrlTableStyle.Style_Denpyou
                             ClsLocal_Text = Cls_DenpyouKindInfo.Cls_TextBox(CtrlIndexInfo.Items(i) + IntCls_StdIndex)
                     End Select
-                    If BaseIndexInfo.Items(IntVal_IndexNo).Int_GroupNo = BaseIndexInfo.Items(i).Int_GroupNo AndAlso Not Mdl_Common.CYRIBEXIsNullOrEmpty(BaseIndexInfo.Items(i).Str_LinkFieldNo) Then
+                    If BaseIndexInfo.Items(IntVal_IndexNo).Int_GroupNo = BaseIndexInfo.Items(i).Int_GroupNo AndAlso Not Mdl_Common.NSDIsNullOrEmpty(BaseIndexInfo.Items(i).Str_LinkFieldNo) Then
                         ' Str_LinkFieldNo is a list of alternatives split on the letter "O". Each
                         ' alternative is a "+"-joined list of field numbers or the tokens "[CrLf]"
                         ' and "[NoNothing CrLf]". The first alternative that yields non-empty text
@@ -471,13 +471,13 @@ EndProc:
                         For k As Integer = 0 To LinkAnyFieldData.Length - 1
                             Dim LinkFieldData() As String = LinkAnyFieldData(k).Split("+")
                             For j As Integer = 0 To LinkFieldData.Length - 1
-                                If Not Mdl_Common.CYRIBEXIsNullOrEmpty(LinkFieldData(j)) Then
+                                If Not Mdl_Common.NSDIsNullOrEmpty(LinkFieldData(j)) Then
                                     If Not IsNumeric(LinkFieldData(j)) Then
                                         Select Case LinkFieldData(j)
                                             Case "[CrLf]"
                                                 LinkAnyData = LinkAnyData & vbCrLf
                                             Case "[NoNothing CrLf]"
-                                                If Not Mdl_Common.CYRIBEXIsNullOrEmpty(LinkAnyData) Then
+                                                If Not Mdl_Common.NSDIsNullOrEmpty(LinkAnyData) Then
                                                     LinkAnyData = LinkAnyData & vbCrLf
                                                 End If
                                         End Select
@@ -491,7 +491,7 @@ EndProc:
                                     End If
                                 End If
                             Next
-                            If Not Mdl_Common.CYRIBEXIsNullOrEmpty(LinkAnyData) Then Exit For
+                            If Not Mdl_Common.NSDIsNullOrEmpty(LinkAnyData) Then Exit For
                         Next
 
                         ' STYLE_ADD_Unit keeps only the digits, ".", "," and "-" of the current
@@ -554,12 +554,12 @@ EndProc:
                         ClsLocal_Text.SetTextBox.Text = LinkAnyData
 
                         If ClsLocal_Text.SetLinkInfoObject IsNot Nothing Then
-                            If TypeOf (ClsLocal_Text.SetLinkInfoObject) Is CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo Then
-                                Dim LinkInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo = ClsLocal_Text.SetLinkInfoObject
+                            If TypeOf (ClsLocal_Text.SetLinkInfoObject) Is CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo Then
+                                Dim LinkInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo = ClsLocal_Text.SetLinkInfoObject
                                 If LinkInfo.Cls_LinkLabelList IsNot Nothing Then
                                     For j As Integer = 0 To LinkInfo.Cls_LinkLabelList.Count - 1
                                         If LinkInfo.Cls_LinkLabelList(j) IsNot Nothing Then
-                                            Dim Cls_LabelInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_LINK_LABEL_INFO = LinkInfo.Cls_LinkLabelList(j)
+                                            Dim Cls_LabelInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_LINK_LABEL_INFO = LinkInfo.Cls_LinkLabelList(j)
                                             ' Only labels linked to the table just read are
                                             ' updated. If the field read fails, the label gets the
                                             ' text just written to the box.
@@ -619,18 +619,18 @@ EndProc:
                     End Select
                     ' Only items with a link field spec are cleared. Their labels get
                     ' StrCls_NothigString whatever table they link to.
-                    If Not Mdl_Common.CYRIBEXIsNullOrEmpty(BaseIndexInfo.Items(i).Str_LinkFieldNo) Then
+                    If Not Mdl_Common.NSDIsNullOrEmpty(BaseIndexInfo.Items(i).Str_LinkFieldNo) Then
                         ClsLocal_Text.SetTextBox.Text = Nothing
                         If BaseIndexInfo.Items(i).Int_Specially_InputStyle = CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then
                             ClsLocal_Text.SetTextBox.Tag = Nothing
                         End If
                         If ClsLocal_Text.SetLinkInfoObject IsNot Nothing Then
-                            If TypeOf (ClsLocal_Text.SetLinkInfoObject) Is CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo Then
-                                Dim LinkInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo = ClsLocal_Text.SetLinkInfoObject
+                            If TypeOf (ClsLocal_Text.SetLinkInfoObject) Is CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo Then
+                                Dim LinkInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo = ClsLocal_Text.SetLinkInfoObject
                                 If LinkInfo.Cls_LinkLabelList IsNot Nothing Then
                                     For j As Integer = 0 To LinkInfo.Cls_LinkLabelList.Count - 1
                                         If LinkInfo.Cls_LinkLabelList(j) IsNot Nothing Then
-                                            CType(LinkInfo.Cls_LinkLabelList(j), CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_LINK_LABEL_INFO).Label.Text = StrCls_NothigString
+                                            CType(LinkInfo.Cls_LinkLabelList(j), CYRIBEX_PG_CtrlInfo.NSD_PG_LINK_LABEL_INFO).Label.Text = StrCls_NothigString
                                         End If
                                     Next
                                 End If

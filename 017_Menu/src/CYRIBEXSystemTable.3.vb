@@ -488,6 +488,17 @@ Partial Public Class NSDSystemTable
         End Property
 
         ''' <summary>
+        ''' 伝票スタイル番号の自社情報があるか(使用する設定になっているか)
+        ''' </summary>
+        Public Function IsExists(ByVal IntVal_No As NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO) As Boolean
+            IsExists = False
+            Try
+                IsExists = Used(IntVal_No)
+            Catch ex As Exception
+            End Try
+        End Function
+
+        ''' <summary>
         ''' 自社情報の名称取得関数
         ''' </summary>
         ''' <param name="IntVal_No"></param>

@@ -224,6 +224,8 @@ Partial Public Class NSDSystemTable
             ''' The values are bit flags, so Style_All is 7 and includes all three list styles.
             ''' </summary>
             Style_All = 1 + 2 + 4
+            ''' <summary>一覧に表示しない(検索用の項目)。どの一覧の印とも重ならない印</summary>
+            Style_HiddenList = 8
         End Enum
 
         Public Sub New()
@@ -233,7 +235,7 @@ Partial Public Class NSDSystemTable
         ''' <summary>
         ''' Each array index sets one field, and indexes that are not listed are ignored.
         ''' </summary>
-        Public Sub New(ByVal Obj_Data() As Object)
+        Public Sub New(ByVal ParamArray Obj_Data() As Object)
 
             Try
 
@@ -405,7 +407,7 @@ Partial Public Class NSDSystemTable
 
         End Sub
 
-        Public Sub New(ByVal Obj_Data() As Object)
+        Public Sub New(ByVal ParamArray Obj_Data() As Object)
 
             Try
 
@@ -613,7 +615,7 @@ Partial Public Class NSDSystemTable
         ''' Index 0 is the inside value and index 1 the display value. Indexes 2 to 5 set the link
         ''' and numbering fields.
         ''' </summary>
-        Public Sub New(ByVal Obj_Data() As Object)
+        Public Sub New(ByVal ParamArray Obj_Data() As Object)
 
             Try
 

@@ -560,6 +560,8 @@ Partial Public Class NSDSystemTable : Implements System.IDisposable
         NyuukinDenpyouNo = 32
         SiireDenpyou = 39
         SiharaiDenpyou = 41
+        ''' <summary>利用者の台帳の最後(MaxIndex と同じ。仕入・支払の台帳はこれより後)</summary>
+        TBL_ENDofUSER_TABLE = 38
         ''' <summary>
         ''' These header members reuse the values 1 to 9 and the XML text "1" to "9" of
         ''' Tbl_ClientKanri through Tbl_CustomerTypeCInfo. A stored 1 alone does not say whether

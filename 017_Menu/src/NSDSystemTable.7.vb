@@ -78,7 +78,7 @@ Partial Public Class NSDSystemTable
                     ReDim Preserve Items(sCt)
                     Items(sCt) = New NSDOut_ItemName(CType(Obj, Object()))
                     ' A row built with an empty display name takes its OutName instead.
-                    If String.IsNullOrEmpty(Items(sCt).DispName) = True Then Items(sCt).DispName = Items(sCt).OutName()
+                    If String.IsNullOrEmpty(Items(sCt).DispName) = True Then Items(sCt).DispName = Items(sCt).OutName
                     ' iCt starts at the Integer default of 0 and advances in step with sCt, so
                     ' ColNo always equals the array index. For example, 更新日時 at index 15 gets
                     ' ColNo 15.
@@ -248,7 +248,7 @@ Partial Public Class NSDSystemTable
                     End Select
                     ReDim Preserve Items(sCt)
                     Items(sCt) = New NSDOut_ItemName(CType(Obj, Object()))
-                    If String.IsNullOrEmpty(Items(sCt).DispName) = True Then Items(sCt).DispName = Items(sCt).OutName()
+                    If String.IsNullOrEmpty(Items(sCt).DispName) = True Then Items(sCt).DispName = Items(sCt).OutName
                     Items(sCt).ColNo = iCt
                     If (NSDOut_ItemName_ValueInfo Is Nothing) = False Then Items(sCt).ValueInfo = NSDOut_ItemName_ValueInfo
                     iCt = iCt + 1
