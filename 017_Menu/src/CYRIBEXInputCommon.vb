@@ -175,12 +175,12 @@ Public Class CYRIBEXInputCommon
                     Dim StrInputData As String = ClsRef_TextBox.SetTextBox.Text
 
                     Select Case LinkInfo.IntCls_SettingStyle
-                        Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
-                        Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL
+                        Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
+                        Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL
                             If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                                 BlnLocal_NothingFlag = True
                             End If
-                        Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
+                        Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
                             If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                                 BlnLocal_NothingFlag = True
                             End If
@@ -217,7 +217,7 @@ Public Class CYRIBEXInputCommon
                     '
                     'はいの場合の処理
                     '
-                    If LinkInfo.IntCls_SettingStyle = CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR Then
+                    If LinkInfo.IntCls_SettingStyle = CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR Then
                         If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                             SetData_AnyCtrlClear(ClsRef_TextBox.StyleNo, ClsRef_TextBox.IndexNo)
                             GoTo EndProc
@@ -356,9 +356,9 @@ Public Class CYRIBEXInputCommon
                         If BlnLocal_AutoSearchResult Then
                             Select Case LinkInfo.IntCls_SettingStyle
                                 ' Styles not listed here do nothing on a single hit.
-                                Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL, CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
+                                Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL, CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
                                     Call SetData_AnyCtrl(SearchKeyInfo(0).Int64_RecodeNo, LinkInfo.IntCls_LinkTableNo, ClsRef_TextBox.StyleNo, ClsRef_TextBox.IndexNo, IntVal_MainTableNo)
-                                Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
+                                Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
                                     Dim LocalCls_SettingInfo As CYRIBEXDataFile.CYRIBEX_READ_AND_SETTING_CONTROL_INFO = LinkInfo.Cls_SettingObject
                                     LocalCls_SettingInfo.Int64_ReadRecodeNo = SearchKeyInfo(0).Int64_RecodeNo
                                     Mdl_Common.ClsPub_DataFile.Read_DataFileAndSetCtrl(LocalCls_SettingInfo)
