@@ -466,7 +466,7 @@ Partial Public Class NSDSystemTable
         ''' <param name="IntVal_No"></param>
         ''' <remarks></remarks>
         <System.Xml.Serialization.XmlIgnore()>
-        Default Public Property Used(IntVal_No As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO) As Boolean
+        Default Public Property ExclusiveDenpyouStyle(IntVal_No As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO) As Boolean
             Get
                 Dim StrLc_Used As String = Nothing
                 Select Case IntVal_No
@@ -486,17 +486,6 @@ Partial Public Class NSDSystemTable
                 End Select
             End Set
         End Property
-
-        ''' <summary>
-        ''' 伝票スタイル番号の自社情報があるか(使用する設定になっているか)
-        ''' </summary>
-        Public Function IsExists(ByVal IntVal_No As NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO) As Boolean
-            IsExists = False
-            Try
-                IsExists = Used(IntVal_No)
-            Catch ex As Exception
-            End Try
-        End Function
 
         ''' <summary>
         ''' 自社情報の名称取得関数

@@ -151,7 +151,7 @@ Module Mdl_CYRIBEXSystemCommon
                     End Select
 
                     ' Assigned on every pass, so a style enabled earlier is explicitly cleared.
-                    .Setting(Val_DenpyouStyle) = BlnWk_Setting
+                    .ExclusiveDenpyouStyle(Val_DenpyouStyle) = BlnWk_Setting
 
                 End With
 

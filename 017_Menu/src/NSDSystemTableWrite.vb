@@ -91,7 +91,7 @@ Partial Public Class NSDSystemTableWrite
         End Try
     End Sub
 
-    Default Public Property TableInputInfo(ByVal IntVal_TableNo As Integer, ByVal IntVal_StyleNo As Integer) As NSDTableItemInputInfo
+    Default Public Property TableInfo(ByVal IntVal_TableNo As Integer, ByVal IntVal_StyleNo As Integer) As NSDTableItemInputInfo
         Get
             ' Returns Nothing when nothing is loaded, when the table number is past the end,
             ' or when it is -1. The style number is used as given.
