@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Furniture input panel. Each field is addressed by its SyneLinIndex number.
 ''' </summary>
-Public Class MELRERA_Kagu
+Public Class NSDC_Kagu
 
     ' 入力項目番号
     Public Enum SyneLinIndex
@@ -27,6 +27,21 @@ Public Class MELRERA_Kagu
         ''' never scanned.
         ''' </summary>
         MaxIndex = Index_DataInputLastDay
+        ' フォームで使われる項目名
+        Txt_No = Index_No
+        Txt_Name = Index_Name
+        Txt_EigyousyoCode = Index_EigyousyoCode
+        Txt_EigyousyoName = Index_EigyousyoName
+        Txt_TorihikiKbn = Index_TorihikiKbn
+        Txt_OrderName = Index_OrderName
+        Txt_TCode = Index_TCode
+        Txt_TName = Index_TName
+        Txt_MeisaiBikou = Index_MeisaiBikou
+        Txt_Memo = Index_Memo
+        Txt_UseKind = Index_UseKind
+        Txt_LinkDataParentID = Index_LinkDataParentID
+        Txt_DataInputLastDay = Index_DataInputLastDay
+        PB__Size2 = Index_EigyousyoCode
     End Enum
     ' 取得コントロール
     Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
@@ -71,6 +86,12 @@ Public Class MELRERA_Kagu
         Button_Unknown = 0
         Button_Help
         Button_Write
+        ' フォームで使われる項目名
+        PB__EIGYOUSYOLIST = Button_Help
+    End Enum
+    ' CYRIBEXButtonKind の別名 (フォームからの呼び出し用)
+    Public Enum NSDButtonKind
+        KensakuList = CYRIBEXButtonKind.Button_Help
     End Enum
     Public Property Ctrl_Button(ByVal IntVal_ButtonKind As CYRIBEXButtonKind, ByVal IntVal_Index As SyneLinIndex) As System.Windows.Forms.Button
         Set(ByVal value As System.Windows.Forms.Button)
@@ -82,16 +103,19 @@ Public Class MELRERA_Kagu
         End Get
     End Property
     ' 方向指定
-    Public Enum CYRIBEXDirectionIndex
+    Public Enum NSDDirectionIndex
         First_Last = 0
         Last_First
+        ' フォームで使われる項目名
+        First = First_Last
+        Last = Last_First
     End Enum
 
     ''' <summary>
     ''' Returns the first field, in the given direction, whose text box is enabled; Last_First
     ''' visits 12, 11, … 0.
     ''' </summary>
-    Function GetUsedTextIndex(ByVal IntVal_Direction As CYRIBEXDirectionIndex) As SyneLinIndex
+    Function GetUsedTextIndex(ByVal IntVal_Direction As NSDDirectionIndex) As SyneLinIndex
         ' Index_No is the result when no box is enabled or the scan throws, since the exception is
         ' caught and dropped.
         Dim a_temIndex As SyneLinIndex = SyneLinIndex.Index_No
@@ -101,9 +125,9 @@ Public Class MELRERA_Kagu
             Dim a_temIndex_MAX As Integer = SyneLinIndex.MaxIndex
             Dim a_temStep As Integer = 1
             Select Case IntVal_Direction
-                Case CYRIBEXDirectionIndex.First_Last
+                Case NSDDirectionIndex.First_Last
 
-                Case CYRIBEXDirectionIndex.Last_First
+                Case NSDDirectionIndex.Last_First
                     a_temIndex_No = SyneLinIndex.MaxIndex
                     a_temIndex_MAX = 0
                     a_temStep = -1

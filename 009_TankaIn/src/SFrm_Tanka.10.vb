@@ -142,7 +142,7 @@ Partial Public Class SFrm_Tanka
                             IntStyleNo = 0
                         End If
 
-                        Cls_InpuCommon.OneCtrlInfo = CType(CType(.Caller, CYRIBEXTextBox).ParentInfo, CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo)
+                        Cls_InpuCommon.OneCtrlInfo = CType(CType(.Caller, CYRIBEXTextBox).ParentInfo, CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo)
 
                     End With
 
@@ -172,7 +172,7 @@ Partial Public Class SFrm_Tanka
         Try
 
             Dim Cls_NowTbl As TableNo
-            Dim Cls_Fi As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+            Dim Cls_Fi As CYRIBEXDataFile.NSD_DataFileInfo
             Dim Int64_GetID As Long
             Dim WK_Byte As Object
 

@@ -28,7 +28,7 @@ Partial Public Class SFrm_Tanka
             Dim I As Integer
             Dim J As Integer
             Dim IntLoop_Loop As Integer
-            Dim ClsLast_EndInfo As CYRIBEX_ControlFKeyInfo.CYRIBEX_ControlFKeyInfo_EnabledInfo
+            Dim ClsLast_EndInfo As CYRIBEX_ControlFKeyInfo.NSD_ControlFKeyInfo_EnabledInfo
 
 
             '前回の検索番号を記憶
@@ -84,7 +84,7 @@ Partial Public Class SFrm_Tanka
                 ReDim Cls_SearchFieldInfo(.SearchInfo.Length - 1)
                 For I = 0 To .SearchInfo.Length - 1
 
-                    Cls_SearchFieldInfo(I) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELDS_INFO
+                    Cls_SearchFieldInfo(I) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
 
                     ' J ends as the largest FieldNames upper bound over all search entries. For
                     ' example, field counts 1, 3 and 2 give J = 2 and three search text boxes.
@@ -93,7 +93,7 @@ Partial Public Class SFrm_Tanka
                     ReDim Preserve Cls_SearchFieldInfo(I).Item(.SearchInfo(I).FieldNames.Length - 1)
 
                     For IntLoop_Loop = 0 To .SearchInfo(I).FieldNames.Length - 1
-                        Cls_SearchFieldInfo(I).Item(IntLoop_Loop) = New CYRIBEXDataFile.CYRIBEX_SEARCH_KEY_FIELD_INFO
+                        Cls_SearchFieldInfo(I).Item(IntLoop_Loop) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
                         With Cls_SearchFieldInfo(I).Item(IntLoop_Loop)
 
                             .FieldName = Cls_FileInfo.SearchInfo(I).FieldNames(IntLoop_Loop).Clone
@@ -154,7 +154,7 @@ Partial Public Class SFrm_Tanka
                         .InputTextChangeWidth = False
                         .InputTextSize = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize
 
-                        ClsLast_EndInfo = New CYRIBEX_ControlFKeyInfo.CYRIBEX_ControlFKeyInfo_EnabledInfo
+                        ClsLast_EndInfo = New CYRIBEX_ControlFKeyInfo.NSD_ControlFKeyInfo_EnabledInfo
 
 
                         With ClsLast_EndInfo

@@ -4,7 +4,7 @@ Imports System.Windows.Forms.Cursors
 ''' One line-item row. When BorderLine is True it draws a solid border in BorderColor on every
 ''' paint, and FocusChangeBorderLine lets focus changes turn that border on and off.
 ''' </summary>
-Public Class FENVOVO_Meisai_Sport
+Public Class NSDD_Meisai_Sport
 	Inherits System.Windows.Forms.UserControl
 
 #Region " Windows フォーム デザイナで生成されたコード "
@@ -62,6 +62,8 @@ Public Class FENVOVO_Meisai_Sport
 		''' so Enum.ToString on 27 may return either name.
 		''' </summary>
 		MaxIndex = 27                         '  27
+		' フォームで使われる項目名
+		Ctrl_SyouhinCode = Txt_Goods_LinkNo
 	End Enum
 
 	Public Enum CYRIBEXMeisaiStyle As Integer

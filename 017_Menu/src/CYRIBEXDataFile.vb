@@ -4,7 +4,7 @@ Imports System.Text
 Imports System.Windows.Forms
 Imports System.Runtime.InteropServices
 
-Partial Public Class CYRIBEXDataFile
+Partial Public Class NSDDataFile
     Implements IDisposable
 
     Public Event Event_SearchGetOneData As SearchGetOneDataEventHandler
@@ -77,7 +77,7 @@ Partial Public Class CYRIBEXDataFile
     Public Sub New()
         Dim ClsLoc_OneDataFieldInfo As System.Reflection.FieldInfo = Nothing
         Dim IntLoc_OneDataFieldSize As Integer = 0
-        Dim ClsLoc_EnumDataType As CYRIBEXData.CYRIBEX_DATA_STYLE = Nothing
+        Dim ClsLoc_EnumDataType As CYRIBEXData.NSD_DATA_STYLE = Nothing
         Dim ClsLoc_StrcInfo As CYRIBEXStrcInfo
 
         Try
@@ -124,7 +124,7 @@ Partial Public Class CYRIBEXDataFile
                     ' is read or written.
                     IntPrv_DataBlockInfo_Size +=
                         ClsLoc_StrcInfo.GetOneFieldSize(ClsLoc_OneDataFieldInfo,
-                                                        CYRIBEXStrcInfo.CYRIBEX_Field_Size_Style.FieldSize,
+                                                        CYRIBEXStrcInfo.NSD_Field_Size_Style.FieldSize,
                                                         ClsLoc_EnumDataType,
                                                         Nothing)
                 Next
@@ -135,7 +135,7 @@ Partial Public Class CYRIBEXDataFile
                 For Each ClsLoc_OneDataFieldInfo In .GetType.GetFields
                     IntPrv_SearchDataBlockInfo_Size +=
                         ClsLoc_StrcInfo.GetOneFieldSize(ClsLoc_OneDataFieldInfo,
-                                                        CYRIBEXStrcInfo.CYRIBEX_Field_Size_Style.FieldSize,
+                                                        CYRIBEXStrcInfo.NSD_Field_Size_Style.FieldSize,
                                                         ClsLoc_EnumDataType,
                                                         Nothing)
                 Next

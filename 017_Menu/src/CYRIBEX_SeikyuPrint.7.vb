@@ -5,7 +5,7 @@ Imports System.Drawing.Font
 Imports System.Drawing.Drawing2D
 Imports Menu.CYRIBEXClass
 
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 
 
@@ -14,12 +14,12 @@ Partial Public Class CYRIBEX_SeikyuPrint
     '////////////////////////////////////////////////////////////////////
 
 
-    Partial Public Class CYRIBEXSeikyu_TypeE
+    Partial Public Class NSDSeikyu_TypeE
         Implements IDisposable
 
         '//明細欄のインデックス列挙体
         '//必要に応じ拡張(Max値のみ)
-        Public Enum CYRIBEX_Meisai_Index
+        Public Enum NSD_Meisai_Index
             ''' <summary>
             ''' Values run from 0 in declaration order. Set_Meisai_Sample casts the row number of
             ''' Meisai_EntryItems to this type, so the rows must follow this order, and inserting a
@@ -67,7 +67,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
         '備考      :
         '
         '******************************************************************
-        Private Sub Init_PageTotal(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Private Sub Init_PageTotal(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
             ' Sizes are fixed at one page-total row and two columns (title and data). The loops
             ' below take their bounds from these arrays, so widening them here is what adds cells.
             Try
@@ -87,10 +87,10 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                     '//明細行要素ごとのスタイル(列数は項目スタイル数
                     '//要素数はオリジナルトータルレイアウト項目群 ENUM数(0を含めて)
-                    For Index_PageTotal As CYRIBEX_PageTotal_Index = CYRIBEX_PageTotal_Index.Index_PageTotal To UBound(.PageTotal_EntryItems, 1)
+                    For Index_PageTotal As NSD_PageTotal_Index = NSD_PageTotal_Index.Index_PageTotal To UBound(.PageTotal_EntryItems, 1)
                         '//縦(行スタイル(列数は項目スタイル数)
                         '//要素数はオリジナルトータルレイアウト項目群 ENUM数(0を含めて)
-                        For Index_Item As CYRIBEX_Item_Index2Style = CYRIBEX_Item_Index2Style.Style_Title To UBound(.PageTotal_EntryItems, 2)
+                        For Index_Item As NSD_Item_Index2Style = NSD_Item_Index2Style.Style_Title To UBound(.PageTotal_EntryItems, 2)
 
                             ' Every cell gets a new item, so anything set on it before is
                             ' replaced.
@@ -104,14 +104,14 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 '//見出し行と項目行の印字スタイル設定
 
                                 Select Case Index_Item
-                                    Case CYRIBEX_Item_Index2Style.Style_Title   '//項目行のスタイル
+                                    Case NSD_Item_Index2Style.Style_Title   '//項目行のスタイル
                                         .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_TitleName
-                                    Case CYRIBEX_Item_Index2Style.Style_Data    '//見出し行のスタイル
+                                    Case NSD_Item_Index2Style.Style_Data    '//見出し行のスタイル
                                         .Int_ItemStyle = CYRIBEX_PrintOutItem_Style.Style_Data
                                 End Select
 
                                 '//Ｙ軸タイトル行にあわせた印字フラグセット
-                                ClsRef_Info.Int_PageTotalItemsStyle(Index_PageTotal) = CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                                ClsRef_Info.Int_PageTotalItemsStyle(Index_PageTotal) = CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
 
                                 '//ここから各項目の初期値セット
 
@@ -124,7 +124,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                     .Str_ItemName = "頁計"
 
                                     Select Case Index_Item
-                                        Case CYRIBEX_Item_Index2Style.Style_Title   '//項目行のスタイル
+                                        Case NSD_Item_Index2Style.Style_Title   '//項目行のスタイル
                                             .Str_FixData = "頁計(御買上額)"
 
                                             ' Title and data share Y 61.75, which lies inside the
@@ -134,26 +134,26 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                             .Sng_Print_Y = 61.75!
 
 
-                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
 
-                                        Case CYRIBEX_Item_Index2Style.Style_Data    '//見出し行のスタイル
+                                        Case NSD_Item_Index2Style.Style_Data    '//見出し行のスタイル
                                             .Sng_Print_X = 66.75!
                                             .Sng_Print_Y = 61.75!
 
-                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
 
                                             ' Thousands separators and no decimals, so 1234567
                                             ' prints as 1,234,567.
                                             .Str_ChangeFormat = "{0:#,##0}"
 
-                                            .Int_HorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                                            .Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
 
                                             ' With Style_Width the value is laid out over a width
                                             ' count of 11 and right-aligned, so figures line up on
                                             ' their last digit.
                                             .Sng_Print_Width_Count = 11
 
-                                            .Int_Print_Width_Align = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right  '//右寄せ
+                                            .Int_Print_Width_Align = CYRIBEXClass.NSD_HorizontalAlignment.Right  '//右寄せ
 
                                     End Select
 
@@ -167,10 +167,10 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                     ' font. With one row that block sets both cells, so this
                                     ' matters only once more rows are added.
                                     Select Case Index_Item
-                                        Case CYRIBEX_Item_Index2Style.Style_Title   '//項目行のスタイル
-                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
-                                        Case CYRIBEX_Item_Index2Style.Style_Data    '//見出し行のスタイル
-                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                                        Case NSD_Item_Index2Style.Style_Title   '//項目行のスタイル
+                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
+                                        Case NSD_Item_Index2Style.Style_Data    '//見出し行のスタイル
+                                            .Cls_Font = CType(Cls_SPrint.StdFont.MS_MINTYOU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                                     End Select
                                 End If
 
@@ -199,7 +199,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
     '
     '
     '************************************************************************************************
-    Public Partial Class CYRIBEXSeikyu_Sports
+    Public Partial Class NSDSeikyu_Sports
         Implements IDisposable
 
         Private Const StrCstCls_MyName As String = "Sport"
@@ -281,12 +281,12 @@ Partial Public Class CYRIBEX_SeikyuPrint
         ''' ByRef, so a layout created here when the caller passes Nothing goes back to the caller.
         ''' Init_Meisai must run before Set_Meisai_Sample, which reads Meisai_EntryItems.
         ''' </summary>
-        Public Sub Init_SeikyuLayOut(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Public Sub Init_SeikyuLayOut(ByRef ClsRef_Info As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
             '//請求書レイアウト構造定義
             Try
 
                 If ClsRef_Info Is Nothing = True Then
-                    ClsRef_Info = New CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo()
+                    ClsRef_Info = New CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo()
                 End If
 
                 '●上下左右の印字余白位置指定
@@ -332,7 +332,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
         '返り値        :なし
         '************************************************************************************************
-        Public Sub Set_Meisai_Sample(ByRef ClsRef_LayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo _
+        Public Sub Set_Meisai_Sample(ByRef ClsRef_LayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo _
                    , ByVal IntVal_MaxMeisaiCount As Integer)
 
             Try
@@ -381,20 +381,20 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             '//必要な品名等の要素にアサイン
                             If cntModelData <= 1 Then
 
-                                ClsRef_ItemInfo.Int_PrintDataKbn(cntModelData) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                ClsRef_ItemInfo.Int_PrintDataKbn(cntModelData) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
 
                             Else
-                                ClsRef_ItemInfo.Int_PrintDataKbn(cntModelData) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                ClsRef_ItemInfo.Int_PrintDataKbn(cntModelData) = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
 
                             End If
 
                             ' Items styled TitleNameAndData get no date.
                             Select Case ClsRef_ItemInfo.Int_ItemStyle
-                                Case CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData
+                                Case CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleNameAndData
                                     'データがない
                                 Case Else
                                     '//明細欄の1〜N行目
-                                    Select Case CType(cntIndex_Item, CYRIBEX_Meisai_Index)
+                                    Select Case CType(cntIndex_Item, NSD_Meisai_Index)
                                         ' Case 0 matches Index_Day1, so every sample line of that
                                         ' row gets today's date, whether it is a payment or a
                                         ' sales line.
@@ -409,7 +409,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                             '//下級優先で行種類別の格納データ判定
                             Select Case ClsRef_ItemInfo.Int_PrintDataKbn(cntModelData)
-                                Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Nyuukin
+                                Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Nyuukin
 
 
                                     '//入金行の格納データ
@@ -419,29 +419,29 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                         ' it reads as the payment subtotal.
                                         Case 0
 
-                                            Select Case CType(cntIndex_Item, CYRIBEX_Meisai_Index)
-                                                Case CYRIBEX_Meisai_Index.Index_NDenpyouNo
+                                            Select Case CType(cntIndex_Item, NSD_Meisai_Index)
+                                                Case NSD_Meisai_Index.Index_NDenpyouNo
                                                     ' Sample values are the item's own
                                                     ' Str_SampleCheckData1, so each column shows the
                                                     ' check text preset on it.
                                                     ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                                     = ClsRef_ItemInfo.Str_SampleCheckData1
 
-                                                Case CYRIBEX_Meisai_Index.Index_NyuukinKbn
+                                                Case NSD_Meisai_Index.Index_NyuukinKbn
                                                     ClsRef_ItemInfo.Str_PrintData(cntModelData) = "銀行振込"
-                                                Case CYRIBEX_Meisai_Index.Index_NyuukinKin
+                                                Case NSD_Meisai_Index.Index_NyuukinKin
                                                     ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                                        = ClsRef_ItemInfo.Str_SampleCheckData1
 
-                                                Case CYRIBEX_Meisai_Index.Index_NyuukinBikou
+                                                Case NSD_Meisai_Index.Index_NyuukinBikou
                                                     ClsRef_ItemInfo.Str_PrintData(cntModelData) = "* - 入金伝票明細の備考 - *"
 
 
                                             End Select
 
                                         Case 1  '/入金計のラインにフォーカス
-                                            Select Case CType(cntIndex_Item, CYRIBEX_Meisai_Index)
-                                                Case CYRIBEX_Meisai_Index.Index_NyuukinTotal
+                                            Select Case CType(cntIndex_Item, NSD_Meisai_Index)
+                                                Case NSD_Meisai_Index.Index_NyuukinTotal
                                                     ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                                     = ClsRef_ItemInfo.Str_SampleCheckData1
 
@@ -451,28 +451,28 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                     End Select
 
 
-                                Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.CYRIBEX_PrintDataDenpyouKbn.Kbn_Uriage
+                                Case CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo.NSD_PrintDataDenpyouKbn.Kbn_Uriage
 
                                     '//売上行の格納データ
-                                    Select Case CType(cntIndex_Item, CYRIBEX_Meisai_Index)
+                                    Select Case CType(cntIndex_Item, NSD_Meisai_Index)
                                         ' Sales lines are filled the same way on every line from 2
                                         ' onward.
-                                        Case CYRIBEX_Meisai_Index.Index_DenpyouNo
+                                        Case NSD_Meisai_Index.Index_DenpyouNo
                                             ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                             = ClsRef_ItemInfo.Str_SampleCheckData1
 
-                                        Case CYRIBEX_Meisai_Index.Index_NoTaxMoney
+                                        Case NSD_Meisai_Index.Index_NoTaxMoney
                                             ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                                = ClsRef_ItemInfo.Str_SampleCheckData1
-                                        Case CYRIBEX_Meisai_Index.Index_TaxMoney
+                                        Case NSD_Meisai_Index.Index_TaxMoney
                                             ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                                = ClsRef_ItemInfo.Str_SampleCheckData1
 
-                                        Case CYRIBEX_Meisai_Index.Index_TotalMoney
+                                        Case NSD_Meisai_Index.Index_TotalMoney
                                             ClsRef_ItemInfo.Str_PrintData(cntModelData) _
                                             = ClsRef_ItemInfo.Str_SampleCheckData1
 
-                                        Case CYRIBEX_Meisai_Index.Index_Bikou
+                                        Case NSD_Meisai_Index.Index_Bikou
                                             ClsRef_ItemInfo.Str_PrintData(cntModelData) = ""
 
                                     End Select
@@ -535,7 +535,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                     ' Dim with an initializer runs again on every pass, so a case that leaves a
                     ' value unset gets these defaults (box, thickness 1.0, solid, black, FlagLine
                     ' 0), never the previous entry's values.
-                    Dim Kind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim Kind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim FlagLine As Integer = 0
                     Dim Start_X As Single = 0.0!
                     Dim Start_Y As Single = 0.0!
@@ -554,7 +554,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             ' Shaded header fill covering the top 1.5 of the title block that case
                             ' 1 draws (Y 16.5 to 21.0). The rule of case 2 sits on its lower edge
                             ' at 18.0.
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             LineColor = Cls_SPrint.ChangeColor(&HCCCCCC)
 
                             Start_X = 9.0!
@@ -573,7 +573,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             LineThick = 5.0!
 
                         Case 2  '//項目枠横罫線(線だけでいいので・・・・)
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             '//ヨコ罫線
                             Start_X = 9.0!
                             End_X = 60.5!
@@ -600,7 +600,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                         Case 5 '//項目枠
 
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             LineColor = Cls_SPrint.ChangeColor(&HCCCCCC)
 
                             ' Cases 5 to 7 repeat the fill, box and rule of cases 0 to 2 for the
@@ -620,7 +620,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             LineThick = 5.0!
 
                         Case 7 '//項目枠横罫線(線だけでいいので・・・・)
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
 
                             Start_X = 62.0!
                             End_X = 78.0!
@@ -630,7 +630,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                             '↓ここから請求書データ
                         Case 8 '//明細部ヘッダー欄 (振込指定&備考)
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull
                             LineColor = Cls_SPrint.ChangeColor(&HCCCCCC)
 
                             Start_X = 9.0!
@@ -640,7 +640,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
 
                         Case 9 '//枠
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line
                             Start_X = 9.0!
                             End_X = 78.0!
                             Start_Y = 23.5!
@@ -803,7 +803,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                     '//用紙の設定1ー1-6
                     Dim obj_TempArray() As Object = Nothing
-                    Dim Kind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                    Dim Kind As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                     Dim FlagLine As Integer = 0
                     Dim Start_X As Single = 0.0!
                     Dim Start_Y As Single = 0.0!
@@ -821,7 +821,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                         Case 0
 
-                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box
+                            Kind = CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box
                             ' Box over Y 23.5 to 25.5. This is the first detail row, between the
                             ' header rule of Init_Keisen case 9 and the box of its case 15.
                             Start_X = 9.0!

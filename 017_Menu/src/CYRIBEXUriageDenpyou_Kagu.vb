@@ -1,376 +1,7 @@
-Partial Public Class CYRIBEXUriageDenpyou
-    Implements System.ICloneable
-
-#Region "宣言領域"
-    Partial Public Class CYRIBEXUriage_Hyakaten02
+Partial Public Class NSDUriageDenpyou
+    Partial Public Class NSDUriage_Kagu
         Implements System.IDisposable
-
-        '*****************************************************************
-        '*  売上情報定数
-        '*
-        '*  履歴
-        '*  2011.01.17:作成
-        '*****************************************************************
-        '######### 売上データ　###########
-        '########  百貨店カウンター伝票
-        Public Enum CYRIBEX_DenpyouStyleNo
-            'カウンター伝票
-            D_Hyakaten_Type2
-        End Enum
-
-        '########売上データ
-        '*****************************************************************
-        '*  売上データ　印刷要項選択
-        '*
-        '*  履歴
-        '*  2011.01.17:作成
-        '*****************************************************************
-        Public Enum CYRIBEX_UriageDenpyou_Data_PrintState_Index
-            'ヘッダー情報
-            HeaderInfo = 0
-            Header_TokuisakiNo
-            Header_IDCode
-            Header_HyakatenCode
-            Header_MiseCode
-            Header_HyakatenName
-            Header_ShiireKeitai
-            Header_HinbetuBangou
-            Header_Field_A
-            Header_Nefuda
-            Header_TaxKind
-            Header_DenpyouNo
-            Header_NefudaHouhou
-            Header_TorihikisakiCode
-            Header_BR
-            Header_TorihikisakiName
-            Header_NouhinArea
-            Header_MisedashiArea
-            Header_UribaArea
-            Header_Tantousya
-            Header_NaisenTel
-            Header_OderDay
-            Header_NouhinyoteiDay
-            '明細情報
-            MeisaiInfo
-            Meisai_GoodsNo
-            Meisai_GoodsCode
-            Meisai_HinName
-            Meisai_OderSuu
-            Meisai_Unit
-            Meisai_TeiseiSuu
-            Meisai_Syougou
-            Meisai_GentaTanka
-            Meisai_TeiseiGenkaKin
-            Meisai_GenkaKin
-            Meisai_BaikaTanka
-            Meisai_TeiseiBaikaKin
-            Meisai_BaikaKin
-            Meisai_MeisaiBikou
-            'フッター情報
-            FooterInfo
-            Footer_Field_B
-            Footer_Field_C
-            Footer_TotalOderSuu
-            Footer_TeiseiTotalOderSuu
-            Footer_TotalGenkaKin
-            Footer_TotalTaxKin
-            Footer_TeiseiTotalGenkaKin
-            Footer_TotalBaikaKin
-            Footer_TotalNoTaxKin
-            Footer_TotalTeiseiBaikaKin
-            Footer_Field_D
-            'その他情報
-            OtherInfo
-            Other_JisyaDenpyouNo
-            Other_SeikyuDay
-
-            ''' <summary>
-            ''' StartIndex has the value 0, the same as HeaderInfo. VB allows duplicate enum values,
-            ''' so turning 0 back into a name may give either one.
-            ''' </summary>
-            StartIndex = 0
-            ''' <summary>
-            ''' MaxIndex must equal the last real entry. As listed, HeaderInfo is 0, MeisaiInfo 23,
-            ''' FooterInfo 38, OtherInfo 50 and Other_SeikyuDay 52. A member added anywhere shifts
-            ''' every later value, but MaxIndex is set by hand and does not follow.
-            ''' </summary>
-            MaxIndex = 52
-        End Enum
-
-        'ファイルデータ
-        Private Class CYRIBEX_DATA_VALUE_INFO
-
-            Friend Bln_Exit As Boolean                                              '終了フラグ
-            Friend Bln_NotDataSet As Boolean                                        'データ無しフラグ
-            ''' <summary>
-            ''' Int_ItemIndex starts at HeaderInfo (0), the first entry of the print-state list.
-            ''' </summary>
-            Friend Int_ItemIndex As CYRIBEX_UriageDenpyou_Data_PrintState_Index = 0     '明細データ
-            Friend Cls_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten02_Info    'ヘッダー情報
-            Friend Cls_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten02_Info  '明細情報
-            Friend Cls_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo                  'レイアウト情報
-            Friend Bln_SampleDataSet As Boolean = False                             'サンプルデータ設定済みフラグ
-            Friend Bln_Preview As Boolean = False                                   'プレビュー中フラグ
-            Friend Int_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.CYRIBEX_D_CSV_FILE_CUSTOMERNAME_STYLE
-            Friend Cls_PrintInfo As CYRIBEXOneItemPrintInfo = Nothing                   '印字データ
-            Friend Int_MyIndex As CYRIBEX_DenpyoDataInfo.CYRIBEX_EXCLUSIVE_DENPYOU_STYLE_NO 'カウンターインデックス
-            Friend Cls_CalcInfo As CYRIBEXSystemTable.CYRIBEXCalcPrintInfo                  '計算情報
-            Friend Str_TeiseiSuu() As String = Nothing                              '訂正数量
-            Friend Bln_Total_OderSuu_StrikethroughLine As Boolean                   '合計部数に取消し線を表示する
-            Friend Bln_Total_GenkaKin_StrikethroughLine As Boolean                  '合計原価金額に取消し線を表示する
-            Friend Bln_Total_BaikaKin_StrikethroughLine As Boolean                  '合計売価金額に取消し線を表示する
-            Friend Bln_Total_TaxKin_StrikethroughLine As Boolean                    '合計消費税金額に取消し線を表示する
-            Friend Bln_Total_NoTaxKin_StrikethroughLine As Boolean                  '合計消費税無し金額に取消し線を表示する
-            Friend OneDate As CYRIBEXDate = Nothing                                     '作業用NSD年月日
-        End Class
-
-    End Class
-#End Region
-
-    Partial Public Class CYRIBEXUriage_Hyakaten02
-
-        '*****************************************************************
-        '*  売上データ　レイアウト設定
-        '*
-        '*  引数:
-        '*       ClsRef_PPI: レイアウト情報
-        '*       IntVal_DenpyouStyle: 伝票区分
-        '*  戻値:
-        '*  機能:
-        '*  備考:
-        '*  履歴:
-        '                                          2009.05.06:作成
-        '*****************************************************************
-        Public Sub Init_Item(ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, _
-                             ByVal IntVal_DenpyouStyle As Integer)
-            ' Any exception is swallowed. The caller then gets back a layout filled only as far as
-            ' the entry that failed.
-            Try
-                'レイアウト情報作成
-                If ClsRef_PPI Is Nothing = True Then
-                    ' ClsRef_PPI is ByRef, so a layout created here is returned to the caller.
-                    ClsRef_PPI = New CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo
-                End If
-                'レイアウト番号セット
-                ClsRef_PPI.Int_LayoutNo = IntCls_StyleNo
-                Cls_Item.IntCls_DenpyouStyleNo = IntVal_DenpyouStyle
-
-                ' EntryItems gets MaxIndex + 1 slots, 53 here (0 through 52). Every slot is
-                ' Nothing until Set_Item fills it.
-                ReDim ClsRef_PPI.EntryItems(CYRIBEX_UriageDenpyou_Data_PrintState_Index.MaxIndex)
-
-                For I As Integer = 0 To ClsRef_PPI.EntryItems.Length - 1
-                    ' The loop stops at the first index Set_Item rejects. Every slot after that
-                    ' one stays Nothing.
-                    If Set_Item(I, ClsRef_PPI.EntryItems(I)) = False Then
-                        Exit For
-                    End If
-                Next
-
-            Catch ex As Exception
-
-            End Try
-        End Sub
-
-        '*****************************************************************
-        '*  インデックス初期化
-        '*  引数:IntVal_StyleNo:CYRIBEX_DenpyouStyleNo
-        '*  機能
-        '*
-        '*  履歴
-        '  2011.01.17  作成
-        '*****************************************************************
-        Private IntCls_StyleNo As Integer
-        ''' <summary>
-        ''' IntCls_StyleNo is stored on every call. The style folder is appended to the printer
-        ''' information folder only on the first call, guarded by BlnCls_InitDenpyouStyleNo, so
-        ''' later calls do not nest a second style folder. Example: base folder B with style 3
-        ''' becomes B, a separator, StrPub_DenpyouStyleFolderName and then "3".
-        ''' </summary>
-        Public Function Init_DenpyouStyleNo(ByVal IntVal_StyleNo As Integer) As Boolean
-            Dim BlnRtn As Boolean = True
-            Try
-
-                IntCls_StyleNo = IntVal_StyleNo '登録データインデックス
-                ' After the first call, only IntCls_StyleNo changes. The folder path and the
-                ' folder on disk are left as they are.
-                If Cls_Item.BlnCls_InitDenpyouStyleNo = True Then Exit Try
-                Cls_Item.Cls_PrinterInfo.InformationFolder = Cls_Item.Cls_PrinterInfo.InformationFolder & System.IO.Path.DirectorySeparatorChar & _
-                                                             Mdl_Common.StrPub_DenpyouStyleFolderName & IntVal_StyleNo.ToString
-                Using ClsFile As New CYRIBEXFile
-                    ClsFile.CreateFolder(Cls_Item.Cls_PrinterInfo.InformationFolder)
-                End Using
-                ' The flag is set only after CreateFolder returns without throwing.
-                Cls_Item.BlnCls_InitDenpyouStyleNo = True
-            Catch ex As Exception
-
-            End Try
-            ' BlnRtn is never changed, so the result is True on every path, including one where an
-            ' exception was caught.
-            Return BlnRtn
-        End Function
-
-        '*****************************************************************
-        '*  グループ№取得
-        '*  引数:
-        '*  機能
-        '*
-        '*  履歴
-        '*  2012.09.06  作成
-        '*****************************************************************
-        Public Function GetGroupNo(ByVal StrVal_CustomerLinkNo As String) As Boolean
-            ' The result stays False if Cls_Item.GetGroupNo throws.
-            Dim BlnRtn As Boolean = False
-            Try
-
-                ' This lookup is tied to Style_Hyakaten02Info. The Kagu class sets its group by
-                ' number through its GroupNo property instead.
-                BlnRtn = Cls_Item.GetGroupNo(StrVal_CustomerLinkNo, CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_Hyakaten02Info)
-            Catch ex As Exception
-            End Try
-            Return BlnRtn
-        End Function
-        '*****************************************************************
-        '*  グループインフォーセット
-        '*  引数:ClsVal_GroupInfo()
-        '*  機能
-        '*
-        '*  履歴
-        '  2011.01.17  作成
-        '*****************************************************************
-        Public Sub SetGroupInfo(ByVal ClsVal_GroupInfo As CYRIBEXSystemTable.CYRIBEXCustomerGroupItem_Info)
-            Try
-
-                Cls_Item.GroupItemInfo = ClsVal_GroupInfo    'グループ情報ポイント設定
-            Catch ex As Exception
-            End Try
-        End Sub
-        '*****************************************************************
-        '*  サンプルデータ取得
-        '*
-        '*  引数:
-        '*       IntVal_HeaderStyle:項目ヘッダースタイル
-        '*       IntVal_HeaderStyleCtrlIndex:項目ヘッダーコントロールリスト№
-        '*  戻値:サンプルデータ
-        '*  機能:
-        '*  備考:
-        '*
-        '*  履歴:
-        '*                                          2009.05.08:作成
-        '*****************************************************************
-        Public Function GetSampleData(ByVal IntVal_HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE, _
-                                      ByVal IntVal_HeaderStyleCtrlIndex As Integer) As String
-            Dim StrRet As String = Nothing
-            Try
-
-                Select Case IntVal_HeaderStyle
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
-
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
-
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
-
-                End Select
-            Catch ex As Exception
-            Finally
-            End Try
-            Return StrRet
-        End Function
-
-
-    End Class
-
-
-    Partial Public Class CYRIBEXUriage_Kagu
-        Implements System.IDisposable
-
-        Private Const StrCstCls_MyName As String = "Kagu"
-
-#Region "宣言領域"
-        Private Cls_Item As CYRIBEXUriageDenpyou.CYRIBEXUriageItemInfo = Nothing   '掛け売上アイテム情報
-        Private Cls_UriageDenpyou As CYRIBEXUriageDenpyou = Nothing
-
-        '****************************************************************************************************
-        '*  家具売上情報
-        '*
-        '*  引数:
-        '*  戻値:
-        '*  機能:
-        '*  履歴:
-        '*  　   2017.02.02:修正
-        '****************************************************************************************************
-        Private IntCls_StyleNo As Integer = 0 '登録データインデックス
-#End Region
-
 #Region "処理領域"
-        Public Sub New()
-            ' If either constructor call throws, the error is swallowed and the field stays
-            ' Nothing. Dispose checks for Nothing, and Set_Item catches the error, but the
-            ' properties below read Cls_Item without a check.
-            Try
-                Cls_Item = New CYRIBEXUriageDenpyou.CYRIBEXUriageItemInfo(CYRIBEXUriageDenpyou.CYRIBEXUriage_D_Style.Style_D_Kagu, CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_HEADER_KIND.D_Kagu, StrCstCls_MyName)
-                Cls_UriageDenpyou = New CYRIBEXUriageDenpyou
-
-            Catch ex As Exception
-            Finally
-            End Try
-        End Sub
-        ''' <summary>
-        ''' Each field is checked for Nothing and then cleared, so a second call to Dispose does
-        ''' nothing. Cls_UriageDenpyou is only released here and is not disposed.
-        ''' </summary>
-        Public Overridable Sub Dispose() Implements System.IDisposable.Dispose
-            Try
-                If Cls_Item Is Nothing = False Then
-                    Cls_Item.Dispose()
-                    Cls_Item = Nothing
-                End If
-                If Cls_UriageDenpyou Is Nothing = False Then
-                    Cls_UriageDenpyou = Nothing
-                End If
-            Catch ex As Exception
-            Finally
-            End Try
-        End Sub
-        Public Property GroupNo() As Integer
-            Get
-                Return Cls_Item.IntCls_GroupNo
-            End Get
-            Set(ByVal value As Integer)
-                ' The number is stored before the lookup, and this setter has no Try. If the
-                ' lookup throws, the error reaches the caller with IntCls_GroupNo already changed
-                ' and Cls_GroupItem still holding the old entry.
-                Cls_Item.IntCls_GroupNo = value
-                ' This keeps Cls_GroupItem matched to the group number. Code that sets
-                ' IntCls_GroupNo directly leaves Cls_GroupItem unchanged.
-                Cls_Item.Cls_GroupItem = Mdl_Common.ClsPub_Table.MyCustomerGroupInfo.Cls_Item(value)   'グループ情報セット
-
-            End Set
-        End Property
-        Public Property PrinterInformationFolder As String
-            Get
-                Return Cls_Item.Cls_PrinterInfo.InformationFolder
-            End Get
-            Set(ByVal value As String)
-                Cls_Item.Cls_PrinterInfo.InformationFolder = value
-            End Set
-        End Property
-        Public Property DenpyoReadStructureInformationFolder As String
-            Get
-                Return Cls_Item.Cls_DenpyoReadStructureInfo.StdInformationFolder
-            End Get
-            Set(ByVal value As String)
-                Cls_Item.Cls_DenpyoReadStructureInfo.StdInformationFolder = value
-            End Set
-        End Property
-
-        Public ReadOnly Property PrintStateMaxIndex As Integer
-            Get
-                ' 39 is the highest index Set_Item accepts, so a layout for this slip needs 40
-                ' entries (0 through 39). Keep this value in step with the Select in Set_Item.
-                Return 39
-            End Get
-        End Property
 
         '*****************************************************************
         '*  レイアウト設定
@@ -389,26 +20,26 @@ Partial Public Class CYRIBEXUriageDenpyou
             Dim BlnRet As Boolean = True
             Dim BlnPrint As Boolean                                                 '印字する／しない
             Dim StrItemName As String = Nothing                                     '項目名
-            Dim IntItemStyle As CYRIBEXClass.CYRIBEX_PrintOutItem_Style = Nothing           '項目構造
+            Dim IntItemStyle As CYRIBEXClass.NSD_PrintOutItem_Style = Nothing           '項目構造
             Dim SngPrintX As Single = 0.0!                                          'X位置
             Dim SngPrintY As Single = 0.0!                                          'Y位置
-            Dim IntHorizontalSettingStyle As CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style = Nothing
+            Dim IntHorizontalSettingStyle As CYRIBEXClass.NSD_Print_Horizontal_Setting_Style = Nothing
             Dim SngPrintWidthCount As Single = 0.0!                                 '幅（文字数） 
-            Dim IntPrintWidthAlign As CYRIBEXClass.CYRIBEX_HorizontalAlignment = Nothing    '印字文字列
+            Dim IntPrintWidthAlign As CYRIBEXClass.NSD_HorizontalAlignment = Nothing    '印字文字列
             Dim IntPrintFixCount As Integer = 0                                     '文字数
-            Dim IntPrintFixCountAlign As CYRIBEXClass.CYRIBEX_HorizontalAlignment = Nothing '文字数位置
+            Dim IntPrintFixCountAlign As CYRIBEXClass.NSD_HorizontalAlignment = Nothing '文字数位置
             Dim IntHorizontalMaxCount As Integer = 0                                '最大列数
             Dim SngPrintWidthSpace As Single = 0.0!                                 '列間隔
             Dim SngPrintRowCount As Single = 1.0!                                   '行数
-            Dim IntPrintRowAlign As CYRIBEXClass.CYRIBEX_VerticalAlignment = CYRIBEXClass.CYRIBEX_VerticalAlignment.Top       '行の整列
+            Dim IntPrintRowAlign As CYRIBEXClass.NSD_VerticalAlignment = CYRIBEXClass.NSD_VerticalAlignment.Top       '行の整列
             Dim IntVerticalMaxCount As Integer = 0                                  '最大行数
             Dim SngPrintAddX As Single = 0.0!                                       'X軸追加
             Dim SngPrintAddY As Single = 0.0!                                       'Y軸追加
-            Dim ClsPrnFont As CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo = Nothing           'フォント情報
+            Dim ClsPrnFont As CYRIBEXClass.NSD_FontInfo.NSDFontInfo = Nothing           'フォント情報
             Dim IntMaxPrintDataCount As Integer = 1                                 '最大印字データ件数
             Dim IntMaxMeisaiCount As Integer                                        '最大明細件数
             Dim StrSampleData As String = Nothing
-            Dim IntSamplePrint As CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal    'サンプルデータ設定
+            Dim IntSamplePrint As CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle = CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle.Style_Normal    'サンプルデータ設定
             Dim SngPrintAddAfterX As Single = 0.0!                                  'X軸追加
             Dim SngPrintAddAfterY As Single = 0.0!                                  'Y軸追加
             Dim StrAddBeforeString As String = Nothing
@@ -422,25 +53,25 @@ Partial Public Class CYRIBEXUriageDenpyou
                 ' aligned and one data entry.
                 BlnPrint = True
                 StrItemName = Nothing
-                IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
+                IntItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data
                 SngPrintX = 0.0!
                 SngPrintY = 0.0!
-                IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_Width
+                IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                 SngPrintWidthCount = 0.0!
-                IntPrintWidthAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                IntPrintWidthAlign = CYRIBEXClass.NSD_HorizontalAlignment.Left
                 IntPrintFixCount = 0
-                IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Left
+                IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Left
                 IntHorizontalMaxCount = 0
                 SngPrintWidthSpace = 0.0!
                 SngPrintRowCount = 1.0!
-                IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Top
+                IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Top
                 IntVerticalMaxCount = 0
                 SngPrintAddX = 0.0!
                 SngPrintAddY = 0.0!
                 ClsPrnFont = Nothing
                 IntMaxPrintDataCount = 1
                 StrSampleData = Nothing
-                IntSamplePrint = CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal
+                IntSamplePrint = CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle.Style_Normal
                 SngPrintAddAfterX = 0.0!
                 SngPrintAddAfterY = 0.0!
                 StrAddBeforeString = Nothing
@@ -460,7 +91,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     ' Indices 0, 13, 27 and 37 are group titles (Style_Name, not printed). They
                     ' split the list into header, detail, footer and other items.
                     Case 0
-                        IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        IntItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         BlnPrint = False
                         StrItemName = "ヘッダー情報"
 
@@ -479,7 +110,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' set below.
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ----- 得意先名(1) ----- *,* ----- 得意先名(2) ----- *,* ----- 得意先名(3) ----- *,* ----- 得意先名(4) ----- *", vbNewLine)
                         SngPrintRowCount = 4.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 27.0!
 
                     Case 3
@@ -496,7 +127,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Two sample parts match the two rows.
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ----- 営業所名(1) ----- *,* ----- 営業所名(2) ----- *", vbNewLine)
                         SngPrintRowCount = 2.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 27.0!
 
                     Case 5
@@ -534,7 +165,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Three sample parts match the three rows.
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ------- 取引先名(1) ------- *,* ------- 取引先名(2) ------- *,* ------- 取引先名(3) ------- *", vbNewLine)
                         SngPrintRowCount = 3.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 31.0!
 
                     Case 10
@@ -566,7 +197,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintWidthCount = 11.0!
 
                     Case 13
-                        IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        IntItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         BlnPrint = False
                         StrItemName = "明細情報"
 
@@ -613,8 +244,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         StrSampleData = "99999"
                         ' In fixed-count style the field holds IntPrintFixCount characters, right
                         ' aligned. The sample "99999" has the same 5 characters.
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 5
                         SngPrintWidthSpace = 1.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
@@ -625,8 +256,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 48.0!
                         SngPrintY = 12.0!
                         StrSampleData = "99999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 5
                         SngPrintWidthSpace = 1.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
@@ -639,7 +270,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Two sample parts match the two rows of this field.
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1*,*2*", vbNewLine)
                         SngPrintRowCount = 2.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 3.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
                         SngPrintAddY = 2.0!
@@ -649,8 +280,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 56.0!
                         SngPrintY = 12.0!
                         StrSampleData = "9999999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         ' 10 characters, matching the sample "9999999999".
                         IntPrintFixCount = 10
                         SngPrintWidthSpace = 1.0!
@@ -662,8 +293,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 66.0!
                         SngPrintY = 11.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         ' 8 characters, matching the sample "99999999". The other amount fields
                         ' use the same count.
                         IntPrintFixCount = 8
@@ -676,8 +307,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 66.0!
                         SngPrintY = 12.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
@@ -688,8 +319,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 89.0!
                         SngPrintY = 12.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
@@ -700,8 +331,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 97.0!
                         SngPrintY = 11.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
@@ -712,8 +343,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 97.0!
                         SngPrintY = 12.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
@@ -727,13 +358,13 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' the header.
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*明細備考(1)-*,*明細備考(2)-*", vbNewLine)
                         SngPrintRowCount = 2.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 14.0!
                         IntMaxPrintDataCount = IntMaxMeisaiCount
                         SngPrintAddY = 2.0!
 
                     Case 27
-                        IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        IntItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         BlnPrint = False
                         StrItemName = "フッター情報"
 
@@ -744,7 +375,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Two sample parts match the two rows. 摘要2 sits 3 lower, at Y 26.5.
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 摘要1(1) ---------- *,* ---------- 摘要1(2) ---------- *", vbNewLine)
                         SngPrintRowCount = 2.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 34.0!
 
                     Case 29
@@ -753,7 +384,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintY = 26.5!
                         StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 摘要2(1) ---------- *,* ---------- 摘要2(2) ---------- *", vbNewLine)
                         SngPrintRowCount = 2.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Center
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 34.0!
 
                     ' The totals use the same X positions and character counts as the detail
@@ -764,8 +395,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 48.0!
                         SngPrintY = 24.0!
                         StrSampleData = "99999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 5
                         SngPrintWidthSpace = 1.0!
 
@@ -774,8 +405,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 48.0!
                         SngPrintY = 25.8!
                         StrSampleData = "99999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 5
                         SngPrintWidthSpace = 1.0!
 
@@ -784,8 +415,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 66.0!
                         SngPrintY = 24.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
 
@@ -794,8 +425,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 66.0!
                         SngPrintY = 25.8!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
 
@@ -804,8 +435,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 97.0!
                         SngPrintY = 24.0!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
 
@@ -814,8 +445,8 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintX = 97.0!
                         SngPrintY = 25.8!
                         StrSampleData = "99999999"
-                        IntHorizontalSettingStyle = CYRIBEXClass.CYRIBEX_Print_Horizontal_Setting_Style.Style_FixInputCount
-                        IntPrintFixCountAlign = CYRIBEXClass.CYRIBEX_HorizontalAlignment.Right
+                        IntHorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                        IntPrintFixCountAlign = CYRIBEXClass.NSD_HorizontalAlignment.Right
                         IntPrintFixCount = 8
                         SngPrintWidthSpace = 1.0!
 
@@ -831,7 +462,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         SngPrintWidthSpace = 1.05!
 
                     Case 37
-                        IntItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Name
+                        IntItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Name
                         BlnPrint = False
                         StrItemName = "その他情報"
 
@@ -845,7 +476,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' Two lines for the two rows, aligned to the bottom.
                         StrSampleData = "0000" & vbNewLine & "0001"
                         SngPrintRowCount = 2.0!
-                        IntPrintRowAlign = CYRIBEXClass.CYRIBEX_VerticalAlignment.Bottom
+                        IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Bottom
                         SngPrintWidthCount = 5.0!
 
                     Case 39
@@ -900,7 +531,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Else
                         ' Each entry gets its own clone of the font, so changing one item's font
                         ' does not change another's.
-                        .Cls_Font = DirectCast(ClsPrnFont.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                        .Cls_Font = DirectCast(ClsPrnFont.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     End If
                     .Int_MaxPrintDataCount = IntMaxPrintDataCount             '最大印字データ件数
                     ' ReDim discards any earlier print data. There is one slot per data entry: a
