@@ -20,8 +20,8 @@ Partial Public Class NSDUriageDenpyou
         ''' <param name="ClsRef_PPI">印刷情報</param>
         ''' <param name="BlnVal_SampleDataSet">true=ｻﾝﾌﾟﾙを印刷、false=実データを印刷</param>
         Public Sub SetReadDataToPrintData( _
-                    ByVal ClsVal_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten01_Info, _
-                    ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten01_Info, _
+                    ByVal ClsVal_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten01_Info, _
+                    ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten01_Info, _
                     ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, _
                     Optional ByVal BlnVal_SampleDataSet As Boolean = False, _
                     Optional ByVal BlnVal_Preview As Boolean = False, _

@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports System.IO
 Imports SyneLin
-Imports CYRIBEXSystemTable
+Imports Menu.NSDSystemTable
 
 
 Partial Module Mdl_SystemMain
