@@ -170,17 +170,17 @@ Public Class CYRIBEXInputCommon
         Try
             Ret = True
             If ClsRef_TextBox.SetLinkInfoObject IsNot Nothing Then
-                Dim LinkInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo = ClsRef_TextBox.SetLinkInfoObject
+                Dim LinkInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo = ClsRef_TextBox.SetLinkInfoObject
                 If LinkInfo.BlnCls_AutoSearch Then
                     Dim StrInputData As String = ClsRef_TextBox.SetTextBox.Text
 
                     Select Case LinkInfo.IntCls_SettingStyle
-                        Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
-                        Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL
+                        Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
+                        Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL
                             If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                                 BlnLocal_NothingFlag = True
                             End If
-                        Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
+                        Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
                             If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                                 BlnLocal_NothingFlag = True
                             End If
@@ -217,7 +217,7 @@ Public Class CYRIBEXInputCommon
                     '
                     'はいの場合の処理
                     '
-                    If LinkInfo.IntCls_SettingStyle = CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR Then
+                    If LinkInfo.IntCls_SettingStyle = CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR Then
                         If Mdl_Common.NSDIsNullOrEmpty(StrInputData) Then
                             SetData_AnyCtrlClear(ClsRef_TextBox.StyleNo, ClsRef_TextBox.IndexNo)
                             GoTo EndProc
@@ -254,7 +254,7 @@ Public Class CYRIBEXInputCommon
                         Dim StrLocal_NoHead As String = Convert.ToString(10).PadLeft(2, "0")
                         Dim SearchKeyData As New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
                         ReDim SearchKeyData.Item(KeyLen - 1)
-                        Dim LocalCls_SearchInfo() As SFrm_HelpList.CYRIBEX_PG_HelpList_AutoSearchInfo = Nothing
+                        Dim LocalCls_SearchInfo() As SFrm_HelpList.NSD_PG_HelpList_AutoSearchInfo = Nothing
                         If ClsRef_TextBox.SearchInfo IsNot Nothing Then
                             ' This grows the text box's own SearchInfo array, and the change stays
                             ' after this call. The new slots are Nothing, so they use the typed
@@ -264,7 +264,7 @@ Public Class CYRIBEXInputCommon
                             End If
                             ReDim LocalCls_SearchInfo(KeyLen - 1)
                             For i As Integer = 0 To KeyLen - 1
-                                LocalCls_SearchInfo(i) = New SFrm_HelpList.CYRIBEX_PG_HelpList_AutoSearchInfo
+                                LocalCls_SearchInfo(i) = New SFrm_HelpList.NSD_PG_HelpList_AutoSearchInfo
                                 SearchKeyData.Item(i) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
                                 With SearchKeyData.Item(i)
                                     .FieldName = FileInfo.SearchInfo(IntLocal_CodeIDPlayNo).FieldNames(i).Clone
@@ -297,7 +297,7 @@ Public Class CYRIBEXInputCommon
                             Next
                         Else
                             ReDim LocalCls_SearchInfo(0)
-                            LocalCls_SearchInfo(0) = New SFrm_HelpList.CYRIBEX_PG_HelpList_AutoSearchInfo
+                            LocalCls_SearchInfo(0) = New SFrm_HelpList.NSD_PG_HelpList_AutoSearchInfo
                             If StrInputData IsNot Nothing Then
                                 LocalCls_SearchInfo(0).Str_InputString = StrInputData.Clone
                             End If
@@ -356,9 +356,9 @@ Public Class CYRIBEXInputCommon
                         If BlnLocal_AutoSearchResult Then
                             Select Case LinkInfo.IntCls_SettingStyle
                                 ' Styles not listed here do nothing on a single hit.
-                                Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
+                                Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_SET_DATA_ANY_CTRL, CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
                                     Call SetData_AnyCtrl(SearchKeyInfo(0).Int64_RecodeNo, LinkInfo.IntCls_LinkTableNo, ClsRef_TextBox.StyleNo, ClsRef_TextBox.IndexNo, IntVal_MainTableNo)
-                                Case CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
+                                Case CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL
                                     Dim LocalCls_SettingInfo As CYRIBEXDataFile.NSD_READ_AND_SETTING_CONTROL_INFO = LinkInfo.Cls_SettingObject
                                     LocalCls_SettingInfo.Int64_ReadRecodeNo = SearchKeyInfo(0).Int64_RecodeNo
                                     Mdl_Common.ClsPub_DataFile.Read_DataFileAndSetCtrl(LocalCls_SettingInfo)
@@ -554,12 +554,12 @@ EndProc:
                         ClsLocal_Text.SetTextBox.Text = LinkAnyData
 
                         If ClsLocal_Text.SetLinkInfoObject IsNot Nothing Then
-                            If TypeOf (ClsLocal_Text.SetLinkInfoObject) Is CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo Then
-                                Dim LinkInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo = ClsLocal_Text.SetLinkInfoObject
+                            If TypeOf (ClsLocal_Text.SetLinkInfoObject) Is CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo Then
+                                Dim LinkInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo = ClsLocal_Text.SetLinkInfoObject
                                 If LinkInfo.Cls_LinkLabelList IsNot Nothing Then
                                     For j As Integer = 0 To LinkInfo.Cls_LinkLabelList.Count - 1
                                         If LinkInfo.Cls_LinkLabelList(j) IsNot Nothing Then
-                                            Dim Cls_LabelInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_LINK_LABEL_INFO = LinkInfo.Cls_LinkLabelList(j)
+                                            Dim Cls_LabelInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_LINK_LABEL_INFO = LinkInfo.Cls_LinkLabelList(j)
                                             ' Only labels linked to the table just read are
                                             ' updated. If the field read fails, the label gets the
                                             ' text just written to the box.
@@ -625,12 +625,12 @@ EndProc:
                             ClsLocal_Text.SetTextBox.Tag = Nothing
                         End If
                         If ClsLocal_Text.SetLinkInfoObject IsNot Nothing Then
-                            If TypeOf (ClsLocal_Text.SetLinkInfoObject) Is CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo Then
-                                Dim LinkInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo = ClsLocal_Text.SetLinkInfoObject
+                            If TypeOf (ClsLocal_Text.SetLinkInfoObject) Is CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo Then
+                                Dim LinkInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo = ClsLocal_Text.SetLinkInfoObject
                                 If LinkInfo.Cls_LinkLabelList IsNot Nothing Then
                                     For j As Integer = 0 To LinkInfo.Cls_LinkLabelList.Count - 1
                                         If LinkInfo.Cls_LinkLabelList(j) IsNot Nothing Then
-                                            CType(LinkInfo.Cls_LinkLabelList(j), CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_LINK_LABEL_INFO).Label.Text = StrCls_NothigString
+                                            CType(LinkInfo.Cls_LinkLabelList(j), CYRIBEX_PG_CtrlInfo.NSD_PG_LINK_LABEL_INFO).Label.Text = StrCls_NothigString
                                         End If
                                     Next
                                 End If
