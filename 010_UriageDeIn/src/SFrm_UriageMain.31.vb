@@ -28,7 +28,7 @@ Partial Public Class SFrm_UriageMain
 
             ElseIf TypeOf Cls_ObjectCtrl Is CYRIBEXCheckBox Then
 
-                Dim Cls_CalcInfo As New CYRIBEXClass.CYRIBEX_CalcInfo
+                Dim Cls_CalcInfo As New CYRIBEXClass.NSD_CalcInfo
 
                 Dim Cls_SetCheckBox As CYRIBEXCheckBox
 
@@ -102,7 +102,7 @@ Partial Public Class SFrm_UriageMain
 
                         ' The key list is copied before the dialog is disposed at End Using. The
                         ' copy is shallow, so its entries are the same key objects.
-                        Cls_SearchKeyList = DirectCast(.SearchKeyList.Clone, CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo())
+                        Cls_SearchKeyList = DirectCast(.SearchKeyList.Clone, CYRIBEXDataFile.NSD_DATA_SearchKeyInfo())
 
                         With NUD_DispData
 
@@ -113,7 +113,7 @@ Partial Public Class SFrm_UriageMain
                             ' changes. When it is already 1, the first record is shown directly.
                             If .Value = 1 Then
 
-                                Call Disp_SearchData(CYRIBEXClass.CYRIBEX_PG_SearchDataNoStyle.Data_First, 0, -1)
+                                Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First, 0, -1)
 
                             Else
 
@@ -364,19 +364,19 @@ Partial Public Class SFrm_UriageMain
     Private Sub Calc_Tax()
 
         Dim ClsLocal_CYRIBEXDate As CYRIBEXDate = Nothing
-        Dim ClsLocal_CYRIBEXDateDiff As CYRIBEXDate.CYRIBEXDateDiff = Nothing
+        Dim ClsLocal_CYRIBEXDateDiff As CYRIBEXDate.NSDDateDiff = Nothing
 
         Try
 
             ClsLocal_CYRIBEXDate = New CYRIBEXDate
-            ClsLocal_CYRIBEXDateDiff = New CYRIBEXDate.CYRIBEXDateDiff
+            ClsLocal_CYRIBEXDateDiff = New CYRIBEXDate.NSDDateDiff
 
             Dim ClsLocal_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
             ' With no slip kind selected, this is Nothing and the exception is swallowed, so no
             ' tax field changes.
             ClsLocal_DKind = DirectCast(Cmb_DenpyouKind.SelectedItem, CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
 
-            Dim ClsLocal_TaxInfo As ClsSystemMain.CYRIBEXPgSystemTaxItemInfo = New ClsSystemMain.CYRIBEXPgSystemTaxItemInfo
+            Dim ClsLocal_TaxInfo As ClsSystemMain.NSDPgSystemTaxItemInfo = New ClsSystemMain.NSDPgSystemTaxItemInfo
 
             Dim BlnLocal_SetData As Boolean = False
 
@@ -421,7 +421,7 @@ Partial Public Class SFrm_UriageMain
                     ' with.
                     For i As Integer = 0 To ClsPub_PgInfo.Cls_SystemInfo.Cls_TaxInfo.Cls_Item.Length - 1
 
-                        Dim ClsPubLocal_TaxInfo As ClsSystemMain.CYRIBEXPgSystemTaxItemInfo = ClsPub_PgInfo.Cls_SystemInfo.Cls_TaxInfo.Cls_Item(i)
+                        Dim ClsPubLocal_TaxInfo As ClsSystemMain.NSDPgSystemTaxItemInfo = ClsPub_PgInfo.Cls_SystemInfo.Cls_TaxInfo.Cls_Item(i)
 
                         If ClsLocal_CYRIBEXDate.IsDateData(ClsPubLocal_TaxInfo.Str_YMD) Then
 

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports System.Drawing.Printing
-Partial Public Class CYRIBEXDenpyouPrint
+Partial Public Class NSDDenpyouPrint
 
     Implements IDisposable		'破棄可能にするためInterface（データを破棄するデストラクタのような機能をになう、IFのメソッド）
 
@@ -16,7 +16,7 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' <param name="EntryItems">請求金額出力エントリーのポインター（パラメータにて渡される）</param>
     ''' <returns>TRUE（実行成功）・FALSE（実行失敗）</returns>
     ''' <remarks>請求金額集約・分散及び出力回避処理</remarks>
-    Public Function Set_Print_Seikyuusyo_SeikyuMoney_State(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo, ByRef EntryItems(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo) As Boolean
+    Public Function Set_Print_Seikyuusyo_SeikyuMoney_State(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo, ByRef EntryItems(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo) As Boolean
         Dim Ret As Boolean = False
 
         ' Any exception, including one from a Nothing Cls_New_Tbl_Saiken, is swallowed and False
@@ -243,7 +243,7 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' <remarks>Meisai_EntryItemsに設定されている「総合計」位置が「出力項目タイプ＝２：タイトル＋データ」の場合は
     '''          IntCls_Nyuukin_TotalLineCount に「１」を加算する
     ''' </remarks>
-    Public Function Check_Print_Seikyuusyo_NyuukinTotalLine(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo) As Boolean
+    Public Function Check_Print_Seikyuusyo_NyuukinTotalLine(ByRef ClsRef_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo) As Boolean
         Dim Ret As Boolean = False
 
         Try
@@ -259,7 +259,7 @@ Partial Public Class CYRIBEXDenpyouPrint
                 ' tested.
                 If EntryItems(EntCnt, 0).Bln_Print = True OrElse _
                         EntryItems(EntCnt, 1).Bln_Print = True Then
-                    If EntryItems(EntCnt, 0).Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleNameAndData Then
+                    If EntryItems(EntCnt, 0).Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleNameAndData Then
                         ' Exit For stops at the first match, so at most one line is added.
                         IntCls_Nyuukin_TotalLineCount += 1
                         Exit For	'総合計項目は一つ

@@ -1,4 +1,4 @@
-Partial Public Class CYRIBEXDenpyouPrint
+Partial Public Class NSDDenpyouPrint
     Implements IDisposable
 
     Private IntCls_DenpyouKind As Integer = 0                   '伝票種類(CYRIBEX_DenpyoDataInfo.CYRIBEX_DENPYOU_KINDS)
@@ -26,7 +26,7 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' When True, PrintPage_Start advances PrintPageNo once on each page request before reading.
     ''' </summary>
     Private BlnCls_SkipAutoCountPrintPageNo As Boolean = False  '長計査定費用のときページ移動繰り返し処理（印刷カウントアップ動作の禁止をスキップする)
-    Private IntCls_DenpyouSaikenStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage     '伝票の債権処理形式（STYLE_Uriage,STYLE_NyuukinとST)
+    Private IntCls_DenpyouSaikenStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage     '伝票の債権処理形式（STYLE_Uriage,STYLE_NyuukinとST)
     Private BlnCls_CheckPrintUnitOneData As Boolean = False     'ユニットでできる印刷機能か（今であれば棚入力印刷以外）
     ''' <summary>
     ''' Starts True and is used only when CheckPrintUnitOneData is True.
@@ -43,13 +43,13 @@ Partial Public Class CYRIBEXDenpyouPrint
     Private IntCls_UriageDenpyouCount As Integer = 0            '[計算用]同じ伝票内での売上データ印刷した件数
     Private IntCls_UriageMeisaiCount As Integer = 0             '[計算用]同じ伝票内での売上データ印刷した明細件数
     Private IntCls_PrintPageTotalMoney As Integer = 0           '[計算用]同じページ内での集計・消費税・合計データを印刷した件数
-    Private Cls_CustomerCommonInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo          '葬家取引先共通情報（割引率情報を今のところ作成し持っている）
+    Private Cls_CustomerCommonInfo As CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo          '葬家取引先共通情報（割引率情報を今のところ作成し持っている）
     Private Cls_New_Tbl_Saiken As CYRIBEXSystemTable.CYRIBEXTbl_Saiken              '今回作った債権テーブル(Tbl_Saikenの形式）を保持しておく
 
-    Private Cls_Nyuukin_SearchKeyList() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing   '入金伝票読み込み時に使用した検索キーリスト（総枚数・合計金額を取得するため使用）
-    Private Cls_Uriage_SearchKeyList() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing     '売上伝票読み込み時に使用した検索キーリスト（消費税を分ける「消費税印刷」機能でどのデータを印刷するか判断に使う）
-    Private Cls_CustomerFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Nothing '得意先ファイル情報
-    Private Cls_GoodsFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Nothing   '商品ファイル情報
+    Private Cls_Nyuukin_SearchKeyList() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing   '入金伝票読み込み時に使用した検索キーリスト（総枚数・合計金額を取得するため使用）
+    Private Cls_Uriage_SearchKeyList() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing     '売上伝票読み込み時に使用した検索キーリスト（消費税を分ける「消費税印刷」機能でどのデータを印刷するか判断に使う）
+    Private Cls_CustomerFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Nothing '得意先ファイル情報
+    Private Cls_GoodsFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Nothing   '商品ファイル情報
 
     ''' <summary>
     ''' Declared with Dim, so it is private like the fields above.
@@ -412,11 +412,11 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property CustomerCommonInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo
+    Public Property CustomerCommonInfo As CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo
         Get
             Return Cls_CustomerCommonInfo
         End Get
-        Set(value As CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo)
+        Set(value As CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo)
             Cls_CustomerCommonInfo = value
         End Set
     End Property
@@ -440,11 +440,11 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property Nyuukin_SearchKeyList As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo()
+    Public Property Nyuukin_SearchKeyList As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo()
         Get
             Return Cls_Nyuukin_SearchKeyList
         End Get
-        Set(value As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo())
+        Set(value As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo())
             Cls_Nyuukin_SearchKeyList = value
         End Set
     End Property
@@ -482,11 +482,11 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property Uriage_SearchKeyList As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo()
+    Public Property Uriage_SearchKeyList As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo()
         Get
             Return Cls_Uriage_SearchKeyList
         End Get
-        Set(value As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo())
+        Set(value As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo())
             Cls_Uriage_SearchKeyList = value
         End Set
     End Property
@@ -496,11 +496,11 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property CustomerFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+    Public Property CustomerFileInfo As CYRIBEXDataFile.NSD_DataFileInfo
         Get
             Return Cls_CustomerFileInfo
         End Get
-        Set(value As CYRIBEXDataFile.CYRIBEX_DataFileInfo)
+        Set(value As CYRIBEXDataFile.NSD_DataFileInfo)
             Cls_CustomerFileInfo = value
         End Set
     End Property
@@ -510,11 +510,11 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property GoodsFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+    Public Property GoodsFileInfo As CYRIBEXDataFile.NSD_DataFileInfo
         Get
             Return Cls_GoodsFileInfo
         End Get
-        Set(value As CYRIBEXDataFile.CYRIBEX_DataFileInfo)
+        Set(value As CYRIBEXDataFile.NSD_DataFileInfo)
             Cls_GoodsFileInfo = value
         End Set
     End Property
@@ -525,19 +525,19 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Public Sub Denpyou_PrintPreview(sender As Object, ByRef e As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewEventArgs)
+    Public Sub Denpyou_PrintPreview(sender As Object, ByRef e As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs)
         Try
             ' The run entry is taken from the table for the current DenpyouKind, so that property
             ' must be set before this call.
-            Dim Cls_Denpyou_SubRunInfo As CYRIBEXPrinterInfo.RunInfoEntry = ClsPub_Denpyou_PRunInfo(Me.IntCls_DenpyouKind).Cls_RunInfo.Item(e.PrintDataNo)
+            Dim Cls_Denpyou_SubRunInfo As CYRIBEXPrinterInfo.RunInfoEntry = ClsPub_Denpyou_PRunInfo(Me.IntCls_DenpyouKind).Cls_RunInfo(e.PrintDataNo)
 
             ' The mode is stored before any printing starts, because PrintPage_Start branches on
             ' it.
             Select Case e.PreviewShowDataStyle
-                Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_SampleCheck
-                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_SettingCheck
+                Case CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_SampleCheck
+                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck
                 Case Else
-                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrintPreview
+                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview
             End Select
             Cls_Denpyou_SubRunInfo.Int_DenpyouPictureNo = e.PriviewPictureNo
 
@@ -555,13 +555,13 @@ Partial Public Class CYRIBEXDenpyouPrint
 
             Cls_PrintInfo.Cls_PPI = Nothing
             ' A new layout object is created here and then handed to e.PrinterPrintInfo.Copy.
-            Cls_PrintInfo.Cls_PPI = New CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo
+            Cls_PrintInfo.Cls_PPI = New CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo
 
             e.PrinterPrintInfo.Copy(Cls_PrintInfo.Cls_PPI)
 
             Select Case e.PreviewShowDataStyle
-                Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_SampleCheck
-                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_SettingCheck
+                Case CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_SampleCheck
+                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck
                     '**************************************************************************
                     '伝票印刷のプリント設定チェック
                     '**************************************************************************
@@ -584,9 +584,9 @@ Partial Public Class CYRIBEXDenpyouPrint
                     e.SettingCheckErrItem = Cls_Denpyou_SubRunInfo.Str_SettingErrItem
 
                 Case Else
-                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrintPreview
+                    Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview
                     Select Case e.PreviewShowDataStyle
-                        Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_Input
+                        Case CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_Input
                             ' Only Data_Input previews real input data; every other style previews
                             ' sample data.
                             Cls_Denpyou_SubRunInfo.Bln_PrintPreviewDataSample = False
@@ -600,7 +600,7 @@ Partial Public Class CYRIBEXDenpyouPrint
                         Flm_PrintPreview.CancelKey = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_END
                         Flm_PrintPreview.Event_PrintPage = Cls_PrintInfo.Int_Instance_Event_PrintPage
                         ' The printer name is set only when one is given.
-                        If CYRIBEXIsNullOrEmpty(e.PrinterSetting.Str_PrinterName) = False Then
+                        If NSDIsNullOrEmpty(e.PrinterSetting.Str_PrinterName) = False Then
                             Flm_PrintPreview.PrinterName = e.PrinterSetting.Str_PrinterName
                         End If
                         Call SetPDocument(e.PrinterSetting, Flm_PrintPreview.PDocument)
@@ -622,16 +622,16 @@ Partial Public Class CYRIBEXDenpyouPrint
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Public Sub Seikyu_PrintPreview(sender As Object, ByRef e As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewEventArgs)
+    Public Sub Seikyu_PrintPreview(sender As Object, ByRef e As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs)
         ' Invoice preview. It uses the run entry carried in the event args, not the per-kind
         ' table, so DenpyouKind plays no part.
         Try
             '請求書データのProPic情報を取得します。
             Dim Cls_Seikyu_RunInfo As CYRIBEXPrinterInfo.RunInfoEntry = e.PrinterSeikyuLayoutInfo.Cls_RunInfo
             ' Invoice preview always runs in preview mode; no setting-check path exists here.
-            Cls_Seikyu_RunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrintPreview
+            Cls_Seikyu_RunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview
             Select Case e.PreviewShowDataStyle
-                Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_Input
+                Case CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_Input
                     Cls_Seikyu_RunInfo.Bln_PrintPreviewDataSample = False
                 Case Else
                     Cls_Seikyu_RunInfo.Bln_PrintPreviewDataSample = True
@@ -643,7 +643,7 @@ Partial Public Class CYRIBEXDenpyouPrint
                 Flm_PrintPreview.MaxPageCount = 20
                 Flm_PrintPreview.CancelKey = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_END
                 Flm_PrintPreview.Event_PrintPage = e.PrinterSeikyuLayoutInfo.Int_Instance_Event_PrintPage
-                If CYRIBEXIsNullOrEmpty(e.PrinterSetting.Str_PrinterName) = False Then
+                If NSDIsNullOrEmpty(e.PrinterSetting.Str_PrinterName) = False Then
                     Flm_PrintPreview.PrinterName = e.PrinterSetting.Str_PrinterName
                 End If
                 Call SetPDocument(e.PrinterSetting, Flm_PrintPreview.PDocument)
@@ -689,7 +689,7 @@ Partial Public Class CYRIBEXDenpyouPrint
             BlnCls_PrintSkip = False
 
             Select Case hSubRunInfo.Int_Mode
-                Case CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrinterPrint
+                Case CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrinterPrint
                     '************************************************************************************
                     '実行時の印刷動作
                     '************************************************************************************
@@ -702,7 +702,7 @@ Partial Public Class CYRIBEXDenpyouPrint
                                 ' wraps to 0 rather than overflowing.
                                 If IntCls_PrintPageNo >= Integer.MaxValue Then IntCls_PrintPageNo = 0 Else IntCls_PrintPageNo += 1
                             End If
-                            Dim hPrintEventArgs As New CYRIBEXPrintEventArgs
+                            Dim hPrintEventArgs As New NSDPrintEventArgs
 
                             ' Raises Event_PrintReadData until the handler reads data, asks to
                             ' skip or stop, or the page number reaches PrintMaxPageNo. The same
@@ -779,12 +779,12 @@ Partial Public Class CYRIBEXDenpyouPrint
                         End If
                     End If
 
-                Case CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_PrintPreview
+                Case CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview
                     ' Preview uses the sample-data choice that Denpyou_PrintPreview stored from
                     ' PreviewShowDataStyle.
-                    BlnRef_UseSampleData = Menu.ClsPub_Denpyou_PRunInfo(IntCls_DenpyouKind).Cls_RunInfo.Item(IntVal_DenpyouExclusiveNo).Bln_PrintPreviewDataSample
+                    BlnRef_UseSampleData = Menu.ClsPub_Denpyou_PRunInfo(IntCls_DenpyouKind).Cls_RunInfo(IntVal_DenpyouExclusiveNo).Bln_PrintPreviewDataSample
 
-                Case CYRIBEXPrinterInfo.RunInfoEntry.CYRIBEX_PrintRun_Mode.Run_SettingCheck
+                Case CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck
                     ' A setting check always prints with sample data.
                     BlnRef_UseSampleData = True
             End Select

@@ -1,13 +1,13 @@
 Option Explicit On
 Imports SyneLin
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
 #Region "データフィールド情報配列格納前処理サブルーチン"
 
     ''' <summary>
     ''' データフィールド情報配列(p_ClsSystemTable.p_Info(配列No))に格納するフィールド名と情報を取得する関数を記載
     ''' </summary>
 
-    Private Function GetFieldName_Uriage_Header_Hyakaten02_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo) As String
+    Private Function GetFieldName_Uriage_Header_Hyakaten02_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo) As String
 
         ' Stays Nothing unless a Case below matches. Any field number with no Case (negative,
         ' above 46, or a gap) returns Nothing and sets Str_InsideName to Nothing.
@@ -24,8 +24,8 @@ Partial Public Class CYRIBEXSystemTableWrite
             ' fresh or default-initialised info object for each field, or values from an earlier
             ' field carry over.
             With ClsRef_Info
-                .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
-                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
+                .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
+                .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header
                 .Bln_Move = False
 
                 .Bln_NothingMove = False
@@ -58,7 +58,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 
                         .Int_LinkTableNo = 3
                         .Str_LinkFieldNo = Convert.ToInt32(0)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 
                         .Bln_Move = True
 
@@ -72,7 +72,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 
                         .Int_LinkTableNo = 3
                         .Str_LinkFieldNo = Convert.ToInt32(1)
-                        .Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                        .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 
 
                         ' The name is read-only, so it cannot be typed here. Unlike the number
@@ -127,7 +127,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "請求日"
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
 
@@ -292,7 +292,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.TelNo
                         ' This is the only field that also sets Int_InputStyle. The TelNo
                         ' character set alone does not select the phone input style.
-                        .Int_InputStyle = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_TEL
+                        .Int_InputStyle = CYRIBEXTextBox.NSD_TEXT_INPUT_STYLE.INPUT_TEL
 
                         .Int_SkipGroupNo = 1
                     Case 25
@@ -303,7 +303,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
 
@@ -314,7 +314,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
 
@@ -327,7 +327,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 29
@@ -337,7 +337,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 30
@@ -347,7 +347,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 31
@@ -358,7 +358,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 32
@@ -368,7 +368,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 33
@@ -378,7 +378,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 34
@@ -388,7 +388,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 35
@@ -398,7 +398,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                         .Int_SkipGroupNo = 3
                     Case 27
@@ -407,7 +407,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         .Int_SkipGroupNo = 3
                         .Bln_Move = True
 
@@ -423,10 +423,10 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                     Case 38
                         Str_InsideField_Name = "Str_TaxGenkaKin2"
@@ -435,10 +435,10 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                     Case 39
                         Str_InsideField_Name = "Str_TaxGenkaKin3"
@@ -447,10 +447,10 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                     Case 40
                         Str_InsideField_Name = "Str_TaxBaikaKin1"
@@ -459,10 +459,10 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                     Case 41
                         Str_InsideField_Name = "Str_TaxBaikaKin2"
@@ -471,10 +471,10 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                     Case 42
                         Str_InsideField_Name = "Str_TaxBaikaKin3"
@@ -483,10 +483,10 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
                         .Txt_ReadOnly = True
-                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixOFF
+                        .Int_NecessaryInput = CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                     ' This Case sets neither IME mode nor input string, so both keep whatever
                     ' ClsRef_Info held before the call.
@@ -494,11 +494,11 @@ Partial Public Class CYRIBEXSystemTableWrite
                         Str_InsideField_Name = "Str_DenpyouPrint"
                         .Str_Name = "発行フラグ"
 
-                        .Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                        .Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 44
                         Str_InsideField_Name = "Int_DenpyouWriteStyle"
                         .Str_Name = "伝票の書き込みスタイル"
@@ -508,7 +508,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     ' Like Case 3, this field is hidden and has Bln_CtrlDataInput False.
                     Case 45
                         Str_InsideField_Name = "Int64_MeisaiID"
@@ -519,7 +519,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Bln_CtrlDataInput = False
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                     Case 46
                         ' The inside name comes from StrPub_Field_Name_DataInputLastDay rather
                         ' than a literal. Changing that shared value changes this field's inside
@@ -531,7 +531,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
                         .Bln_InputPgVisible = False
 
-                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                        .Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
                 End Select
 

@@ -239,10 +239,10 @@ Partial Public Class NSDUriageDenpyou
                 Dim IntLocal_VerticalMaxCount As Integer = 0
                 Dim SngLocal_Print_HoseiX As Single = 0
                 Dim SngLocal_Print_HoseiY As Single = 0
-                Dim ClsLocal_Font As CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo = Nothing
+                Dim ClsLocal_Font As CYRIBEXClass.NSD_FontInfo.NSDFontInfo = Nothing
                 Dim IntLocal_MaxPrintDataCount As Integer = 1
                 Dim StrLocal_SampleData As String = Nothing
-                Dim IntLocal_SampleDataStyle As CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_SampleDataStyle.Style_Normal
+                Dim IntLocal_SampleDataStyle As CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle = CYRIBEXClass.NSD_PrintOutItem_SampleDataStyle.Style_Normal
                 Dim SngLocal_Print_AddX As Single = 0                                               'Add 2011/05/25
                 Dim SngLocal_Print_AddY As Single = 0                                               'Add 2011/05/25
                 Dim StrLocal_Add_BeforeString As String = Nothing                                   'Add 2011/05/25
@@ -585,7 +585,7 @@ Partial Public Class NSDUriageDenpyou
                     If ClsLocal_Font Is Nothing Then
                         .Cls_Font = Nothing
                     Else
-                        .Cls_Font = CType(ClsLocal_Font.Clone, CYRIBEXClass.CYRIBEX_FontInfo.CYRIBEXFontInfo)
+                        .Cls_Font = CType(ClsLocal_Font.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                     End If
 
                     .Int_MaxPrintDataCount = IntLocal_MaxPrintDataCount
@@ -610,7 +610,7 @@ Partial Public Class NSDUriageDenpyou
         ''' <param name="ClsRef_PPI">印字管理情報構造体</param>
         ''' <param name="BlnVal_SampleDataSet">サンプルデータを印字データにセットする場合True</param>
         ''' <remarks></remarks>
-        Public Sub SetReadDataToPrintData(ByVal ClsVal_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info, ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeC_Info, ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, Optional ByVal BlnVal_SampleDataSet As Boolean = False, Optional ByVal BlnVal_Preview As Boolean = False, Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
+        Public Sub SetReadDataToPrintData(ByVal ClsVal_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info, ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeC_Info, ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, Optional ByVal BlnVal_SampleDataSet As Boolean = False, Optional ByVal BlnVal_Preview As Boolean = False, Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
             Dim ClsLocalData As NSD_DATA_VALUE_INFO = Nothing
 
             Try

@@ -1,6 +1,6 @@
 Imports SyneLin.CYRIBEXPrinterPrintInfo
 
-Partial Public Class CYRIBEX_SeikyuPrint
+Partial Public Class NSD_SeikyuPrint
     Implements IDisposable
 
     ''' <summary>印刷 HTML色用の色クラス</summary>
@@ -8,7 +8,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
     ''' <summary>フォント定型クラス</summary>
     ''' <remarks>フォントは定型を使用する</remarks>
-    Private Cls_StdFont As CYRIBEXSeikyu_Std_Font = Nothing
+    Private Cls_StdFont As NSDSeikyu_Std_Font = Nothing
 
     ''' <summary>
     ''' The fields are always Nothing when the constructor runs, so both objects are created on
@@ -23,7 +23,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
             If Cls_StdFont Is Nothing Then
                 ' Init_MyCompany reads fonts from this object, so it has to exist before that
                 ' method is called.
-                Cls_StdFont = New CYRIBEXSeikyu_Std_Font
+                Cls_StdFont = New NSDSeikyu_Std_Font
             End If
         Catch ex As Exception
 
@@ -55,7 +55,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
     ''' <summary>
     ''' 定型フォントクラス
     ''' </summary>
-    Public ReadOnly Property StdFont() As CYRIBEXSeikyu_Std_Font
+    Public ReadOnly Property StdFont() As NSDSeikyu_Std_Font
         Get
             ' Returns Nothing if construction failed or after Dispose. Callers get the shared
             ' instance, not a copy.
@@ -67,7 +67,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
     ''' プリントする項目のすべてを初期化します
     ''' </summary>
     ''' <param name="ClsRef_Info">レイアウトに渡す項目情報</param>
-    Public Sub Init_MyCompany(ByRef ClsRef_Info As CYRIBEX_Seikyu_LayoutInfo)
+    Public Sub Init_MyCompany(ByRef ClsRef_Info As NSD_Seikyu_LayoutInfo)
         ' A failure anywhere stops the fill at that item without telling the caller. Items already
         ' written keep their values, and later ones stay Nothing.
         Try
@@ -84,7 +84,7 @@ Partial Public Class CYRIBEX_SeikyuPrint
             ' by enum value. Any row number with no matching Case keeps only the defaults set
             ' before the Select.
             For i_Index As CYRIBEX_MyCompanyInfo_Index = 0 To UBound(ClsRef_Info.MyCompany_EntryItems, 1)
-                For i_I2index As CYRIBEX_Item_Index2Style = 0 To UBound(ClsRef_Info.MyCompany_EntryItems, 2)
+                For i_I2index As NSD_Item_Index2Style = 0 To UBound(ClsRef_Info.MyCompany_EntryItems, 2)
                     ClsRef_Info.MyCompany_EntryItems(i_Index, i_I2index) = New NSDPPI_Seikyu_ItemInfo
                     With ClsRef_Info.MyCompany_EntryItems(i_Index, i_I2index)
                         ' Every cell starts unprinted. Only the branches below that set Bln_Print
@@ -95,23 +95,23 @@ Partial Public Class CYRIBEX_SeikyuPrint
                         Select Case i_I2index
                             ' Column 0 or 1 of the second dimension decides whether a cell is the
                             ' title or the data part of its row.
-                            Case CYRIBEX_Item_Index2Style.Style_Title
-                                .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_TitleName
-                            Case CYRIBEX_Item_Index2Style.Style_Data
-                                .Int_ItemStyle = CYRIBEXClass.CYRIBEX_PrintOutItem_Style.Style_Data
+                            Case NSD_Item_Index2Style.Style_Title
+                                .Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleName
+                            Case NSD_Item_Index2Style.Style_Data
+                                .Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_Data
                         End Select
                         Select Case i_Index
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Title
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 ' This runs for both cells of the row, so the data cell is marked
                                 ' printable too. Only the title cell receives text, position and
                                 ' font.
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "請求書文字"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "ご請求書"
                                         .Sng_Print_X = 38
                                         .Sng_Print_Y = 1
@@ -124,16 +124,16 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             Case CYRIBEX_MyCompanyInfo_Index.Index_PrintSimeDay
                                 ' TitleAndData marks a row that uses both cells: a fixed label in
                                 ' the title cell and a value in the data cell.
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "請求締日"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "請求締日"
                                         .Sng_Print_X = 59
                                         .Sng_Print_Y = 3
                                         .Cls_Font = Cls_StdFont.MS_GOSIKKU_11.Clone
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         ' Bln_DayChange marks this data cell for date formatting
                                         ' with the pattern on the next line. The caller supplies
                                         ' the actual date.
@@ -148,16 +148,16 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 End Select
                                 '発行日
                             Case CYRIBEX_MyCompanyInfo_Index.Index_PrintDay
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "発行日"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "発行日"
                                         .Sng_Print_X = 59
                                         .Sng_Print_Y = 4
                                         .Cls_Font = Cls_StdFont.MS_GOSIKKU_11.Clone
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         .Bln_DayChange = True
                                         .Str_DayChangeFormat = "yyyy年MM月dd日"
                                         .Sng_Print_X = 67
@@ -166,15 +166,15 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 End Select
                                 '頁No
                             Case CYRIBEX_MyCompanyInfo_Index.Index_PageNo
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "頁番号"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         ' Overrides the row-level True set just above. For the
                                         ' page number, only the data cell prints.
                                         .Bln_Print = False
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         ' In .NET composite format, {0,3} right-aligns the value
                                         ' in three characters. Page 7 gives "頁№   7" and page 12
                                         ' gives "頁№  12". A page number of four digits widens the
@@ -188,13 +188,13 @@ Partial Public Class CYRIBEX_SeikyuPrint
                             Case CYRIBEX_MyCompanyInfo_Index.Index_ZipCode
                                 ' TitleOnly rows print only the fixed text of the title cell.
                                 ' Their data cell gets no text, position or font here.
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "郵便番号"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "〒 000-0000"
                                         .Sng_Print_X = 59
                                         .Sng_Print_Y = 6
@@ -202,13 +202,13 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 End Select
                                 '住所 
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Address
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True
                                 .Str_ItemName = "住所"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "東京都見本区架空町1-2-3"
                                         .Sng_Print_X = 59
                                         .Sng_Print_Y = 7
@@ -216,13 +216,13 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 End Select
                                 '名前 
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Name
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "名前"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "サンプル商事"
                                         .Sng_Print_X = 59
                                         .Sng_Print_Y = 8
@@ -230,13 +230,13 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 End Select
                                 '電話番号
                             Case CYRIBEX_MyCompanyInfo_Index.Index_TEL
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "電話番号"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "TEL:000-000-0000"
                                         .Sng_Print_X = 65
                                         .Sng_Print_Y = 10
@@ -244,13 +244,13 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 End Select
                                 'ファックス番号
                             Case CYRIBEX_MyCompanyInfo_Index.Index_FAX
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "FAX番号"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "FAX:xxx-xxx-xxxx"
                                         .Sng_Print_X = 65
                                         .Sng_Print_Y = 11
@@ -259,13 +259,13 @@ Partial Public Class CYRIBEX_SeikyuPrint
 
                                 '取引銀行1
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Bank1
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "取引銀行1"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "取引先銀行"
                                         .Sng_Print_X = 48
                                         .Sng_Print_Y = 13.5
@@ -273,13 +273,13 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 End Select
                                 '取引銀行2
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Bank2
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True
                                 .Str_ItemName = "取引銀行2"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "銀行名　口座種類　口座番号"
                                         .Sng_Print_X = 58
                                         .Sng_Print_Y = 13.5
@@ -287,13 +287,13 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 End Select
 
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Bank3
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True
                                 .Str_ItemName = "取引銀行3"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "銀行名　口座種類　口座番号"
                                         .Sng_Print_X = 58
                                         ' Same text as Bank2, one line lower at 14.5, so a second
@@ -302,36 +302,36 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                         .Cls_Font = Cls_StdFont.MS_GOSIKKU_11.Clone
                                 End Select
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Bank4
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "取引銀行4"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         ' Only the text is set. The row stays unprinted and has no
                                         ' position, and the full-width spaces in front are kept as
                                         ' part of the fixed text.
                                         .Str_FixData = "　　　　　　銀行名　口座種類　口座番号"
                                 End Select
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Bank5
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "取引銀行5"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "　　　　　　銀行名　口座種類　口座番号"
                                 End Select
 
                                 'メッセージ１
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg1
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True 'True
                                 .Str_ItemName = "メッセージ1(1枚目)"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "毎度ありがとうございます｡"
                                         .Sng_Print_X = 9
                                         .Sng_Print_Y = 13.5
@@ -339,13 +339,13 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 End Select
                                 'メッセージ2
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg2
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True
                                 .Str_ItemName = "メッセージ2(1枚目)"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         .Str_FixData = "下記の通り御請求申し上げます｡"
                                         .Sng_Print_X = 9
                                         .Sng_Print_Y = 14.5
@@ -353,38 +353,38 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                 End Select
                                 'メッセージ3
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg3
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ3(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg4
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ4(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg5
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ5(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg6
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ6(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg7
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ7(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg8
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ8(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg9
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ9(1枚目)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_Msg10
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ10(1枚目)"
 
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg1
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Bln_Print = True
                                 .Str_ItemName = "メッセージ1(2枚目以降)"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         ' The asterisks and spaces are part of the fixed text and
                                         ' print as they stand on pages after the first.
                                         .Str_FixData = "*******************    請求金額は1頁目に表示しています。          *******************"
@@ -393,41 +393,41 @@ Partial Public Class CYRIBEX_SeikyuPrint
                                         .Cls_Font = Cls_StdFont.MS_MINTYOU_11.Clone
                                 End Select
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg2
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ2(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg3
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ3(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg4
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ4(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg5
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ5(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg6
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ6(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg7
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ7(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg8
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ8(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg9
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ9(2枚目以降)"
                             Case CYRIBEX_MyCompanyInfo_Index.Index_After_Msg10
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "メッセージ10(2枚目以降)"
 
                                 '登録番号 
                             Case CYRIBEX_MyCompanyInfo_Index.Index_RegistrationNumber
-                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly
+                                ClsRef_Info.Int_MyCompanyItemsStyle(i_Index) = NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly
                                 .Str_ItemName = "登録番号"
                                 Select Case i_I2index
-                                    Case CYRIBEX_Item_Index2Style.Style_Data
+                                    Case NSD_Item_Index2Style.Style_Data
                                         '表示しない')
-                                    Case CYRIBEX_Item_Index2Style.Style_Title
+                                    Case NSD_Item_Index2Style.Style_Title
                                         ' Unlike the other rows, Bln_Print is set only inside the
                                         ' title branch, so the data cell of this row stays
                                         ' unprinted.
@@ -444,9 +444,9 @@ Partial Public Class CYRIBEX_SeikyuPrint
                         ' switch them on without adding a font.
                         If .Cls_Font Is Nothing Then
                             Select Case i_I2index
-                                Case CYRIBEX_Item_Index2Style.Style_Title
+                                Case NSD_Item_Index2Style.Style_Title
                                     .Cls_Font = Cls_StdFont.MS_GOSIKKU_11.Clone
-                                Case CYRIBEX_Item_Index2Style.Style_Data
+                                Case NSD_Item_Index2Style.Style_Data
                                     .Cls_Font = Cls_StdFont.MS_MINTYOU_11.Clone
                             End Select
                         End If

@@ -7,7 +7,7 @@ Partial Public Class SFrm_HelpList
     ''' Serialized with the type name and the values "0" and "1" instead of the member names.
     ''' </summary>
     <System.Xml.Serialization.XmlType("E_CYRIBEX_T_H_S")>
-    Enum CYRIBEX_HELPLIST_RESULT_STYLE
+    Enum NSD_HELPLIST_RESULT_STYLE
         <System.Xml.Serialization.XmlEnum("0")>
         Style_OK = 0 '閉じる
         <System.Xml.Serialization.XmlEnum("1")>
@@ -18,7 +18,7 @@ Partial Public Class SFrm_HelpList
         MAXINDEX = Style_Cancel
     End Enum
 
-    Public Delegate Sub HelpListResultEventHandler(ByVal sender As Object, ByVal e As CYRIBEX_HELPLIST_RESULT_STYLE)
+    Public Delegate Sub HelpListResultEventHandler(ByVal sender As Object, ByVal e As NSD_HELPLIST_RESULT_STYLE)
     Enum CYRIBEX_HELP_SEARCH_KIND_INDEX As Integer
         GET_EQUAL = 0
 
@@ -43,10 +43,10 @@ Partial Public Class SFrm_HelpList
 
     End Enum
 
-    Public Class CYRIBEX_PG_HelpList_SearchKind
+    Public Class NSD_PG_HelpList_SearchKind
         Public Name As String
-        Public Int_GetStyle As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE
-        Public Sub New(ByVal StrVal_Name As String, ByVal IntVal_GetStyle As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE)
+        Public Int_GetStyle As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE
+        Public Sub New(ByVal StrVal_Name As String, ByVal IntVal_GetStyle As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE)
             Name = Nothing
             Try
                 Name = StrVal_Name
@@ -64,7 +64,7 @@ Partial Public Class SFrm_HelpList
         End Function
     End Class
 
-    Public Class CYRIBEX_PG_HelpListButtonInfo
+    Public Class NSD_PG_HelpListButtonInfo
         '用途（ヘルプを呼ぶためのテーブル名）
         Public Int_TableNo As Integer
         '用途（ヘルプを呼ぶためのテーブルのフィールドNO）
@@ -79,7 +79,7 @@ Partial Public Class SFrm_HelpList
         End Sub
     End Class
 
-    Public Class CYRIBEX_PG_HelpList_LinkInfo
+    Public Class NSD_PG_HelpList_LinkInfo
         '元となるテーブルのフィールドデータ（１+２の場合２つのフィールド or ２つのフィールドの + 文字を含む）
         Public Str_SourceFields As String
         'リンク先のテーブルNO
@@ -94,15 +94,15 @@ Partial Public Class SFrm_HelpList
     End Class
 
     'オート検索用情報
-    Public Class CYRIBEX_PG_HelpList_AutoSearchInfo
+    Public Class NSD_PG_HelpList_AutoSearchInfo
         '入力された文字
         Public Str_InputString As String
         '検索文字列の種類
-        Public Int_SearchStyle As CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE
+        Public Int_SearchStyle As CYRIBEXDataFile.NSD_SEARCH_GET_STYLE
         Public Obj_Tag As Object
         Public Sub New()
             Str_InputString = Nothing
-            Int_SearchStyle = CYRIBEXDataFile.CYRIBEX_SEARCH_GET_STYLE.GET_EQUAL
+            Int_SearchStyle = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
             Obj_Tag = Nothing
         End Sub
     End Class
@@ -110,8 +110,8 @@ Partial Public Class SFrm_HelpList
     ''' <summary>
     ''' Stored in each list row's Tag, so the chosen row can be traced back to its record.
     ''' </summary>
-    Public Class CYRIBEX_PG_LV_ItemTagInfo
-        Public Cls_SearchKey As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo
+    Public Class NSD_PG_LV_ItemTagInfo
+        Public Cls_SearchKey As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo
         Public Int64_RecodeNo As Int64
         Public Sub New()
             Cls_SearchKey = Nothing
@@ -138,7 +138,7 @@ Partial Public Class SFrm_HelpList
     ''' <summary>
     ''' Called once for each record the search finds. It adds one list row unless a stop is pending.
     ''' </summary>
-    Private Sub SearchGetOneDataEventHandler(ByRef sender As Object, ByRef ObjRef_SearchKeyInfo As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo)
+    Private Sub SearchGetOneDataEventHandler(ByRef sender As Object, ByRef ObjRef_SearchKeyInfo As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo)
         Try
             ' A stop request is confirmed only once, while no stop has been accepted. Answering No
             ' clears BlnCls_SearchStopCheck and restarts the wait animation, so the search goes
@@ -194,11 +194,11 @@ Partial Public Class SFrm_HelpList
                         If Not Cls_LinkInfo Is Nothing Then
                             Dim i As Integer
                             For i = 0 To Cls_LinkInfo.Count - 1
-                                Dim ClsInfo As CYRIBEX_PG_HelpList_LinkInfo = DirectCast(Cls_LinkInfo(i), CYRIBEX_PG_HelpList_LinkInfo)
+                                Dim ClsInfo As NSD_PG_HelpList_LinkInfo = DirectCast(Cls_LinkInfo(i), NSD_PG_HelpList_LinkInfo)
                                 Dim ii As Integer
                                 For ii = 0 To FieldAry_1.Length - 1
                                     If ClsInfo.Str_SourceFields = FieldAry_1(ii) Then
-                                        Dim T_FInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+                                        Dim T_FInfo As CYRIBEXDataFile.NSD_DataFileInfo
                                         T_FInfo = ClsPub_DataFile.GetFileInfo(ClsInfo.Int_TableNo)
 
                                         Dim ObjInt_Data_2 As Object = Nothing
@@ -281,7 +281,7 @@ Partial Public Class SFrm_HelpList
                 ' No row is added when the record read fails or there are no display fields.
                 If LV_Item Is Nothing = False Then
                     'オブジェクト用情報
-                    Dim ClsItemTagInfo As New CYRIBEX_PG_LV_ItemTagInfo
+                    Dim ClsItemTagInfo As New NSD_PG_LV_ItemTagInfo
                     'データが特定できる様にするためにセット
                     ClsItemTagInfo.Cls_SearchKey = ObjRef_SearchKeyInfo
                     ClsItemTagInfo.Int64_RecodeNo = ObjRef_SearchKeyInfo.Int64_RecodeNo
@@ -323,7 +323,7 @@ Partial Public Class SFrm_HelpList
                     ObjR_Data = ObjR_Data & StrVal_FieldNames(i).Replace("'", "")
                 Else
                     'フィールドデータ収集
-                    ObjR_Data = ObjR_Data & ClsPub_DataFile.GetOneFieldValue(ObjVal_Data, StrVal_FieldNames(i), CYRIBEXDataFile.CYRIBEX_DATAFILE_DATEFIELD_GET_VALUE_STYLE.STYLE_DATE)
+                    ObjR_Data = ObjR_Data & ClsPub_DataFile.GetOneFieldValue(ObjVal_Data, StrVal_FieldNames(i), CYRIBEXDataFile.NSD_DATAFILE_DATEFIELD_GET_VALUE_STYLE.STYLE_DATE)
                 End If
 
             Next
@@ -336,7 +336,7 @@ Partial Public Class SFrm_HelpList
 
     End Function
 
-    Private Sub SearchLinkOneDataCheckEventHandler(ByRef sender As Object, ByRef ObjRef_SearchOneDataCheckInfo As CYRIBEXDataFile.CYRIBEX_SEARCH_ONE_DATA_CHECK_INFO)
+    Private Sub SearchLinkOneDataCheckEventHandler(ByRef sender As Object, ByRef ObjRef_SearchOneDataCheckInfo As CYRIBEXDataFile.NSD_SEARCH_ONE_DATA_CHECK_INFO)
         Try
             ' DoEvents lets queued UI input be handled between records. The stop checks below
             ' depend on flags that only change while input is processed.
@@ -372,7 +372,7 @@ Partial Public Class SFrm_HelpList
         End Try
     End Sub
 
-    Private Sub SearchGetLinkOneDataEventHandler(ByRef sender As Object, ByRef ObjRef_SearchKeyInfo As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo)
+    Private Sub SearchGetLinkOneDataEventHandler(ByRef sender As Object, ByRef ObjRef_SearchKeyInfo As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo)
         Try
             If BlnCls_SearchStop = False AndAlso BlnCls_SearchStopCheck Then
                 If Me.IsAccessible Then
@@ -637,7 +637,7 @@ Partial Public Class SFrm_HelpList
                 ' A HelpListTableNo above 0 marks a display field that is looked up in another
                 ' table. HelpValueField is split on "," into one entry per linked table.
                 If Cls_FileInfo.SearchHelpDispInfo(0).HelpListTableNo(i) > 0 Then
-                    Dim ClsLinkInfo As New CYRIBEX_PG_HelpList_LinkInfo
+                    Dim ClsLinkInfo As New NSD_PG_HelpList_LinkInfo
                     ClsLinkInfo.Str_SourceFields = Cls_FileInfo.SearchHelpDispInfo(0).FieldNames(i)
                     ClsLinkInfo.Int_TableNo = Cls_FileInfo.SearchHelpDispInfo(0).HelpListTableNo(i)
                     ClsLinkInfo.Str_LinkFields = Cls_FileInfo.SearchHelpDispInfo(0).HelpValueField(i).Split(","c)
