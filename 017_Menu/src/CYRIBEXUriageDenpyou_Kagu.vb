@@ -108,7 +108,7 @@ Partial Public Class NSDUriageDenpyou
                         SngPrintY = 1.0!
                         ' The sample has four comma-separated parts, one for each of the four rows
                         ' set below.
-                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ----- 得意先名(1) ----- *,* ----- 得意先名(2) ----- *,* ----- 得意先名(3) ----- *,* ----- 得意先名(4) ----- *", vbNewLine)
+                        StrSampleData = Cls_Item.Cls_NSDString.NSDJoin("* ----- 得意先名(1) ----- *,* ----- 得意先名(2) ----- *,* ----- 得意先名(3) ----- *,* ----- 得意先名(4) ----- *", vbNewLine)
                         SngPrintRowCount = 4.0!
                         IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 27.0!
@@ -125,7 +125,7 @@ Partial Public Class NSDUriageDenpyou
                         SngPrintX = 21.0!
                         SngPrintY = 5.0!
                         ' Two sample parts match the two rows.
-                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ----- 営業所名(1) ----- *,* ----- 営業所名(2) ----- *", vbNewLine)
+                        StrSampleData = Cls_Item.Cls_NSDString.NSDJoin("* ----- 営業所名(1) ----- *,* ----- 営業所名(2) ----- *", vbNewLine)
                         SngPrintRowCount = 2.0!
                         IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 27.0!
@@ -163,7 +163,7 @@ Partial Public Class NSDUriageDenpyou
                         SngPrintX = 74.0!
                         SngPrintY = 1.0!
                         ' Three sample parts match the three rows.
-                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ------- 取引先名(1) ------- *,* ------- 取引先名(2) ------- *,* ------- 取引先名(3) ------- *", vbNewLine)
+                        StrSampleData = Cls_Item.Cls_NSDString.NSDJoin("* ------- 取引先名(1) ------- *,* ------- 取引先名(2) ------- *,* ------- 取引先名(3) ------- *", vbNewLine)
                         SngPrintRowCount = 3.0!
                         IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 31.0!
@@ -268,7 +268,7 @@ Partial Public Class NSDUriageDenpyou
                         SngPrintX = 53.0!
                         SngPrintY = 11.0!
                         ' Two sample parts match the two rows of this field.
-                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*1*,*2*", vbNewLine)
+                        StrSampleData = Cls_Item.Cls_NSDString.NSDJoin("*1*,*2*", vbNewLine)
                         SngPrintRowCount = 2.0!
                         IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 3.0!
@@ -356,7 +356,7 @@ Partial Public Class NSDUriageDenpyou
                         SngPrintY = 11.0!
                         ' Two sample parts match the two rows. The field shares X 75 with 明細備考名 in
                         ' the header.
-                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("*明細備考(1)-*,*明細備考(2)-*", vbNewLine)
+                        StrSampleData = Cls_Item.Cls_NSDString.NSDJoin("*明細備考(1)-*,*明細備考(2)-*", vbNewLine)
                         SngPrintRowCount = 2.0!
                         IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 14.0!
@@ -373,7 +373,7 @@ Partial Public Class NSDUriageDenpyou
                         SngPrintX = 12.0!
                         SngPrintY = 23.5!
                         ' Two sample parts match the two rows. 摘要2 sits 3 lower, at Y 26.5.
-                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 摘要1(1) ---------- *,* ---------- 摘要1(2) ---------- *", vbNewLine)
+                        StrSampleData = Cls_Item.Cls_NSDString.NSDJoin("* ---------- 摘要1(1) ---------- *,* ---------- 摘要1(2) ---------- *", vbNewLine)
                         SngPrintRowCount = 2.0!
                         IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 34.0!
@@ -382,7 +382,7 @@ Partial Public Class NSDUriageDenpyou
                         StrItemName = "摘要2"
                         SngPrintX = 12.0!
                         SngPrintY = 26.5!
-                        StrSampleData = Cls_Item.Cls_CYRIBEXString.CYRIBEXJoin("* ---------- 摘要2(1) ---------- *,* ---------- 摘要2(2) ---------- *", vbNewLine)
+                        StrSampleData = Cls_Item.Cls_NSDString.NSDJoin("* ---------- 摘要2(1) ---------- *,* ---------- 摘要2(2) ---------- *", vbNewLine)
                         SngPrintRowCount = 2.0!
                         IntPrintRowAlign = CYRIBEXClass.NSD_VerticalAlignment.Center
                         SngPrintWidthCount = 34.0!

@@ -1,3 +1,4 @@
+Imports SyneLin
 Partial Public Class NSD_DenpyoDataInfo
 
     ''' <summary>伝票の種類を格納するクラス</summary>
