@@ -49,4 +49,62 @@ Public Class CoreSlipTests
         Assert.Equal(CDec(StdHead.Str_TaxBaikaKin1), CDec(StdHead.Str_TotalBaika) * CDec(Rate) / 100D)
     End Sub
 
+    ' 売上伝票(百貨店1)を明細2行付きでデータフォルダーに書き、読み戻す(売上入力の登録・表示と同じ呼び方)
+    <Fact>
+    Public Sub SalesSlipWithLinesIsWrittenAndReadBack()
+        Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "coreslip_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(StrFolder)
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        ClsPub_PgInfo.Str_SystemDataFolder = StrFolder
+        ClsPub_PgInfo.Str_SystemClientDataFolder = IO.Path.Combine(StrFolder, "ClientData")
+        ClsPub_Table = New NSDSystemTable
+        Using ClsInit As New Cls_Main_Init
+            Assert.True(ClsInit.InitDataFileInfo(StrFolder, ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.PG_DataWrite))
+        End Using
+
+        Dim Head As New NSDSystemTable.NSDTbl_Uriage_Header_Hyakaten01_Info
+        Head.Date_Day01 = New Date(2024, 5, 1)
+        Head.Str_TotalBaika = "3500"
+        Head.Int_DenpyouWriteStyle = NSD_DenpyoDataInfo.NSD_DENPYOU_WRITE_DATA_STYLE.STYLE_INPUT_DATA
+        Dim Lines() As Object = {Line("1", "1000", "100"), Line("2", "2500", "250")}
+        For I As Integer = 0 To Lines.Length - 1
+            CType(Lines(I), NSDSystemTable.NSDTbl_Uriage_Meisai_Hyakaten01_Info).Str_GyouNo = (I + 1).ToString
+        Next
+
+        Dim Write As New NSDDataFile.NSD_DENPYOU_DATA_STYLE_INFO
+        With Write
+            .Cls_HeaerData = New Object() {Head}
+            .Int64_HeaderRecodeNo = New Long() {0}
+            .Int_HeaderFileNo = New NSDDataFile.NSD_FILE_NO() {ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_UriageDenpyou)}
+            .Int_DataStyle = NSDDataFile.NSD_DENPYOU_DATA_STYLE.STYLE_HEAD_MEISAI
+            .Str_DenpyouNoField = StrPub_Field_Name_JisyaDenpyouNo
+            .Str_HeaderMeisaiId_Field = StrPub_Field_Name_DenpyouMeisaiID
+            .Str_Aitesaki_DenpyouNo_Field = New String() {"Str_AitesakiDenpyouNo"}
+            .Cls_MeisaiData = Lines
+            .Int64_MeisaiRecodeNo = New Long(Lines.Length - 1) {}
+            .Int_MeisaiFileNo = New NSDDataFile.NSD_FILE_NO() {ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_UriageMeisai)}
+            .Str_MeisaiHeaderId_Field = StrPub_Field_Name_DenpyouAtamagakiID
+            .Int_HeaderMeisaiLinkStyle = NSDDataFile.NSD_DENPYOU_DATA_LINK_STYLE.STYLE_HEAD_DATA_IN_MEISAI_ID
+        End With
+        Assert.True(ClsPub_DataFile.Write_DenpyouFile(Write, NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01))
+        Dim LngSlipNo As Long = Write.Int64_HeaderRecodeNo(0)
+        Assert.NotEqual(0L, LngSlipNo)
+
+        Dim Read As New NSDDataFile.NSD_DENPYOU_DATA_STYLE_INFO
+        With Read
+            .Int_HeaderFileNo = Write.Int_HeaderFileNo
+            .Int_MeisaiFileNo = Write.Int_MeisaiFileNo
+            .Int64_HeaderRecodeNo = New Long() {LngSlipNo}
+            .Int_DataStyle = NSDDataFile.NSD_DENPYOU_DATA_STYLE.STYLE_HEAD_MEISAI
+            .Int_HeaderMeisaiLinkStyle = NSDDataFile.NSD_DENPYOU_DATA_LINK_STYLE.STYLE_HEAD_DATA_IN_MEISAI_ID
+            .Int_MeisaiHeaderID_SearchNo = 0
+            .Str_HeaderMeisaiId_Field = StrPub_Field_Name_DenpyouMeisaiID
+        End With
+        Assert.True(ClsPub_DataFile.Read_DenpyouFile(Read, 0, NSDDataFile.NSD_DENPYOU_READ_STYLE.STYLE_HEADER_AND_MEISAI))
+        Dim ReadHead As NSDSystemTable.NSDTbl_Uriage_Header_Hyakaten01_Info = CType(Read.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Hyakaten01_Info)
+        Assert.Equal("3500", ReadHead.Str_TotalBaika)
+        Assert.Equal(2, Read.Cls_MeisaiData.Length)
+        Assert.Equal("2500", CType(Read.Cls_MeisaiData(1), NSDSystemTable.NSDTbl_Uriage_Meisai_Hyakaten01_Info).Str_BaikaKin)
+    End Sub
+
 End Class

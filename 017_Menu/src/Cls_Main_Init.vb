@@ -787,7 +787,7 @@ Public Class Cls_Main_Init
 
                     '検索情報の作成___________________________
                     Dim AryLc_SearchNameItem() As NSDSystemTable.NSDSearch_ItemName
-                    AryLc_SearchNameItem = ClsPub_Table.GetSearchInfoNameItem(Wk_TableNo, .FileNo)
+                    AryLc_SearchNameItem = ClsPub_Table.GetSearchInfoNameItem(Wk_TableNo, 0)
 
                     ' Only when exactly one sales header kind is in use are the generic date
                     ' placeholders in search and export names replaced by that header's own date
