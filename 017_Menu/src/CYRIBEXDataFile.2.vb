@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-Partial Public Class CYRIBEXDataFile
+Partial Public Class NSDDataFile
     Implements IDisposable
 
     ''' <summary>
@@ -9,9 +9,9 @@ Partial Public Class CYRIBEXDataFile
     ''' <param name="ClsVal_DataFileInfo">ファイル情報</param>
     ''' <returns>判定(TRUE=OK,False=NG)</returns>
     ''' <remarks></remarks>
-    Public Function SetFileInfo(ByVal ClsVal_DataFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo) As Boolean
+    Public Function SetFileInfo(ByVal ClsVal_DataFileInfo As CYRIBEXDataFile.NSD_DataFileInfo) As Boolean
 
-        Dim ClsLoc_DataStyle As CYRIBEXData.CYRIBEX_DATA_STYLE
+        Dim ClsLoc_DataStyle As CYRIBEXData.NSD_DATA_STYLE
         Dim BlnLoc_ret As Boolean = False
 
         ''■初期処理
@@ -39,9 +39,9 @@ Partial Public Class CYRIBEXDataFile
                 ' STYLE_Direct uses Folder as a full path and leaves it unchanged. STYLE_Index
                 ' adds Folder under the base folder and writes the joined path back into Folder.
                 Select Case ClsVal_DataFileInfo.InitFolderStyle
-                    Case CYRIBEX_DataFileInfo.CYRIBEX_DATAFILE_INIT_FOLDER_STYLE.STYLE_Direct
+                    Case CYRIBEX_DataFileInfo.NSD_DATAFILE_INIT_FOLDER_STYLE.STYLE_Direct
                         StrLoc_FolderPath = ClsVal_DataFileInfo.Folder
-                    Case CYRIBEX_DataFileInfo.CYRIBEX_DATAFILE_INIT_FOLDER_STYLE.STYLE_Index
+                    Case CYRIBEX_DataFileInfo.NSD_DATAFILE_INIT_FOLDER_STYLE.STYLE_Index
                         ' Adds a separator only when one is missing, e.g. "D:\Data" + "Sub" gives
                         ' "D:\Data\Sub".
                         If StrLoc_FolderPath.EndsWith(System.IO.Path.DirectorySeparatorChar) = False Then
@@ -159,10 +159,10 @@ Partial Public Class CYRIBEXDataFile
                                 Dim StrLoc_Fields() As String = StrLoc_SearchKeyNames(m).Split("+"c)
                                 ReDim Preserve ClsLoc_SearchDataNameInfo.FieldSize(IntLoc_SearchKeyCount)
                                 Dim ClsLoc_FieldInfo As FieldInfo = ClsVal_DataFileInfo.FileType(0).GetField(StrLoc_Fields(0))
-                                ClsLoc_SearchDataNameInfo.FieldSize(IntLoc_SearchKeyCount) = ClsLoc_StcInfo.GetOneFieldSize(ClsLoc_FieldInfo, CYRIBEXStrcInfo.CYRIBEX_Field_Size_Style.FieldSize, ClsLoc_DataStyle, Nothing)
+                                ClsLoc_SearchDataNameInfo.FieldSize(IntLoc_SearchKeyCount) = ClsLoc_StcInfo.GetOneFieldSize(ClsLoc_FieldInfo, CYRIBEXStrcInfo.NSD_Field_Size_Style.FieldSize, ClsLoc_DataStyle, Nothing)
 
                                 ReDim Preserve ClsLoc_SearchDataNameInfo.FieldDataSize(IntLoc_SearchKeyCount)
-                                ClsLoc_SearchDataNameInfo.FieldDataSize(IntLoc_SearchKeyCount) = ClsLoc_StcInfo.GetOneFieldSize(ClsLoc_FieldInfo, CYRIBEXStrcInfo.CYRIBEX_Field_Size_Style.DataSize, ClsLoc_DataStyle, Nothing)
+                                ClsLoc_SearchDataNameInfo.FieldDataSize(IntLoc_SearchKeyCount) = ClsLoc_StcInfo.GetOneFieldSize(ClsLoc_FieldInfo, CYRIBEXStrcInfo.NSD_Field_Size_Style.DataSize, ClsLoc_DataStyle, Nothing)
 
                                 ReDim Preserve ClsLoc_SearchDataNameInfo.DataStyle(IntLoc_SearchKeyCount)
                                 ' Stores ClsLoc_DataStyle as it stands after the size calls above.
@@ -176,14 +176,14 @@ Partial Public Class CYRIBEXDataFile
                                     ClsLoc_SearchDataNameInfo.SearchDataStyle(IntLoc_SearchKeyCount) = CInt(StrLoc_SearchDataStyles(m))
                                 End If
 
-                                Dim ClsLoc_SortTypes() As CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE = Nothing
+                                Dim ClsLoc_SortTypes() As CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE = Nothing
                                 ' With no sort types given, every key gets ASC. The array is
                                 ' rebuilt on each key, so the last call holds one ASC per
                                 ' registered key.
                                 If ClsLoc_SearchDataNameInfo.SortType Is Nothing Then
                                     ReDim ClsLoc_SortTypes(IntLoc_SearchKeyCount)
                                     For l = 0 To ClsLoc_SortTypes.Length - 1
-                                        ClsLoc_SortTypes(l) = CYRIBEX_SEARCH_DATA_INFO.CYRIBEX_SEARCH_SORT_TYPE.ASC
+                                        ClsLoc_SortTypes(l) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.ASC
                                     Next
                                 Else
                                     ClsLoc_SortTypes = ClsLoc_SearchDataNameInfo.SortType
@@ -654,8 +654,8 @@ Partial Public Class CYRIBEXDataFile
                                     Else
                                         ClsLoc_SubFieldInfo = ClsVal_FileInfo.FileClass.GetType.GetField(StrLoc_Fields(StrFLoc_loopTo))
                                     End If
-                                    Dim FieldType As CYRIBEXStrcInfo.CYRIBEX_FieldType = ClsLoc_StcInfo.GetOneFieldType(ClsLoc_SubFieldInfo)
-                                    If FieldType = CYRIBEXStrcInfo.CYRIBEX_FieldType.Type_String Then
+                                    Dim FieldType As CYRIBEXStrcInfo.NSD_FieldType = ClsLoc_StcInfo.GetOneFieldType(ClsLoc_SubFieldInfo)
+                                    If FieldType = CYRIBEXStrcInfo.NSD_FieldType.Type_String Then
                                         ClsLoc_SubFieldInfo.SetValue(clsocs_Data, Nothing)
                                     End If
                                 Next

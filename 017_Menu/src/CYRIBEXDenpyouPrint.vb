@@ -26,7 +26,7 @@ Partial Public Class NSDDenpyouPrint
     ''' When True, PrintPage_Start advances PrintPageNo once on each page request before reading.
     ''' </summary>
     Private BlnCls_SkipAutoCountPrintPageNo As Boolean = False  '長計査定費用のときページ移動繰り返し処理（印刷カウントアップ動作の禁止をスキップする)
-    Private IntCls_DenpyouSaikenStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage     '伝票の債権処理形式（STYLE_Uriage,STYLE_NyuukinとST)
+    Private IntCls_DenpyouSaikenStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage     '伝票の債権処理形式（STYLE_Uriage,STYLE_NyuukinとST)
     Private BlnCls_CheckPrintUnitOneData As Boolean = False     'ユニットでできる印刷機能か（今であれば棚入力印刷以外）
     ''' <summary>
     ''' Starts True and is used only when CheckPrintUnitOneData is True.
@@ -43,13 +43,13 @@ Partial Public Class NSDDenpyouPrint
     Private IntCls_UriageDenpyouCount As Integer = 0            '[計算用]同じ伝票内での売上データ印刷した件数
     Private IntCls_UriageMeisaiCount As Integer = 0             '[計算用]同じ伝票内での売上データ印刷した明細件数
     Private IntCls_PrintPageTotalMoney As Integer = 0           '[計算用]同じページ内での集計・消費税・合計データを印刷した件数
-    Private Cls_CustomerCommonInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo          '葬家取引先共通情報（割引率情報を今のところ作成し持っている）
+    Private Cls_CustomerCommonInfo As CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo          '葬家取引先共通情報（割引率情報を今のところ作成し持っている）
     Private Cls_New_Tbl_Saiken As CYRIBEXSystemTable.CYRIBEXTbl_Saiken              '今回作った債権テーブル(Tbl_Saikenの形式）を保持しておく
 
-    Private Cls_Nyuukin_SearchKeyList() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing   '入金伝票読み込み時に使用した検索キーリスト（総枚数・合計金額を取得するため使用）
-    Private Cls_Uriage_SearchKeyList() As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo = Nothing     '売上伝票読み込み時に使用した検索キーリスト（消費税を分ける「消費税印刷」機能でどのデータを印刷するか判断に使う）
-    Private Cls_CustomerFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Nothing '得意先ファイル情報
-    Private Cls_GoodsFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo = Nothing   '商品ファイル情報
+    Private Cls_Nyuukin_SearchKeyList() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing   '入金伝票読み込み時に使用した検索キーリスト（総枚数・合計金額を取得するため使用）
+    Private Cls_Uriage_SearchKeyList() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing     '売上伝票読み込み時に使用した検索キーリスト（消費税を分ける「消費税印刷」機能でどのデータを印刷するか判断に使う）
+    Private Cls_CustomerFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Nothing '得意先ファイル情報
+    Private Cls_GoodsFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Nothing   '商品ファイル情報
 
     ''' <summary>
     ''' Declared with Dim, so it is private like the fields above.
@@ -412,11 +412,11 @@ Partial Public Class NSDDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property CustomerCommonInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo
+    Public Property CustomerCommonInfo As CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo
         Get
             Return Cls_CustomerCommonInfo
         End Get
-        Set(value As CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo)
+        Set(value As CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo)
             Cls_CustomerCommonInfo = value
         End Set
     End Property
@@ -440,11 +440,11 @@ Partial Public Class NSDDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property Nyuukin_SearchKeyList As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo()
+    Public Property Nyuukin_SearchKeyList As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo()
         Get
             Return Cls_Nyuukin_SearchKeyList
         End Get
-        Set(value As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo())
+        Set(value As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo())
             Cls_Nyuukin_SearchKeyList = value
         End Set
     End Property
@@ -482,11 +482,11 @@ Partial Public Class NSDDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property Uriage_SearchKeyList As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo()
+    Public Property Uriage_SearchKeyList As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo()
         Get
             Return Cls_Uriage_SearchKeyList
         End Get
-        Set(value As CYRIBEXDataFile.CYRIBEX_DATA_SearchKeyInfo())
+        Set(value As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo())
             Cls_Uriage_SearchKeyList = value
         End Set
     End Property
@@ -496,11 +496,11 @@ Partial Public Class NSDDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property CustomerFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+    Public Property CustomerFileInfo As CYRIBEXDataFile.NSD_DataFileInfo
         Get
             Return Cls_CustomerFileInfo
         End Get
-        Set(value As CYRIBEXDataFile.CYRIBEX_DataFileInfo)
+        Set(value As CYRIBEXDataFile.NSD_DataFileInfo)
             Cls_CustomerFileInfo = value
         End Set
     End Property
@@ -510,11 +510,11 @@ Partial Public Class NSDDenpyouPrint
     ''' </summary>
     ''' <value></value>
     ''' <returns></returns>
-    Public Property GoodsFileInfo As CYRIBEXDataFile.CYRIBEX_DataFileInfo
+    Public Property GoodsFileInfo As CYRIBEXDataFile.NSD_DataFileInfo
         Get
             Return Cls_GoodsFileInfo
         End Get
-        Set(value As CYRIBEXDataFile.CYRIBEX_DataFileInfo)
+        Set(value As CYRIBEXDataFile.NSD_DataFileInfo)
             Cls_GoodsFileInfo = value
         End Set
     End Property
@@ -525,7 +525,7 @@ Partial Public Class NSDDenpyouPrint
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Public Sub Denpyou_PrintPreview(sender As Object, ByRef e As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewEventArgs)
+    Public Sub Denpyou_PrintPreview(sender As Object, ByRef e As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs)
         Try
             ' The run entry is taken from the table for the current DenpyouKind, so that property
             ' must be set before this call.
@@ -534,7 +534,7 @@ Partial Public Class NSDDenpyouPrint
             ' The mode is stored before any printing starts, because PrintPage_Start branches on
             ' it.
             Select Case e.PreviewShowDataStyle
-                Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_SampleCheck
+                Case CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_SampleCheck
                     Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck
                 Case Else
                     Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview
@@ -560,7 +560,7 @@ Partial Public Class NSDDenpyouPrint
             e.PrinterPrintInfo.Copy(Cls_PrintInfo.Cls_PPI)
 
             Select Case e.PreviewShowDataStyle
-                Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_SampleCheck
+                Case CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_SampleCheck
                     Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck
                     '**************************************************************************
                     '伝票印刷のプリント設定チェック
@@ -586,7 +586,7 @@ Partial Public Class NSDDenpyouPrint
                 Case Else
                     Cls_Denpyou_SubRunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview
                     Select Case e.PreviewShowDataStyle
-                        Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_Input
+                        Case CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_Input
                             ' Only Data_Input previews real input data; every other style previews
                             ' sample data.
                             Cls_Denpyou_SubRunInfo.Bln_PrintPreviewDataSample = False
@@ -622,7 +622,7 @@ Partial Public Class NSDDenpyouPrint
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Public Sub Seikyu_PrintPreview(sender As Object, ByRef e As CYRIBEXClass.CYRIBEX_PrinterInfo.CYRIBEXPrintPreviewEventArgs)
+    Public Sub Seikyu_PrintPreview(sender As Object, ByRef e As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs)
         ' Invoice preview. It uses the run entry carried in the event args, not the per-kind
         ' table, so DenpyouKind plays no part.
         Try
@@ -631,7 +631,7 @@ Partial Public Class NSDDenpyouPrint
             ' Invoice preview always runs in preview mode; no setting-check path exists here.
             Cls_Seikyu_RunInfo.Int_Mode = CYRIBEXPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview
             Select Case e.PreviewShowDataStyle
-                Case CYRIBEXClass.CYRIBEX_PrintPreview_ShowDataStyle.Data_Input
+                Case CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_Input
                     Cls_Seikyu_RunInfo.Bln_PrintPreviewDataSample = False
                 Case Else
                     Cls_Seikyu_RunInfo.Bln_PrintPreviewDataSample = True

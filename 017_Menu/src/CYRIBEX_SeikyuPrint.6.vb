@@ -769,7 +769,7 @@ Partial Public Class NSD_SeikyuPrint
         '================================================================================
         '   クラス内変数宣言
         '================================================================================
-        Private Cls_CYRIBEXString As CYRIBEXClass.CYRIBEX_StringInfo
+        Private Cls_CYRIBEXString As CYRIBEXClass.NSD_StringInfo
 
         '================================================================================
         '   クラス定数宣言
