@@ -8,8 +8,8 @@ Public Class CYRIBEXInputCommon
     '空文字の初期値　通常は(未選択)である
     Public Const StrPubCst_NothigString As String = "未選択"
 
-    Private Cls_CtrlInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo = Nothing
-    Private Cls_DenpyouKindInfo As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo = Nothing
+    Private Cls_CtrlInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo = Nothing
+    Private Cls_DenpyouKindInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo = Nothing
     Private Int32Cls_ChangeCount As Integer = 0
     Private Cls_SystemTableWrite As CYRIBEXSystemTableWrite = Nothing
 
@@ -71,22 +71,22 @@ Public Class CYRIBEXInputCommon
     '	引数：	なし
     '	戻値：	なし
     '-------------------------------------------------------------------------------
-    Public Property OneCtrlInfo() As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo
+    Public Property OneCtrlInfo() As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
         Get
             Return Cls_CtrlInfo
         End Get
-        Set(ByVal value As CYRIBEX_DenpyoDataInfo.CYRIBEX_OneTableCtrlInfo)
+        Set(ByVal value As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo)
             Cls_CtrlInfo = value
         End Set
     End Property
     '---------------------------------------------------------------
-    'CYRIBEX_DenpyouKindCtrlInfo
+    'NSD_DenpyouKindCtrlInfo
     '---------------------------------------------------------------
-    Public Property OneDenpyouCtrlInfo() As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo
+    Public Property OneDenpyouCtrlInfo() As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
         Get
             Return Cls_DenpyouKindInfo
         End Get
-        Set(ByVal value As CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouKindCtrlInfo)
+        Set(ByVal value As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
             Cls_DenpyouKindInfo = value
         End Set
     End Property
@@ -419,8 +419,8 @@ EndProc:
                 Dim CurStyleNo As Integer = IntVal_StyleNo
                 ' A style of -1 is treated as style 0.
                 If CurStyleNo = -1 Then CurStyleNo = 0
-                Dim BaseIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo
-                Dim CtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+                Dim BaseIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
+                Dim CtrlIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
                 '
                 '今回現在、基本テーブルは単表とするが、間は後日対応
                 '
@@ -533,7 +533,7 @@ EndProc:
                             ' Zip code targets keep only the digits, right-padded with zeros to
                             ' seven and split three and four. "123456" gives "123-4560", and
                             ' "12345678" gives "123-4567".
-                            Case CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_ZIPCODE
+                            Case CYRIBEXTextBox.NSD_TEXT_INPUT_STYLE.INPUT_ZIPCODE
                                 'データがある場合のみ
                                 If Not String.IsNullOrEmpty(LinkAnyData) Then
                                     Dim LocalPasteData As String = Nothing
@@ -578,7 +578,7 @@ EndProc:
                         End If
                         ' For Style_SetIDValue items the Tag holds the record number that was
                         ' read. The clear method removes it again.
-                        If BaseIndexInfo.Items(i).Int_Specially_InputStyle = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then
+                        If BaseIndexInfo.Items(i).Int_Specially_InputStyle = CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then
                             ClsLocal_Text.SetTextBox.Tag = IntVal_Int64_DataRecodeNo
                         End If
                     End If
@@ -601,8 +601,8 @@ EndProc:
 
             ' Clearing always uses IntCls_MainTableNo with no connected-table redirection, unlike
             ' SetData_AnyCtrl.
-            Dim BaseIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo = Cls_SystemTableWrite(IntCls_MainTableNo, CurStyleNo)
-            Dim CtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo = Cls_SystemTableWrite.TableCtrlIndex(IntCls_MainTableNo, CurStyleNo)
+            Dim BaseIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemInputInfo = Cls_SystemTableWrite(IntCls_MainTableNo, CurStyleNo)
+            Dim CtrlIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo = Cls_SystemTableWrite.TableCtrlIndex(IntCls_MainTableNo, CurStyleNo)
             'グレープ動作していない場合の処理
             If BaseIndexInfo.Items(IntVal_IndexNo).Int_GroupNo = -1 Then
                 Exit Sub
@@ -621,7 +621,7 @@ EndProc:
                     ' StrCls_NothigString whatever table they link to.
                     If Not Mdl_Common.CYRIBEXIsNullOrEmpty(BaseIndexInfo.Items(i).Str_LinkFieldNo) Then
                         ClsLocal_Text.SetTextBox.Text = Nothing
-                        If BaseIndexInfo.Items(i).Int_Specially_InputStyle = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then
+                        If BaseIndexInfo.Items(i).Int_Specially_InputStyle = CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then
                             ClsLocal_Text.SetTextBox.Tag = Nothing
                         End If
                         If ClsLocal_Text.SetLinkInfoObject IsNot Nothing Then
@@ -715,7 +715,7 @@ EndProc:
     '-----------------------------------------------
     '機能:検索情報配列の削除を行う
     '-----------------------------------------------
-    Public Function Dispose_HelpComboBoxList(ByRef ClsRef_HelpComboBoxList() As CYRIBEXSearchDataInfo.CYRIBEX_HelpSelsectDispInfo _
+    Public Function Dispose_HelpComboBoxList(ByRef ClsRef_HelpComboBoxList() As CYRIBEXSearchDataInfo.NSD_HelpSelsectDispInfo _
                             ) As Boolean
 
         Dim Ret As Boolean = False

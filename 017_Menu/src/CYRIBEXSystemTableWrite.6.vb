@@ -1,14 +1,14 @@
 Option Strict Off
 Option Explicit On
 
-Partial Public Class CYRIBEXSystemTableWrite
+Partial Public Class NSDSystemTableWrite
     Implements IDisposable
 
 #Region "伝票テーブルの項目名と項目情報取得 売上伝票区分毎・開始"
 	''' <summary>
 	''' 伝票テーブルの項目情報取得 売上タイプC
 	''' </summary>
-	Private Function GetFieldName_Uriage_Header_TypeC_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+	Private Function GetFieldName_Uriage_Header_TypeC_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
 		' Maps a field number of the type C slip layout to its internal field name and fills
 		' ClsRef_Info with how that field's input control behaves. Numbers 0 to 24 each map to one
 		' field. Any other number returns Nothing and also sets Str_InsideName to Nothing.
@@ -24,8 +24,8 @@ Partial Public Class CYRIBEXSystemTableWrite
 			With ClsRef_Info
 				' Fields are header text boxes unless their case overrides this. Every footer
 				' field sets Style_Footer itself.
-				.Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
-				.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
+				.Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
+				.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header
 				.Bln_Move = False
 				.Bln_NothingMove = False
 				' Select Case matches on the value, so the order of the Case clauses has no
@@ -50,7 +50,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 						.Int_LinkTableNo = 3
 						.Str_LinkFieldNo = Convert.ToInt32(SysTbl_Jdn_Pos.TokuisakiNo)
-						.Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+						.Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 						.Bln_Move = True
 					Case 2
 						Str_FieldName = "Str_CustomerName"
@@ -60,7 +60,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
 						.Int_LinkTableNo = 3
 						.Str_LinkFieldNo = Convert.ToInt32(SysTbl_Jdn_Pos.TokuisakiName)
-						.Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+						.Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 						' The customer name is read-only here, although its IME mode is on like
 						' the other free-text fields.
 						.Txt_ReadOnly = True
@@ -92,7 +92,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Str_Name = "請求日"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 						.Bln_Move = True
 					Case 6		'Add
@@ -124,7 +124,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Str_Name = "摘要"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.On
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 						.Bln_Move = True
 						.Bln_NothingMove = True
@@ -133,21 +133,21 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Str_Name = "合計数量"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 12		'UPD
 						Str_FieldName = "Str_TotalGenka"
 						.Str_Name = "合計金額"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 13		'UPD
 						Str_FieldName = "Str_TotalBaika"
 						.Str_Name = "合計売価金額"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 15		'Add
 						' Cases 15 to 20 are read-only, hidden footer amounts with Style_FixOFF
@@ -158,70 +158,70 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 16		'Add
 						Str_FieldName = "Str_TaxGenkaKin2"
 						.Str_Name = "原価又は訂正原価金額の外税額2"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 17		'Add
 						Str_FieldName = "Str_TaxGenkaKin3"
 						.Str_Name = "原価又は訂正原価金額の外税額3"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 18		'Add
 						Str_FieldName = "Str_TaxBaikaKin1"
 						.Str_Name = "売価金額又は訂正売価金額の外税額1"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 19		'Add
 						Str_FieldName = "Str_TaxBaikaKin2"
 						.Str_Name = "売価金額又は訂正売価金額の外税額2"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 20		'Add
 						Str_FieldName = "Str_TaxBaikaKin3"
 						.Str_Name = "売価金額又は訂正売価金額の外税額3"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 21		'Add
 						Str_FieldName = "Str_DenpyouPrint"
 						.Str_Name = "発行フラグ"
 						' This case repeats the default control kind and sets no IME mode or
 						' input-string type, so those two keep the values already in the passed
 						' object.
-						.Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+						.Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 22		'Add
 						Str_FieldName = "Int_DenpyouWriteStyle"
 						.Str_Name = "伝票の書き込みスタイル"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 23		'Add
 						Str_FieldName = "Int64_MeisaiID"
 						.Str_Name = "明細ID"
@@ -229,7 +229,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 						.Bln_CtrlDataInput = False
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 24		'Add
 						' The name is taken from StrPub_Field_Name_DataInputLastDay rather than a
 						' literal, so it follows that value wherever it is set.
@@ -238,7 +238,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 				End Select
 				' This runs for every number, including unmatched ones, so an unmatched number
 				' leaves Str_InsideName as Nothing.
@@ -258,7 +258,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 	''' <summary>
 	''' 伝票テーブルの項目情報取得 売上タイプE
 	''' </summary>
-	Private Function GetFieldName_Uriage_Header_TypeE_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As CYRIBEX_PG_TableFieldInfo) As String
+	Private Function GetFieldName_Uriage_Header_TypeE_Info(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo) As String
 		' Same contract as the type C function, for the type E layout. Numbers 0 to 32 each map to
 		' one field, and any other number returns Nothing. The same four properties are the only
 		' ones reset, so the same fresh-object requirement applies.
@@ -268,8 +268,8 @@ Partial Public Class CYRIBEXSystemTableWrite
 
 		Try
 			With ClsRef_Info
-				.Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
-				.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
+				.Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
+				.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header
 				.Bln_Move = False
 				.Bln_NothingMove = False
 				Select Case IntVal_FieldNo
@@ -287,7 +287,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 						.Int_LinkTableNo = 3
 						.Str_LinkFieldNo = Convert.ToInt32(SysTbl_Jdn_Pos.TokuisakiNo)
-						.Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+						.Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 						.Bln_Move = True
 					Case 2
 						Str_FieldName = "Str_CustomerName"
@@ -297,7 +297,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
 						.Int_LinkTableNo = 3
 						.Str_LinkFieldNo = Convert.ToInt32(SysTbl_Jdn_Pos.TokuisakiName)
-						.Int_Specially_InputStyle = CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+						.Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 						.Txt_ReadOnly = True
 					Case 3
 						Str_FieldName = "Str_DenpyouSubKind"
@@ -327,7 +327,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Str_Name = "請求日"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 						.Bln_Move = True
 					Case 10		'Add
@@ -409,7 +409,7 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Str_Name = "摘要"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.On
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 						.Bln_Move = True
 						.Bln_NothingMove = True
@@ -420,7 +420,7 @@ Partial Public Class CYRIBEXSystemTableWrite
                         ' The quantity total uses Number2 here, whereas type C uses Money for the
                         ' same Str_TotalSuu field.
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number2
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 19		'UPD
 						' The footer amount field is Str_TotalKin in this layout and
@@ -430,21 +430,21 @@ Partial Public Class CYRIBEXSystemTableWrite
                         .Str_Name = "合計金額"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 20		'UPD
 						Str_FieldName = "Str_JuryoukakuninCode"
                         .Str_Name = "受領確認コード"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 21		'Add
 						Str_FieldName = "Str_JuryoukakuninName"
                         .Str_Name = "受領確認者"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.On
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 						.Int_SkipGroupNo = 3
 					Case 23		'Add
 						' Cases 23 to 28 match type C's 15 to 20 by name and settings, shifted by
@@ -455,70 +455,70 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 24		'Add
 						Str_FieldName = "Str_TaxGenkaKin2"
                         .Str_Name = "原価又は訂正原価金額の外税額2"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 25		'Add
 						Str_FieldName = "Str_TaxGenkaKin3"
                         .Str_Name = "原価又は訂正原価金額の外税額3"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 26		'Add
 						Str_FieldName = "Str_TaxBaikaKin1"
                         .Str_Name = "売価金額又は訂正売価金額の外税額1"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 27		'Add
 						Str_FieldName = "Str_TaxBaikaKin2"
                         .Str_Name = "売価金額又は訂正売価金額の外税額2"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 28		'Add
 						Str_FieldName = "Str_TaxBaikaKin3"
                         .Str_Name = "売価金額又は訂正売価金額の外税額3"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Money
 						.Txt_ReadOnly = True
-						.Int_NecessaryInput = CYRIBEX_NecessaryInput_Style.Style_FixOFF
+						.Int_NecessaryInput = NSD_NecessaryInput_Style.Style_FixOFF
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 29		'Add
 						' This case repeats the default control kind and sets no IME mode or
 						' input-string type, so those two keep the values already in the passed
 						' object.
 						Str_FieldName = "Str_DenpyouPrint"
 						.Str_Name = "発行フラグ"
-						.Int_ControlKind = CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+						.Int_ControlKind = NSD_INPUT_CONTROL_KIND.Kind_TextBox
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 30		'Add
 						Str_FieldName = "Int_DenpyouWriteStyle"
 						.Str_Name = "伝票の書き込みスタイル"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 31		'Add
 						Str_FieldName = "Int64_MeisaiID"
 						.Str_Name = "明細ID"
@@ -526,14 +526,14 @@ Partial Public Class CYRIBEXSystemTableWrite
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 						.Bln_CtrlDataInput = False
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 					Case 32		'Add
 						Str_FieldName = StrPub_Field_Name_DataInputLastDay
 						.Str_Name = "更新日"
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.DateNo
 						.Bln_InputPgVisible = False
-						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+						.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 				End Select
 				' This runs for every number, including unmatched ones, so an unmatched number
 				' leaves Str_InsideName as Nothing.

@@ -15,13 +15,13 @@ Partial Module Mdl_SystemMain
         Try
             ' The same format value selects the field counts for both the header table and the
             ' line-item table.
-            Dim Enum_Struct_Header As CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.CYRIBEX_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
+            Dim Enum_Struct_Header As CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
 
             'ヘッダテーブル・明細テーブル情報取得
             Dim Enum_Table_Uriage_Header As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
             Dim Enum_Table_Uriage_Meisai As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
-            Dim Int_MaxCount_OneSet_Uriage_Header As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(Enum_Table_Uriage_Header, Enum_Struct_Header, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Dim Int_MaxCount_OneSet_Uriage_Meisai As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(Enum_Table_Uriage_Meisai, Enum_Struct_Header, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim Int_MaxCount_OneSet_Uriage_Header As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(Enum_Table_Uriage_Header, Enum_Struct_Header, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim Int_MaxCount_OneSet_Uriage_Meisai As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(Enum_Table_Uriage_Meisai, Enum_Struct_Header, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             ' Both ranges below include their upper bound, so each table takes one slot more than
             ' its count, which is why 2 is added. With a header count of 41 and a line-item count
             ' of 24 this gives 67 items: header and footer rows at positions 0 to 41, line-item
@@ -44,14 +44,14 @@ Partial Module Mdl_SystemMain
             Dim Flg_CheckData As Boolean = False
 
             'デフォルト値
-            Dim Enum_CtrlStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
+            Dim Enum_CtrlStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
             ' Five slots hold one running counter per control style, indexed by the enum value, so
             ' any style used here must have a value from 0 to 4. Slots start as Nothing, and CInt
             ' turns Nothing into 0 on first use.
             Dim Int_CtrlIndex(4) As Object
             ' Style_Nothing never reaches an item, because the first Select inside the loop
             ' assigns a style on every pass.
-            Dim Enum_HeaderStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
+            Dim Enum_HeaderStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
             Dim Enum_DispStyle As CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
             For Int_Count = 0 To Int_MaxCount_OneSet_All - 1
                 'リセット
@@ -68,13 +68,13 @@ Partial Module Mdl_SystemMain
                     ' because this range includes its upper bound.
                     Case 0 To Int_MaxCount_OneSet_Uriage_Header
                         Int_TableIndex = Int_Count
-                        Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                        Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
                     Case Else
                         ' The first line-item position, header count + 1, maps to line-item index
                         ' 0. With a header count of 41, position 42 becomes 0 and the last
                         ' position, 66, becomes 24.
                         Int_TableIndex = Int_Count - (Int_MaxCount_OneSet_Uriage_Header + 1)
-                        Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                        Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                 End Select
 
                 '内容制作
@@ -82,7 +82,7 @@ Partial Module Mdl_SystemMain
                     ' On entry the first Select yields only header or line-item style, so this
                     ' branch is always reached as Style_Header. Footer fields share the header
                     ' enum and become footer items only inside their cases.
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Header, CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header, CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                         '販売伝票ヘッダー
                         Select Case CType(Int_TableIndex, CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex)
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_JisyaDenpyouNo
@@ -242,63 +242,63 @@ Partial Module Mdl_SystemMain
                                 ' update-date fields after them are header items again, because
                                 ' the first Select sets Style_Header on every pass in the header
                                 ' range.
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 23
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Field_C
                                 '----- C欄 -----
                                 Str_Name = "C欄"
                                 Str_SampleData = "*C\CHK0-9 *"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 24
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Tekiyo
                                 '----- 摘要 -----
                                 Str_Name = "摘要"
                                 Str_SampleData = "* ------ 摘要(\CHK0-9) ------- *"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 25
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TotalSuu
                                 '----- 納品合計数 -----
                                 Str_Name = "納品合計数"
                                 Str_SampleData = "999999"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 26
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TeiseiTotalSuu
                                 '----- 納品訂正合計数 -----
                                 Str_Name = "納品訂正合計数"
                                 Str_SampleData = "999999"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 27
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TotalGenka
                                 '----- 合計原価金額 -----
                                 Str_Name = "合計原価金額"
                                 Str_SampleData = "999999999"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 28
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TeiseiTotalGenka
                                 '----- 合計訂正原価金額 -----
                                 Str_Name = "合計訂正原価金額"
                                 Str_SampleData = "999999999"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 29
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TotalBaika
                                 '----- 合計売価金額 -----
                                 Str_Name = "合計売価金額"
                                 Str_SampleData = "999999999"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 30
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TeiseiTotalBaika
                                 '----- 合計訂正売価金額 -----
                                 Str_Name = "合計訂正売価金額"
                                 Str_SampleData = "999999999"
-                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_ItemInfo_Index = 31
 
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin1
@@ -362,10 +362,10 @@ Partial Module Mdl_SystemMain
                                 Int_ItemInfo_Index = 41
                         End Select
 
-                    Case CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                    Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                         '販売伝票明細
-                        Select Case CType(Int_TableIndex, CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex)
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_DAtamagaki_LinkNo
+                        Select Case CType(Int_TableIndex, CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex)
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_DAtamagaki_LinkNo
                                 '----- 伝票ID -----
                                 Str_Name = "伝票ID"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
@@ -373,145 +373,145 @@ Partial Module Mdl_SystemMain
                                 ' identifies an item only together with HeaderStyle.
                                 Int_ItemInfo_Index = 0
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_GyouNo
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_GyouNo
                                 '----- 行番号 -----
                                 Str_Name = "行番号"
                                 Str_SampleData = "9"
                                 Int_ItemInfo_Index = 1
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Goods_LinkNo
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Goods_LinkNo
                                 '----- 商品№ -----
                                 Str_Name = "商品№"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 2
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Field_A
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Field_A
                                 '----- A欄の内容 -----
                                 Str_Name = "A欄の内容"
                                 Str_SampleData = "*---- A\CHK0-9 ---*"
                                 Int_ItemInfo_Index = 3
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_HinName
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_HinName
                                 '----- 品名 -----
                                 Str_Name = "品名"
                                 Str_SampleData = "*--- \CHK0-9 ---*"
                                 Int_ItemInfo_Index = 4
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_OderSuu
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_OderSuu
                                 '----- 発注数量 -----
                                 Str_Name = "発注数量"
                                 Str_SampleData = "99999"
                                 Int_ItemInfo_Index = 5
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TeiseiNouhinSuu
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TeiseiNouhinSuu
                                 '----- 訂正納品数量 -----
                                 Str_Name = "訂正納品数量"
                                 Str_SampleData = "123456"
                                 Int_ItemInfo_Index = 6
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_NouhinSuu
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_NouhinSuu
                                 '----- 納品数量 -----
                                 Str_Name = "納品数量"
                                 Str_SampleData = "999999"
                                 Int_ItemInfo_Index = 7
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Unit
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Unit
                                 '----- 単位 -----
                                 Str_Name = "単位"
                                 Str_SampleData = "ｺ"
                                 Int_ItemInfo_Index = 8
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_GenkaTanka
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_GenkaTanka
                                 '----- 原価単価 -----
                                 Str_Name = "原価単価"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 9
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TeiseiGenkaKin
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TeiseiGenkaKin
                                 '----- 訂正原価金額 -----
                                 Str_Name = "訂正原価金額"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 10
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_GenkaKin
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_GenkaKin
                                 '----- 原価金額 -----
                                 Str_Name = "原価金額"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 11
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Hikiai
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Hikiai
                                 '----- 引合 -----
                                 Str_Name = "引合"
                                 Str_SampleData = "*H\CHK0-9*"
                                 Int_ItemInfo_Index = 12
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_BaikaTanka
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_BaikaTanka
                                 '----- 売価単価 -----
                                 Str_Name = "売価単価"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 13
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TeiseiBaikaKin
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TeiseiBaikaKin
                                 '----- 訂正売価金額 -----
                                 Str_Name = "訂正売価金額"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 14
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_BaikaKin
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_BaikaKin
                                 '----- 売価金額　-----
                                 Str_Name = "売価金額"
                                 Str_SampleData = "99999999"
                                 Int_ItemInfo_Index = 15
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Field_D
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Field_D
                                 '----- D欄 -----
                                 Str_Name = "D欄"
                                 Str_SampleData = "*D\CHK0-9*"
                                 Int_ItemInfo_Index = 16
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin1
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin1
                                 '----- 原価又は訂正原価金額の外税額1 -----
                                 Str_Name = "原価又は訂正原価金額の外税額1"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 17
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin2
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin2
                                 '----- 原価又は訂正原価金額の外税額2 -----
                                 Str_Name = "原価又は訂正原価金額の外税額2"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 18
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin3
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxGenkaKin3
                                 '----- 原価又は訂正原価金額の外税額3 -----
                                 Str_Name = "原価又は訂正原価金額の外税額3"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 19
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxBaikaKin1
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxBaikaKin1
                                 '----- 売価金額又は訂正売価金額の外税額1 -----
                                 Str_Name = "売価金額又は訂正売価金額の外税額1"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 20
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxBaikaKin2
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxBaikaKin2
                                 '----- 売価金額又は訂正売価金額の外税額2 -----
                                 Str_Name = "売価金額又は訂正売価金額の外税額2"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 21
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxBaikaKin3
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_TaxBaikaKin3
                                 '----- 売価金額又は訂正売価金額の外税額3 -----
                                 Str_Name = "売価金額又は訂正売価金額の外税額3"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 22
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Memo
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_Memo
                                 '----- メモ -----
                                 Str_Name = "メモ"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 Int_ItemInfo_Index = 23
 
-                            Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_DataInputLastDay
+                            Case CYRIBEXSystemTableWrite.NSD_Uriage_Meisai_Hyakaten01_Info_TextIndex.Txt_DataInputLastDay
                                 '----- 更新日 -----
                                 Str_Name = "更新日"
                                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
@@ -527,7 +527,7 @@ Partial Module Mdl_SystemMain
                 ' Existing entries are reused rather than replaced, so any property not assigned
                 ' in the block below keeps its earlier value.
                 If ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(Int_ItemList_Index) Is Nothing Then
-                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(Int_ItemList_Index) = New CYRIBEX_DenpyoDataInfo.CYRIBEX_DDI_DCI_Item
+                    ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(Int_ItemList_Index) = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                 End If
                 With ClsRef_ReadFileInfo.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(Int_ItemList_Index)
                     .Name = Str_Name
