@@ -254,7 +254,7 @@ Public Class CYRIBEXInputCommon
                         Dim StrLocal_NoHead As String = Convert.ToString(10).PadLeft(2, "0")
                         Dim SearchKeyData As New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELDS_INFO
                         ReDim SearchKeyData.Item(KeyLen - 1)
-                        Dim LocalCls_SearchInfo() As SFrm_HelpList.CYRIBEX_PG_HelpList_AutoSearchInfo = Nothing
+                        Dim LocalCls_SearchInfo() As SFrm_HelpList.NSD_PG_HelpList_AutoSearchInfo = Nothing
                         If ClsRef_TextBox.SearchInfo IsNot Nothing Then
                             ' This grows the text box's own SearchInfo array, and the change stays
                             ' after this call. The new slots are Nothing, so they use the typed
@@ -264,7 +264,7 @@ Public Class CYRIBEXInputCommon
                             End If
                             ReDim LocalCls_SearchInfo(KeyLen - 1)
                             For i As Integer = 0 To KeyLen - 1
-                                LocalCls_SearchInfo(i) = New SFrm_HelpList.CYRIBEX_PG_HelpList_AutoSearchInfo
+                                LocalCls_SearchInfo(i) = New SFrm_HelpList.NSD_PG_HelpList_AutoSearchInfo
                                 SearchKeyData.Item(i) = New CYRIBEXDataFile.NSD_SEARCH_KEY_FIELD_INFO
                                 With SearchKeyData.Item(i)
                                     .FieldName = FileInfo.SearchInfo(IntLocal_CodeIDPlayNo).FieldNames(i).Clone
@@ -297,7 +297,7 @@ Public Class CYRIBEXInputCommon
                             Next
                         Else
                             ReDim LocalCls_SearchInfo(0)
-                            LocalCls_SearchInfo(0) = New SFrm_HelpList.CYRIBEX_PG_HelpList_AutoSearchInfo
+                            LocalCls_SearchInfo(0) = New SFrm_HelpList.NSD_PG_HelpList_AutoSearchInfo
                             If StrInputData IsNot Nothing Then
                                 LocalCls_SearchInfo(0).Str_InputString = StrInputData.Clone
                             End If

@@ -442,12 +442,12 @@ Partial Public Class NSDUriageDenpyou
         ''' <param name="ClsRef_PPI"></param>
         ''' <param name="IntVal_DenpyouStyle"></param>
         ''' <remarks></remarks>
-        Public Sub Init_Item(ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, ByVal IntVal_DenpyouStyle As Integer)
+        Public Sub Init_Item(ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo, ByVal IntVal_DenpyouStyle As Integer)
 
             Try
                 ' ClsRef_PPI is passed ByRef, so a new layout created here replaces the caller's
                 ' Nothing.
-                If ClsRef_PPI Is Nothing = True Then ClsRef_PPI = New CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo
+                If ClsRef_PPI Is Nothing = True Then ClsRef_PPI = New CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo
 
                 ' The layout number follows IntCls_StyleNo, which only Init_DenpyouStyleNo sets,
                 ' not the IntVal_DenpyouStyle argument. Init_DenpyouStyleNo must run first. Any
@@ -594,7 +594,7 @@ Partial Public Class NSDUriageDenpyou
             Friend Int_ItemIndex As CYRIBEX_UriageDenpyou_Data_PrintState_Index = CYRIBEX_UriageDenpyou_Data_PrintState_Index.HeaderInfo
             Friend Cls_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Sports_Info
             Friend Cls_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Sports_Info
-            Friend Cls_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo
+            Friend Cls_PPI As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo
             Friend Bln_SampleDataSet As Boolean
 
             Friend Bln_Preview As Boolean

@@ -1654,7 +1654,7 @@ Partial Public Class NSDUriageDenpyou
                     ' replaced with new arrays, so print data and strike-through settings left in
                     ' a reused ClsRef_Item do not carry over.
                     .Str_PrintData = New String(intMaxPrintDataCount - 1) {}
-                    .Int_StrikethroughLineStyle = New CYRIBEXPrinterPrintInfo.NSDPPI_ItemInfo.CYRIBEX_Strikethrough_LineStyle(intMaxPrintDataCount - 1) {}
+                    .Int_StrikethroughLineStyle = New CYRIBEXPrinterPrintInfo.NSDPPI_ItemInfo.NSD_Strikethrough_LineStyle(intMaxPrintDataCount - 1) {}
                     .Bln_StrikethroughLine = New Boolean(intMaxPrintDataCount - 1) {}
                     .Str_SampleData = strSampleData
                     .Int_SampleDataStyle = intSampleDataStyle

@@ -62,7 +62,7 @@ Partial Public Class NSDUriageDenpyou
             '------/商品型
 
             ''' <summary>出力情報</summary>
-            Friend Cls_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo
+            Friend Cls_PPI As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo
 
             ''' <summary>サンプルデータセットするか</summary>
             Friend Bln_SampleDataSet As Boolean = False

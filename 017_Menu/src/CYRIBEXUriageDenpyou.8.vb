@@ -146,7 +146,7 @@ Partial Public Class NSDUriageDenpyou
             ''' 印刷情報
             ''' </summary>
             ''' <remarks></remarks>
-            Friend Cls_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo
+            Friend Cls_PPI As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo
 
             ''' <summary>
             ''' サンプルデータセット
@@ -206,12 +206,12 @@ Partial Public Class NSDUriageDenpyou
         ''' <param name="ClsRef_PPI"></param>
         ''' <param name="IntVal_DenpyouStyle"></param>
         ''' <remarks></remarks>
-        Public Sub Init_Item(ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, ByVal IntVal_DenpyouStyle As Integer)
+        Public Sub Init_Item(ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo, ByVal IntVal_DenpyouStyle As Integer)
             ' Any exception is discarded, leaving EntryItems filled up to the item that failed.
             Try
                 ' ClsRef_PPI is ByRef, so a layout created here replaces the caller's Nothing.
                 If ClsRef_PPI Is Nothing Then
-                    ClsRef_PPI = New CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo
+                    ClsRef_PPI = New CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo
                 End If
                 ' Takes the number stored by Init_DenpyouStyleNo. Called before that, the layout
                 ' number is the Integer default 0.

@@ -610,7 +610,7 @@ Partial Public Class NSDUriageDenpyou
         ''' <param name="ClsRef_PPI">印字管理情報構造体</param>
         ''' <param name="BlnVal_SampleDataSet">サンプルデータを印字データにセットする場合True</param>
         ''' <remarks></remarks>
-        Public Sub SetReadDataToPrintData(ByVal ClsVal_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info, ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeC_Info, ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, Optional ByVal BlnVal_SampleDataSet As Boolean = False, Optional ByVal BlnVal_Preview As Boolean = False, Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
+        Public Sub SetReadDataToPrintData(ByVal ClsVal_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info, ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeC_Info, ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo, Optional ByVal BlnVal_SampleDataSet As Boolean = False, Optional ByVal BlnVal_Preview As Boolean = False, Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
             Dim ClsLocalData As NSD_DATA_VALUE_INFO = Nothing
 
             Try

@@ -22,7 +22,7 @@ Partial Public Class NSDUriageDenpyou
         Public Sub SetReadDataToPrintData( _
                     ByVal ClsVal_HeaderData As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Hyakaten01_Info, _
                     ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Hyakaten01_Info, _
-                    ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo, _
+                    ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo, _
                     Optional ByVal BlnVal_SampleDataSet As Boolean = False, _
                     Optional ByVal BlnVal_Preview As Boolean = False, _
                     Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)

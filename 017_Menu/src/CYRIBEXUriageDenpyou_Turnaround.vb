@@ -19,7 +19,7 @@ Partial Public Class NSDUriageDenpyou
         ''' </summary>
         Public Sub SetReadDataToPrintData(ClsVal_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info,
                                           ClsVal_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Turnaround_Info,
-                                          ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo,
+                                          ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo,
                                           Optional BlnVal_SampleDataSet As Boolean = False,
                                           Optional BlnVal_Preview As Boolean = False,
                                           Optional IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)

@@ -113,7 +113,7 @@ Partial Public Class NSDUriageDenpyou
 
                 ' CODE_UnKnown and the two -1 numbers stay in place for every item except 40 and
                 ' 56, the only barcode items.
-                Dim Int_BarcodeStyle As NSDBarcodeInfo.NSD_BARCODE_KIND = NSDBarcodeInfo.NSD_BARCODE_KIND.CODE_UnKnown
+                Dim Int_BarcodeStyle As NSDBarcodeInfo.CYRIBEX_BARCODE_KIND = NSDBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_UnKnown
 
                 Dim IntBarcodeInfoNo As Integer = -1
                 Dim IntBarcodeValueInfoNo As Integer = -1
@@ -2952,7 +2952,7 @@ Partial Public Class NSDUriageDenpyou
                         BlnPrint_Flg = False
                         StrItemName = "明細バーコード"
                         PrintOutItem_Style = NSDClass.NSD_PrintOutItem_Style.Style_PrintBarCode
-                        Int_BarcodeStyle = NSDBarcodeInfo.NSD_BARCODE_KIND.CODE_NW7
+                        Int_BarcodeStyle = NSDBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_NW7
                         IntBarcodeInfoNo = 1
                         ' 23 is the index this method gives 商品コード (Case 23), and 10 is the one it
                         ' gives 伝票番号 below. If items are renumbered, these barcode value numbers
@@ -4115,7 +4115,7 @@ Partial Public Class NSDUriageDenpyou
                         BlnPrint_Flg = False
                         StrItemName = "バーコード伝票番号"
                         PrintOutItem_Style = NSDClass.NSD_PrintOutItem_Style.Style_PrintBarCode
-                        Int_BarcodeStyle = NSDBarcodeInfo.NSD_BARCODE_KIND.CODE_NW7
+                        Int_BarcodeStyle = NSDBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_NW7
                         IntBarcodeInfoNo = 0
 
                         ' 10 is the index this method gives 伝票番号 (Case 10). The per-style samples

@@ -377,9 +377,9 @@ Partial Public Class NSDUriageDenpyou
                     ' The upper bound BarcodeMaxCount - 1 gives exactly one slot per
                     ' NSD_BarcodeInfo entry, which is 2 here. Settings that already exist are kept
                     ' because this only runs when the array is missing.
-                    ClsRef_PPI.Cls_DenpyouBarcodeInfo = New NSDBarcodeInfo.NSD_BARCODE_DATAINFO(NSD_BarcodeInfo.BarcodeMaxCount - 1) {}
+                    ClsRef_PPI.Cls_DenpyouBarcodeInfo = New NSDBarcodeInfo.CYRIBEX_BARCODE_DATAINFO(NSD_BarcodeInfo.BarcodeMaxCount - 1) {}
                     For Int_Loop As Integer = 0 To ClsRef_PPI.Cls_DenpyouBarcodeInfo.Length - 1
-                        ClsRef_PPI.Cls_DenpyouBarcodeInfo(Int_Loop) = New NSDBarcodeInfo.NSD_BARCODE_DATAINFO(NSDBarcodeInfo.NSD_BARCODE_KIND.CODE_NW7)
+                        ClsRef_PPI.Cls_DenpyouBarcodeInfo(Int_Loop) = New NSDBarcodeInfo.CYRIBEX_BARCODE_DATAINFO(NSDBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_NW7)
                         With ClsRef_PPI.Cls_DenpyouBarcodeInfo(Int_Loop).Cls_PrintInfo_NW7
                             Select Case Int_Loop
                                 ' Style_DenpyouNo keeps the NW7 defaults from the constructor.

@@ -62,7 +62,7 @@ Partial Module Mdl_SystemMain
                         .Cls_PrintInfo(IntCnt) = New CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.NSD_PrintInfo
                         With .Cls_PrintInfo(IntCnt)
                             If .Cls_PPI_InitData Is Nothing Then
-                                .Cls_PPI_InitData = New CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo
+                                .Cls_PPI_InitData = New CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo
                             End If
                             ' ReDim Preserve (10) gives 11 pattern slots, 0 to 10, and keeps any
                             ' elements already present.
