@@ -1,0 +1,257 @@
+Imports Xunit
+Imports Menu
+
+''' <summary>
+''' The core's printing jobs: barcodes, the font dialog, slips and invoices on the PDF printer and
+''' in PrintPreview, and the help list.
+''' </summary>
+Public Class CorePrintTests
+
+    ' Counts the dark/light changes along one row of a bitmap: a drawn barcode has many.
+    Private Shared Function BarEdges(ByVal Bmp As Bitmap, ByVal Y As Integer) As Integer
+        Dim Edges As Integer = 0
+        Dim LastDark As Boolean = False
+        For X As Integer = 0 To Bmp.Width - 1
+            Dim Dark As Boolean = Bmp.GetPixel(X, Y).GetBrightness < 0.5
+            If Dark <> LastDark Then Edges += 1
+            LastDark = Dark
+        Next
+        Return Edges
+    End Function
+
+    Private Shared ReadOnly PdfFolder As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+
+    ' Waits for a PDF that the printer wrote after the given time.
+    Private Shared Function NewPdfSince(ByVal Since As Date) As String
+        For Wait As Integer = 0 To 60
+            If IO.Directory.Exists(PdfFolder) Then
+                For Each StrFile As String In IO.Directory.GetFiles(PdfFolder, "*.pdf")
+                    If IO.File.GetLastWriteTime(StrFile) >= Since AndAlso New IO.FileInfo(StrFile).Length > 0 Then Return StrFile
+                Next
+            End If
+            Threading.Thread.Sleep(500)
+        Next
+        Return Nothing
+    End Function
+
+    ' Runs a modal call and closes the PrintPreview it opens once the preview has drawn its pages.
+    Private Shared Sub ClosePreviewWhenDrawn(ByVal Drawn As Func(Of Boolean), ByVal ShowModal As Action)
+        Using Tmr As New Timer With {.Interval = 200}
+            Dim Ticks As Integer = 0
+            AddHandler Tmr.Tick, Sub()
+                                     Ticks += 1
+                                     If Drawn() OrElse Ticks > 100 Then
+                                         For Each Frm As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                             If TypeOf Frm Is PrintPreview Then Frm.Close()
+                                         Next
+                                     End If
+                                 End Sub
+            Tmr.Start()
+            ShowModal()
+            Tmr.Stop()
+        End Using
+    End Sub
+
+    ' A data folder made for the test, set up the way the programs start (Cls_Main_Init).
+    Private Shared Sub NewDataFolder()
+        Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "coreprint_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(StrFolder)
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        ClsPub_PgInfo.Str_SystemDataFolder = StrFolder
+        ClsPub_PgInfo.Str_SystemClientDataFolder = IO.Path.Combine(StrFolder, "ClientData")
+        ClsPub_Table = New NSDSystemTable
+        Using ClsInit As New Cls_Main_Init
+            ClsInit.InitDataFileInfo(StrFolder, ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.PG_DataWrite)
+        End Using
+    End Sub
+
+    ' 家具伝票1枚: 010 の PrintPage_Kagu と同じ順で、開始・データの印字域への移し替え・終了
+    <Fact>
+    Public Sub SlipPrintsToThePdfPrinterAndShowsInPreview()
+        NewDataFolder()
+        Dim DKind As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
+        Dim StrImages(40) As String
+        Init_Kagu(DKind, StrImages)
+        DKind.Int_DenpyouExclusiveNo = 0
+        ClsPub_UriageDenpyou_Header_Kagu_Data.Str_AitesakiDenpyouNo = "123456"
+        ClsPub_DenpyouPrint = New NSDDenpyouPrint
+        ClsPub_DenpyouPrint.DenpyouKind = 3
+
+        Dim Pages As New List(Of NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode)
+        Dim PrintPage As Printing.PrintPageEventHandler =
+            Sub(sender As Object, e As Printing.PrintPageEventArgs)
+                Dim DK As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo = Nothing
+                Dim BlnNext As Boolean = False
+                Dim BlnSample As Boolean = False
+                ClsPub_DenpyouPrint.PrintPage_Start(sender, e, DK, BlnNext, BlnSample, 0)
+                Dim Mode = ClsPub_Denpyou_PRunInfo(3).Cls_RunInfo(0).Int_Mode
+                ClsPub_UriageDenpyou_Kagu.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Kagu_Data, ClsPub_UriageDenpyou_Meisai_Kagu_Data,
+                    DK.Cls_PrintInfo(0).Cls_PPI, True, Mode = NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview,
+                    NSD_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
+                ClsPub_DenpyouPrint.PrintPage_End(sender, e, DK, BlnNext, False)
+                Pages.Add(Mode)
+            End Sub
+        DKind.Cls_PrintInfo(0).Int_Instance_Event_PrintPage = PrintPage
+
+        Dim Since As Date = Now.AddSeconds(-1)
+        ClsPub_DenpyouPrint.DispDenpyou_Print(DKind, 0)
+        Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrinterPrint, Pages)
+        Assert.NotNull(NewPdfSince(Since))
+
+        Pages.Clear()
+        Dim Args As New NSDClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs(NSDClass.NSD_PrintPreview_ShowDataStyle.Data_Input, 0,
+            DKind.Cls_PrintInfo(0).Cls_PPI_List(0), DKind.Cls_PrintInfo(0).Cls_Printer_SettingInfoList(0), 0)
+        ClosePreviewWhenDrawn(Function() Pages.Count > 0, Sub() ClsPub_DenpyouPrint.Denpyou_PrintPreview(Nothing, Args))
+        Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview, Pages)
+    End Sub
+
+    ' 請求書1ページ(家具): 002 の PrintPage_Seikyusyo と同じ部品で、罫線・サンプルの各欄・印字
+    <Fact>
+    Public Sub InvoicePagePrintsToThePdfPrinterAndShowsInPreview()
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        ClsPub_DenpyouPrint = New NSDDenpyouPrint
+        Dim Layout As NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing
+        Using Kagu As New NSD_SeikyuPrint.NSDSeikyu_Kagu
+            Kagu.Init_SeikyuLayOut(Layout)
+        End Using
+        Layout.Cls_RunInfo = New NSDPrinterInfo.RunInfoEntry
+        ClsPub_DenpyouPrint.PrintPageNo = 1
+
+        Dim Modes As New List(Of NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode)
+        Dim PrintPage As Printing.PrintPageEventHandler =
+            Sub(sender As Object, e As Printing.PrintPageEventArgs)
+                e.Graphics.PageUnit = GraphicsUnit.Millimeter
+                With ClsPub_DenpyouPrint
+                    .Print_Seikyuusyo_Keisen(e, Layout)
+                    For Each Style As NSDDenpyouPrint.NSD_Seikyu_PrintItem_Style In {NSDDenpyouPrint.NSD_Seikyu_PrintItem_Style.Style_MyCompany,
+                            NSDDenpyouPrint.NSD_Seikyu_PrintItem_Style.Style_Customer, NSDDenpyouPrint.NSD_Seikyu_PrintItem_Style.Style_SeikyuMoney,
+                            NSDDenpyouPrint.NSD_Seikyu_PrintItem_Style.Style_PageTotal}
+                        .Set_Print_Seikyuusyo_Sample(Layout, Style, .PrintPageNo)
+                        .Print_Seikyuusyo_Info(e, Layout, Style, 0)
+                    Next
+                End With
+                Modes.Add(Layout.Cls_RunInfo.Int_Mode)
+                e.HasMorePages = False
+            End Sub
+        Layout.Int_Instance_Event_PrintPage = PrintPage
+
+        Dim Since As Date = Now.AddSeconds(-1)
+        ClsPub_DenpyouPrint.OneSeikyu_Print(New NSDPrinterInfo.SettingInfo, Layout, PrintPage)
+        Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrinterPrint, Modes)
+        Assert.NotNull(NewPdfSince(Since))
+
+        Modes.Clear()
+        Dim Args As New NSDClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs(NSDClass.NSD_PrintPreview_ShowDataStyle.Data_Sample, 0,
+            Nothing, New NSDPrinterInfo.SettingInfo, 0)
+        Args.PrinterSeikyuLayoutInfo = Layout
+        ClosePreviewWhenDrawn(Function() Modes.Count > 0, Sub() ClsPub_DenpyouPrint.Seikyu_PrintPreview(Nothing, Args))
+        Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview, Modes)
+    End Sub
+
+    ' 得意先2件: 一覧に出て、列見出しの押下で並び替わり、選んだ1件のレコード番号が返る
+    <Fact>
+    Public Sub HelpListListsSortsAndReturnsThePickedRecord()
+        NewDataFolder()
+        Dim IntFileNo As NSDDataFile.NSD_FILE_NO = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        Dim LngNo As New Dictionary(Of String, Long)
+        For Each StrNo As String In {"000002", "000001"}
+            Dim ObjCustomer As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = StrNo, .Str_RName = "得意先" & StrNo}
+            Dim IntChange As Integer = 0
+            Dim LngRecord As Long = 0
+            Assert.True(ClsPub_DataFile.Write_DataFile(ObjCustomer, IntChange, IntFileNo, LngRecord))
+            LngNo(StrNo) = LngRecord
+        Next
+
+        Using Frm As New SFrm_HelpList
+            Frm.Title = "得意先一覧"
+            Frm.FileInfo = ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo))
+            Frm.SearchInfoNo = 0
+            Frm.UseKind = False
+            Frm.Show()
+            Application.DoEvents()
+            Frm.Btn_SearchData.PerformClick()
+            For Wait As Integer = 0 To 50
+                If Frm.LV_Data.Items.Count >= 2 Then Exit For
+                Application.DoEvents()
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.Equal(2, Frm.LV_Data.Items.Count)
+
+            ' A click on the first column header sorts the rows by it, ascending.
+            Dim OnColumnClick As Reflection.MethodInfo = GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            OnColumnClick.Invoke(Frm.LV_Data, New Object() {New ColumnClickEventArgs(0)})
+            Dim StrFirst As String = Frm.LV_Data.Items(0).Text
+            Dim StrSecond As String = Frm.LV_Data.Items(1).Text
+            Assert.True(String.CompareOrdinal(StrFirst, StrSecond) <= 0)
+
+            ' The second row is picked; OK hands back its record number.
+            Dim StrRow As String = String.Join(",", Frm.LV_Data.Items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(Item) Item.Text))
+            Dim StrExpected As String = If(StrRow.Contains("000002"), "000002", "000001")
+            Frm.LV_Data.Items(1).Selected = True
+            Frm.OK_Button.PerformClick()
+            Assert.Equal(DialogResult.OK, Frm.DialogResult)
+            Assert.Single(Frm.SearchKeyList)
+            Assert.Equal(LngNo(StrExpected), Frm.SearchKeyList(0).Int64_RecodeNo)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EachBarcodeKindIsDrawn()
+        Dim Values As New Dictionary(Of CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND, String) From {
+            {CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_NW7, "0123456789"},
+            {CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_CODE39, "CODE39"},
+            {CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_CODE128, "Code128"},
+            {CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_JAN, "4901234567894"},
+            {CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_UPC, "012345678905"},
+            {CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_ITF, "12345678901231"},
+            {CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_CODE25, "123456"},
+            {CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_CODE93, "CODE93"}}
+        For Each Kind In Values.Keys
+            Using Info As New CYRIBEXBarcodeInfo(Kind), Data As New CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_DATAINFO(Kind), Bmp As New Bitmap(600, 200)
+                Using G As Graphics = Graphics.FromImage(Bmp)
+                    G.Clear(Color.White)
+                End Using
+                Dim Barcode As Object = Info.ClsBarcode
+                Select Case Kind
+                    Case CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_NW7 : Barcode.DATAINFO = Data.Cls_PrintInfo_NW7
+                    Case CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_CODE39 : Barcode.DATAINFO = Data.Cls_PrintInfo_Code39
+                    Case CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_CODE128 : Barcode.DATAINFO = Data.Cls_PrintInfo_Code128
+                    Case CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_JAN : Barcode.DATAINFO = Data.Cls_PrintInfo_JAN
+                    Case CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_UPC : Barcode.DATAINFO = Data.Cls_PrintInfo_UPC
+                    Case CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_ITF : Barcode.DATAINFO = Data.Cls_PrintInfo_ITF
+                    Case CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_CODE25 : Barcode.DATAINFO = Data.Cls_PrintInfo_Code25
+                    Case CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND.CODE_CODE93 : Barcode.DATAINFO = Data.Cls_PrintInfo_Code93
+                End Select
+                Dim Drawn As Boolean = Barcode.Print(5, 5, Values(Kind), Bmp)
+                Assert.True(Drawn, Kind.ToString)
+                Assert.True(BarEdges(Bmp, 30) >= 20, Kind.ToString)
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub FontDialogReturnsTheChosenFont()
+        Dim Chosen As New NSDClass.NSD_FontInfo.NSDFontInfo
+        Chosen.FontSize = 10
+        Dim Result As DialogResult
+        Dim ChosenName As String
+        Using Dlg As New Dialog_Font
+            Dlg.FontInfo = Chosen
+            Dlg.InitFontInfo = New NSDClass.NSD_FontInfo.NSDFontInfo
+            Dlg.Show()
+            Application.DoEvents()
+            ' The last font of the list, 14.5 points, bold; OK writes them into the caller's FontInfo.
+            Dlg.Cmb_Font.SelectedIndex = Dlg.Cmb_Font.Items.Count - 1
+            ChosenName = CStr(Dlg.Cmb_Font.SelectedItem)
+            Dlg.NUD_FontSize.Value = 14.5D
+            Dlg.Chk_FondBold.Checked = True
+            Dlg.OK_Button.PerformClick()
+            Result = Dlg.DialogResult
+        End Using
+        Assert.Equal(DialogResult.OK, Result)
+        Assert.Equal(ChosenName, Chosen.FontName)
+        Assert.Equal(14.5!, Chosen.FontSize)
+        Assert.True(Chosen.FontBold)
+    End Sub
+
+End Class
