@@ -1,6 +1,7 @@
 '*****************************************************************
 '* NSDDenpyouPrint の描画メソッド（呼び出し元から書き起こしたもの）
-'*   罫線(線・四角・塗潰し四角)、バーコード、プレビュー時の伝票画像と補助線。
+'*   罫線(線・四角・塗潰し四角)、バーコード、プレビュー時の伝票画像と補助線、
+'*   プレビュー中かどうかの判定。
 '*   座標は PrintCircle と同じく、X が 1/10 インチ、Y が 1/6 インチ単位。補正値は mm。
 '*****************************************************************
 Option Strict Off
@@ -190,6 +191,17 @@ Partial Public Class NSDDenpyouPrint
             e.Graphics.PageUnit = Cls_PageUnit
         End Try
     End Sub
+
+    ''' <summary>
+    ''' 現在の伝票種類・排他番号の印刷がプレビューで実行されているか
+    ''' </summary>
+    Public Function IsPrintPreview(ByVal IntVal_DenpyouExclusiveNo As Integer) As Boolean
+        Try
+            Return ClsPub_Denpyou_PRunInfo(IntCls_DenpyouKind).Cls_RunInfo(IntVal_DenpyouExclusiveNo).Int_Mode = NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
 
     '設定チェック：始点・終点が用紙の印字範囲に入っているか
     Private Sub CheckPrintArea(ByVal SngVal_X1 As Single, ByVal SngVal_Y1 As Single, ByVal SngVal_X2 As Single, ByVal SngVal_Y2 As Single,
