@@ -1,8 +1,8 @@
-Partial Public Class CYRIBEX_OLD_FILE_CONVERT
+Partial Public Class NSD_OLD_FILE_CONVERT
     Implements IDisposable
 
 #Region "データレイアウトファイルオブジェクト変換用"
-    Partial Public Class CYRIBEX_DataLayout_Turnaround
+    Partial Public Class NSD_DataLayout_Turnaround
         Implements IDisposable
 
         ''' <summary>
@@ -11,7 +11,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
         ''' access inside With fails, the exception is swallowed, and the caller's offset does not
         ''' move.
         ''' </summary>
-        Private Cls_OldFileConvert As CYRIBEX_OLD_FILE_CONVERT
+        Private Cls_OldFileConvert As NSD_OLD_FILE_CONVERT
         ''' <summary>
         ''' This is used only to trim the strings of ledger condition records. If it is Nothing,
         ''' GetOldDataLayOutType2_1 stops at its first string field.
@@ -24,13 +24,13 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
         '
         '返り値:
         '
-        '引数:ByRef ClsRef_Old As CYRIBEX_OLD_DATA_LAYOUT_TYPE
+        '引数:ByRef ClsRef_Old As NSD_OLD_DATA_LAYOUT_TYPE
         '    ByRef IntRef_Point As Integer
         '機能説明:レイアウトオブジェクトを作成する為の値を取得する
         '
         '備考:
         '*************************************************************************************
-        Private Sub GetOldDataDataLayOutType(ByRef ClsRef_Old As CYRIBEX_OLD_DATA_LAYOUT_TYPE, ByRef IntRef_Point As Integer)
+        Private Sub GetOldDataDataLayOutType(ByRef ClsRef_Old As NSD_OLD_DATA_LAYOUT_TYPE, ByRef IntRef_Point As Integer)
             ' Reads one item record at IntRef_Point and moves the offset past it. A record is 13
             ' Int16 values, 10 Int32 values and 94 string bytes. For example, with Int16Size 2 and
             ' Int32Size 4 that is 13×2 + 10×4 + 94 = 160 bytes.
@@ -42,7 +42,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                 ' ClsRef_Old is ByRef, so a new instance made here replaces the caller's Nothing
                 ' variable or array element.
                 If ClsRef_Old Is Nothing = True Then
-                    ClsRef_Old = New CYRIBEX_OLD_DATA_LAYOUT_TYPE
+                    ClsRef_Old = New NSD_OLD_DATA_LAYOUT_TYPE
                 End If
                 ' The reads advance a local copy of the offset, which is written back only after
                 ' the last field. On an exception the caller's offset is left unchanged, while
@@ -144,7 +144,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
         End Sub
 
         '元帳データレイアウト読込
-        Private Sub GetOldDataLayOutType2_2(ByRef ClsRef_Old As CYRIBEX_OLD_DATA_LAYOUT_TYPE_2_2, ByRef IntRef_Point As Integer)
+        Private Sub GetOldDataLayOutType2_2(ByRef ClsRef_Old As NSD_OLD_DATA_LAYOUT_TYPE_2_2, ByRef IntRef_Point As Integer)
             ' Reads the record count first. If it is positive, Cst_Prn_D_Gyousai bytes are skipped
             ' and that many records follow. If it is zero or less, a fixed 16 + 48 + 48 = 112
             ' bytes are skipped and no records are read.
@@ -154,7 +154,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                 Dim IntCls_Point As Integer = Nothing
                 Dim i As Integer = Nothing
                 If ClsRef_Old Is Nothing = True Then
-                    ClsRef_Old = New CYRIBEX_OLD_DATA_LAYOUT_TYPE_2_2
+                    ClsRef_Old = New NSD_OLD_DATA_LAYOUT_TYPE_2_2
                 End If
                 IntCls_Point = IntRef_Point
                 Ws_Point = 0
@@ -190,7 +190,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
         End Sub
 
         '元帳データレイアウト読込
-        Private Sub GetOldDataLayOutType2_1(ByRef ClsRef_Old As CYRIBEX_OLD_DATA_LAYOUT_TYPE_2_1, ByRef IntRef_Point As Integer)
+        Private Sub GetOldDataLayOutType2_1(ByRef ClsRef_Old As NSD_OLD_DATA_LAYOUT_TYPE_2_1, ByRef IntRef_Point As Integer)
             ' One record is 6 Int16 values plus 3 × 30 string bytes. With Int16Size 2 that is 12 +
             ' 90 = 102 bytes.
             Try
@@ -198,7 +198,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                 Dim WS_Int16 As Short = 0
                 Dim IntCls_Point As Integer = Nothing
                 If ClsRef_Old Is Nothing = True Then
-                    ClsRef_Old = New CYRIBEX_OLD_DATA_LAYOUT_TYPE_2_1
+                    ClsRef_Old = New NSD_OLD_DATA_LAYOUT_TYPE_2_1
                 End If
                 IntCls_Point = IntRef_Point
                 Ws_Point = 0

@@ -1,7 +1,7 @@
-Partial Public Class CYRIBEX_OLD_FILE_CONVERT
+Partial Public Class NSD_OLD_FILE_CONVERT
     Implements IDisposable
 
-    Partial Public Class CYRIBEX_DataLayout_Turnaround
+    Partial Public Class NSD_DataLayout_Turnaround
         Implements IDisposable
 
 
@@ -11,9 +11,9 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
         ''' made to ClsRef_Info are kept.
         ''' </summary>
         Private Function SetDataInfo(ByRef ClsRef_Info As CYRIBEX_Denpyo_ReadData_Info, _
-                                     ByVal ClsVal_OLD As CYRIBEX_OLD_DATA, _
-                                     ByVal ClsVal_OLD_AllDataLayOutType() As CYRIBEX_OLD_ALL_DATA_LAYOUT_TYPE, _
-                                     ByVal ClsVal_OLD_AllDataLayOutType2_2() As CYRIBEX_OLD_DATA_LAYOUT_TYPE_2_2) As Boolean
+                                     ByVal ClsVal_OLD As NSD_OLD_DATA, _
+                                     ByVal ClsVal_OLD_AllDataLayOutType() As NSD_OLD_ALL_DATA_LAYOUT_TYPE, _
+                                     ByVal ClsVal_OLD_AllDataLayOutType2_2() As NSD_OLD_DATA_LAYOUT_TYPE_2_2) As Boolean
             Dim blnRet As Boolean = False
 
             ' The slot order is fixed and later selects the target array. Slot 0 (equal data)
@@ -126,7 +126,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                         End Select
 
 
-                        Dim OldData As CYRIBEX_OLD_DATA_LAYOUT_TYPE = ClsVal_OLD_AllDataLayOutType(ClsVal_OLD.Int32_LayOutKind).Cls_Item(OldNo)
+                        Dim OldData As NSD_OLD_DATA_LAYOUT_TYPE = ClsVal_OLD_AllDataLayOutType(ClsVal_OLD.Int32_LayOutKind).Cls_Item(OldNo)
 
                         Select Case ClsVal_OLD.Int32_FileKind
                             Case 0
@@ -140,7 +140,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                         End Select
 
 
-                        Dim ClsNew_Sort As New CYRIBEX_OLD_DATA_SORT_ITEM
+                        Dim ClsNew_Sort As New NSD_OLD_DATA_SORT_ITEM
                         Dim SortNo As Integer = 0
                         With ClsNew_Sort
                             .IntCls_IndexNo = OldNo
@@ -290,7 +290,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                                             GoTo tugi_en_struct
                                         End If
                                         If blnSet = False Then
-                                            Dim OldData2 As CYRIBEX_OLD_DATA_LAYOUT_TYPE = ClsVal_OLD_AllDataLayOutType(ClsVal_OLD.Int32_LayOutKind).Cls_Item(AryStructureIndex(iStruct))
+                                            Dim OldData2 As NSD_OLD_DATA_LAYOUT_TYPE = ClsVal_OLD_AllDataLayOutType(ClsVal_OLD.Int32_LayOutKind).Cls_Item(AryStructureIndex(iStruct))
                                             Dim blnErr3 As Boolean = False
                                             iCol = 0
                                             Dim iCol2 As Integer
@@ -313,7 +313,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                                             blnSet = True
 
                                         Else
-                                            Dim OldData3 As CYRIBEX_OLD_DATA_LAYOUT_TYPE = ClsVal_OLD_AllDataLayOutType(ClsVal_OLD.Int32_LayOutKind).Cls_Item(AryStructureIndex(iStruct))
+                                            Dim OldData3 As NSD_OLD_DATA_LAYOUT_TYPE = ClsVal_OLD_AllDataLayOutType(ClsVal_OLD.Int32_LayOutKind).Cls_Item(AryStructureIndex(iStruct))
                                             With NewItemData
 
                                                 ReDim Preserve .Cls_AddStyle(iAdd)
@@ -434,7 +434,7 @@ tugi_setei:
                                 For IntSortCnt1 = 0 To LIst.Count - 1
                                     With DirectCast(LIst.Item(IntSortCnt1), CYRIBEXSort.Item_Int32Sort)
 
-                                        Dim OldSort As CYRIBEX_OLD_DATA_SORT_ITEM = DirectCast(.Data, CYRIBEX_OLD_DATA_SORT_ITEM)
+                                        Dim OldSort As NSD_OLD_DATA_SORT_ITEM = DirectCast(.Data, NSD_OLD_DATA_SORT_ITEM)
                                         If OldSort.ObjCls_NewData Is Nothing = False Then
                                             Dim newData As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item)
                                             If newData.Cls_AddStyle Is Nothing = False Then
@@ -444,7 +444,7 @@ tugi_setei:
                                                         If .IntCls_DataStateNo < 0 Then
                                                             Dim IntSortCnt3 As Integer
                                                             For IntSortCnt3 = 0 To LIst.Count - 1
-                                                                Dim OldSort2 As CYRIBEX_OLD_DATA_SORT_ITEM = DirectCast(DirectCast(LIst.Item(IntSortCnt3), CYRIBEXSort.Item_Int32Sort).Data, CYRIBEX_OLD_DATA_SORT_ITEM)
+                                                                Dim OldSort2 As NSD_OLD_DATA_SORT_ITEM = DirectCast(DirectCast(LIst.Item(IntSortCnt3), CYRIBEXSort.Item_Int32Sort).Data, NSD_OLD_DATA_SORT_ITEM)
                                                                 If OldSort2.IntCls_IndexNo = (.IntCls_DataStateNo * -1) Then
                                                                     .IntCls_DataStateNo = IntSortCnt3
 
@@ -480,7 +480,7 @@ tugi_setei:
                                 Dim IntSortCnt1 As Integer = 0
                                 For IntSortCnt1 = 0 To LIst.Count - 1
                                     With DirectCast(LIst.Item(IntSortCnt1), CYRIBEXSort.Item_Int32Sort)
-                                        Dim OldSort As CYRIBEX_OLD_DATA_SORT_ITEM = DirectCast(.Data, CYRIBEX_OLD_DATA_SORT_ITEM)
+                                        Dim OldSort As NSD_OLD_DATA_SORT_ITEM = DirectCast(.Data, NSD_OLD_DATA_SORT_ITEM)
 
                                         Dim newData As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item)
                                         If newData Is Nothing = False Then
@@ -511,7 +511,7 @@ tugi_setei:
 
                                 For IntSortCnt1 = 0 To LIst.Count - 1
                                     With DirectCast(LIst.Item(IntSortCnt1), CYRIBEXSort.Item_Int32Sort)
-                                        Dim OldSort As CYRIBEX_OLD_DATA_SORT_ITEM = DirectCast(.Data, CYRIBEX_OLD_DATA_SORT_ITEM)
+                                        Dim OldSort As NSD_OLD_DATA_SORT_ITEM = DirectCast(.Data, NSD_OLD_DATA_SORT_ITEM)
                                         Dim newData As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item)
                                         If newData Is Nothing = False Then
                                             If 0 <= newData.DataStateNo And newData.DataStateNo < Array.Length Then
@@ -564,7 +564,7 @@ tugi_setei:
                                 Dim IntSortCnt As Integer = 0
                                 For IntSortCnt = 0 To LIst.Count - 1
                                     With DirectCast(LIst.Item(IntSortCnt), CYRIBEXSort.Item_Int32Sort)
-                                        Dim OldSort As CYRIBEX_OLD_DATA_SORT_ITEM = DirectCast(.Data, CYRIBEX_OLD_DATA_SORT_ITEM)
+                                        Dim OldSort As NSD_OLD_DATA_SORT_ITEM = DirectCast(.Data, NSD_OLD_DATA_SORT_ITEM)
                                         Array(IntSortCnt) = DirectCast(OldSort.ObjCls_NewData, CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item)
                                     End With
                                 Next
@@ -592,7 +592,7 @@ tugi_setei:
                         ' earlier one.
                         For intRow = 0 To idx.Length - 1
                             If idx(intRow) <> -1 Then
-                                Dim olddata As CYRIBEX_OLD_DATA_LAYOUT_TYPE = ClsVal_OLD_AllDataLayOutType(ClsVal_OLD.Int32_LayOutKind).Cls_Item(idx(intRow))
+                                Dim olddata As NSD_OLD_DATA_LAYOUT_TYPE = ClsVal_OLD_AllDataLayOutType(ClsVal_OLD.Int32_LayOutKind).Cls_Item(idx(intRow))
 
                                 If blnSetdata = True Then
                                     strData &= vbCrLf
@@ -654,7 +654,7 @@ tugi_setei:
                         ' example, "A,,B" with both partners mapped appends four conditions.
                         For intCol = 0 To .Int32_DataCount - 1
 
-                            Dim OldData As CYRIBEX_OLD_DATA_LAYOUT_TYPE_2_1 = .Cls_LayOut2(intCol)
+                            Dim OldData As NSD_OLD_DATA_LAYOUT_TYPE_2_1 = .Cls_LayOut2(intCol)
                             With OldData
                                 If .Int16_DataSetNo <> -1 Then
 

@@ -1,10 +1,10 @@
-Partial Public Class CYRIBEX_OLD_FILE_CONVERT
+Partial Public Class NSD_OLD_FILE_CONVERT
     Implements IDisposable
 #Region "データレイアウトファイルオブジェクト変換用"
-    Partial Public Class CYRIBEX_DataLayout_Turnaround
+    Partial Public Class NSD_DataLayout_Turnaround
         Implements IDisposable
         '削除分===================================================================================================
-        Public Class CYRIBEX_OLD_DATA
+        Public Class NSD_OLD_DATA
             Implements IDisposable
             Public Int32_FileVersion As Integer = 0 'ファイルバージョン
             ''' <summary>
@@ -151,7 +151,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
         ''' <summary>
         ''' UnKnown is -1, so DataCheck0 is 0 and each later member counts up by one. MaxIndex is an
         ''' alias of DataCheck2 (81), not an extra member. This enum has TokuisakiNo, SyouhinNo and
-        ''' PrintKind, which CYRIBEX_ItemIndex lacks. The two agree only up to E_2 (17): Syamei is
+        ''' PrintKind, which NSD_ItemIndex lacks. The two agree only up to E_2 (17): Syamei is
         ''' 19 here but 18 there, and TotalSuu_0 is 52 here but 50 there. Casting one to the other
         ''' by integer value maps items to the wrong slot, so convert by member name.
         ''' </summary>
@@ -248,7 +248,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
         ''' the fields in this declaration order, which is also their byte order in the file. A new
         ''' field must be added here and read there at the same position.
         ''' </summary>
-        Public Class CYRIBEX_OLD_DATA_LAYOUT_TYPE '変換前用(ver3進んだためVer4ではいらない)
+        Public Class NSD_OLD_DATA_LAYOUT_TYPE '変換前用(ver3進んだためVer4ではいらない)
             Public Int16_DataNo As Short = 0
             Public Bln_Use As Boolean = False
             Public Str_Name As String = Nothing
@@ -282,16 +282,16 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
         End Class
 
         ''' <summary>
-        ''' This holds one item record per CYRIBEX_ItemIndex slot. Cls_Item is indexed by that
+        ''' This holds one item record per NSD_ItemIndex slot. Cls_Item is indexed by that
         ''' enum, not by OldData_DataLayoutSetNo.
         ''' </summary>
-        Public Class CYRIBEX_OLD_ALL_DATA_LAYOUT_TYPE
+        Public Class NSD_OLD_ALL_DATA_LAYOUT_TYPE
             Implements IDisposable
             ''' <summary>
             ''' データ部
             ''' </summary>
             ''' <remarks></remarks>
-            Public Cls_Item() As CYRIBEX_OLD_DATA_LAYOUT_TYPE = Nothing
+            Public Cls_Item() As NSD_OLD_DATA_LAYOUT_TYPE = Nothing
 
             ''' <summary>
             ''' 0=データレイアウト1　1=データレイアウト2 2=データレイアウト3
@@ -303,7 +303,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
             ''' 項目名
             ''' </summary>
             ''' <remarks></remarks>
-            Enum CYRIBEX_ItemIndex
+            Enum NSD_ItemIndex
                 ''' <summary>
                 ''' This enum starts at 0 and has no UnKnown member. MaxIndex equals
                 ''' Index_DataCheck2, which is 78.
@@ -393,13 +393,13 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
                 Try
                     ' ReDim takes the upper bound, so MaxIndex (78) gives 79 slots, one for each
                     ' index up to and including Index_DataCheck2.
-                    ReDim Cls_Item(CYRIBEX_ItemIndex.MaxIndex)
+                    ReDim Cls_Item(NSD_ItemIndex.MaxIndex)
                     Dim i As Integer = Nothing
                     ' Every slot gets its own instance here, so readers can index Cls_Item without
                     ' a Nothing check. If an exception is swallowed above, the later slots stay
                     ' Nothing.
                     For i = 0 To Cls_Item.Length - 1
-                        Cls_Item(i) = New CYRIBEX_OLD_DATA_LAYOUT_TYPE
+                        Cls_Item(i) = New NSD_OLD_DATA_LAYOUT_TYPE
                     Next
                 Catch ex As Exception
                 End Try
@@ -421,7 +421,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
 
         '元帳データレイアウト
         '2.項目名定義
-        Public Class CYRIBEX_OLD_DATA_LAYOUT_TYPE_2_1 '変換前用(ver3進んだためVer4ではいらない)
+        Public Class NSD_OLD_DATA_LAYOUT_TYPE_2_1 '変換前用(ver3進んだためVer4ではいらない)
             ''' <summary>
             ''' One ledger condition record has six Int16 values and three 30-byte Shift_JIS
             ''' strings. GetOldDataLayOutType2_1 reads them in this field order.
@@ -439,13 +439,13 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
             End Sub
         End Class
 
-        Public Class CYRIBEX_OLD_DATA_LAYOUT_TYPE_2_2 '変換前用(ver3進んだためVer4ではいらない)
+        Public Class NSD_OLD_DATA_LAYOUT_TYPE_2_2 '変換前用(ver3進んだためVer4ではいらない)
             ''' <summary>
             ''' Int32_DataCount is the count stored in the file. Cls_LayOut2 stays Nothing when that
             ''' count is zero or negative, so check for Nothing before using Length.
             ''' </summary>
             Public Int32_DataCount As Integer = 0
-            Public Cls_LayOut2() As CYRIBEX_OLD_DATA_LAYOUT_TYPE_2_1 = Nothing
+            Public Cls_LayOut2() As NSD_OLD_DATA_LAYOUT_TYPE_2_1 = Nothing
             Public Sub New()
             End Sub
         End Class
@@ -456,7 +456,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
 
     'Class CYRIBEX_DataLayout_SortItem削除分=============================================================================================
 
-    Public Class CYRIBEX_OLD_DATA_SORT_ITEM
+    Public Class NSD_OLD_DATA_SORT_ITEM
         ''' <summary>
         ''' IndexNo starts at 0, which is what Nothing means for an Integer. OldData and NewData are
         ''' typed Object, so users must cast them back to the layout type they stored.
@@ -478,7 +478,7 @@ Partial Public Class CYRIBEX_OLD_FILE_CONVERT
     ''' <summary>
     ''' Every code has an explicit value, so adding a member does not shift the existing codes.
     ''' </summary>
-    Public Enum CYRIBEX_ERR_NO
+    Public Enum NSD_ERR_NO
         ERR_NOERR = 0
         ERR_NOT_DataLayoyFile = 10       'データレイアウトファイルではない
         ERR_NOT_ReadVersion = 50         '指定されたバージョンでは読み込めない

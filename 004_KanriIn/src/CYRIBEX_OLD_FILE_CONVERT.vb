@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Partial Public Class CYRIBEX_OLD_FILE_CONVERT
+Partial Public Class NSD_OLD_FILE_CONVERT
     Implements IDisposable
 #Region "■■■ 旧データの書式からの変換関数群 ■■■"
     '''================================================================================

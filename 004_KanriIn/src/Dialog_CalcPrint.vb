@@ -6,7 +6,7 @@ Option Explicit On
 ''' support are shown disabled with a placeholder choice.
 ''' </summary>
 Public Class Dialog_CalcPrint
-    Dim Cls_GroupItem As CYRIBEXSystemTable.CYRIBEXCustomerGroupItem_Info = Nothing
+    Dim Cls_GroupItem As CYRIBEXSystemTable.NSDCustomerGroupItem_Info = Nothing
     Dim StrCls_InfoText As String = ""
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
@@ -44,8 +44,8 @@ Public Class Dialog_CalcPrint
     ''' This must be set before the form loads. Otherwise SetCtrl fails on Nothing, the exception is
     ''' swallowed, and the combos stay empty.
     ''' </summary>
-    Public Property SelectGroupItem As CYRIBEXSystemTable.CYRIBEXCustomerGroupItem_Info
-        Set(value As CYRIBEXSystemTable.CYRIBEXCustomerGroupItem_Info)
+    Public Property SelectGroupItem As CYRIBEXSystemTable.NSDCustomerGroupItem_Info
+        Set(value As CYRIBEXSystemTable.NSDCustomerGroupItem_Info)
             Cls_GroupItem = value
         End Set
         Get

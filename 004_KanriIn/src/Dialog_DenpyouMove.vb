@@ -9,12 +9,12 @@ Public Class Dialog_DenpyouMove
     Private Cls_SystemTableWrite As NSDSystemTableWrite = Nothing
 
     '移動する情報
-    Private IntCls_TableNo As Integer = KanriIn.NSDSystemTable.TableNo.Tbl_UriageDenpyou
+    Private IntCls_TableNo As Integer = Global.Menu.NSDSystemTable.TableNo.Tbl_UriageDenpyou
     ''' <summary>
     ''' Footers are read from the header table as well.
     ''' </summary>
-    Private IntCls_Header_TableNo As KanriIn.NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_Unknown
-    Private IntCls_Meisai_TableNo As KanriIn.NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_Unknown
+    Private IntCls_Header_TableNo As Global.Menu.NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_Unknown
+    Private IntCls_Meisai_TableNo As Global.Menu.NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_Unknown
     ''' <summary>
     ''' Combo position of the selected entry.
     ''' </summary>
@@ -66,7 +66,7 @@ Public Class Dialog_DenpyouMove
 
 #Region " メンバー変数宣言 "
     '専用伝票　大伝票番号
-    Private IntCls_ExclusiveDenpyouLargeKindNo As KanriIn.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = KanriIn.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
+    Private IntCls_ExclusiveDenpyouLargeKindNo As Global.Menu.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = Global.Menu.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
     Private IntCls_S_Style As NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE = NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_UNKNOWN  '再建のスタイル
 
     'データスタイル
@@ -310,10 +310,10 @@ Public Class Dialog_DenpyouMove
 
                     Select Case TmpDataTableStyle
 
-                        Case KanriIn.NSDDataFile.NSD_DATA_TABLE_STYLE.STYLE_DENPYOU
+                        Case Global.Menu.NSDDataFile.NSD_DATA_TABLE_STYLE.STYLE_DENPYOU
                             Select Case TmpDataFileInfo.DataTableDenpyouStyle
-                                Case KanriIn.NSDDataFile.NSD_DENPYOU_DATA_STYLE.STYLE_ONE_DATA
-                                Case KanriIn.NSDDataFile.NSD_DENPYOU_DATA_STYLE.STYLE_ONE_ANY_STYLE_DATA
+                                Case Global.Menu.NSDDataFile.NSD_DENPYOU_DATA_STYLE.STYLE_ONE_DATA
+                                Case Global.Menu.NSDDataFile.NSD_DENPYOU_DATA_STYLE.STYLE_ONE_ANY_STYLE_DATA
                                     ' Only multi-style files get more than one entry;
                                     ' STYLE_ONE_DATA keeps the end at 0, which gives a single
                                     ' entry.
@@ -321,7 +321,7 @@ Public Class Dialog_DenpyouMove
                                         IntDataStyleEndNo = TmpDataFileInfo.FileClass.Length - 1
                                     End If
 
-                                Case KanriIn.NSDDataFile.NSD_DENPYOU_DATA_STYLE.STYLE_HEAD_MEISAI_ANY_STYLE
+                                Case Global.Menu.NSDDataFile.NSD_DENPYOU_DATA_STYLE.STYLE_HEAD_MEISAI_ANY_STYLE
                                     If IsArray(TmpDataFileInfo.FileClass) = True Then
                                         IntDataStyleEndNo = TmpDataFileInfo.FileClass.Length - 1
                                     End If
@@ -340,7 +340,7 @@ Public Class Dialog_DenpyouMove
                                 ' Large style 1 enables data styles 1 and 2, and styles 2 to 8
                                 ' enable 3 to 9. Index 9 needs at least 10 FileClass entries.
                                 ' Index 0 stays False.
-                                Case KanriIn.NSDSystemTable.TableNo.Tbl_UriageDenpyou
+                                Case Global.Menu.NSDSystemTable.TableNo.Tbl_UriageDenpyou
                                     For CorpDLSCnt = 0 To CorpDLSAry.Length - 1
                                         If (CorpDLSAry(CorpDLSCnt) = True) Then
                                             '納品書・請求書
@@ -436,7 +436,7 @@ Public Class Dialog_DenpyouMove
             Using ClsStart As New NSDClass.NSD_WindowsStartPosition
 
                 With ClsStart
-                    .SetPosition(Me, KanriIn.NSDClass.NSD_WindowsStartPosition.NSD_FORM_START_POSITION.POSITION_CENTER)
+                    .SetPosition(Me, Global.Menu.NSDClass.NSD_WindowsStartPosition.NSD_FORM_START_POSITION.POSITION_CENTER)
                 End With
             End Using
 
@@ -511,13 +511,13 @@ Public Class Dialog_DenpyouMove
             End If
 
             Select Case TmpDataFileInfo.TableNo
-                Case KanriIn.NSDSystemTable.TableNo.Tbl_UriageDenpyou
+                Case Global.Menu.NSDSystemTable.TableNo.Tbl_UriageDenpyou
 
-                Case KanriIn.NSDSystemTable.TableNo.Tbl_NyukinDenpyou
+                Case Global.Menu.NSDSystemTable.TableNo.Tbl_NyukinDenpyou
 
-                Case KanriIn.NSDSystemTable.TableNo.Tbl_SiireDenpyou
+                Case Global.Menu.NSDSystemTable.TableNo.Tbl_SiireDenpyou
 
-                Case KanriIn.NSDSystemTable.TableNo.Tbl_SiharaiDenpyou
+                Case Global.Menu.NSDSystemTable.TableNo.Tbl_SiharaiDenpyou
 
                 Case Else
                     ' Other tables leave the previous list and settings as they were.
@@ -525,8 +525,8 @@ Public Class Dialog_DenpyouMove
             End Select
 
             '一応テーブルNo
-            Dim HeaderTableNo As NSDSystemTable.TableNo = KanriIn.NSDSystemTable.TableNo.Tbl_Unknown
-            Dim MeisaiTableNo As NSDSystemTable.TableNo = KanriIn.NSDSystemTable.TableNo.Tbl_Unknown
+            Dim HeaderTableNo As NSDSystemTable.TableNo = Global.Menu.NSDSystemTable.TableNo.Tbl_Unknown
+            Dim MeisaiTableNo As NSDSystemTable.TableNo = Global.Menu.NSDSystemTable.TableNo.Tbl_Unknown
 
 
             '再建設定用スタイル書き込み先　入金、売り上げすべてここに書き込み
@@ -534,25 +534,25 @@ Public Class Dialog_DenpyouMove
 
             Select Case TmpDataFileInfo.TableNo
 
-                Case KanriIn.NSDSystemTable.TableNo.Tbl_UriageDenpyou
+                Case Global.Menu.NSDSystemTable.TableNo.Tbl_UriageDenpyou
                     IntCls_S_Style = NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
-                    HeaderTableNo = KanriIn.NSDSystemTable.TableNo.Tbl_UriageDenpyou
-                    MeisaiTableNo = KanriIn.NSDSystemTable.TableNo.Tbl_UriageMeisai
+                    HeaderTableNo = Global.Menu.NSDSystemTable.TableNo.Tbl_UriageDenpyou
+                    MeisaiTableNo = Global.Menu.NSDSystemTable.TableNo.Tbl_UriageMeisai
 
-                Case KanriIn.NSDSystemTable.TableNo.Tbl_NyukinDenpyou
+                Case Global.Menu.NSDSystemTable.TableNo.Tbl_NyukinDenpyou
                     IntCls_S_Style = NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
-                    HeaderTableNo = KanriIn.NSDSystemTable.TableNo.Tbl_NyukinDenpyou
-                    MeisaiTableNo = KanriIn.NSDSystemTable.TableNo.Tbl_NyukinMeisai
+                    HeaderTableNo = Global.Menu.NSDSystemTable.TableNo.Tbl_NyukinDenpyou
+                    MeisaiTableNo = Global.Menu.NSDSystemTable.TableNo.Tbl_NyukinMeisai
 
-                Case KanriIn.NSDSystemTable.TableNo.Tbl_SiireDenpyou
+                Case Global.Menu.NSDSystemTable.TableNo.Tbl_SiireDenpyou
                     IntCls_S_Style = NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siire
-                    HeaderTableNo = KanriIn.NSDSystemTable.TableNo.Tbl_SiireDenpyou
-                    MeisaiTableNo = KanriIn.NSDSystemTable.TableNo.Tbl_SiireMeisai
+                    HeaderTableNo = Global.Menu.NSDSystemTable.TableNo.Tbl_SiireDenpyou
+                    MeisaiTableNo = Global.Menu.NSDSystemTable.TableNo.Tbl_SiireMeisai
 
-                Case KanriIn.NSDSystemTable.TableNo.Tbl_SiharaiDenpyou
+                Case Global.Menu.NSDSystemTable.TableNo.Tbl_SiharaiDenpyou
                     IntCls_S_Style = NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
-                    HeaderTableNo = KanriIn.NSDSystemTable.TableNo.Tbl_SiharaiDenpyou
-                    MeisaiTableNo = KanriIn.NSDSystemTable.TableNo.Tbl_SiharaiMeisai
+                    HeaderTableNo = Global.Menu.NSDSystemTable.TableNo.Tbl_SiharaiDenpyou
+                    MeisaiTableNo = Global.Menu.NSDSystemTable.TableNo.Tbl_SiharaiMeisai
 
             End Select
 
@@ -570,13 +570,13 @@ Public Class Dialog_DenpyouMove
             End If
 
             Select Case IntCls_ExclusiveDenpyouLargeKindNo
-                Case KanriIn.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu, _
-                     KanriIn.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi, _
-                     KanriIn.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai, _
-                     KanriIn.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C, _
-                     KanriIn.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E, _
-                     KanriIn.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports, _
-                     KanriIn.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
+                Case Global.Menu.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu, _
+                     Global.Menu.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi, _
+                     Global.Menu.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai, _
+                     Global.Menu.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C, _
+                     Global.Menu.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E, _
+                     Global.Menu.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports, _
+                     Global.Menu.NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
                     ' These kinds share move style 0 whatever sub-style was picked.
                     IntCls_MoveDataStyleNo = 0
                 Case Else

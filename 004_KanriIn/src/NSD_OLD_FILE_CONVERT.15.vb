@@ -607,8 +607,6 @@ Partial Public Class NSD_OLD_FILE_CONVERT : Implements IDisposable
 #Region "種類:ターンアラウンド"
     Partial Public Class NSD_DataLayout_Turnaround : Implements IDisposable
 
-        Private Cls_OldFileConvert As NSD_OLD_FILE_CONVERT
-        Private Cls_String As NSDClass.NSD_StringInfo
 
         Public Sub New()
             Try

@@ -159,10 +159,10 @@ Public Class SFrm_Main
 
             End If
 
-            Dim UriageDenpyouNoInfo As New NSDSystemTable.NSDDenpyouNo_Info
-            Dim NyukinDenpyouNoInfo As New NSDSystemTable.NSDDenpyouNo_Info
-            Dim SiireDenpyouNoInfo As New NSDSystemTable.NSDDenpyouNo_Info
-            Dim SiharaiDenpyouNoInfo As New NSDSystemTable.NSDDenpyouNo_Info
+            Dim UriageDenpyouNoInfo As New NSDSystemTable.CYRIBEXDenpyouNo_Info
+            Dim NyukinDenpyouNoInfo As New NSDSystemTable.CYRIBEXDenpyouNo_Info
+            Dim SiireDenpyouNoInfo As New NSDSystemTable.CYRIBEXDenpyouNo_Info
+            Dim SiharaiDenpyouNoInfo As New NSDSystemTable.CYRIBEXDenpyouNo_Info
 
             Dim MngRecInfo_Ver001 As New NSDDataFile.NSD_DATA_ManagementRecodeInfo
 
