@@ -215,7 +215,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
 
                     ' The offset moves by the fixed 30-byte width, not the trimmed length, so
                     ' trimming never shifts the next field.
-                    ClsRef_Old.Str_JyouKen = Cls_String.CYRIBEXTrim(System.Text.Encoding.GetEncoding("Shift_JIS"). _
+                    ClsRef_Old.Str_JyouKen = Cls_String.NSDTrim(System.Text.Encoding.GetEncoding("Shift_JIS"). _
                     GetString(.DataLayout, IntCls_Point, 30))
                     IntCls_Point += 30
 
@@ -231,11 +231,11 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                     ClsRef_Old.Int16_AiteNo_1 = ConvertInt16(.DataLayout, IntCls_Point) 'WS_Int16
                     IntCls_Point += .Int16Size
 
-                    ClsRef_Old.Str_Vaule_0 = Cls_String.CYRIBEXTrim(System.Text.Encoding.GetEncoding("Shift_JIS"). _
+                    ClsRef_Old.Str_Vaule_0 = Cls_String.NSDTrim(System.Text.Encoding.GetEncoding("Shift_JIS"). _
                     GetString(.DataLayout, IntCls_Point, 30))
                     IntCls_Point += 30
 
-                    ClsRef_Old.Str_Vaule_1 = Cls_String.CYRIBEXTrim(System.Text.Encoding.GetEncoding("Shift_JIS"). _
+                    ClsRef_Old.Str_Vaule_1 = Cls_String.NSDTrim(System.Text.Encoding.GetEncoding("Shift_JIS"). _
                     GetString(.DataLayout, IntCls_Point, 30))
                     IntCls_Point += 30
 

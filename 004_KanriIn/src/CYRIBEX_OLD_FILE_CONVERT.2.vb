@@ -174,7 +174,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                                             With NewData
                                                 .ItemDataStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_DATA_STYLE.Style_DataCheck
                                                 .Name = "データ確認"
-                                                .DataCheckData = Cls_String.CYRIBEXTrim(OldData.Str_FixValue)
+                                                .DataCheckData = Cls_String.NSDTrim(OldData.Str_FixValue)
                                                 .DataCheck = True
                                             End With
                                             .ObjCls_NewData = NewData
@@ -598,7 +598,7 @@ tugi_setei:
                                     strData &= vbCrLf
                                 End If
 
-                                strData &= Cls_String.CYRIBEXTrim(olddata.Str_FixValue)
+                                strData &= Cls_String.NSDTrim(olddata.Str_FixValue)
                                 If olddata.Bln_CalcItem = True Then
                                     blnCalcItemFlag = True
                                     blnCalc = olddata.Bln_Calc
@@ -624,7 +624,7 @@ tugi_setei:
                             newData = ClsRef_Info.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(intCol)
                             ' A value made only of line breaks and blanks is stored as Nothing;
                             ' for example, two empty members joined into a lone CrLf.
-                            If String.IsNullOrEmpty(strData) = False AndAlso String.IsNullOrEmpty(Cls_String.CYRIBEXTrim(strData.Replace(vbCrLf, ""))) = True Then
+                            If String.IsNullOrEmpty(strData) = False AndAlso String.IsNullOrEmpty(Cls_String.NSDTrim(strData.Replace(vbCrLf, ""))) = True Then
                                 strData = Nothing
                             End If
                             newData.Str_FixValue = strData
@@ -671,7 +671,7 @@ tugi_setei:
                                                 intconditionCnt = newData.Cls_Conditions.Length
                                             End If
 
-                                            Dim strAry() As String = Cls_String.CYRIBEXSplit(.Str_JyouKen, ",")
+                                            Dim strAry() As String = Cls_String.NSDSplit(.Str_JyouKen, ",")
 
                                             Dim IntCnt1 As Integer
                                             For IntCnt1 = 0 To strAry.Length - 1

@@ -1,5 +1,5 @@
 Imports System.Windows.Forms
-Imports NSDClass
+Imports Menu.NSDClass
 
 Public Class Dialog_InputWrite
 

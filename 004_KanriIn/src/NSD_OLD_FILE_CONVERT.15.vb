@@ -1,4 +1,4 @@
-Imports NSDClass
+Imports Menu.NSDClass
 
 Partial Public Class NSD_OLD_FILE_CONVERT : Implements IDisposable
 

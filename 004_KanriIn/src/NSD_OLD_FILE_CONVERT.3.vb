@@ -149,7 +149,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                                     With ClsLoc_CheckItm
                                         .ItemDataStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DATA_STYLE.Style_DataCheck
                                         .Name = "データ確認"
-                                        .DataCheckData = NSDTrim(ObjLoc_OldData_Item.Str_FixValue)
+                                        .DataCheckData = Cls_String.NSDTrim(ObjLoc_OldData_Item.Str_FixValue)
                                         .DataCheck = True
                                     End With
                                     List_NewData.ObjCls_NewData = ClsLoc_CheckItm
@@ -512,7 +512,7 @@ SKIP004:
                         If BlnLoc_AddDataOK = True Then
                             Str_DataCheckData &= vbCrLf
                         End If
-                        Str_DataCheckData &= NSDTrim(ObjOLD_LayOutItem.Str_FixValue)
+                        Str_DataCheckData &= Cls_String.NSDTrim(ObjOLD_LayOutItem.Str_FixValue)
                         If ObjOLD_LayOutItem.Bln_CalcItem = True Then
                             BlnLoc_DataCheck = True
                             BlnLoc_Calc = ObjOLD_LayOutItem.Bln_Calc
@@ -538,7 +538,7 @@ SKIP004:
 
                     ' If nothing is left once CrLf is removed and the rest is trimmed, Nothing
                     ' is stored instead of the separators.
-                    If String.IsNullOrEmpty(Str_DataCheckData) = False AndAlso String.IsNullOrEmpty(NSDTrim(Str_DataCheckData.Replace(vbCrLf, ""))) = True Then
+                    If String.IsNullOrEmpty(Str_DataCheckData) = False AndAlso String.IsNullOrEmpty(Cls_String.NSDTrim(Str_DataCheckData.Replace(vbCrLf, ""))) = True Then
                         Str_DataCheckData = Nothing
                     End If
 
@@ -583,7 +583,7 @@ SKIP004:
                             Int32_ConditionsCount = ClsLoc_dci.Cls_Conditions.Length
 
                         End If
-                        Dim ARYLoc_Jyouken() As String = NSDSplit(.Str_JyouKen, ",")
+                        Dim ARYLoc_Jyouken() As String = Cls_String.NSDSplit(.Str_JyouKen, ",")
                         For declVar_Ct2 As Integer = 0 To ARYLoc_Jyouken.Length - 1
                             If String.IsNullOrEmpty(ARYLoc_Jyouken(declVar_Ct2)) = True Then Continue For
 

@@ -1,7 +1,7 @@
 Option Explicit On
 
 
-Imports NSDClass
+Imports Menu.NSDClass
 
 ''' <summary>
 ''' This is the start-up form. It validates or registers the data folder, and only unlocks the Tools

@@ -211,7 +211,7 @@ Public Class Dialog_CalcPrint
                     ' For the Kashi info style, the first choice means expiry date instead of
                     ' amount. It still sits at index 0 and maps to SETTING_MONEY.
                     Select Case Cls_GroupItem.Int_CustomerStyle
-                        Case CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_KashiInfo
+                        Case CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_KashiInfo
                             Lbl_Setting_Money_Bikou.Text = "賞味期限と備考の優先順位"
                         Case Else
                             Lbl_Setting_Money_Bikou.Text = "訂正金額と備考の優先順位"
@@ -219,7 +219,7 @@ Public Class Dialog_CalcPrint
                     With Cmb_Setting_Money_Bikou
                         .Items.Clear()
                         Select Case Cls_GroupItem.Int_CustomerStyle
-                            Case CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_Strikethrough_DenpyouStyle.Style_KashiInfo
+                            Case CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_KashiInfo
                                 .Items.Add("賞味期限優先")
                             Case Else
                                 .Items.Add("金額優先")
@@ -238,9 +238,9 @@ Public Class Dialog_CalcPrint
                             ' value other than money or remark, including unknown, selects
                             ' "両方をセット".
                             Select Case Cls_GroupItem.Cls_CalcPrintInfo.Int_Setting_Money_Bikou
-                                Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
+                                Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY
                                     .SelectedIndex = 0
-                                Case CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_BIKOU
+                                Case CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_BIKOU
                                     .SelectedIndex = 1
                                 Case Else
                                     .SelectedIndex = 2
@@ -255,19 +255,19 @@ Public Class Dialog_CalcPrint
                     ' Each combo's item order must match its enum, because SelectedIndex is cast
                     ' straight to the enum value. A disabled combo saves its placeholder index as
                     ' is: 4 for rounding, 2 for the others.
-                    Cls_GroupItem.Cls_CalcPrintInfo.Int_HasuuStyle = CType(Cmb_Hasuu.SelectedIndex, CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_HasuuStyle)
-                    Cls_GroupItem.Cls_CalcPrintInfo.Int_TotalTeiseiCalcStyle = CType(Cmb_TotalTeisei.SelectedIndex, CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_TotalTeiseiStyle)
-                    Cls_GroupItem.Cls_CalcPrintInfo.Int_CheckSuuDecimalPointZeroStyle = CType(Cmb_S_Suu.SelectedIndex, CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrintDecimalPointZeroStyle)
-                    Cls_GroupItem.Cls_CalcPrintInfo.Int_CheckTankaDecimalPointZeroStyle = CType(Cmb_Tanka.SelectedIndex, CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrintDecimalPointZeroStyle)
+                    Cls_GroupItem.Cls_CalcPrintInfo.Int_HasuuStyle = CType(Cmb_Hasuu.SelectedIndex, CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle)
+                    Cls_GroupItem.Cls_CalcPrintInfo.Int_TotalTeiseiCalcStyle = CType(Cmb_TotalTeisei.SelectedIndex, CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_TotalTeiseiStyle)
+                    Cls_GroupItem.Cls_CalcPrintInfo.Int_CheckSuuDecimalPointZeroStyle = CType(Cmb_S_Suu.SelectedIndex, CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrintDecimalPointZeroStyle)
+                    Cls_GroupItem.Cls_CalcPrintInfo.Int_CheckTankaDecimalPointZeroStyle = CType(Cmb_Tanka.SelectedIndex, CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrintDecimalPointZeroStyle)
                     Cls_GroupItem.Cls_CalcPrintInfo.Bln_OverFlow = Chk_OverFlow.Checked
 
                     Cls_GroupItem.Cls_CalcPrintInfo.Bln_AutoSettingTeiseiAri = Chk_AutoSettingTeiseiAri.Checked
                     Cls_GroupItem.Cls_CalcPrintInfo.Bln_CheckTeiseiEqualSuu = Chk_CheckTeiseiEqualSuu.Checked
-                    Cls_GroupItem.Cls_CalcPrintInfo.Int_Setting_Money_Bikou = CType(Cmb_Setting_Money_Bikou.SelectedIndex, CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO)
+                    Cls_GroupItem.Cls_CalcPrintInfo.Int_Setting_Money_Bikou = CType(Cmb_Setting_Money_Bikou.SelectedIndex, CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO)
                     ' An unknown priority is saved as "both set", so a disabled priority combo
                     ' never stores the unknown value.
-                    If Cls_GroupItem.Cls_CalcPrintInfo.Int_Setting_Money_Bikou = CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_UNKNOWN Then
-                        Cls_GroupItem.Cls_CalcPrintInfo.Int_Setting_Money_Bikou = CYRIBEXSystemTable.CYRIBEXCalcPrintInfo.CYRIBEX_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY_AND_BIKOU
+                    If Cls_GroupItem.Cls_CalcPrintInfo.Int_Setting_Money_Bikou = CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_UNKNOWN Then
+                        Cls_GroupItem.Cls_CalcPrintInfo.Int_Setting_Money_Bikou = CYRIBEXSystemTable.NSDCalcPrintInfo.NSD_TEISEI_BIKOU_SETTING_NO.SETTING_MONEY_AND_BIKOU
                     End If
             End Select
         Catch ex As Exception
