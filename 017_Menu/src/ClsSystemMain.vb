@@ -193,8 +193,8 @@ Public Class ClsSystemMain
 
     ''' <summary>表示サイズ</summary>
     Public Class NSDPgSystemDispSizeInfo
-        Public Int_DispSize As Integer = 0                          '画面の表示サイズ
-        Public Int_InputTextSize As Integer = 0                     '入力文字のサイズ
+        Public Int_DispSize As NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE = NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_NORMAL  '画面の表示サイズ
+        Public Int_InputTextSize As SyneLin.NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE = SyneLin.NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL  '入力文字のサイズ
     End Class
 
     ''' <summary>色(ファイルには HTML 形式の文字列、画面には Color を使う)</summary>
