@@ -533,7 +533,7 @@ EndProc:
                             ' Zip code targets keep only the digits, right-padded with zeros to
                             ' seven and split three and four. "123456" gives "123-4560", and
                             ' "12345678" gives "123-4567".
-                            Case CYRIBEXTextBox.NSD_TEXT_INPUT_STYLE.INPUT_ZIPCODE
+                            Case CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_ZIPCODE
                                 'データがある場合のみ
                                 If Not String.IsNullOrEmpty(LinkAnyData) Then
                                     Dim LocalPasteData As String = Nothing

@@ -23,29 +23,29 @@ Partial Public Class NSDSystemTable
                     Select Case Item_Index
                         ' Only the second element, the text index, differs between cases. Every
                         ' other element is the same in all entries.
-                        Case 0 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_DAtamagaki_LinkNo, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 1 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_GyouNo, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 2 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Goods_LinkNo, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 3 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_HinName, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 4 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Kikaku, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 5 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TeiseiSuu, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 6 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Suu, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 7 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Hikiai, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 8 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_GenkaTanka, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 9 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TeiseiGenkaKin, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 10 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_GenkaKin, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 11 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_BaikaTanka, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 12 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TeiseiBaikaKin, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 13 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_BaikaKin, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 14 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Bikou, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 15 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TaxGenkaKin1, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 16 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TaxGenkaKin2, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 17 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TaxGenkaKin3, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 18 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TaxBaikaKin1, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 19 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TaxBaikaKin2, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 20 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TaxBaikaKin3, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 21 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 22 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 0 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_DAtamagaki_LinkNo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 1 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_GyouNo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 2 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Goods_LinkNo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 3 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_HinName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 4 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Kikaku, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 5 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TeiseiSuu, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 6 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Suu, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 7 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Hikiai, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 8 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_GenkaTanka, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 9 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TeiseiGenkaKin, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 10 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_GenkaKin, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 11 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_BaikaTanka, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 12 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TeiseiBaikaKin, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 13 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_BaikaKin, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 14 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Bikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 15 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TaxGenkaKin1, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 16 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TaxGenkaKin2, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 17 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TaxGenkaKin3, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 18 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TaxBaikaKin1, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 19 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TaxBaikaKin2, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 20 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_TaxBaikaKin3, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 21 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 22 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else : Exit While
                     End Select
                     ' Each pass grows Items by one and keeps the earlier entries. With 23 cases
@@ -249,34 +249,34 @@ Partial Public Class NSDSystemTable
                     Select Case Item_Index
                         ' Only the text index differs between cases. Every other element is
                         ' identical in all entries.
-                        Case 0 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_DAtamagaki_LinkNo, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 1 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_GyouNo, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 2 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_LinkNo, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 3 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_OrosiNewDay, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 4 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_HinName, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 5 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_CommonCode, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 6 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Contents1, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 7 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Contents2, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 8 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_NiawaseCaseSuu, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 9 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_CaseSuu, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 10 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_NiawaseBallSuu, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 11 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_BallSuu, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 12 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_BaraSuu, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 13 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Hikiai, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 14 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_NoTaxTanka, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 15 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_NoTaxKin, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 16 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_BaikaTanka, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 17 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_BaikaKin, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 18 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_SyoumiDay, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 19 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Bikou, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 20 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_TaxGenkaKin1, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 21 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_TaxGenkaKin2, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 22 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_TaxGenkaKin3, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 23 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_TaxBaikaKin1, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 24 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_TaxBaikaKin2, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 25 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_TaxBaikaKin3, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 26 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
-                        Case 27 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 0 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_DAtamagaki_LinkNo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 1 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_GyouNo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 2 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_LinkNo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 3 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_OrosiNewDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 4 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_HinName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 5 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_CommonCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 6 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Contents1, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 7 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Contents2, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 8 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_NiawaseCaseSuu, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 9 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_CaseSuu, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 10 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_NiawaseBallSuu, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 11 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_BallSuu, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 12 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_BaraSuu, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 13 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Hikiai, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 14 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_NoTaxTanka, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 15 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_NoTaxKin, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 16 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_BaikaTanka, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 17 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_BaikaKin, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 18 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_SyoumiDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 19 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Bikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 20 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_TaxGenkaKin1, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 21 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_TaxGenkaKin2, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 22 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_TaxGenkaKin3, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 23 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_TaxBaikaKin1, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 24 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_TaxBaikaKin2, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 25 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_TaxBaikaKin3, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 26 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case 27 : Arg = New Object() {100, CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else : Exit While
                     End Select
                     ' Each pass grows Items by one and keeps the earlier entries. With 28 cases

@@ -41,35 +41,35 @@ Partial Public Class NSDSystemTable
                             ' Option Strict Off, a value from another class's TextIndex enum would
                             ' still compile here. Take every index from
                             ' NSD_CustomerKashiInfo_TextIndex.
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1 '得意先情報一覧用
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_Name, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_Name, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2 '得意先Eコード
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_ECode, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_ECode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3 '得意先1コード
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_1Code, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_1Code, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4 '得意先3コード
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_3Code, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_3Code, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5 'お届先コード
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_OtodokeCode, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_OtodokeCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6 'チェーンコード
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_ChainCode, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_ChainCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7 '取引コード
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_TCode, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_TCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8 '取引先名
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_TName, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_TName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9 'メーカーコード
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_MakerCode, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_MakerCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 10   '計算方法
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_CalcStyle, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_CalcStyle, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 11 'メモ
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 12 '使用種類
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 13 '連動データID
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 14 '更新日付
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerKashiInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         ' Case Else is the only way out of the loop, so case numbers must run from
                         ' 0 without gaps. A missing number ends the list there, and every later
                         ' case is silently dropped. For example, deleting Case 5 would leave Items
@@ -285,35 +285,35 @@ Partial Public Class NSDSystemTable
                             ' Option Strict Off, a value from another class's TextIndex enum would
                             ' still compile here. Take every index from
                             ' NSD_CustomerGyousaiInfo_TextIndex.
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1 '得意先情報一覧用
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_Name, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_Name, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2 'お届先コード
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_OtodokeCode, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_OtodokeCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3 'お届先名
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_OtodokeName, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_OtodokeName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4 'お届先住所
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_OtodokeAddress, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_OtodokeAddress, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5 '取引先名
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_TName, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_TName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6 '取引区分
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_TKbn, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_TKbn, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7 '分類コード
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_BunruiCode, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_BunruiCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8 '伝票区分
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_DenpyouKbn, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_DenpyouKbn, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9 '取引コード
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_TCode, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_TCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 10 '明細備考名
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_MeisaiBikou, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_MeisaiBikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 11 'メモ
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 12 '使用種類
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 13 '連動データID
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 14 '更新日付
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerGyousaiInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else
                             Exit Do
                     End Select
@@ -500,23 +500,23 @@ Partial Public Class NSDSystemTable
                             ' Option Strict Off, a value from another class's TextIndex enum would
                             ' still compile here. Take every index from
                             ' NSD_CustomerTypeCInfo_TextIndex.
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1 '得意先情報一覧用
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_Name, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_Name, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2 '取引先名
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_TName, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_TName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3 '分類コードA
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_BunruiCodeA, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_BunruiCodeA, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4 '分類コードB
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_BunruiCodeB, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_BunruiCodeB, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5 'メモ
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6 '使用種類
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7 '連動データID
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8 '更新日付
-                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            Info = {100, CYRIBEXSystemTableWrite.NSD_CustomerTypeCInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else
                             Exit Do
                     End Select

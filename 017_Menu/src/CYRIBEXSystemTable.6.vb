@@ -36,49 +36,49 @@ Partial Public Class NSDSystemTable
                             ' Every row in this table passes the same values apart from the text
                             ' index: 100, 0, STYLE_NotChange, False, -1, -1.
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsHyakaten02Info_TextIndex.Txt_No, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 1
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsHyakaten02Info_TextIndex.Txt_HinName, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 2
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsHyakaten02Info_TextIndex.Txt_SCode, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 3
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsHyakaten02Info_TextIndex.Txt_Unit, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 4
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsHyakaten02Info_TextIndex.Txt_Check, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 5
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsHyakaten02Info_TextIndex.Txt_MeisaiBikou, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 6
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsHyakaten02Info_TextIndex.Txt_Bikou, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 7
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsHyakaten02Info_TextIndex.Txt_DGetCode, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsHyakaten02Info_TextIndex.Txt_Memo, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 9
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsHyakaten02Info_TextIndex.Txt_UseKind, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 10
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsHyakaten02Info_TextIndex.Txt_LinkDataParentID, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 11
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsHyakaten02Info_TextIndex.Txt_DataInputLastDay, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         ' Case 12 is the first number with no row, so Items ends with upper bound
                         ' 11, which is twelve rows.
                         Case Else
@@ -290,45 +290,45 @@ Partial Public Class NSDSystemTable
                             ' another table's set would still compile here, because the array
                             ' holds Object.
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKaguInfo_TextIndex.Txt_No, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 1
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKaguInfo_TextIndex.Txt_HinName, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 2
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKaguInfo_TextIndex.Txt_Kikaku, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 3
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKaguInfo_TextIndex.Txt_Reference, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 4
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKaguInfo_TextIndex.Txt_MeisaiBikou, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 5
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKaguInfo_TextIndex.Txt_Bikou, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 6
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKaguInfo_TextIndex.Txt_DGetCode, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKaguInfo_TextIndex.Txt_Memo, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 8
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKaguInfo_TextIndex.Txt_UseKind, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKaguInfo_TextIndex.Txt_LinkDataParentID, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 10
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKaguInfo_TextIndex.Txt_DataInputLastDay, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case Else
                             Exit Do
@@ -529,52 +529,52 @@ Partial Public Class NSDSystemTable
                     Select Case i
                         Case 0
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_No, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 1
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_HinName, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 2
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_CommonCode, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 3
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_Content1, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_Content2, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 5
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_Reference, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 6
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_MeisaiBikou, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 7
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_Bikou, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 8
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_DGetCode, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_Memo, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 10
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_UseKind, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 11
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_LinkDataParentID, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         Case 12
                             CYRIBEXWrite_ItemNameInit = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsKashiInfo_TextIndex.Txt_DataInputLastDay, 0,
-                                                        CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                                                        CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
 
                         ' Case 13 is the first number with no row and ends the loop.
                         Case Else

@@ -117,25 +117,25 @@ Partial Public Class NSDSystemTable
                     Dim ItemInfo() As Object = Nothing
                     Select Case intCnt
                         Case 0
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_HinName, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_HinName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_Reference, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_Reference, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_MisaiBikou, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_MisaiBikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_Bikou, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_Bikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_DGetCode, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_DGetCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9
-                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            ItemInfo = New Object() {100, CYRIBEXSystemTableWrite.NSD_GoodsGyousaiInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else
                             Exit Do
                     End Select

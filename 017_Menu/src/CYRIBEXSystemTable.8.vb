@@ -177,39 +177,39 @@ Partial Public Class NSDSystemTable
                             ' All rows share the same values except the text-box index. A new
                             ' column needs the next Case number and the matching TextIndex member,
                             ' placed so that the row order still follows the export table.
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_No, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_No, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_HinName, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_HinName, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Hinban, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Hinban, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Kikaku, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Kikaku, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size1, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size1, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size2, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size2, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size3, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size3, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size4, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size4, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Tani, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Tani, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Kuran, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Kuran, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 10
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_MeisaiBikou, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_MeisaiBikou, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 11
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Bikou, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Bikou, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 12
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_DGetCode, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_DGetCode, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 13
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Memo, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Memo, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 14
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_UseKind, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_UseKind, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 15
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_LinkDataParentID, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_LinkDataParentID, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 16
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_DataInputLastDay, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_DataInputLastDay, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else
                             Exit Do
                     End Select
@@ -359,31 +359,31 @@ Partial Public Class NSDSystemTable
                     Dim obj() As Object = Nothing
                     Select Case (i)
                         Case 0
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_No, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_No, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_HinName, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_HinName, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Kikaku, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Kikaku, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_SCode, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_SCode, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Color, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Color, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Size, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Size, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Tani, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Tani, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_MeisaiBikou, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_MeisaiBikou, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_DGetCode, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_DGetCode, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Memo, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Memo, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 10
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_UseKind, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_UseKind, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 11
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_LinkDataParentID, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_LinkDataParentID, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 12
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_DataInputLastDay, CInt(0), CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_DataInputLastDay, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else
                             Exit Do
                     End Select

@@ -37,42 +37,42 @@ Partial Public Class NSDSystemTable
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Syaryou_TextIndex.Txt_No, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 社有車№
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 社有車№
                         Case 1
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Syaryou_TextIndex.Txt_SyaryouBangou, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 車両番号
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 車両番号
                         Case 2
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Syaryou_TextIndex.Txt_Syasyu, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 車種/製造者
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 車種/製造者
                         Case 3
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Syaryou_TextIndex.Txt_SyasyuNo, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 車種型式
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 車種型式
                         Case 4
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Syaryou_TextIndex.Txt_Bunrui1, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 分類
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 分類
                         Case 5
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Syaryou_TextIndex.Txt_Memo, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Mod 2017.13.14 メモ
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Mod 2017.13.14 メモ
                         Case 6
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Syaryou_TextIndex.Txt_UseKind, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 使用種類
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 使用種類
                         Case 7
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Syaryou_TextIndex.Txt_DataInputLastDay, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 更新日(数値：空白)
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 更新日(数値：空白)
 
 
                         Case Else
@@ -252,37 +252,37 @@ Partial Public Class NSDSystemTable
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Nisugata_TextIndex.Txt_No, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 荷姿№
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 荷姿№
                         Case 1
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Nisugata_TextIndex.Txt_Contents1, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.14.25 可変　上段分を内容(内容１)記入として
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.14.25 可変　上段分を内容(内容１)記入として
                         Case 2
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Nisugata_TextIndex.Txt_Contents2, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 内容(内容2)(下段)
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 内容(内容2)(下段)
                         Case 3
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Nisugata_TextIndex.Txt_Bunrui1, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.14.25 分類
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.14.25 分類
                         Case 4
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Nisugata_TextIndex.Txt_Memo, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Mod 2017.13.14 メモ
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Mod 2017.13.14 メモ
                         Case 5
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Nisugata_TextIndex.Txt_UseKind, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 使用種類
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 使用種類
                         Case 6
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_Nisugata_TextIndex.Txt_DataInputLastDay, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 更新日(数値：空白)
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 更新日(数値：空白)
 
 
                         Case Else
@@ -442,37 +442,37 @@ Partial Public Class NSDSystemTable
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_HaikibutuName_TextIndex.Txt_No, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 廃棄物№
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 廃棄物№
                         Case 1
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_HaikibutuName_TextIndex.Txt_Contents1, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.14.25 可変　上段分を内容(内容１)記入として
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.14.25 可変　上段分を内容(内容１)記入として
                         Case 2
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_HaikibutuName_TextIndex.Txt_Contents2, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 内容(内容2)(下段)
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 内容(内容2)(下段)
                         Case 3
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_HaikibutuName_TextIndex.Txt_Bunrui1, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.14.25 分類
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.14.25 分類
                         Case 4
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_HaikibutuName_TextIndex.Txt_Memo, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Mod 2017.13.14 メモ
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Mod 2017.13.14 メモ
                         Case 5
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_HaikibutuName_TextIndex.Txt_UseKind, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 使用種類
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 使用種類
                         Case 6
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_HaikibutuName_TextIndex.Txt_DataInputLastDay, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 更新日(数値：空白)
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 更新日(数値：空白)
 
 
                         Case Else
@@ -632,37 +632,37 @@ Partial Public Class NSDSystemTable
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_ToxicSubstance_TextIndex.Txt_No, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 有害物質№
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 有害物質№
                         Case 1
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_ToxicSubstance_TextIndex.Txt_Contents1, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.14.25 可変　上段分を内容(内容１)記入として
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.14.25 可変　上段分を内容(内容１)記入として
                         Case 2
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_ToxicSubstance_TextIndex.Txt_Contents2, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 内容(内容2)(下段)
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 内容(内容2)(下段)
                         Case 3
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_ToxicSubstance_TextIndex.Txt_Bunrui1, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.14.25 分類
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.14.25 分類
                         Case 4
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_ToxicSubstance_TextIndex.Txt_Memo, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Mod 2017.13.14 メモ
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Mod 2017.13.14 メモ
                         Case 5
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_ToxicSubstance_TextIndex.Txt_UseKind, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 使用種類
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 使用種類
                         Case 6
                             Buf = New Object() {100, _
                                                 CYRIBEXSystemTableWrite.CYRIBEX_ToxicSubstance_TextIndex.Txt_DataInputLastDay, _
                                                 0, _
-                                                CYRIBEXTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 更新日(数値：空白)
+                                                CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}                    'Add 2017.13.14 更新日(数値：空白)
 
 
                         Case Else

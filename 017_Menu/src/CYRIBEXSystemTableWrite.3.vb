@@ -210,7 +210,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.TelNo
                         ' This is the only field that sets Int_InputStyle. Every other field
                         ' leaves it at whatever ClsRef_Info already holds.
-                        .Int_InputStyle = CYRIBEXTextBox.NSD_TEXT_INPUT_STYLE.INPUT_TEL
+                        .Int_InputStyle = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_TEL
                         .Int_SkipGroupNo = 1
                     Case 20
                         StrVal_FieldName = "Str_Tantousya"

@@ -292,7 +292,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.TelNo
                         ' This is the only field that also sets Int_InputStyle. The TelNo
                         ' character set alone does not select the phone input style.
-                        .Int_InputStyle = CYRIBEXTextBox.NSD_TEXT_INPUT_STYLE.INPUT_TEL
+                        .Int_InputStyle = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_TEL
 
                         .Int_SkipGroupNo = 1
                     Case 25

@@ -53,7 +53,7 @@ Partial Public Class NSDSystemTableWrite
                     .Int_GroupNo = 1
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.ZipCode
-                    .Int_InputStyle = NSD_TEXT_INPUT_STYLE.INPUT_ZIPCODE
+                    .Int_InputStyle = CYRIBEX_TEXT_INPUT_STYLE.INPUT_ZIPCODE
                     ' The zip code links to field 0 of link table 2.
                     .Int_LinkTableNo = 2
                     .Str_LinkFieldNo = IntToString(0)
@@ -67,7 +67,7 @@ Partial Public Class NSDSystemTableWrite
                     .Int_GroupNo = 1
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                     .Txt_InputString = INPUT_STRING.ALL
-                    .Int_InputStyle = NSD_TEXT_INPUT_STYLE.INPUT_ADDRESS
+                    .Int_InputStyle = CYRIBEX_TEXT_INPUT_STYLE.INPUT_ADDRESS
                     .Int_LinkTableNo = 2
                     ' The address link joins several parts of link table 2 with "+": field 2,
                     ' field 3, the token "[NoNothing CrLf]", then field 4. The address box below
@@ -84,28 +84,28 @@ Partial Public Class NSDSystemTableWrite
                     .Str_Name = "電話番号①"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.TelNo
-                    .Int_InputStyle = NSD_TEXT_INPUT_STYLE.INPUT_TEL
+                    .Int_InputStyle = CYRIBEX_TEXT_INPUT_STYLE.INPUT_TEL
                     .Int_SkipGroupNo = 1
                 Case 6
                     StrRet_FieldName = "Str_Tel_2"
                     .Str_Name = "電話番号②"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.TelNo
-                    .Int_InputStyle = NSD_TEXT_INPUT_STYLE.INPUT_TEL
+                    .Int_InputStyle = CYRIBEX_TEXT_INPUT_STYLE.INPUT_TEL
                     .Int_SkipGroupNo = 1
                 Case 7
                     StrRet_FieldName = "Str_Tel_3"
                     .Str_Name = "FAX番号"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.TelNo
-                    .Int_InputStyle = NSD_TEXT_INPUT_STYLE.INPUT_TEL
+                    .Int_InputStyle = CYRIBEX_TEXT_INPUT_STYLE.INPUT_TEL
                     .Int_SkipGroupNo = 1
                 Case 8
                     StrRet_FieldName = "Str_Okurijyou_Name"
                     .Str_Name = "送り状の名前"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                     .Txt_InputString = INPUT_STRING.ALL
-                    .Int_InputStyle = NSD_TEXT_INPUT_STYLE.INPUT_NAME
+                    .Int_InputStyle = CYRIBEX_TEXT_INPUT_STYLE.INPUT_NAME
                     .Int_SkipGroupNo = 1
                     ' Fields 8 to 11 are hidden on the input program. They still keep a stored
                     ' name and skip group 1.
@@ -136,7 +136,7 @@ Partial Public Class NSDSystemTableWrite
                     .Str_Name = "請求書名称"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                     .Txt_InputString = INPUT_STRING.ALL
-                    .Int_InputStyle = NSD_TEXT_INPUT_STYLE.INPUT_NAME
+                    .Int_InputStyle = CYRIBEX_TEXT_INPUT_STYLE.INPUT_NAME
                     .Int_SkipGroupNo = 2
                 Case 13
                     StrRet_FieldName = "Str_SimeDay1"
@@ -312,14 +312,14 @@ Partial Public Class NSDSystemTableWrite
                     .Str_Name = "ホームページアドレス"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                     .Txt_InputString = INPUT_STRING.ALL
-                    .Int_InputStyle = NSD_TEXT_INPUT_STYLE.INPUT_URL
+                    .Int_InputStyle = CYRIBEX_TEXT_INPUT_STYLE.INPUT_URL
                     .Int_SkipGroupNo = 3
                 Case 35
                     StrRet_FieldName = "Str_EMail"
                     .Str_Name = "E-Mailアドレス"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.EMailAddress
-                    .Int_InputStyle = NSD_TEXT_INPUT_STYLE.INPUT_EMAIL
+                    .Int_InputStyle = CYRIBEX_TEXT_INPUT_STYLE.INPUT_EMAIL
                     .Int_SkipGroupNo = 3
                 Case 36
                     StrRet_FieldName = StrPub_Field_Name_Memo
@@ -557,7 +557,7 @@ Partial Public Class NSDSystemTableWrite
                     .Str_Name = "内線電話"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.TelNo
-                    .Int_InputStyle = NSD_TEXT_INPUT_STYLE.INPUT_TEL
+                    .Int_InputStyle = CYRIBEX_TEXT_INPUT_STYLE.INPUT_TEL
                     .Int_SkipGroupNo = 4
                 Case 14
                     StrRet_FieldName = "Str_Tantousya"
