@@ -47,7 +47,7 @@ Partial Public Class NSDSystemTableWrite
         Public Int_GroupNo As Integer
         Public Int_SkipGroupNo As Integer
         Public Int_MaxInputCount As Integer
-        Public Int_InputStyle As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE
+        Public Int_InputStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE
         Public Int_Specially_InputStyle As CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE
         Public Str_Explanation As String
         Public Str_ComboBoxContents As String
@@ -189,7 +189,7 @@ Partial Public Class NSDSystemTableWrite
         <System.Xml.Serialization.XmlElement("N10", Order:=10)> _
         Public Int_MaxInputCount As Integer = 0
         <System.Xml.Serialization.XmlElement("N11", Order:=11)> _
-        Public Int_InputStyle As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_NORMAL
+        Public Int_InputStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
         <System.Xml.Serialization.XmlElement("N12", Order:=12)> _
         Public Int_Specially_InputStyle As CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE = CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_Nomal
 
