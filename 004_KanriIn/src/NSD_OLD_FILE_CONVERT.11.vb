@@ -272,7 +272,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                             End Select
                         ' This slip type sets no header or footer mapping, so IntRef_OldIndex is
                         ' returned unchanged.
-                        Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND_STYLE_NO.D_Type_C_Itaku_5Line
+                        'Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND_STYLE_NO.D_Type_C_Itaku_5Line (伝票種類にない値。対応表を設定しないので、どの値もそのまま返る)
 
                     End Select
 
@@ -444,7 +444,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
 
                         ' No detail mapping exists for this slip type, so IntRef_OldIndex is
                         ' returned unchanged.
-                        Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND_STYLE_NO.D_Type_C_Itaku_5Line
+                        'Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND_STYLE_NO.D_Type_C_Itaku_5Line (伝票種類にない値。対応表を設定しないので、どの値もそのまま返る)
 
                     End Select
             End Select

@@ -730,6 +730,10 @@ Partial Public Class NSD_OLD_FILE_CONVERT
             JyuryouDay    '受領日
             DataCheck1  'データ確認情報
             DataCheck2   'データ終了情報
+            KyouiuCode      '教委コード(スポーツ用品の旧データの対応表が使う。家具の旧データにはないので値は MaxIndex より後)
+            KyouiuName      '教委名
+            GakunenGakki    '学年学期
+            Tantou          '担当
             ''' <summary>
             ''' MaxIndex equals DataCheck2 (44). The 45 members run from DataCheck0 = 0 to
             ''' DataCheck2 = 44. Keep the two in step when members are added or removed.
