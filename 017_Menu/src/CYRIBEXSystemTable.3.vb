@@ -466,7 +466,7 @@ Partial Public Class NSDSystemTable
         ''' <param name="IntVal_No"></param>
         ''' <remarks></remarks>
         <System.Xml.Serialization.XmlIgnore()>
-        Default Public Property Used(IntVal_No As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO) As Boolean
+        Default Public Property ExclusiveDenpyouStyle(IntVal_No As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO) As Boolean
             Get
                 Dim StrLc_Used As String = Nothing
                 Select Case IntVal_No

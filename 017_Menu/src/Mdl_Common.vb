@@ -108,13 +108,12 @@ Module Mdl_Common
     Public BlnPub_DebugOn As Boolean = False                'ヘルスチェック　デバッグログ
     Public BlnPub_DebugOn2 As Boolean = False               'ヘルスチェック　デバッグログ２
 
-    Public IntPub_FileReadWriteRetryCount As Integer = 5    'ファイル書き込み上限リトライ回数
-    Public IntPub_FileReadWriteRetryTime As Integer = 10    'ファイル書き込みリトライ時間
 
 #End Region
 
 #Region "システムテーブル関係"
 
+    Public StrPub_DataFileExt_NSD As String = "NSD"   'データファイルの拡張子
     ''' <summary>テータベース上のフィールド名</summary>
     Public StrPub_Field_Name_No As String = "Str_No"
     ''' <summary>テータベース上のフィールド名</summary>
