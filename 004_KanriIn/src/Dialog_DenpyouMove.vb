@@ -285,7 +285,7 @@ Public Class Dialog_DenpyouMove
             With ClsPub_Table.MyCompanyInfo
                 For IntCnt As Integer = 0 To (.Cls_MyName.Length - 1)
                     'リストがあるか調査
-                    If (.Used(CType(IntCnt, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO))) Then
+                    If (.ExclusiveDenpyouStyle(CType(IntCnt, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO))) Then
                         If .Cls_MyName(IntCnt) IsNot Nothing Then
                             ' DenpyouLargeStyle must lie in 0 to 14 to fit CorpDLSAry. Otherwise
                             ' the load stops in the Catch with the combo only partly filled.

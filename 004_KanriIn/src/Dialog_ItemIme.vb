@@ -435,7 +435,7 @@ Public Class Dialog_ItemIme
                                                     For IntLc_Loop2 As Integer = 0 To .Cls_MyName.Length - 1
                                                         ' Only companies flagged in Item with a non-null
                                                         ' name contribute their large slip style.
-                                                        If .Item(IntLc_Loop2) = True Then
+                                                        If .ExclusiveDenpyouStyle(IntLc_Loop2) = True Then
                                                             If .Cls_MyName(IntLc_Loop2) IsNot Nothing Then BlnLc_StyleVisible(.Cls_MyName(IntLc_Loop2).DenpyouLargeStyle) = True
                                                         End If
                                                     Next
@@ -770,18 +770,18 @@ Public Class Dialog_ItemIme
                     ' and skipped entries shift the rows.
                     IntLc_RowIndex = CType(DGV_InputInfo.Rows(IntLc_Loop1).Tag, NSD_RowTagInfo).Index
                     'データ移動
-                    Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Txt_IMEMode = GetImeValue(DGV_InputInfo.Rows(IntLc_Loop1).Cells(1).Value)
-                    Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Txt_InputString = GetInputStringValue(DGV_InputInfo.Rows(IntLc_Loop1).Cells(2).Value)
-                    Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Txt_ReadOnly = GetReadOnlyValue(DGV_InputInfo.Rows(IntLc_Loop1).Cells(3).Value)
+                    Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Txt_IMEMode = GetImeValue(DGV_InputInfo.Rows(IntLc_Loop1).Cells(1).Value)
+                    Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Txt_InputString = GetInputStringValue(DGV_InputInfo.Rows(IntLc_Loop1).Cells(2).Value)
+                    Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Txt_ReadOnly = GetReadOnlyValue(DGV_InputInfo.Rows(IntLc_Loop1).Cells(3).Value)
                     ' Fixed styles are never overwritten from the grid. Their cell is a plain text
                     ' cell, and GetNecessaryValue can only return Style_ON or Style_OFF.
-                    Select Case Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Int_NecessaryInput
+                    Select Case Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Int_NecessaryInput
                         Case NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_FixON, _
                             NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                         Case Else
-                            Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Int_NecessaryInput = GetNecessaryValue(DGV_InputInfo.Rows(IntLc_Loop1).Cells(4).Value)
+                            Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Int_NecessaryInput = GetNecessaryValue(DGV_InputInfo.Rows(IntLc_Loop1).Cells(4).Value)
                     End Select
-                    Select Case Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Str_InsideName
+                    Select Case Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Str_InsideName
                         ' The initial value of the number and use-kind fields is kept as stored.
                         ' Their cells are read-only in the grid.
                         Case StrPub_Field_Name_No, StrPub_Field_Name_UseKind
@@ -789,14 +789,14 @@ Public Class Dialog_ItemIme
                         Case Else
                             ' The cell value is stored as it is, so an emptied cell stores
                             ' Nothing.
-                            Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Str_InitValue = DGV_InputInfo.Rows(IntLc_Loop1).Cells(5).Value
+                            Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Str_InitValue = DGV_InputInfo.Rows(IntLc_Loop1).Cells(5).Value
                     End Select
 
-                    Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Str_FontName = GetInputFontNameValue(DGV_InputInfo.Rows(IntLc_Loop1).Cells(6).Value)
+                    Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_RowIndex).Str_FontName = GetInputFontNameValue(DGV_InputInfo.Rows(IntLc_Loop1).Cells(6).Value)
                 Next
 
                 'システムテーブルに書き込み'
-                Cls_SystemTableWrite.Write_TableInputInfo(Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo))
+                Cls_SystemTableWrite.Write_TableInputInfo(Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo))
 
                 Return True
             ElseIf BlnVal_Set = True Then
@@ -804,7 +804,7 @@ Public Class Dialog_ItemIme
                 With DGV_InputInfo
                     ' Reading from the system database first means the grid always shows the
                     ' stored state, not earlier unsaved edits.
-                    Cls_SystemTableWrite.Read_TableInputInfo(Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo))
+                    Cls_SystemTableWrite.Read_TableInputInfo(Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo))
                     '行用セル設定'
                     '列削除'
                     .Columns.Clear()
@@ -862,11 +862,11 @@ Public Class Dialog_ItemIme
                     ' one header.
                     Dim StrLc_OldText As String = Nothing '前回表示したテキスト
                     Using ClsLc_Split As New NSDClass.NSD_StringInfo
-                        For IntLc_Loop2 As Integer = 0 To Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items.Length - 1
+                        For IntLc_Loop2 As Integer = 0 To Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items.Length - 1
                             Dim RowLc_Info As New System.Windows.Forms.DataGridViewRow
                             Dim Bln_CellText As Boolean = False
                             Dim IntLc_ColumnDisp As Integer = 0 'どこまで表示するか'
-                            Dim ClsLc_EntryInfo As NSDSystemTableWrite.NSDTableItemInputInfo_Entry = Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_Loop2)  'エントリ情報
+                            Dim ClsLc_EntryInfo As NSDSystemTableWrite.NSDTableItemInputInfo_Entry = Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_Loop2)  'エントリ情報
                             ' Skipped entries get no row, which is why the row Tag keeps the Items
                             ' index.
                             If ClsLc_EntryInfo.Bln_InputPgVisible = False Then
@@ -1474,7 +1474,7 @@ Public Class Dialog_ItemIme
                 ' be changed.
                 If e.ColumnIndex = 4 Then
                     '必須入力
-                    Select Case Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items(CType(GridLc_Sender.Rows(e.RowIndex).Tag, NSD_RowTagInfo).Index).Int_NecessaryInput
+                    Select Case Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items(CType(GridLc_Sender.Rows(e.RowIndex).Tag, NSD_RowTagInfo).Index).Int_NecessaryInput
                         Case NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_FixON, _
                              NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                             BlnLc_Enable = False
@@ -1583,7 +1583,7 @@ Public Class Dialog_ItemIme
                     '6列目:フォント名称
                     CType(.Rows(IntLc_Loop1).Cells(6), System.Windows.Forms.DataGridViewComboBoxCell).DisplayStyle = EnmLc_DisplayStyle
                     '4列目:必須入力であるとき
-                    Select Case Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_Index).Int_NecessaryInput
+                    Select Case Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_Index).Int_NecessaryInput
                         Case NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_FixON, _
                              NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_FixOFF
                             'なにもしない'
@@ -1595,7 +1595,7 @@ Public Class Dialog_ItemIme
                             End If
                     End Select
                     '5列目:初期値
-                    Select Case Cls_SystemTableWrite.Item(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_Index).Str_InsideName
+                    Select Case Cls_SystemTableWrite.TableInfo(IntCls_TableNo, IntCls_DataStyleNo).Items(IntLc_Index).Str_InsideName
                         Case StrPub_Field_Name_No, StrPub_Field_Name_UseKind
                             'なにもしない'
                             .Rows(IntLc_Loop1).Cells(5).ReadOnly = True
