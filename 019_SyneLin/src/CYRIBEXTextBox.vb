@@ -4,7 +4,7 @@ Option Explicit On
 ''' TextBoxのコントロールプロパティクラス
 ''' 入力種類（INPUT_STRING）に合わせて入力を制限・整形し、フォーカス時の色・文字サイズ、
 ''' ヘルプボタン（カレンダー・一覧）の起動、関連ラベルの色替えを行い、イベントを呼び出し元に渡す。
-''' 呼び出し元は NSDTextBox として作成する（NSDTextBox.vb）。
+''' 呼び出し元は NSDTextBox として作成する（NSDTextBox.vb）。列挙は NSD・CYRIBEX どちらの名前でもここにある。
 ''' </summary>
 Public Class CYRIBEXTextBox
     Implements IDisposable
@@ -37,7 +37,7 @@ Public Class CYRIBEXTextBox
     ''' <summary>
     ''' 入力項目の種類（呼び出し元が項目の扱いを決めるのに使う）
     ''' </summary>
-    Public Enum CYRIBEX_TEXT_INPUT_STYLE As Integer
+    Public Enum NSD_TEXT_INPUT_STYLE As Integer
         INPUT_NORMAL = 0
         INPUT_NAME
         INPUT_ADDRESS
@@ -50,9 +50,11 @@ Public Class CYRIBEXTextBox
     ''' <summary>
     ''' 入力時の文字サイズ（FontSizeRate の添字、-1 はシステム設定）
     ''' </summary>
-    Public Enum CYRIBEX_TEXT_INPUT_TEXT_SIZE As Integer
-        SIZE_UNKNOWN = -1
+    Public Enum NSD_TEXT_INPUT_TEXT_SIZE As Integer
+        SIZE_NONE = -1
+        TEXT_STYLE_UNKNOWN = -1
         SIZE_NORMAL = 0
+        SIZE_00 = 0
         SIZE_01 = 1
         SIZE_02 = 2
         SIZE_03 = 3
@@ -63,7 +65,7 @@ Public Class CYRIBEXTextBox
     ''' <summary>
     ''' 入力した文字を別のテキストボックスに反映する方法
     ''' </summary>
-    Public Enum CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE As Integer
+    Public Enum NSD_TEXT_CHANGE_OTHER_TEXT_STYLE As Integer
         STYLE_NotChange = 0
         STYLE_NameToFurigana
         STYLE_CorporationToFurigana
@@ -74,20 +76,62 @@ Public Class CYRIBEXTextBox
     ''' <summary>
     ''' ヘルプの種類
     ''' </summary>
-    Public Enum CYRIBEX_TEXT_HELP_STYLE As Integer
+    Public Enum NSD_TEXT_HELP_STYLE As Integer
         Style_HelpList = 1
     End Enum
 
     ''' <summary>
     ''' ボタン押下時の動作（0:未設定は SetDialogForm を開く）
     ''' </summary>
-    Public Enum CYRIBEX_TEXT_BUTTON As Integer
+    Public Enum NSD_TEXT_BUTTON As Integer
         RUN_NOTHING = 1
         RUN_MAIL
         RUN_WebBrowser
         RUN_CHANGE_ZIP_TO_ADDRESS
         RUN_CHANGE_ZIP_TO_ADDRESS2
         RUN_CHANGE_NAME_TO_FURIGANA
+    End Enum
+
+    '同じ値を CYRIBEX の名前で書いている呼び出し元のための列挙（プロパティには NSD の列挙として入る）
+    Public Enum CYRIBEX_TEXT_INPUT_STYLE As Integer
+        INPUT_NORMAL = NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
+        INPUT_NAME = NSD_TEXT_INPUT_STYLE.INPUT_NAME
+        INPUT_ADDRESS = NSD_TEXT_INPUT_STYLE.INPUT_ADDRESS
+        INPUT_ZIPCODE = NSD_TEXT_INPUT_STYLE.INPUT_ZIPCODE
+        INPUT_TEL = NSD_TEXT_INPUT_STYLE.INPUT_TEL
+        INPUT_EMAIL = NSD_TEXT_INPUT_STYLE.INPUT_EMAIL
+        INPUT_URL = NSD_TEXT_INPUT_STYLE.INPUT_URL
+    End Enum
+
+    Public Enum CYRIBEX_TEXT_INPUT_TEXT_SIZE As Integer
+        SIZE_UNKNOWN = NSD_TEXT_INPUT_TEXT_SIZE.SIZE_NONE
+        SIZE_NORMAL = NSD_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL
+        SIZE_01 = NSD_TEXT_INPUT_TEXT_SIZE.SIZE_01
+        SIZE_02 = NSD_TEXT_INPUT_TEXT_SIZE.SIZE_02
+        SIZE_03 = NSD_TEXT_INPUT_TEXT_SIZE.SIZE_03
+        SIZE_04 = NSD_TEXT_INPUT_TEXT_SIZE.SIZE_04
+        SIZE_05 = NSD_TEXT_INPUT_TEXT_SIZE.SIZE_05
+    End Enum
+
+    Public Enum CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE As Integer
+        STYLE_NotChange = NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange
+        STYLE_NameToFurigana = NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NameToFurigana
+        STYLE_CorporationToFurigana = NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_CorporationToFurigana
+        STYLE_ZipCodeToAddress = NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_ZipCodeToAddress
+        STYLE_AddressToZipCode = NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_AddressToZipCode
+    End Enum
+
+    Public Enum CYRIBEX_TEXT_HELP_STYLE As Integer
+        Style_HelpList = NSD_TEXT_HELP_STYLE.Style_HelpList
+    End Enum
+
+    Public Enum CYRIBEX_TEXT_BUTTON As Integer
+        RUN_NOTHING = NSD_TEXT_BUTTON.RUN_NOTHING
+        RUN_MAIL = NSD_TEXT_BUTTON.RUN_MAIL
+        RUN_WebBrowser = NSD_TEXT_BUTTON.RUN_WebBrowser
+        RUN_CHANGE_ZIP_TO_ADDRESS = NSD_TEXT_BUTTON.RUN_CHANGE_ZIP_TO_ADDRESS
+        RUN_CHANGE_ZIP_TO_ADDRESS2 = NSD_TEXT_BUTTON.RUN_CHANGE_ZIP_TO_ADDRESS2
+        RUN_CHANGE_NAME_TO_FURIGANA = NSD_TEXT_BUTTON.RUN_CHANGE_NAME_TO_FURIGANA
     End Enum
 
     ''' <summary>
@@ -104,6 +148,22 @@ Public Class CYRIBEXTextBox
         End Enum
         Public IntValueInfo As CYRIBEXSearchTextValueInfo = CYRIBEXSearchTextValueInfo.SearchCtrlInputTextValue
         Public Cls_TextBox As System.Windows.Forms.TextBox = Nothing
+    End Class
+
+    ''' <summary>
+    ''' CYRIBEXSearchInfo を NSD の名前で作る呼び出し元のためのもの（SearchInfo に入る）
+    ''' </summary>
+    Public Class NSDSearchInfo
+        Inherits CYRIBEXSearchInfo
+
+        Public Enum NSDSearchTextValueInfo As Integer
+            TextBoxIndex = CYRIBEXSearchTextValueInfo.TextBoxIndex
+            TextBoxValue = CYRIBEXSearchTextValueInfo.TextBoxValue
+            SearchCtrlIndex = CYRIBEXSearchTextValueInfo.SearchCtrlIndex
+            SearchCtrlInputTextValue = CYRIBEXSearchTextValueInfo.SearchCtrlInputTextValue
+            Value_Tag = CYRIBEXSearchTextValueInfo.Value_Tag
+            Value_MyTextBox_Text = CYRIBEXSearchTextValueInfo.Value_MyTextBox_Text
+        End Enum
     End Class
 
 #End Region
@@ -136,10 +196,10 @@ Public Class CYRIBEXTextBox
     Dim IntCls_IndexNo As Integer = -1
     Dim IntCls_StyleNo As Integer = -1
     Dim IntCls_InputString As INPUT_STRING = INPUT_STRING.ALL
-    Dim IntCls_InputStyle As CYRIBEX_TEXT_INPUT_STYLE = CYRIBEX_TEXT_INPUT_STYLE.INPUT_NORMAL
-    Dim IntCls_HelpStyle As CYRIBEX_TEXT_HELP_STYLE = 0
-    Dim IntCls_RunButton As CYRIBEX_TEXT_BUTTON = 0
-    Dim IntCls_OtherTextChangeStyle As CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE = CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange
+    Dim IntCls_InputStyle As NSD_TEXT_INPUT_STYLE = NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
+    Dim IntCls_HelpStyle As NSD_TEXT_HELP_STYLE = 0
+    Dim IntCls_RunButton As NSD_TEXT_BUTTON = 0
+    Dim IntCls_OtherTextChangeStyle As NSD_TEXT_CHANGE_OTHER_TEXT_STYLE = NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange
     Dim IntCls_HelpOnKey As System.Windows.Forms.Keys = Keys.None
     Dim IntCls_MultiLineLineMax As Integer = 0
     Dim StrCls_InputCustomMsg As String = Nothing
@@ -172,7 +232,7 @@ Public Class CYRIBEXTextBox
     Dim Cls_ComboBoxLostFocusColor As System.Drawing.Color = System.Drawing.Color.White
     '文字サイズ
     Dim SngCls_FontSizeRate() As Single = Nothing
-    Dim IntCls_InputTextSize As CYRIBEX_TEXT_INPUT_TEXT_SIZE = CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL
+    Dim IntCls_InputTextSize As Integer = NSD_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL
     Dim BlnCls_InputTextChangeWidth As Boolean = False
     Dim BlnCls_LostFocusSizeReturn As Boolean = False
     Dim Cls_InputFont As System.Drawing.Font = Nothing '' 入力時のフォント
@@ -434,22 +494,22 @@ Public Class CYRIBEXTextBox
     Public Sub ConnectedButtonClick()
         Try
             Select Case IntCls_RunButton
-                Case CYRIBEX_TEXT_BUTTON.RUN_NOTHING
+                Case NSD_TEXT_BUTTON.RUN_NOTHING
                     '何もしない（ボタンはフォーム側で処理）
-                Case CYRIBEX_TEXT_BUTTON.RUN_MAIL
+                Case NSD_TEXT_BUTTON.RUN_MAIL
                     If Cls_TextBox IsNot Nothing AndAlso String.IsNullOrEmpty(Cls_TextBox.Text.Trim) = False Then
                         System.Diagnostics.Process.Start("mailto:" & Cls_TextBox.Text.Trim)
                     End If
-                Case CYRIBEX_TEXT_BUTTON.RUN_WebBrowser
+                Case NSD_TEXT_BUTTON.RUN_WebBrowser
                     If Cls_TextBox IsNot Nothing AndAlso String.IsNullOrEmpty(Cls_TextBox.Text.Trim) = False Then
                         System.Diagnostics.Process.Start(Cls_TextBox.Text.Trim)
                     End If
-                Case CYRIBEX_TEXT_BUTTON.RUN_CHANGE_ZIP_TO_ADDRESS, CYRIBEX_TEXT_BUTTON.RUN_CHANGE_ZIP_TO_ADDRESS2
+                Case NSD_TEXT_BUTTON.RUN_CHANGE_ZIP_TO_ADDRESS, NSD_TEXT_BUTTON.RUN_CHANGE_ZIP_TO_ADDRESS2
                     '郵便番号から住所の検索は、値が変わった時の処理（呼び出し元の連動検索）で行う
                     SetText_LostFocus()
                     BlnCls_GotLostTextChange = True
                     RaiseEvent Event_TextLostFocus(Me, EventArgs.Empty)
-                Case CYRIBEX_TEXT_BUTTON.RUN_CHANGE_NAME_TO_FURIGANA
+                Case NSD_TEXT_BUTTON.RUN_CHANGE_NAME_TO_FURIGANA
                     'フリガナをカタカナにそろえる
                     If Cls_TextBox IsNot Nothing Then
                         Cls_TextBox.Text = GetFurigana(Cls_TextBox.Text, False)
@@ -620,7 +680,7 @@ Public Class CYRIBEXTextBox
     ''' </summary>
     Private Sub ChangeOtherText()
         Select Case IntCls_OtherTextChangeStyle
-            Case CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NameToFurigana, CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_CorporationToFurigana
+            Case NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NameToFurigana, NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_CorporationToFurigana
                 If Cls_OtherTextBox Is Nothing OrElse BlnCls_ChangeOtherTextString = False Then Exit Sub
                 '入力済みなら変えない
                 If BlnCls_ChangeOtherTextNotInputString AndAlso String.IsNullOrEmpty(Cls_OtherTextBox.Text) = False Then Exit Sub
@@ -666,7 +726,7 @@ Public Class CYRIBEXTextBox
         Try
             If Cls_TextBox Is Nothing Then Exit Sub
             If BlnVal_Input Then
-                If Cls_InputFont Is Nothing OrElse IntCls_InputTextSize <= CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL Then Exit Sub
+                If Cls_InputFont Is Nothing OrElse IntCls_InputTextSize <= NSD_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL Then Exit Sub
                 If BlnCls_SizeChanged = False Then
                     Cls_StdFont = Cls_TextBox.Font
                     IntCls_StdWidth = Cls_TextBox.Width
@@ -1058,8 +1118,8 @@ Public Class CYRIBEXTextBox
     End Property
 
     ''' <summary>入力項目の種類</summary>
-    Public Property InputStyle As CYRIBEX_TEXT_INPUT_STYLE
-        Set(ByVal value As CYRIBEX_TEXT_INPUT_STYLE)
+    Public Property InputStyle As NSD_TEXT_INPUT_STYLE
+        Set(ByVal value As NSD_TEXT_INPUT_STYLE)
             IntCls_InputStyle = value
         End Set
         Get
@@ -1067,8 +1127,8 @@ Public Class CYRIBEXTextBox
         End Get
     End Property
 
-    Public Property HelpStyle As CYRIBEX_TEXT_HELP_STYLE
-        Set(ByVal value As CYRIBEX_TEXT_HELP_STYLE)
+    Public Property HelpStyle As NSD_TEXT_HELP_STYLE
+        Set(ByVal value As NSD_TEXT_HELP_STYLE)
             IntCls_HelpStyle = value
         End Set
         Get
@@ -1077,8 +1137,8 @@ Public Class CYRIBEXTextBox
     End Property
 
     ''' <summary>ボタンを押した時の動作</summary>
-    Public Property RunButton As CYRIBEX_TEXT_BUTTON
-        Set(ByVal value As CYRIBEX_TEXT_BUTTON)
+    Public Property RunButton As NSD_TEXT_BUTTON
+        Set(ByVal value As NSD_TEXT_BUTTON)
             IntCls_RunButton = value
         End Set
         Get
@@ -1116,8 +1176,8 @@ Public Class CYRIBEXTextBox
         End Get
     End Property
 
-    Public Property OtherTextChangeStyle As CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE
-        Set(ByVal value As CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE)
+    Public Property OtherTextChangeStyle As NSD_TEXT_CHANGE_OTHER_TEXT_STYLE
+        Set(ByVal value As NSD_TEXT_CHANGE_OTHER_TEXT_STYLE)
             IntCls_OtherTextChangeStyle = value
         End Set
         Get
@@ -1369,7 +1429,7 @@ Public Class CYRIBEXTextBox
         End Get
     End Property
 
-    ''' <summary>文字サイズごとの幅の割合（添字は CYRIBEX_TEXT_INPUT_TEXT_SIZE）</summary>
+    ''' <summary>文字サイズごとの幅の割合（添字は NSD_TEXT_INPUT_TEXT_SIZE）</summary>
     Public Property FontSizeRate As Single()
         Set(ByVal value As Single())
             SngCls_FontSizeRate = value
@@ -1379,9 +1439,9 @@ Public Class CYRIBEXTextBox
         End Get
     End Property
 
-    ''' <summary>入力時の文字サイズ</summary>
-    Public Property InputTextSize As CYRIBEX_TEXT_INPUT_TEXT_SIZE
-        Set(ByVal value As CYRIBEX_TEXT_INPUT_TEXT_SIZE)
+    ''' <summary>入力時の文字サイズ（NSD_TEXT_INPUT_TEXT_SIZE の値。設定の Int_InputTextSize もそのまま入る）</summary>
+    Public Property InputTextSize As Integer
+        Set(ByVal value As Integer)
             IntCls_InputTextSize = value
         End Set
         Get
