@@ -467,7 +467,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
             Dim ClsLocal_Total As New System.Collections.Hashtable
             Dim ClsLocal_SortList As New System.Collections.ArrayList
             Dim ClsLocal_DenData As New NSD_DenpyoDataInfo
-            Dim ClsLocal_Uriage As New CYRIBEXUriageDenpyou
+            Dim ClsLocal_Uriage As New NSDUriageDenpyou
 
             For Each ClsLocal_Key As NSDDataFile.NSD_DATA_SearchKeyInfo In ClsLocal_ArgInfo.Cls_SearchKeyList
                 If IsStop() Then Exit Try
@@ -476,8 +476,8 @@ Partial Public Class SFrm_UriagesyuukeiMain
                 If ClsLocal_DenData.ReadDenpyouData(ClsLocal_Key.Int64_RecodeNo, NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, ClsLocal_Denpyou) = False Then Continue For
 
                 ' 伝票の種類ごとのヘッダーを共通の形にして、請求日と売価合計を取る
-                Dim ClsLocal_StdHeader As CYRIBEXSystemTable.CYRIBEXTbl_UriageCommonHeader = Nothing
-                Dim ClsLocal_StdMeisai() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Common_Info = Nothing
+                Dim ClsLocal_StdHeader As NSDSystemTable.CYRIBEXTbl_UriageCommonHeader = Nothing
+                Dim ClsLocal_StdMeisai() As NSDSystemTable.NSDTbl_Uriage_Meisai_Common_Info = Nothing
                 If ClsLocal_Uriage.ChangeStdDenpyou(ClsLocal_Denpyou.Cls_HeaerData(0), ClsLocal_Denpyou.Cls_MeisaiData, ClsLocal_StdHeader, ClsLocal_StdMeisai) = False Then Continue For
 
                 '取引先の指定(得意先)
