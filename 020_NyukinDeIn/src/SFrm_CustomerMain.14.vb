@@ -220,9 +220,9 @@ Partial Public Class SFrm_CustomerMain
         Try
             With ClsRef_DCSI
                 Select Case .Int_CStyle
-                    Case CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
-                        Dim ClsItemInfo As CYRIBEXControlMove.CYRIBEX_CM_ItemInfo
-                        ClsItemInfo = New CYRIBEXControlMove.CYRIBEX_CM_ItemInfo(.Cls_DKind.Cls_TextBox(.Int_TxtBoxIndex).SetTextBox, .Int_CStyle, .Int_MIndex, True, False, .Ctrl_TabPage)
+                    Case CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
+                        Dim ClsItemInfo As CYRIBEXControlMove.NSD_CM_ItemInfo
+                        ClsItemInfo = New CYRIBEXControlMove.NSD_CM_ItemInfo(.Cls_DKind.Cls_TextBox(.Int_TxtBoxIndex).SetTextBox, .Int_CStyle, .Int_MIndex, True, False, .Ctrl_TabPage)
                         ClsItemInfo.SkipGroupNo = ClsRef_DCSI.Int_SkipGroupNo
                         ClsItemInfo.SIndexNo = ClsRef_DCSI.Int_SIndex
                         .Cls_DKind.Cls_CtrlMoveInfo.AddControl(ClsItemInfo)
@@ -238,9 +238,9 @@ Partial Public Class SFrm_CustomerMain
                         ' can lag behind Int_MIndex.
                         .Int_TxtBoxIndex += 1
 
-                    Case CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_CheckBox
-                        Dim ClsItemInfo As CYRIBEXControlMove.CYRIBEX_CM_ItemInfo
-                        ClsItemInfo = New CYRIBEXControlMove.CYRIBEX_CM_ItemInfo(.Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex).SetCheckBox, .Int_CStyle, .Int_MIndex, True, False, .Ctrl_TabPage)
+                    Case CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
+                        Dim ClsItemInfo As CYRIBEXControlMove.NSD_CM_ItemInfo
+                        ClsItemInfo = New CYRIBEXControlMove.NSD_CM_ItemInfo(.Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex).SetCheckBox, .Int_CStyle, .Int_MIndex, True, False, .Ctrl_TabPage)
                         ClsItemInfo.SkipGroupNo = ClsRef_DCSI.Int_SkipGroupNo
                         ClsItemInfo.SIndexNo = ClsRef_DCSI.Int_SIndex
                         .Cls_DKind.Cls_CtrlMoveInfo.AddControl(ClsItemInfo)
@@ -515,7 +515,7 @@ Partial Public Class SFrm_CustomerMain
     ''' <param name="ClsVal_TableCtrlIndexInfo">コントロールとテーブルの対応情報</param>
     Private Sub Set_AddChangeGetTextBox(ByRef ClsRef_CtrlInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo,
                                         ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, 'リンクするコントロール一覧（判別燃え番号が指定）
-                                        ByVal ClsVal_TableCtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo)
+                                        ByVal ClsVal_TableCtrlIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo)
         Try
             ' Each position in the list is an item index. Items(position) gives the text box that
             ' receives links, and each stored value is translated through Items again. For

@@ -43,7 +43,7 @@ Partial Public Class SFrm_CustomerMain
             Dim ChangeGetTextBox() As ArrayList '変換後取得項目用
             Dim CtrlInfo As NSD_OneTableCtrlInfo
             Dim MainCtrlSetInfo As CYRIBEX_PG_MaintenanceCtrlSettingInfo
-            Dim OneItemIndexInfo As CYRIBEXTableItemIndexInfo
+            Dim OneItemIndexInfo As NSDTableItemIndexInfo
             Dim OneItemInputInfo As CYRIBEXTableItemInputInfo
             Dim MaxCount As Integer
             Dim InpDataStyleNo As Integer
@@ -52,7 +52,7 @@ Partial Public Class SFrm_CustomerMain
             Dim TableNo As CYRIBEXSystemTable.TableNo
             Dim DummyControl As Object
             Dim LableDummyControl As Object
-            Dim TableFieldInfo As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo
+            Dim TableFieldInfo As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo
 
             Dim GetPja_Index As Integer  '取得フィールドのテキストボックス配列インデックス値
 
@@ -271,14 +271,14 @@ Partial Public Class SFrm_CustomerMain
                 'システムテーブル項目開始インデックス取得用 Add 2007/12/15 END
                 'ControlMoveInfo設定 Add 2009/01/06
 
-                Dim LVcsCtrlMoveInfoCtrlStyle As CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+                Dim LVcsCtrlMoveInfoCtrlStyle As CYRIBEXControlMove.NSD_CM_Ctrl_Style = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
                 ' Control kinds other than text box and check box keep the Style_TextBox default.
                 Select Case TableFieldInfo.Int_ControlKind
                     Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
-                        LVcsCtrlMoveInfoCtrlStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+                        LVcsCtrlMoveInfoCtrlStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
 
                     Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
-                        LVcsCtrlMoveInfoCtrlStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_CheckBox
+                        LVcsCtrlMoveInfoCtrlStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
 
                 End Select
 
@@ -318,7 +318,7 @@ Partial Public Class SFrm_CustomerMain
             Dim ChangeGetTextBox() As ArrayList '変換後取得項目用
             Dim CtrlInfo As NSD_OneTableCtrlInfo
             Dim MainCtrlSetInfo As CYRIBEX_PG_MaintenanceCtrlSettingInfo
-            Dim OneItemIndexInfo As CYRIBEXTableItemIndexInfo
+            Dim OneItemIndexInfo As NSDTableItemIndexInfo
             Dim OneItemInputInfo As CYRIBEXTableItemInputInfo
             Dim MaxCount As Integer
             Dim InpDataStyleNo As Integer
@@ -327,7 +327,7 @@ Partial Public Class SFrm_CustomerMain
             Dim TableNo As CYRIBEXSystemTable.TableNo
             Dim DummyControl As Object
             Dim LableDummyControl As Object
-            Dim TableFieldInfo As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo
+            Dim TableFieldInfo As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo
 
             Dim GetPja_Index As Integer  '取得フィールドのテキストボックス配列インデックス値
 
@@ -631,13 +631,13 @@ Partial Public Class SFrm_CustomerMain
                 'システムテーブル項目開始インデックス取得用 Add 2007/12/15 END
                 'ControlMoveInfo設定 Add 2009/01/06
 
-                Dim LVcsCtrlMoveInfoCtrlStyle As CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+                Dim LVcsCtrlMoveInfoCtrlStyle As CYRIBEXControlMove.NSD_CM_Ctrl_Style = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
                 Select Case TableFieldInfo.Int_ControlKind
                     Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
-                        LVcsCtrlMoveInfoCtrlStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+                        LVcsCtrlMoveInfoCtrlStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
 
                     Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
-                        LVcsCtrlMoveInfoCtrlStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_CheckBox
+                        LVcsCtrlMoveInfoCtrlStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
 
                 End Select
 

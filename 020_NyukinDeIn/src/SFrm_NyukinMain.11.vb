@@ -562,7 +562,7 @@ Partial Public Class SFrm_NyukinMain
     '---------------------------------------------------------------------------------------------------
     Private Sub SetEditStyle(ByVal IntVal_CustomerID As Long, ByVal StrVal_CheckDay As String)
         Try
-            Dim EditStyle As NSD_SaikenTable.NSD_SAIKEN_EDIT_STYLE = NSD_SaikenTable.NSD_SAIKEN_EDIT_STYLE.EDIT_OK
+            Dim EditStyle As NSD_SaikenTable.CYRIBEX_SAIKEN_EDIT_STYLE = NSD_SaikenTable.CYRIBEX_SAIKEN_EDIT_STYLE.EDIT_OK
             ' Cls_Saiken must already exist. If it does not, the exception is swallowed and the
             ' message label keeps its previous state.
             EditStyle = Cls_Saiken.CheckEditData(IntVal_CustomerID, StrVal_CheckDay)
@@ -572,23 +572,23 @@ Partial Public Class SFrm_NyukinMain
             '処理なし
         End Try
     End Sub
-    Private Sub SetEditStyle(ByVal IntVal_Style As NSD_SaikenTable.NSD_SAIKEN_EDIT_STYLE)
+    Private Sub SetEditStyle(ByVal IntVal_Style As NSD_SaikenTable.CYRIBEX_SAIKEN_EDIT_STYLE)
         Try
             Dim lockFlg As Boolean = False
             Dim strMsg As String = Nothing
 
             Select Case IntVal_Style
-                Case NSD_SaikenTable.NSD_SAIKEN_EDIT_STYLE.EDIT_OK
+                Case NSD_SaikenTable.CYRIBEX_SAIKEN_EDIT_STYLE.EDIT_OK
                     ' Clearing the lock does not re-enable writing. The write button stays off
                     ' until SetEnabled_WriteButton(True) is called again.
                     BlnCls_EditLock = False
                 ' Saving is still allowed here; the label only warns that the bill has to be
                 ' reissued.
-                Case NSD_SaikenTable.NSD_SAIKEN_EDIT_STYLE.EDIT_REPRINT
+                Case NSD_SaikenTable.CYRIBEX_SAIKEN_EDIT_STYLE.EDIT_REPRINT
                     BlnCls_EditLock = False
                     lockFlg = True
                     strMsg = "入力中の入金処理日は現在請求中です。登録を行った場合は、請求書を再発行してください。"
-                Case NSD_SaikenTable.NSD_SAIKEN_EDIT_STYLE.EDIT_LOCK
+                Case NSD_SaikenTable.CYRIBEX_SAIKEN_EDIT_STYLE.EDIT_LOCK
                     BlnCls_EditLock = True
                     lockFlg = True
                     ' The lock must be set before this call, because SetEnabled_WriteButton reads

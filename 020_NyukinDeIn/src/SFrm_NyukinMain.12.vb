@@ -44,7 +44,7 @@ Partial Public Class SFrm_NyukinMain
     Public Class CYRIBEX_PG_DenpyouCtrlSettingInfo
 
         ''' <summary>移動の基準となるコントロールの種別</summary>
-        Public Int_CStyle As CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+        Public Int_CStyle As CYRIBEXControlMove.NSD_CM_Ctrl_Style = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
 
         ''' <summary>処理対象の伝票種別情報クラス</summary>
         Public Cls_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo = Nothing
@@ -86,7 +86,7 @@ Partial Public Class SFrm_NyukinMain
         Public Int_SIndex As Integer = 0
 
         ''' <summary>直前のコントロールから移動基準コントロールへ移動する際の移動情報クラス</summary>
-        Public Cls_CM_MInfo As CYRIBEXControlMove.CYRIBEX_CM_MoveInfo = Nothing
+        Public Cls_CM_MInfo As CYRIBEXControlMove.NSD_CM_MoveInfo = Nothing
 
     End Class
 
@@ -121,7 +121,7 @@ Partial Public Class SFrm_NyukinMain
     ''' <summary>
     ''' 伝票にセットされる各テキストの情報及びテキストがセットされているコントロール
     ''' </summary>
-    Public Class CYRIBEX_PG_Text_DenpyoInfo
+    Public Class NSD_PG_Text_DenpyoInfo
 
         ''' <summary>テキストのコントロールスタイル</summary>
         Public Int_CtrlStyle As CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_Nothing
@@ -143,7 +143,7 @@ Partial Public Class SFrm_NyukinMain
         Public Cls_Item As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = Nothing
 
         ''' <summary>伝票情報等更新用テーブルカラムの情報</summary>
-        Public Cls_FieldInfo As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo = Nothing
+        Public Cls_FieldInfo As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
 
         ''' <summary>対象コントロールをタブ上のグリッドの何行目にセットされているかを示すグリッド行位置</summary>
         Public Int_GyouNo As Integer = 0

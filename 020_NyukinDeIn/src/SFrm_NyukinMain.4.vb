@@ -650,7 +650,7 @@ Partial Public Class SFrm_NyukinMain
                     Dim LcValue_LinkAry() As Object = Nothing
                     If LcLng_RecodeNo = 0 Then
                         'リンク元が設定されていないものはリンク元を参照しない
-                        SetEditStyle(NSD_SaikenTable.NSD_SAIKEN_EDIT_STYLE.EDIT_OK)
+                        SetEditStyle(NSD_SaikenTable.CYRIBEX_SAIKEN_EDIT_STYLE.EDIT_OK)
                     Else
                         SetEditStyle(LcLng_RecodeNo, LcStr_LinkNo)
 

@@ -359,7 +359,7 @@ Partial Public Class SFrm_NyukinMain
     '* @詳細         伝票の各部分のコントロールが移動するタブの初期化
     '******************************************************************************
     Private Sub InitControl_SetDenpyouCtrlInfo(ByRef ClsRef_DCSI As CYRIBEX_PG_DenpyouCtrlSettingInfo, _
-                                                                                    ByVal ClsVal_Info As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo, _
+                                                                                    ByVal ClsVal_Info As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo, _
                                                                                     ByVal IntVal_GyouNo As Integer)
 
         Dim ClsTmp_Info As CYRIBEX_PG_Text_DenpyoInfo
@@ -370,12 +370,12 @@ Partial Public Class SFrm_NyukinMain
 
                 Select Case .Int_CStyle
 
-                    Case Is = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+                    Case Is = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
 
                         Dim IntTmp_Tag As Integer = .Int_TxtBoxIndex
                         ' IntTmp_Tag must be a valid index into Cls_TextBox. If it is not, this
                         ' throws and nothing is registered for the row.
-                        Dim MoveInfo As New CYRIBEXControlMove.CYRIBEX_CM_ItemInfo(.Cls_DKind.Cls_TextBox(IntTmp_Tag).SetTextBox, .Int_CStyle, .Int_MIndex, True, _
+                        Dim MoveInfo As New CYRIBEXControlMove.NSD_CM_ItemInfo(.Cls_DKind.Cls_TextBox(IntTmp_Tag).SetTextBox, .Int_CStyle, .Int_MIndex, True, _
                                                                                 ClsVal_Info.Bln_NothingMove, .Ctrl_TabPage, .Int_BeforeMoveCount, _
                                                                                 .Int_BeforeMoveSkipCount, .Int_AfterMoveCount1, .Int_AfterMoveCount2)
 
@@ -402,7 +402,7 @@ Partial Public Class SFrm_NyukinMain
                         ClsTmp_Info.Int_CtrlStyle = NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
                         ClsTmp_Info.Cls_TextList = .Cls_DKind.Cls_TextBoxList
 
-                        ClsTmp_Info.Cls_FieldInfo = New CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo
+                        ClsTmp_Info.Cls_FieldInfo = New CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo
                         ClsTmp_Info.Cls_FieldInfo = ClsVal_Info.Clone
 
                         ClsTmp_Info.Int_GyouNo = IntVal_GyouNo
@@ -451,12 +451,12 @@ Partial Public Class SFrm_NyukinMain
 
                         End With
 
-                    Case Is = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_CheckBox
+                    Case Is = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
 
                         '相手のコントロールの登録
                         If .Cls_DKind.Cls_CheckBox IsNot Nothing Then
 
-                            Dim MoveInfo_Chk As New CYRIBEXControlMove.CYRIBEX_CM_ItemInfo(.Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex).SetCheckBox, .Int_CStyle, .Int_MIndex, _
+                            Dim MoveInfo_Chk As New CYRIBEXControlMove.NSD_CM_ItemInfo(.Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex).SetCheckBox, .Int_CStyle, .Int_MIndex, _
                                                                                     True, ClsVal_Info.Bln_NothingMove, .Ctrl_TabPage, .Int_BeforeMoveCount, _
                                                                                     .Int_BeforeMoveSkipCount, .Int_AfterMoveCount1, .Int_AfterMoveCount2)
 

@@ -95,7 +95,7 @@ Partial Public Class SFrm_NyukinMain
     '****************************************************
 
     Dim Cls_TextBox_JDenpyouNo As System.Windows.Forms.TextBox
-    Dim Cls_DenpyouNoInfo As NSDSystemTable.NSDDenpyouNo_Info
+    Dim Cls_DenpyouNoInfo As NSDSystemTable.CYRIBEXDenpyouNo_Info
 
     ''' <summary>
     ''' The array is Nothing until allocated. A newly allocated element holds Color.Empty until a
