@@ -76,9 +76,9 @@ Partial Public Class SFrm_CustomerMain
                 .Items.Clear()
                 ' The item order sets the index: 0 is USE_OK, 1 is USE_STOP, 2 is USE_DELETE. So
                 ' SelectedIndex 0 starts the box on "in use".
-                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("使用中", CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK))
-                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("停止中", CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_STOP))
-                .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("削除", CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_DELETE))
+                .Items.Add(New CYRIBEX_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo("使用中", CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_OK))
+                .Items.Add(New CYRIBEX_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo("停止中", CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_STOP))
+                .Items.Add(New CYRIBEX_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo("削除", CYRIBEXDataFile.NSD_DATA_USE_KIND.USE_DELETE))
                 .SelectedIndex = 0
             End With
         Catch ex As Exception
@@ -165,8 +165,8 @@ Partial Public Class SFrm_CustomerMain
                 If Not (.SetOtherFormObject Is Nothing) Then
                     ' A SetOtherFormObject of any other type throws here. The catch then ends the
                     ' method after the event handlers above are already attached.
-                    Dim TblFrmInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo = DirectCast(.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo)
-                    Dim ClsWriteButtonInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_WriteButtonInfo = New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_WriteButtonInfo
+                    Dim TblFrmInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo = DirectCast(.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo)
+                    Dim ClsWriteButtonInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_WriteButtonInfo = New CYRIBEX_PG_CtrlInfo.NSD_PG_WriteButtonInfo
                     ClsWriteButtonInfo.Int_TableNo = TblFrmInfo.Int_Form_TableNo
                     ClsWriteButtonInfo.Cls_TextBox = ClsRef_TextBox
                     If Not TblFrmInfo.Cls_Button Is Nothing Then
@@ -316,9 +316,9 @@ Partial Public Class SFrm_CustomerMain
                 ' TableInfo of another type makes the DirectCast throw, so ParentInfo below is
                 ' then not set.
                 If .TableInfo Is Nothing Then
-                    .TableInfo = New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_TableInfo
+                    .TableInfo = New CYRIBEX_PG_CtrlInfo.NSD_PG_TableInfo
                 End If
-                Dim PgInfoClass As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_TableInfo = DirectCast(.TableInfo, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_TableInfo)
+                Dim PgInfoClass As CYRIBEX_PG_CtrlInfo.NSD_PG_TableInfo = DirectCast(.TableInfo, CYRIBEX_PG_CtrlInfo.NSD_PG_TableInfo)
                 PgInfoClass.TableNo = IntVal_TableNo
 
                 .ParentInfo = ClsRef_CtrlInfo       'テキストコントロールに親を持たせる
@@ -381,14 +381,14 @@ Partial Public Class SFrm_CustomerMain
             ' The three queries ask for the same table and data style and differ only in what is
             ' counted. If one throws, the outputs after it keep the values the caller passed in.
             IntRef_MaxIndex = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CType(IntVal_TableNo, CYRIBEXSystemTable.TableNo), IntVal_DataStyle,
-                                                                            CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All,
-                                                                            CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                                                                            CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All,
+                                                                            CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             IntRef_TextBoxMaxIndex = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CType(IntVal_TableNo, CYRIBEXSystemTable.TableNo), IntVal_DataStyle,
-                                                                                   CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount,
-                                                                                   CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                                                                                   CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount,
+                                                                                   CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             IntRef_CheckBoxMaxIndex = ClsPub_SystemTableWrite.GetTableFieldMaxCount(CType(IntVal_TableNo, CYRIBEXSystemTable.TableNo), IntVal_DataStyle,
-                                                                                    CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_CheckBoxCount,
-                                                                                    CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                                                                                    CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_CheckBoxCount,
+                                                                                    CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
         Catch ex As Exception
         End Try
     End Sub
@@ -408,7 +408,7 @@ Partial Public Class SFrm_CustomerMain
                 IntRef_RetInt = SetNewWriteDataInfo(.Obj_ClsData, .Int_TableFileNoList, StrVal_SetTableNo, .Int_CtrlTableInfoList, .Int_LinkDataInfo)
 
                 'リンクＩＤ 2015.05.13
-                Dim ClsIdList() As CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID
+                Dim ClsIdList() As CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID
                 ' ReDim (1) gives two slots, 0 and 1. Only case 1 fills both.
                 ReDim ClsIdList(1)
                 Dim ClsStateList() As CYRIBEX_PG_CtrlTableInfo
@@ -422,43 +422,43 @@ Partial Public Class SFrm_CustomerMain
                             ' earlier type is never registered twice.
                             For I As Integer = 0 To ClsStateList.Length - 1
                                 ClsStateList(I) = CYRIBEX_PG_CtrlTableInfo.Table_Unknown
-                                ClsIdList(I) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_UNKNOWN
+                                ClsIdList(I) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_UNKNOWN
                             Next
                             Select Case IntLoopCnt
 
                                 Case 1 '百貨店
                                     ClsStateList(0) = CYRIBEX_PG_CtrlTableInfo.Table_CustomerHyakaten1Info
-                                    ClsIdList(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerHyakaten1Info
+                                    ClsIdList(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerHyakaten1Info
                                     ClsStateList(1) = CYRIBEX_PG_CtrlTableInfo.Table_CustomerHyakaten02Info
-                                    ClsIdList(1) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerHyakaten02Info
+                                    ClsIdList(1) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerHyakaten02Info
 
                                 Case 2 '家具
                                     ClsStateList(0) = CYRIBEX_PG_CtrlTableInfo.Table_CustomerKaguInfo
-                                    ClsIdList(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerKaguInfo
+                                    ClsIdList(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerKaguInfo
 
                                 Case 3 '呉服
                                     ClsStateList(0) = CYRIBEX_PG_CtrlTableInfo.Table_CustomerKashiInfo
-                                    ClsIdList(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerKashiInfo
+                                    ClsIdList(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerKashiInfo
 
                                 Case 4 '行彩
                                     ClsStateList(0) = CYRIBEX_PG_CtrlTableInfo.Table_CustomerGyousaiInfo
-                                    ClsIdList(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerGyousaiInfo
+                                    ClsIdList(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerGyousaiInfo
 
                                 Case 5 'C型
                                     ClsStateList(0) = CYRIBEX_PG_CtrlTableInfo.Table_CustomerTypeCInfo
-                                    ClsIdList(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerTypeCInfo
+                                    ClsIdList(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerTypeCInfo
 
                                 Case 6 'E型
                                     ClsStateList(0) = CYRIBEX_PG_CtrlTableInfo.Table_CustomerTypeEInfo
-                                    ClsIdList(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerTypeEInfo
+                                    ClsIdList(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerTypeEInfo
 
                                 Case 7 'スポーツ
                                     ClsStateList(0) = CYRIBEX_PG_CtrlTableInfo.Table_CustomerSportInfo
-                                    ClsIdList(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerSportsInfo
+                                    ClsIdList(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerSportsInfo
 
                                 Case 8 '返品
                                     ClsStateList(0) = CYRIBEX_PG_CtrlTableInfo.Table_CustomerTurnaroundInfo
-                                    ClsIdList(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerTurnaroundInfo
+                                    ClsIdList(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerTurnaroundInfo
 
                                 Case 9
 
@@ -472,7 +472,7 @@ Partial Public Class SFrm_CustomerMain
 
                                 Case 14 '2018.06.15 add st
                                     ClsStateList(0) = CYRIBEX_PG_CtrlTableInfo.Table_CustomerOtodokeListInfo
-                                    ClsIdList(0) = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerOtodokeListInfo
+                                    ClsIdList(0) = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerOtodokeListInfo
                                 Case Else '2018.06.15 add ed
 
                             End Select

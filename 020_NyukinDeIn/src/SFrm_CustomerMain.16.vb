@@ -489,8 +489,8 @@ Partial Public Class SFrm_CustomerMain
                     ' The linked form's button runs only when an other-form entry exists and it
                     ' has a button.
                     If Not Con_CYRIBEXTextBox.SetOtherFormObject Is Nothing AndAlso _
-                                DirectCast(Con_CYRIBEXTextBox.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo).Cls_Button Is Nothing = False Then
-                        FromShow_Button_Click(DirectCast(Con_CYRIBEXTextBox.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo).Cls_Button, Nothing)
+                                DirectCast(Con_CYRIBEXTextBox.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button Is Nothing = False Then
+                        FromShow_Button_Click(DirectCast(Con_CYRIBEXTextBox.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button, Nothing)
                     End If
 
 
@@ -559,7 +559,7 @@ Partial Public Class SFrm_CustomerMain
 
                         If Not Con_CYRIBEXTextBox.SetLinkInfoObject Is Nothing Then
 
-                            Select Case CType(Con_CYRIBEXTextBox.SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo).IntCls_LinkTableNo
+                            Select Case CType(Con_CYRIBEXTextBox.SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo).IntCls_LinkTableNo
                                 Case TableNo.Tbl_CustomerGroup
                                     If Not Cls_CustomerGroupList Is Nothing Then
                                         Dim IntGroupNo As Integer = 0
@@ -593,7 +593,7 @@ Partial Public Class SFrm_CustomerMain
                         If Not BlnFlg Then
                             ' MainTableNo changes only when the box carries TableInfo. Otherwise
                             ' Cls_InpuCommon keeps the table number from its previous use.
-                            If Not Con_CYRIBEXTextBox.TableInfo Is Nothing Then Cls_InpuCommon.MainTableNo = DirectCast(Con_CYRIBEXTextBox.TableInfo, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_TableInfo).TableNo
+                            If Not Con_CYRIBEXTextBox.TableInfo Is Nothing Then Cls_InpuCommon.MainTableNo = DirectCast(Con_CYRIBEXTextBox.TableInfo, CYRIBEX_PG_CtrlInfo.NSD_PG_TableInfo).TableNo
                             Cls_InpuCommon.OneCtrlInfo = Con_CYRIBEXTextBox.ParentInfo
                             Cls_InpuCommon.SearchLinkData(DirectCast(sender, SyneLin.CYRIBEXTextBox), -1)
                         End If

@@ -382,7 +382,7 @@ Partial Public Class SFrm_CustomerMain
     '-----------------------------------------------------------------------------------------------------------
     Private Sub Cmb_SearchKeyName_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
                              Handles Cmb_SearchKeyName.SelectedIndexChanged
-        Dim TmpClsCmbInfo As CYRIBEXSearchDataInfo.CYRIBEX_HelpSelsectDispInfo
+        Dim TmpClsCmbInfo As CYRIBEXSearchDataInfo.NSD_HelpSelsectDispInfo
         '------------------------------
         '検索情報生成、初期化
         '------------------------------
@@ -392,7 +392,7 @@ Partial Public Class SFrm_CustomerMain
             ' Cls_SearchInfo was cleared first, so if SelectedItem is Nothing the cast or member
             ' access throws with Cls_SearchInfo left empty, not stale. ClearData and
             ' SetBeforeSearchText are then skipped.
-            TmpClsCmbInfo = DirectCast(Cmb_SearchKeyName.SelectedItem, CYRIBEXSearchDataInfo.CYRIBEX_HelpSelsectDispInfo)
+            TmpClsCmbInfo = DirectCast(Cmb_SearchKeyName.SelectedItem, CYRIBEXSearchDataInfo.NSD_HelpSelsectDispInfo)
             Cls_SearchInfo = TmpClsCmbInfo.Cls_SearchDataNameInfo
             IntCls_SearchInfoNo = TmpClsCmbInfo.Int_Index
 

@@ -20,7 +20,6 @@ Partial Public Class SFrm_CustomerMain
 
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents CyribexC_Otodoke1 As VelveNex.NSDC_Otodoke
 
 #Region " Windows フォーム デザイナで生成されたコード "
 

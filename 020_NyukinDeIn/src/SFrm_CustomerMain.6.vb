@@ -10,7 +10,7 @@ Partial Public Class SFrm_CustomerMain
     Private Sub DebugSampleDataWrite()
         Try
 
-            Dim DataClass As New CYRIBEXSystemTable.CYRIBEXTbl_PBInfo
+            Dim DataClass As New CYRIBEXSystemTable.NSDTbl_PBInfo
             Dim StrTempPrefecture As String = Nothing
             Dim StrTempKanaPrefecture As String = Nothing
             Dim StrTempCityName As String = Nothing
@@ -415,7 +415,7 @@ Partial Public Class SFrm_CustomerMain
                     ' For the delivery-list table, text boxes are not examined. The table counts
                     ' as changed whenever the 停止 list view's Tag is set.
                     If Cls_MainCtrlInfo.Int_TableNo(I) = CYRIBEXSystemTable.TableNo.Tbl_CustomerOtodokeListInfo Then
-                        If CyribexC_Otodoke1.Ctrl_ListView(VelveNex.NSDC_Otodoke.SyneLinIndex.P_ListView__Teisi).Tag Is Nothing Then
+                        If NsdC_Otodoke1.Ctrl_ListView(VelveNex.NSDC_Otodoke.SyneLinIndex.P_ListView__Teisi).Tag Is Nothing Then
                             Continue For
                         End If
                         BlnResult = True
@@ -487,10 +487,10 @@ Partial Public Class SFrm_CustomerMain
 
                 Dim BlnEditDataCreate As Boolean '編集データを作成するかどうか
                 If Cls_Now_ReadKaguTableInfo Is Nothing Then
-                    Cls_Now_ReadKaguTableInfo = New Dialog_KaguEigyousyoList.CYRIBEX_Customer_Kagu_EigyousyoInfo()
+                    Cls_Now_ReadKaguTableInfo = New Dialog_KaguEigyousyoList.NSD_Customer_Kagu_EigyousyoInfo()
                 End If
                 If Cls_Now_ReadKaguTableData Is Nothing Then
-                    Cls_Now_ReadKaguTableData = New CYRIBEXSystemTable.CYRIBEXTbl_CustomerKaguInfo()
+                    Cls_Now_ReadKaguTableData = New CYRIBEXSystemTable.NSDTbl_CustomerKaguInfo()
                 End If
                 BlnEditDataCreate = True
                 ' The copy prompt appears only when the system setting allows it and a record is
@@ -541,7 +541,7 @@ Partial Public Class SFrm_CustomerMain
                     ' Runs only when no copy is being made. Control structures are built only for
                     ' the tables in use, then cleared. The delivery list uses Data_AND_ClearCtrl,
                     ' so its data buffer is reset as well; all other tables use ClearCtrl.
-                    Dim DataInfo As New SFrm_CustomerMain.CYRIBEX_PG_DataReadWriteInfo
+                    Dim DataInfo As New SFrm_CustomerMain.NSD_PG_DataReadWriteInfo
                     Init_DataReadWriteInfo(DataInfo, Nothing)
 
                     '使用されているテーブルのみ制御構造体生成した後値クリア
@@ -665,10 +665,10 @@ Partial Public Class SFrm_CustomerMain
         Try
             With ClsPub_Table.MyCompanyInfo
                 If .LargeDenpyouUsed(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu) Then
-                    CyribexC_Kagu1.Ctrl_Button(VelveNex.NSDC_Kagu.CYRIBEXButtonKind.PB__EIGYOUSYOLIST, VelveNex.NSDC_Kagu.SyneLinIndex.PB__Size2).Enabled = BlnVal_Used
+                    NsdC_Kagu1.Ctrl_Button(VelveNex.NSDC_Kagu.CYRIBEXButtonKind.PB__EIGYOUSYOLIST, VelveNex.NSDC_Kagu.SyneLinIndex.PB__Size2).Enabled = BlnVal_Used
                 End If
                 If .LargeDenpyouUsed(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai) Then
-                    CyribexC_Gyousai1.Ctrl_Button(VelveNex.NSDC_Gyousai.CYRIBEXButtonKind.PB__EIGYOUSYOLIST, VelveNex.NSDC_Gyousai.SyneLinIndex.PB__Size2).Enabled = BlnVal_Used
+                    NsdC_Gyousai1.Ctrl_Button(VelveNex.NSDC_Gyousai.CYRIBEXButtonKind.PB__EIGYOUSYOLIST, VelveNex.NSDC_Gyousai.SyneLinIndex.PB__Size2).Enabled = BlnVal_Used
                 End If
             End With
         Catch ex As Exception
@@ -676,8 +676,6 @@ Partial Public Class SFrm_CustomerMain
     End Sub
 
 
-    Friend WithEvents CyribexC_Kagu1 As VelveNex.NSDC_Kagu
-    Friend WithEvents CyribexC_Gyousai1 As VelveNex.NSDC_Gyousai
 
     Private Sub PgEnd()
         Try

@@ -6,7 +6,6 @@ Imports VelveNex
 Partial Public Class SFrm_CustomerMain
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents CyribexC_Hyakaten_01 As VelveNex.NSDC_Hyakaten01
 
     '52158
     '移動してしまうコントロールで 任意のインデックスのBlnCls_CtrlSetEventInfoがTrueならば IsMouseSetInfoがTrueでもLeaveイベント、GotFocusイベントでのコントロール制御を行うチェック追加
@@ -44,7 +43,7 @@ Partial Public Class SFrm_CustomerMain
             Dim CtrlInfo As NSD_OneTableCtrlInfo
             Dim MainCtrlSetInfo As CYRIBEX_PG_MaintenanceCtrlSettingInfo
             Dim OneItemIndexInfo As NSDTableItemIndexInfo
-            Dim OneItemInputInfo As CYRIBEXTableItemInputInfo
+            Dim OneItemInputInfo As NSDTableItemInputInfo
             Dim MaxCount As Integer
             Dim InpDataStyleNo As Integer
             Dim TableItemFieldIndex As CYRIBEX_CustomerOtodokeListInfo_TextIndex
@@ -110,7 +109,7 @@ Partial Public Class SFrm_CustomerMain
                 ' MaxCount is an inclusive upper bound. Fields that are not text boxes are skipped
                 ' here and handled by the check box pass below.
                 If TableItemFieldIndex > MaxCount Then Exit Do
-                If OneItemInputInfo.Items(TableItemFieldIndex).Int_ControlKind <> CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox Then _
+                If OneItemInputInfo.Items(TableItemFieldIndex).Int_ControlKind <> NSD_INPUT_CONTROL_KIND.Kind_TextBox Then _
                                                     TableItemFieldIndex += 1 : Continue Do
 
                 TextBoxInputKind = 0
@@ -134,14 +133,14 @@ Partial Public Class SFrm_CustomerMain
                         ' AddHandler adds another subscription on each call, so running this setup
                         ' twice would make the add, delete and selection handlers fire twice per
                         ' event.
-                        AddHandler CyribexC_Otodoke1.Ctrl_Button(3, InpDataStyleNo).Click, AddressOf Btn_OtodokeListAdd_Click
+                        AddHandler NsdC_Otodoke1.Ctrl_Button(3, InpDataStyleNo).Click, AddressOf Btn_OtodokeListAdd_Click
                         ' BlnCls_CtrlSetEventInfo must already hold at least three elements.
                         ' Otherwise the exception goes to the outer Catch, and the rest of this
                         ' setup is skipped.
                         BlnCls_CtrlSetEventInfo(0) = True
-                        AddHandler CyribexC_Otodoke1.Ctrl_Button(4, InpDataStyleNo).Click, AddressOf Btn_OtodokeListDelete_Click
+                        AddHandler NsdC_Otodoke1.Ctrl_Button(4, InpDataStyleNo).Click, AddressOf Btn_OtodokeListDelete_Click
                         BlnCls_CtrlSetEventInfo(1) = True
-                        AddHandler CyribexC_Otodoke1.Ctrl_ListView(1).SelectedIndexChanged, AddressOf Lv_OtodokeList_SelectedIndexChanged
+                        AddHandler NsdC_Otodoke1.Ctrl_ListView(1).SelectedIndexChanged, AddressOf Lv_OtodokeList_SelectedIndexChanged
                         BlnCls_CtrlSetEventInfo(2) = True
 
                     Case CYRIBEX_CustomerOtodokeListInfo_TextIndex.Txt_Memo
@@ -168,8 +167,8 @@ Partial Public Class SFrm_CustomerMain
 
                     ' InpDataStyleNo is the slot in Ctrl_Txt and Ctrl_Label, so the numbers set in
                     ' the Select must match the control order of CyribexC_Kagu1.
-                    .SetTextBox = CyribexC_Kagu1.Ctrl_Txt(InpDataStyleNo)
-                    .SetLabel = CyribexC_Kagu1.Ctrl_Label(InpDataStyleNo)
+                    .SetTextBox = NsdC_Kagu1.Ctrl_Txt(InpDataStyleNo)
+                    .SetLabel = NsdC_Kagu1.Ctrl_Label(InpDataStyleNo)
                 End With
 
                 If DummyControl Is Nothing = False Then
@@ -197,7 +196,7 @@ Partial Public Class SFrm_CustomerMain
                 Do
 
                     If TableItemFieldIndex > MaxCount Then Exit Do
-                    If OneItemInputInfo.Items(TableItemFieldIndex).Int_ControlKind <> CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox Then _
+                    If OneItemInputInfo.Items(TableItemFieldIndex).Int_ControlKind <> NSD_INPUT_CONTROL_KIND.Kind_CheckBox Then _
                          TableItemFieldIndex += 1 : Continue Do
 
                     CheckBoxGetPja_Index = OneItemIndexInfo.Items(TableItemFieldIndex)
@@ -244,7 +243,7 @@ Partial Public Class SFrm_CustomerMain
             ' Created only when missing, so on a second call an existing move info and its
             ' settings are kept.
             If CtrlInfo.Cls_CtrlMoveInfo Is Nothing Then
-                CtrlInfo.Cls_CtrlMoveInfo = New CYRIBEXControlMove.CYRIBEX_C_MoveInfo
+                CtrlInfo.Cls_CtrlMoveInfo = New CYRIBEXControlMove.NSD_C_MoveInfo
                 CtrlInfo.Cls_CtrlMoveInfo.MultilineMoveUpDown = True '縦方向移動で複数行コントロール移動 行数以上の可能性有り
             End If
 
@@ -274,10 +273,10 @@ Partial Public Class SFrm_CustomerMain
                 Dim LVcsCtrlMoveInfoCtrlStyle As CYRIBEXControlMove.NSD_CM_Ctrl_Style = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
                 ' Control kinds other than text box and check box keep the Style_TextBox default.
                 Select Case TableFieldInfo.Int_ControlKind
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
                         LVcsCtrlMoveInfoCtrlStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
 
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox
                         LVcsCtrlMoveInfoCtrlStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
 
                 End Select
@@ -319,7 +318,7 @@ Partial Public Class SFrm_CustomerMain
             Dim CtrlInfo As NSD_OneTableCtrlInfo
             Dim MainCtrlSetInfo As CYRIBEX_PG_MaintenanceCtrlSettingInfo
             Dim OneItemIndexInfo As NSDTableItemIndexInfo
-            Dim OneItemInputInfo As CYRIBEXTableItemInputInfo
+            Dim OneItemInputInfo As NSDTableItemInputInfo
             Dim MaxCount As Integer
             Dim InpDataStyleNo As Integer
             Dim TableItemFieldIndex As CYRIBEX_CustomerHyakaten1Info_TextIndex
@@ -355,7 +354,7 @@ Partial Public Class SFrm_CustomerMain
                 ' Items are added in enum order from D_Hyakaten_Kaitori_5Line through 9, so the
                 ' item index equals the style number minus D_Hyakaten_Kaitori_5Line. For example,
                 ' the third item is D_Hyakaten_Kaitori_5Line + 2.
-                With CyribexC_Hyakaten_01.Ctrl_Cmb(19)
+                With NsdC_Hyakaten_01.Ctrl_Cmb(19)
                     .Items.Clear()
 
                     '初期値登録
@@ -366,7 +365,7 @@ Partial Public Class SFrm_CustomerMain
                     Next
                 End With
 
-                InitControl_ComboBox(CyribexC_Hyakaten_01.Ctrl_Cmb(19), Nothing, Tab_Customer)
+                InitControl_ComboBox(NsdC_Hyakaten_01.Ctrl_Cmb(19), Nothing, Tab_Customer)
             Catch ex As Exception
 
             Finally
@@ -413,7 +412,7 @@ Partial Public Class SFrm_CustomerMain
             Do
 
                 If TableItemFieldIndex > MaxCount Then Exit Do
-                If OneItemInputInfo.Items(TableItemFieldIndex).Int_ControlKind <> CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox Then _
+                If OneItemInputInfo.Items(TableItemFieldIndex).Int_ControlKind <> NSD_INPUT_CONTROL_KIND.Kind_TextBox Then _
                                                     TableItemFieldIndex += 1 : Continue Do
 
                 ' Reset before the Select because only some cases set an input kind. Fields
@@ -500,7 +499,7 @@ Partial Public Class SFrm_CustomerMain
                         InpDataStyleNo = 19  'DB差異とコードは分けて保持2018-5-22
                         ' This field's value goes through Ctrl_Cmb(19), so the combo must already
                         ' be filled by the block at the top of this method before this loop runs.
-                        CtrlInfo.Cls_TextBox(GetPja_Index).SetComboBox = CyribexC_Hyakaten_01.Ctrl_Cmb(19)
+                        CtrlInfo.Cls_TextBox(GetPja_Index).SetComboBox = NsdC_Hyakaten_01.Ctrl_Cmb(19)
                         BlnCmbSet = True '追加
                     Case CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_Memo
                         InpDataStyleNo = 20
@@ -526,8 +525,8 @@ Partial Public Class SFrm_CustomerMain
                     ' InpDataStyleNo is the slot in Ctrl_Txt and Ctrl_Label, so the numbers set in
                     ' the Select must match the control order of CyribexC_Hyakaten_01. For
                     ' example, Txt_Memo uses slot 20.
-                    .SetTextBox = CyribexC_Hyakaten_01.Ctrl_Txt(InpDataStyleNo)
-                    .SetLabel = CyribexC_Hyakaten_01.Ctrl_Label(InpDataStyleNo)
+                    .SetTextBox = NsdC_Hyakaten_01.Ctrl_Txt(InpDataStyleNo)
+                    .SetLabel = NsdC_Hyakaten_01.Ctrl_Label(InpDataStyleNo)
                     ' BlnReadyOnly is written to Enabled, so True leaves the text box editable and
                     ' False disables it. Txt_No, Txt_Memo, Txt_UseKind, Txt_LinkDataParentID and
                     ' Txt_DataInputLastDay are the fields set to False.
@@ -565,7 +564,7 @@ Partial Public Class SFrm_CustomerMain
                 Do
 
                     If TableItemFieldIndex > MaxCount Then Exit Do
-                    If OneItemInputInfo.Items(TableItemFieldIndex).Int_ControlKind <> CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox Then _
+                    If OneItemInputInfo.Items(TableItemFieldIndex).Int_ControlKind <> NSD_INPUT_CONTROL_KIND.Kind_CheckBox Then _
                          TableItemFieldIndex += 1 : Continue Do
 
                     CheckBoxGetPja_Index = OneItemIndexInfo.Items(TableItemFieldIndex)
@@ -606,7 +605,7 @@ Partial Public Class SFrm_CustomerMain
             Set_AddChangeGetTextBox(CtrlInfo, ChangeGetTextBox, OneItemIndexInfo)
 
             If CtrlInfo.Cls_CtrlMoveInfo Is Nothing Then
-                CtrlInfo.Cls_CtrlMoveInfo = New CYRIBEXControlMove.CYRIBEX_C_MoveInfo
+                CtrlInfo.Cls_CtrlMoveInfo = New CYRIBEXControlMove.NSD_C_MoveInfo
                 CtrlInfo.Cls_CtrlMoveInfo.MultilineMoveUpDown = True '縦方向移動で複数行コントロール移動 行数以上の可能性有り
             End If
 
@@ -633,10 +632,10 @@ Partial Public Class SFrm_CustomerMain
 
                 Dim LVcsCtrlMoveInfoCtrlStyle As CYRIBEXControlMove.NSD_CM_Ctrl_Style = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
                 Select Case TableFieldInfo.Int_ControlKind
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
                         LVcsCtrlMoveInfoCtrlStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
 
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox
                         LVcsCtrlMoveInfoCtrlStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
 
                 End Select

@@ -159,25 +159,25 @@ Partial Class SFrm_CustomerMain
         Me.Lbl_GroupNo = New System.Windows.Forms.Label()
         Me.Txt_GroupNo = New System.Windows.Forms.TextBox()
         Me.TabHyakkaten01 = New System.Windows.Forms.TabPage()
-        Me.CyribexC_Hyakaten_01 = New VelveNex.NSDC_Hyakaten01()
+        Me.NsdC_Hyakaten_01 = New VelveNex.NSDC_Hyakaten01()
         Me.TabHyakkatenType2 = New System.Windows.Forms.TabPage()
-        Me.CyribexC_Hyakaten_Type2 = New VelveNex.NSDC_Hyakaten02()
+        Me.NsdC_Hyakaten_Type2 = New VelveNex.NSDC_Hyakaten02()
         Me.TabKagu = New System.Windows.Forms.TabPage()
-        Me.CyribexC_Kagu1 = New VelveNex.NSDC_Kagu()
+        Me.NsdC_Kagu1 = New VelveNex.NSDC_Kagu()
         Me.TabKashi = New System.Windows.Forms.TabPage()
-        Me.CyribexC_Kashi1 = New VelveNex.NSDC_Kashi()
+        Me.NsdC_Kashi1 = New VelveNex.NSDC_Kashi()
         Me.TabGyousai = New System.Windows.Forms.TabPage()
-        Me.CyribexC_Gyousai1 = New VelveNex.NSDC_Gyousai()
+        Me.NsdC_Gyousai1 = New VelveNex.NSDC_Gyousai()
         Me.TabCType = New System.Windows.Forms.TabPage()
-        Me.CyribexC_TypeC1 = New VelveNex.NSDC_TypeC()
+        Me.NsdC_TypeC1 = New VelveNex.NSDC_TypeC()
         Me.TabEType = New System.Windows.Forms.TabPage()
-        Me.CyribexC_TypeE1 = New VelveNex.NSDC_TypeE()
+        Me.NsdC_TypeE1 = New VelveNex.NSDC_TypeE()
         Me.TabSport = New System.Windows.Forms.TabPage()
-        Me.CyribexC_Sport1 = New VelveNex.NSDC_Sport()
+        Me.NsdC_Sport1 = New VelveNex.NSDC_Sport()
         Me.TabTurnaround = New System.Windows.Forms.TabPage()
-        Me.CyribexC_Turnaround1 = New VelveNex.NSDC_Turnaround()
+        Me.NsdC_Turnaround1 = New VelveNex.NSDC_Turnaround()
         Me.TabOtodoke = New System.Windows.Forms.TabPage()
-        Me.CyribexC_Otodoke1 = New VelveNex.NSDC_Otodoke()
+        Me.NsdC_Otodoke1 = New VelveNex.NSDC_Otodoke()
         Me.Timer_SetFocus = New System.Windows.Forms.Timer(Me.components)
         Me.P_KeyInfo = New System.Windows.Forms.Panel()
         Me.MenuStrip1.SuspendLayout()
@@ -1637,7 +1637,7 @@ Partial Class SFrm_CustomerMain
         'TabHyakkaten01
         '
         Me.TabHyakkaten01.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.TabHyakkaten01.Controls.Add(Me.CyribexC_Hyakaten_01)
+        Me.TabHyakkaten01.Controls.Add(Me.NsdC_Hyakaten_01)
         Me.TabHyakkaten01.Location = New System.Drawing.Point(4, 22)
         Me.TabHyakkaten01.Name = "TabHyakkaten01"
         Me.TabHyakkaten01.Size = New System.Drawing.Size(613, 402)
@@ -1646,18 +1646,18 @@ Partial Class SFrm_CustomerMain
         '
         'CyribexC_Hyakaten_01
         '
-        Me.CyribexC_Hyakaten_01.AutoScroll = True
-        Me.CyribexC_Hyakaten_01.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.CyribexC_Hyakaten_01.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CyribexC_Hyakaten_01.Location = New System.Drawing.Point(0, 0)
-        Me.CyribexC_Hyakaten_01.Name = "CyribexC_Hyakaten_01"
-        Me.CyribexC_Hyakaten_01.Size = New System.Drawing.Size(613, 402)
-        Me.CyribexC_Hyakaten_01.TabIndex = 0
+        Me.NsdC_Hyakaten_01.AutoScroll = True
+        Me.NsdC_Hyakaten_01.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.NsdC_Hyakaten_01.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NsdC_Hyakaten_01.Location = New System.Drawing.Point(0, 0)
+        Me.NsdC_Hyakaten_01.Name = "CyribexC_Hyakaten_01"
+        Me.NsdC_Hyakaten_01.Size = New System.Drawing.Size(613, 402)
+        Me.NsdC_Hyakaten_01.TabIndex = 0
         '
         'TabHyakkatenType2
         '
         Me.TabHyakkatenType2.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.TabHyakkatenType2.Controls.Add(Me.CyribexC_Hyakaten_Type2)
+        Me.TabHyakkatenType2.Controls.Add(Me.NsdC_Hyakaten_Type2)
         Me.TabHyakkatenType2.Location = New System.Drawing.Point(4, 22)
         Me.TabHyakkatenType2.Name = "TabHyakkatenType2"
         Me.TabHyakkatenType2.Size = New System.Drawing.Size(613, 402)
@@ -1666,18 +1666,18 @@ Partial Class SFrm_CustomerMain
         '
         'CyribexC_Hyakaten_Type2
         '
-        Me.CyribexC_Hyakaten_Type2.AutoScroll = True
-        Me.CyribexC_Hyakaten_Type2.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.CyribexC_Hyakaten_Type2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CyribexC_Hyakaten_Type2.Location = New System.Drawing.Point(0, 0)
-        Me.CyribexC_Hyakaten_Type2.Name = "CyribexC_Hyakaten_Type2"
-        Me.CyribexC_Hyakaten_Type2.Size = New System.Drawing.Size(613, 402)
-        Me.CyribexC_Hyakaten_Type2.TabIndex = 0
+        Me.NsdC_Hyakaten_Type2.AutoScroll = True
+        Me.NsdC_Hyakaten_Type2.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.NsdC_Hyakaten_Type2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NsdC_Hyakaten_Type2.Location = New System.Drawing.Point(0, 0)
+        Me.NsdC_Hyakaten_Type2.Name = "CyribexC_Hyakaten_Type2"
+        Me.NsdC_Hyakaten_Type2.Size = New System.Drawing.Size(613, 402)
+        Me.NsdC_Hyakaten_Type2.TabIndex = 0
         '
         'TabKagu
         '
         Me.TabKagu.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.TabKagu.Controls.Add(Me.CyribexC_Kagu1)
+        Me.TabKagu.Controls.Add(Me.NsdC_Kagu1)
         Me.TabKagu.Location = New System.Drawing.Point(4, 22)
         Me.TabKagu.Name = "TabKagu"
         Me.TabKagu.Size = New System.Drawing.Size(613, 402)
@@ -1686,18 +1686,18 @@ Partial Class SFrm_CustomerMain
         '
         'CyribexC_Kagu1
         '
-        Me.CyribexC_Kagu1.AutoScroll = True
-        Me.CyribexC_Kagu1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.CyribexC_Kagu1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CyribexC_Kagu1.Location = New System.Drawing.Point(0, 0)
-        Me.CyribexC_Kagu1.Name = "CyribexC_Kagu1"
-        Me.CyribexC_Kagu1.Size = New System.Drawing.Size(613, 402)
-        Me.CyribexC_Kagu1.TabIndex = 0
+        Me.NsdC_Kagu1.AutoScroll = True
+        Me.NsdC_Kagu1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.NsdC_Kagu1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NsdC_Kagu1.Location = New System.Drawing.Point(0, 0)
+        Me.NsdC_Kagu1.Name = "CyribexC_Kagu1"
+        Me.NsdC_Kagu1.Size = New System.Drawing.Size(613, 402)
+        Me.NsdC_Kagu1.TabIndex = 0
         '
         'TabKashi
         '
         Me.TabKashi.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.TabKashi.Controls.Add(Me.CyribexC_Kashi1)
+        Me.TabKashi.Controls.Add(Me.NsdC_Kashi1)
         Me.TabKashi.Location = New System.Drawing.Point(4, 22)
         Me.TabKashi.Name = "TabKashi"
         Me.TabKashi.Size = New System.Drawing.Size(613, 402)
@@ -1706,18 +1706,18 @@ Partial Class SFrm_CustomerMain
         '
         'CyribexC_Kashi1
         '
-        Me.CyribexC_Kashi1.AutoScroll = True
-        Me.CyribexC_Kashi1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.CyribexC_Kashi1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CyribexC_Kashi1.Location = New System.Drawing.Point(0, 0)
-        Me.CyribexC_Kashi1.Name = "CyribexC_Kashi1"
-        Me.CyribexC_Kashi1.Size = New System.Drawing.Size(613, 402)
-        Me.CyribexC_Kashi1.TabIndex = 0
+        Me.NsdC_Kashi1.AutoScroll = True
+        Me.NsdC_Kashi1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.NsdC_Kashi1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NsdC_Kashi1.Location = New System.Drawing.Point(0, 0)
+        Me.NsdC_Kashi1.Name = "CyribexC_Kashi1"
+        Me.NsdC_Kashi1.Size = New System.Drawing.Size(613, 402)
+        Me.NsdC_Kashi1.TabIndex = 0
         '
         'TabGyousai
         '
         Me.TabGyousai.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.TabGyousai.Controls.Add(Me.CyribexC_Gyousai1)
+        Me.TabGyousai.Controls.Add(Me.NsdC_Gyousai1)
         Me.TabGyousai.Location = New System.Drawing.Point(4, 22)
         Me.TabGyousai.Name = "TabGyousai"
         Me.TabGyousai.Size = New System.Drawing.Size(613, 402)
@@ -1726,18 +1726,18 @@ Partial Class SFrm_CustomerMain
         '
         'CyribexC_Gyousai1
         '
-        Me.CyribexC_Gyousai1.AutoScroll = True
-        Me.CyribexC_Gyousai1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.CyribexC_Gyousai1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CyribexC_Gyousai1.Location = New System.Drawing.Point(0, 0)
-        Me.CyribexC_Gyousai1.Name = "CyribexC_Gyousai1"
-        Me.CyribexC_Gyousai1.Size = New System.Drawing.Size(613, 402)
-        Me.CyribexC_Gyousai1.TabIndex = 0
+        Me.NsdC_Gyousai1.AutoScroll = True
+        Me.NsdC_Gyousai1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.NsdC_Gyousai1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NsdC_Gyousai1.Location = New System.Drawing.Point(0, 0)
+        Me.NsdC_Gyousai1.Name = "CyribexC_Gyousai1"
+        Me.NsdC_Gyousai1.Size = New System.Drawing.Size(613, 402)
+        Me.NsdC_Gyousai1.TabIndex = 0
         '
         'TabCType
         '
         Me.TabCType.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.TabCType.Controls.Add(Me.CyribexC_TypeC1)
+        Me.TabCType.Controls.Add(Me.NsdC_TypeC1)
         Me.TabCType.Location = New System.Drawing.Point(4, 22)
         Me.TabCType.Name = "TabCType"
         Me.TabCType.Size = New System.Drawing.Size(613, 402)
@@ -1746,18 +1746,18 @@ Partial Class SFrm_CustomerMain
         '
         'CyribexC_TypeC1
         '
-        Me.CyribexC_TypeC1.AutoScroll = True
-        Me.CyribexC_TypeC1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.CyribexC_TypeC1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CyribexC_TypeC1.Location = New System.Drawing.Point(0, 0)
-        Me.CyribexC_TypeC1.Name = "CyribexC_TypeC1"
-        Me.CyribexC_TypeC1.Size = New System.Drawing.Size(613, 402)
-        Me.CyribexC_TypeC1.TabIndex = 0
+        Me.NsdC_TypeC1.AutoScroll = True
+        Me.NsdC_TypeC1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.NsdC_TypeC1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NsdC_TypeC1.Location = New System.Drawing.Point(0, 0)
+        Me.NsdC_TypeC1.Name = "CyribexC_TypeC1"
+        Me.NsdC_TypeC1.Size = New System.Drawing.Size(613, 402)
+        Me.NsdC_TypeC1.TabIndex = 0
         '
         'TabEType
         '
         Me.TabEType.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.TabEType.Controls.Add(Me.CyribexC_TypeE1)
+        Me.TabEType.Controls.Add(Me.NsdC_TypeE1)
         Me.TabEType.Location = New System.Drawing.Point(4, 22)
         Me.TabEType.Name = "TabEType"
         Me.TabEType.Size = New System.Drawing.Size(613, 402)
@@ -1766,18 +1766,18 @@ Partial Class SFrm_CustomerMain
         '
         'CyribexC_TypeE1
         '
-        Me.CyribexC_TypeE1.AutoScroll = True
-        Me.CyribexC_TypeE1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.CyribexC_TypeE1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CyribexC_TypeE1.Location = New System.Drawing.Point(0, 0)
-        Me.CyribexC_TypeE1.Name = "CyribexC_TypeE1"
-        Me.CyribexC_TypeE1.Size = New System.Drawing.Size(613, 402)
-        Me.CyribexC_TypeE1.TabIndex = 0
+        Me.NsdC_TypeE1.AutoScroll = True
+        Me.NsdC_TypeE1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.NsdC_TypeE1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NsdC_TypeE1.Location = New System.Drawing.Point(0, 0)
+        Me.NsdC_TypeE1.Name = "CyribexC_TypeE1"
+        Me.NsdC_TypeE1.Size = New System.Drawing.Size(613, 402)
+        Me.NsdC_TypeE1.TabIndex = 0
         '
         'TabSport
         '
         Me.TabSport.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.TabSport.Controls.Add(Me.CyribexC_Sport1)
+        Me.TabSport.Controls.Add(Me.NsdC_Sport1)
         Me.TabSport.Location = New System.Drawing.Point(4, 22)
         Me.TabSport.Name = "TabSport"
         Me.TabSport.Size = New System.Drawing.Size(613, 402)
@@ -1786,18 +1786,18 @@ Partial Class SFrm_CustomerMain
         '
         'CyribexC_Sport1
         '
-        Me.CyribexC_Sport1.AutoScroll = True
-        Me.CyribexC_Sport1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.CyribexC_Sport1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CyribexC_Sport1.Location = New System.Drawing.Point(0, 0)
-        Me.CyribexC_Sport1.Name = "CyribexC_Sport1"
-        Me.CyribexC_Sport1.Size = New System.Drawing.Size(613, 402)
-        Me.CyribexC_Sport1.TabIndex = 0
+        Me.NsdC_Sport1.AutoScroll = True
+        Me.NsdC_Sport1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.NsdC_Sport1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NsdC_Sport1.Location = New System.Drawing.Point(0, 0)
+        Me.NsdC_Sport1.Name = "CyribexC_Sport1"
+        Me.NsdC_Sport1.Size = New System.Drawing.Size(613, 402)
+        Me.NsdC_Sport1.TabIndex = 0
         '
         'TabTurnaround
         '
         Me.TabTurnaround.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.TabTurnaround.Controls.Add(Me.CyribexC_Turnaround1)
+        Me.TabTurnaround.Controls.Add(Me.NsdC_Turnaround1)
         Me.TabTurnaround.Location = New System.Drawing.Point(4, 22)
         Me.TabTurnaround.Name = "TabTurnaround"
         Me.TabTurnaround.Size = New System.Drawing.Size(613, 402)
@@ -1806,18 +1806,18 @@ Partial Class SFrm_CustomerMain
         '
         'CyribexC_Turnaround1
         '
-        Me.CyribexC_Turnaround1.AutoScroll = True
-        Me.CyribexC_Turnaround1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.CyribexC_Turnaround1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CyribexC_Turnaround1.Location = New System.Drawing.Point(0, 0)
-        Me.CyribexC_Turnaround1.Name = "CyribexC_Turnaround1"
-        Me.CyribexC_Turnaround1.Size = New System.Drawing.Size(613, 402)
-        Me.CyribexC_Turnaround1.TabIndex = 0
+        Me.NsdC_Turnaround1.AutoScroll = True
+        Me.NsdC_Turnaround1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.NsdC_Turnaround1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NsdC_Turnaround1.Location = New System.Drawing.Point(0, 0)
+        Me.NsdC_Turnaround1.Name = "CyribexC_Turnaround1"
+        Me.NsdC_Turnaround1.Size = New System.Drawing.Size(613, 402)
+        Me.NsdC_Turnaround1.TabIndex = 0
         '
         'TabOtodoke
         '
         Me.TabOtodoke.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.TabOtodoke.Controls.Add(Me.CyribexC_Otodoke1)
+        Me.TabOtodoke.Controls.Add(Me.NsdC_Otodoke1)
         Me.TabOtodoke.Location = New System.Drawing.Point(4, 22)
         Me.TabOtodoke.Name = "TabOtodoke"
         Me.TabOtodoke.Size = New System.Drawing.Size(613, 402)
@@ -1826,12 +1826,12 @@ Partial Class SFrm_CustomerMain
         '
         'CyribexC_Otodoke1
         '
-        Me.CyribexC_Otodoke1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
-        Me.CyribexC_Otodoke1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CyribexC_Otodoke1.Location = New System.Drawing.Point(0, 0)
-        Me.CyribexC_Otodoke1.Name = "CyribexC_Otodoke1"
-        Me.CyribexC_Otodoke1.Size = New System.Drawing.Size(613, 402)
-        Me.CyribexC_Otodoke1.TabIndex = 0
+        Me.NsdC_Otodoke1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.NsdC_Otodoke1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NsdC_Otodoke1.Location = New System.Drawing.Point(0, 0)
+        Me.NsdC_Otodoke1.Name = "CyribexC_Otodoke1"
+        Me.NsdC_Otodoke1.Size = New System.Drawing.Size(613, 402)
+        Me.NsdC_Otodoke1.TabIndex = 0
         '
         'P_KeyInfo
         '

@@ -137,17 +137,17 @@ Partial Public Class SFrm_NyukinMain
                         ' from the same pair of tables.
                         Select Case .Int_SaikenStyle
                             Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
-                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.UriageDenpyou)
-                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.UriageMeisai)
+                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_UriageDenpyou)
+                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_UriageMeisai)
                             Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
-                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.NyukinDenpyou)
-                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.NyukinMeisai)
+                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_NyukinDenpyou)
+                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_NyukinMeisai)
                             Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siire
-                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.SiireDenpyou)
-                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.SiireMeisai)
+                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_SiireDenpyou)
+                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_SiireMeisai)
                             Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
-                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.Siharai)
-                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.SiharaiMeisai)
+                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_SiharaiDenpyou)
+                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_SiharaiMeisai)
                         End Select
 
                     End With
@@ -568,24 +568,24 @@ Partial Public Class SFrm_NyukinMain
                     '          :伝票制御情報から取得した情報を登録する 開始
                     Select Case IntCls_DenpyouSaikenStyle
                         Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
-                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.UriageDenpyou)
+                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_UriageDenpyou)
                         Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
-                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.NyukinDenpyou)
+                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_NyukinDenpyou)
                         Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siire
-                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.SiireDenpyou)
+                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_SiireDenpyou)
                         Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
-                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.Siharai)
+                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_SiharaiDenpyou)
                     End Select
 
                     Select Case IntCls_DenpyouSaikenStyle
                         Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
-                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.UriageMeisai)
+                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_UriageMeisai)
                         Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
-                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.NyukinMeisai)
+                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_NyukinMeisai)
                         Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siire
-                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.SiireMeisai)
+                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_SiireMeisai)
                         Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
-                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.SiharaiMeisai)
+                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_SiharaiMeisai)
                     End Select
 
                     ' A single header record is read by its record number. Lines are linked to it

@@ -271,12 +271,12 @@ Partial Public Class SFrm_NyukinMain
                 '画面起動の記載がある場合のイベント追加
                 If .SetOtherFormObject IsNot Nothing Then
 
-                    Dim TmpClassRef_FormInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo = Nothing
+                    Dim TmpClassRef_FormInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo = Nothing
                     ' CType throws if SetOtherFormObject holds another type. The catch then ends
                     ' setup for this box, and the handlers above stay attached.
-                    TmpClassRef_FormInfo = CType(.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo)
+                    TmpClassRef_FormInfo = CType(.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo)
 
-                    Dim ClsTmp_Info As New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_WriteButtonInfo
+                    Dim ClsTmp_Info As New CYRIBEX_PG_CtrlInfo.NSD_PG_WriteButtonInfo
 
                     ClsTmp_Info.Int_TableNo = TmpClassRef_FormInfo.Int_Form_TableNo
                     ClsTmp_Info.Cls_TextBox = ClsRef_TextBox

@@ -158,7 +158,7 @@ Partial Public Class SFrm_NyukinMain
                                             Dim AryDenpyouArray As Object() = Nothing
                                             If IntCustomerID = 0 Then
                                                 '-新規
-                                                Call SetEditStyle(NSD_SaikenTable.NSD_SAIKEN_EDIT_STYLE.EDIT_OK)
+                                                Call SetEditStyle(NSD_SaikenTable.CYRIBEX_SAIKEN_EDIT_STYLE.EDIT_OK)
                                             Else
                                                 '-既存
                                                 Call SetEditStyle(IntCustomerID, StrCustomerJcd)
@@ -319,7 +319,7 @@ Partial Public Class SFrm_NyukinMain
             ' "0".
             If ClsVal_Saiken Is Nothing Then
             Else
-                Dim Cls_Saiken As NSDSystemTable.NSDTbl_Saiken = Nothing
+                Dim Cls_Saiken As NSDSystemTable.CYRIBEXTbl_Saiken = Nothing
                 ' When an array is passed, element 0 is taken as the latest receivable.
                 If IsArray(ClsVal_Saiken) Then
                     '-複数返却された場合

@@ -382,7 +382,7 @@ Partial Public Class SFrm_NyukinMain
                         StrLocal_FixData = Nothing
                         If .Cls_TextBox(IntLocal_Text) IsNot Nothing Then
                             If .Cls_TextBox(IntLocal_Text).SetObject IsNot Nothing Then
-                                With CType(.Cls_TextBox(IntLocal_Text).SetObject, SFrm_NyukinMain.CYRIBEX_PG_Text_DenpyoInfo)
+                                With CType(.Cls_TextBox(IntLocal_Text).SetObject, SFrm_NyukinMain.NSD_PG_Text_DenpyoInfo)
                                     If .Int_CtrlStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox Then
                                         If .Cls_Item IsNot Nothing Then
                                             '標準値を設定
@@ -422,7 +422,7 @@ Partial Public Class SFrm_NyukinMain
                     Dim ClsLocal_Calc As New NSDClass.NSD_CalcInfo
                     For IntLocal_Text = IntLocal_StartNo To IntLocal_EndNo
                         If .Cls_CheckBox(IntLocal_Text).SetObject IsNot Nothing Then
-                            With CType(.Cls_CheckBox(IntLocal_Text).SetObject, SFrm_NyukinMain.CYRIBEX_PG_Text_DenpyoInfo)
+                            With CType(.Cls_CheckBox(IntLocal_Text).SetObject, SFrm_NyukinMain.NSD_PG_Text_DenpyoInfo)
                                 If .Int_CtrlStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_CheckBox AndAlso .Cls_Item IsNot Nothing Then
                                     '標準値を設定
                                     ClsVal_DKind.Cls_CheckBox(IntLocal_Text).SetCheckBox.Checked = ClsLocal_Calc.CBoolean(.Cls_Item.Str_FixValue)

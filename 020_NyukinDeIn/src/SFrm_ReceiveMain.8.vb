@@ -398,7 +398,7 @@ Partial Public Class SFrm_ReceiveMain
       If BtnLocVal_Button.Tag IsNot Nothing Then
         '呼び出し元の文書ID
         Dim IntLocVal_TblNo As CYRIBEXSystemTable.TableNo = _
-                      CType(BtnLocVal_Button.Tag, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_WriteButtonInfo).Int_TableNo
+                      CType(BtnLocVal_Button.Tag, CYRIBEX_PG_CtrlInfo.NSD_PG_WriteButtonInfo).Int_TableNo
         Select Case IntLocVal_TblNo
           ' These tables have call buttons but open nothing from here.
           Case CYRIBEXSystemTable.TableNo.Tbl_ServerKanri, CYRIBEXSystemTable.TableNo.Tbl_ClientKanri
@@ -418,7 +418,7 @@ Partial Public Class SFrm_ReceiveMain
                     '呼び出し先で開く
                     .ShowDialog(Me)
                     'フォーカス設定
-                    CType(CType(sender, Button).Tag, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
+                    CType(CType(sender, Button).Tag, CYRIBEX_PG_CtrlInfo.NSD_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
 
                   End With
                 End If
@@ -441,7 +441,7 @@ Partial Public Class SFrm_ReceiveMain
                   '呼び出し先で開く
                   .ShowDialog(Me)
                   'フォーカス設定'呼び出し元のフォーカスをセットする
-                  CType(CType(sender, Button).Tag, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
+                  CType(CType(sender, Button).Tag, CYRIBEX_PG_CtrlInfo.NSD_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
 
                 End With
               End If
@@ -726,7 +726,7 @@ Partial Public Class SFrm_ReceiveMain
                                              Nothing) = True Then
               ' The record read is cast to the CYRIBEXTbl_OtodokeInfo table type, and every
               ' control is refreshed from it.
-              SetCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.SET_BUFFER_ALL, CType(ClsLocVal_Tbl, CYRIBEXSystemTable.CYRIBEXTbl_OtodokeInfo))
+              SetCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.SET_BUFFER_ALL, CType(ClsLocVal_Tbl, CYRIBEXSystemTable.NSDTbl_OtodokeInfo))
               SetLbl_EditKind()
             End If
           End If
