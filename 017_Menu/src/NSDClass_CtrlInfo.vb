@@ -16,7 +16,7 @@ Partial Public Class NSDClass
         ''' <param name="BlnVal_DateChangeString">True:日付を文字列に変換する</param>
         ''' <returns>変換後の値</returns>
         ''' <remarks></remarks>
-        Private Function ChangeValueType(ByRef Val_Field As FieldInfo, ByVal ObjVal_Data As Object, Optional ByVal BlnVal_DateChangeString As Boolean = False) As Object
+        Public Shared Function ChangeValueType(ByRef Val_Field As FieldInfo, ByVal ObjVal_Data As Object, Optional ByVal BlnVal_DateChangeString As Boolean = False) As Object
             Dim Cls_StrcInfo As NSDStrcInfo = Nothing
             Dim ObjResult As Object = Nothing
             ' Every conversion error lands in the empty Catch below, so the caller gets Nothing

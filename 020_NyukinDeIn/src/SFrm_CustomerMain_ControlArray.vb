@@ -199,7 +199,7 @@ Partial Public Class SFrm_CustomerMain
             Call InitControl_GetMaxCount(IntVal_TableIndex, 0, Int_Maxcount, IntVal_TextBoxLMaxCount, IntVal_CheckBoxMaxCount)
             ArList_Data = New ArrayList(Int_Maxcount) {}
 
-            Cls_TableFieldWriteInfo = ClsPub_SystemTableWrite.Item(IntVal_TableIndex, 0)
+            Cls_TableFieldWriteInfo = ClsPub_SystemTableWrite.TableInfo(IntVal_TableIndex, 0)
             Cls_TextBoxIndexInfo = ClsPub_SystemTableWrite.TableCtrlIndex(IntVal_TableIndex, 0)
             Cls_OneTableInfo = Cls_MainCtrlInfo.Cls_OneTableInfo(IntVal_Index)
             ' Sized to the text box count from InitControl_GetMaxCount, and the slots from

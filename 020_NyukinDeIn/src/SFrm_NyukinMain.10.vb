@@ -347,7 +347,7 @@ Partial Public Class SFrm_NyukinMain
                     '明細項目の必須チェック
                     For IntLocal_Loop = 0 To IntLocal_Meisai_FieldCount
                         Dim TableInfo As NSDSystemTableWrite.NSDTableItemInputInfo_Entry
-                        TableInfo = ClsPub_SystemTableWrite.Item(TableNo_Head, IntLocal_DataTypeNo).Items(IntLocal_Loop)
+                        TableInfo = ClsPub_SystemTableWrite.TableInfo(TableNo_Head, IntLocal_DataTypeNo).Items(IntLocal_Loop)
                         Select Case TableInfo.Int_NecessaryInput
                             Case NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_ON, NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_FixON
                                 ' Items flagged as combo-box values are checked by their
@@ -439,7 +439,7 @@ Partial Public Class SFrm_NyukinMain
                         ' the detail table items.
                         For IntLocal_Loop1 = IntLocal_StartNo To IntLocal_EndNo
                             Dim TableInfo As NSDSystemTableWrite.NSDTableItemInputInfo_Entry
-                            TableInfo = ClsPub_SystemTableWrite.Item(TableNo_Meisai, IntLocal_DataTypeNo).Items(IntLocal_Meisai_DataTableCount)
+                            TableInfo = ClsPub_SystemTableWrite.TableInfo(TableNo_Meisai, IntLocal_DataTypeNo).Items(IntLocal_Meisai_DataTableCount)
                             Select Case TableInfo.Int_NecessaryInput
                                 Case NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_ON, NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_FixON
                                     If (TableInfo.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then

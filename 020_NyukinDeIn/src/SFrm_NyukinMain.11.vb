@@ -707,7 +707,7 @@ Partial Public Class SFrm_NyukinMain
                             Form_Before_Height = Me.Height
                             Form_Before_Width = Me.Width
 
-                            If infoData.State.Status = FormWindowState.Maximized Then
+                            If infoData.State.b = FormWindowState.Maximized Then
                                 Me.WindowState = FormWindowState.Maximized
                             End If
                         Catch

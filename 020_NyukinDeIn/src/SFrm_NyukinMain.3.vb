@@ -165,7 +165,7 @@ Partial Public Class SFrm_NyukinMain
             Cls_InpuCommon.SystemTableWrite = ClsPub_SystemTableWrite
 
 
-            Cls_InpuCommon.CtrlTableStyle = NSDInputCommon.NSD_CtrlTableStyle.Style_Denpyou
+            Cls_InpuCommon.CtrlTableStyle = NSDInputCommon.CYRIBEX_CtrlTableStyle.Style_Denpyou
 
             ' ファンクションキーの作成
 
@@ -203,11 +203,11 @@ Partial Public Class SFrm_NyukinMain
 
                 .SetKeyPanel()
 
-                .Key(Cls_FKey.Int_Key_Delete) = False
-                .Key(Cls_FKey.Int_Key_HELPList) = False
-                .Key(Cls_FKey.Int_Key_Write) = False
-                .Key(Cls_FKey.Int_Key_INSERT) = False
-                .Key(Cls_FKey.Int_Key_ShowWritePg) = False
+                .Item(Cls_FKey.Int_Key_Delete) = False
+                .Item(Cls_FKey.Int_Key_HELPList) = False
+                .Item(Cls_FKey.Int_Key_Write) = False
+                .Item(Cls_FKey.Int_Key_INSERT) = False
+                .Item(Cls_FKey.Int_Key_ShowWritePg) = False
 
             End With
 

@@ -87,7 +87,7 @@ Partial Public Class SFrm_NyukinMain
                     If BlnCls_EditLock Then Exit Sub
 
                     ' The write also needs the write key enabled in Cls_KeyInfo.
-                    If Cls_KeyInfo.IsEnabled(Cls_FKey.Int_Key_Write) Then
+                    If Cls_KeyInfo.Item(Cls_FKey.Int_Key_Write) Then
                         '書込み処理
                         WriteData()
                     End If

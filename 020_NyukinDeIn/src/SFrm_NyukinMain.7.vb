@@ -23,7 +23,6 @@ Partial Public Class SFrm_NyukinMain
         Dim intBufCtrlCnt As Integer
         Dim ClsWork_Time As NSDDate
         Dim Int_CtrlCount As Integer
-        Dim intDateFormatWork As NSDSystemTable.FIELD_TYPE
 
         Dim strFName As String
         Dim intCnt3 As Integer
@@ -61,7 +60,6 @@ Partial Public Class SFrm_NyukinMain
             Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
 
             Dim ClsWorkCalcValue As New NSD_CalcInfo
-            Dim ClsWorkDefValue As NSD_DefValueInfo
             Dim strFieldName As String
             Dim ComboBox_Work As System.Windows.Forms.ComboBox
             Dim ForCount As Integer

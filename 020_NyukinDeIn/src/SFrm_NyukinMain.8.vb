@@ -363,7 +363,7 @@ Partial Public Class SFrm_NyukinMain
                         End With
 
                     Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Delete
-                        If Cls_KeyInfo.Bln_KeyInfo(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Delete) Then
+                        If Cls_KeyInfo.Item(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Delete) Then
                             With CType(sender, SyneLin.NSDTextBox)
                                 ' Deletion is triggered only from the customer field, only for a
                                 ' loaded slip (nonzero ID) and only when editing is not locked.
@@ -508,7 +508,7 @@ Partial Public Class SFrm_NyukinMain
                         '--------------------------------------
                         '-Shiftは押されていないので・・特定の動作の場合
                         If ClsPub_PgInfo.Cls_SystemInfo.Bln_LastDataInputWrite Then
-                            If Cls_KeyInfo.Bln_KeyInfo(Cls_FKey.Int_Key_Write) Then
+                            If Cls_KeyInfo.Item(Cls_FKey.Int_Key_Write) Then
                                 If Cls_NowDenpyouKind IsNot Nothing Then
                                     If Cls_NowDenpyouKind.Cls_CtrlMoveInfo IsNot Nothing Then
                                         If Cls_NowDenpyouKind.Cls_CtrlMoveInfo.Cls_CtrlList IsNot Nothing Then

@@ -484,7 +484,7 @@ Partial Public Class SFrm_NyukinMain
 
             ClsTmp_CtrlInfo.Cls_DKind = ClsRef_DKind
 
-            Dim ClsTmp_MoveInfoList As NSDControlMove.NSD_CM_MoveInfo_List = ClsPub_SystemTableWrite.get_DenpyouMeisaiMoveInfo(NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown, NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin, IntTmp_TableIndex)
+            Dim ClsTmp_MoveInfoList As NSDControlMove.NSD_CM_MoveInfo_List = ClsPub_SystemTableWrite.DenpyouMeisaiMoveInfo(NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown, NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin, IntTmp_TableIndex)
 
             Dim IntLoop_Count5 As Integer
 

@@ -1,0 +1,15 @@
+Partial Public Class NSDSystemTable
+
+    ''' <summary>
+    ''' 伝票Noの識別(伝票No情報 Int_DenpyoNoStyle の下位16ビット)
+    ''' 入金伝票(020 SFrm_NyukinMain)の伝票No入力時の桁埋めで使う(No_2,No_3 は9桁、その他は8桁)
+    ''' </summary>
+    Public Enum NSD_DENPYOU_NO_SHIKIBETSU As Integer
+        No_Order = 0
+        No_1 = 1
+        No_2 = 2
+        No_orderno = 3
+        No_3 = 4
+    End Enum
+
+End Class
