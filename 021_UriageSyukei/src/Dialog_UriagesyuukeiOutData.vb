@@ -39,6 +39,7 @@ Public Class Dialog_UriagesyuukeiOutData
         Columns_CustomerName = 2    '得意先名
         Columns_Money = 3           '金額
         MaxIndex = 3
+        MaxColumnInfoCount = 4      '列の数
     End Enum
 
     '合計列スタイル
@@ -77,16 +78,16 @@ Public Class Dialog_UriagesyuukeiOutData
     '顧客マスタ情報
     Private Cls_CustomerFileInfo As CYRIBEX_DataFileInfo = Nothing
     '顧客情報区分
-    Private IntCls_CustomerTotalStyle As SFrm_UriagesyuukeiMain.CYRIBEX_PG_CustomerTotalStyle = SFrm_UriagesyuukeiMain.CYRIBEX_PG_CustomerTotalStyle.Style_Tokuisaki
+    Private IntCls_CustomerTotalStyle As SFrm_UriagesyuukeiMain.NSD_PG_CustomerTotalStyle = SFrm_UriagesyuukeiMain.NSD_PG_CustomerTotalStyle.Style_Tokuisaki
 
     '出力様式列
-    Private IntCls_OutColNo As SFrm_UriagesyuukeiMain.CYRIBEX_PG_OutColNo = SFrm_UriagesyuukeiMain.CYRIBEX_PG_OutColNo.ColNo_Group_SeikyuDay_Customer
+    Private IntCls_OutColNo As SFrm_UriagesyuukeiMain.NSD_PG_OutColNo = SFrm_UriagesyuukeiMain.NSD_PG_OutColNo.ColNo_Group_SeikyuDay_Customer
 
-    Public Property OutColNo() As SFrm_UriagesyuukeiMain.CYRIBEX_PG_OutColNo
+    Public Property OutColNo() As SFrm_UriagesyuukeiMain.NSD_PG_OutColNo
         Get
             Return IntCls_OutColNo
         End Get
-        Set(ByVal value As SFrm_UriagesyuukeiMain.CYRIBEX_PG_OutColNo)
+        Set(ByVal value As SFrm_UriagesyuukeiMain.NSD_PG_OutColNo)
             IntCls_OutColNo = value
         End Set
     End Property
@@ -131,13 +132,13 @@ Public Class Dialog_UriagesyuukeiOutData
 
             'ファイルNo変更
             Select Case IntCls_OutColNo
-                Case SFrm_UriagesyuukeiMain.CYRIBEX_PG_OutColNo.ColNo_Group_SeikyuDay_Customer
+                Case SFrm_UriagesyuukeiMain.NSD_PG_OutColNo.ColNo_Group_SeikyuDay_Customer
                     If BlnCls_Total = True Then
                         IntCls_OutFileNo = CYRIBEX_UriageSyuukei_Setting_Info.Info_Group_SeikyuDay_Customer_Total
                     Else
                         IntCls_OutFileNo = CYRIBEX_UriageSyuukei_Setting_Info.Info_Group_SeikyuDay_Customer_NotTotal
                     End If
-                Case SFrm_UriagesyuukeiMain.CYRIBEX_PG_OutColNo.ColNo_Group_Customer_SeikyuDay
+                Case SFrm_UriagesyuukeiMain.NSD_PG_OutColNo.ColNo_Group_Customer_SeikyuDay
                     If BlnCls_Total = True Then
                         IntCls_OutFileNo = CYRIBEX_UriageSyuukei_Setting_Info.Info_Group_Customer_SeikyuDay_Total
                     Else
@@ -171,7 +172,7 @@ Public Class Dialog_UriagesyuukeiOutData
                     ' The stored size is "width,height,maximized", for example "800,600,True". The
                     ' extra commas and the ReDim below make indexes 0 to 2 always exist, even when
                     ' only some fields were saved; extra fields are dropped.
-                    WkCtrlStringArray = WkCtrlString.CYRIBEXSplit(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_UriageSyuukei_FormSize(IntCls_OutFileNo) & ",,", ",")
+                    WkCtrlStringArray = WkCtrlString.NSDSplit(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_UriageSyuukei_FormSize(IntCls_OutFileNo) & ",,", ",")
                     ReDim Preserve WkCtrlStringArray(2)
 
                     IntWk_Width = ConvertInt32(WkCtrlStringArray(0))
@@ -288,7 +289,7 @@ Public Class Dialog_UriagesyuukeiOutData
 
                     WkStrArray = Nothing
                     If ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_UriageSyuukei_ColumnsWidth Is Nothing = False Then
-                        WkStrArray = WkString.CYRIBEXSplit(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_UriageSyuukei_ColumnsWidth(IntCls_OutFileNo) & ",", ",")
+                        WkStrArray = WkString.NSDSplit(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_UriageSyuukei_ColumnsWidth(IntCls_OutFileNo) & ",", ",")
                     End If
 
                     ' This makes indexes 0 to 3 exist even when no widths were stored for this
@@ -497,7 +498,7 @@ Public Class Dialog_UriagesyuukeiOutData
                     ' Each item is an Item_StringSort whose Data holds one output row. Cls_OutData
                     ' is indexed by the same column numbers as the grid.
                     Dim WkCls_SortInfo As Item_StringSort = CType(Cls_GroupTotalList(WkCount_Group)(IntLoop), Item_StringSort)
-                    Dim WkCls_Table As SFrm_UriagesyuukeiMain.CYRIBEX_PG_UriageSyuukeiInfo = CType(WkCls_SortInfo.Data, SFrm_UriagesyuukeiMain.CYRIBEX_PG_UriageSyuukeiInfo)
+                    Dim WkCls_Table As SFrm_UriagesyuukeiMain.NSD_PG_UriageSyuukeiInfo = CType(WkCls_SortInfo.Data, SFrm_UriagesyuukeiMain.NSD_PG_UriageSyuukeiInfo)
 
                     Dim WkCls_DGVRow As New DataGridViewRow
                     Dim WkCls_DGVCell As DataGridViewTextBoxCell
@@ -560,17 +561,17 @@ Public Class Dialog_UriagesyuukeiOutData
 
                 Case CYRIBEXColumnsNo.Columns_SeikyuDay
                     Select Case IntCls_OutColNo
-                        Case SFrm_UriagesyuukeiMain.CYRIBEX_PG_OutColNo.ColNo_Group_SeikyuDay_Customer
+                        Case SFrm_UriagesyuukeiMain.NSD_PG_OutColNo.ColNo_Group_SeikyuDay_Customer
                             BlnWk_FlgDate = True
-                        Case SFrm_UriagesyuukeiMain.CYRIBEX_PG_OutColNo.ColNo_Group_Customer_SeikyuDay
+                        Case SFrm_UriagesyuukeiMain.NSD_PG_OutColNo.ColNo_Group_Customer_SeikyuDay
                             '得意先を設定
                     End Select
 
                 Case CYRIBEXColumnsNo.Columns_CustomerName
                     Select Case IntCls_OutColNo
-                        Case SFrm_UriagesyuukeiMain.CYRIBEX_PG_OutColNo.ColNo_Group_SeikyuDay_Customer
+                        Case SFrm_UriagesyuukeiMain.NSD_PG_OutColNo.ColNo_Group_SeikyuDay_Customer
                             '得意先を設定
-                        Case SFrm_UriagesyuukeiMain.CYRIBEX_PG_OutColNo.ColNo_Group_Customer_SeikyuDay
+                        Case SFrm_UriagesyuukeiMain.NSD_PG_OutColNo.ColNo_Group_Customer_SeikyuDay
                             BlnWk_FlgDate = True
                     End Select
 
@@ -584,15 +585,15 @@ Public Class Dialog_UriagesyuukeiOutData
             Else
                 '得意先名を設定
                 Select Case IntCls_CustomerTotalStyle
-                    Case SFrm_UriagesyuukeiMain.CYRIBEX_PG_CustomerTotalStyle.Style_Tokuisaki
+                    Case SFrm_UriagesyuukeiMain.NSD_PG_CustomerTotalStyle.Style_Tokuisaki
                         Return "得意先"
-                    Case SFrm_UriagesyuukeiMain.CYRIBEX_PG_CustomerTotalStyle.Style_Seikyusaki
+                    Case SFrm_UriagesyuukeiMain.NSD_PG_CustomerTotalStyle.Style_Seikyusaki
                         Return "一次店"
-                    Case SFrm_UriagesyuukeiMain.CYRIBEX_PG_CustomerTotalStyle.Style_3Jiten
+                    Case SFrm_UriagesyuukeiMain.NSD_PG_CustomerTotalStyle.Style_3Jiten
                         Return "三次店"
-                    Case SFrm_UriagesyuukeiMain.CYRIBEX_PG_CustomerTotalStyle.Style_Otodoke
+                    Case SFrm_UriagesyuukeiMain.NSD_PG_CustomerTotalStyle.Style_Otodoke
                         Return "お届先"
-                    Case SFrm_UriagesyuukeiMain.CYRIBEX_PG_CustomerTotalStyle.Style_Chain
+                    Case SFrm_UriagesyuukeiMain.NSD_PG_CustomerTotalStyle.Style_Chain
                         Return "チェーン店"
                 End Select
             End If
@@ -746,7 +747,7 @@ Public Class Dialog_UriagesyuukeiOutData
                 ' Only cells filled from the output data carry a Tag, and only those can have
                 ' borders removed.
                 If CType(sender, DataGridView).Item(e.ColumnIndex, e.RowIndex).Tag Is Nothing = False Then
-                    Dim WkStrItem As SFrm_UriagesyuukeiMain.CYRIBEX_PG_UriageSyuukeiDataInfo = CType(CType(sender, DataGridView).Item(e.ColumnIndex, e.RowIndex).Tag, SFrm_UriagesyuukeiMain.CYRIBEX_PG_UriageSyuukeiDataInfo)
+                    Dim WkStrItem As SFrm_UriagesyuukeiMain.NSD_PG_UriageSyuukeiDataInfo = CType(CType(sender, DataGridView).Item(e.ColumnIndex, e.RowIndex).Tag, SFrm_UriagesyuukeiMain.NSD_PG_UriageSyuukeiDataInfo)
                     With WkStrItem
                         ' Each edge marked Style_None loses its border, so neighbouring cells can
                         ' look joined.

@@ -32,7 +32,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
                 Dim IntVal_TargetIndex As Integer
                 Dim IntLoop_ListCnt As Integer
 
-                Dim Cls_SetSarchArgInfo As CYRIBEX_PG_SetSearchArgumentInfo
+                Dim Cls_SetSarchArgInfo As NSD_PG_SetSearchArgumentInfo
 
                 Dim IntLoop_Cnt2 As Integer
                 Dim BlnWork_OK As Boolean
@@ -46,14 +46,14 @@ Partial Public Class SFrm_UriagesyuukeiMain
                     DateCls_SeikyuYMD(IntVal_Index) = Nothing
                     ' This is the default target box in case the Select below matches neither
                     ' index.
-                    IntVal_TargetIndex = CYRIBEX_PG_TextBox_Index.Index_SeikyuDay1
+                    IntVal_TargetIndex = NSD_PG_TextBox_Index.Index_SeikyuDay1
 
                     Select Case IntVal_Index
                         Case CYRIBEX_SE_Index.Index_Start
-                            IntVal_TargetIndex = CYRIBEX_PG_TextBox_Index.Index_SeikyuDay1
+                            IntVal_TargetIndex = NSD_PG_TextBox_Index.Index_SeikyuDay1
 
                         Case CYRIBEX_SE_Index.Index_End
-                            IntVal_TargetIndex = CYRIBEX_PG_TextBox_Index.Index_SeikyuDay2
+                            IntVal_TargetIndex = NSD_PG_TextBox_Index.Index_SeikyuDay2
 
                     End Select
 
@@ -80,24 +80,24 @@ Partial Public Class SFrm_UriagesyuukeiMain
                 End If
 
                 '集計対象=>グループ番号取得
-                IntCls_GetGroupNo = ConvertInt32(Cls_TextBox(CYRIBEX_PG_TextBox_Index.Index_Group).SetTextBox.Text())
+                IntCls_GetGroupNo = ConvertInt32(Cls_TextBox(NSD_PG_TextBox_Index.Index_GroupNo).SetTextBox.Text())
 
                 '得意先コードがあればインデックス値を記憶、なければ0（集計対象）
-                If Cls_TextBox(CYRIBEX_PG_TextBox_Index.Index_Customer).SetTextBox.Tag Is Nothing Then
+                If Cls_TextBox(NSD_PG_TextBox_Index.Index_Customer).SetTextBox.Tag Is Nothing Then
                     IntCls_CustomerID = 0
                 Else
                     ' The Tag holds the record ID from an earlier code lookup. A blank Tag means
                     ' 0, which means no customer filter unless the text lookup below finds one.
-                    IntCls_CustomerID = ConvertInt64(Cls_TextBox(CYRIBEX_PG_TextBox_Index.Index_Customer).SetTextBox.Tag)
+                    IntCls_CustomerID = ConvertInt64(Cls_TextBox(NSD_PG_TextBox_Index.Index_Customer).SetTextBox.Tag)
                 End If
 
                 If IntCls_CustomerID = 0 Then
                     '得意先集計対象値が取得できていない場合でかつCtrlイベントで値が取れていれば
                     'その値で検索を実施する
-                    If Cls_TextBox(CYRIBEX_PG_TextBox_Index.Index_Customer).SetTextBox.Text IsNot Nothing Then
+                    If Cls_TextBox(NSD_PG_TextBox_Index.Index_Customer).SetTextBox.Text IsNot Nothing Then
 
                         'データ検索設定情報をセット
-                        Cls_SetSarchArgInfo = New CYRIBEX_PG_SetSearchArgumentInfo
+                        Cls_SetSarchArgInfo = New NSD_PG_SetSearchArgumentInfo
 
                         With Cls_SetSarchArgInfo
 
@@ -115,7 +115,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
                             ' has one element.
                             ReDim .StrCls_StartData(IntLoop_Cnt3 - 1)
                             '開始データ
-                            .StrCls_StartData(0) = CloneStringValue(Cls_TextBox(CYRIBEX_PG_TextBox_Index.Index_Customer).SetTextBox.Text)
+                            .StrCls_StartData(0) = CloneStringValue(Cls_TextBox(NSD_PG_TextBox_Index.Index_Customer).SetTextBox.Text)
 
                         End With
 
@@ -204,7 +204,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
 
     Private Sub Btn_HelpList_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            Dim IntVal_No As CYRIBEX_PG_TextBox_Index
+            Dim IntVal_No As NSD_PG_TextBox_Index
 
             IntVal_No = GetTextIndexNo(sender)
 
@@ -214,12 +214,12 @@ Partial Public Class SFrm_UriagesyuukeiMain
         End Try
     End Sub
 
-    Private Sub Btn_HelpList_Click_Sub(ByVal IntVal_TextBoxIndex As CYRIBEX_PG_TextBox_Index)
+    Private Sub Btn_HelpList_Click_Sub(ByVal IntVal_TextBoxIndex As NSD_PG_TextBox_Index)
         Try
             '一旦ヘルプ一覧を表示
             Select Case IntVal_TextBoxIndex
                 ' Only the customer box has a help list. Other indexes do nothing.
-                Case CYRIBEX_PG_TextBox_Index.Index_Customer
+                Case NSD_PG_TextBox_Index.Index_Customer
                     '現在ヘルプを表示していない場合
                     If BlnCls_HelpShow = False Then
                         ' This flag blocks a second help dialog from opening while one is shown.
@@ -229,7 +229,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
                             'ヘルプを呼び出したテキストboxのインデックスを記憶
                             IntCls_HelpTextBoxIndex = IntVal_TextBoxIndex
 
-                            With Cls_HelpList(CYRIBEX_PG_HelpList_Index.Index_Customer)
+                            With Cls_HelpList(NSD_PG_HelpList_Index.Index_Customer)
                                 ' The Tag is cleared so that a selection from an earlier opening
                                 ' is not read again.
                                 .Tag = Nothing

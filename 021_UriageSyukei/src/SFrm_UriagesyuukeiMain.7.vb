@@ -533,6 +533,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
         Columns_CustomerName
         Columns_Money
         MaxIndex = Columns_Money
+        MaxColumnInfoCount = MaxIndex + 1
     End Enum
 
     ''' <summary>
@@ -553,7 +554,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
     ''' 私用開始終了
     ''' </summary>
     ''' <remarks></remarks>
-    Private Enum NSD_SE_Index
+    Private Enum CYRIBEX_SE_Index
         Index_Start = 0
         Index_End
     End Enum

@@ -411,9 +411,9 @@ Partial Public Class SFrm_UriagesyuukeiMain
                 .IntCls_SearchInfoNo = NSDSystemTable.NSDSearch_UriageCommonHeader.NSD_SearchIndexNo.Index_SeikyuDay
                 .Cls_FileInfo = Cls_UriageDenpyouHeaderFileInfo
                 ReDim .StrCls_StartData(0)
-                .StrCls_StartData(0) = StrCls_SeikyuYMD(NSD_SE_Index.Index_Start)
+                .StrCls_StartData(0) = StrCls_SeikyuYMD(CYRIBEX_SE_Index.Index_Start)
                 ReDim .StrCls_EndData(0)
-                .StrCls_EndData(0) = StrCls_SeikyuYMD(NSD_SE_Index.Index_End)
+                .StrCls_EndData(0) = StrCls_SeikyuYMD(CYRIBEX_SE_Index.Index_End)
             End With
             Call SetSearchArgumentInfo(ClsLocal_ArgInfo, True)
 

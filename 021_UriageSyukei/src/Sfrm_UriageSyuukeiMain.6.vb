@@ -319,7 +319,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
             ' This enum is qualified by Dialog_UriagesyuukeiOutData, while the output loop uses
             ' NSDColumnsNo unqualified. Both loops must cover the same column range so titles sit
             ' over the matching data.
-            Dim EnmLocal_Columns As UriageSyukei.Dialog_UriagesyuukeiOutData.NSDColumnsNo
+            Dim EnmLocal_Columns As UriageSyukei.Dialog_UriagesyuukeiOutData.CYRIBEXColumnsNo
             Dim StrLocal_Title As String
             Dim BlnLocal_Seikyu As Boolean
             Dim StrLocal_NumberFormatLocal As String
@@ -328,7 +328,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
             Dim BlnLocal_TitleDataSet As Boolean
             Dim StrLocal_Coord As String
 
-            For EnmLocal_Columns = Dialog_UriagesyuukeiOutData.NSDColumnsNo.Columns_GroupName To Dialog_UriagesyuukeiOutData.NSDColumnsNo.MaxColumnInfoCount - 1
+            For EnmLocal_Columns = Dialog_UriagesyuukeiOutData.CYRIBEXColumnsNo.Columns_GroupName To Dialog_UriagesyuukeiOutData.CYRIBEXColumnsNo.MaxColumnInfoCount - 1
 
                 StrLocal_Title = Nothing
                 BlnLocal_Seikyu = False
@@ -338,10 +338,10 @@ Partial Public Class SFrm_UriagesyuukeiMain
                 BlnLocal_TitleDataSet = False
 
                 Select Case EnmLocal_Columns
-                    Case Dialog_UriagesyuukeiOutData.NSDColumnsNo.Columns_GroupName
+                    Case Dialog_UriagesyuukeiOutData.CYRIBEXColumnsNo.Columns_GroupName
                         StrLocal_Title = "グループ名"
                         BlnLocal_TitleDataSet = True
-                    Case Dialog_UriagesyuukeiOutData.NSDColumnsNo.Columns_SeikyuDay
+                    Case Dialog_UriagesyuukeiOutData.CYRIBEXColumnsNo.Columns_SeikyuDay
                         ' With SelectedIndex 0 the SeikyuDay column gets the closing-day title and
                         ' the CustomerName column gets the customer title. Index 1 swaps them.
                         ' With no selection (-1), both columns get the customer title.
@@ -350,13 +350,13 @@ Partial Public Class SFrm_UriagesyuukeiMain
                                 BlnLocal_Seikyu = True
                             Case 1
                         End Select
-                    Case Dialog_UriagesyuukeiOutData.NSDColumnsNo.Columns_CustomerName
+                    Case Dialog_UriagesyuukeiOutData.CYRIBEXColumnsNo.Columns_CustomerName
                         Select Case Cmb_Pattern.SelectedIndex
                             Case 0
                             Case 1
                                 BlnLocal_Seikyu = True
                         End Select
-                    Case Dialog_UriagesyuukeiOutData.NSDColumnsNo.Columns_Money
+                    Case Dialog_UriagesyuukeiOutData.CYRIBEXColumnsNo.Columns_Money
                         StrLocal_Title = "金額"
                         ' "@" is Excel's text number format, so cells in the formatted range keep
                         ' the amount strings as written. Right alignment makes them read like
