@@ -356,6 +356,14 @@ Partial Public Class NSDDataFile
         <XmlEnum("90")> USE_LASTNO = 90     '求めた最後の候補(サーバー)
         <XmlEnum("90")> USE_DELETE = 90
         <XmlEnum("100")> USE_ALL = 100      'すべて
+        '得意先台帳の基準伝票スタイル(020 SFrm_CustomerMain: 百貨店[仕入]=USE_OK、家具=USE_ALL と並ぶ値)
+        <XmlEnum("11")> Hyakaten2 = 11      '百貨店[タイプ用Ⅱ型]
+        <XmlEnum("12")> Kashi = 12          '菓子統一伝票
+        <XmlEnum("13")> Gyousai = 13        '業際統一伝票
+        <XmlEnum("14")> Type_C = 14         '統一伝票C様式
+        <XmlEnum("15")> Type_E = 15         '統一伝票E様式
+        <XmlEnum("16")> Sports = 16         'スポーツ統一伝票
+        <XmlEnum("17")> Turnaround = 17     'ターンアラウンド用
     End Enum
 
     'CYRIBEX_DATA_DELETE.

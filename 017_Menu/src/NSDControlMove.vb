@@ -231,6 +231,31 @@ Public Class NSDControlMove
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
+        ''' <summary>
+        ''' 登録済みの移動順を変更する(IntVal_FromIndex 番目に登録したコントロールを IntVal_ToIndex 番目に移す)
+        ''' SetSkipList の前に呼ぶ
+        ''' </summary>
+        Public Sub ChangeIndex(ByVal IntVal_FromIndex As Integer, ByVal IntVal_ToIndex As Integer)
+            Try
+                If Me.Cls_EntryItems Is Nothing OrElse Me.Cls_CtrlList Is Nothing Then Exit Try
+                If IntVal_FromIndex < 0 OrElse IntVal_FromIndex >= Me.Cls_EntryItems.Length Then Exit Try
+                If IntVal_ToIndex < 0 OrElse IntVal_ToIndex >= Me.Cls_EntryItems.Length Then Exit Try
+
+                Dim LstLoc_Items As New List(Of NSD_CM_ItemInfo)(Me.Cls_EntryItems)
+                Dim ClsLoc_Item As NSD_CM_ItemInfo = LstLoc_Items(IntVal_FromIndex)
+                LstLoc_Items.RemoveAt(IntVal_FromIndex)
+                LstLoc_Items.Insert(IntVal_ToIndex, ClsLoc_Item)
+                Me.Cls_EntryItems = LstLoc_Items.ToArray
+
+                ' Cls_CtrlList は Cls_EntryItems と同じ並び
+                Dim ObjLoc_Ctrl As Object = Me.Cls_CtrlList(IntVal_FromIndex)
+                Me.Cls_CtrlList.RemoveAt(IntVal_FromIndex)
+                Me.Cls_CtrlList.Insert(IntVal_ToIndex, ObjLoc_Ctrl)
+
+            Catch ex As Exception
+            End Try
+        End Sub
+
         Public Function SetSkipList() As Boolean
 
             Dim BlnLoc_Ret As Boolean = False

@@ -100,7 +100,7 @@ Partial Public Class SFrm_CustomerMain
             CmbPara = Nothing
 
             '【コンボボックス】コンボボックス自体の初期化
-            InitControl_ComboBox(NsdC_Hyakaten_Type2.Ctrl_Cmb(NSDC_Hyakaten02.SyneLinIndex.TaxCalc1),,
+            InitControl_ComboBox(NsdC_Hyakaten_Type2.Ctrl_Cmb(NSDC_Hyakaten02.SyneLinIndex.TaxCalc1), Nothing,
                                  Tab_Customer)
             '【コンボボックス】データパターンのIndexを１として設定
             '計算有（無を選択）
@@ -117,7 +117,7 @@ Partial Public Class SFrm_CustomerMain
 
 
             '【コンボボックス】コンボボックス自体の初期化
-            InitControl_ComboBox(NsdC_Hyakaten_Type2.Ctrl_Cmb(NSDC_Hyakaten02.SyneLinIndex.TaxCalc2),,
+            InitControl_ComboBox(NsdC_Hyakaten_Type2.Ctrl_Cmb(NSDC_Hyakaten02.SyneLinIndex.TaxCalc2), Nothing,
                                  Tab_Customer)
 
             '全てのコントロールの最大数取得の為の初期化

@@ -168,7 +168,7 @@ Partial Public Class SFrm_CustomerMain
                     Dim TblFrmInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo = DirectCast(.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo)
                     Dim ClsWriteButtonInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_WriteButtonInfo = New CYRIBEX_PG_CtrlInfo.NSD_PG_WriteButtonInfo
                     ClsWriteButtonInfo.Int_TableNo = TblFrmInfo.Int_Form_TableNo
-                    ClsWriteButtonInfo.Cls_TextBox = ClsRef_TextBox
+                    ClsWriteButtonInfo.Cls_TextBox = CType(ClsRef_TextBox, NSDTextBox)
                     If Not TblFrmInfo.Cls_Button Is Nothing Then
                         ' The Tag is set before the Click handler is attached. It holds the table
                         ' number of the form to open and this text box.
@@ -222,7 +222,7 @@ Partial Public Class SFrm_CustomerMain
                 Select Case .Int_CStyle
                     Case CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
                         Dim ClsItemInfo As CYRIBEXControlMove.NSD_CM_ItemInfo
-                        ClsItemInfo = New CYRIBEXControlMove.NSD_CM_ItemInfo(.Cls_DKind.Cls_TextBox(.Int_TxtBoxIndex).SetTextBox, .Int_CStyle, .Int_MIndex, True, False, .Ctrl_TabPage)
+                        ClsItemInfo = New CYRIBEXControlMove.NSD_CM_ItemInfo((.Cls_DKind.Cls_TextBox(.Int_TxtBoxIndex).SetTextBox), .Int_CStyle, .Int_MIndex, True, False, .Ctrl_TabPage)
                         ClsItemInfo.SkipGroupNo = ClsRef_DCSI.Int_SkipGroupNo
                         ClsItemInfo.SIndexNo = ClsRef_DCSI.Int_SIndex
                         .Cls_DKind.Cls_CtrlMoveInfo.AddControl(ClsItemInfo)
@@ -240,7 +240,7 @@ Partial Public Class SFrm_CustomerMain
 
                     Case CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
                         Dim ClsItemInfo As CYRIBEXControlMove.NSD_CM_ItemInfo
-                        ClsItemInfo = New CYRIBEXControlMove.NSD_CM_ItemInfo(.Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex).SetCheckBox, .Int_CStyle, .Int_MIndex, True, False, .Ctrl_TabPage)
+                        ClsItemInfo = New CYRIBEXControlMove.NSD_CM_ItemInfo((.Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex).SetCheckBox), .Int_CStyle, .Int_MIndex, True, False, .Ctrl_TabPage)
                         ClsItemInfo.SkipGroupNo = ClsRef_DCSI.Int_SkipGroupNo
                         ClsItemInfo.SIndexNo = ClsRef_DCSI.Int_SIndex
                         .Cls_DKind.Cls_CtrlMoveInfo.AddControl(ClsItemInfo)

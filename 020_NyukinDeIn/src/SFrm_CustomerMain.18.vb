@@ -369,11 +369,11 @@ Partial Public Class SFrm_CustomerMain
             Next
 
             Select Case TempStyle
-                Case NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STYLE_NORMAL
+                Case NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_NORMAL
                     Arry_Bln(0) = True
-                Case NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STYLE_MEDIUM
+                Case NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_MIDDLE
                     Arry_Bln(1) = True
-                Case NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STYLE_LARGE
+                Case NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_LARGE
                     Arry_Bln(2) = True
             End Select
             TSMI_Size_Normal.Checked = Arry_Bln(0)
@@ -445,7 +445,7 @@ Partial Public Class SFrm_CustomerMain
             Dim InputFontSize As Single
             Dim loopcnt As Integer = 0
 
-            InputFontSize = GetTextFontSize(NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STYLE_NONE, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_NONE)
+            InputFontSize = GetTextFontSize(CType(-1, NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE), NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_NONE)
             ' With no main table info, only the search boxes are resized.
             If Cls_MainCtrlInfo.Cls_OneTableInfo(IntPrv_MainCtrlInfoNo) IsNot Nothing Then
                 For loopcnt = 0 To Cls_MainCtrlInfo.Cls_OneTableInfo(IntPrv_MainCtrlInfoNo).Cls_TextBox.Length - 1
@@ -544,7 +544,7 @@ Partial Public Class SFrm_CustomerMain
                     .TableNo = IntCls_MainTableNo
 
                     Dim DataReadWriteInfo As New NSD_PG_DataReadWriteInfo
-                    Init_DataReadWriteInfo(DataReadWriteInfo)
+                    Init_DataReadWriteInfo(DataReadWriteInfo, Nothing)
                     .FileNoS = DataReadWriteInfo.Int_TableFileNoList
                     .LinkIDInfo = DataReadWriteInfo.Int_LinkDataInfo
 

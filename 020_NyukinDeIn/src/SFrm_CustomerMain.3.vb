@@ -8,7 +8,7 @@ Imports CYRIBEXSystemTable.CYRIBEXSystemTypeInfo
 Imports CYRIBEXSystemFuncModule.Mdl_CYRIBEXSystemInputTextInfo
 Imports NSDACPModule
 Imports CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
-Imports Nyukin_DeIn.SFrm_CustomerMain.CYRIBEX_PG_CtrlTableInfo
+Imports Nyukin_DeIn.SFrm_CustomerMain.NSD_PG_CtrlTableInfo
 Imports CYRIBEXSystemFuncModule
 Imports CYRIBEXSystemTable
 Imports CYRIBEXCalendarClass
@@ -211,7 +211,7 @@ Partial Public Class SFrm_CustomerMain
                     Fnc_RegInputShow(Now, IntPub_ProgramSerialNo, IntPub_ProgramSerialNoDummy, False, False)
 
                     '関数選択と、ライセンスのチェック、プログラムを起動する実行キーとシリアルＮｏの読込を実行する
-                    Call Pg_Initialize(Me, Cls_Main_Init.CYRIBEX_Program_Style.PG_DataWrite)
+                    Call Pg_Initialize(Me, Cls_Main_Init.NSD_Program_Style.PG_DataWrite)
 
                     SetDefaultPgInfo(ClsPub_PgInfo) '初期データ設定
 
@@ -236,8 +236,8 @@ Partial Public Class SFrm_CustomerMain
                     ' sub and any other value carry on.
                     Select Case ClsPub_PG_RUN_INFO.Int32_Priority01
 
-                        Case CInt(CYRIBEX_PG_STYLE.STYLE_NO_RUN_PG),
-                             CInt(CYRIBEX_PG_STYLE.STYLE_RUN_PG_CONFIG)
+                        Case CInt(NSDLoaderSystem.NSD_Program_No.PG_NO_01),
+                             CInt(NSDLoaderSystem.NSD_Program_No.PG_NO_02)
 
                             Dim strPG_Message As String
                             strPG_Message = "現在の使用ライセンスでは使えません。"
@@ -260,9 +260,9 @@ Partial Public Class SFrm_CustomerMain
                             Me.Close()
 
                             Exit Sub
-                        Case CInt(CYRIBEX_PG_STYLE.STYLE_RUN_PG_MAIN)
+                        Case CInt(NSDLoaderSystem.NSD_Program_No.PG_NO_03)
 
-                        Case CInt(CYRIBEX_PG_STYLE.STYLE_RUN_PG_SUB)
+                        Case CInt(NSDLoaderSystem.NSD_Program_No.PG_NO_04)
 
                         Case Else
 
@@ -304,7 +304,7 @@ Partial Public Class SFrm_CustomerMain
                         '使用するDDFデータの情報の設定
                         Call ObjDataClass_Main.InitDataFileInfo(ClsPub_PgInfo.Str_SystemDataFolder,
                                                                 ClsPub_PgInfo.Str_SystemClientDataFolder,
-                                                                Cls_Main_Init.CYRIBEX_Program_Style.PG_DataWrite)
+                                                                Cls_Main_Init.NSD_Program_Style.PG_DataWrite)
 
                         'DDFデータの読込
                         If ObjDataClass_Main.IsUsedDataVersion() = False Then

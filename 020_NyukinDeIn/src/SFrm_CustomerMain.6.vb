@@ -549,8 +549,8 @@ Partial Public Class SFrm_CustomerMain
                         If .Obj_ClsData IsNot Nothing Then
                             For I As Integer = 0 To .Obj_ClsData.Length - 1
                                 Select Case .Int_CtrlTableInfoList(I)
-                                    Case SFrm_CustomerMain.CYRIBEX_PG_CtrlTableInfo.Table_CustomerOtodokeListInfo
-                                        SetOtodokeListCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.Data_AND_ClearCtrl, .Int_CtrlTableInfoList(I), 0, .Obj_ClsData(I))
+                                    Case SFrm_CustomerMain.NSD_PG_CtrlTableInfo.Table_CustomerOtodokeListInfo
+                                        SetOtodokeListCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.ClearBufferCtrl, .Int_CtrlTableInfoList(I), 0, .Obj_ClsData(I))
                                     Case Else
                                         SetAnyCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.ClearCtrl, .Int_CtrlTableInfoList(I), 0, .Obj_ClsData(I))
                                 End Select

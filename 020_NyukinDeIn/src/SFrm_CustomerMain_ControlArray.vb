@@ -141,7 +141,7 @@ Partial Public Class SFrm_CustomerMain
 
                     ' Only entries with their Item flag set add a style. A large style shared by
                     ' several company names is added once.
-                    If .Item(Int_L_Count) AndAlso Not Arry_C_Work(.Cls_MyName(Int_L_Count).DenpyouLargeStyle) Then
+                    If .BlnCls_Used(Int_L_Count) AndAlso Not Arry_C_Work(.Cls_MyName(Int_L_Count).DenpyouLargeStyle) Then
 
                         Infty_HelpList_Kind = Nothing
 

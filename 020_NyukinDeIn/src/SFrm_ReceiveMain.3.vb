@@ -535,7 +535,7 @@ Partial Public Class SFrm_ReceiveMain
                 ' file uses them to detect edits made by another client, reported below as
                 ' ERR_CHANGE_DATA.
                 If (ClsPub_DataFile.Write_DataFile(Cls_WriteDate, Int32Cls_ChangeCount,
-                                                   ClsPub_Table.IntPub_TableFileNo(NSDTable_Order.Otodoke_Order),
+                                                   ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_OtodokeInfo),
                                                    IntCls64_ReadDataID)) Then
 
                     Call NSDMsgBox("登録しました。", MessageBoxButtons.OK,

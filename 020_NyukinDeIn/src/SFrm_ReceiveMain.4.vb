@@ -84,7 +84,7 @@ Partial Public Class SFrm_ReceiveMain
                     Me.IntCls64_ReadDataID = 0
 
                     '各コントロールへ値を初期設定
-                    If BlnMove = True Then SetCtrlToDataBuffer(NSD_PG_SetCtrlBuffStyle.SCB_Clear, Nothing)
+                    If BlnMove = True Then SetCtrlToDataBuffer(NSD_PG_SetCtrlBuffStyle.ClearCtrl, Nothing)
 
                     '検索キー情報初期化
                     Me.Cls_SearchKeyList = Nothing
@@ -687,7 +687,7 @@ Partial Public Class SFrm_ReceiveMain
 
                     'READデータの更新を行わないように設定
                     Call SetCtrlToDataBuffer(
-                                NSD_PG_SetCtrlBuffStyle.SCB_NoUPD_Cmp_HisData,
+                                NSD_PG_SetCtrlBuffStyle.BufferToCtrl,
                                 stc_OneDataValue)
 
                     '検索キーデータ値を取得

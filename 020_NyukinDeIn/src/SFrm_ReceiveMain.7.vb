@@ -145,7 +145,7 @@ Partial Public Class SFrm_ReceiveMain
 					' The record read is the one found by the search above, through Cls_SearchKey.
 					' On a failed read the fields are left as they were.
 					If ClsPub_DataFile.Read_DataFile(SdelObj_TblData, Int32Cls_ChangeCount, Cls_FileInfo.FileNo, Cls_SearchKey.Int64_RecodeNo, Nothing) = True Then
-						SetCtrlToDataBuffer(NSDClass.NSD_PG_SetCtrlBuffStyle.NewBuffClear, SdelObj_TblData)
+						SetCtrlToDataBuffer(NSDClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl, SdelObj_TblData)
 						' Records which record is now displayed.
 						IntCls64_ReadDataID = Cls_SearchKey.Int64_RecodeNo
 						SetLbl_EditKind()

@@ -530,7 +530,7 @@ Partial Public Class SFrm_ReceiveMain
     Dim SetTSMI() As Boolean                                                                    'メニュー選択
 
     Dim SetDispSize As CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE
-    Dim SetTextSize As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE
+    Dim SetTextSize As CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE
 
     Dim IntCount As Integer
 
@@ -550,16 +550,16 @@ Partial Public Class SFrm_ReceiveMain
       ReDim SetTSMI(5)
       ' Text size item k+1 is checked when the stored size's numeric value is k.
       For IntCount = 0 To SetTSMI.Length - 1
-        SetTSMI(IntCount) = CBool(If(SetTextSize = CType(IntCount, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE), True, False))
+        SetTSMI(IntCount) = CBool(If(SetTextSize = CType(IntCount, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE), True, False))
       Next
       ' The first item is labelled as the standard size. The other five show the point size each
       ' size gives at the current screen size.
       TSMI_InputTxtSize_01.Text = "標準"
-      TSMI_InputTxtSize_02.Text = GetTextFontSize(SetDispSize, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_01).ToString & "Point"
-      TSMI_InputTxtSize_03.Text = GetTextFontSize(SetDispSize, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_02).ToString & "Point"
-      TSMI_InputTxtSize_04.Text = GetTextFontSize(SetDispSize, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_03).ToString & "Point"
-      TSMI_InputTxtSize_05.Text = GetTextFontSize(SetDispSize, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_04).ToString & "Point"
-      TSMI_InputTxtSize_06.Text = GetTextFontSize(SetDispSize, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_05).ToString & "Point"
+      TSMI_InputTxtSize_02.Text = GetTextFontSize(SetDispSize, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_01).ToString & "Point"
+      TSMI_InputTxtSize_03.Text = GetTextFontSize(SetDispSize, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_02).ToString & "Point"
+      TSMI_InputTxtSize_04.Text = GetTextFontSize(SetDispSize, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_03).ToString & "Point"
+      TSMI_InputTxtSize_05.Text = GetTextFontSize(SetDispSize, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_04).ToString & "Point"
+      TSMI_InputTxtSize_06.Text = GetTextFontSize(SetDispSize, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_05).ToString & "Point"
       TSMI_InputTxtSize_01.Checked = SetTSMI(0)
       TSMI_InputTxtSize_02.Checked = SetTSMI(1)
       TSMI_InputTxtSize_03.Checked = SetTSMI(2)
@@ -588,7 +588,7 @@ Partial Public Class SFrm_ReceiveMain
       ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, ClsPub_PgInfo)
       '入力文字サイズ 
       ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize = _
-      CType(CType(sender, ToolStripMenuItem).Tag, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE)
+      CType(CType(sender, ToolStripMenuItem).Tag, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE)
       WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, True)
 
 
@@ -607,7 +607,7 @@ Partial Public Class SFrm_ReceiveMain
       ' The font size is the same for every box. Only the family of each box's current font is
       ' kept.
       SngLocVal_HomeFontSize = GetTextFontSize(CType(-1, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE),
-                                               CType(-1, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE))
+                                               CType(-1, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE))
 
       '画面作成
       For IntLocVal_Count = 0 To Cls_CtrlInfo.Cls_TextBox.Length - 1
@@ -726,7 +726,7 @@ Partial Public Class SFrm_ReceiveMain
                                              Nothing) = True Then
               ' The record read is cast to the CYRIBEXTbl_OtodokeInfo table type, and every
               ' control is refreshed from it.
-              SetCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.SET_BUFFER_ALL, CType(ClsLocVal_Tbl, CYRIBEXSystemTable.NSDTbl_OtodokeInfo))
+              SetCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl, CType(ClsLocVal_Tbl, CYRIBEXSystemTable.NSDTbl_OtodokeInfo))
               SetLbl_EditKind()
             End If
           End If

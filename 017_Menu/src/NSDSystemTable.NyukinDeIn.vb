@@ -12,4 +12,15 @@ Partial Public Class NSDSystemTable
         No_3 = 4
     End Enum
 
+
+    ''' <summary>
+    ''' 電話帳情報(NSDTbl_PBInfo)の使用区分 Int_UseKind
+    ''' (020 SFrm_CustomerMain のデバッグ用サンプルデータ作成で使う)
+    ''' </summary>
+    Public Enum CYRIBEX_USE_KIND As Integer
+        K_Usual = 0         '通常
+        K_Monthly = 1       '月次
+        K_TeisiNew = 2      '停止(新規)
+    End Enum
+
 End Class
