@@ -31,7 +31,7 @@ Public Class Dialog_LineStyle
     Private IntCls_TextMaxLength As Integer = 6   '枠数字用文字入力制限
 
     'クラス変数定義
-    Private Cls_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo = Nothing '請求レイアウト情報
+    Private Cls_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing '請求レイアウト情報
     ''' <summary>
     ''' Holds the kind choices for the Kind column. It is built on first use in SetControl.
     ''' </summary>
@@ -70,11 +70,11 @@ Public Class Dialog_LineStyle
     End Sub
 
     '送信レイアウト情報
-    Property SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo
+    Property SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo
         Get
             Return Cls_SeikyuLayoutInfo
         End Get
-        Set(value As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+        Set(value As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
             ' Must be set before the form loads, because Load fills the grids from it. OK writes
             ' the edited lines back into it.
             Cls_SeikyuLayoutInfo = value
@@ -294,9 +294,9 @@ NextOneItem:
                                                         Cls_Kind_ItemData.Columns.Add("Display", GetType(String))
                                                         Cls_Kind_ItemData.Columns.Add("Value", GetType(Integer))
 
-                                                        Cls_Kind_ItemData.Rows.Add("ライン", CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Line)
-                                                        Cls_Kind_ItemData.Rows.Add("ボックス", CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_Box)
-                                                        Cls_Kind_ItemData.Rows.Add("ボックス(塗りつぶし)", CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.CYRIBEX_ImageKind.Kind_BoxFull)
+                                                        Cls_Kind_ItemData.Rows.Add("ライン", CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Line)
+                                                        Cls_Kind_ItemData.Rows.Add("ボックス", CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_Box)
+                                                        Cls_Kind_ItemData.Rows.Add("ボックス(塗りつぶし)", CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo.NSD_ImageKind.Kind_BoxFull)
 
                                                     End If
 
@@ -1180,7 +1180,7 @@ NextOneItem:
                 Select Case Cls_SeikyuLayoutInfo.Int_StyleNo
 
                     Case 1
-                        Using KeisenData As New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten01
+                        Using KeisenData As New CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01
 
                             Select Case IntVal_SelectedIndex
 
@@ -1195,7 +1195,7 @@ NextOneItem:
                         End Using
 
                     Case 2
-                        Using KeisenData As New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten02
+                        Using KeisenData As New CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02
 
                             Select Case IntVal_SelectedIndex
 
@@ -1210,7 +1210,7 @@ NextOneItem:
                         End Using
 
                     Case 3
-                        Using KeisenData As New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kagu
+                        Using KeisenData As New CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu
 
                             Select Case IntVal_SelectedIndex
 
@@ -1226,7 +1226,7 @@ NextOneItem:
 
 
                     Case 4
-                        Using KeisenData As New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kashi
+                        Using KeisenData As New CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi
 
                             Select Case IntVal_SelectedIndex
 
@@ -1242,7 +1242,7 @@ NextOneItem:
 
 
                     Case 5
-                        Using KeisenData As New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Gyousai
+                        Using KeisenData As New CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai
 
                             Select Case IntVal_SelectedIndex
 
@@ -1258,7 +1258,7 @@ NextOneItem:
 
 
                     Case 6
-                        Using KeisenData As New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeC
+                        Using KeisenData As New CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC
 
                             Select Case IntVal_SelectedIndex
 
@@ -1274,7 +1274,7 @@ NextOneItem:
 
 
                     Case 7
-                        Using KeisenData As New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeE
+                        Using KeisenData As New CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE
 
                             Select Case IntVal_SelectedIndex
 
@@ -1290,7 +1290,7 @@ NextOneItem:
 
 
                     Case 8
-                        Using KeisenData As New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Sports
+                        Using KeisenData As New CYRIBEX_SeikyuPrint.NSDSeikyu_Sports
 
                             Select Case IntVal_SelectedIndex
 
@@ -1306,7 +1306,7 @@ NextOneItem:
 
 
                     Case 9
-                        Using KeisenData As New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Turnaround
+                        Using KeisenData As New CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround
 
                             Select Case IntVal_SelectedIndex
 

@@ -67,11 +67,11 @@ Public Class Dialog_SeikyuPrnLayout
     ''' <summary>伝票名</summary>
     Private StrCls_DenpyouName As String = Nothing
     ''' <summary>請求レイアウト情報</summary>
-    Private Cls_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo = Nothing
+    Private Cls_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing
     ''' <summary>請求レイアウト情報一時wk</summary>
-    Private Cls_SeikyuLayoutInfoTmp As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo = Nothing
+    Private Cls_SeikyuLayoutInfoTmp As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing
     ''' <summary>請求レイアウト情報初期値wk</summary>
-    Private Cls_SeikyuLayoutInfoInit As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo = Nothing
+    Private Cls_SeikyuLayoutInfoInit As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing
     ''' <summary>印刷設定情報</summary>
     Private Cls_PrinterSettingInfo As CYRIBEXPrinterInfo.SettingInfo = Nothing
     ''' <summary>プリンター情報</summary>
@@ -118,25 +118,25 @@ Public Class Dialog_SeikyuPrnLayout
     ''' Shared, so one stored handler serves every instance of this dialog. Setting
     ''' Event_P_PrintPreviewShow on any instance replaces it for all of them.
     ''' </summary>
-    Private Shared IntCls_Event_PrintPreviewShow As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow = Nothing
+    Private Shared IntCls_Event_PrintPreviewShow As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewShow = Nothing
 
     ''' <summary>
     ''' Shared like the preview handler; setting Event_P_PrintLayoutSet on any instance replaces it
     ''' for all.
     ''' </summary>
-    Private Shared IntCls_Event_PrintLayoutSet As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet = Nothing
+    Private Shared IntCls_Event_PrintLayoutSet As CYRIBEXClass.NSD_PrinterInfo.NSDPrintLayoutSet = Nothing
 
     ''' <summary>
     ''' 印刷プレビュー表示
     ''' </summary>
     ''' <remarks></remarks>
-    Public Shared Event Event_PrintPreviewShow As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow
+    Public Shared Event Event_PrintPreviewShow As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewShow
 
     ''' <summary>
     ''' 印刷レイアウトセットイベント
     ''' </summary>
     ''' <remarks></remarks>
-    Public Shared Event Event_PrintLayoutSet As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet
+    Public Shared Event Event_PrintLayoutSet As CYRIBEXClass.NSD_PrinterInfo.NSDPrintLayoutSet
 #End Region
 
 #Region "イベント処理"
@@ -190,8 +190,8 @@ Public Class Dialog_SeikyuPrnLayout
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property SeikyuLayoutInfo() As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo
-        Set(ByVal value As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+    Public Property SeikyuLayoutInfo() As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo
+        Set(ByVal value As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
             ' Must be set before the form loads, because Load and the grids read
             ' Cls_SeikyuLayoutInfoTmp. Passing Nothing throws on Copy.
             Cls_SeikyuLayoutInfo = value
@@ -260,8 +260,8 @@ Public Class Dialog_SeikyuPrnLayout
     End Property
 
     ''' <summary>印刷プレビューイベント</summary>
-    Public Property Event_P_PrintPreviewShow() As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow
-        Set(ByVal value As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow)
+    Public Property Event_P_PrintPreviewShow() As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewShow
+        Set(ByVal value As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewShow)
             'イベントを削除する
             RemoveHandler_PrintPreviewShow()
             ' The previous handler was removed just above, so repeated sets leave at most one
@@ -276,8 +276,8 @@ Public Class Dialog_SeikyuPrnLayout
     End Property
 
     ''' <summary>印刷レイアウト設定イベント</summary>
-    Public Property Event_P_PrintLayoutSet() As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet
-        Set(ByVal value As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet)
+    Public Property Event_P_PrintLayoutSet() As CYRIBEXClass.NSD_PrinterInfo.NSDPrintLayoutSet
+        Set(ByVal value As CYRIBEXClass.NSD_PrinterInfo.NSDPrintLayoutSet)
             'イベントを削除する
             RemoveHandler_PrintLayoutSet()
             ' As with the preview handler, the old one is removed first so handlers do not pile up
@@ -346,23 +346,23 @@ Public Class Dialog_SeikyuPrnLayout
                 ' Nothing, and Nothing is passed on.
                 Select Case Cls_SeikyuLayoutInfoTmp.Int_StyleNo
                     Case 1
-                        SkType = New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten01
+                        SkType = New CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten01
                     Case 2
-                        SkType = New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Hyakaten02
+                        SkType = New CYRIBEX_SeikyuPrint.NSDSeikyu_Hyakaten02
                     Case 3
-                        SkType = New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kagu
+                        SkType = New CYRIBEX_SeikyuPrint.NSDSeikyu_Kagu
                     Case 4
-                        SkType = New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Kashi
+                        SkType = New CYRIBEX_SeikyuPrint.NSDSeikyu_Kashi
                     Case 5
-                        SkType = New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Gyousai
+                        SkType = New CYRIBEX_SeikyuPrint.NSDSeikyu_Gyousai
                     Case 6
-                        SkType = New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeC
+                        SkType = New CYRIBEX_SeikyuPrint.NSDSeikyu_TypeC
                     Case 7
-                        SkType = New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_TypeE
+                        SkType = New CYRIBEX_SeikyuPrint.NSDSeikyu_TypeE
                     Case 8
-                        SkType = New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Sports
+                        SkType = New CYRIBEX_SeikyuPrint.NSDSeikyu_Sports
                     Case 9
-                        SkType = New CYRIBEX_SeikyuPrint.CYRIBEXSeikyu_Turnaround
+                        SkType = New CYRIBEX_SeikyuPrint.NSDSeikyu_Turnaround
                 End Select
 
                 ' The grid code and Btn_ReturnStd read Cls_SeikyuLayoutInfoInit afterwards as the
@@ -491,7 +491,7 @@ Public Class Dialog_SeikyuPrnLayout
     ''' </summary>
     ''' <param name="ClsVal_PLI">印刷情報</param>
     ''' <remarks></remarks>
-    Private Sub SetCtrlData(ByVal ClsVal_PLI As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+    Private Sub SetCtrlData(ByVal ClsVal_PLI As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
         Dim Int_Cnt As Integer = 0
 
         Try
@@ -543,7 +543,7 @@ Public Class Dialog_SeikyuPrnLayout
     ''' <param name="ClsVal_PLI">印刷情報</param>
     ''' <param name="IntVal_GridIndex">グリッド</param>
     ''' <remarks></remarks>
-    Private Sub SetCtrlData_OneGrid(ByVal ClsVal_PLI As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo _
+    Private Sub SetCtrlData_OneGrid(ByVal ClsVal_PLI As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo _
             , ByVal IntVal_GridIndex As Integer)
 
         ' Stays True; it is used only as the case value in the cell colouring below.
@@ -689,7 +689,7 @@ Public Class Dialog_SeikyuPrnLayout
                     .RowCount = 0
 
                     '行システム挿入 
-                    Dim Style() As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style = Nothing
+                    Dim Style() As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style = Nothing
                     Dim EntryItem(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo = Nothing
                     Dim EntryItem_Org(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo = Nothing
                     ' The grid index is matched against CYRIBEXTabIndex, so Cls_DGV must keep the
@@ -743,7 +743,7 @@ Public Class Dialog_SeikyuPrnLayout
                         End With
 
                         Select Case Style(Int_Index)
-                            Case CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly, CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                            Case CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly, CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
                                 '■タイトル出力の有り無し
                                 Enm_ScNo = CYRIBEXColumnsNo.Columns_TitleOutOnOff
                                 Ctrl.Cells.Add(New DataGridViewCheckBoxCell())
@@ -821,7 +821,7 @@ Public Class Dialog_SeikyuPrnLayout
                                     .ReadOnly = False
                                 End With
 
-                            Case CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_DataOnly
+                            Case CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_DataOnly
 
                                 '■タイトル出力の有り無し
                                 Enm_ScNo = CYRIBEXColumnsNo.Columns_TitleOutOnOff
@@ -931,7 +931,7 @@ Public Class Dialog_SeikyuPrnLayout
                         End Select
 
                         Select Case Style(Int_Index)
-                            Case CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_DataOnly, CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                            Case CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_DataOnly, CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
                                 'データ出力の有り無し
                                 Enm_ScNo = CYRIBEXColumnsNo.Columns_DataOutOnOff
                                 Ctrl.Cells.Add(New DataGridViewCheckBoxCell())
@@ -1053,7 +1053,7 @@ Public Class Dialog_SeikyuPrnLayout
     ''' </summary>
     ''' <param name="ClsRef_PLI"></param>
     ''' <remarks></remarks>
-    Private Sub SetInputData(ByRef ClsRef_PLI As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+    Private Sub SetInputData(ByRef ClsRef_PLI As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
         Try
             With ClsRef_PLI
                 ' NumericUpDown values are Decimal; the margins become Single and the line counts
@@ -1079,7 +1079,7 @@ Public Class Dialog_SeikyuPrnLayout
     ''' <param name="ClsRef_PLI">印刷情報</param>
     ''' <param name="IntVal_GridIndex">グリッド</param>
     ''' <remarks></remarks>
-    Private Sub SetInputData_OneGrid(ByRef ClsRef_PLI As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo _
+    Private Sub SetInputData_OneGrid(ByRef ClsRef_PLI As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo _
             , ByVal IntVal_GridIndex As Integer)
 
         Dim Enm_ScNo As CYRIBEXColumnsNo
@@ -1089,7 +1089,7 @@ Public Class Dialog_SeikyuPrnLayout
                 Enm_ScNo = CYRIBEXColumnsNo.Columns_DataDetail
 
                 With Cls_DGV(IntVal_GridIndex)
-                    Dim Style() As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style = Nothing
+                    Dim Style() As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style = Nothing
                     Dim EntryItem(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo = Nothing
                     Dim EntryItem_Org(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo = Nothing
                     Select Case IntVal_GridIndex
@@ -1125,7 +1125,7 @@ Public Class Dialog_SeikyuPrnLayout
                             ' Uses the same Style test as when the row was built, so only cells
                             ' that were editable are read. The title position and detail cells are
                             ' never read back.
-                            Case CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleOnly, CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                            Case CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleOnly, CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
                                 With EntryItem(Int_Index, 0)
                                     'タイトル出力の有り無し
                                     Enm_ScNo = CYRIBEXColumnsNo.Columns_TitleOutOnOff
@@ -1156,7 +1156,7 @@ Public Class Dialog_SeikyuPrnLayout
                         End Select
 
                         Select Case Style(Int_Index)
-                            Case CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_DataOnly, CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo.CYRIBEX_ItemUsed_Style.Style_TitleAndData
+                            Case CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_DataOnly, CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
                                 'データ出力の有り無し
                                 With EntryItem(Int_Index, 1)
 
@@ -1399,7 +1399,7 @@ Public Class Dialog_SeikyuPrnLayout
             Cls_SeikyuLayoutInfoTmp.Copy_SeikyuMoney_EntryItems_Tmp()
 
             'レイアウトコピー
-            Dim ClsTmp As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo _
+            Dim ClsTmp As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo _
                 = Cls_SeikyuLayoutInfoTmp.Copy
 
             ' Layout handlers run before the preview. Any change they make to

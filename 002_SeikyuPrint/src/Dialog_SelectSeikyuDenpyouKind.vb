@@ -4,7 +4,7 @@ Option Explicit On
 ''' and on OK replaces and saves that layout.
 ''' </summary>
 Public Class Dialog_SelectSeikyuDenpyouKind
-    Private Cls_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo() = Nothing
+    Private Cls_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo() = Nothing
     Private Cls_PrinterSettingInfo As CYRIBEXPrinterInfo.SettingInfo = Nothing
     Private IntCls_SelectHeaderKind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Unknown
     Private Cls_SPrinterInfo As CYRIBEXPrinterInfo = Nothing
@@ -14,7 +14,7 @@ Public Class Dialog_SelectSeikyuDenpyouKind
     ''' </summary>
     Public Class CYRIBEX_PG_LayoutInfo
         Public Int_Index As Integer = 0
-        Public Cls_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo = Nothing
+        Public Cls_SeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing
     End Class
     Public Enum CYRIBEX_PG_SelectStyle
         Style_OneDenpyouAnyStyle = 0
@@ -37,7 +37,7 @@ Public Class Dialog_SelectSeikyuDenpyouKind
     ''' Shared, so a value set through Event_P_PrintLayoutSet on any instance is handed to every
     ''' later layout editor opened from this class.
     ''' </summary>
-    Private Shared IntCls_Event_PrintLayoutSet As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet = Nothing
+    Private Shared IntCls_Event_PrintLayoutSet As CYRIBEXClass.NSD_PrinterInfo.NSDPrintLayoutSet = Nothing
 
     Public Delegate Sub ChangeDenpyouEventHandler(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -95,7 +95,7 @@ Public Class Dialog_SelectSeikyuDenpyouKind
                         ' this replacement is visible to the caller after the dialog closes.
                         Me.Cls_SeikyuLayoutInfo(IntCls_Info.Int_Index) = IntCls_Info.Cls_SeikyuLayoutInfo
                         '設定ファイルに格納
-                        Using IntCls_FileCtrl As New SeikyuPrint.CYRIBEX_SeikyuPrint
+                        Using IntCls_FileCtrl As New CYRIBEX_SeikyuPrint
                             ' Only runs on OK. The file name comes from the edited layout itself,
                             ' so a layout whose Str_FileName is changed in the editor is saved
                             ' under the new name.
@@ -133,8 +133,8 @@ Public Class Dialog_SelectSeikyuDenpyouKind
         Me.Close()
     End Sub
 
-    Public Property SeikyuLayoutInfo() As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo()
-        Set(ByVal value As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo())
+    Public Property SeikyuLayoutInfo() As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo()
+        Set(ByVal value As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo())
             Cls_SeikyuLayoutInfo = value
         End Set
         Get
@@ -234,8 +234,8 @@ Public Class Dialog_SelectSeikyuDenpyouKind
         End Get
     End Property
 
-    Public Property Event_P_PrintLayoutSet() As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet
-        Set(ByVal value As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintLayoutSet)
+    Public Property Event_P_PrintLayoutSet() As CYRIBEXClass.NSD_PrinterInfo.NSDPrintLayoutSet
+        Set(ByVal value As CYRIBEXClass.NSD_PrinterInfo.NSDPrintLayoutSet)
             IntCls_Event_PrintLayoutSet = value
         End Set
         Get

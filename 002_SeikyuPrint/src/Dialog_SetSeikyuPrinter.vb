@@ -7,7 +7,7 @@ Public Class Dialog_SetSeikyuPrinter
 #Region " メンバー定数宣言 "
 
     '入力データ保持枠
-    Private Cls_PrinterPrintLayoutInfo() As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo = Nothing
+    Private Cls_PrinterPrintLayoutInfo() As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo = Nothing
     ''' <summary>
     ''' This is the caller's object. OK and SetPrinter change it in place: SetPrinter clears or
     ''' overwrites the printer name and may reset the resolution index.
@@ -38,10 +38,10 @@ Public Class Dialog_SetSeikyuPrinter
     End Function
 
     '印刷プレビュー表示用のイベント
-    Public Shared Event Event_PrintPreviewShow As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow
+    Public Shared Event Event_PrintPreviewShow As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewShow
 
     '印刷プレビュー表示用のイベント
-    Private Shared IntCls_Event_PrintPreviewShow As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow = Nothing
+    Private Shared IntCls_Event_PrintPreviewShow As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewShow = Nothing
 #End Region
 
 #Region " 引数のぷロパティ宣言 "
@@ -56,11 +56,11 @@ Public Class Dialog_SetSeikyuPrinter
         End Set
     End Property
 
-    Public Property PrintLayOutInfo() As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo()
+    Public Property PrintLayOutInfo() As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo()
         Get
             Return Cls_PrinterPrintLayoutInfo
         End Get
-        Set(ByVal Value As CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo())
+        Set(ByVal Value As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo())
             Cls_PrinterPrintLayoutInfo = Value
         End Set
     End Property
@@ -76,11 +76,11 @@ Public Class Dialog_SetSeikyuPrinter
     End Property
 
     '印刷プレビュー表示用のイベント
-    Public Property Event_P_PrintPreviewShow() As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow
+    Public Property Event_P_PrintPreviewShow() As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewShow
         Get
             Return IntCls_Event_PrintPreviewShow
         End Get
-        Set(ByVal Value As CYRIBEXClass.NSD_PrinterInfo.CYRIBEXPrintPreviewShow)
+        Set(ByVal Value As CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewShow)
             ' This property writes a Shared field, so the value is common to every dialog
             ' instance.
             IntCls_Event_PrintPreviewShow = Value
@@ -247,9 +247,9 @@ Public Class Dialog_SetSeikyuPrinter
 
                 .Bln_PaperLandscape = Me.Chk_Landscape.Checked
                 If Me.RB_Landscape01.Checked = True Then
-                    .Int_PaperLandscape = CYRIBEXPrinterInfo.CYRIBEX_PG_PaperLandscape.Paper_Vertical
+                    .Int_PaperLandscape = CYRIBEXPrinterInfo.NSD_PG_PaperLandscape.Paper_Vertical
                 Else
-                    .Int_PaperLandscape = CYRIBEXPrinterInfo.CYRIBEX_PG_PaperLandscape.Paper_Horizontal
+                    .Int_PaperLandscape = CYRIBEXPrinterInfo.NSD_PG_PaperLandscape.Paper_Horizontal
                 End If
 
                 .Bln_PrinterResolutions = Me.Chk_Resolutions.Checked
@@ -422,7 +422,7 @@ Public Class Dialog_SetSeikyuPrinter
                 Me.GB_Landscape.Enabled = True
 
                 ' Any value other than Paper_Vertical selects the landscape radio button.
-                If SC.Int_PaperLandscape = CYRIBEXPrinterInfo.CYRIBEX_PG_PaperLandscape.Paper_Vertical Then
+                If SC.Int_PaperLandscape = CYRIBEXPrinterInfo.NSD_PG_PaperLandscape.Paper_Vertical Then
                     Me.RB_Landscape01.Checked = True
                 Else
                     RB_Landscape02.Checked = True
@@ -847,9 +847,9 @@ Public Class Dialog_SetSeikyuPrinter
 
                 .Bln_PaperLandscape = Me.Chk_Landscape.Checked
                 If Me.RB_Landscape01.Checked = True Then
-                    .Int_PaperLandscape = CYRIBEXPrinterInfo.CYRIBEX_PG_PaperLandscape.Paper_Vertical
+                    .Int_PaperLandscape = CYRIBEXPrinterInfo.NSD_PG_PaperLandscape.Paper_Vertical
                 Else
-                    .Int_PaperLandscape = CYRIBEXPrinterInfo.CYRIBEX_PG_PaperLandscape.Paper_Horizontal
+                    .Int_PaperLandscape = CYRIBEXPrinterInfo.NSD_PG_PaperLandscape.Paper_Horizontal
                 End If
 
                 .Bln_PrinterResolutions = Me.Chk_Resolutions.Checked

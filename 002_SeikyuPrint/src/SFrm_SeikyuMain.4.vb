@@ -243,7 +243,7 @@ Partial Public Class SFrm_SeikyuMain
     ''' Same as GetCustomerData, but it reads the receivables file and passes the change count back
     ''' through IntRef32_ChangeCount.
     ''' </summary>
-    Private Function GetSaikenData(ByVal Int64Val_RecodeNo As Int64, ByRef IntRef32_ChangeCount As Integer) As NSDSystemTable.NSDTbl_Saiken
+    Private Function GetSaikenData(ByVal Int64Val_RecodeNo As Int64, ByRef IntRef32_ChangeCount As Integer) As NSDSystemTable.CYRIBEXTbl_Saiken
 
         Dim ObjLoc_Data As Object = Nothing
         Try
@@ -254,7 +254,7 @@ Partial Public Class SFrm_SeikyuMain
 
         End Try
 
-        Return CType(ObjLoc_Data, NSDSystemTable.NSDTbl_Saiken)
+        Return CType(ObjLoc_Data, NSDSystemTable.CYRIBEXTbl_Saiken)
     End Function
 
     '画面項目をキー入力移動する

@@ -17,9 +17,9 @@ Partial Public Class SFrm_SeikyuMain
     ''' supplies the starting values. IntVal_SaikenStyle picks payments or sales for this call. Any
     ''' other style adds nothing and returns True.
     ''' </summary>
-    Private Function Calc_Saiken(ByVal IntVal_SaikenStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE,
+    Private Function Calc_Saiken(ByVal IntVal_SaikenStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE,
                                  ByVal ClsVal_DenpyouAInfo As CYRIBEX_PG_SetSearchArgumentInfo,
-                                 ByVal ClsVal_Customer As CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo,
+                                 ByVal ClsVal_Customer As CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo,
                                  ByRef ClsRef_New_Tbl_Saiken As CYRIBEXSystemTable.CYRIBEXTbl_Saiken) As Boolean
 
         '返り値
@@ -54,8 +54,8 @@ Partial Public Class SFrm_SeikyuMain
 
             '検索区分
             Select Case IntVal_SaikenStyle
-                Case CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
-                    Dim InCls_NyukinInfo As CYRIBEXSystemTable.CYRIBEXTbl_NyuukinDenpyou
+                Case CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
+                    Dim InCls_NyukinInfo As CYRIBEXSystemTable.NSDTbl_NyuukinDenpyou
 
 
                     With ClsVal_DenpyouAInfo
@@ -96,7 +96,7 @@ Partial Public Class SFrm_SeikyuMain
                                 End If
 
                                 '入金伝票
-                                InCls_NyukinInfo = CType(Cls_DenpyouData.Cls_HeaerData(0), CYRIBEXSystemTable.CYRIBEXTbl_NyuukinDenpyou)
+                                InCls_NyukinInfo = CType(Cls_DenpyouData.Cls_HeaerData(0), CYRIBEXSystemTable.NSDTbl_NyuukinDenpyou)
 
                                 ' A slip is counted before its detail lines are read, so a slip
                                 ' with no lines still raises Int_NyukinCount.
@@ -110,9 +110,9 @@ Partial Public Class SFrm_SeikyuMain
                                     ' record cannot be read goes into Int_NyuukinMoney1.
                                     NyuukinStyle_Kbn = CYRIBEXSystemTable.CYRIBEXTbl_NyuukinStyle.CYRIBEX_NYUUKIN_SYUUKEI_KBN.KBN_0
                                     Int64_SetData = 0
-                                    Dim Cls_Meisai As CYRIBEXSystemTable.CYRIBEXTbl_NyuukinMeisai
+                                    Dim Cls_Meisai As CYRIBEXSystemTable.NSDTbl_NyuukinMeisai
 
-                                    Cls_Meisai = CType(Cls_DenpyouData.Cls_MeisaiData(IntSub_Index), CYRIBEXSystemTable.CYRIBEXTbl_NyuukinMeisai)
+                                    Cls_Meisai = CType(Cls_DenpyouData.Cls_MeisaiData(IntSub_Index), CYRIBEXSystemTable.NSDTbl_NyuukinMeisai)
 
                                     '入金額(1)取得
                                     Int64_SetData = ConvertInt64(Cls_Meisai.Str_NyukinMoney)
@@ -160,13 +160,13 @@ Partial Public Class SFrm_SeikyuMain
                         End If
 
                     End With    'ClsVal_DenpyouAInfo
-                Case CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
+                Case CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
                     '売上伝票
 
                     With ClsVal_DenpyouAInfo
 
                         Dim InCls_NowUriageHeader As CYRIBEXSystemTable.CYRIBEXTbl_UriageCommonHeader
-                        Dim InCls_NowUriageMeisaiArray() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Common_Info
+                        Dim InCls_NowUriageMeisaiArray() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Common_Info
 
                         InCls_NowDataUriage = New CYRIBEXUriageDenpyou
                         Dim IndexTaxCount As Integer
@@ -178,7 +178,7 @@ Partial Public Class SFrm_SeikyuMain
                         Dim GoodOBJ As Object
                         Dim IntSub_DenpyouTaxIndex As Integer
                         Dim IntSub_DenpyouTaxCnt As Integer
-                        Dim IntSub_DenpyouTaxKind As CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn
+                        Dim IntSub_DenpyouTaxKind As CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn
                         Dim Cls_DenpyouData As CYRIBEXDataFile.NSD_DENPYOU_DATA_STYLE_INFO
 
                         IndexTaxCount = 0
@@ -242,7 +242,7 @@ Partial Public Class SFrm_SeikyuMain
 
                                             ' In this mode the whole slip total goes into
                                             ' Int_UriagekinMoney4 and no tax is added.
-                                            Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo.CYRIBEX_CustomerBaseInfo_TaxKbn.BASEINFO_TAX_KBN_0 '税抜き集計
+                                            Case CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo.NSD_TAX_KBN.KBN_NOTAX '税抜き集計
 
                                                 '消費税区分
 
@@ -256,7 +256,7 @@ Partial Public Class SFrm_SeikyuMain
                                                 With Cls_WorkUriageHeader
                                                     '請求書金額集計区分(請求額で集計)
                                                     Select Case ClsVal_Customer.Int_SeikyuMoneyKbn
-                                                        Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo.CYRIBEX_CustomerBaseInfo_SeikyuMoneyKbn.BASEINFO_SEIKYUUMOENY_KBN_0
+                                                        Case CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo.NSD_SEIKYUMONEY_KBN.KBN_GENKA
                                                             '原価
                                                             Int64_SetData = 0
                                                             Int64_Tax = 0
@@ -273,7 +273,7 @@ Partial Public Class SFrm_SeikyuMain
                                                                 .Int_UriagekinMoney4 = .Int_UriagekinMoney4 + Int64_SetData
                                                             End With
 
-                                                        Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo.CYRIBEX_CustomerBaseInfo_SeikyuMoneyKbn.BASEINFO_SEIKYUUMOENY_KBN_1
+                                                        Case CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo.NSD_SEIKYUMONEY_KBN.KBN_BAIKA
                                                             '売価
                                                             Int64_SetData = 0
                                                             Int64_Tax = 0
@@ -294,7 +294,7 @@ Partial Public Class SFrm_SeikyuMain
 
                                                 Cls_WorkUriageHeader = Nothing
 
-                                            Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo.CYRIBEX_CustomerBaseInfo_TaxKbn.BASEINFO_TAX_KBN_1 '外税集計
+                                            Case CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo.NSD_TAX_KBN.KBN_SEIKYU_TAX '外税集計
 
                                                 ' The tax item is chosen from the slip's Date_Day01.
                                                 ' The index must lie in 0 to IndexTaxCount, because
@@ -307,14 +307,14 @@ Partial Public Class SFrm_SeikyuMain
                                                     ' Defaults to the first excluded-tax bucket, so a
                                                     ' line whose goods record cannot be read is still
                                                     ' taxed at rate 1 of its tax item.
-                                                    IntSub_DenpyouTaxKind = CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_1
+                                                    IntSub_DenpyouTaxKind = CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_1
 
                                                     GoodOBJ = Nothing
                                                     Str_GoodsLinkNO = ConvertInt64(InCls_NowUriageMeisaiArray(IntSub_DenpyouTaxCnt).Str_Goods_LinkNo)
                                                     IntSub_DBNoWork = CYRIBEXSystemTable.TableNo.Tbl_GoodsCommonInfo
 
                                                     If ClsPub_DataFile.Read_TableDataFile(GoodOBJ, IntSub_DBNoWork, Str_GoodsLinkNO) = True Then
-                                                        With CType(GoodOBJ, CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo)
+                                                        With CType(GoodOBJ, CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo)
                                                             ' The stored tax kind is mapped onto the three
                                                             ' excluded-tax buckets. Tax_Included_1 is folded
                                                             ' into the first bucket. Any other value passes
@@ -323,13 +323,13 @@ Partial Public Class SFrm_SeikyuMain
                                                             IntSub_DenpyouTaxKind = ConvertInt32(.Str_TaxKind)
                                                             Select Case IntSub_DenpyouTaxKind
                                                                 Case 0
-                                                                    IntSub_DenpyouTaxKind = CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_1
+                                                                    IntSub_DenpyouTaxKind = CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_1
                                                                 Case 1
-                                                                    IntSub_DenpyouTaxKind = CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_2
+                                                                    IntSub_DenpyouTaxKind = CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_2
                                                                 Case 2
-                                                                    IntSub_DenpyouTaxKind = CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_3
-                                                                Case CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Included_1
-                                                                    IntSub_DenpyouTaxKind = CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_1
+                                                                    IntSub_DenpyouTaxKind = CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_3
+                                                                Case CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Included_1
+                                                                    IntSub_DenpyouTaxKind = CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_1
                                                             End Select
                                                         End With
                                                     End If
@@ -343,14 +343,14 @@ Partial Public Class SFrm_SeikyuMain
 
                                                         '請求書金額集計区分(請求額で集計)
                                                         Select Case ClsVal_Customer.Int_SeikyuMoneyKbn
-                                                            Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo.CYRIBEX_CustomerBaseInfo_SeikyuMoneyKbn.BASEINFO_SEIKYUUMOENY_KBN_0
+                                                            Case CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo.NSD_SEIKYUMONEY_KBN.KBN_GENKA
                                                                 '原価
                                                                 If String.IsNullOrEmpty(.Str_TeiseiGenkaKin) = True Then
                                                                     Int64_SetData = ConvertInt64(.Str_GenkaKin)
                                                                 Else
                                                                     Int64_SetData = ConvertInt64(.Str_TeiseiGenkaKin)
                                                                 End If
-                                                            Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo.CYRIBEX_CustomerBaseInfo_SeikyuMoneyKbn.BASEINFO_SEIKYUUMOENY_KBN_1
+                                                            Case CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo.NSD_SEIKYUMONEY_KBN.KBN_BAIKA
                                                                 '売価
                                                                 If String.IsNullOrEmpty(.Str_TeiseiBaikaKin) = True Then
                                                                     Int64_SetData = ConvertInt64(.Str_BaikaKin)
@@ -360,11 +360,11 @@ Partial Public Class SFrm_SeikyuMain
                                                         End Select
 
                                                         Select Case IntSub_DenpyouTaxKind
-                                                            Case 0, CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_1
+                                                            Case 0, CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_1
                                                                 Int64_Tax1(IntSub_DenpyouTaxIndex) = Int64_Tax1(IntSub_DenpyouTaxIndex) + Int64_SetData
-                                                            Case 1, CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_2
+                                                            Case 1, CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_2
                                                                 Int64_Tax2(IntSub_DenpyouTaxIndex) = Int64_Tax2(IntSub_DenpyouTaxIndex) + Int64_SetData
-                                                            Case 2, CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_3
+                                                            Case 2, CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_3
                                                                 Int64_Tax3(IntSub_DenpyouTaxIndex) = Int64_Tax3(IntSub_DenpyouTaxIndex) + Int64_SetData
                                                             ' Any goods tax kind outside the three buckets is
                                                             ' added untaxed to Int_UriagekinMoney4.
@@ -379,7 +379,7 @@ Partial Public Class SFrm_SeikyuMain
 
                                                 Next
 
-                                            Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo.CYRIBEX_CustomerBaseInfo_TaxKbn.BASEINFO_TAX_KBN_2 '内税集計
+                                            Case CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo.NSD_TAX_KBN.KBN_DENPYOU_TAX '内税集計
 
                                                 ' Reset for each slip, so a billing-amount mode
                                                 ' other than cost or selling price adds 0 to both
@@ -394,7 +394,7 @@ Partial Public Class SFrm_SeikyuMain
                                                 With Cls_WorkUriageHeader
                                                     '請求書金額集計区分(請求額で集計)
                                                     Select Case ClsVal_Customer.Int_SeikyuMoneyKbn
-                                                        Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo.CYRIBEX_CustomerBaseInfo_SeikyuMoneyKbn.BASEINFO_SEIKYUUMOENY_KBN_0
+                                                        Case CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo.NSD_SEIKYUMONEY_KBN.KBN_GENKA
                                                             '原価
                                                             Int64_SetData = 0
                                                             Int64_Tax = 0
@@ -407,7 +407,7 @@ Partial Public Class SFrm_SeikyuMain
                                                             ' stored on the slip. Nothing is recomputed or
                                                             ' rounded here.
                                                             Int64_Tax = ConvertInt64(.Str_TaxGenkaKin1) + ConvertInt64(.Str_TaxGenkaKin2) + ConvertInt64(.Str_TaxGenkaKin3)
-                                                        Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo.CYRIBEX_CustomerBaseInfo_SeikyuMoneyKbn.BASEINFO_SEIKYUUMOENY_KBN_1
+                                                        Case CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo.NSD_SEIKYUMONEY_KBN.KBN_BAIKA
                                                             '売価
                                                             Int64_SetData = 0
                                                             Int64_Tax = 0
@@ -441,7 +441,7 @@ Partial Public Class SFrm_SeikyuMain
                                 ' stopped search still adds tax on the partial bases. Only the
                                 ' external-tax mode computes tax here. The internal-tax mode takes
                                 ' its tax from the slip headers instead.
-                                Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo.CYRIBEX_CustomerBaseInfo_TaxKbn.BASEINFO_TAX_KBN_1
+                                Case CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo.NSD_TAX_KBN.KBN_SEIKYU_TAX
                                     With ClsRef_New_Tbl_Saiken
 
                                         Dim Work_Tax As Decimal
@@ -493,7 +493,7 @@ Partial Public Class SFrm_SeikyuMain
                                             ' Int_UriageTax3. With 0.4 in each bucket, half-up
                                             ' gives 1 for the total but 0 for each part.
                                             Select Case ClsVal_Customer.Int_TaxHasuu
-                                                Case CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_HasuuStyle.Style_4Down5Up
+                                                Case CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_4Down5Up
                                                     ' For a positive amount, adding 0.5 and truncating
                                                     ' rounds half up. A base of 1,234 at rate 10 gives
                                                     ' 123.4, so 123 is added here, 124 under Style_Up,
@@ -503,7 +503,7 @@ Partial Public Class SFrm_SeikyuMain
                                                     .Int_UriageTax2 += Fix(Work_Tax2 + 0.5)
                                                     .Int_UriageTax3 += Fix(Work_Tax3 + 0.5)
 
-                                                Case CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_HasuuStyle.Style_Up
+                                                Case CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_Up
                                                     ' Rounds up only when a fraction remains. A whole
                                                     ' value such as 120 stays 120.
                                                     If CDec(Fix(Work_Tax)) <> Work_Tax Then

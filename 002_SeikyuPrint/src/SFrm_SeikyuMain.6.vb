@@ -14,7 +14,7 @@ Partial Public Class SFrm_SeikyuMain
     ''' </summary>
     ''' <param name="ClsRef_AInfo"></param>
     ''' <param name="BlnVal_SetEnd"></param>
-    Private Sub SetSearchArgumentInfo(ByRef ClsRef_AInfo As NSD_PG_SetSearchArgumentInfo, Optional ByVal BlnVal_SetEnd As Boolean = True)
+    Private Sub SetSearchArgumentInfo(ByRef ClsRef_AInfo As CYRIBEX_PG_SetSearchArgumentInfo, Optional ByVal BlnVal_SetEnd As Boolean = True)
 
         Try
 

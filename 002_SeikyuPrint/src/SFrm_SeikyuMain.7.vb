@@ -9,26 +9,26 @@ Partial Public Class SFrm_SeikyuMain
     ''' Deep copies taken before the layout dialog, so a cancelled single-type edit can be rolled
     ''' back.
     ''' </summary>
-    Private Cls_SeikyuLayoutInfoBK() As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo
+    Private Cls_SeikyuLayoutInfoBK() As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo
 
 #Region "画面表示設定"
     Private Sub SetChecked_TSMI_Visible_Info()
         Try
             Dim IntPG_DispSize As CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE
-            Dim IntPG_FontSize As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE
+            Dim IntPG_FontSize As CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE
             Dim IntCtrl As Integer
             Dim BlnTbl() As Boolean
             IntPG_DispSize = CType(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE)
-            ' Sized to Size_Large + 1, so Size_Large must stay the highest display size value. A
-            ' stored size outside 0..Size_Large leaves every size item unchecked.
-            ReDim BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.Size_Large)
+            ' Sized to STATE_LARGE + 1, so STATE_LARGE must stay the highest display size value. A
+            ' stored size outside 0..STATE_LARGE leaves every size item unchecked.
+            ReDim BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_LARGE)
             For IntCtrl = 0 To BlnTbl.Length - 1
                 BlnTbl(IntCtrl) = (CInt(IntPG_DispSize) = IntCtrl)
             Next
-            TSMI_Size_Normal.Checked = BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.Mormal)
-            TSMI_Size_Middle.Checked = BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.Size_Middle)
-            TSMI_Size_Large.Checked = BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.Size_Large)
-            IntPG_FontSize = CType(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE)
+            TSMI_Size_Normal.Checked = BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_NORMAL)
+            TSMI_Size_Middle.Checked = BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_MIDDLE)
+            TSMI_Size_Large.Checked = BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_LARGE)
+            IntPG_FontSize = CType(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE)
             ' Six flags for the six font menu items. The stored integer is used directly as the
             ' index, so a value of 2 checks TSMI_InputTxtSize_03. A value outside 0..5 checks
             ' none.
@@ -39,11 +39,11 @@ Partial Public Class SFrm_SeikyuMain
             TSMI_InputTxtSize_01.Text = "標準"
             ' Point labels depend on the current display size, so this method must run again if
             ' that size changes.
-            TSMI_InputTxtSize_02.Text = GetTextFontSize(IntPG_DispSize, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_01).ToString + "Point"
-            TSMI_InputTxtSize_03.Text = GetTextFontSize(IntPG_DispSize, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_02).ToString + "Point"
-            TSMI_InputTxtSize_04.Text = GetTextFontSize(IntPG_DispSize, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_03).ToString + "Point"
-            TSMI_InputTxtSize_05.Text = GetTextFontSize(IntPG_DispSize, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_04).ToString + "Point"
-            TSMI_InputTxtSize_06.Text = GetTextFontSize(IntPG_DispSize, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE.SIZE_05).ToString + "Point"
+            TSMI_InputTxtSize_02.Text = GetTextFontSize(IntPG_DispSize, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_01).ToString + "Point"
+            TSMI_InputTxtSize_03.Text = GetTextFontSize(IntPG_DispSize, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_02).ToString + "Point"
+            TSMI_InputTxtSize_04.Text = GetTextFontSize(IntPG_DispSize, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_03).ToString + "Point"
+            TSMI_InputTxtSize_05.Text = GetTextFontSize(IntPG_DispSize, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_04).ToString + "Point"
+            TSMI_InputTxtSize_06.Text = GetTextFontSize(IntPG_DispSize, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_05).ToString + "Point"
 
             TSMI_InputTxtSize_01.Checked = BlnTbl(0)
             TSMI_InputTxtSize_02.Checked = BlnTbl(1)
@@ -64,7 +64,7 @@ Partial Public Class SFrm_SeikyuMain
             ' back.
             ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, ClsPub_PgInfo)
             'プロパティに値をセット
-            ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize = CType(CType(sender, ToolStripMenuItem).Tag, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE)
+            ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize = CType(CType(sender, ToolStripMenuItem).Tag, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE)
             '設定情報を書き込み
             WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, True)
             ChangeDispFontSize()
@@ -77,7 +77,7 @@ Partial Public Class SFrm_SeikyuMain
     Private Sub ChangeDispFontSize()
         Try
             ' One size is computed once and applied to every registered box.
-            Dim FontSize As Single = GetTextFontSize(CType(-1, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE), CType(-1, CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_TEXT_SIZE))
+            Dim FontSize As Single = GetTextFontSize(CType(-1, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE), CType(-1, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE))
             Dim IntCtrl As Integer
             For IntCtrl = 0 To Cls_TextBox.Length - 1
                 With Cls_TextBox(IntCtrl)
@@ -143,7 +143,7 @@ Partial Public Class SFrm_SeikyuMain
 
             '枚数をチェック
             Dim IntCount As Integer = 0
-            Dim Cls_OneSeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo = Nothing
+            Dim Cls_OneSeikyuLayoutInfo As CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing
             Dim IntOneTarget As Integer = -1
             ' Only the counts 0, 1 and "two or more" matter, so counting stops at 2. The first
             ' counted entry that has a layout becomes the single-edit target.
@@ -284,7 +284,7 @@ Partial Public Class SFrm_SeikyuMain
         Try
             ' The index is the current header kind. A kind outside the array throws, and the
             ' layout is then not stored.
-            Cls_SeikyuLayoutInfo(IntCls_SeikyuCustomerHeaderKind) = CType(sender, CYRIBEXPrinterPrintInfo.CYRIBEX_Seikyu_LayoutInfo)
+            Cls_SeikyuLayoutInfo(IntCls_SeikyuCustomerHeaderKind) = CType(sender, CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo)
         Catch ex As Exception
 
         Finally
@@ -586,7 +586,7 @@ Partial Public Class SFrm_SeikyuMain
         MaxIndex = Index_SeikyuZero2
     End Enum
 
-    Private Enum CYRIBEX_PG_TextBox_Index
+    Private Enum NSD_PG_TextBox_Index
         Index_SeikyuSime
         Index_SeikyuDay
         Index_Customer1

@@ -169,9 +169,9 @@ Partial Public Class SFrm_SeikyuMain
 
                 .SetKeyPanel()
                 '' 不要なキーを非表示にする
-                .ChangeDisp_Key(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = False
+                .ShowControl(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = False
 
-                .ChangeDisp_Key(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_ShowWritePg) = False
+                .ShowControl(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_ShowWritePg) = False
 
             End With
 
@@ -551,7 +551,7 @@ Partial Public Class SFrm_SeikyuMain
         End Try
     End Sub
 
-    Private Sub Dispose_DenpyouCountInfo(ByRef ClsRef_DenpyouCount As NSD_PG_ReadDenpyouMaxCount_Info)
+    Private Sub Dispose_DenpyouCountInfo(ByRef ClsRef_DenpyouCount As CYRIBEX_PG_ReadDenpyouMaxCount_Info)
         Try
             If ClsRef_DenpyouCount IsNot Nothing Then
                 Cls_DenpyouCount.Dispose()

@@ -37,7 +37,7 @@ Partial Public Class SFrm_SeikyuMain
     ''' -1 means no lookup has found a match yet, so check for -1 before using this as an index.
     ''' </summary>
     Private IntCls_TableNo As Integer = -1   '検索した得意先名が何番目にあるか
-    Private IntCls_DenpyouSaikenStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage   '売上残高計算タイプ
+    Private IntCls_DenpyouSaikenStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage   '売上残高計算タイプ
 
     Private Cls_DataKindTextBox As CYRIBEXTextBox = Nothing 'データ種別テキストボックス
     Private Cls_GroupTextBox As CYRIBEXTextBox = Nothing 'グループテキストボックス
