@@ -24,7 +24,7 @@ Partial Public Class SFrm_Main
 
                 For IntIndex = 0 To .Cls_MyName.Length - 1
 
-                    If .IsExclusiveStyleOn(CType(IntIndex, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO)) Then
+                    If .ExclusiveDenpyouStyle(CType(IntIndex, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO)) Then
                         If .Cls_MyName(IntIndex) IsNot Nothing Then
                             If BoolLargeStyle(.Cls_MyName(IntIndex).DenpyouLargeStyle) = False Then
                                 BoolLargeStyle(.Cls_MyName(IntIndex).DenpyouLargeStyle) = True
@@ -175,7 +175,7 @@ Partial Public Class SFrm_Main
 
     Private Sub Cmb_Table_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cmb_Table.GotFocus
         Try
-            Cls_KeyInfo.FunctionKeyEnabled(Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = True
+            Cls_KeyInfo.KeyEnabled(Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = True
             Lbl_TableName.ForeColor = Cls_GotFocus_LabelColor
             CType(sender, ComboBox).BackColor = Cls_ComboboxGotFocusColor
             ToolStripStatusLabel1.Text = "出力するデータの台帳名を選択してください。"
@@ -243,10 +243,10 @@ Partial Public Class SFrm_Main
 
             End With
 
-            ' Only f_MyDenpyou enables the slip group box, and the Enter navigation in the key
+            ' Only Tbl_UriageDenpyou enables the slip group box, and the Enter navigation in the key
             ' handlers checks this Enabled flag.
             Select Case IntCls_TableNo
-                Case NSDSystemTable.TableNo.f_MyDenpyou
+                Case NSDSystemTable.TableNo.Tbl_UriageDenpyou
                     GB_DenpyouSelectOut.Enabled = True
                 Case Else
                     GB_DenpyouSelectOut.Enabled = False
@@ -316,7 +316,7 @@ Partial Public Class SFrm_Main
 
     Private Sub Cmb_DataKind_GotFocus(sender As Object, e As System.EventArgs) Handles Cmb_DataKind.GotFocus
         Try
-            Cls_KeyInfo.FunctionKeyEnabled(Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = True
+            Cls_KeyInfo.KeyEnabled(Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = True
             Lbl_DataKind.ForeColor = Cls_GotFocus_LabelColor
 
             GB_DenpyouSelectOut.ForeColor = Cls_GotFocus_LabelColor
@@ -362,7 +362,7 @@ Partial Public Class SFrm_Main
             ' Unlike the other GotFocus handlers, this one tolerates Cls_KeyInfo being Nothing, so
             ' the highlight still runs.
             If Cls_KeyInfo IsNot Nothing Then
-                Cls_KeyInfo.FunctionKeyEnabled(Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = True
+                Cls_KeyInfo.KeyEnabled(Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = True
             End If
             Lbl_Key.ForeColor = Cls_GotFocus_LabelColor
             CType(sender, ComboBox).BackColor = Cls_ComboboxGotFocusColor

@@ -189,7 +189,7 @@ Partial Public Class SFrm_Main
     Private Sub Chk_AutoNoCount_GotFocus(sender As Object, e As EventArgs) Handles Chk_AutoNoCount.GotFocus
         Try
             ' The help-list key is turned off while this checkbox has focus.
-            Me.Cls_KeyInfo.Bln_Key(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = False
+            Me.Cls_KeyInfo.KeyEnabled(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = False
             GB_SelectIn.BorderColor = Cls_GotFocus_LabelColor
             GB_SelectIn.Update()
         Catch ex As Exception
