@@ -2,21 +2,11 @@ Partial Public Class SFrm_GoodsMain
     Inherits System.Windows.Forms.Form
 
 #Region "クラス変数"
-    Private Cls_MainCtrlInfo As NSD_DenpyoDataInfo.NSD_AnyTableOneCtrlInfo
 
-    'メンテナンス項目利用時
-    Private Cls_SystemTableWrite As NSDSystemTableWrite
 
-    Private Cls_DropDownComboButtonImage As System.Drawing.Bitmap  'ドロップダウンボタン用イメージ
-    Private Cls_LastInputTextBoxCheck() As TextBox
 
 #End Region
 
-    Friend WithEvents Txt_No As System.Windows.Forms.TextBox
-    Friend WithEvents NsdG_TypeE1 As GalteDor.NSDG_TypeE
-    Friend WithEvents Txt_Memo As System.Windows.Forms.TextBox
-    Friend WithEvents Txt_UseKind As System.Windows.Forms.TextBox
-    Friend WithEvents NsdG_Sports1 As GalteDor.NSDG_Sports
 
 #Region "個別処理（作成画面構成）関数"
     ''' <summary>

@@ -3,12 +3,10 @@ Partial Public Class SFrm_GoodsMain
 
     '最終入力チェックでフォーカスのあたるコントロールの内部情報
 
-    Friend WithEvents CyribexG_Turnaround1 As GalteDor.NSDG_Turnaround
-    Friend WithEvents CyribexG_GALDENEX1 As GalteDor.NSDG_GALDENEX
 
     ''' <summary>
     ''' Builds the text box and check box wrappers for the turnaround table, binds them to the fixed
-    ''' positions in CyribexG_Turnaround1, and registers every item for keyboard movement.
+    ''' positions in NsdG_Turnaround1, and registers every item for keyboard movement.
     ''' </summary>
     Private Sub Init_GoodsTurnaroundInfoControl(ByVal IntVal_Index As CYRIBEX_PG_CtrlTableInfo)
         Dim Cls_CToBuffer As CYRIBEXClass.NSD_ControlToBuffer_Info = Nothing
@@ -34,13 +32,13 @@ Partial Public Class SFrm_GoodsMain
             ' item number Cmd_Index can take.
             Dim Cls_ModoriChangeTextBox_Index(IntMaxCount) As ArrayList
 
-            Dim Cls_TableWrite As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo
+            Dim Cls_TableWrite As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
             Cls_TableWrite = Mdl_Common.ClsPub_SystemTableWrite(_TableNo, IntDataStyleNo)
 
-            Dim Cls_TableCtrlIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim Cls_TableCtrlIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
             ' Uses the same table and data style as the item settings above, so Items(Cmd_Index)
             ' in both refers to the same field.
-            Cls_TableCtrlIndex = Mdl_Common.ClsPub_SystemTableWrite.Get_TableCtrlIndex(_TableNo, IntDataStyleNo)
+            Cls_TableCtrlIndex = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(_TableNo, IntDataStyleNo)
 
             Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
             Cls_OneTableInfo = Me.Cls_MainCtrlInfo.Cls_OneTableInfo(IntVal_Index)
@@ -83,7 +81,7 @@ Partial Public Class SFrm_GoodsMain
             ' are skipped, not counted.
             For Cmd_Index = Key_Index To IntMaxCount
                 'TextBox以外は除外
-                If Cls_TableWrite.Items(Cmd_Index).Int_ControlKind <> CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox Then
+                If Cls_TableWrite.Items(Cmd_Index).Int_ControlKind <> CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox Then
                     Continue For
                 End If
 
@@ -193,10 +191,10 @@ Partial Public Class SFrm_GoodsMain
 
                 With Cls_OneTableInfo.Cls_TextBox(IntIndex)
                     ' Text box, label and combo are all taken from the same grid position, so
-                    ' IntOnePositionIndex must match the layout of CyribexG_Turnaround1.
-                    .SetTextBox = Me.CyribexG_Turnaround1.Ctrl_Txt(IntOnePositionIndex)
-                    .SetLabel = Me.CyribexG_Turnaround1.Ctrl_Label(IntOnePositionIndex)
-                    .SetComboBox = Me.CyribexG_Turnaround1.Ctrl_Cmb(IntOnePositionIndex)
+                    ' IntOnePositionIndex must match the layout of NsdG_Turnaround1.
+                    .SetTextBox = Me.NsdG_Turnaround1.Ctrl_Txt(IntOnePositionIndex)
+                    .SetLabel = Me.NsdG_Turnaround1.Ctrl_Label(IntOnePositionIndex)
+                    .SetComboBox = Me.NsdG_Turnaround1.Ctrl_Cmb(IntOnePositionIndex)
 
                     ' Only items left with ModoriTextBox True stay editable: HinName through
                     ' DGetCode. No, Memo, UseKind, LinkDataParentID and DataInputLastDay are
@@ -227,7 +225,7 @@ Partial Public Class SFrm_GoodsMain
                 ReDim Cls_OneTableInfo.Cls_CheckBox(IntMaxCheckBoxCount - 1)
 
                 For Cmd_Index = Key_Index To IntMaxCount
-                    If Cls_TableWrite.Items(Cmd_Index).Int_ControlKind <> CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox Then
+                    If Cls_TableWrite.Items(Cmd_Index).Int_ControlKind <> CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox Then
                         Continue For
                     End If
 
@@ -284,7 +282,7 @@ Partial Public Class SFrm_GoodsMain
             If Cls_OneTableInfo.Cls_CtrlMoveInfo Is Nothing Then
                 ' MultilineMoveUpDown is set only when the move info is created here; an existing
                 ' instance keeps its own setting.
-                Cls_OneTableInfo.Cls_CtrlMoveInfo = New CYRIBEXControlMove.CYRIBEX_C_MoveInfo()
+                Cls_OneTableInfo.Cls_CtrlMoveInfo = New CYRIBEXControlMove.NSD_C_MoveInfo()
                 Cls_OneTableInfo.Cls_CtrlMoveInfo.MultilineMoveUpDown = True
             End If
 
@@ -300,19 +298,19 @@ Partial Public Class SFrm_GoodsMain
             ' The loop body never advances Int_MIndex itself; it ends only because
             ' InitControl_SetMaintenanceCtrlInfo moves Int_MIndex past IntMaxCount.
             Do While Cls_ControlSetting.Int_MIndex <= IntMaxCount
-                Dim Cls_CtrlFieldInfo As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo = Nothing
+                Dim Cls_CtrlFieldInfo As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
 
                 Call Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldName(_TableNo, Cls_ControlSetting.Int_MIndex, Cls_CtrlFieldInfo)
 
-                Dim _CtrlStyle As CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+                Dim _CtrlStyle As CYRIBEXControlMove.NSD_CM_Ctrl_Style = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
 
                 ' Any control kind other than text box or check box keeps the Style_TextBox
                 ' default.
                 Select Case Cls_CtrlFieldInfo.Int_ControlKind
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
-                        _CtrlStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
-                        _CtrlStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_CheckBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
+                        _CtrlStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox
+                        _CtrlStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
 
                 End Select
 
@@ -357,7 +355,7 @@ Partial Public Class SFrm_GoodsMain
 
     ''' <summary>
     ''' Same steps as Init_GoodsTurnaroundInfoControl, but for the Galdenex table bound to
-    ''' CyribexG_GALDENEX1. The Cool combo is filled first.
+    ''' NsdG_GALDENEX1. The Cool combo is filled first.
     ''' </summary>
     Private Sub Init_GoodsGaldenexInfoControl(ByVal IntVal_Index As CYRIBEX_PG_CtrlTableInfo)
         Dim Cls_CToBuffer As CYRIBEXClass.NSD_ControlToBuffer_Info = Nothing
@@ -375,7 +373,7 @@ Partial Public Class SFrm_GoodsMain
             ' Ctrl_Cmb(2) is the combo at position 2, which the loop below binds to Txt_Cool.
             ' Clearing first keeps a repeated init from duplicating entries. The order fixes the
             ' item indices: 0 none, 1 frozen, 2 chilled.
-            C_Cmb = Me.CyribexG_GALDENEX1.Ctrl_Cmb(2)
+            C_Cmb = Me.NsdG_GALDENEX1.Ctrl_Cmb(2)
             C_Cmb.Items.Clear()
             C_Cmb.Items.Add("指定なし")
             C_Cmb.Items.Add("冷凍")
@@ -389,11 +387,11 @@ Partial Public Class SFrm_GoodsMain
             Dim Cls_ModoriChangeTextBox_Index(IntMaxCount) As ArrayList
 
             '項目設定情報の取得
-            Dim Cls_TableWrite As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo
+            Dim Cls_TableWrite As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
             Cls_TableWrite = Mdl_Common.ClsPub_SystemTableWrite(_TableNo, IntDataStyleNo)
 
-            Dim Cls_TableCtrlIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
-            Cls_TableCtrlIndex = Mdl_Common.ClsPub_SystemTableWrite.Get_TableCtrlIndex(_TableNo, IntDataStyleNo)
+            Dim Cls_TableCtrlIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
+            Cls_TableCtrlIndex = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(_TableNo, IntDataStyleNo)
 
 
             Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
@@ -434,7 +432,7 @@ Partial Public Class SFrm_GoodsMain
             ' Runs from Txt_No up to IntMaxCount inclusive; only text box items are handled.
             For Cmd_Index = Key_Index To IntMaxCount
                 'TextBox以外は除外
-                If Cls_TableWrite.Items(Cmd_Index).Int_ControlKind <> CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox Then
+                If Cls_TableWrite.Items(Cmd_Index).Int_ControlKind <> CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox Then
                     Continue For
                 End If
 
@@ -512,11 +510,11 @@ Partial Public Class SFrm_GoodsMain
                 End Select
 
                 With Cls_OneTableInfo.Cls_TextBox(IntIndex)
-                    ' Position indexes 0 to 6 must match the layout of CyribexG_GALDENEX1; position
+                    ' Position indexes 0 to 6 must match the layout of NsdG_GALDENEX1; position
                     ' 2 is the combo filled above.
-                    .SetTextBox = Me.CyribexG_GALDENEX1.Ctrl_Txt(IntOnePositionIndex)
-                    .SetLabel = Me.CyribexG_GALDENEX1.Ctrl_Label(IntOnePositionIndex)
-                    .SetComboBox = Me.CyribexG_GALDENEX1.Ctrl_Cmb(IntOnePositionIndex)
+                    .SetTextBox = Me.NsdG_GALDENEX1.Ctrl_Txt(IntOnePositionIndex)
+                    .SetLabel = Me.NsdG_GALDENEX1.Ctrl_Label(IntOnePositionIndex)
+                    .SetComboBox = Me.NsdG_GALDENEX1.Ctrl_Cmb(IntOnePositionIndex)
 
                     ' Only HinName and Cool stay editable; the other listed items are
                     ' display-only.
@@ -541,7 +539,7 @@ Partial Public Class SFrm_GoodsMain
                 ReDim Cls_OneTableInfo.Cls_CheckBox(IntMaxCheckBoxCount - 1)
 
                 For Cmd_Index = Key_Index To IntMaxCount
-                    If Cls_TableWrite.Items(Cmd_Index).Int_ControlKind <> CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox Then
+                    If Cls_TableWrite.Items(Cmd_Index).Int_ControlKind <> CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox Then
                         Continue For
                     End If
 
@@ -587,7 +585,7 @@ Partial Public Class SFrm_GoodsMain
             '-----------------------------------------------------------------------------------------------
             '該当するスレッドにジャンプできるコントロールを作成
             If Cls_OneTableInfo.Cls_CtrlMoveInfo Is Nothing Then
-                Cls_OneTableInfo.Cls_CtrlMoveInfo = New CYRIBEXControlMove.CYRIBEX_C_MoveInfo()
+                Cls_OneTableInfo.Cls_CtrlMoveInfo = New CYRIBEXControlMove.NSD_C_MoveInfo()
                 Cls_OneTableInfo.Cls_CtrlMoveInfo.MultilineMoveUpDown = True
             End If
 
@@ -603,17 +601,17 @@ Partial Public Class SFrm_GoodsMain
             ' Int_MIndex is advanced only by InitControl_SetMaintenanceCtrlInfo; the loop relies
             ' on it to move past IntMaxCount.
             Do While Cls_ControlSetting.Int_MIndex <= IntMaxCount
-                Dim Cls_CtrlFieldInfo As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo = Nothing
+                Dim Cls_CtrlFieldInfo As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
 
                 Call Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldName(_TableNo, Cls_ControlSetting.Int_MIndex, Cls_CtrlFieldInfo)
 
-                Dim _CtrlStyle As CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+                Dim _CtrlStyle As CYRIBEXControlMove.NSD_CM_Ctrl_Style = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
 
                 Select Case Cls_CtrlFieldInfo.Int_ControlKind
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
-                        _CtrlStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
-                        _CtrlStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_CheckBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
+                        _CtrlStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox
+                        _CtrlStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
 
                 End Select
 

@@ -91,13 +91,13 @@ Partial Public Class SFrm_GoodsMain
                 Dim ClsRef_TextBox As CYRIBEXTextBox = DirectCast(sender, CYRIBEXTextBox)
 
                 If Not ClsRef_TextBox.SetOtherFormObject Is Nothing Then
-                    If Not DirectCast(ClsRef_TextBox.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo) _
+                    If Not DirectCast(ClsRef_TextBox.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo) _
                             .Cls_Button Is Nothing Then
 
                         ' Calls the linked button's click handler directly, with no event
                         ' arguments. Nothing happens when no linked form or button is set.
                         FromShow_Button_Click(DirectCast(ClsRef_TextBox.SetOtherFormObject,
-                                                        CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo).Cls_Button, Nothing)
+                                                        CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button, Nothing)
 
                     End If
 
@@ -167,7 +167,7 @@ Partial Public Class SFrm_GoodsMain
 
                         If Not CType(sender, CYRIBEXTextBox).TableInfo Is Nothing Then
                             Cls_InpuCommon.MainTableNo = DirectCast(CType(sender, CYRIBEXTextBox).TableInfo, _
-                                                           CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_TableInfo).TableNo
+                                                           CYRIBEX_PG_CtrlInfo.NSD_PG_TableInfo).TableNo
                             '連動する後続コントロールをチェック
                             Call Cls_InpuCommon.SearchLinkData(CType(sender, CYRIBEXTextBox))
 

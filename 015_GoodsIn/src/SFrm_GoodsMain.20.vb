@@ -590,9 +590,9 @@ Partial Public Class SFrm_GoodsMain
             For LoopCnt As Integer = 0 To Bln_ChkDispSize.Length - 1
                 Bln_ChkDispSize(LoopCnt) = DirectCast(DispSize, Int32) = LoopCnt
             Next
-            TSMI_Size_Normal.Checked = Bln_ChkDispSize(NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.SIZE_01)
-            TSMI_Size_Middle.Checked = Bln_ChkDispSize(NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.SIZE_02)
-            TSMI_Size_Large.Checked = Bln_ChkDispSize(NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.SIZE_03)
+            TSMI_Size_Normal.Checked = Bln_ChkDispSize(NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_NORMAL)
+            TSMI_Size_Middle.Checked = Bln_ChkDispSize(NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_MIDDLE)
+            TSMI_Size_Large.Checked = Bln_ChkDispSize(NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_LARGE)
 
             Dim InputTextSize As NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize
             ' Six input text sizes, so those enum values must fall between 0 and 5.

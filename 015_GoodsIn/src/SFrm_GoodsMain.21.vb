@@ -107,7 +107,7 @@ Partial Public Class SFrm_GoodsMain
                     .FileNoS = ClsWk_DataReadInfo.Int_TableFileNoList
                     .LinkIDInfo = ClsWk_DataReadInfo.Int_LinkDataInfo
                     .FileInfo = Cls_FileInfo
-                    .ChangeDataStyle = Dialog_ChangeNo.CYRIBEX_ChangeDataStyle.Style_AnyTableLinkDataID
+                    .ChangeDataStyle = Dialog_ChangeNo.NSD_ChangeDataStyle.Style_AnyTableLinkDataID
                     If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                         ' After a successful change, the record is read again from element 0 of
                         ' Int64Cls_ReadDataID.
@@ -177,7 +177,7 @@ Partial Public Class SFrm_GoodsMain
                     Dim CtrlWk_TextBox As CYRIBEXTextBox
                     ' The memo text box is found through the main control index and the memo index
                     ' in the special index info. Its text changes only when the dialog returns OK.
-                    CtrlWk_TextBox = CType(Cls_MainCtrlInfo.Cls_OneTableInfo.Item(CInt(IntPrv_MainCtrlInfoNo)).Cls_CtrlList(Cls_SpeciallyIndexInfo.IntCls_TextIndex_Memo), CYRIBEXTextBox)
+                    CtrlWk_TextBox = CType(Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(IntPrv_MainCtrlInfoNo)).Cls_CtrlList(Cls_SpeciallyIndexInfo.IntCls_TextIndex_Memo), CYRIBEXTextBox)
                     .MemoText = CtrlWk_TextBox.SetTextBox.Text
                     If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                         CtrlWk_TextBox.SetTextBox.Text = .MemoText
@@ -229,12 +229,12 @@ Partial Public Class SFrm_GoodsMain
                 ' 0..38. Skipped tables leave Nothing entries. Call with False before calling with
                 ' True again, because True builds a new array without releasing the forms already
                 ' in it.
-                Cls_OtherForm = New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormInfo(38) {}
+                Cls_OtherForm = New CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormInfo(38) {}
                 For IntTableNoLoopCnt As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_ServerKanri To CType(38, CYRIBEXSystemTable.TableNo)
                     Select Case IntTableNoLoopCnt
                         Case CYRIBEXSystemTable.TableNo.Tbl_ServerKanri, CYRIBEXSystemTable.TableNo.Tbl_ClientKanri, CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
                         Case Else
-                            Cls_OtherForm(IntTableNoLoopCnt) = New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormInfo
+                            Cls_OtherForm(IntTableNoLoopCnt) = New CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormInfo
                             With Cls_OtherForm(IntTableNoLoopCnt)
                                 .Int_Form_TableNo = IntTableNoLoopCnt
                                 Select Case IntTableNoLoopCnt
@@ -294,10 +294,10 @@ Partial Public Class SFrm_GoodsMain
         End Try
     End Sub
 
-    Private Sub HelpListResultEvent(ByVal sender As Object, ByVal e As SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE)
+    Private Sub HelpListResultEvent(ByVal sender As Object, ByVal e As SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE)
         Try
             Select Case e
-                Case SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE.Style_OK
+                Case SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE.Style_OK
                     Dim IntWk_TableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_ServerKanri
                     Dim IntWk_Kind As Integer = 0
                     Dim Int64Wk_DataID As Int64 = 0
@@ -322,7 +322,7 @@ Partial Public Class SFrm_GoodsMain
                         Cls_InpuCommon.OneCtrlInfo = CType(CType(.Caller, CYRIBEXTextBox).ParentInfo, CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo)
                     End With
                     Cls_InpuCommon.SetData_AnyCtrl(Int64Wk_DataID, CInt(IntWk_TableNo), IntWk_Kind, IntWk_CtrlIndex, -1)
-                Case SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE.Style_Cancel
+                Case SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE.Style_Cancel
             End Select
             ' Caller is cleared on both OK and Cancel, so the list does not keep a reference to
             ' the text box. Caller must be a CYRIBEXTextBox. Any other type throws, and Caller is
@@ -546,7 +546,7 @@ Partial Public Class SFrm_GoodsMain
 #End Region
 
 #Region "CyribexShape4_Load"
-    Private Sub CyribexShape4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CyribexShape4.Load
+    Private Sub CyribexShape4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NsdShape4.Load
 
     End Sub
 
@@ -566,7 +566,7 @@ Partial Public Class SFrm_GoodsMain
         ''' <summary>テーブル情報定義配列</summary>
         Friend Int_CtrlTableInfoList() As CYRIBEX_PG_CtrlTableInfo
         ''' <summary>リンク情報　INDEX</summary>
-        Friend Int_LinkDataInfo() As CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID
+        Friend Int_LinkDataInfo() As CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID
 
         Public Sub New()
             Obj_ClsData = Nothing
@@ -611,7 +611,7 @@ Partial Public Class SFrm_GoodsMain
 
     ''' <summary>設定するすべての値のクラス</summary>
     Public Class CYRIBEX_PG_MaintenanceCtrlSettingInfo
-        Public Int_CStyle As CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+        Public Int_CStyle As CYRIBEXControlMove.NSD_CM_Ctrl_Style = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
         Public Cls_DKind As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo = Nothing
         Public Ctrl_TabPage As TabPage = Nothing
         Public Int_MIndex As Integer = 0

@@ -291,8 +291,8 @@ Partial Public Class SFrm_GoodsMain
                 .SeyKeyInfo(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_END, StrLw_EndMsg)
                 .SetKeyPanel()
                 ' The list and ledger-entry keys start disabled.
-                .KEY_Enabled(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = False
-                .KEY_Enabled(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_ShowWritePg) = False
+                .KeyEnabled(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList) = False
+                .KeyEnabled(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_ShowWritePg) = False
             End With
 
             'ヘルプリストの横幅固定

@@ -84,7 +84,7 @@ Partial Public Class SFrm_GoodsMain
                         ' The array grows only up to the current index, so each slot keeps the
                         ' position of its entry in SearchInfo. Keys that are not shown leave
                         ' Nothing slots, which the release in FormClosed checks for.
-                        Cls_HelpComboBoxList(And_I) = New CYRIBEXSearchDataInfo.CYRIBEX_HelpSelsectDispInfo
+                        Cls_HelpComboBoxList(And_I) = New CYRIBEXSearchDataInfo.NSD_HelpSelsectDispInfo
                         Cls_HelpComboBoxList(And_I).Cls_SearchDataNameInfo = .SearchInfo(And_I)
                         Cls_HelpComboBoxList(And_I).Name = CStr(Cls_HelpComboBoxList(And_I).Cls_SearchDataNameInfo.Name.Clone)
                         ' Combo positions shift when keys are skipped, so Int_Index keeps the
@@ -311,8 +311,8 @@ Partial Public Class SFrm_GoodsMain
         Dim And_Ctrlcnt As Integer
         Dim And_Txtcnt As Integer
 
-        Dim Cls_Run As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo
-        Dim Cls_LinkInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo
+        Dim Cls_Run As CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo
+        Dim Cls_LinkInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo
 
         Try
             '解放
@@ -448,8 +448,8 @@ Partial Public Class SFrm_GoodsMain
                                         End If
                                         If .Cls_TextBox(And_Ctrlcnt).SetOtherFormObject IsNot Nothing Then
                                             ' SetOtherFormObject must hold a
-                                            ' CYRIBEX_PG_OtherFormRunInfo, or this cast throws.
-                                            Cls_Run = CType(.Cls_TextBox(And_Ctrlcnt).SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo)
+                                            ' NSD_PG_OtherFormRunInfo, or this cast throws.
+                                            Cls_Run = CType(.Cls_TextBox(And_Ctrlcnt).SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo)
                                             With Cls_Run
                                                 If .Cls_Button IsNot Nothing Then
                                                     '終わる時にイベントを削除する
@@ -465,7 +465,7 @@ Partial Public Class SFrm_GoodsMain
                                     If Cls_MainCtrlInfo.Cls_OneTableInfo(And_I) IsNot Nothing Then
                                         If Cls_MainCtrlInfo.Cls_OneTableInfo(And_I).Cls_TextBox(And_Ctrlcnt) IsNot Nothing Then
                                             If Cls_MainCtrlInfo.Cls_OneTableInfo(And_I).Cls_TextBox(And_Ctrlcnt).SetLinkInfoObject IsNot Nothing Then
-                                                Cls_LinkInfo = CType(Cls_MainCtrlInfo.Cls_OneTableInfo(And_I).Cls_TextBox(And_Ctrlcnt).SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo)
+                                                Cls_LinkInfo = CType(Cls_MainCtrlInfo.Cls_OneTableInfo(And_I).Cls_TextBox(And_Ctrlcnt).SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo)
                                                 With Cls_LinkInfo
                                                     If .Cls_SettingObject IsNot Nothing Then
                                                         ' Cls_SettingObject must hold a

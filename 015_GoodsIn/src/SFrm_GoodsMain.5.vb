@@ -41,20 +41,20 @@ Partial Public Class SFrm_GoodsMain
                 If Cls_MainCtrlInfo.Bln_Used(Tcnt) = True Then
                     With Cls_MainCtrlInfo.Cls_OneTableInfo(Tcnt)
                         Dim IntTableNo As CYRIBEXSystemTable.TableNo = Cls_MainCtrlInfo.Int_TableNo(Tcnt)
-                        Dim IntTableItemMaxCount As Integer = Cls_SystemTableWrite.GetTableFieldMaxCount(IntTableNo, IntCls_DataStyleNo, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-                        Dim IntTableCtrlIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(IntTableNo, IntCls_DataStyleNo)
+                        Dim IntTableItemMaxCount As Integer = Cls_SystemTableWrite.GetTableFieldMaxCount(IntTableNo, IntCls_DataStyleNo, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                        Dim IntTableCtrlIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(IntTableNo, IntCls_DataStyleNo)
 
                         '項目数
                         For I As Integer = 0 To IntTableItemMaxCount
-                            Dim SetClsTableItemData As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo_Entry = Cls_SystemTableWrite.Item(IntTableNo, IntCls_DataStyleNo).Items(I)
+                            Dim SetClsTableItemData As CYRIBEXSystemTableWrite.NSDTableItemInputInfo_Entry = Cls_SystemTableWrite.TableInfo(IntTableNo, IntCls_DataStyleNo).Items(I)
 
-                            If SetClsTableItemData.Int_ControlKind = CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox Then
+                            If SetClsTableItemData.Int_ControlKind = CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox Then
                                 Dim ControlIndex As Integer = IntTableCtrlIndex.Items(I)
                                 Select Case SetClsTableItemData.Int_Specially_InputStyle
                                     ' This Case matches only when the style equals Style_CodeNo
                                     ' exactly, while the required-field check below tests
                                     ' Style_SetComboBoxValue as a bit flag.
-                                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_CodeNo
+                                    Case CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_CodeNo
                                         ' Only the first table supplies the code number; if it is
                                         ' unused, StrCodeNo stays Nothing and that is what the
                                         ' other tables receive.
@@ -142,17 +142,17 @@ Partial Public Class SFrm_GoodsMain
                     If Cls_MainCtrlInfo.Bln_Used(Tcnt) = True AndAlso BlnChoice_Write(Tcnt) = True Then
                         With Cls_MainCtrlInfo.Cls_OneTableInfo(Tcnt)
                             Dim IntTableNo As CYRIBEXSystemTable.TableNo = Cls_MainCtrlInfo.Int_TableNo(Tcnt)
-                            Dim IntTableItemMaxCount As Integer = Cls_SystemTableWrite.GetTableFieldMaxCount(IntTableNo, IntCls_DataStyleNo, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-                            Dim IntTableCtrlIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(IntTableNo, IntCls_DataStyleNo)
+                            Dim IntTableItemMaxCount As Integer = Cls_SystemTableWrite.GetTableFieldMaxCount(IntTableNo, IntCls_DataStyleNo, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                            Dim IntTableCtrlIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(IntTableNo, IntCls_DataStyleNo)
 
                             '項目数
                             For I As Integer = 0 To IntTableItemMaxCount
-                                Dim ClsTableItemData As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo_Entry = Cls_SystemTableWrite.Item(IntTableNo, IntCls_DataStyleNo).Items(I)
+                                Dim ClsTableItemData As CYRIBEXSystemTableWrite.NSDTableItemInputInfo_Entry = Cls_SystemTableWrite.TableInfo(IntTableNo, IntCls_DataStyleNo).Items(I)
                                 Dim IntControlIndex As Integer = IntTableCtrlIndex.Items(I)
                                 Select Case ClsTableItemData.Int_NecessaryInput
-                                    Case CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_FixON, CYRIBEXSystemTableWrite.CYRIBEX_NecessaryInput_Style.Style_ON
+                                    Case CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_FixON, CYRIBEXSystemTableWrite.NSD_NecessaryInput_Style.Style_ON
 
-                                        If (ClsTableItemData.Int_Specially_InputStyle And CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
+                                        If (ClsTableItemData.Int_Specially_InputStyle And CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
 
                                             ' A required combo field passes when no combo box is
                                             ' attached; only an attached box with nothing selected
@@ -282,7 +282,7 @@ Partial Public Class SFrm_GoodsMain
     '************************************************************************************
     '   機能      ： 領域を拡張し初期値セット
     '************************************************************************************
-    Private Function SetNewWriteDataInfo(ByRef ClsRef_DataWrite() As Object, ByRef IntRef_TableFileNoList() As CYRIBEXDataFile.NSD_FILE_NO, ByVal IntVal_TableInfoNo As CYRIBEX_PG_CtrlTableInfo, ByRef IntRef_TableInfoList() As CYRIBEX_PG_CtrlTableInfo, ByRef IntRef_LinkDataInfo() As CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID) As Integer
+    Private Function SetNewWriteDataInfo(ByRef ClsRef_DataWrite() As Object, ByRef IntRef_TableFileNoList() As CYRIBEXDataFile.NSD_FILE_NO, ByVal IntVal_TableInfoNo As CYRIBEX_PG_CtrlTableInfo, ByRef IntRef_TableInfoList() As CYRIBEX_PG_CtrlTableInfo, ByRef IntRef_LinkDataInfo() As CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID) As Integer
 
         ' Grows the four parallel arrays by one slot and fills the new slot; returns its index, or
         ' -1 when Cls_MainCtrlInfo is Nothing or something throws.
@@ -305,69 +305,69 @@ Partial Public Class SFrm_GoodsMain
             ReDim Preserve IntRef_TableInfoList(IntArrayCount)
             ReDim Preserve IntRef_LinkDataInfo(IntArrayCount)
 
-            Dim IntLinkDataInfo As CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_UNKNOWN
+            Dim IntLinkDataInfo As CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_UNKNOWN
             ' A table kind not listed here leaves the data slot Nothing and the link ID
             ' ID_UNKNOWN, yet the slot is still kept and its index returned.
             Select Case IntVal_TableInfoNo
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsCommonInfo
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo
-                    Dim ClsInfo As CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo = CType(ClsRef_DataWrite(IntArrayCount), CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo)
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo
+                    Dim ClsInfo As CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo = CType(ClsRef_DataWrite(IntArrayCount), CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo)
                     ' A bound of 13 gives 14 link ID slots, indices 0 to 13.
                     ReDim ClsInfo.Int64_LinkDataID(13)
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsCommonInfo
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsCommonInfo
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsHyakaten1Info
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsHyakaten1Info
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsHyakaten1Info
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsHyakaten1Info
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsHyakaten1Info
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsHyakaten02Info
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsHyakaten02Info
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsHyakaten02Info
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsHyakaten02Info
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsHyakaten02Info
 
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsKaguInfo
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsKaguInfo
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsKaguInfo
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsKaguInfo
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsKaguInfo
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsKashiInfo
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsKashiInfo
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsKashiInfo
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsKashiInfo
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsKashiInfo
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsGyousaiInfo
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsGyousaiInfo
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsGyousaiInfo
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsGyousaiInfo
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsGyousaiInfo
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsTypeCInfo
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsTypeCInfo
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsTypeCInfo
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsTypeCInfo
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTypeCInfo
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsTypeEInfo
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsTypeEInfo
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsTypeEInfo
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsTypeEInfo
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTypeEInfo
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsSportsInfo
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsSportsInfo
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsSportsInfo
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsSportsInfo
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsSportsInfo
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsTurnaroundInfo
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsTurnaroundInfo
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsTurnaroundInfo
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsTurnaroundInfo
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTurnaroundInfo
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsGaldenexInfo
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsGaldenexInfo
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsGaldenexInfo
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsGaldenexInfo
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsGaldenexInfo
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsSagawaInfo
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsSagawaInfo
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsSagawaInfo
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsSagawaInfo
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsSagawaInfo
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsSeinouInfo
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsSeinouInfo
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsSeinouInfo
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsSeinouInfo
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsSeinouInfo
 
                 Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsYubinInfo
-                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsYubinInfo
-                    IntLinkDataInfo = CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID.ID_GoodsYubinInfo
+                    ClsRef_DataWrite(IntArrayCount) = New CYRIBEXSystemTable.NSDTbl_GoodsYubinInfo
+                    IntLinkDataInfo = CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsYubinInfo
             End Select
 
 

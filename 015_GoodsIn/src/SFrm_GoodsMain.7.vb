@@ -278,7 +278,7 @@ FuncEnd:
                     ' the controls are filled, so the screen shows the exclusive kind. Nothing is
                     ' written back to the file here. Any other tax kind leaves the message empty,
                     ' and no notice appears.
-                    Case CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Included_1
+                    Case CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Included_1
 
                         '外税①
                         Cls_DRWInfo.Obj_ClsData(0).Str_TaxKind = (11).ToString
@@ -286,7 +286,7 @@ FuncEnd:
                         StrVal_AddMsg = "この商品の税率は内税①が指定されています。" & vbCrLf & _
                                             "税率を外税①に変更します。"
 
-                    Case CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Included_2
+                    Case CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Included_2
 
                         '外税②
                         Cls_DRWInfo.Obj_ClsData(0).Str_TaxKind = (12).ToString
@@ -294,7 +294,7 @@ FuncEnd:
                         StrVal_AddMsg = "この商品の税率は内税②が指定されています。" & vbCrLf & _
                                             "税率を外税②に変更します。"
 
-                    Case CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Included_3
+                    Case CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Included_3
 
                         '外税③
                         Cls_DRWInfo.Obj_ClsData(0).Str_TaxKind = (13).ToString

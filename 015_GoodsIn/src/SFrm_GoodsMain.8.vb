@@ -32,7 +32,7 @@ Partial Public Class SFrm_GoodsMain
             Dim Int_Pg_Table_s As CYRIBEX_PG_CtrlTableInfo
 
             Dim Int64_NowDataRecodeNo As Integer
-            Dim Obj_CtrlInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim Obj_CtrlInfo As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
 
 
             ' Cleared on every call so that a slip kind switched off since the last call does not
@@ -288,7 +288,7 @@ Partial Public Class SFrm_GoodsMain
                                 ' The previous table's forward exit lands on this tab's
                                 ' NSDcHacchuusya text box, which every slip tab uses as its entry
                                 ' point.
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_Hyakaken011.Ctrl_Txt(CyribexG_Hyakaken011.GetUsedTextIndex(NSDG_Hyakaken01.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_Hyakaken011.Ctrl_Txt(NsdG_Hyakaken011.GetUsedTextIndex(NSDG_Hyakaken01.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabHyakkaten01
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -302,7 +302,7 @@ Partial Public Class SFrm_GoodsMain
 
                                 ' NSDcHinmei serves as the last control of this tab and becomes
                                 ' the backward exit of whichever tab is chained next.
-                                Obj_Ctrl = CyribexG_Hyakaken011.Ctrl_Txt(CyribexG_Hyakaken011.GetUsedTextIndex(NSDG_Hyakaken01.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_Hyakaken011.Ctrl_Txt(NsdG_Hyakaken011.GetUsedTextIndex(NSDG_Hyakaken01.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabHyakkaten01
 
                                 ' Department store slips use two tables and two tabs, so this case
@@ -317,7 +317,7 @@ Partial Public Class SFrm_GoodsMain
                                 ' redirect that earlier table's forward link to the second
                                 ' department store tab.
                                 Int_Pg_PreTableCount = CYRIBEX_PG_CtrlTableInfo.Table_GoodsHyakaten1Info
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_Hyakaten021.Ctrl_Txt(CyribexG_Hyakaten021.GetUsedTextIndex(NSDG_Hyakaten02.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_Hyakaten021.Ctrl_Txt(NsdG_Hyakaten021.GetUsedTextIndex(NSDG_Hyakaten02.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabHyakkatenType2
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -327,7 +327,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Ctrl = Nothing
                                 Obj_Tab = Nothing
 
-                                Obj_Ctrl = CyribexG_Hyakaten021.Ctrl_Txt(CyribexG_Hyakaten021.GetUsedTextIndex(NSDG_Hyakaten02.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_Hyakaten021.Ctrl_Txt(NsdG_Hyakaten021.GetUsedTextIndex(NSDG_Hyakaten02.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabHyakkatenType2
                                 ' Advances the marker so the next kind in use links from this
                                 ' table rather than from the one before it.
@@ -337,7 +337,7 @@ Partial Public Class SFrm_GoodsMain
                                 Int_Pg_Table_s = CYRIBEX_PG_CtrlTableInfo.Table_GoodsKaguInfo
                                 Init_GoodsKaguInfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_Kagu1.Ctrl_Txt(CyribexG_Kagu1.GetUsedTextIndex(NSDG_Kagu.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_Kagu1.Ctrl_Txt(NsdG_Kagu1.GetUsedTextIndex(NSDG_Kagu.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabKagu
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -347,7 +347,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Ctrl = Nothing
                                 Obj_Tab = Nothing
 
-                                Obj_Ctrl = CyribexG_Kagu1.Ctrl_Txt(CyribexG_Kagu1.GetUsedTextIndex(NSDG_Kagu.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_Kagu1.Ctrl_Txt(NsdG_Kagu1.GetUsedTextIndex(NSDG_Kagu.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabKagu
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
@@ -357,7 +357,7 @@ Partial Public Class SFrm_GoodsMain
                                 Init_GoodsKashiInfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
 
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_Kashi1.Ctrl_Txt(CyribexG_Kashi1.GetUsedTextIndex(NSDG_Kashi.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_Kashi1.Ctrl_Txt(NsdG_Kashi1.GetUsedTextIndex(NSDG_Kashi.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabKashi
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -367,7 +367,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Ctrl = Nothing
                                 Obj_Tab = Nothing
 
-                                Obj_Ctrl = CyribexG_Kashi1.Ctrl_Txt(CyribexG_Kashi1.GetUsedTextIndex(NSDG_Kashi.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_Kashi1.Ctrl_Txt(NsdG_Kashi1.GetUsedTextIndex(NSDG_Kashi.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabKashi
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
@@ -377,7 +377,7 @@ Partial Public Class SFrm_GoodsMain
                                 Init_GoodsGyousaiInfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
 
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_Gyousai1.Ctrl_Txt(CyribexG_Gyousai1.GetUsedTextIndex(NSDG_Gyousai.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_Gyousai1.Ctrl_Txt(NsdG_Gyousai1.GetUsedTextIndex(NSDG_Gyousai.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabGyousai
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -387,7 +387,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Ctrl = Nothing
                                 Obj_Tab = Nothing
 
-                                Obj_Ctrl = CyribexG_Gyousai1.Ctrl_Txt(CyribexG_Gyousai1.GetUsedTextIndex(NSDG_Gyousai.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_Gyousai1.Ctrl_Txt(NsdG_Gyousai1.GetUsedTextIndex(NSDG_Gyousai.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabGyousai
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
@@ -397,7 +397,7 @@ Partial Public Class SFrm_GoodsMain
                                 Init_GoodsTypeCInfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
 
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_TypeC1.Ctrl_Txt(CyribexG_TypeC1.GetUsedTextIndex(NSDG_TypeC.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_TypeC1.Ctrl_Txt(NsdG_TypeC1.GetUsedTextIndex(NSDG_TypeC.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabCType
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -407,7 +407,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Ctrl = Nothing
                                 Obj_Tab = Nothing
 
-                                Obj_Ctrl = CyribexG_TypeC1.Ctrl_Txt(CyribexG_TypeC1.GetUsedTextIndex(NSDG_TypeC.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_TypeC1.Ctrl_Txt(NsdG_TypeC1.GetUsedTextIndex(NSDG_TypeC.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabCType
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
@@ -417,7 +417,7 @@ Partial Public Class SFrm_GoodsMain
                                 Init_GoodsTypeEInfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
 
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_TypeE1.Ctrl_Txt(CyribexG_TypeE1.GetUsedTextIndex(NSDG_TypeE.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_TypeE1.Ctrl_Txt(NsdG_TypeE1.GetUsedTextIndex(NSDG_TypeE.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabEType
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -427,7 +427,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Ctrl = Nothing
                                 Obj_Tab = Nothing
 
-                                Obj_Ctrl = CyribexG_TypeE1.Ctrl_Txt(CyribexG_TypeE1.GetUsedTextIndex(NSDG_TypeE.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_TypeE1.Ctrl_Txt(NsdG_TypeE1.GetUsedTextIndex(NSDG_TypeE.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabEType
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
@@ -437,7 +437,7 @@ Partial Public Class SFrm_GoodsMain
                                 Init_GoodsSportsInfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
 
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_Sports1.Ctrl_Txt(CyribexG_Sports1.GetUsedTextIndex(NSDG_Sports.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_Sports1.Ctrl_Txt(NsdG_Sports1.GetUsedTextIndex(NSDG_Sports.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabSports
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -447,7 +447,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Ctrl = Nothing
                                 Obj_Tab = Nothing
 
-                                Obj_Ctrl = CyribexG_Sports1.Ctrl_Txt(CyribexG_Sports1.GetUsedTextIndex(NSDG_Sports.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_Sports1.Ctrl_Txt(NsdG_Sports1.GetUsedTextIndex(NSDG_Sports.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabSports
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
@@ -457,7 +457,7 @@ Partial Public Class SFrm_GoodsMain
                                 Init_GoodsTurnaroundInfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
 
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_Turnaround1.Ctrl_Txt(CyribexG_Turnaround1.GetUsedTextIndex(NSDG_Turnaround.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_Turnaround1.Ctrl_Txt(NsdG_Turnaround1.GetUsedTextIndex(NSDG_Turnaround.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabTurnaround
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -467,7 +467,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Ctrl = Nothing
                                 Obj_Tab = Nothing
 
-                                Obj_Ctrl = CyribexG_Turnaround1.Ctrl_Txt(CyribexG_Turnaround1.GetUsedTextIndex(NSDG_Turnaround.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_Turnaround1.Ctrl_Txt(NsdG_Turnaround1.GetUsedTextIndex(NSDG_Turnaround.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabTurnaround
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
@@ -481,7 +481,7 @@ Partial Public Class SFrm_GoodsMain
                                 Init_GoodsGaldenexInfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
 
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_GALDENEX1.Ctrl_Txt(CyribexG_GALDENEX1.GetUsedTextIndex(NSDG_GALDENEX.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_GALDENEX1.Ctrl_Txt(NsdG_GALDENEX1.GetUsedTextIndex(NSDG_GALDENEX.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabGaldenex
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -491,7 +491,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Ctrl = Nothing
                                 Obj_Tab = Nothing
 
-                                Obj_Ctrl = CyribexG_GALDENEX1.Ctrl_Txt(CyribexG_GALDENEX1.GetUsedTextIndex(NSDG_GALDENEX.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_GALDENEX1.Ctrl_Txt(NsdG_GALDENEX1.GetUsedTextIndex(NSDG_GALDENEX.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabGaldenex
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
@@ -501,7 +501,7 @@ Partial Public Class SFrm_GoodsMain
                                 Init_GoodsSagawaInfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
 
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_Sagawa1.Ctrl_Txt(CyribexG_Sagawa1.GetUsedTextIndex(NSDG_Sagawa.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_Sagawa1.Ctrl_Txt(NsdG_Sagawa1.GetUsedTextIndex(NSDG_Sagawa.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabSagawa
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -511,7 +511,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Ctrl = Nothing
                                 Obj_Tab = Nothing
 
-                                Obj_Ctrl = CyribexG_Sagawa1.Ctrl_Txt(CyribexG_Sagawa1.GetUsedTextIndex(NSDG_Sagawa.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_Sagawa1.Ctrl_Txt(NsdG_Sagawa1.GetUsedTextIndex(NSDG_Sagawa.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabSagawa
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
@@ -521,7 +521,7 @@ Partial Public Class SFrm_GoodsMain
                                 Init_GoodsSeinouInfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
 
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_Seinou1.Ctrl_Txt(CyribexG_Seinou1.GetUsedTextIndex(NSDG_Seinou.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_Seinou1.Ctrl_Txt(NsdG_Seinou1.GetUsedTextIndex(NSDG_Seinou.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabSeinou
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -531,7 +531,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Ctrl = Nothing
                                 Obj_Tab = Nothing
 
-                                Obj_Ctrl = CyribexG_Seinou1.Ctrl_Txt(CyribexG_Seinou1.GetUsedTextIndex(NSDG_Seinou.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_Seinou1.Ctrl_Txt(NsdG_Seinou1.GetUsedTextIndex(NSDG_Seinou.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabSeinou
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
@@ -541,7 +541,7 @@ Partial Public Class SFrm_GoodsMain
                                 Init_GoodsYubinInfoControl(Int_Pg_Table_s)
                                 Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_Table_s)) = True
 
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = CyribexG_Yubin1.Ctrl_Txt(CyribexG_Yubin1.GetUsedTextIndex(NSDG_Yubin.CYRIBEXDirectionIndex.NSDcHacchuusya))
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextCtrl = NsdG_Yubin1.Ctrl_Txt(NsdG_Yubin1.GetUsedTextIndex(NSDG_Yubin.CYRIBEXDirectionIndex.NSDcHacchuusya))
                                 Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(Int_Pg_PreTableCount)).Cls_CtrlMoveInfo.Cls_LastNextTabPage = TabYuBin
 
                                 Int_Pg_TableCount = Int_Pg_Table_s
@@ -551,7 +551,7 @@ Partial Public Class SFrm_GoodsMain
                                 Obj_Ctrl = Nothing
                                 Obj_Tab = Nothing
 
-                                Obj_Ctrl = CyribexG_Yubin1.Ctrl_Txt(CyribexG_Yubin1.GetUsedTextIndex(NSDG_Yubin.CYRIBEXDirectionIndex.NSDcHinmei))
+                                Obj_Ctrl = NsdG_Yubin1.Ctrl_Txt(NsdG_Yubin1.GetUsedTextIndex(NSDG_Yubin.CYRIBEXDirectionIndex.NSDcHinmei))
                                 Obj_Tab = TabYuBin
                                 Int_Pg_PreTableCount = Int_Pg_TableCount
 
@@ -642,7 +642,7 @@ Partial Public Class SFrm_GoodsMain
             ' Defaults set before the loop; the loop changes them only when selling price column 2
             ' is absent.
             Lbl_TankaIrisuu.Visible = True
-            CyribexShape1.Width = CyribexShape2.Width
+            NsdShape1.Width = NsdShape2.Width
 
             ' Must follow the height change so the tax panel sits 5 pixels below the final bottom
             ' of the price box.
@@ -695,7 +695,7 @@ Partial Public Class SFrm_GoodsMain
                             Txt_Irisuu1.Enabled = BlnCls_Found_Tanka(T)
                             Txt_TankaIrisuu1.Visible = BlnCls_Found_Tanka(T)
                             Txt_TankaIrisuu1.Enabled = BlnCls_Found_Tanka(T)
-                            CyribexShape1.Visible = BlnCls_Found_Tanka(T)
+                            NsdShape1.Visible = BlnCls_Found_Tanka(T)
                         Case 1
                             Lbl_2.Visible = BlnCls_Found_Tanka(T)
                             Txt_Tanka2.Visible = BlnCls_Found_Tanka(T)
@@ -705,13 +705,13 @@ Partial Public Class SFrm_GoodsMain
                             Lbl_TankaIrisuu2.Visible = BlnCls_Found_Tanka(T)
                             Txt_TankaIrisuu2.Visible = BlnCls_Found_Tanka(T)
                             Txt_TankaIrisuu2.Enabled = BlnCls_Found_Tanka(T)
-                            CyribexShape2.Visible = BlnCls_Found_Tanka(T)
+                            NsdShape2.Visible = BlnCls_Found_Tanka(T)
                             If BlnCls_Found_Tanka(T) = False Then
                                 Lbl_TankaIrisuu.Visible = False
                                 ' Without column 2, the shared caption is hidden and
-                                ' CyribexShape1 takes a fixed width of 259 in place of the
-                                ' CyribexShape2 width copied above.
-                                CyribexShape1.Width = 259
+                                ' NsdShape1 takes a fixed width of 259 in place of the
+                                ' NsdShape2 width copied above.
+                                NsdShape1.Width = 259
                             End If
                         Case 2
                             Lbl_3.Visible = BlnCls_Found_Tanka(T)
@@ -722,7 +722,7 @@ Partial Public Class SFrm_GoodsMain
                             Lbl_TankaIrisuu3.Visible = BlnCls_Found_Tanka(T)
                             Txt_TankaIrisuu3.Visible = BlnCls_Found_Tanka(T)
                             Txt_TankaIrisuu3.Enabled = BlnCls_Found_Tanka(T)
-                            CyribexShape3.Visible = BlnCls_Found_Tanka(T)
+                            NsdShape3.Visible = BlnCls_Found_Tanka(T)
                         Case 3
                             Lbl_4.Visible = BlnCls_Found_Tanka(T)
                             Txt_Tanka4.Visible = BlnCls_Found_Tanka(T)
@@ -732,7 +732,7 @@ Partial Public Class SFrm_GoodsMain
                             Lbl_TankaIrisuu4.Visible = BlnCls_Found_Tanka(T)
                             Txt_TankaIrisuu4.Visible = BlnCls_Found_Tanka(T)
                             Txt_TankaIrisuu4.Enabled = BlnCls_Found_Tanka(T)
-                            CyribexShape4.Visible = BlnCls_Found_Tanka(T)
+                            NsdShape4.Visible = BlnCls_Found_Tanka(T)
                         Case 4
                             Lbl_5.Visible = BlnCls_Found_Tanka(T)
                             Txt_Tanka5.Visible = BlnCls_Found_Tanka(T)
@@ -742,7 +742,7 @@ Partial Public Class SFrm_GoodsMain
                             Lbl_TankaIrisuu5.Visible = BlnCls_Found_Tanka(T)
                             Txt_TankaIrisuu5.Visible = BlnCls_Found_Tanka(T)
                             Txt_TankaIrisuu5.Enabled = BlnCls_Found_Tanka(T)
-                            CyribexShape5.Visible = BlnCls_Found_Tanka(T)
+                            NsdShape5.Visible = BlnCls_Found_Tanka(T)
                     End Select
                 End If
 

@@ -28,8 +28,8 @@ Partial Public Class SFrm_GoodsMain
             Dim Cls_PG_MCsInfo As CYRIBEX_PG_MaintenanceCtrlSettingInfo
 
             '//テーブルの情報
-            Dim Cls_TableItemIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
-            Dim Cls_TableItemInputInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo
+            Dim Cls_TableItemIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
+            Dim Cls_TableItemInputInfo As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
 
             Dim IntLocal_Mac_ChkCount As Integer
             Dim IntLocal_Max_Item As Integer
@@ -56,8 +56,8 @@ Partial Public Class SFrm_GoodsMain
             Dim BlnLocal_DataMultilineSetting As Boolean
 
             Dim Int_CheckBoxIndex As Integer
-            Dim Cls_TableFieldInfo As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo    'フィールドの情報
-            Dim Cls_CtrlMoveStyle As CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style               'フィールドの入力コントロール情報
+            Dim Cls_TableFieldInfo As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo    'フィールドの情報
+            Dim Cls_CtrlMoveStyle As CYRIBEXControlMove.NSD_CM_Ctrl_Style               'フィールドの入力コントロール情報
 
             '//不要なコントロールの移動ポイント
             Dim Int_CtrlSetMoveIndex As Integer()
@@ -88,9 +88,9 @@ Partial Public Class SFrm_GoodsMain
 
                     ' Each entry pairs the text shown in the list with the use kind that the field
                     ' stores.
-                    .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("外税①", CYRIBEXDataFile.NSD_DATA_USE_KIND.OutTax_Use1))
-                    .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("外税②", CYRIBEXDataFile.NSD_DATA_USE_KIND.OutTax_Use2))
-                    .Items.Add(New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo("外税③", CYRIBEXDataFile.NSD_DATA_USE_KIND.OutTax_Use3))
+                    .Items.Add(New CYRIBEX_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo("外税①", CYRIBEXDataFile.NSD_DATA_USE_KIND.OutTax_Use1))
+                    .Items.Add(New CYRIBEX_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo("外税②", CYRIBEXDataFile.NSD_DATA_USE_KIND.OutTax_Use2))
+                    .Items.Add(New CYRIBEX_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo("外税③", CYRIBEXDataFile.NSD_DATA_USE_KIND.OutTax_Use3))
                 End With
 
                 ' The combo box is initialised only after its items are in place.
@@ -155,7 +155,7 @@ Partial Public Class SFrm_GoodsMain
 
                     With Cls_TableItemInputInfo
 
-                        If .Items(IntLocal_FieldIndex).Int_ControlKind <> CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox Then
+                        If .Items(IntLocal_FieldIndex).Int_ControlKind <> CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox Then
                             IntLocal_FieldIndex = IntLocal_FieldIndex + 1
                             Continue Do
                         End If
@@ -529,15 +529,15 @@ Partial Public Class SFrm_GoodsMain
                                 Add_HelpList_LinkLabelInfo(.SetLinkInfoObject, CYRIBEXSystemTable.TableNo.Tbl_Bunrui, "Str_Name", Lbl_Bunrui1_Help)
 
                                 ' This cast requires SetLinkInfoObject to hold a
-                                ' CYRIBEX_PG_Text_LinkInfo once Add_HelpList_LinkLabelInfo has
+                                ' NSD_PG_Text_LinkInfo once Add_HelpList_LinkLabelInfo has
                                 ' run. Any other type throws, which ends the whole setup through
                                 ' the Catch below.
-                                With CType(.SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo)
+                                With CType(.SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo)
                                     ' Only category 1 sets this link style, the list help style,
                                     ' the button help switch and the lost-focus conversion.
                                     ' Categories 2 and 3 keep whatever the shared initialisation
                                     ' gives them.
-                                    .IntCls_SettingStyle = CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
+                                    .IntCls_SettingStyle = CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE.STYLE_READ_AND_SELECT_CTRL_NOTHING_CLEAR
                                 End With
 
                                 .HelpStyle = CYRIBEXTextBox.CYRIBEX_TEXT_HELP_STYLE.Style_HelpList
@@ -673,7 +673,7 @@ Partial Public Class SFrm_GoodsMain
 
                         With Cls_TableItemInputInfo
 
-                            If .Items(IntLocal_FieldIndex).Int_ControlKind <> CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox Then
+                            If .Items(IntLocal_FieldIndex).Int_ControlKind <> CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox Then
                                 IntLocal_FieldIndex = IntLocal_FieldIndex + 1
                                 Continue Do
                             End If
@@ -726,7 +726,7 @@ Partial Public Class SFrm_GoodsMain
                 ' The move information is created only once. MultilineMoveUpDown is therefore set
                 ' only when it is first created; an existing object keeps its own setting.
                 If Cls_OneTableInfo.Cls_CtrlMoveInfo Is Nothing Then
-                    Cls_OneTableInfo.Cls_CtrlMoveInfo = New CYRIBEXControlMove.CYRIBEX_C_MoveInfo
+                    Cls_OneTableInfo.Cls_CtrlMoveInfo = New CYRIBEXControlMove.NSD_C_MoveInfo
 
                     '//複数行テキストボックスの移動をする
                     Cls_OneTableInfo.Cls_CtrlMoveInfo.MultilineMoveUpDown = True
@@ -751,15 +751,15 @@ Partial Public Class SFrm_GoodsMain
 
                     ' A field whose control kind is neither a text box nor a check box is treated
                     ' as a text box for movement.
-                    Cls_CtrlMoveStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+                    Cls_CtrlMoveStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
 
                     Select Case Cls_TableFieldInfo.Int_ControlKind
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
-                            Cls_CtrlMoveStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+                        Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
+                            Cls_CtrlMoveStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
 
-                        Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
-                            Cls_CtrlMoveStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_CheckBox
+                        Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox
+                            Cls_CtrlMoveStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
 
                     End Select
 

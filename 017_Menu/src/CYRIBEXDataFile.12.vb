@@ -364,6 +364,10 @@ Partial Public Class NSDDataFile
         <XmlEnum("15")> Type_E = 15         '統一伝票E様式
         <XmlEnum("16")> Sports = 16         'スポーツ統一伝票
         <XmlEnum("17")> Turnaround = 17     'ターンアラウンド用
+        '商品台帳の税金区分(015 SFrm_GoodsMain: テーブルの選択肢 "0:外税①:11|1:外税②:12|2:外税③:13")
+        OutTax_Use1 = 11                    '外税①
+        OutTax_Use2 = 12                    '外税②
+        OutTax_Use3 = 13                    '外税③
     End Enum
 
     'CYRIBEX_DATA_DELETE.
