@@ -114,7 +114,7 @@ Partial Public Class SFrm_Tanka
 
                 For I = 0 To Cls_SearchTextBox.Length - 1
 
-                    Cls_SearchTextBox(I) = New CYRIBEXTextBox '作成
+                    Cls_SearchTextBox(I) = New NSDTextBox '作成
                     '2008.07.24
                     Select Case I
                         Case 0

@@ -102,7 +102,7 @@ Partial Public Class SFrm_Tanka
     '   引数： ClsRef_TextBox As NSDControl.NSDTextBox             - （O）NSDTextBoxコントロール
     '   備考：
     '******************************************************************************
-    Private Sub InitControl_Button_SetStdInfo(ByRef ClsRef_TextBox As NSDControl.NSDTextBox)
+    Private Sub InitControl_Button_SetStdInfo(ByRef ClsRef_TextBox As NSDTextBox)
         Try
 
             With ClsRef_TextBox

@@ -112,7 +112,7 @@ Partial Public Class SFrm_GoodsMain
                 ' Slots are all Nothing after the ReDim above, so a wrapper is made here unless an
                 ' earlier item mapped to the same slot.
                 If Cls_OneTableInfo.Cls_TextBox(IntIndex) Is Nothing Then
-                    Cls_OneTableInfo.Cls_TextBox(IntIndex) = New CYRIBEXTextBox
+                    Cls_OneTableInfo.Cls_TextBox(IntIndex) = New NSDTextBox
                 End If
 
                 Call InitControl_OneTextBox(Cls_OneTableInfo, IntIndex, Cmd_Index, _TableNo)
@@ -457,7 +457,7 @@ Partial Public Class SFrm_GoodsMain
                 IntIndex = Cls_TableCtrlIndex.Items(Cmd_Index)
 
                 If Cls_OneTableInfo.Cls_TextBox(IntIndex) Is Nothing Then
-                    Cls_OneTableInfo.Cls_TextBox(IntIndex) = New CYRIBEXTextBox
+                    Cls_OneTableInfo.Cls_TextBox(IntIndex) = New NSDTextBox
                 End If
 
                 Call InitControl_OneTextBox(Cls_OneTableInfo, IntIndex, Cmd_Index, _TableNo)

@@ -142,7 +142,7 @@ Partial Public Class SFrm_GoodsMain
             For And_I = 0 To Cls_SearchTextBox.Length - 1
 
                 '検索用キーテキストボックスを追加
-                Cls_SearchTextBox(And_I) = New CYRIBEXTextBox()
+                Cls_SearchTextBox(And_I) = New NSDTextBox()
                 ' Only indices 0 to 4 have a physical text box, so a key may have at most five
                 ' fields. A sixth box would have no SetTextBox, and the next access would throw
                 ' into the empty Catch, ending the setup there.

@@ -182,7 +182,7 @@ Partial Public Class SFrm_GoodsMain
 
                     '//使用するコントロールの場所
                     If Cls_OneTableInfo.Cls_TextBox(Int_TextBoxIndex) Is Nothing Then
-                        Cls_OneTableInfo.Cls_TextBox(Int_TextBoxIndex) = New CYRIBEXTextBox
+                        Cls_OneTableInfo.Cls_TextBox(Int_TextBoxIndex) = New NSDTextBox
                     End If
 
                     '//テキストボックス

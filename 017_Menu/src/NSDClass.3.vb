@@ -698,20 +698,22 @@ Partial Public Class NSDClass
 
                 If ReadIConFileName Is Nothing = False Then
                     Dim IntLoc_Lp As Integer
+                    ' 関数名に ( ) を付けると自分の呼び出しになる(無限に呼ぶ)ので、同じ配列を変数で指す
+                    Dim StrLoc_IconFileName() As String = ReadIConFileName
                     For IntLoc_Lp = 0 To ReadIConFileName.Length - 1
                         ' A name that exists as given is replaced by its full path. A relative
                         ' path resolves against the current directory. Otherwise the name is tried
                         ' next to the executable. If neither exists, the name is left unchanged
                         ' and Image.FromFile fails later.
-                        Dim FileInfoLoc_File As System.IO.FileInfo = New System.IO.FileInfo(ReadIConFileName(IntLoc_Lp))
+                        Dim FileInfoLoc_File As System.IO.FileInfo = New System.IO.FileInfo(StrLoc_IconFileName(IntLoc_Lp))
                         If FileInfoLoc_File.Exists = False Then
-                            Dim StrLoc_NewPath As String = FileInfoLoc_App.Directory.FullName & System.IO.Path.DirectorySeparatorChar & ReadIConFileName(IntLoc_Lp)
+                            Dim StrLoc_NewPath As String = FileInfoLoc_App.Directory.FullName & System.IO.Path.DirectorySeparatorChar & StrLoc_IconFileName(IntLoc_Lp)
                             Dim FileInfoLoc_2File As System.IO.FileInfo = New System.IO.FileInfo(StrLoc_NewPath)
                             If FileInfoLoc_2File.Exists = True Then
-                                ReadIConFileName(IntLoc_Lp) = StrLoc_NewPath
+                                StrLoc_IconFileName(IntLoc_Lp) = StrLoc_NewPath
                             End If
                         Else
-                            ReadIConFileName(IntLoc_Lp) = FileInfoLoc_File.FullName
+                            StrLoc_IconFileName(IntLoc_Lp) = FileInfoLoc_File.FullName
                         End If
                     Next
                 End If
