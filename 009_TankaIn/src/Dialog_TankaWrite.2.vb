@@ -77,7 +77,7 @@ Partial Public Class Dialog_TankaWrite
 
                 Dim IntLocal_MaxFieldCount As Integer = 0
                 For I = 0 To .SearchInfo.Length - 1
-                    If (.SearchInfo(I).SearchHelpDispInfo.DispListStyle(0) And HelpDispStyle.DispList) <> 0 Then '通常検索
+                    If (.SearchInfo(I).SearchHelpDispInfo.DispListStyle(0) And 1) <> 0 Then '通常検索
                         ' The list is indexed by SearchInfo position, so entries skipped by the
                         ' style test stay Nothing. Int_Index keeps that position while the combo
                         ' index counts only listed entries.
@@ -262,7 +262,7 @@ Partial Public Class Dialog_TankaWrite
                     ClearData(True)
                 Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write
                     '書込み
-                    If Cls_KeyInfo.F(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write) = True Then
+                    If Cls_KeyInfo.KeyEnabled(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write) = True Then
                         OK_Button_Click_Sub()
                     End If
                 Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_FirstData

@@ -408,7 +408,7 @@ Partial Public Class Dialog_TankaWrite
             End If
 
 
-            Dim ClsWk_Original_Data_Info As CYRIBEXSystemTable.CYRIBEXTbl_Tanka
+            Dim ClsWk_Original_Data_Info As CYRIBEXSystemTable.NSDTbl_Tanka
             ClsWk_Original_Data_Info = Nothing
 
             Dim IntRef_WriteTableNoList() As CYRIBEX_FILE_NO
@@ -419,11 +419,11 @@ Partial Public Class Dialog_TankaWrite
             Dim ObjRef_WriteDataList() As Object
             ObjRef_WriteDataList = Nothing
             ReDim ObjRef_WriteDataList(0)
-            ClsWk_Original_Data_Info = New CYRIBEXSystemTable.CYRIBEXTbl_Tanka
+            ClsWk_Original_Data_Info = New CYRIBEXSystemTable.NSDTbl_Tanka
             Dim ClsWk_PG_DataReadWriteInfo As New CYRIBEX_PG_DataReadWriteInfo
             With ClsWk_PG_DataReadWriteInfo
                 Dim Int_Cnt As Integer = 0
-                SetCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.Type_ChangeDB, _
+                SetCtrlToDataBuffer(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, _
                                     Int64Cls_ReadDataID(0), _
                                     ClsWk_Original_Data_Info)
             End With
@@ -439,27 +439,27 @@ Partial Public Class Dialog_TankaWrite
                     Dim Int64Wk_GoodsID As Int64 = 0
 
                     Select Case IntCls_SourceStd
-                        Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Goods
+                        Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Goods
                             ' A goods record takes its data kind from the selected combo item. If
                             ' nothing is selected, DirectCast yields Nothing and reading Int_Style
                             ' throws, which the outer Catch turns into a silent False.
-                            Dim SelectName As SFrm_Tanka.CYRIBEX_PG_SELECT_STD_INFO
-                            SelectName = DirectCast(Me.Cmb_SelectStd.SelectedItem, SFrm_Tanka.CYRIBEX_PG_SELECT_STD_INFO)
+                            Dim SelectName As SFrm_Tanka.NSD_PG_SELECT_STD_INFO
+                            SelectName = DirectCast(Me.Cmb_SelectStd.SelectedItem, SFrm_Tanka.NSD_PG_SELECT_STD_INFO)
                             IntWk_DataKbn = SelectName.Int_Style
                             '商品ID = データを引き継ぐ商品ID
                             Int64Wk_GoodsID = IntCls_SourceID
                             '得意先ID = データを引き継ぐ得意先ID
                             Int64Wk_CustomerId = Int64Cls_CustomerGoodsID
-                        Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Customer
-                            IntWk_DataKbn = CInt(CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_TYPE.Type_Customer)
+                        Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer
+                            IntWk_DataKbn = CInt(CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer)
                             '得意先ID = データをひき継ぐ得意先ID
                             Int64Wk_CustomerId = IntCls_SourceID
                             '商品ID = データを引き継ぐ商品ID
                             Int64Wk_GoodsID = Int64Cls_CustomerGoodsID
                         ' For a customer-group record, the customer ID field holds the group
                         ' number, not a customer ID.
-                        Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
-                            IntWk_DataKbn = CInt(CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_TYPE.Type_CustomerGroup)
+                        Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup
+                            IntWk_DataKbn = CInt(CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup)
                             '得意先ID = データをひき継ぐ得意先グループNo
                             Int64Wk_CustomerId = IntCls_SourceID
                             '商品ID = データを引き継ぐ商品ID
@@ -490,9 +490,9 @@ Partial Public Class Dialog_TankaWrite
                         Exit Try
                     Else
                         With ClsWk_Original_Data_Info
-                            .Str_DataKbn = CType(ObjWk_DataList, CYRIBEXSystemTable.CYRIBEXTbl_Tanka).Str_DataKbn
-                            .Str_CustomerID = CType(ObjWk_DataList, CYRIBEXSystemTable.CYRIBEXTbl_Tanka).Str_CustomerID
-                            .Str_GoodsID = CType(ObjWk_DataList, CYRIBEXSystemTable.CYRIBEXTbl_Tanka).Str_GoodsID
+                            .Str_DataKbn = CType(ObjWk_DataList, CYRIBEXSystemTable.NSDTbl_Tanka).Str_DataKbn
+                            .Str_CustomerID = CType(ObjWk_DataList, CYRIBEXSystemTable.NSDTbl_Tanka).Str_CustomerID
+                            .Str_GoodsID = CType(ObjWk_DataList, CYRIBEXSystemTable.NSDTbl_Tanka).Str_GoodsID
 
                         End With
                     End If
@@ -591,7 +591,7 @@ Partial Public Class Dialog_TankaWrite
     Private Function SetReadDataInfo(ByRef ClsRef_DataWrite() As Object, _
                                      ByRef IntRef_TableFileNoList() As CYRIBEX_FILE_NO, _
                                      IntVal_TableNo As CYRIBEXSystemTable.TableNo, _
-                                     ByRef IntRef_LinkDataInfo() As CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID) As Integer
+                                     ByRef IntRef_LinkDataInfo() As CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID) As Integer
         '返り値
         SetReadDataInfo = -1
 
@@ -619,24 +619,24 @@ Partial Public Class Dialog_TankaWrite
             ReDim Preserve IntRef_TableFileNoList(Int_GetNextDataCount)
             ReDim Preserve IntRef_LinkDataInfo(Int_GetNextDataCount)
 
-            Dim Enum_Wk_LinkDataID As CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID
-            Enum_Wk_LinkDataID = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_UNKNOWN
+            Dim Enum_Wk_LinkDataID As CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID
+            Enum_Wk_LinkDataID = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_UNKNOWN
 
             Select Case IntVal_TableNo
                 Case CYRIBEXSystemTable.TableNo.Tbl_CustomerCommonInfo
-                    ClsRef_DataWrite(Int_GetNextDataCount) = New CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo
-                    With CType(ClsRef_DataWrite(Int_GetNextDataCount), CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo)
+                    ClsRef_DataWrite(Int_GetNextDataCount) = New CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo
+                    With CType(ClsRef_DataWrite(Int_GetNextDataCount), CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo)
                         ' ReDim (9) gives ten link IDs for a customer record. The ReDim (13) for
                         ' goods gives fourteen.
                         ReDim .Int64_LinkDataID(9)
                     End With
-                    Enum_Wk_LinkDataID = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerCommonInfo
+                    Enum_Wk_LinkDataID = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerCommonInfo
                 Case CYRIBEXSystemTable.TableNo.Tbl_GoodsCommonInfo
-                    ClsRef_DataWrite(Int_GetNextDataCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo
-                    With CType(ClsRef_DataWrite(Int_GetNextDataCount), CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo)
+                    ClsRef_DataWrite(Int_GetNextDataCount) = New CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo
+                    With CType(ClsRef_DataWrite(Int_GetNextDataCount), CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo)
                         ReDim .Int64_LinkDataID(13)
                     End With
-                    Enum_Wk_LinkDataID = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerCommonInfo
+                    Enum_Wk_LinkDataID = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerCommonInfo
             End Select
 
             IntRef_TableFileNoList(Int_GetNextDataCount) = ClsPub_Table.IntPub_TableFileNo(IntVal_TableNo)
@@ -674,10 +674,10 @@ Partial Public Class Dialog_TankaWrite
                     Next Int_Cnt
                 End If
 
-                Dim NewData As CYRIBEXSystemTable.CYRIBEXTbl_Tanka
+                Dim NewData As CYRIBEXSystemTable.NSDTbl_Tanka
                 ' The form is reset from a fresh Tanka record, not by blanking each control, so
                 ' the table's defaults are shown.
-                NewData = DirectCast(ClsPub_Table.GetNewTableData(CYRIBEXSystemTable.TableNo.Tbl_Tanka, 0), CYRIBEXSystemTable.CYRIBEXTbl_Tanka)
+                NewData = DirectCast(ClsPub_Table.GetNewTableData(CYRIBEXSystemTable.TableNo.Tbl_Tanka, 0), CYRIBEXSystemTable.NSDTbl_Tanka)
 
                 '課税区分はデフォルトで課税にチェックをつける
                 NewData.Str_TaxKind = "1"

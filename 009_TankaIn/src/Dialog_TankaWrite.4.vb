@@ -371,7 +371,7 @@ Partial Public Class Dialog_TankaWrite
                     Dim Int64Wrk_SourceID As Long = 0
                     Dim Int64Wrk_GroupID As Long = 0
                     Dim StrWrk_StdName As String = Nothing
-                    Dim EnmWrk_TankaStd As CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE = CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
+                    Dim EnmWrk_TankaStd As CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE = CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup
                     ' The unit price key pairs the fixed IntCls_SourceID with the unique ID of the
                     ' record just read. For customer or customer-group sources, the read record is
                     ' a goods record and its ID becomes the group ID. For goods sources, it is a
@@ -379,8 +379,8 @@ Partial Public Class Dialog_TankaWrite
                     ' Cmb_SelectStd. For any other IntCls_SourceStd the name stays Nothing and
                     ' both IDs stay 0.
                     Select Case IntCls_SourceStd
-                        Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup, CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Customer
-                            StrWrk_StdName = CType(.Obj_ClsData(0), CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo).Str_RName
+                        Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup, CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer
+                            StrWrk_StdName = CType(.Obj_ClsData(0), CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo).Str_RName
                             Int64Wrk_GroupID = Int64Wrk_UniqieID(0)
                             Int64Wrk_SourceID = Me.IntCls_SourceID
                             EnmWrk_TankaStd = IntCls_SourceStd
@@ -388,11 +388,11 @@ Partial Public Class Dialog_TankaWrite
                             ' outer Catch then makes this function return False.
                             SetTaxRitu(CInt(Int64Wrk_GroupID))
 
-                        Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Goods
-                            StrWrk_StdName = CType(.Obj_ClsData(0), CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo).Str_RName
+                        Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Goods
+                            StrWrk_StdName = CType(.Obj_ClsData(0), CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo).Str_RName
                             Int64Wrk_SourceID = Int64Wrk_UniqieID(0)
                             Int64Wrk_GroupID = Me.IntCls_SourceID
-                            Dim Cls_SelectStd As SFrm_Tanka.CYRIBEX_PG_SELECT_STD_INFO = CType(Me.Cmb_SelectStd.SelectedItem, SFrm_Tanka.CYRIBEX_PG_SELECT_STD_INFO)
+                            Dim Cls_SelectStd As SFrm_Tanka.NSD_PG_SELECT_STD_INFO = CType(Me.Cmb_SelectStd.SelectedItem, SFrm_Tanka.NSD_PG_SELECT_STD_INFO)
                             EnmWrk_TankaStd = Cls_SelectStd.Int_Style
                     End Select
                     ' CRLF is replaced before lone CR and LF so that one line break becomes one
@@ -439,7 +439,7 @@ Partial Public Class Dialog_TankaWrite
                             ' price filling below applies only to a record read from the file.
                             Call SetStdTanka(False, ClsWrk_ReadTanka, 0)
                         Else
-                            With CType(ClsWrk_ReadTanka, CYRIBEXSystemTable.CYRIBEXTbl_Tanka)
+                            With CType(ClsWrk_ReadTanka, CYRIBEXSystemTable.NSDTbl_Tanka)
                                 '原価単価項目が存在しない場合
                                 If .Bln_GenkaTanka = False Then
                                     '標準単価が設定されている場合
@@ -450,9 +450,9 @@ Partial Public Class Dialog_TankaWrite
                                         .Str_GenkaTanka4 = CloneStringValue(Me.Cls_StdTanka.Str_GenkaTanka4)
                                         .Str_GenkaTanka5 = CloneStringValue(Me.Cls_StdTanka.Str_GenkaTanka5)
                                     Else    '標準単価がない場合
-                                        Dim ClsWrk_Goods As CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo = Nothing
+                                        Dim ClsWrk_Goods As CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo = Nothing
                                         Dim ClsWrk_TableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_GoodsCommonInfo
-                                        Dim Int64Wrk_GoodsID As Long = ConvertInt64(CType(ClsWrk_ReadTanka, CYRIBEXSystemTable.CYRIBEXTbl_Tanka).Str_GoodsID)
+                                        Dim Int64Wrk_GoodsID As Long = ConvertInt64(CType(ClsWrk_ReadTanka, CYRIBEXSystemTable.NSDTbl_Tanka).Str_GoodsID)
                                         If Int64Wrk_GoodsID <> 0 Then
                                             If ClsLocal_CyribexTableSearch.ReadOneData(ClsWrk_Goods, ClsWrk_TableNo, Int64Wrk_GoodsID) = True Then
                                                 .Str_GenkaTanka1 = CloneStringValue(ClsWrk_Goods.Str_GenkaTanka1)
@@ -499,20 +499,20 @@ Partial Public Class Dialog_TankaWrite
                 Dim EnmWrk_Style As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_Tanka
                 '検索で対象が見つからない場合（メニューから呼ばれた場合）
                 If IntRef_TankaID = 0 AndAlso BlnVal_NotSearch = False Then
-                    Dim EnmWrk_SearchStd As CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE = CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
+                    Dim EnmWrk_SearchStd As CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE = CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup
                     Select Case IntCls_SourceStd
-                        Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Customer, CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
+                        Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer, CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup
                             EnmWrk_SearchStd = IntCls_SourceStd
-                        Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Goods
+                        Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Goods
                             '品単位の場合　コンボボックスで選択されている形式にしたがう
-                            Dim SelectStd As SFrm_Tanka.CYRIBEX_PG_SELECT_STD_INFO = CType(Me.Cmb_SelectStd.SelectedItem, SFrm_Tanka.CYRIBEX_PG_SELECT_STD_INFO)
+                            Dim SelectStd As SFrm_Tanka.NSD_PG_SELECT_STD_INFO = CType(Me.Cmb_SelectStd.SelectedItem, SFrm_Tanka.NSD_PG_SELECT_STD_INFO)
                             ' Combo styles other than customer and customer group leave the search
                             ' style at customer group.
                             Select Case SelectStd.Int_Style
-                                Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Customer
-                                    EnmWrk_SearchStd = CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Customer
-                                Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
-                                    EnmWrk_SearchStd = CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
+                                Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer
+                                    EnmWrk_SearchStd = CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer
+                                Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup
+                                    EnmWrk_SearchStd = CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup
                             End Select
                     End Select
                     ClsLocal_CYRIBEXTableSearch.SearchTanka(EnmWrk_SearchStd, IntVal_CustomerID, IntVal_GoodsID, CYRIBEX_TableSearch.CYRIBEX_SearchGetStyle.Style_EqualOneData)
@@ -539,7 +539,7 @@ Partial Public Class Dialog_TankaWrite
                     Dim Cls_DispCommonGoods As Object = Nothing
                     Dim Int64Wrk_GoodID As Long = 0
                     Dim Int64Wrk_CustomerID As Long = 0
-                    With CType(ClsWrk_Info, CYRIBEXSystemTable.CYRIBEXTbl_Tanka)
+                    With CType(ClsWrk_Info, CYRIBEXSystemTable.NSDTbl_Tanka)
                         Int64Wrk_GoodID = ConvertInt64(.Str_GoodsID)
                         EnmWrk_Style = CYRIBEXSystemTable.TableNo.Tbl_GoodsCommonInfo
                         ' The goods master row is read every time. It supplies the fallback cost
@@ -548,23 +548,23 @@ Partial Public Class Dialog_TankaWrite
                         ClsLocal_CYRIBEXTableSearch.ReadOneData(Cls_DispCommonGoods, EnmWrk_Style, Int64Wrk_GoodID)
                         '原価単価項目が存在しない場合
                         If .Bln_GenkaTanka = False Then
-                            .Str_GenkaTanka1 = CloneStringValue(CType(Cls_DispCommonGoods, CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo).Str_GenkaTanka1)
-                            .Str_GenkaTanka2 = CloneStringValue(CType(Cls_DispCommonGoods, CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo).Str_GenkaTanka2)
-                            .Str_GenkaTanka3 = CloneStringValue(CType(Cls_DispCommonGoods, CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo).Str_GenkaTanka3)
-                            .Str_GenkaTanka4 = CloneStringValue(CType(Cls_DispCommonGoods, CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo).Str_GenkaTanka4)
-                            .Str_GenkaTanka5 = CloneStringValue(CType(Cls_DispCommonGoods, CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo).Str_GenkaTanka5)
+                            .Str_GenkaTanka1 = CloneStringValue(CType(Cls_DispCommonGoods, CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo).Str_GenkaTanka1)
+                            .Str_GenkaTanka2 = CloneStringValue(CType(Cls_DispCommonGoods, CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo).Str_GenkaTanka2)
+                            .Str_GenkaTanka3 = CloneStringValue(CType(Cls_DispCommonGoods, CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo).Str_GenkaTanka3)
+                            .Str_GenkaTanka4 = CloneStringValue(CType(Cls_DispCommonGoods, CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo).Str_GenkaTanka4)
+                            .Str_GenkaTanka5 = CloneStringValue(CType(Cls_DispCommonGoods, CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo).Str_GenkaTanka5)
                         End If
                         Int64Wrk_CustomerID = ConvertInt64(.Str_CustomerID)
                     End With
                     Select Case IntCls_SourceStd
-                        Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Customer, CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
-                            With CType(Cls_DispCommonGoods, CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo)
+                        Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer, CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup
+                            With CType(Cls_DispCommonGoods, CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo)
                                 Cls_SearchTextBox(0).SetTextBox.Text = .Str_No
                                 Me.Lbl_SelectNameValue.Text = .Str_RName
                             End With
-                        Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Goods
+                        Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Goods
                             '品単位の場合　コンボボックスで選択されている形式にしたがう
-                            With CType(ClsWrk_Info, CYRIBEXSystemTable.CYRIBEXTbl_Tanka)
+                            With CType(ClsWrk_Info, CYRIBEXSystemTable.NSDTbl_Tanka)
                                 ' Str_DataKbn doubles as the combo index, so the order of items in
                                 ' Cmb_SelectStd must follow the data kinds. Kind 0 shows a
                                 ' customer group and kind 1 shows a customer.
@@ -582,7 +582,7 @@ Partial Public Class Dialog_TankaWrite
                                         EnmWrk_Style = CYRIBEXSystemTable.TableNo.Tbl_CustomerCommonInfo
                                         ClsLocal_CYRIBEXTableSearch.ReadOneData(ClsWrk_Customer, EnmWrk_Style, Int64Wrk_CustomerID)
 
-                                        With CType(ClsWrk_Customer, CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo)
+                                        With CType(ClsWrk_Customer, CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo)
                                             Cls_SearchTextBox(0).SetTextBox.Text = .Str_No
                                             Me.Lbl_SelectNameValue.Text = .Str_RName
                                         End With

@@ -30,7 +30,7 @@ Partial Public Class Dialog_TankaWrite
         Dim Int_GIndex As Integer
         Dim Int_TIndex As Integer
 
-        Dim Int_DControlStyle As NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex
+        Dim Int_DControlStyle As NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex
 
         Dim Int_Left As Integer
         Dim Int_Top As Integer
@@ -198,7 +198,7 @@ Partial Public Class Dialog_TankaWrite
 
                 End With
 
-                Int_DControlStyle = NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_No
+                Int_DControlStyle = NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_No
 
                 Int_GridDKind = 0
 
@@ -258,28 +258,28 @@ Partial Public Class Dialog_TankaWrite
                         ' other.
                         Select Case Int_DControlStyle
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_No
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_No
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_DataKbn
 
                                 End With
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_RName
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_RName
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_CustomerID
 
                                 End With
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_GenkaTanka1
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_GenkaTanka1
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_GoodsID
 
                                 End With
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_GenkaTanka3
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_GenkaTanka3
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_GenTanka1
@@ -294,7 +294,7 @@ Partial Public Class Dialog_TankaWrite
                                 End With
                                 LastGB = GB_Tanka
                                 BlnFormatSet = True
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_GenkaTanka4
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_GenkaTanka4
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_GenTanka2
@@ -306,7 +306,7 @@ Partial Public Class Dialog_TankaWrite
                                 End With
                                 LastGB = GB_Tanka
                                 BlnFormatSet = True
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_GenkaTanka5
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_GenkaTanka5
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_GenTanka3
@@ -318,7 +318,7 @@ Partial Public Class Dialog_TankaWrite
                                 End With
                                 LastGB = GB_Tanka
                                 BlnFormatSet = True
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Tanka1
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Tanka1
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_GenTanka4
@@ -330,7 +330,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 LastGB = GB_Tanka
                                 BlnFormatSet = True
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Irisuu1
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Irisuu1
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_GenTanka5
@@ -341,7 +341,7 @@ Partial Public Class Dialog_TankaWrite
                                 End With
                                 LastGB = GB_Tanka
                                 BlnFormatSet = True
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu1
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu1
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_Tanka1
@@ -354,7 +354,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Tanka2
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Tanka2
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_Irisuu1
@@ -367,14 +367,14 @@ Partial Public Class Dialog_TankaWrite
                                 ' so they also get lost-focus conversion and comma grouping.
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Irisuu2
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Irisuu2
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_TankaIrisuu1
 
                                 End With
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu2
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu2
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_Tanka2
@@ -386,7 +386,7 @@ Partial Public Class Dialog_TankaWrite
                                 End With
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Tanka3
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Tanka3
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_Irisuu2
@@ -397,7 +397,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Irisuu3
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Irisuu3
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_TankaIrisuu2
@@ -408,7 +408,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu3
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu3
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_Tanka3
@@ -421,7 +421,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Tanka4
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Tanka4
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_Irisuu3
@@ -432,7 +432,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Irisuu4
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Irisuu4
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_TankaIrisuu3
@@ -443,7 +443,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu4
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu4
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_Tanka4
@@ -456,7 +456,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Tanka5
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Tanka5
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_Irisuu4
@@ -467,7 +467,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Irisuu5
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Irisuu5
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_TankaIrisuu4
@@ -478,7 +478,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu5
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_TankaIrisuu5
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_Tanka5
@@ -491,7 +491,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_TaxKind
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_TaxKind
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_Irisuu5
@@ -502,7 +502,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 BlnFormatSet = True
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Bunrui1ID
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Bunrui1ID
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_TankaIrisuu5
@@ -515,7 +515,7 @@ Partial Public Class Dialog_TankaWrite
                                 ' before this item, it keeps its earlier value.
                                 Cls_LastInputTextBox = Txt_TankaIrisuu5
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Bunrui2ID
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Bunrui2ID
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_TaxKbn
@@ -532,19 +532,19 @@ Partial Public Class Dialog_TankaWrite
 
                                 End With
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Bunrui3ID
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Bunrui3ID
                                 With .Cls_TextBox(Int_TIndex)
                                     .SetTextBox = Txt_Rate
                                 End With
                                 LastGB = Nothing
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_Memo
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_Memo
                                 With .Cls_TextBox(Int_TIndex)
 
                                     .SetTextBox = Txt_Memo
 
                                 End With
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_UseKind
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_UseKind
 
                                 With .Cls_TextBox(Int_TIndex)
 
@@ -553,7 +553,7 @@ Partial Public Class Dialog_TankaWrite
 
                                 End With
 
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_LinkDataID
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_LinkDataID
 
                                 '最終受入日
                                 With .Cls_TextBox(Int_TIndex)
@@ -564,7 +564,7 @@ Partial Public Class Dialog_TankaWrite
                             ' Reaching an unlisted text box item, or Txt_GenkaTanka2 as a text
                             ' box, leaves the whole loop. The current item then skips every step
                             ' below, and no later text box item is set up.
-                            Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_GenkaTanka2
+                            Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_GenkaTanka2
                                 Exit Do
                             Case Else
                                 Exit Do
@@ -615,7 +615,7 @@ Partial Public Class Dialog_TankaWrite
 
                     ReDim .Cls_CheckBox(Int_SetCheckBoxCount - 1)
 
-                    Int_DControlStyle = NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_No
+                    Int_DControlStyle = NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_No
 
                     'コントロール情報設定
                     Do While Int_DControlStyle <= Int_GIndex
@@ -638,7 +638,7 @@ Partial Public Class Dialog_TankaWrite
 
                             Select Case Int_DControlStyle
 
-                                Case NSDSystemTableWrite.NSD_GoodsCommonInfo_TextIndex.Txt_GenkaTanka2
+                                Case NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_GenkaTanka2
                                     .Cls_CheckBox(Int_TIndex).SetCheckBox = Chk_GenTanka
                                     .Cls_CheckBox(Int_TIndex).AddLabelCtrl(GB_Tanka)
                             End Select

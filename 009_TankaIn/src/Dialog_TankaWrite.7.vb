@@ -316,10 +316,10 @@ Partial Public Class Dialog_TankaWrite
             If e.KeyData = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_ShowWritePg Then
                 With DirectCast(sender, CYRIBEXTextBox)
                     If Not .SetOtherFormObject Is Nothing Then
-                        If Not DirectCast(.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo).Cls_Button Is Nothing Then
+                        If Not DirectCast(.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button Is Nothing Then
                             ' Opens the related form through the same handler as its button,
                             ' passing Nothing as the event arguments.
-                            Me.FromShow_Button_Click(DirectCast(.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo).Cls_Button, Nothing)
+                            Me.FromShow_Button_Click(DirectCast(.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button, Nothing)
                         End If
                     End If
                 End With
@@ -407,7 +407,7 @@ Partial Public Class Dialog_TankaWrite
                         If Not CtrlBuf.SetLinkInfoObject Is Nothing Then
 
                             Select Case DirectCast(CtrlBuf.SetLinkInfoObject, _
-                                        CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo).IntCls_LinkTableNo
+                                        CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo).IntCls_LinkTableNo
 
                                 Case CYRIBEXSystemTable.TableNo.Tbl_CustomerGroup
                                     If Not Cls_CustomerGroupList Is Nothing Then
@@ -447,7 +447,7 @@ Partial Public Class Dialog_TankaWrite
                                             With Cls_TableSearch
 
                                                 'CustomerGroup
-                                                .SearchTanka(CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup, _
+                                                .SearchTanka(CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup, _
                                                                      CType(NumberCount, Long), _
                                                                      IntCls_SourceID, _
                                                                      CYRIBEX_TableSearch.CYRIBEX_SearchGetStyle.Style_EqualOneData)
@@ -502,7 +502,7 @@ Partial Public Class Dialog_TankaWrite
                                 ' Overwrites MainTableNo on the shared input-common object and
                                 ' does not restore it. Later callers see the table of the last box
                                 ' that lost focus.
-                                Me.Cls_InpuCommon.MainTableNo = CType(DirectCast(sender, CYRIBEXTextBox).TableInfo, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_TableInfo).TableNo
+                                Me.Cls_InpuCommon.MainTableNo = CType(DirectCast(sender, CYRIBEXTextBox).TableInfo, CYRIBEX_PG_CtrlInfo.NSD_PG_TableInfo).TableNo
                             End If
 
                             Me.Cls_InpuCommon.SearchLinkData(DirectCast(sender, CYRIBEXTextBox), -1)

@@ -25,7 +25,7 @@ Partial Public Class Dialog_TankaWrite
         ''' <summary>各ファイルの読み込み時の信息用（現状ファイル番号のみ必要）</summary>
         Friend Int_CtrlTableInfoList() As CYRIBEX_PG_CtrlTableInfo
         ''' <summary>商品台帳のリンク情報</summary>
-        Friend Int_LinkDataInfo() As CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_LinkDataID
+        Friend Int_LinkDataInfo() As CYRIBEXSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID
 
         Public Sub New()
             Obj_ClsData = Nothing
@@ -103,7 +103,7 @@ Partial Public Class Dialog_TankaWrite
     ''' <summary>ボタン設定用情報構造体</summary>
     Public Class CYRIBEX_PG_MaintenanceCtrlSettingInfo
 
-        Public Int_CStyle As CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style
+        Public Int_CStyle As CYRIBEXControlMove.NSD_CM_Ctrl_Style
         Public Cls_DKind As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
         Public Ctrl_TabPage As System.Windows.Forms.TabPage
         Public Int_MIndex As Integer
@@ -115,7 +115,7 @@ Partial Public Class Dialog_TankaWrite
 
         Public Sub New()
 
-            Int_CStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+            Int_CStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
             Cls_DKind = Nothing
             Ctrl_TabPage = Nothing
             Int_MIndex = 0
@@ -253,7 +253,7 @@ Partial Public Class Dialog_TankaWrite
     '------------------------------------------------------------
     '機能：SFrm_Helplistが入力されたときに実行するイベント
     '------------------------------------------------------------
-    Private Sub HelpListResultEvent(ByVal sender As Object, ByVal e As SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE)
+    Private Sub HelpListResultEvent(ByVal sender As Object, ByVal e As SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE)
         Dim Int64Loc_RecodeNo As Long
         Dim IntLoc_Index As Integer
         Dim IntLoc_Style As Integer
@@ -261,7 +261,7 @@ Partial Public Class Dialog_TankaWrite
 
         Try
             Select Case e
-                Case SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE.Style_OK
+                Case SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE.Style_OK
                     IntLoc_TableNo = CYRIBEXSystemTable.TableNo.Tbl_ServerKanri
                     IntLoc_Style = 0
                     Int64Loc_RecodeNo = 0
@@ -290,7 +290,7 @@ Partial Public Class Dialog_TankaWrite
 
                     Cls_InpuCommon.SetData_AnyCtrl(Int64Loc_RecodeNo, IntLoc_TableNo, IntLoc_Style, IntLoc_Index, -1)
 
-                Case SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE.Style_Cancel
+                Case SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE.Style_Cancel
 
             End Select
 
@@ -345,19 +345,19 @@ Partial Public Class Dialog_TankaWrite
             Dim BlnLoc_CtrlEnabled As Boolean = False
             Dim BlnLoc_GroupEnabled As Boolean = False
 
-            Dim StrLoc_Item As SFrm_Tanka.CYRIBEX_PG_SELECT_STD_INFO = DirectCast(Cmb_SelectStd.SelectedItem, SFrm_Tanka.CYRIBEX_PG_SELECT_STD_INFO)
+            Dim StrLoc_Item As SFrm_Tanka.NSD_PG_SELECT_STD_INFO = DirectCast(Cmb_SelectStd.SelectedItem, SFrm_Tanka.NSD_PG_SELECT_STD_INFO)
             With StrLoc_Item
                 Select Case .Int_Style
-                    Case CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Customer
+                    Case NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer
                         Lbl_SelectName.Text = "取引先名："
                         SetSearchKeyName(CYRIBEXSystemTable.TableNo.Tbl_CustomerCommonInfo)
                         BlnLoc_CtrlEnabled = True
                         BlnLoc_GroupEnabled = False
-                    Case CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
+                    Case NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup
                         Lbl_SelectName.Text = "取引先グループ名："
                         BlnLoc_CtrlEnabled = False
                         BlnLoc_GroupEnabled = True
-                    Case CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Goods
+                    Case NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Goods
                         Cmb_SelectStd.ResetText()
                         Lbl_SelectName.Text = "商品名："
                         SetSearchKeyName(CYRIBEXSystemTable.TableNo.Tbl_GoodsCommonInfo)
@@ -382,8 +382,8 @@ Partial Public Class Dialog_TankaWrite
 
 
                 Select Case .Int_Style
-                    Case CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Customer,
-                         CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Goods
+                    Case NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer,
+                         NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Goods
                         With NUD_DispData
                             ' The display position is reset to 0 before the record count is shown
                             ' for the newly chosen table.
@@ -395,15 +395,15 @@ Partial Public Class Dialog_TankaWrite
                         ' Customer names the goods list, and source Goods names the customer list.
                         ' Any other source leaves the name unchanged.
                         Select Case IntCls_SourceStd
-                            Case CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Customer
+                            Case NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer
                                 StrCls_MyTableListName = ClsPub_Table.TableName.Tbl_GoodsCommonInfo.Replace("台帳", "")
-                            Case CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Goods
+                            Case NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Goods
                                 StrCls_MyTableListName = ClsPub_Table.TableName.Tbl_CustomerCommonInfo.Replace("台帳", "")
                         End Select
 
                         ' This requires Cls_SearchTextBox to hold at least one box.
                         Cls_SearchTextBox(0).SetTextBox.Focus()
-                    Case CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
+                    Case NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup
                         Txt_GroupNo.Focus()
 
                 End Select
@@ -448,14 +448,14 @@ Partial Public Class Dialog_TankaWrite
                     '---------------------------------------------
                     '取引先グループなら、グループにフォーカスを移す
                     '---------------------------------------------
-                    With DirectCast(Cmb_SelectStd.SelectedItem, SFrm_Tanka.CYRIBEX_PG_SELECT_STD_INFO)
+                    With DirectCast(Cmb_SelectStd.SelectedItem, SFrm_Tanka.NSD_PG_SELECT_STD_INFO)
                         Select Case .Int_Style
-                            Case CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Customer,
-                             CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Goods
+                            Case NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer,
+                             NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Goods
                                 Return
                             ' Only the customer-group basis moves focus to the group number. Every
                             ' other basis returns, leaving the Up key to its default behaviour.
-                            Case CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
+                            Case NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup
                             Case Else
                                 Return
                         End Select

@@ -3,7 +3,7 @@ Option Explicit On
 Imports SyneLin
 Imports CYRIBEXClass
 Imports CYRIBEXSystemTable
-Imports CYRIBEXSystemTable.CYRIBEXTbl_Tanka
+Imports CYRIBEXSystemTable.NSDTbl_Tanka
 Imports CYRIBEXDataFile
 
 Partial Public Class SFrm_Tanka
@@ -69,7 +69,7 @@ Partial Public Class SFrm_Tanka
                 ' Tbl_ServerKanri to Tbl_ConsumerSalesConditions must be below 39, or an
                 ' IndexOutOfRange is raised and swallowed, leaving later tables without a list.
                 ReDim Cls_HelpList(39 - 1)
-                For IntNowCnt As TableNo = TableNo.Tbl_ServerKanri To TableNo.Tbl_ConsumerSalesConditions Step 1
+                For IntNowCnt As TableNo = TableNo.Tbl_ServerKanri To TableNo.Tbl_UriageMeisai Step 1
 
 
                     If IntNowCnt = TableNo.Tbl_ServerKanri _
@@ -107,14 +107,14 @@ Partial Public Class SFrm_Tanka
         End Try
 
     End Sub
-    Private Sub HelpListResultEvent(ByVal sender As Object, ByVal e As SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE)
+    Private Sub HelpListResultEvent(ByVal sender As Object, ByVal e As SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE)
 
         Try
 
             ' Only the first search key is read, which matches MultiSelect = False in SetHelpList.
             Select Case e
 
-                Case SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE.Style_OK
+                Case SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE.Style_OK
 
                     Dim IntTableNo As TableNo = TableNo.Tbl_ServerKanri
                     Dim IntStyleNo As Integer = 0
@@ -153,7 +153,7 @@ Partial Public Class SFrm_Tanka
 
                     End With
 
-                Case SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE.Style_Cancel
+                Case SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE.Style_Cancel
                     Exit Select
 
             End Select
@@ -240,13 +240,13 @@ Partial Public Class SFrm_Tanka
 
         Try
 
-            Dim Tna_NOW As CYRIBEX_PG_TagItemSize
+            Dim Tna_NOW As NSD_PG_TagItemSize
 
             If CtrlRef_Tab.Tag Is Nothing Then
-                CtrlRef_Tab.Tag = New CYRIBEX_PG_TagItemSize
+                CtrlRef_Tab.Tag = New NSD_PG_TagItemSize
             End If
 
-            Tna_NOW = CType(CtrlRef_Tab.Tag, CYRIBEX_PG_TagItemSize)
+            Tna_NOW = CType(CtrlRef_Tab.Tag, NSD_PG_TagItemSize)
 
             With Tna_NOW
 
@@ -303,7 +303,7 @@ Partial Public Class SFrm_Tanka
                 Exit Sub
             End If
 
-            Dim Tna_NOW As CYRIBEX_PG_SELECT_STD_INFO = CType(Cmb_SelectStd.SelectedItem, CYRIBEX_PG_SELECT_STD_INFO)
+            Dim Tna_NOW As NSD_PG_SELECT_STD_INFO = CType(Cmb_SelectStd.SelectedItem, NSD_PG_SELECT_STD_INFO)
             Dim BlnWK_CustomerSearchVisible As Boolean = False
             Dim BlnWK_CustomerGpVisible As Boolean = False
 
@@ -312,7 +312,7 @@ Partial Public Class SFrm_Tanka
             With Tna_NOW
 
                 Select Case IntCls_SearchDataStyle
-                    Case CYRIBEX_TANKA_DATA_STYLE.Style_Customer
+                    Case NSD_TANKA_DATA_STYLE.Style_Customer
 
                         Lbl_SelectName.Text = "取引先名："
 
@@ -323,14 +323,14 @@ Partial Public Class SFrm_Tanka
 
                     ' No SetSearchKeyName here, because the group style uses Txt_GroupNo instead
                     ' of the search box.
-                    Case CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
+                    Case NSD_TANKA_DATA_STYLE.Style_CustomerGroup
 
                         Lbl_SelectName.Text = "取引先グループ名："
 
                         BlnWK_CustomerSearchVisible = False
                         BlnWK_CustomerGpVisible = True
 
-                    Case CYRIBEX_TANKA_DATA_STYLE.Style_Goods
+                    Case NSD_TANKA_DATA_STYLE.Style_Goods
 
                         Lbl_SelectName.Text = "商品名："
 
@@ -367,8 +367,8 @@ Partial Public Class SFrm_Tanka
 
                 Select Case IntCls_SearchDataStyle
 
-                    Case CYRIBEX_TANKA_DATA_STYLE.Style_Customer, _
-                        CYRIBEX_TANKA_DATA_STYLE.Style_Goods
+                    Case NSD_TANKA_DATA_STYLE.Style_Customer, _
+                        NSD_TANKA_DATA_STYLE.Style_Goods
 
                         ' The display position is reset to 0, and the maximum shown is the count
                         ' of in-use records in Cls_FileInfo.
@@ -378,9 +378,9 @@ Partial Public Class SFrm_Tanka
                         End With
 
                         Select Case IntCls_SearchDataStyle
-                            Case CYRIBEX_TANKA_DATA_STYLE.Style_Customer
+                            Case NSD_TANKA_DATA_STYLE.Style_Customer
                                 StrCls_MyTableListName = ClsPub_Table.TableName.Tbl_CustomerCommonInfo.Replace("台帳", "")
-                            Case CYRIBEX_TANKA_DATA_STYLE.Style_Goods
+                            Case NSD_TANKA_DATA_STYLE.Style_Goods
                                 StrCls_MyTableListName = ClsPub_Table.TableName.Tbl_GoodsCommonInfo.Replace("台帳", "")
                         End Select
 
@@ -389,7 +389,7 @@ Partial Public Class SFrm_Tanka
                             Cls_SearchTextBox(0).SetTextBox.Focus()
                         End If
 
-                    Case CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
+                    Case NSD_TANKA_DATA_STYLE.Style_CustomerGroup
 
                         Txt_GroupNo.Focus()
 
@@ -454,7 +454,7 @@ Partial Public Class SFrm_Tanka
         Btn_Edit.PreviewKeyDown, Btn_Delete.PreviewKeyDown, Btn_OutPut.PreviewKeyDown
         Try
 
-            Dim Tna_NOW As CYRIBEX_PG_SELECT_STD_INFO
+            Dim Tna_NOW As NSD_PG_SELECT_STD_INFO
 
             Select Case e.KeyCode
 
@@ -463,19 +463,19 @@ Partial Public Class SFrm_Tanka
                 ' not move.
                 Case Keys.Up
 
-                    Tna_NOW = CType(Cmb_SelectStd.SelectedItem, CYRIBEX_PG_SELECT_STD_INFO)
+                    Tna_NOW = CType(Cmb_SelectStd.SelectedItem, NSD_PG_SELECT_STD_INFO)
 
                     Select Case Tna_NOW.Int_Style
 
-                        Case CYRIBEX_TANKA_DATA_STYLE.Style_Customer, _
-                            CYRIBEX_TANKA_DATA_STYLE.Style_Goods
+                        Case NSD_TANKA_DATA_STYLE.Style_Customer, _
+                            NSD_TANKA_DATA_STYLE.Style_Goods
 
                             Cls_SearchTextBox(0).SetTextBox.Focus()
                             ' Marking the key as an input key stops the button's default arrow
                             ' navigation from moving focus again after this Focus call.
                             e.IsInputKey = True
 
-                        Case CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup
+                        Case NSD_TANKA_DATA_STYLE.Style_CustomerGroup
 
                             Txt_GroupNo.Focus()
                             e.IsInputKey = True
@@ -509,7 +509,7 @@ Partial Public Class SFrm_Tanka
 
                     ' The list is reloaded only when the dialog reports a change.
                     If .DataChange Then
-                        Disp_SearchAndDisp(False, CYRIBEX_TANKA_DATA_STYLE.Style_CustomerGroup, 0, 0)
+                        Disp_SearchAndDisp(False, NSD_TANKA_DATA_STYLE.Style_CustomerGroup, 0, 0)
                     End If
 
                 End With
@@ -620,7 +620,7 @@ Partial Public Class SFrm_Tanka
 
         Try
 
-            Dim WK_StdSate As CYRIBEX_PG_SELECT_STD_INFO = CType(Cmb_SelectStd.SelectedItem, CYRIBEX_PG_SELECT_STD_INFO)
+            Dim WK_StdSate As NSD_PG_SELECT_STD_INFO = CType(Cmb_SelectStd.SelectedItem, NSD_PG_SELECT_STD_INFO)
 
             '列情報を現在の設定を保持する
             If IntCls_SelectStdNo <> -1 Then

@@ -113,7 +113,7 @@ Partial Public Class SFrm_Tanka
                 Dim SerialNo As Integer = Mdl_Pg_Init.IntPub_ProgramSerialNo
                 Dim SerialNoDummy As Integer = Mdl_Pg_Init.IntPub_ProgramSerialNoDummy
                 Mdl_ProgramRegKeyCheck.Fnc_RegInputShow(NowDate, SerialNo, SerialNoDummy, False, False)
-                Mdl_SystemMain.Pg_Initialize(Me, Cls_Main_Init.NSD_Program_Style.STYLE_TANKA)
+                Mdl_SystemMain.Pg_Initialize(Me, Cls_Main_Init.NSD_Program_Style.PG_DataWrite)
                 Mdl_SystemMain.SetDefaultPgInfo(Mdl_Common.ClsPub_PgInfo)
                 If Not Mdl_SystemMain.IsSetOkMainDataFolder(Mdl_Common.ClsPub_PgInfo, False, NSD_OK_CLIENT_STYLE.STYLE_NoCheck) Then
                     My.Forms.SplashScreen1.SetVisible(False)
@@ -167,7 +167,7 @@ Partial Public Class SFrm_Tanka
             Me.Text = "取引先商品単価登録"
             If Not BlnCls_CallDenpyouInput Then
                 Using MainInit As New Cls_Main_Init
-                    MainInit.InitDataFileInfo(Mdl_Common.ClsPub_PgInfo.Str_SystemDataFolder, Mdl_Common.ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.STYLE_TANKA)
+                    MainInit.InitDataFileInfo(Mdl_Common.ClsPub_PgInfo.Str_SystemDataFolder, Mdl_Common.ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.PG_DataWrite)
                     If Not MainInit.IsUsedDataVersion() Then
                         My.Forms.SplashScreen1.SetVisible(False)
                         Mdl_Msg.NSDMsgBox("使用できないデータのバージョンです。" & vbCrLf & "先に管理台帳登録でデータを登録してください。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, Me)

@@ -62,7 +62,7 @@ Partial Public Class SFrm_Tanka
                         ' bit is off stay Nothing. Int_Index keeps the SearchInfo index because
                         ' combo positions shift when entries are skipped.
                         ReDim Preserve Cls_HelpComboBoxList(I) '共通項目を追加
-                        Cls_HelpComboBoxList(I) = New CYRIBEXSearchDataInfo.CYRIBEX_HelpSelsectDispInfo
+                        Cls_HelpComboBoxList(I) = New CYRIBEXSearchDataInfo.NSD_HelpSelsectDispInfo
                         Cls_HelpComboBoxList(I).Cls_SearchDataNameInfo = .SearchInfo(I)
                         Cls_HelpComboBoxList(I).Name = Cls_HelpComboBoxList(I).Cls_SearchDataNameInfo.Name.Clone
                         Cls_HelpComboBoxList(I).Int_Index = I
@@ -278,8 +278,8 @@ Partial Public Class SFrm_Tanka
             Dim IntLoop_Loop As Integer
 
             Dim ClsLoop_Label As CYRIBEXLabel
-            Dim ClsLoop_OtherFormInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo
-            Dim ClsLoop_EndActInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo
+            Dim ClsLoop_OtherFormInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo
+            Dim ClsLoop_EndActInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo
 
             ' The settings are read fresh first, so the write below puts the current column widths
             ' and form size on top of what is in the files.
@@ -589,7 +589,7 @@ Partial Public Class SFrm_Tanka
                         ' The trailing comma makes the split return at least one element. For
                         ' "50,80", the split gives "50", "80" and "", and ReDim Preserve below
                         ' pads this to 24 entries.
-                        StrLoop_SystemIniInfo = ClsLoop_String.CYRIBEXSplit(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_CGTanka_ColumnsWidth(IntLoop_Loop) & ",", ",")
+                        StrLoop_SystemIniInfo = ClsLoop_String.NSDSplit(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_CGTanka_ColumnsWidth(IntLoop_Loop) & ",", ",")
                     End If
                     ReDim Preserve StrLoop_SystemIniInfo(23)
                     '対象左右

@@ -26,7 +26,7 @@ Partial Public Class SFrm_Tanka
     Private Function SetReadDataInfo(ByRef ClsRef_DataWrite As Object(),
                                           ByRef IntRef_TableFileNoList As CYRIBEXDataFile.NSD_FILE_NO(),
                                           ByVal IntVal_TableNo As CYRIBEXSystemTable.TableNo,
-                                          ByRef IntRef_LinkDataInfo As CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID()) As Integer
+                                          ByRef IntRef_LinkDataInfo As CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID()) As Integer
         ' -1 is returned on every failure, including when Cls_MainCtrlInfo is not set or an
         ' exception occurs.
         SetReadDataInfo = -1
@@ -50,25 +50,25 @@ Partial Public Class SFrm_Tanka
             ReDim Preserve IntRef_TableFileNoList(IntWk_ClassCount)
             ReDim Preserve IntRef_LinkDataInfo(IntWk_ClassCount)
 
-            Dim IntWk_LinkDataID As CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_UNKNOWN
+            Dim IntWk_LinkDataID As CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_UNKNOWN
             ' For any other table number, the new data slot stays Nothing and its link info stays
             ' ID_UNKNOWN.
             Select Case IntVal_TableNo
                 Case CYRIBEXSystemTable.TableNo.Tbl_CustomerCommonInfo
-                    ClsRef_DataWrite(IntWk_ClassCount) = New CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo
-                    With DirectCast(ClsRef_DataWrite(IntWk_ClassCount), CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo)
+                    ClsRef_DataWrite(IntWk_ClassCount) = New CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo
+                    With DirectCast(ClsRef_DataWrite(IntWk_ClassCount), CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo)
                         ' New Int64(9) gives 10 elements (indices 0 to 9). The goods case below
                         ' gives 14.
                         .Int64_LinkDataID = New Int64(9) {}
                     End With
-                    IntWk_LinkDataID = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerCommonInfo
+                    IntWk_LinkDataID = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerCommonInfo
 
                 Case CYRIBEXSystemTable.TableNo.Tbl_GoodsCommonInfo
-                    ClsRef_DataWrite(IntWk_ClassCount) = New CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo
-                    With DirectCast(ClsRef_DataWrite(IntWk_ClassCount), CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo)
+                    ClsRef_DataWrite(IntWk_ClassCount) = New CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo
+                    With DirectCast(ClsRef_DataWrite(IntWk_ClassCount), CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo)
                         .Int64_LinkDataID = New Int64(13) {}
                     End With
-                    IntWk_LinkDataID = CYRIBEXSystemTableWrite.CYRIBEX_CustomerCommonInfo_LinkDataID.ID_CustomerCommonInfo
+                    IntWk_LinkDataID = CYRIBEXSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerCommonInfo
 
             End Select
 
@@ -533,7 +533,7 @@ Partial Public Class SFrm_Tanka
         DataReadAndDisp = False
         Try
             'ReadData作成
-            Dim ClsWk_DataReadWriteInfo As New CYRIBEX_PG_DataReadWriteInfo
+            Dim ClsWk_DataReadWriteInfo As New NSD_PG_DataReadWriteInfo
             ' Obj_ClsData, the file number list and the link info are prepared together and must
             ' stay index-aligned for Read_DataFile.
             Init_DataReadWriteInfo(ClsWk_DataReadWriteInfo, Nothing)
@@ -562,11 +562,11 @@ Partial Public Class SFrm_Tanka
                 ' or goods key, and the other key stays 0. Any other style leaves the name label
                 ' empty and both keys 0.
                 Select Case IntCls_SearchDataStyle
-                    Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Customer
-                        StrWk_SelectName = DirectCast(ClsWk_DataReadWriteInfo.Obj_ClsData(0), CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo).Str_RName
+                    Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer
+                        StrWk_SelectName = DirectCast(ClsWk_DataReadWriteInfo.Obj_ClsData(0), CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo).Str_RName
                         Int64_CustomerID = Int64_DataIDList(0)
-                    Case CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE.Style_Goods
-                        StrWk_SelectName = DirectCast(ClsWk_DataReadWriteInfo.Obj_ClsData(0), CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo).Str_RName
+                    Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Goods
+                        StrWk_SelectName = DirectCast(ClsWk_DataReadWriteInfo.Obj_ClsData(0), CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo).Str_RName
                         Int64_GoodsID = Int64_DataIDList(0)
                 End Select
                 Lbl_SelectNameValue.Text = StrWk_SelectName
@@ -639,14 +639,14 @@ Partial Public Class SFrm_Tanka
     '   備考    :
     '----------------------------------------------------------------------------------------
     Private Sub Disp_SearchAndDisp(ByVal BlnVal_NewSearch As Boolean,
-                                   ByVal IntVal_SearchDataStyle As CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE,
+                                   ByVal IntVal_SearchDataStyle As CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE,
                                    ByVal IntVal_CustomerID As Int64,
                                    ByVal IntVal_GoodsID As Int64)
 
         Try
             Dim Int64Wk_CustomerID As Int64
             Dim Int64Wk_GoodsID As Int64
-            Dim IntWk_SearchDataStyle As CYRIBEXSystemTable.CYRIBEXTbl_Tanka.CYRIBEX_TANKA_DATA_STYLE
+            Dim IntWk_SearchDataStyle As CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE
             ' False re-runs the search with the keys saved by the last True call. On the first
             ' call, those saved keys are still their default values.
             If BlnVal_NewSearch = False Then

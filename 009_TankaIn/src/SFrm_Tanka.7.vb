@@ -565,8 +565,8 @@ Partial Public Class SFrm_Tanka
                             ' Enter or Down runs the group-number lost-focus handling directly,
                             ' without moving focus. The flag is raised first so it is already set
                             ' when TextBox_LostFocus_Sub runs.
-                            Me.Cls_MainCtrlInfo.Cls_TextBox.Item(Me.IntCls_GroupNoTextIndex).GotLostTextChange = True
-                            Call TextBox_LostFocus_Sub(Me.Cls_MainCtrlInfo.Cls_TextBox.Item(Me.IntCls_GroupNoTextIndex), True)
+                            Me.Cls_MainCtrlInfo.Cls_TextBox(Me.IntCls_GroupNoTextIndex).GotLostTextChange = True
+                            Call TextBox_LostFocus_Sub(Me.Cls_MainCtrlInfo.Cls_TextBox(Me.IntCls_GroupNoTextIndex), True)
 
 
                     End Select
@@ -586,7 +586,7 @@ Partial Public Class SFrm_Tanka
     ''' <param name="e">イベントの引数情報</param>
     ''' <remarks>呼び出し元のオブジェクトにDeleteキーを設定している場合、main部品と部品のリンク情報を元にテキストボックスと関連テキストボックスの内容を削除する</remarks>
     Private Sub TextPreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs)
-        Dim cls_Main_PG_CtrlInfo As CYRIBEX_PG_Text_MaintenanceInfo
+        Dim cls_Main_PG_CtrlInfo As NSD_PG_Text_MaintenanceInfo
         Dim cls_Main_TextBox As CYRIBEXTextBox
         Dim cls_Sub_TextBox As CYRIBEXTextBox
 
@@ -606,12 +606,12 @@ Partial Public Class SFrm_Tanka
 
                 Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Delete
                     ' The sender must be a CYRIBEXTextBox whose SetObject is a
-                    ' CYRIBEX_PG_Text_MaintenanceInfo. Otherwise the cast throws and is
+                    ' NSD_PG_Text_MaintenanceInfo. Otherwise the cast throws and is
                     ' swallowed, and nothing is cleared.
                     cls_Main_TextBox = DirectCast(sender, CYRIBEXTextBox)
                     With cls_Main_TextBox
                         cls_Main_TextBox.SetTextBox.Text = Nothing
-                        cls_Main_PG_CtrlInfo = CType(cls_Main_TextBox.SetObject, CYRIBEX_PG_Text_MaintenanceInfo)
+                        cls_Main_PG_CtrlInfo = CType(cls_Main_TextBox.SetObject, NSD_PG_Text_MaintenanceInfo)
                         ' The linked boxes are found by matching the entry in Cls_CtrlList that
                         ' wraps the same TextBox control as the sender.
                         For int16 As Integer = 0 To cls_Main_PG_CtrlInfo.Cls_CtrlList.Count - 1
@@ -659,11 +659,11 @@ Partial Public Class SFrm_Tanka
                         Call Me.Btn_HelpList_Write.PerformClick()
                     End If
                 ElseIf CtlText.SetOtherFormObject IsNot Nothing Then
-                    ' SetOtherFormObject must be a CYRIBEX_PG_OtherFormRunInfo. Any other type
+                    ' SetOtherFormObject must be a NSD_PG_OtherFormRunInfo. Any other type
                     ' makes the cast throw, and the key is then ignored.
-                    If CType(CtlText.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo).Cls_Button IsNot Nothing Then
+                    If CType(CtlText.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button IsNot Nothing Then
                         Call FromShow_Button_Click(
-                                CType(CtlText.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo).Cls_Button, Nothing)
+                                CType(CtlText.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button, Nothing)
                     End If
                 End If
             End If

@@ -791,7 +791,7 @@ Partial Public Class SFrm_Tanka
                 ' This creates 39 empty slots, numbered 0 to 38.
                 ReDim Cls_OtherForm(38)
 
-                For EnmLoc_TableNo = NSDSystemTable.TableNo.Tbl_ServerKanri To NSDSystemTable.TableNo.Tbl_TankaInfo
+                For EnmLoc_TableNo = NSDSystemTable.TableNo.Tbl_ServerKanri To NSDSystemTable.TableNo.Tbl_Tanka
                     Select Case EnmLoc_TableNo
 
                         Case NSDSystemTable.TableNo.Tbl_ServerKanri, NSDSystemTable.TableNo.Tbl_ClientKanri, NSDSystemTable.TableNo.Tbl_UriageDenpyou
