@@ -526,7 +526,7 @@ Public Class Dialog_PatternSelect
                 End If
 
                 ' StdLc_GoodsTanka decides which ID SearchTanka uses, and the other ID stays 0.
-                If NSD_Search.SearchTanka(StdLc_GoodsTanka, StdLc_CustomerGroupNo, StdLc_GoodsNo, NSD_TableSearch.NSD_SearchGetStyle.Style_All) = False Then
+                If NSD_Search.SearchTanka(StdLc_GoodsTanka, StdLc_CustomerGroupNo, StdLc_GoodsNo, NSD_TableSearch.CYRIBEX_SearchGetStyle.Style_All) = False Then
                     Call NSDMsgBox("単価の読み込みに失敗しました。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, Me)
                     Exit Sub
                 End If

@@ -1,0 +1,77 @@
+Option Explicit On
+
+Partial Public Class Dialog_TankaWrite
+    Inherits System.Windows.Forms.Form
+
+#Region "コントロール初期化"
+
+    ''' <summary>
+    ''' コントロール初期化(Load から呼ぶ)
+    ''' 使用している伝票から原単価・単価の使用欄を決め(SFrm_Tanka の Init_Control と同じ)、
+    ''' 標準コントロール、文字サイズ、単価入力コントロール、取引先グループ№を設定する。
+    ''' </summary>
+    Private Sub Init_Control()
+        Try
+            Dim IntLoopCnt As Integer
+            For IntLoopCnt = 0 To 4
+                BlnCls_Found_GenTanka(IntLoopCnt) = False
+                BlnCls_Found_Tanka(IntLoopCnt) = False
+            Next
+            With ClsPub_Table.MyCompanyInfo
+                For IntLoopCnt = 0 To .LargeDenpyouUsed.Length - 1
+                    If .LargeDenpyouUsed(IntLoopCnt) = False Then
+                        Continue For
+                    End If
+                    Select Case IntLoopCnt
+                        Case 1, 2, 5, 8 '請求書・領収書・注文書・見積書
+                            BlnCls_Found_GenTanka(0) = True
+                            BlnCls_Found_Tanka(0) = True
+                        Case 3 '納品書
+                            BlnCls_Found_GenTanka(0) = True
+                            BlnCls_Found_GenTanka(1) = True
+                            BlnCls_Found_GenTanka(2) = True
+                            BlnCls_Found_Tanka(0) = True
+                            BlnCls_Found_Tanka(1) = True
+                            BlnCls_Found_Tanka(2) = True
+                        Case 4, 6, 7 '売上伝票・仮設請求書・納品請求書
+                            BlnCls_Found_Tanka(0) = True
+                    End Select
+                Next
+            End With
+
+            '標準コントロールエリアの初期化
+            Init_StdControl()
+            '入力文字サイズ
+            SetTextBoxInitInfo()
+            '単価コントロールの設定
+            Init_ControlTankaWrite()
+            '取引先グループ№
+            Init_CustomerGroupNo()
+            '変動コントロールの設定
+            Init_End_StdControl()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+#End Region
+
+    ''' <summary>
+    ''' 単価データ１件を画面に表示する(データが無い場合は画面を空にする)
+    ''' </summary>
+    ''' <param name="ObjVal_Data">単価データ(NSDTbl_Tanka)</param>
+    Private Sub SetDispOneData(ByVal ObjVal_Data As Object)
+        Try
+            Dim Int64Wk_RecodeNo As Long = 0
+            If Int64Cls_ReadDataID IsNot Nothing AndAlso Int64Cls_ReadDataID.Length > 0 Then
+                Int64Wk_RecodeNo = Int64Cls_ReadDataID(0)
+            End If
+            If ObjVal_Data Is Nothing Then
+                SetCtrlToDataBuffer(NSDClass.NSD_PG_SetCtrlBuffStyle.ClearCtrl, Int64Wk_RecodeNo, ObjVal_Data)
+            Else
+                SetCtrlToDataBuffer(NSDClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl, Int64Wk_RecodeNo, ObjVal_Data)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+End Class
