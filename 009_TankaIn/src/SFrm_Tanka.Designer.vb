@@ -73,7 +73,7 @@ Partial Class SFrm_Tanka
         Me.Btn_GroupNo_Write = New System.Windows.Forms.Button()
         Me.Btn_GroupNo_Help = New System.Windows.Forms.Button()
         Me.Lbl_GroupNo_Help = New System.Windows.Forms.Label()
-        Me.GB_CustomerGp = New SyneLin.CYRIBEXGroupBox()
+        Me.GB_CustomerGp = New SyneLin.NSDGroupBox()
         Me.Txt_No = New System.Windows.Forms.TextBox()
         Me.Lbl_SelectName = New System.Windows.Forms.Label()
         Me.Lbl_SelectNameValue = New System.Windows.Forms.Label()
