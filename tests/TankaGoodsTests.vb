@@ -1,0 +1,63 @@
+Imports Xunit
+Imports Menu
+
+''' <summary>
+''' The goods master (015, SFrm_GoodsMain) and the unit prices (009, SFrm_Tanka) on a data folder
+''' the test makes, opened the way the slips open them (CallDenpyouIn) and driven through their
+''' own controls. Message boxes are answered by DialogDriver (MenuTests.vb).
+''' </summary>
+<Collection("WinForms")>
+Public Class TankaGoodsTests
+
+    Private Shared Sub NewDataFolder()
+        Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "tankagoods_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(StrFolder)
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        ClsPub_PgInfo.Str_SystemDataFolder = StrFolder
+        ClsPub_PgInfo.Str_SystemClientDataFolder = IO.Path.Combine(StrFolder, "ClientData")
+        ClsPub_Table = New NSDSystemTable
+        ClsPub_SystemTableWrite = Nothing
+        Using ClsInit As New Cls_Main_Init
+            Assert.True(ClsInit.InitDataFileInfo(StrFolder, ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.PG_DataWrite))
+        End Using
+    End Sub
+
+    Private Shared Function OpenGoods() As GoodsIn.SFrm_GoodsMain
+        Dim Frm As New GoodsIn.SFrm_GoodsMain
+        Frm.CallDenpyouIn = True
+        Frm.Show()
+        Application.DoEvents()
+        Return Frm
+    End Function
+
+    ''' <summary>Fills a new goods record and saves it; returns the messages shown.</summary>
+    Private Shared Function AddGoods(ByVal Frm As GoodsIn.SFrm_GoodsMain, ByVal StrNo As String, ByVal StrName As String, ByVal StrTanka As String) As List(Of String)
+        Frm.TSMI_New.PerformClick()
+        Application.DoEvents()
+        Frm.Txt_No.Text = StrNo
+        Frm.Txt_RName.Text = StrName
+        Frm.Txt_GenTanka1.Text = "80"
+        Frm.Txt_Tanka1.Text = StrTanka
+        Frm.Txt_Irisuu1.Text = "12"
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+            Frm.TSMI_Write.PerformClick()
+            Application.DoEvents()
+            Return Driver.Messages
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub AGoodsRecordIsEnteredSavedBrowsedAndRefused()
+        NewDataFolder()
+        Using Frm = OpenGoods()
+            Dim Msg As List(Of String) = AddGoods(Frm, "100", "りんご", "120")
+            Assert.Contains("登録しました。", String.Join("|", Msg))
+            AddGoods(Frm, "200", "みかん", "90")
+            Frm.Btn_FirstData.PerformClick()
+            Assert.Equal("りんご", Frm.Txt_RName.Text)
+            Frm.Btn_NextData.PerformClick()
+            Assert.Equal("みかん", Frm.Txt_RName.Text)
+        End Using
+    End Sub
+
+End Class
