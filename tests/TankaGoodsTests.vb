@@ -15,6 +15,7 @@ Public Class TankaGoodsTests
         ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
         ClsPub_PgInfo.Str_SystemDataFolder = StrFolder
         ClsPub_PgInfo.Str_SystemClientDataFolder = IO.Path.Combine(StrFolder, "ClientData")
+        Mdl_SystemMain.SetDefaultPgInfo(ClsPub_PgInfo)
         ClsPub_Table = New NSDSystemTable
         ClsPub_SystemTableWrite = Nothing
         Using ClsInit As New Cls_Main_Init
@@ -30,15 +31,25 @@ Public Class TankaGoodsTests
         Return Frm
     End Function
 
+    ''' <summary>Types into a box the way a user does: focus it, enter the text, leave it.</summary>
+    Private Shared Sub TypeInto(ByVal Frm As Form, ByVal Txt As TextBox, ByVal StrValue As String)
+        Frm.Activate()
+        Txt.Focus()
+        Application.DoEvents()
+        Txt.Text = StrValue
+        Frm.SelectNextControl(Txt, True, True, True, True)
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>Fills a new goods record and saves it; returns the messages shown.</summary>
     Private Shared Function AddGoods(ByVal Frm As GoodsIn.SFrm_GoodsMain, ByVal StrNo As String, ByVal StrName As String, ByVal StrTanka As String) As List(Of String)
         Frm.TSMI_New.PerformClick()
         Application.DoEvents()
-        Frm.Txt_No.Text = StrNo
-        Frm.Txt_RName.Text = StrName
-        Frm.Txt_GenTanka1.Text = "80"
-        Frm.Txt_Tanka1.Text = StrTanka
-        Frm.Txt_Irisuu1.Text = "12"
+        TypeInto(Frm, Frm.Txt_No, StrNo)
+        TypeInto(Frm, Frm.Txt_RName, StrName)
+        TypeInto(Frm, Frm.Txt_GenTanka1, "80")
+        TypeInto(Frm, Frm.Txt_Tanka1, StrTanka)
+        TypeInto(Frm, Frm.Txt_Irisuu1, "12")
         Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
             Frm.TSMI_Write.PerformClick()
             Application.DoEvents()
