@@ -71,4 +71,22 @@ Public Class TankaGoodsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AGoodsRecordWithNoNumberGetsTheMessage()
+        NewDataFolder()
+        Using Frm = OpenGoods()
+            Frm.TSMI_New.PerformClick()
+            TypeInto(Frm, Frm.Txt_RName, "もも")
+            TypeInto(Frm, Frm.Txt_Tanka1, "150")
+            Frm.Txt_No.Text = ""
+            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                Frm.TSMI_Write.PerformClick()
+                Application.DoEvents()
+                Assert.Single(Driver.Messages)
+                Assert.EndsWith("」を入力してください。", Driver.Messages(0))
+            End Using
+            Assert.Equal("/0", Frm.Lbl_MaxDataCount.Text)
+        End Using
+    End Sub
+
 End Class
