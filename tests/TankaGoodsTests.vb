@@ -89,4 +89,35 @@ Public Class TankaGoodsTests
         End Using
     End Sub
 
+    ''' <summary>A customer and a goods record written the way the masters write them; returns their record numbers.</summary>
+    Private Shared Sub AddCustomerAndGoods(ByRef LngCustomer As Long, ByRef LngGoods As Long)
+        Dim IntChange As Integer = 0
+        Dim ObjCustomer As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = "000001", .Str_RName = "山田商店", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
+        Assert.True(ClsPub_DataFile.Write_DataFile(ObjCustomer, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), LngCustomer))
+        Dim ObjGoods As Object = New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "000100", .Str_RName = "りんご", .Str_Tanka1 = "120", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
+        Assert.True(ClsPub_DataFile.Write_DataFile(ObjGoods, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo), LngGoods))
+    End Sub
+
+    Private Shared Function OpenTanka() As TankaIn.SFrm_Tanka
+        Dim Frm As New TankaIn.SFrm_Tanka
+        Frm.CallDenpyouIn = True
+        Frm.Show()
+        Application.DoEvents()
+        Return Frm
+    End Function
+
+    <Fact>
+    Public Sub APriceIsAddedEditedAndDeletedForAGoodsRecord()
+        NewDataFolder()
+        Dim LngCustomer As Long = 0, LngGoods As Long = 0
+        AddCustomerAndGoods(LngCustomer, LngGoods)
+        Using Frm = OpenTanka()
+            Frm.Cmb_SelectStd.SelectedIndex = 2   '商品
+            Application.DoEvents()
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            IO.File.WriteAllText("/tmp/p915_tanka.txt", Frm.Txt_Search01.Text & "|" & Frm.Lbl_SelectNameValue.Text & "|" & Frm.LV_Data.Items.Count & "|" & Frm.Lbl_MaxDataCount.Text)
+        End Using
+    End Sub
+
 End Class

@@ -91,11 +91,11 @@ Partial Public Class SFrm_Tanka
     '========================================================================================
     Private Sub ClearData(Optional BlnVal_MoveCtrl As Boolean = True)
         Dim IntLoopCnt As Integer
+        ' A nested call made while clearing, for example from the handlers this method calls,
+        ' returns immediately, before the Try, so that its Finally does not release the outer
+        ' call's flag. The flag is reset in Finally, so an exception cannot leave clearing blocked.
+        If BlnCls_CheckRun_ClearData = True Then Exit Sub
         Try
-            ' A nested call made while clearing, for example from the handlers this method calls,
-            ' returns immediately. The flag is reset in Finally, so an exception cannot leave
-            ' clearing blocked.
-            If BlnCls_CheckRun_ClearData = True Then Exit Try
             BlnCls_CheckRun_ClearData = True
 
             '表示クリア
