@@ -106,18 +106,121 @@ Public Class TankaGoodsTests
         Return Frm
     End Function
 
+    ''' <summary>
+    ''' Fills the price dialog (Dialog_TankaWrite) when it shows: the customer of the first record,
+    ''' the given sale price, then OK. Message boxes are answered Yes, except "register more?" (No).
+    ''' </summary>
+    ''' <summary>Presses a function key on a form (the dialog's register button is its F-key, not a visible button).</summary>
+    Private Shared Sub PressKey(ByVal Frm As Form, ByVal IntKey As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm, New Object() {New KeyEventArgs(IntKey)})
+    End Sub
+
+    Private Shared Function PriceDialog(ByVal StrTanka As String, ByVal BlnNewCustomer As Boolean) As AnswerBy
+        Dim BlnDone As Boolean = False
+        Return New AnswerBy With {
+            .Answer = Function(StrMsg)
+                          Return If(StrMsg.StartsWith("他の"), DialogResult.No, DialogResult.Yes)
+                      End Function,
+            .OnForm = Sub(F)
+                          Dim Dlg As TankaIn.Dialog_TankaWrite = TryCast(F, TankaIn.Dialog_TankaWrite)
+                          If Dlg Is Nothing OrElse BlnDone Then Exit Sub
+                          BlnDone = True
+                          ' Queued, so the message boxes these steps show are answered by later ticks.
+                          Dlg.BeginInvoke(New Action(Sub()
+                                                         If BlnNewCustomer Then
+                                                             Dlg.Cmb_SelectStd.SelectedIndex = 1   '取引先
+                                                             Application.DoEvents()
+                                                             Dlg.Btn_FirstData.PerformClick()
+                                                             Application.DoEvents()
+                                                         End If
+                                                         TypeInto(Dlg, Dlg.Txt_Tanka1, StrTanka)
+                                                         PressKey(Dlg, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write)
+                                                     End Sub))
+                      End Sub}
+    End Function
+
     <Fact>
     Public Sub APriceIsAddedEditedAndDeletedForAGoodsRecord()
         NewDataFolder()
         Dim LngCustomer As Long = 0, LngGoods As Long = 0
         AddCustomerAndGoods(LngCustomer, LngGoods)
         Using Frm = OpenTanka()
+            ' Unit prices per goods: find the goods record, no prices yet.
             Frm.Cmb_SelectStd.SelectedIndex = 2   '商品
             Application.DoEvents()
             Frm.Btn_FirstData.PerformClick()
             Application.DoEvents()
-            IO.File.WriteAllText("/tmp/p915_tanka.txt", Frm.Txt_Search01.Text & "|" & Frm.Lbl_SelectNameValue.Text & "|" & Frm.LV_Data.Items.Count & "|" & Frm.Lbl_MaxDataCount.Text)
+            Assert.Equal("りんご", Frm.Lbl_SelectNameValue.Text)
+            Assert.Equal(0, Frm.LV_Data.Items.Count)
+
+            ' Add the customer's price of this goods.
+            Using Driver = PriceDialog("100", True)
+                Frm.Btn_Edit.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("登録しました。", Driver.Messages)
+            End Using
+            Assert.Equal(1, Frm.LV_Data.Items.Count)
+            Dim ObjTanka As Object = Nothing
+            Dim IntChange As Integer = 0
+            Dim LngTanka As Long = CLng(Frm.LV_Data.Items(0).Tag)
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjTanka, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_Tanka), LngTanka))
+            Assert.Equal("100.00", CType(ObjTanka, NSDSystemTable.NSDTbl_Tanka).Str_Tanka1)
+            Assert.Equal(LngCustomer.ToString, CType(ObjTanka, NSDSystemTable.NSDTbl_Tanka).Str_CustomerID)
+
+            ' Edit it.
+            Frm.LV_Data.Items(0).Selected = True
+            Using Driver = PriceDialog("95", False)
+                Frm.Btn_Edit.PerformClick()
+                Application.DoEvents()
+            End Using
+            ObjTanka = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjTanka, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_Tanka), LngTanka))
+            Assert.Equal("95.00", CType(ObjTanka, NSDSystemTable.NSDTbl_Tanka).Str_Tanka1)
+
+            ' Delete it.
+            Frm.LV_Data.Items(0).Selected = True
+            Using Driver As New AnswerBy With {.Answer = Function(StrMsg) DialogResult.Yes}
+                Frm.Btn_Delete.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("単価を削除しました。", Driver.Messages.Last)
+            End Using
+            Assert.Equal(0, Frm.LV_Data.Items.Count)
         End Using
     End Sub
 
+End Class
+
+''' <summary>Answers each message box by its text (DialogDriver answers all alike) and hands other shown forms to OnForm.</summary>
+Friend Class AnswerBy
+    Implements IDisposable
+
+    Public ReadOnly Messages As New List(Of String)
+    Public Property Answer As Func(Of String, DialogResult)
+    Public Property OnForm As Action(Of Form)
+    Private WithEvents Tick As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        Tick.Start()
+    End Sub
+
+    Private Sub Tick_Tick(sender As Object, e As EventArgs) Handles Tick.Tick
+        For Each F As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If F.GetType().Name = "MessageBoxForm" Then
+                If F.Visible AndAlso F.Tag Is Nothing Then
+                    F.Tag = "answered"
+                    Dim Fld = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                    Dim StrMsg As String = CStr(Fld.GetValue(F))
+                    Messages.Add(StrMsg)
+                    F.DialogResult = Answer(StrMsg)
+                End If
+            ElseIf OnForm IsNot Nothing AndAlso F.Visible Then
+                OnForm.Invoke(F)
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Tick.Stop()
+        Tick.Dispose()
+    End Sub
 End Class

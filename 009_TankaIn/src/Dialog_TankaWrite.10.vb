@@ -41,6 +41,15 @@ Partial Public Class Dialog_TankaWrite
 
             '標準コントロールエリアの初期化
             Init_StdControl()
+            '表示テーブルコントロールクラスの生成(一度だけ作り、初期化し直す時も使う)
+            If Cls_MainTableCtrlInfo Is Nothing Then
+                Cls_MainTableCtrlInfo = New NSD_DenpyoDataInfo.NSD_OneTableCtrlInfo
+            End If
+            'テーブル書込クラスの生成(一度だけ作る)
+            If Cls_SystemTableWrite Is Nothing Then
+                Cls_SystemTableWrite = New NSDSystemTableWrite
+                Cls_SystemTableWrite.Init_InputInfo(Nothing, -1, -1)
+            End If
             '入力文字サイズ
             SetTextBoxInitInfo()
             '単価コントロールの設定
