@@ -188,6 +188,81 @@ Public Class TankaGoodsTests
         End Using
     End Sub
 
+    ''' <summary>A customer price of the goods record, written the way the price dialog writes it.</summary>
+    Private Shared Sub AddPrice(ByVal LngCustomer As Long, ByVal LngGoods As Long, ByVal StrTanka As String)
+        Dim IntChange As Integer = 0
+        Dim LngNo As Long = 0
+        Dim ObjTanka As Object = New NSDSystemTable.NSDTbl_Tanka With {
+            .Str_DataKbn = CInt(NSDSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer).ToString,
+            .Str_CustomerID = LngCustomer.ToString, .Str_GoodsID = LngGoods.ToString, .Str_Tanka1 = StrTanka, .Str_TaxKind = "1", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
+        Assert.True(ClsPub_DataFile.Write_DataFile(ObjTanka, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_Tanka), LngNo))
+    End Sub
+
+    ''' <summary>Opens the export dialog from the price form, optionally edits the pattern, exports; returns the messages.</summary>
+    Private Shared Function Export(ByVal Frm As TankaIn.SFrm_Tanka, ByVal StrPatternItems() As String) As List(Of String)
+        Dim BlnDone As Boolean = False, BlnPatternDone As Boolean = False
+        Using Driver As New AnswerBy With {
+            .Answer = Function(StrMsg) DialogResult.OK,
+            .OnForm = Sub(F)
+                          Dim Pat As TankaIn.Dialog_Pattern = TryCast(F, TankaIn.Dialog_Pattern)
+                          If Pat IsNot Nothing AndAlso Not BlnPatternDone Then
+                              BlnPatternDone = True
+                              Pat.BeginInvoke(New Action(Sub()
+                                                             ' A new pattern of the listed items only.
+                                                             For I As Integer = 0 To Pat.Clb_Item.Items.Count - 1
+                                                                 Pat.Clb_Item.SetItemChecked(I, StrPatternItems.Contains(Pat.Clb_Item.Items(I).ToString))
+                                                             Next
+                                                             Pat.Txt_Name.Text = "売単価だけ"
+                                                             Pat.Btn_Add.PerformClick()
+                                                             Pat.OK_Button.PerformClick()
+                                                         End Sub))
+                          End If
+                          Dim Dlg As TankaIn.Dialog_PatternSelect = TryCast(F, TankaIn.Dialog_PatternSelect)
+                          If Dlg Is Nothing OrElse BlnDone Then Exit Sub
+                          BlnDone = True
+                          Dlg.BeginInvoke(New Action(Sub()
+                                                         If StrPatternItems IsNot Nothing Then Dlg.Btn_Pattern.PerformClick()
+                                                         Dlg.OK_Button.PerformClick()
+                                                     End Sub))
+                      End Sub}
+            Frm.Btn_OutPut.PerformClick()
+            Application.DoEvents()
+            Return Driver.Messages
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub PricesAreExportedByAnOutputPattern()
+        NewDataFolder()
+        Dim LngCustomer As Long = 0, LngGoods As Long = 0
+        AddCustomerAndGoods(LngCustomer, LngGoods)
+        AddPrice(LngCustomer, LngGoods, "100.00")
+        Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "ExcelStandIn")
+        Using Frm = OpenTanka()
+            Frm.Cmb_SelectStd.SelectedIndex = 2   '商品
+            Application.DoEvents()
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(1, Frm.LV_Data.Items.Count)
+
+            ' In trial the code refuses the export.
+            Assert.Equal({"試用状態では、Excelに出力はできません。"}, Export(Frm, Nothing).ToArray)
+
+            ' Registered (set for this call only): the pattern is edited and the rows go to the Excel stand-in.
+            Dim DtmStart As DateTime = DateTime.Now
+            BlnPub_SampleProgram = True
+            Try
+                Export(Frm, {"単価1", "名前"})
+            Finally
+                BlnPub_SampleProgram = False
+            End Try
+            Dim StrBook As String = IO.Directory.GetFiles(StrFolder, "Book_*.txt").Where(Function(S) IO.File.GetLastWriteTime(S) >= DtmStart.AddSeconds(-1)).OrderBy(Function(S) S).Last
+            Dim StrText As String = IO.File.ReadAllText(StrBook)
+            Assert.Contains("100.00", StrText)
+            Assert.Contains("山田商店", StrText)
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>Answers each message box by its text (DialogDriver answers all alike) and hands other shown forms to OnForm.</summary>

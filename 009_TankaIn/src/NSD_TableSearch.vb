@@ -61,7 +61,9 @@ Public Class NSD_TableSearch
         Cls_SearchKeyList = Nothing
         Try
             Dim ClsLoc_FileInfo As NSDDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_Tanka))
-            Dim Int64Loc_MaxNo As Long = ClsPub_DataFile.GetDataCount(ClsLoc_FileInfo, NSDDataFile.NSD_DATA_USE_KIND.USE_ALL)
+            '登録したデータの数(使用・停止・削除の合計と、有効データ数の多い方)まで、レコード番号順に読む
+            Dim Int64Loc_MaxNo As Long = Math.Max(ClsPub_DataFile.GetDataCount(ClsLoc_FileInfo, NSDDataFile.NSD_DATA_USE_KIND.USE_ALL),
+                                                  ClsPub_DataFile.GetDataCount(ClsLoc_FileInfo))
             Dim LstLoc_Found As New List(Of NSDDataFile.NSD_DATA_SearchKeyInfo)
 
             For Int64Loc_No As Long = 1 To Int64Loc_MaxNo

@@ -2,7 +2,9 @@
 '* Stand-in for the Excel COM server "Excel.Application" (there is no Excel here).
 '* Compiled into 017_Menu; NSDExcel finds it by its ProgId when CreateObject cannot
 '* start Excel. It offers only the members the suite calls, keeps the cells it is
-'* given, and writes them out (tab-separated text) on Workbook.SaveAs.
+'* given, and writes them out (tab-separated text) on Workbook.SaveAs. Made visible (where
+'* Excel would show its books to the user), it writes each open book the same way into
+'* <temp>/ExcelStandIn/Book_<time>_<n>.txt.
 '*****************************************************************
 Option Strict Off
 Option Explicit On
@@ -13,7 +15,25 @@ Namespace ExcelStandIn
 
     <ProgId("Excel.Application")>
     Public Class Application
-        Public Property Visible As Boolean = False
+        Private BlnVisible As Boolean = False
+        Public Property Visible As Boolean
+            Get
+                Return BlnVisible
+            End Get
+            Set(ByVal value As Boolean)
+                BlnVisible = value
+                If value Then ShowBooks()
+            End Set
+        End Property
+
+        ''' <summary>Writes every open book into the stand-in's folder, as Excel would show them.</summary>
+        Private Sub ShowBooks()
+            Dim Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "ExcelStandIn")
+            IO.Directory.CreateDirectory(Folder)
+            For I As Integer = 0 To Workbooks.Items.Count - 1
+                Workbooks.Items(I).SaveAs(IO.Path.Combine(Folder, "Book_" & DateTime.Now.ToString("yyyyMMddHHmmssfff") & "_" & (I + 1).ToString & ".txt"))
+            Next
+        End Sub
         Public ReadOnly Property Workbooks As New Workbooks
         Public ReadOnly Property ActiveWindow As New Window
 
