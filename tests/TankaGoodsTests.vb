@@ -263,6 +263,56 @@ Public Class TankaGoodsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MastersOpenFromThePriceFormAndDisplaySettingsChange()
+        NewDataFolder()
+        Dim LngCustomer As Long = 0, LngGoods As Long = 0
+        AddCustomerAndGoods(LngCustomer, LngGoods)
+        Using Frm = OpenTanka()
+            Dim LstShown As New List(Of String)
+            Dim DrvOpen As Func(Of AnswerBy) = Function() New AnswerBy With {
+                .Answer = Function(StrMsg) DialogResult.OK,
+                .OnForm = Sub(F)
+                              If F Is Frm OrElse LstShown.Contains(F.GetType.Name) Then Exit Sub
+                              LstShown.Add(F.GetType.Name)
+                              F.BeginInvoke(New Action(Sub() F.Close()))
+                          End Sub}
+
+            ' The goods master, then the customer master, from the ledger key of the price form.
+            Frm.Cmb_SelectStd.SelectedIndex = 2   '商品
+            Application.DoEvents()
+            Using Drv = DrvOpen()
+                Frm.Btn_HelpList_Write.PerformClick()
+                Application.DoEvents()
+            End Using
+            Frm.Cmb_SelectStd.SelectedIndex = 1   '取引先
+            Application.DoEvents()
+            Using Drv = DrvOpen()
+                Frm.Btn_HelpList_Write.PerformClick()
+                Application.DoEvents()
+            End Using
+            ' Colours: the colour dialog opens.
+            Using Drv = DrvOpen()
+                Frm.TSMI_DispColor.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal({"SFrm_GoodsMain", "SFrm_CustomerMain", "Dialog_Color"}, LstShown.ToArray)
+
+            ' Text size.
+            Frm.TSMI_InputTxtSize_03.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(CInt(Frm.TSMI_InputTxtSize_03.Tag), CInt(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize))
+
+            ' Window size: change it, do not restart now.
+            Using Drv As New AnswerBy With {.Answer = Function(StrMsg) If(StrMsg.StartsWith("プログラムを再起動"), DialogResult.No, DialogResult.Yes)}
+                Frm.TSMI_Size_Large.PerformClick()
+                Application.DoEvents()
+                Assert.Equal(2, Drv.Messages.Count)
+            End Using
+            Assert.Equal(CInt(Frm.TSMI_Size_Large.Tag), CInt(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize))
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>Answers each message box by its text (DialogDriver answers all alike) and hands other shown forms to OnForm.</summary>
