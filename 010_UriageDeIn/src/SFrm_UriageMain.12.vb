@@ -23,7 +23,7 @@ Partial Public Class SFrm_UriageMain
             Dim MeisaiTableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
             Dim FooterTableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_Unknown
 
-            Dim H_DInfo As RalmeLia.NSDD_Head_Gyousai = CyribexD_Head_Gyousai1
+            Dim H_DInfo As RalmeLia.NSDD_Head_Gyousai = NsdD_Head_Gyousai1
             ' The detail loop indexes M_DInfo by row. IntCls_MaxMeisaiGyouCount(PrintRei_Style)
             ' must therefore not exceed M_DInfo.Length.
             Dim M_DInfo() As RalmeLia.NSDD_Meisai_Gyousai = Cls_InputMeisai_Gyousai
@@ -31,7 +31,7 @@ Partial Public Class SFrm_UriageMain
             '¾×s
             ClsRef_DKind.Int_MaxMeisaiCount = M_DInfo.Length
 
-            Dim F_DInfo As RalmeLia.NSDD_Footer_Gyousai = Me.CyribexD_Footer_Gyousai1
+            Dim F_DInfo As RalmeLia.NSDD_Footer_Gyousai = Me.NsdD_Footer_Gyousai1
 
             Dim FooterCtrlIndex As RalmeLia.NSDD_Footer_Gyousai.SyneLinIndex   'ftb^[Ý¹Þ¯¸Ú²Ùî
             Dim HeaderCtrlIndex As RalmeLia.NSDD_Head_Gyousai.SyneLinIndex    'ftbfBOñþÙî
@@ -76,19 +76,19 @@ Partial Public Class SFrm_UriageMain
             Dim Int_MeisaiAllFieldCount2 As Integer
             Dim Int_FooterAllFieldCount As Integer
 
-            Dim HeaderTableInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo
-            Dim HeaderTableCtrlIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
-            Dim MeisaiTableInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo
-            Dim MeisaiTableCtrlIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
-            Dim FooterTableInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo
-            Dim FooterTableCtrlIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim HeaderTableInfo As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
+            Dim HeaderTableCtrlIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
+            Dim MeisaiTableInfo As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
+            Dim MeisaiTableCtrlIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
+            Dim FooterTableInfo As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
+            Dim FooterTableCtrlIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
 
-            Int_HeaderFieldCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(HeaderTableNo, PrintRei_Style, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Int_MeisaiFieldCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(MeisaiTableNo, PrintRei_Style, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Int_FooterFieldCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(FooterTableNo, PrintRei_Style, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Int_HeaderAllFieldCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(HeaderTableNo, PrintRei_Style, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Int_MeisaiAllFieldCount2 = ClsPub_SystemTableWrite.GetTableFieldMaxCount(MeisaiTableNo, PrintRei_Style, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Int_FooterAllFieldCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(FooterTableNo, PrintRei_Style, CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Int_HeaderFieldCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(HeaderTableNo, PrintRei_Style, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Int_MeisaiFieldCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(MeisaiTableNo, PrintRei_Style, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Int_FooterFieldCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(FooterTableNo, PrintRei_Style, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Int_HeaderAllFieldCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(HeaderTableNo, PrintRei_Style, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Int_MeisaiAllFieldCount2 = ClsPub_SystemTableWrite.GetTableFieldMaxCount(MeisaiTableNo, PrintRei_Style, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Int_FooterAllFieldCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(FooterTableNo, PrintRei_Style, CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
             HeaderTableInfo = ClsPub_SystemTableWrite(HeaderTableNo, PrintRei_Style)
             HeaderTableCtrlIndex = ClsPub_SystemTableWrite.TableCtrlIndex(HeaderTableNo, PrintRei_Style)
@@ -121,7 +121,7 @@ Partial Public Class SFrm_UriageMain
             ' boxes are skipped without creating a box. Exit Do inside the Select leaves this
             ' whole loop, not just the Select.
             Do While i1 <= Int_HeaderAllFieldCount
-                If HeaderTableInfo.Items(i1).Int_ControlKind <> CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox Then
+                If HeaderTableInfo.Items(i1).Int_ControlKind <> CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox Then
                     i1 += 1
                 Else
                     If Array_ListTextBox(i1) Is Nothing Then Array_ListTextBox(i1) = New ArrayList
@@ -137,7 +137,7 @@ Partial Public Class SFrm_UriageMain
                     'ÌÛèÄ³¸ÙÌÚ²Ô°îñÝè
                     InitControl_OneTextBox(ClsRef_DKind, IntCls_NowTextIndex, i1, PrintRei_Style, CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou)
 
-                    Dim Tmp_CtrlInfo As CYRIBEX_PG_TableInfo = New CYRIBEX_PG_TableInfo
+                    Dim Tmp_CtrlInfo As NSD_PG_TableInfo = New NSD_PG_TableInfo
                     Tmp_CtrlInfo.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
                     Tmp_CtrlInfo.TIndex = IntCls_NowTextIndex
                     Tmp_CtrlInfo.StdIndex = IC_TextStart_StdIndex
@@ -502,7 +502,7 @@ Partial Public Class SFrm_UriageMain
                     Int_MeisaiGyou += 1
                 End If
 
-                If MeisaiTableInfo.Items(Int_MeisaiColIndex).Int_ControlKind <> CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox Then
+                If MeisaiTableInfo.Items(Int_MeisaiColIndex).Int_ControlKind <> CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox Then
                     Int_MeisaiNowFieldIndex += 1
                     Int_MeisaiColIndex += 1
                 Else
@@ -525,7 +525,7 @@ Partial Public Class SFrm_UriageMain
                     ' here.
                     If Int_MeisaiColIndex = 0 Then IC_TextStart_StdIndex = Int_MeisaiTextIndex
 
-                    Dim Tmp_MeisaiCtrlInfo As CYRIBEX_PG_TableInfo = New CYRIBEX_PG_TableInfo
+                    Dim Tmp_MeisaiCtrlInfo As NSD_PG_TableInfo = New NSD_PG_TableInfo
                     Tmp_MeisaiCtrlInfo.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
                     Tmp_MeisaiCtrlInfo.TIndex = Int_MeisaiTextIndex
                     Tmp_MeisaiCtrlInfo.StdIndex = IC_TextStart_StdIndex
@@ -712,51 +712,51 @@ Partial Public Class SFrm_UriageMain
 
             Set_AddChangeGetTextBox(ClsRef_DKind, Array_ListTextBox2, MeisaiTableCtrlIndex)
 
-            If ClsRef_DKind.Cls_CtrlMoveInfo Is Nothing Then ClsRef_DKind.Cls_CtrlMoveInfo = New CYRIBEX_C_MoveInfo
+            If ClsRef_DKind.Cls_CtrlMoveInfo Is Nothing Then ClsRef_DKind.Cls_CtrlMoveInfo = New NSD_C_MoveInfo
             If ClsRef_DKind.Cls_CtrlList Is Nothing Then ClsRef_DKind.Cls_CtrlList = New ArrayList
 
-            Dim ClsMeisaiMoveInfo As CYRIBEX_CM_MoveInfo_List = Nothing
-            Dim ClsPgSettingInfo As CYRIBEX_PG_DenpyouCtrlSettingInfo = Nothing
+            Dim ClsMeisaiMoveInfo As NSD_CM_MoveInfo_List = Nothing
+            Dim ClsPgSettingInfo As NSD_PG_DenpyouCtrlSettingInfo = Nothing
 
-            ClsPgSettingInfo = New CYRIBEX_PG_DenpyouCtrlSettingInfo
+            ClsPgSettingInfo = New NSD_PG_DenpyouCtrlSettingInfo
             ClsPgSettingInfo.Cls_DKind = ClsRef_DKind
-            ClsMeisaiMoveInfo = ClsPub_SystemTableWrite.DenpyouMeisaiMoveInfo(NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai, CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, SearchRei_Style)
+            ClsMeisaiMoveInfo = ClsPub_SystemTableWrite.DenpyouMeisaiMoveInfo(NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai, CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, SearchRei_Style)
 
             ' This holds one counter per detail column, counting how often that column has
             ' appeared in the move list so far. It has Int_MeisaiAllFieldCount2 + 1 slots.
             Dim IntCls_MKosuu() As Integer = New Integer(Int_MeisaiAllFieldCount2) {}
 
             For i As Integer = 0 To ClsMeisaiMoveInfo.List.Length - 1
-                Dim Tmp_TableItem As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo = Nothing
+                Dim Tmp_TableItem As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
 
-                Dim Tmp_MeiCMoveInfo As CYRIBEX_CM_MoveInfo = ClsMeisaiMoveInfo.List(i)
+                Dim Tmp_MeiCMoveInfo As NSD_CM_MoveInfo = ClsMeisaiMoveInfo.List(i)
 
                 Dim TableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_Unknown
                 Dim Int_TableNo As Integer = Tmp_MeiCMoveInfo.IntCls_IndexNo
 
                 Select Case Tmp_MeiCMoveInfo.IntCls_HeaderMeisaiStyle
-                    Case CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
+                    Case NSD_CM_HEADER_MEISAI_STYLE.Style_Header
                         TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
-                    Case CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
+                    Case NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai
                         TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
                     ' Footer fields are stored in the slip header table, so footer entries look up
                     ' the header table and its control index list.
-                    Case CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                    Case NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
                 End Select
                 ClsPub_SystemTableWrite.GetTableFieldName(TableNo, Int_TableNo, Tmp_TableItem, PrintRei_Style)
 
                 Dim IntCls_CtrlMeiNo As Integer = 0
 
-                Dim Tmp_PgCtrlSetInfo As CYRIBEX_PG_DenpyouCtrlSettingInfo = ClsPgSettingInfo
+                Dim Tmp_PgCtrlSetInfo As NSD_PG_DenpyouCtrlSettingInfo = ClsPgSettingInfo
 
                 Dim Int_MeisaiCtrlIndex As Integer = 0
 
                 Select Case Tmp_MeiCMoveInfo.IntCls_HeaderMeisaiStyle
-                    Case CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header, CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                    Case NSD_CM_HEADER_MEISAI_STYLE.Style_Header, NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         Int_MeisaiCtrlIndex = HeaderTableCtrlIndex.Items(Int_TableNo)
 
-                    Case CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
+                    Case NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai
                         Int_MeisaiCtrlIndex = MeisaiTableCtrlIndex.Items(Int_TableNo)
 
                         IntCls_MKosuu(Int_MeisaiCtrlIndex) += 1
@@ -774,12 +774,12 @@ Partial Public Class SFrm_UriageMain
                 End Select
 
                 Select Case Tmp_TableItem.Int_ControlKind
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
-                        Tmp_PgCtrlSetInfo.Int_CStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
+                        Tmp_PgCtrlSetInfo.Int_CStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
                         Tmp_PgCtrlSetInfo.Int_TxtBoxIndex = Int_MeisaiCtrlIndex
 
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
-                        Tmp_PgCtrlSetInfo.Int_CStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_CheckBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox
+                        Tmp_PgCtrlSetInfo.Int_CStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
                         Tmp_PgCtrlSetInfo.Int_CheckBoxIndex = Int_MeisaiCtrlIndex
                 End Select
 

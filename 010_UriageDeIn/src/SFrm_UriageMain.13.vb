@@ -34,12 +34,12 @@ Partial Public Class SFrm_UriageMain
             Dim MTableNo_1 As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
             Dim TTableNo_1 As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_Unknown
             Dim HTNo_1 As CYRIBEXSystemTable.TableNo = Me.IntCls_MainHeaderTableNo
-            Dim Ctrl_Head_TypeC1 As RalmeLia.NSDD_Head_TypeC = Me.CyribexD_Head_TypeC1
+            Dim Ctrl_Head_TypeC1 As RalmeLia.NSDD_Head_TypeC = Me.NsdD_Head_TypeC1
             Dim Ctrl_Meisai_TypeC() As RalmeLia.NSDD_Meisai_TypeC = Me.Cls_InputMeisai_TypeC
             ' The number of detail-line control sets on the form caps how many lines the slip can
             ' hold.
             ClsRef_DKind.Int_MaxMeisaiCount = Ctrl_Meisai_TypeC.Length
-            Dim Ctrl_Footer_TypeC1 As RalmeLia.NSDD_Footer_TypeC = Me.CyribexD_Footer_TypeC1
+            Dim Ctrl_Footer_TypeC1 As RalmeLia.NSDD_Footer_TypeC = Me.NsdD_Footer_TypeC1
 
             Dim Cls_NowDay As New ClsSystemMain.NSDPgSystemInfo_DenpyouStyle
             Dim HeaderKind As CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = ClsRef_DKind.Get_DenpyouHeaderKind()
@@ -65,29 +65,29 @@ Partial Public Class SFrm_UriageMain
 
             '1-A tableのフィールドCount取得
 
-            Dim HFMaxCount As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(DTableNo_1, HMStyle, CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Dim MFMaxCount As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(MTableNo_1, HMStyle, CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Dim TFMaxCount1 As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(TTableNo_1, HMStyle, CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim HFMaxCount As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(DTableNo_1, HMStyle, NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim MFMaxCount As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(MTableNo_1, HMStyle, NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim TFMaxCount1 As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(TTableNo_1, HMStyle, NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
-            Dim AllHFMaxCount As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(DTableNo_1, HMStyle, CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Dim AllMFMaxCount As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(MTableNo_1, HMStyle, CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Dim AllTFMaxCount1 As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(TTableNo_1, HMStyle, CYRIBEX_MAX_INDEX_STYLE.Style_All, CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim AllHFMaxCount As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(DTableNo_1, HMStyle, NSD_MAX_INDEX_STYLE.Style_All, NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim AllMFMaxCount As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(MTableNo_1, HMStyle, NSD_MAX_INDEX_STYLE.Style_All, NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim AllTFMaxCount1 As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(TTableNo_1, HMStyle, NSD_MAX_INDEX_STYLE.Style_All, NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
             '1-B ヘッダー・メイサイ・フッター分のTableItemインデックスを取得
-            Dim Item_Head As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo
-            Dim HeadIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim Item_Head As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
+            Dim HeadIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
             ' Field settings by position (control kind etc.), while TableCtrlIndex maps each
             ' position to its text-box slot.
             Item_Head = ClsPub_SystemTableWrite(DTableNo_1, HMStyle)
             HeadIndex = ClsPub_SystemTableWrite.TableCtrlIndex(DTableNo_1, HMStyle)
 
-            Dim Item_Meisai As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo
-            Dim MeisaiIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim Item_Meisai As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
+            Dim MeisaiIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
             Item_Meisai = ClsPub_SystemTableWrite(MTableNo_1, HMStyle)
             MeisaiIndex = ClsPub_SystemTableWrite.TableCtrlIndex(MTableNo_1, HMStyle)
 
-            Dim Item_Footer As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo
-            Dim FooterIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim Item_Footer As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
+            Dim FooterIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
             Item_Footer = ClsPub_SystemTableWrite(TTableNo_1, HMStyle)
             FooterIndex = ClsPub_SystemTableWrite.TableCtrlIndex(TTableNo_1, HMStyle)
 
@@ -121,7 +121,7 @@ Partial Public Class SFrm_UriageMain
 
             Do
                 If VCnt <= AllHFMaxCount Then
-                    If Item_Head.Items(VCnt).Int_ControlKind <> CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox Then
+                    If Item_Head.Items(VCnt).Int_ControlKind <> CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox Then
                         VCnt += 1
                     Else
                         If TBArrayList_Head(VCnt) Is Nothing Then TBArrayList_Head(VCnt) = New ArrayList
@@ -134,7 +134,7 @@ Partial Public Class SFrm_UriageMain
                         ' settings below use the slot.
                         ClsRef_DKind.Cls_TextBox(I) = New CYRIBEXTextBox
                         InitControl_OneTextBox(ClsRef_DKind, I, VCnt, HMStyle, CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou)
-                        Dim Tableinfo_1 As New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_TableInfo
+                        Dim Tableinfo_1 As New CYRIBEX_PG_CtrlInfo.NSD_PG_TableInfo
                         Tableinfo_1.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
                         Tableinfo_1.TIndex = I
                         ' StdIndex is still 0 here, so every header box carries 0. Only the detail
@@ -367,7 +367,7 @@ Partial Public Class SFrm_UriageMain
                         MCnt = 0
                         MCnt2 += 1
                     End If
-                    If Item_Meisai.Items(MCnt).Int_ControlKind <> CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox Then
+                    If Item_Meisai.Items(MCnt).Int_ControlKind <> CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox Then
                         VCnt += 1
                         MCnt += 1
                     Else
@@ -390,7 +390,7 @@ Partial Public Class SFrm_UriageMain
                                 ' over.
                                 StdIndex = I
                         End Select
-                        Dim Tableinfo_1 As New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_TableInfo
+                        Dim Tableinfo_1 As New CYRIBEX_PG_CtrlInfo.NSD_PG_TableInfo
                         Tableinfo_1.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
                         Tableinfo_1.TIndex = I
                         Tableinfo_1.StdIndex = StdIndex
@@ -575,47 +575,47 @@ Partial Public Class SFrm_UriageMain
             Set_AddChangeGetTextBox(ClsRef_DKind, TBArrayList_Meisai, MeisaiIndex)
             ' Created only once and reused on later layouts.
             If ClsRef_DKind.Cls_CtrlMoveInfo Is Nothing Then
-                ClsRef_DKind.Cls_CtrlMoveInfo = New CYRIBEXControlMove.CYRIBEX_C_MoveInfo
+                ClsRef_DKind.Cls_CtrlMoveInfo = New CYRIBEXControlMove.NSD_C_MoveInfo
             End If
             If ClsRef_DKind.Cls_CtrlList Is Nothing Then
                 ClsRef_DKind.Cls_CtrlList = New ArrayList
             End If
             ' One settings object is reused for every move entry, and its fields are overwritten
             ' on each pass.
-            Dim NewSettingCls As New CYRIBEX_PG_DenpyouCtrlSettingInfo
+            Dim NewSettingCls As New NSD_PG_DenpyouCtrlSettingInfo
 
             With NewSettingCls
                 .Cls_DKind = ClsRef_DKind
             End With
             ' Move order for type C sales slips, sort 0. Entries refer to field positions, not
             ' slots.
-            Dim CMInfo As CYRIBEXControlMove.CYRIBEX_CM_MoveInfo_List = ClsPub_SystemTableWrite.DenpyouMeisaiMoveInfo(NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C, CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, SortIndex)
+            Dim CMInfo As CYRIBEXControlMove.NSD_CM_MoveInfo_List = ClsPub_SystemTableWrite.DenpyouMeisaiMoveInfo(NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C, CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, SortIndex)
             ' Counts how often each detail field has appeared so far in the move list, which gives
             ' its line number, 1-based.
             Dim TableMGyouCnString(AllMFMaxCount) As Integer
             For I = 0 To CMInfo.List.Length - 1
-                Dim NewTableFieldInfo As CYRIBEX_PG_TableFieldInfo = Nothing
-                Dim CMoveInfo As CYRIBEXControlMove.CYRIBEX_CM_MoveInfo = CMInfo.List(I)
+                Dim NewTableFieldInfo As NSD_PG_TableFieldInfo = Nothing
+                Dim CMoveInfo As CYRIBEXControlMove.NSD_CM_MoveInfo = CMInfo.List(I)
                 Dim TableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_Unknown
                 Dim SIndex_1 As Integer = CMoveInfo.IntCls_IndexNo
                 ' Footer entries map to the header table, since footer fields are header fields in
                 ' this type. Other styles leave TableNo at Tbl_Unknown.
                 Select Case CMoveInfo.IntCls_HeaderMeisaiStyle
-                    Case CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header
+                    Case CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header
                         TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
-                    Case CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
+                    Case CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai
                         TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
-                    Case CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                    Case CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
                 End Select
                 ClsPub_SystemTableWrite.GetTableFieldName(TableNo, SIndex_1, NewTableFieldInfo, HMStyle)
                 Dim MeisaiLineNo As Integer = 0
-                Dim ClsRef_Denpyou As CYRIBEX_PG_DenpyouCtrlSettingInfo = NewSettingCls
+                Dim ClsRef_Denpyou As NSD_PG_DenpyouCtrlSettingInfo = NewSettingCls
                 Dim Index As Integer = 0
                 Select Case CMoveInfo.IntCls_HeaderMeisaiStyle
-                    Case CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header, CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Footer
+                    Case CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header, CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                         Index = HeadIndex.Items(SIndex_1)
-                    Case CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai
+                    Case CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai
                         Index = MeisaiIndex.Items(SIndex_1)
                         TableMGyouCnString(Index) += 1
                         MeisaiLineNo = TableMGyouCnString(Index)
@@ -627,11 +627,11 @@ Partial Public Class SFrm_UriageMain
                 ' Only the index for the current control kind is set; the other keeps the previous
                 ' entry's value, and any other kind changes neither.
                 Select Case NewTableFieldInfo.Int_ControlKind
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
-                        ClsRef_Denpyou.Int_CStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
+                        ClsRef_Denpyou.Int_CStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
                         ClsRef_Denpyou.Int_TxtBoxIndex = Index
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
-                        ClsRef_Denpyou.Int_CStyle = CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_CheckBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox
+                        ClsRef_Denpyou.Int_CStyle = CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
                         ClsRef_Denpyou.Int_CheckBoxIndex = Index
                 End Select
 

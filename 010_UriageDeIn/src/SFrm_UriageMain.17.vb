@@ -8,7 +8,6 @@ Imports System.Drawing.Printing
 Partial Public Class SFrm_UriageMain
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents CyribexD_Head_Kashi1 As RalmeLia.NSDD_Head_Kashi
 
 #Region "検索・選択ボタンイメージ定数"
 #End Region
@@ -77,7 +76,7 @@ Partial Public Class SFrm_UriageMain
     ''' <summary>
     ''' 共通郵便番号セット処理
     ''' </summary>
-    Private Sub Set_ZipButton(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, ByVal ClsVal_TableCtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo, ByRef BlnRef_ButtonImageSkip As Boolean, ByVal ClsVal_DateButton As Button, ByVal ClsVal_SetOtherTextBox As TextBox)
+    Private Sub Set_ZipButton(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, ByVal ClsVal_TableCtrlIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo, ByRef BlnRef_ButtonImageSkip As Boolean, ByVal ClsVal_DateButton As Button, ByVal ClsVal_SetOtherTextBox As TextBox)
         Dim ObjText As CYRIBEXTextBox
         Try
             ObjText = ClsRef_DKind.Cls_TextBox(IntVal_SetIndex)
@@ -181,12 +180,12 @@ Partial Public Class SFrm_UriageMain
             ' This is replaced on every call, even when BlnVal_SetOverlap is set, so earlier link
             ' info, its auto-search flag and its label list are lost. Set_HelpList_CustomerHelp
             ' and SetLinkSettingStyle must run after the last Set_HelpList call for the box.
-            ObjText.SetLinkInfoObject = New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo(IntVal_TableNo, IntTblIndex)
-            CType(ObjText.SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo).BlnCls_AutoSearch = BlnVal_AutoSearch
+            ObjText.SetLinkInfoObject = New CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo(IntVal_TableNo, IntTblIndex)
+            CType(ObjText.SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo).BlnCls_AutoSearch = BlnVal_AutoSearch
             If (BlnVal_SetOverlap = False) Then
                 ObjText.HelpStyle = CYRIBEXTextBox.CYRIBEX_TEXT_HELP_STYLE.Style_HelpList
-                ObjText.SetOtherFormObject = New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo(IntVal_TableNo, ClsVal_WritePgButton)
-                CType(ObjText.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo).Int_Form_CtrlTableNo = IntVal_ShiftTableNo
+                ObjText.SetOtherFormObject = New CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo(IntVal_TableNo, ClsVal_WritePgButton)
+                CType(ObjText.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Int_Form_CtrlTableNo = IntVal_ShiftTableNo
             End If
             ObjText = Nothing
         Catch ex As Exception
@@ -194,8 +193,8 @@ Partial Public Class SFrm_UriageMain
     End Sub
 
     Private Sub Set_HelpList_CustomerHelp(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByRef ClsRef_HelpLabel As Label, ByVal IntVal_CtrlIndex As Integer)
-        Dim ClsTmp_LinkLabelInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_LINK_LABEL_INFO
-        Dim ClsTmp_FieldInfo As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo
+        Dim ClsTmp_LinkLabelInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_LINK_LABEL_INFO
+        Dim ClsTmp_FieldInfo As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo
         Dim ObjText As CYRIBEXTextBox
         Try
             ObjText = ClsRef_DKind.Cls_TextBox(IntVal_SetIndex)
@@ -203,11 +202,11 @@ Partial Public Class SFrm_UriageMain
             ObjText.RunButtonHelpOnOff = True
             ObjText.LostFocusDataChange = True
             ' Handed back to the caller through the ByRef parameter.
-            ClsRef_HelpLabel = CyribexD_Head_Kashi1.Ctrl_Label_Help(IntVal_CtrlIndex)
+            ClsRef_HelpLabel = NsdD_Head_Kashi1.Ctrl_Label_Help(IntVal_CtrlIndex)
 
-            ClsTmp_LinkLabelInfo = New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_LINK_LABEL_INFO
+            ClsTmp_LinkLabelInfo = New CYRIBEX_PG_CtrlInfo.NSD_PG_LINK_LABEL_INFO
             With ClsTmp_LinkLabelInfo
-                .Label = CyribexD_Head_Kashi1.Ctrl_Label_Help(IntVal_CtrlIndex)
+                .Label = NsdD_Head_Kashi1.Ctrl_Label_Help(IntVal_CtrlIndex)
                 .LinkTableNo = CYRIBEXSystemTable.TableNo.Tbl_CustomerCommonInfo
                 ClsTmp_FieldInfo = Nothing
                 ' Field number 1 of the customer common table supplies the linked field name. The
@@ -219,7 +218,7 @@ Partial Public Class SFrm_UriageMain
             ' Needs the link info that Set_HelpList creates. If it is Nothing, the With block
             ' throws, the exception is swallowed and no label link is set. Any existing label list
             ' is replaced by this single entry.
-            With CType(ObjText.SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo)
+            With CType(ObjText.SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo)
                 .Cls_LinkLabelList = New ArrayList
                 .Cls_LinkLabelList.Add(ClsTmp_LinkLabelInfo)
             End With
@@ -233,11 +232,11 @@ Partial Public Class SFrm_UriageMain
     ''' </summary>
     ''' <param name="ClsRef_Text">設定対象テキストボックス</param>
     ''' <param name="IntVal_Style">CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE定数</param>
-    Private Sub SetLinkSettingStyle(ByRef ClsRef_Text As CYRIBEXTextBox, ByVal IntVal_Style As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo.CYRIBEX_PG_TEXT_LINK_SETTING_STYLE)
+    Private Sub SetLinkSettingStyle(ByRef ClsRef_Text As CYRIBEXTextBox, ByVal IntVal_Style As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo.NSD_PG_TEXT_LINK_SETTING_STYLE)
         Try
             ' Boxes without link info are left unchanged.
             If (ClsRef_Text.SetLinkInfoObject IsNot Nothing) Then
-                CType(ClsRef_Text.SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo).IntCls_SettingStyle = IntVal_Style
+                CType(ClsRef_Text.SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo).IntCls_SettingStyle = IntVal_Style
             End If
         Catch e As Exception
         End Try
@@ -249,7 +248,7 @@ Partial Public Class SFrm_UriageMain
     ''' </summary>
     Private Sub InitControl_OneTextBox(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByVal IntVal_DataStyle As Integer, ByVal IntVal_TableNo As CYRIBEXSystemTable.TableNo)
         Dim ObjText As CYRIBEXTextBox
-        Dim ClsTmp_GeneralStyleNo As CYRIBEX_PG_TextBoxGeneralStyleNo
+        Dim ClsTmp_GeneralStyleNo As NSD_PG_TextBoxGeneralStyleNo
         Try
 
             ObjText = ClsRef_DKind.Cls_TextBox(IntVal_SetIndex)
@@ -268,7 +267,7 @@ Partial Public Class SFrm_UriageMain
             ObjText.ParentInfo = ClsRef_DKind
             ' A new style object is created for each box and carries the table number.
             ' InitCtrol_TextBoxValue later zeroes its record number.
-            ClsTmp_GeneralStyleNo = New CYRIBEX_PG_TextBoxGeneralStyleNo
+            ClsTmp_GeneralStyleNo = New NSD_PG_TextBoxGeneralStyleNo
             ClsTmp_GeneralStyleNo.Int_TableNo = IntVal_TableNo
             ObjText.GeneralStyleNo = ClsTmp_GeneralStyleNo
             ObjText = Nothing
@@ -279,7 +278,7 @@ Partial Public Class SFrm_UriageMain
     ''' <summary>
     ''' 単一テキストボックスのアイテム情報設定処理
     ''' </summary>
-    Private Sub InitControl_OneTextBoxItem(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByVal ClsVal_TableItemInputInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo, ByVal BlnVal_ButtonImageSkip As Boolean)
+    Private Sub InitControl_OneTextBoxItem(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_SetIndex As Integer, ByVal IntVal_Index As Integer, ByVal ClsVal_TableItemInputInfo As CYRIBEXSystemTableWrite.NSDTableItemInputInfo, ByVal BlnVal_ButtonImageSkip As Boolean)
         Dim ObjText As CYRIBEXTextBox
         Try
             ObjText = ClsRef_DKind.Cls_TextBox(IntVal_SetIndex)
@@ -299,8 +298,8 @@ Partial Public Class SFrm_UriageMain
                     ObjText.SetButton.Enabled = False
                 End If
                 If (ObjText.SetOtherFormObject IsNot Nothing) Then
-                    If (CType(ObjText.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo).Cls_Button IsNot Nothing) Then
-                        CType(ObjText.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_OtherFormRunInfo).Cls_Button.Enabled = False
+                    If (CType(ObjText.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button IsNot Nothing) Then
+                        CType(ObjText.SetOtherFormObject, CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button.Enabled = False
                     End If
                 End If
             End If
@@ -359,7 +358,7 @@ Partial Public Class SFrm_UriageMain
     ''' <param name="ClsRef_DKind">伝票コントロール情報</param>
     ''' <param name="ClsRef_AddChangeGetTextBoxList">連動テーブル番号リスト</param>
     ''' <param name="ClsVal_TableCtrlIndexInfo">テーブルコントロールインデックス情報</param>
-    Private Sub Set_AddChangeGetTextBox(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, ByVal ClsVal_TableCtrlIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo)
+    Private Sub Set_AddChangeGetTextBox(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByRef ClsRef_AddChangeGetTextBoxList() As ArrayList, ByVal ClsVal_TableCtrlIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo)
         Dim IntLoopCtrol As Integer
         Dim IntLoopText As Integer
         Dim IntCtrlIndex As Integer
@@ -442,7 +441,7 @@ Partial Public Class SFrm_UriageMain
             ' Clears the record number kept with the box. Skipped when no general style was set by
             ' InitControl_OneTextBox.
             If (CtrlRef_TextBox.GeneralStyleNo IsNot Nothing) Then
-                CType(CtrlRef_TextBox.GeneralStyleNo, CYRIBEX_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo = 0
+                CType(CtrlRef_TextBox.GeneralStyleNo, NSD_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo = 0
             End If
             CtrlRef_TextBox.GotFocusText = ""
             CtrlRef_TextBox.SetInputCheckObject = Nothing

@@ -13,8 +13,8 @@ Partial Public Class SFrm_UriageMain
     Inherits System.Windows.Forms.Form
 
     ''' <summary>コントロールバッファへのデータセット（業債伝票）</summary>
-    Private Sub SetControlToBuff_Gyousai(ByRef ClsRef_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Gyousai_Info,
-                                         ByRef ClsRef_Meisai() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Gyousai_Info)
+    Private Sub SetControlToBuff_Gyousai(ByRef ClsRef_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Gyousai_Info,
+                                         ByRef ClsRef_Meisai() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Gyousai_Info)
         Try
 
             Dim intLoop1 As Integer
@@ -33,7 +33,7 @@ Partial Public Class SFrm_UriageMain
             ' ByRef lets a header created here reach the caller. An existing header is kept as it
             ' is.
             If ClsRef_Header Is Nothing Then
-                ClsRef_Header = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Gyousai_Info
+                ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_Gyousai_Info
             End If
             '具材リスト初期化
             ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(5) - 1)
@@ -43,7 +43,7 @@ Partial Public Class SFrm_UriageMain
             ' are new. A count of 0 gives an empty array and the loop does nothing.
             For intLoop1 = 0 To ClsRef_Meisai.Length - 1
                 If ClsRef_Meisai(intLoop1) Is Nothing Then
-                    ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Gyousai_Info
+                    ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Gyousai_Info
                 End If
             Next
 
@@ -57,8 +57,8 @@ Partial Public Class SFrm_UriageMain
         End Try
     End Sub
     ''' <summary>コントロールバッファへのデータセット（ＴｙｐｅＣ伝票）</summary>
-    Private Sub SetControlToBuff_TypeC(ByRef ClsRef_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info,
-                                               ByRef ClsRef_Meisai() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeC_Info)
+    Private Sub SetControlToBuff_TypeC(ByRef ClsRef_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info,
+                                               ByRef ClsRef_Meisai() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeC_Info)
 
         Try
 
@@ -76,7 +76,7 @@ Partial Public Class SFrm_UriageMain
             intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C, 0)
 
             If ClsRef_Header Is Nothing Then
-                ClsRef_Header = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeC_Info
+                ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info
             End If
             'TypeC部リスト初期化
             ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(6) - 1)
@@ -84,7 +84,7 @@ Partial Public Class SFrm_UriageMain
             ' before the copy.
             For intLoop1 = 0 To ClsRef_Meisai.Length - 1
                 If ClsRef_Meisai(intLoop1) Is Nothing Then
-                    ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeC_Info
+                    ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeC_Info
                 End If
             Next
 
@@ -97,8 +97,8 @@ Partial Public Class SFrm_UriageMain
         End Try
     End Sub
     ''' <summary>コントロールバッファへのデータセット（ＴｙｐｅＥ伝票）</summary>
-    Private Sub SetControlToBuff_TypeE(ByRef ClsRef_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeE_Info,
-                                               ByRef ClsRef_Meisai() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeE_Info)
+    Private Sub SetControlToBuff_TypeE(ByRef ClsRef_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeE_Info,
+                                               ByRef ClsRef_Meisai() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeE_Info)
         Try
 
             Dim intLoop1 As Integer
@@ -115,13 +115,13 @@ Partial Public Class SFrm_UriageMain
             intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E, 0)
 
             If ClsRef_Header Is Nothing Then
-                ClsRef_Header = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_TypeE_Info
+                ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeE_Info
             End If
             '具材リスト初期化
             ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(7) - 1)
             For intLoop1 = 0 To ClsRef_Meisai.Length - 1
                 If ClsRef_Meisai(intLoop1) Is Nothing Then
-                    ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_TypeE_Info
+                    ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeE_Info
                 End If
             Next
 
@@ -134,8 +134,8 @@ Partial Public Class SFrm_UriageMain
         End Try
     End Sub
     ''' <summary>コントロールバッファへのデータセット（ＳＰＯＲＴＳ伝票）</summary>
-    Private Sub SetControlToBuff_Sports(ByRef ClsRef_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Sports_Info,
-                                         ByRef ClsRef_Meisai() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Sports_Info)
+    Private Sub SetControlToBuff_Sports(ByRef ClsRef_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Sports_Info,
+                                         ByRef ClsRef_Meisai() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Sports_Info)
         Try
 
             Dim intLoop1 As Integer
@@ -152,13 +152,13 @@ Partial Public Class SFrm_UriageMain
             intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports, 0)
 
             If ClsRef_Header Is Nothing Then
-                ClsRef_Header = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Sports_Info
+                ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_Sports_Info
             End If
             '具材リスト初期化
             ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(8) - 1)
             For intLoop1 = 0 To ClsRef_Meisai.Length - 1
                 If ClsRef_Meisai(intLoop1) Is Nothing Then
-                    ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Sports_Info
+                    ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Sports_Info
                 End If
             Next
 
@@ -171,8 +171,8 @@ Partial Public Class SFrm_UriageMain
         End Try
     End Sub
     ''' <summary>コントロールバッファへのデータセット（ターンアラウンド伝票）</summary>
-    Private Sub SetControlToBuff_Turnaround(ByRef ClsRef_Header As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info,
-                                         ByRef ClsRef_Meisai() As CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Turnaround_Info)
+    Private Sub SetControlToBuff_Turnaround(ByRef ClsRef_Header As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info,
+                                         ByRef ClsRef_Meisai() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Turnaround_Info)
         Try
 
             Dim intLoop1 As Integer
@@ -189,13 +189,13 @@ Partial Public Class SFrm_UriageMain
             intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround, 0)
 
             If ClsRef_Header Is Nothing Then
-                ClsRef_Header = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Header_Turnaround_Info
+                ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info
             End If
             'ターンアラウンド部リスト初期化
             ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(9) - 1)
             For intLoop1 = 0 To ClsRef_Meisai.Length - 1
                 If ClsRef_Meisai(intLoop1) Is Nothing Then
-                    ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.CYRIBEXTbl_Uriage_Meisai_Turnaround_Info
+                    ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Turnaround_Info
                 End If
             Next
 
@@ -231,7 +231,7 @@ Partial Public Class SFrm_UriageMain
             Dim ClsLocal_Calc As New CYRIBEXClass.NSD_CalcInfo          '再計算用クラス
 
             Dim intTableFieldCount As Integer
-            Dim SysTable_CtrlIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim SysTable_CtrlIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
             Dim ClsStrc As CYRIBEXStrcInfo
             Dim intLoop1 As Integer
 
@@ -241,8 +241,8 @@ Partial Public Class SFrm_UriageMain
             ' The field list and the control index map are both selected by IntVal_DataNo, so they
             ' must describe the same slip kind.
             intTableFieldCount = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(LoctblNo, IntVal_DataNo,
-                                                                                        CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_All,
-                                                                                        CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)   'テーブルフイールド数
+                                                                                        CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All,
+                                                                                        CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)   'テーブルフイールド数
             '現在のテーブルへのコントロールインデックス取得
             SysTable_CtrlIndex = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(LoctblNo, IntVal_DataNo)
 
@@ -252,7 +252,7 @@ Partial Public Class SFrm_UriageMain
                 Case CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl '対象データをコントロールへセット
                     Dim ClsLocal_Date As New CYRIBEXDate
                     Dim strOutputFieldName As String
-                    Dim ClsStrc_TableField As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo
+                    Dim ClsStrc_TableField As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo
                     Dim intStrcCtrlIndex As Integer
 
                     ' The loop runs from 0 through intTableFieldCount inclusive, so
@@ -269,11 +269,11 @@ Partial Public Class SFrm_UriageMain
                         ' directions, and ClsStrc_TableField is only read after this check.
                         If Not String.IsNullOrEmpty(strOutputFieldName) Then
                             Select Case ClsStrc_TableField.Int_ControlKind
-                                Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox    'ＴｅｘｔＢｏｘ
+                                Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox    'ＴｅｘｔＢｏｘ
                                     ' The combo-value flag is tested first, so when both flags are
                                     ' set the field is handled as a combo value and the ID flag is
                                     ' ignored.
-                                    If ClsStrc_TableField.Int_Specially_InputStyle And CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue Then
+                                    If ClsStrc_TableField.Int_Specially_InputStyle And CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue Then
                                         'コンボボックスの内容から値をセット
                                         Dim ClsLocal_ComBo As ComboBox
                                         ClsLocal_ComBo = ClsVal_DKind.Cls_TextBox(intStrcCtrlIndex).SetComboBox
@@ -283,14 +283,14 @@ Partial Public Class SFrm_UriageMain
                                         ' is selected. If no item matches, the current selection
                                         ' is left as it was.
                                         For intSetCombo = 0 To ClsLocal_ComBo.Items.Count - 1
-                                            If CType(ClsLocal_ComBo.Items(intSetCombo), CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo).Int_UseKind =
+                                            If CType(ClsLocal_ComBo.Items(intSetCombo), CYRIBEX_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind =
                                                 ClsRef_Obj.GetType().GetField(strOutputFieldName).GetValue(ClsRef_Obj) Then
                                                 ClsLocal_ComBo.SelectedIndex = intSetCombo
                                                 Exit For
                                             End If
                                         Next
                                         ClsLocal_ComBo = Nothing
-                                    ElseIf ClsStrc_TableField.Int_Specially_InputStyle And CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then
+                                    ElseIf ClsStrc_TableField.Int_Specially_InputStyle And CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then
                                         'ＩＤ値から表示項目のセット
                                         Dim objReturnVal As Object = Nothing
                                         Dim lngValue As Long = 0
@@ -350,7 +350,7 @@ Partial Public Class SFrm_UriageMain
                                                 ClsRef_Obj.GetType().GetField(strOutputFieldName).GetValue(ClsRef_Obj)
                                         End If
                                     End If
-                                Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox   'チェックボックス
+                                Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox   'チェックボックス
                                     Dim localFieldInfo As Reflection.FieldInfo
                                     Dim objGetValue As Object
 
@@ -366,7 +366,7 @@ Partial Public Class SFrm_UriageMain
                     ClsLocal_Date = Nothing
                 Case CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer '調整値をデータ内に書き戻す
                     Dim strOutputFieldName As String
-                    Dim ClsStrc_TableField As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo
+                    Dim ClsStrc_TableField As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo
                     Dim intStrcCtrlIndex As Integer
 
                     For intLoop1 = 0 To intTableFieldCount
@@ -378,13 +378,13 @@ Partial Public Class SFrm_UriageMain
 
                         If Not String.IsNullOrEmpty(strOutputFieldName) Then
                             Select Case ClsStrc_TableField.Int_ControlKind
-                                Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox    'ＴｅｘｔＢｏｘ
-                                    If ClsStrc_TableField.Int_Specially_InputStyle And CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue Then
+                                Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox    'ＴｅｘｔＢｏｘ
+                                    If ClsStrc_TableField.Int_Specially_InputStyle And CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue Then
                                         ' The selected item's Int_UseKind is stored, not its text
                                         ' or list position.
                                         ClsRef_Obj.GetType().GetField(strOutputFieldName).SetValue(ClsRef_Obj,
                                                             CType(ClsVal_DKind.Cls_TextBox(intStrcCtrlIndex).SetComboBox.SelectedItem,
-                                                               CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_HelpList_UseKindInfo).Int_UseKind)
+                                                               CYRIBEX_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind)
                                     Else
                                         Dim objSetVal As Object = ClsVal_DKind.Cls_TextBox(intStrcCtrlIndex).SetTextBox.Text
                                         Select Case ClsStrc_TableField.Txt_InputString
@@ -407,7 +407,7 @@ Partial Public Class SFrm_UriageMain
                                         ' This Select matches the style value exactly, while the
                                         ' load direction tests it as a flag with And.
                                         Select Case ClsStrc_TableField.Int_Specially_InputStyle
-                                            Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
+                                            Case CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                                                 Dim s As String = ClsStrc_TableField.Str_ComboBoxContents
                                                 ' Nothing becomes 0. Numeric text becomes an
                                                 ' Integer. Any other text is passed on unchanged.
@@ -418,7 +418,7 @@ Partial Public Class SFrm_UriageMain
                                                         objSetVal = Convert.ToInt32(objSetVal)
                                                     End If
                                                 End If
-                                            Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                                            Case CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                                                 'ＩＤ値から値のセット
                                                 'セットするデータはフォームに対して作られている
                                                 objSetVal = ClsVal_DKind.Cls_TextBox(intStrcCtrlIndex).SetTextBox.Tag
@@ -434,7 +434,7 @@ Partial Public Class SFrm_UriageMain
                                         objSetVal = ChangeValueType(localFieldInfo, objSetVal, False)
                                         localFieldInfo.SetValue(ClsRef_Obj, objSetVal)
                                     End If
-                                Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox   'チェックボックス
+                                Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox   'チェックボックス
                                     Dim objSetVal As Object = ClsVal_DKind.Cls_CheckBox(intStrcCtrlIndex).SetCheckBox.Checked
                                     Dim localFieldInfo As Reflection.FieldInfo
 

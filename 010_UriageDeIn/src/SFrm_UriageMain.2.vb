@@ -61,7 +61,7 @@ Partial Public Class SFrm_UriageMain
     ''' 現在の伝票検索スタイル　※②
     ''' </summary>
     ''' <remarks></remarks>
-    Private IntCls_DenpyouSaikenStyle As CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE = CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
+    Private IntCls_DenpyouSaikenStyle As CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE = CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
 
     ''' <summary>
     ''' 現在の伝票個別名　※②
@@ -268,7 +268,7 @@ Partial Public Class SFrm_UriageMain
     Private BlnCls_WriteDataExit As Boolean = False
 
     ''' <summary>テキストチェンジキャンセル</summary>
-    Private IntCls_TextChanged_Skip As CYRIBEX_PG_TextChanged_Skip_No = CYRIBEX_PG_TextChanged_Skip_No.Type_Nothing
+    Private IntCls_TextChanged_Skip As NSD_PG_TextChanged_Skip_No = NSD_PG_TextChanged_Skip_No.Type_Nothing
 
     ''' <summary>画面上端位置</summary>
     Private Form_Top As Integer = 0

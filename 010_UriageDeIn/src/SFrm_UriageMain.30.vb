@@ -154,9 +154,9 @@ Partial Public Class SFrm_UriageMain
         Dim Ctrl_TextBox As CYRIBEXTextBox
         Dim Ctrl_TextBoxPageDown As CYRIBEXTextBox
         Dim Ctrl_TextBoxs As CYRIBEXTextBox
-        Dim Obj_Temp As CYRIBEX_PG_Text_DenpyoInfo
-        Dim Cls_TableItemIndexInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
-        Dim Cls_TableItemInputInfo As CYRIBEXSystemTableWrite.CYRIBEXTableItemInputInfo
+        Dim Obj_Temp As NSD_PG_Text_DenpyoInfo
+        Dim Cls_TableItemIndexInfo As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
+        Dim Cls_TableItemInputInfo As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
 
         Dim Int_TempRowsIndex As Integer
         Dim ClsTemp As CYRIBEXTextBox
@@ -248,7 +248,7 @@ Partial Public Class SFrm_UriageMain
                         ' The list entry is matched by its inner SetTextBox, and only the first
                         ' match has its display boxes cleared. Setting Text to Nothing leaves an
                         ' empty string.
-                        Obj_Temp = CType(.SetObject, CYRIBEX_PG_Text_DenpyoInfo)
+                        Obj_Temp = CType(.SetObject, NSD_PG_Text_DenpyoInfo)
 
                         With Obj_Temp
 
@@ -511,7 +511,7 @@ Partial Public Class SFrm_UriageMain
     ''' </summary>
     Private Sub CheckBox_CheckedChanged_Sub(ByVal sender As Object)
 
-        Dim Obj_PG_Text_DenpyoInfo As CYRIBEX_PG_Text_DenpyoInfo
+        Dim Obj_PG_Text_DenpyoInfo As NSD_PG_Text_DenpyoInfo
         Dim Ctrl_CheckBox As CYRIBEXCheckBox
         Dim Cls_Item As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
         Dim Cls_Condition As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item_Conditions
@@ -528,7 +528,7 @@ Partial Public Class SFrm_UriageMain
 
             If Ctrl_CheckBox.SetObject IsNot Nothing Then
 
-                Obj_PG_Text_DenpyoInfo = CType(Ctrl_CheckBox.SetObject, CYRIBEX_PG_Text_DenpyoInfo)
+                Obj_PG_Text_DenpyoInfo = CType(Ctrl_CheckBox.SetObject, NSD_PG_Text_DenpyoInfo)
 
                 Cls_Item = Obj_PG_Text_DenpyoInfo.Cls_Item
 
@@ -853,7 +853,7 @@ Partial Public Class SFrm_UriageMain
 
         Dim TableNo_Send As CYRIBEXSystemTable.TableNo
         Dim Ctrl_Button As Button
-        Dim Cls_PG_WriteButtonInfo As CYRIBEX_PG_WriteButtonInfo
+        Dim Cls_PG_WriteButtonInfo As NSD_PG_WriteButtonInfo
         Dim Cls_CustomerMain As SFrm_CustomerMain
         Dim Cls_GoodsMain As SFrm_GoodsMain
         Dim Cls_TanakaMain As SFrm_Tanka
@@ -866,7 +866,7 @@ Partial Public Class SFrm_UriageMain
 
             If Ctrl_Button.Tag IsNot Nothing Then
 
-                Cls_PG_WriteButtonInfo = DirectCast(Ctrl_Button.Tag, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_WriteButtonInfo)
+                Cls_PG_WriteButtonInfo = DirectCast(Ctrl_Button.Tag, CYRIBEX_PG_CtrlInfo.NSD_PG_WriteButtonInfo)
 
                 TableNo_Send = CYRIBEXSystemTable.TableNo.Tbl_Unknown
 
@@ -897,7 +897,7 @@ Partial Public Class SFrm_UriageMain
 
                             ' After the modal form closes, focus returns to the text box stored in
                             ' the button's Tag.
-                            CType(CType(sender, Button).Tag, CYRIBEX_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
+                            CType(CType(sender, Button).Tag, NSD_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
 
                             Cls_ReceiveMain = Nothing
                         End If
@@ -908,7 +908,7 @@ Partial Public Class SFrm_UriageMain
                             Cls_CustomerMain.CallDenpyouIn = True
                             Cls_CustomerMain.ShowDialog(Me)
 
-                            CType(CType(sender, Button).Tag, CYRIBEX_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
+                            CType(CType(sender, Button).Tag, NSD_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
 
                             Cls_CustomerMain = Nothing
                         End If
@@ -918,7 +918,7 @@ Partial Public Class SFrm_UriageMain
                             Cls_GoodsMain.CallDenpyouIn = True
                             Cls_GoodsMain.ShowDialog(Me)
 
-                            CType(CType(sender, Button).Tag, CYRIBEX_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
+                            CType(CType(sender, Button).Tag, NSD_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
 
                             Cls_GoodsMain = Nothing
                         End If
@@ -929,7 +929,7 @@ Partial Public Class SFrm_UriageMain
                             Cls_TanakaMain.CallDenpyouIn = True
                             Cls_TanakaMain.ShowDialog(Me)
 
-                            CType(CType(sender, Button).Tag, CYRIBEX_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
+                            CType(CType(sender, Button).Tag, NSD_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
 
                             Cls_TanakaMain = Nothing
                         End If
@@ -941,7 +941,7 @@ Partial Public Class SFrm_UriageMain
                             Cls_TantousyaMain.CallDenpyouIn = True
                             Cls_TantousyaMain.ShowDialog(Me)
 
-                            CType(CType(sender, Button).Tag, CYRIBEX_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
+                            CType(CType(sender, Button).Tag, NSD_PG_WriteButtonInfo).Cls_TextBox.SetTextBox.Focus()
 
                             Cls_TantousyaMain = Nothing
                         End If

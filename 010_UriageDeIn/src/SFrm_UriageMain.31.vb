@@ -7,7 +7,7 @@ Partial Public Class SFrm_UriageMain
     ''' handling as if the user had left the field. Other control types are ignored, and a bad index
     ''' does nothing.
     ''' </summary>
-    Private Sub ChangeCtrlConditions(ByRef ClsRef_DInfo As CYRIBEX_PG_Text_DenpyoInfo, _
+    Private Sub ChangeCtrlConditions(ByRef ClsRef_DInfo As NSD_PG_Text_DenpyoInfo, _
                                      ByVal IntVal_ChangeNo As Integer, _
                                      ByVal StrVal_ChangeValue As String)
         Try
@@ -213,13 +213,13 @@ Partial Public Class SFrm_UriageMain
 
     End Sub
 
-    Private Sub HelpListResultEvent(ByVal sender As Object, ByVal e As SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE)
+    Private Sub HelpListResultEvent(ByVal sender As Object, ByVal e As SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE)
 
         Try
 
             Select Case e
 
-                Case SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE.Style_OK
+                Case SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE.Style_OK
 
                     Dim TableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_ServerKanri
                     Dim StyleIndex As Integer = 0
@@ -270,8 +270,8 @@ Partial Public Class SFrm_UriageMain
 
                             If CType(.Caller, CYRIBEXTextBox).TableInfo IsNot Nothing Then
 
-                                Dim Cls_PG_Info As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_TableInfo
-                                Cls_PG_Info = CType(CType(.Caller, CYRIBEXTextBox).TableInfo, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_TableInfo)
+                                Dim Cls_PG_Info As CYRIBEX_PG_CtrlInfo.NSD_PG_TableInfo
+                                Cls_PG_Info = CType(CType(.Caller, CYRIBEXTextBox).TableInfo, CYRIBEX_PG_CtrlInfo.NSD_PG_TableInfo)
                                 'テーブルインデックスの設定
                                 Cls_InpuCommon.StdIndex = Cls_PG_Info.StdIndex
 
@@ -292,7 +292,7 @@ Partial Public Class SFrm_UriageMain
 
                     End With
 
-                Case SFrm_HelpList.CYRIBEX_HELPLIST_RESULT_STYLE.Style_Cancel
+                Case SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE.Style_Cancel
                     '何もしない
 
             End Select
@@ -380,7 +380,7 @@ Partial Public Class SFrm_UriageMain
 
             Dim BlnLocal_SetData As Boolean = False
 
-            Dim IntLocal_HasuuStyle As CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_HasuuStyle = CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_HasuuStyle.Style_Cut
+            Dim IntLocal_HasuuStyle As CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle = CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_Cut
 
             If ClsPrv_CustomerCommonInfo IsNot Nothing Then
 
@@ -685,7 +685,7 @@ Partial Public Class SFrm_UriageMain
 
     End Sub
 
-    Private Function GetTaxHasuuCheckValue(ByVal IntVal_TaxHasuu As CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_HasuuStyle, _
+    Private Function GetTaxHasuuCheckValue(ByVal IntVal_TaxHasuu As CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle, _
                                            ByVal DecVal_Value As Decimal) As Decimal
 
         GetTaxHasuuCheckValue = 0
@@ -694,10 +694,10 @@ Partial Public Class SFrm_UriageMain
 
             Select Case IntVal_TaxHasuu
 
-                Case CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_HasuuStyle.Style_4Down5Up
+                Case CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_4Down5Up
                     ' １円未満四捨五入
                     GetTaxHasuuCheckValue = Fix(DecVal_Value + 0.5)
-                Case CYRIBEXSystemTable.CYRIBEXCustomerGroup_Info.CYRIBEX_CalcPrint_HasuuStyle.Style_Up
+                Case CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_Up
                     ' １円未満切り上げ
                     If Fix(DecVal_Value) <> DecVal_Value Then
                         GetTaxHasuuCheckValue = Fix(DecVal_Value) + 1

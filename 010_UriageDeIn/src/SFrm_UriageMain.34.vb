@@ -258,7 +258,7 @@ Partial Public Class SFrm_UriageMain
         Dim IntLocal_EndNo As Integer
         Dim IntLocal_I As Integer
         Dim IntLocal_J As Integer
-        Dim Cls_Genpin As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo
+        Dim Cls_Genpin As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo
 
         Try
             If ClsRef_DKind Is Nothing = False Then
@@ -270,7 +270,7 @@ Partial Public Class SFrm_UriageMain
                     'Textの初期化
                     If .Cls_TextBox Is Nothing = False Then
                         'クリア対象が指定行なら範囲を指定
-                        Call GetStartEndNo(CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox, ClsRef_DKind, _
+                        Call GetStartEndNo(CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox, ClsRef_DKind, _
                                            IntVal_ClearGyouNo, IntLocal_StartNo, IntLocal_EndNo)
                         ' IntVal_ClearGyouNo of -1 clears every control. A row number clears only
                         ' that row's block of fields as worked out by GetStartEndNo.
@@ -292,13 +292,13 @@ Partial Public Class SFrm_UriageMain
                                     Call InitCtrol_TextBoxValue(.Cls_TextBox(IntLocal_I))
                                     'CHECK初期値にはめ込み
                                     If .Cls_TextBox(IntLocal_I).SetLinkInfoObject Is Nothing = False Then
-                                        If TypeOf .Cls_TextBox(IntLocal_I).SetLinkInfoObject Is CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo Then
-                                            Cls_Genpin = CType(.Cls_TextBox(IntLocal_I).SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo)
+                                        If TypeOf .Cls_TextBox(IntLocal_I).SetLinkInfoObject Is CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo Then
+                                            Cls_Genpin = CType(.Cls_TextBox(IntLocal_I).SetLinkInfoObject, CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo)
                                             'ラベルの表示初期化
                                             If Cls_Genpin.Cls_LinkLabelList Is Nothing = False Then
                                                 For IntLocal_J = 0 To Cls_Genpin.Cls_LinkLabelList.Count - 1
                                                     If Cls_Genpin.Cls_LinkLabelList(IntLocal_J) Is Nothing = False Then
-                                                        With CType(Cls_Genpin.Cls_LinkLabelList(IntLocal_J), CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_LINK_LABEL_INFO)
+                                                        With CType(Cls_Genpin.Cls_LinkLabelList(IntLocal_J), CYRIBEX_PG_CtrlInfo.NSD_PG_LINK_LABEL_INFO)
                                                             ' Every link label of the field goes back to "未選択"
                                                             ' together with the cleared text.
                                                             .Label.Text = "未選択"
@@ -314,7 +314,7 @@ Partial Public Class SFrm_UriageMain
                                 'GeneralStyleNoの編集
                                 If .Cls_TextBox(IntLocal_I).GeneralStyleNo Is Nothing = False Then
                                     'Int64_DataRecodeの変更
-                                    With CType(.Cls_TextBox(IntLocal_I).GeneralStyleNo, CYRIBEX_PG_TextBoxGeneralStyleNo)
+                                    With CType(.Cls_TextBox(IntLocal_I).GeneralStyleNo, NSD_PG_TextBoxGeneralStyleNo)
                                         ' The record number held with the field is reset to 0
                                         ' together with its text.
                                         .Int64_DataRecodeNo = 0
@@ -329,7 +329,7 @@ Partial Public Class SFrm_UriageMain
                     'CheckBoxの初期値
                     If .Cls_CheckBox Is Nothing = False Then
                         'クリア対象が指定行なら範囲を指定
-                        Call GetStartEndNo(CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox, ClsRef_DKind, _
+                        Call GetStartEndNo(CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox, ClsRef_DKind, _
                                            IntVal_ClearGyouNo, IntLocal_StartNo, IntLocal_EndNo)
                         For IntLocal_I = IntLocal_StartNo To IntLocal_EndNo
                             ' Entries here are used without a Nothing check, so every checkbox in
@@ -375,7 +375,7 @@ Partial Public Class SFrm_UriageMain
                 IntLocal_TextCount = 0
                 If .Cls_TextBox Is Nothing = False Then
                     'クリア対象が指定行なら範囲を指定
-                    Call GetStartEndNo(CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox, ClsVal_DKind, _
+                    Call GetStartEndNo(CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox, ClsVal_DKind, _
                                        IntVal_ClearGyouNo, IntLocal_MaxCount, IntLocal_TextCount)
                     '前準備
                     For IntLocal_Text = IntLocal_MaxCount To IntLocal_TextCount
@@ -383,7 +383,7 @@ Partial Public Class SFrm_UriageMain
                         StrLocal_FixData = Nothing
                         If .Cls_TextBox(IntLocal_Text) Is Nothing = False Then
                             If .Cls_TextBox(IntLocal_Text).SetObject Is Nothing = False Then
-                                With CType(.Cls_TextBox(IntLocal_Text).SetObject, SFrm_UriageMain.CYRIBEX_PG_Text_DenpyoInfo)
+                                With CType(.Cls_TextBox(IntLocal_Text).SetObject, SFrm_UriageMain.NSD_PG_Text_DenpyoInfo)
                                     If .Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox Then
                                         If Not .Cls_Item Is Nothing Then
                                             '標準値設定をされていた場合は、上書き
@@ -484,7 +484,7 @@ Partial Public Class SFrm_UriageMain
                 'CheckBoxの初期値
                 If .Cls_CheckBox Is Nothing = False Then
                     'クリア対象が指定行なら範囲を指定
-                    Call GetStartEndNo(CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox, ClsVal_DKind, _
+                    Call GetStartEndNo(CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox, ClsVal_DKind, _
                                        IntVal_ClearGyouNo, IntLocal_MaxCount, IntLocal_TextCount)
 
                     ' Fixed value text is turned into the check state by CBoolean. With
@@ -494,7 +494,7 @@ Partial Public Class SFrm_UriageMain
                     For IntLocal_Text = IntLocal_MaxCount To IntLocal_TextCount
 
                         If .Cls_CheckBox(IntLocal_Text).SetObject Is Nothing = False Then
-                            With CType(.Cls_CheckBox(IntLocal_Text).SetObject, SFrm_UriageMain.CYRIBEX_PG_Text_DenpyoInfo)
+                            With CType(.Cls_CheckBox(IntLocal_Text).SetObject, SFrm_UriageMain.NSD_PG_Text_DenpyoInfo)
                                 If .Int_CtrlStyle = CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_CheckBox Then
                                     If Not .Cls_Item Is Nothing Then
                                         If BlnVal_SetDayOnly = False Then
@@ -527,7 +527,7 @@ Partial Public Class SFrm_UriageMain
     ''' <param name="IntRef_EndNo"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function GetStartEndNo(ByVal IntVal_ControlKind As CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND, _
+    Private Function GetStartEndNo(ByVal IntVal_ControlKind As CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND, _
                                    ByVal ClsVal_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, _
                                    ByVal IntVal_GyouNo As Integer, _
                                    ByRef IntRef_StartNo As Integer, _
@@ -550,16 +550,16 @@ Partial Public Class SFrm_UriageMain
             If IntVal_GyouNo <> -1 Then
 
                 Select Case ClsVal_DKind.Int_SaikenStyle
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
+                    Case CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
                         IntLocal_HTableDataType = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
                         IntLocal_MTableDataType = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
+                    Case CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
                         IntLocal_HTableDataType = CYRIBEXSystemTable.TableNo.Tbl_NyukinDenpyou
                         IntLocal_MTableDataType = CYRIBEXSystemTable.TableNo.Tbl_NyukinMeisai
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Siire
+                    Case CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siire
                         IntLocal_HTableDataType = CYRIBEXSystemTable.TableNo.Tbl_SiireDenpyou
                         IntLocal_MTableDataType = CYRIBEXSystemTable.TableNo.Tbl_SiireMeisai
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
+                    Case CYRIBEXSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
                         IntLocal_HTableDataType = CYRIBEXSystemTable.TableNo.Tbl_SiharaiDenpyou
                         IntLocal_MTableDataType = CYRIBEXSystemTable.TableNo.Tbl_SiharaiMeisai
                 End Select
@@ -569,7 +569,7 @@ Partial Public Class SFrm_UriageMain
             IntLocal_DataTypeNumber = GetDataTypeNo(ClsVal_DKind)
             With ClsVal_DKind
                 Select Case IntVal_ControlKind
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_TextBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
                         If .Cls_TextBox Is Nothing = False Then
                             ' With no row (-1) the range is the whole array, 0 to Length − 1. If
                             ' the array is Nothing, both indexes stay -1.
@@ -579,13 +579,13 @@ Partial Public Class SFrm_UriageMain
                             If IntVal_GyouNo <> -1 Then
                                 IntLocal_HStartNo = ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntLocal_HTableDataType, _
                                                                                  IntLocal_DataTypeNumber, _
-                                                                                 CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, _
-                                                                                 CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                                                                                 CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, _
+                                                                                 CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
                                 IntLocal_MStartNo = ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntLocal_MTableDataType, _
                                                                                      IntLocal_DataTypeNumber, _
-                                                                                     CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_TextBoxCount, _
-                                                                                     CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                                                                                     CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, _
+                                                                                     CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
                                 '明細
                                 IntRef_StartNo = IntLocal_HStartNo + (IntLocal_MStartNo * IntVal_GyouNo)
@@ -597,7 +597,7 @@ Partial Public Class SFrm_UriageMain
                             End If
                         End If
 
-                    Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_CONTROL_KIND.Kind_CheckBox
+                    Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_CheckBox
                         If .Cls_CheckBox Is Nothing = False Then
                             IntRef_StartNo = 0
                             IntRef_EndNo = .Cls_CheckBox.Length - 1
@@ -605,13 +605,13 @@ Partial Public Class SFrm_UriageMain
                             If IntVal_GyouNo <> -1 Then
                                 IntLocal_HStartNo = ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntLocal_HTableDataType, _
                                                                                  IntLocal_DataTypeNumber, _
-                                                                                 CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_CheckBoxCount, _
-                                                                                 CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                                                                                 CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_CheckBoxCount, _
+                                                                                 CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
                                 IntLocal_MStartNo = ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntLocal_MTableDataType, _
                                                                                      IntLocal_DataTypeNumber, _
-                                                                                     CYRIBEXSystemTableWrite.CYRIBEX_MAX_INDEX_STYLE.Style_CheckBoxCount, _
-                                                                                     CYRIBEXSystemTableWrite.CYRIBEX_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+                                                                                     CYRIBEXSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_CheckBoxCount, _
+                                                                                     CYRIBEXSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
                                 ' Same layout as the text boxes, but counted with the checkbox
                                 ' field counts of the two tables.

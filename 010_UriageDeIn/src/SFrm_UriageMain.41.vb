@@ -1,13 +1,13 @@
 Option Explicit On
 
-Imports Uriage_DeIn.CYRIBEXSystemTable.CYRIBEXTbl_CustomerGyousaiInfo
+Imports Uriage_DeIn.CYRIBEXSystemTable.NSDTbl_CustomerGyousaiInfo
 Imports Uriage_DeIn.CYRIBEXSystemTableWrite
 
 
-Imports Uriage_DeIn.CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeCInfo
-Imports Uriage_DeIn.CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeEInfo
-Imports Uriage_DeIn.CYRIBEXSystemTable.CYRIBEXTbl_CustomerSportsInfo
-Imports Uriage_DeIn.CYRIBEXSystemTable.CYRIBEXTbl_CustomerTurnaroundInfo
+Imports Uriage_DeIn.CYRIBEXSystemTable.NSDTbl_CustomerTypeCInfo
+Imports Uriage_DeIn.CYRIBEXSystemTable.NSDTbl_CustomerTypeEInfo
+Imports Uriage_DeIn.CYRIBEXSystemTable.NSDTbl_CustomerSportsInfo
+Imports Uriage_DeIn.CYRIBEXSystemTable.NSDTbl_CustomerTurnaroundInfo
 
 Imports GalteDor
 
@@ -27,12 +27,12 @@ Partial Public Class SFrm_UriageMain
     ''' they showed before. For example, a previous customer's delivery address stays if the new
     ''' record has none.
     ''' </summary>
-    Private Sub SetControl_CustomerInfo_Gyousai(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerGyousaiInfo)
+    Private Sub SetControl_CustomerInfo_Gyousai(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.NSDTbl_CustomerGyousaiInfo)
         ' Any exception ends the fill silently. Fields written before it keep their new values,
         ' and later ones are left untouched.
         Try
-            Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerGyousaiInfo
-            Dim ClsTableIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.NSDTbl_CustomerGyousaiInfo
+            Dim ClsTableIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
             Dim Str_SetString As String
             Dim Int_SetIndex As Integer
             Dim N_SetCount As Integer
@@ -51,7 +51,7 @@ Partial Public Class SFrm_UriageMain
             ' A missing record is replaced by a fresh instance so the loop still runs. Any fields
             ' it leaves empty are skipped like any other empty value.
             If CyribexT_CustomerInfo Is Nothing Then
-                CyribexT_CustomerInfo = New CYRIBEXSystemTable.CYRIBEXTbl_CustomerGyousaiInfo
+                CyribexT_CustomerInfo = New CYRIBEXSystemTable.NSDTbl_CustomerGyousaiInfo
             End If
 
             ' The loop runs until N_SetCount reaches a number with no Case. A new field must take
@@ -145,7 +145,7 @@ Partial Public Class SFrm_UriageMain
         ' the boxes it fills. Every exception is swallowed, so the caller cannot tell whether
         ' anything was written.
         Try
-            Dim ClsOtodoke As CYRIBEXSystemTable.CYRIBEXTbl_OtodokeInfo
+            Dim ClsOtodoke As CYRIBEXSystemTable.NSDTbl_OtodokeInfo
             Dim Str_SetString As String
             Dim Int_SetIndex As Integer
             Dim N_SetCount As Integer
@@ -154,7 +154,7 @@ Partial Public Class SFrm_UriageMain
             Dim CulT_DummySysTable As Object
             Dim Cls_Dsys_FileInfo As CYRIBEXDataFile.NSD_DataFileInfo
 
-            Dim ClsTableIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim ClsTableIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
 
             'ダミーインスタンス
             CulT_DummySysTable = Nothing
@@ -238,14 +238,14 @@ Partial Public Class SFrm_UriageMain
     ''' Same pattern as the Gyousai routine, for layout C, covering four fields in cases 0 to 3.
     ''' Empty values leave the box unchanged, and any exception ends the fill silently.
     ''' </summary>
-    Private Sub SetControl_CustomerInfo_Type_C(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeCInfo)
+    Private Sub SetControl_CustomerInfo_Type_C(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.NSDTbl_CustomerTypeCInfo)
         Try
-            Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeCInfo
-            Dim ClsTableIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.NSDTbl_CustomerTypeCInfo
+            Dim ClsTableIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
             Dim Str_SetString As String
             Dim Int_SetIndex As Integer
             Dim N_SetCount As Integer
-            Dim E_Index As CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeC_Info_TextIndex
+            Dim E_Index As CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex
 
             '指定伝票の情報格納テーブルのインデックス情報を取得する
             ClsTableIndex = ClsPub_SystemTableWrite.Get_TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
@@ -253,12 +253,12 @@ Partial Public Class SFrm_UriageMain
 
             N_SetCount = 0
             Int_SetIndex = 0
-            E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeC_Info_TextIndex.Txt_JisyaDenpyouNo
+            E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_JisyaDenpyouNo
 
             CyribexT_CustomerInfo = ClsVal_CustomerInfo
 
             If CyribexT_CustomerInfo Is Nothing Then
-                CyribexT_CustomerInfo = New CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeCInfo
+                CyribexT_CustomerInfo = New CYRIBEXSystemTable.NSDTbl_CustomerTypeCInfo
             End If
 
             ' Case numbers must stay consecutive; the first missing number ends the loop.
@@ -270,19 +270,19 @@ Partial Public Class SFrm_UriageMain
                 Select Case N_SetCount
 
                     Case 0 '得意先名X
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeC_Info_TextIndex.Txt_TokuisakiName
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_TokuisakiName
                         Str_SetString = CyribexT_CustomerInfo.Str_Name
 
                     Case 1 '取引先名X
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeC_Info_TextIndex.Txt_TorihikisakiName
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_TorihikisakiName
                         Str_SetString = CyribexT_CustomerInfo.Str_TName
 
                     Case 2 '分類CD(科目コードA)
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeC_Info_TextIndex.Txt_BunruiCodeA
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_BunruiCodeA
                         Str_SetString = CyribexT_CustomerInfo.Str_BunruiCodeA
 
                     Case 3 '分類CD(科目コードB)
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeC_Info_TextIndex.Txt_BunruiCodeB
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex.Txt_BunruiCodeB
                         Str_SetString = CyribexT_CustomerInfo.Str_BunruiCodeB
 
                     Case Else
@@ -316,14 +316,14 @@ Partial Public Class SFrm_UriageMain
     ''' Same pattern as the Gyousai routine, for layout E, covering ten fields in cases 0 to 9.
     ''' Empty values leave the box unchanged, and any exception ends the fill silently.
     ''' </summary>
-    Private Sub SetControl_CustomerInfo_Type_E(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeEInfo)
+    Private Sub SetControl_CustomerInfo_Type_E(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.NSDTbl_CustomerTypeEInfo)
         Try
-            Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeEInfo
-            Dim ClsTableIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.NSDTbl_CustomerTypeEInfo
+            Dim ClsTableIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
             Dim Str_SetString As String
             Dim Int_SetIndex As Integer
             Dim N_SetCount As Integer
-            Dim E_Index As CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeE_Info_TextIndex
+            Dim E_Index As CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex
 
             '指定伝票の情報格納テーブルのインデックス情報を取得する
             ClsTableIndex = ClsPub_SystemTableWrite.Get_TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
@@ -331,12 +331,12 @@ Partial Public Class SFrm_UriageMain
 
             N_SetCount = 0
             Int_SetIndex = 0
-            E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeE_Info_TextIndex.Txt_JisyaDenpyouNo
+            E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_JisyaDenpyouNo
 
             CyribexT_CustomerInfo = ClsVal_CustomerInfo
 
             If CyribexT_CustomerInfo Is Nothing Then
-                CyribexT_CustomerInfo = New CYRIBEXSystemTable.CYRIBEXTbl_CustomerTypeEInfo
+                CyribexT_CustomerInfo = New CYRIBEXSystemTable.NSDTbl_CustomerTypeEInfo
             End If
 
             ' Case numbers must stay consecutive; the first missing number ends the loop.
@@ -348,43 +348,43 @@ Partial Public Class SFrm_UriageMain
                 Select Case N_SetCount
 
                     Case 0 '得意先名X
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeE_Info_TextIndex.Txt_TokuisakiName
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_TokuisakiName
                         Str_SetString = CyribexT_CustomerInfo.Str_Name
 
                     Case 1 '納品地域
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeE_Info_TextIndex.Txt_NouhinArea
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_NouhinArea
                         Str_SetString = CyribexT_CustomerInfo.Str_NouhinArea
 
                     Case 2 '取引先CD
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeE_Info_TextIndex.Txt_TorihikisakiCode
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_TorihikisakiCode
                         Str_SetString = CyribexT_CustomerInfo.Str_TCode
 
                     Case 3 '取引先名X
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeE_Info_TextIndex.Txt_TorihikisakiName
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_TorihikisakiName
                         Str_SetString = CyribexT_CustomerInfo.Str_TName
 
                     Case 4 '発注者
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeE_Info_TextIndex.Txt_OderName
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_OderName
                         Str_SetString = CyribexT_CustomerInfo.Str_Hatyuusya
 
                     Case 5 '納品区分
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeE_Info_TextIndex.Txt_NouhinKbn
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_NouhinKbn
                         Str_SetString = CyribexT_CustomerInfo.Str_NouhinKbn
 
                     Case 6 '発注店CD
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeE_Info_TextIndex.Txt_OderShopCode
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_OderShopCode
                         Str_SetString = CyribexT_CustomerInfo.Str_HatyutenCode
 
                     Case 7 '発注店
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeE_Info_TextIndex.Txt_OderShopName
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_OderShopName
                         Str_SetString = CyribexT_CustomerInfo.Str_HatyutenName
 
                     Case 8 '受領確認CD
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeE_Info_TextIndex.Txt_JuryoukakuninCode
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_JuryoukakuninCode
                         Str_SetString = CyribexT_CustomerInfo.Str_JyuryouCheckCode
 
                     Case 9 '受領確認者
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_TypeE_Info_TextIndex.Txt_JuryoukakuninName
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex.Txt_JuryoukakuninName
                         Str_SetString = CyribexT_CustomerInfo.Str_JyuryouCheckName
 
                     Case Else
@@ -418,14 +418,14 @@ Partial Public Class SFrm_UriageMain
     ''' Same pattern as the Gyousai routine, for the Sports layout, covering eight fields in cases 0
     ''' to 7. Case 0 writes the slip style value into the sub kind field.
     ''' </summary>
-    Private Sub SetControl_CustomerInfo_Sports(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerSportsInfo)
+    Private Sub SetControl_CustomerInfo_Sports(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.NSDTbl_CustomerSportsInfo)
         Try
-            Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerSportsInfo
-            Dim ClsTableIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.NSDTbl_CustomerSportsInfo
+            Dim ClsTableIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
             Dim Str_SetString As String
             Dim Int_SetIndex As Integer
             Dim N_SetCount As Integer
-            Dim E_Index As CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Sports_Info_TextIndex
+            Dim E_Index As CYRIBEXSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex
 
             '指定伝票の情報格納テーブルのインデックス情報を取得する
             ClsTableIndex = ClsPub_SystemTableWrite.Get_TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
@@ -433,12 +433,12 @@ Partial Public Class SFrm_UriageMain
 
             N_SetCount = 0
             Int_SetIndex = 0
-            E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Sports_Info_TextIndex.Txt_JisyaDenpyouNo
+            E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_JisyaDenpyouNo
 
             CyribexT_CustomerInfo = ClsVal_CustomerInfo
 
             If CyribexT_CustomerInfo Is Nothing Then
-                CyribexT_CustomerInfo = New CYRIBEXSystemTable.CYRIBEXTbl_CustomerSportsInfo
+                CyribexT_CustomerInfo = New CYRIBEXSystemTable.NSDTbl_CustomerSportsInfo
             End If
 
             ' Case numbers must stay consecutive; the first missing number ends the loop.
@@ -450,37 +450,37 @@ Partial Public Class SFrm_UriageMain
                 Select Case N_SetCount
 
                     Case 0 '伝票の種別
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Sports_Info_TextIndex.Txt_DenpyouSubKind
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_DenpyouSubKind
                         ' The style value is assigned to a String variable, so it is written in
                         ' its text form and skipped only when that text is empty.
                         Str_SetString = CyribexT_CustomerInfo.Int_Denpyou_Style
 
                     Case 1 '得意先名
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Sports_Info_TextIndex.Txt_TokuisakiName
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_TokuisakiName
                         Str_SetString = CyribexT_CustomerInfo.Str_Name
 
                     Case 2 '伝票固有項目1 タイトル
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Sports_Info_TextIndex.Txt_Title_Field_A
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_Title_Field_A
                         Str_SetString = CyribexT_CustomerInfo.Str_A_Title
 
                     Case 3 '伝票固有項目1 内容
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Sports_Info_TextIndex.Txt_Contens_Field_A
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_Contens_Field_A
                         Str_SetString = CyribexT_CustomerInfo.Str_A_Content
 
                     Case 4 '取引先CD
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Sports_Info_TextIndex.Txt_TorihikisakiCode
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_TorihikisakiCode
                         Str_SetString = CyribexT_CustomerInfo.Str_TCode
 
                     Case 5 '取引先名
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Sports_Info_TextIndex.Txt_TorihikisakiName
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_TorihikisakiName
                         Str_SetString = CyribexT_CustomerInfo.Str_TName
 
                     Case 6 '運送方法
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Sports_Info_TextIndex.Txt_UnsouHouhou
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_UnsouHouhou
                         Str_SetString = CyribexT_CustomerInfo.Str_UnsouHouhou
 
                     Case 7 '運賃区分
-                        E_Index = CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Sports_Info_TextIndex.Txt_UntinKbn
+                        E_Index = CYRIBEXSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_UntinKbn
                         Str_SetString = CyribexT_CustomerInfo.Str_UntinKbn
 
 
@@ -515,10 +515,10 @@ Partial Public Class SFrm_UriageMain
     ''' Same pattern as the Gyousai routine, for the Turnaround layout, covering twenty fields in
     ''' cases 0 to 19. Case 0 writes the slip style value into the sub kind field.
     ''' </summary>
-    Private Sub SetControl_CustomerInfo_Turnaround(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTurnaroundInfo)
+    Private Sub SetControl_CustomerInfo_Turnaround(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal ClsVal_CustomerInfo As CYRIBEXSystemTable.NSDTbl_CustomerTurnaroundInfo)
         Try
-            Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.CYRIBEXTbl_CustomerTurnaroundInfo
-            Dim ClsTableIndex As CYRIBEXSystemTableWrite.CYRIBEXTableItemIndexInfo
+            Dim CyribexT_CustomerInfo As CYRIBEXSystemTable.NSDTbl_CustomerTurnaroundInfo
+            Dim ClsTableIndex As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo
             Dim Str_SetString As String
             Dim Int_SetIndex As Integer
             Dim N_SetCount As Integer
@@ -535,7 +535,7 @@ Partial Public Class SFrm_UriageMain
             CyribexT_CustomerInfo = ClsVal_CustomerInfo
 
             If CyribexT_CustomerInfo Is Nothing Then
-                CyribexT_CustomerInfo = New CYRIBEXSystemTable.CYRIBEXTbl_CustomerTurnaroundInfo
+                CyribexT_CustomerInfo = New CYRIBEXSystemTable.NSDTbl_CustomerTurnaroundInfo
             End If
 
             ' Case numbers must stay consecutive; the first missing number ends the loop.
@@ -672,7 +672,7 @@ Partial Public Class SFrm_UriageMain
         ' Every exception in this routine is swallowed, so callers cannot tell whether the value
         ' was written.
         Try
-            Dim ClsTextInfo As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo
+            Dim ClsTextInfo As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo
 
             Dim N_MasterID As Long
             Dim CulT_DummySysTable As Object
@@ -681,8 +681,8 @@ Partial Public Class SFrm_UriageMain
             Dim N_Open_Flag As Integer
             Dim TempCls_Txt As CYRIBEXTextBox
 
-            Dim Cyribex_PG_LinkLabel As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_LINK_LABEL_INFO
-            Dim Cyribex_PG_LinkInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo
+            Dim Cyribex_PG_LinkLabel As CYRIBEX_PG_CtrlInfo.NSD_PG_LINK_LABEL_INFO
+            Dim Cyribex_PG_LinkInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo
 
             Dim Str_Pickup_Sql As String
             Dim Str_Pickup_Val As String
@@ -697,14 +697,14 @@ Partial Public Class SFrm_UriageMain
             TempCls_Txt = ClsRef_DKind.Cls_TextBox(IntVal_SetIndex)
 
             ClsTextInfo = Nothing
-            ClsTextInfo = DirectCast(TempCls_Txt.SetObject, CYRIBEX_PG_Text_DenpyoInfo).Cls_FieldInfo
+            ClsTextInfo = DirectCast(TempCls_Txt.SetObject, NSD_PG_Text_DenpyoInfo).Cls_FieldInfo
 
             ' Only fields whose input style is Style_SetIDValue treat the incoming text as a
             ' master ID and show a value read from the linked master. Every other style copies the
             ' text unchanged.
             Select Case ClsTextInfo.Int_Specially_InputStyle
 
-                Case CYRIBEXSystemTableWrite.CYRIBEX_INPUT_SPECIALLY_STYLE.Style_SetIDValue
+                Case CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 
                     CulT_DummySysTable = Nothing
                     N_MasterID = 0
@@ -774,7 +774,7 @@ Partial Public Class SFrm_UriageMain
                         Exit Sub
                     End If
 
-                    If TypeOf (TempCls_Txt.SetLinkInfoObject) Is CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_Text_LinkInfo = False Then
+                    If TypeOf (TempCls_Txt.SetLinkInfoObject) Is CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo = False Then
                         Exit Sub
                     End If
 

@@ -851,7 +851,7 @@ Partial Public Class SFrm_UriageMain
                                 Else
 
                                     '未入力状態となるため、編集クリアを行う
-                                    Call SetEditStyle(NSD_SaikenTable.NSD_SAIKEN_EDIT_STYLE.EDIT_OK)
+                                    Call SetEditStyle(NSD_SaikenTable.CYRIBEX_SAIKEN_EDIT_STYLE.EDIT_OK)
 
                                 End If
 

@@ -337,11 +337,11 @@ Partial Public Class SFrm_UriageMain
 
                 'サブフォーム起動設定されているかを見る
                 If .SetOtherFormObject Is Nothing = False Then
-                    Dim ClsTag As CYRIBEX_PG_OtherFormRunInfo
-                    Dim ClsTag_DataInfo As CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_WriteButtonInfo
+                    Dim ClsTag As NSD_PG_OtherFormRunInfo
+                    Dim ClsTag_DataInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_WriteButtonInfo
 
-                    ClsTag = CType(.SetOtherFormObject, CYRIBEX_PG_OtherFormRunInfo)
-                    ClsTag_DataInfo = New CYRIBEX_PG_CtrlInfo.CYRIBEX_PG_WriteButtonInfo
+                    ClsTag = CType(.SetOtherFormObject, NSD_PG_OtherFormRunInfo)
+                    ClsTag_DataInfo = New CYRIBEX_PG_CtrlInfo.NSD_PG_WriteButtonInfo
                     ClsTag_DataInfo.Int_TableNo = ClsTag.Int_Form_TableNo
                     ClsTag_DataInfo.Int_CtrlTableNo = ClsTag.Int_Form_CtrlTableNo
                     ClsTag_DataInfo.Cls_TextBox = ClsRef_TextBox
@@ -497,16 +497,16 @@ Partial Public Class SFrm_UriageMain
     'Function       : コントロールの設定情報をセットする
     '********************************************************
     Private Sub InitControl_SetDenpyouCtrlInfo( _
-    ByRef ClsRef_DCSI As CYRIBEX_PG_DenpyouCtrlSettingInfo, _
-    ByVal ClsVal_Info As CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo, _
+    ByRef ClsRef_DCSI As NSD_PG_DenpyouCtrlSettingInfo, _
+    ByVal ClsVal_Info As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo, _
     ByVal IntVal_GyouNo As Integer)
         Try
-            Dim ClsTextDeninfo As CYRIBEX_PG_Text_DenpyoInfo
-            Dim ClsTag_CM As CYRIBEXControlMove.CYRIBEX_CM_ItemInfo
+            Dim ClsTextDeninfo As NSD_PG_Text_DenpyoInfo
+            Dim ClsTag_CM As CYRIBEXControlMove.NSD_CM_ItemInfo
 
             With ClsRef_DCSI
                 Select Case .Int_CStyle
-                    Case CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_TextBox
+                    Case CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_TextBox
                         Dim IntTextIndex As Integer
                         Dim MI As Integer
                         Dim Ctrl_MainCtrl As Control
@@ -518,7 +518,7 @@ Partial Public Class SFrm_UriageMain
                         'コントロール移動処理設定内容を作成
                         Ctrl_MainCtrl = .Cls_DKind.Cls_TextBox(IntTextIndex).SetTextBox
 
-                        ClsTag_CM = New CYRIBEXControlMove.CYRIBEX_CM_ItemInfo( _
+                        ClsTag_CM = New CYRIBEXControlMove.NSD_CM_ItemInfo( _
                                                     Ctrl_MainCtrl, .Int_CStyle, .Int_MIndex, True, _
                                                     ClsVal_Info.Bln_NothingMove, .Ctrl_TabPage, _
                                                     .Int_BeforeMoveCount, .Int_BeforeMoveSkipCount, _
@@ -540,7 +540,7 @@ Partial Public Class SFrm_UriageMain
                         'データをコントロールに設定
 
                         '数量欄の情報をセットする
-                        ClsTextDeninfo = New CYRIBEX_PG_Text_DenpyoInfo
+                        ClsTextDeninfo = New NSD_PG_Text_DenpyoInfo
                         ClsTextDeninfo.Int_TextIndex = IntTextIndex
                         ' For a text box, the same index selects both the text box and the item in
                         ' Cls_ItemList.
@@ -556,7 +556,7 @@ Partial Public Class SFrm_UriageMain
 
                         ClsTextDeninfo.Cls_Item.Str_FixValue = ClsVal_Info.Str_InitValue
 
-                        ClsTextDeninfo.Cls_FieldInfo = New CYRIBEXSystemTableWrite.CYRIBEX_PG_TableFieldInfo
+                        ClsTextDeninfo.Cls_FieldInfo = New CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo
                         ' The stored field info is the result of Clone, not the ClsVal_Info
                         ' reference itself.
                         ClsTextDeninfo.Cls_FieldInfo = ClsVal_Info.Clone
@@ -588,7 +588,7 @@ Partial Public Class SFrm_UriageMain
                                 End If
                             End If
                         End With
-                    Case CYRIBEXControlMove.CYRIBEX_CM_Ctrl_Style.Style_CheckBox
+                    Case CYRIBEXControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
                         Dim Ctrl_MainCtrl As Control
 
                         ' The whole check box branch is skipped when the slip type has no check
@@ -597,7 +597,7 @@ Partial Public Class SFrm_UriageMain
                             'コントロール移動処理設定内容を作成
                             Ctrl_MainCtrl = .Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex).SetCheckBox
 
-                            ClsTag_CM = New CYRIBEXControlMove.CYRIBEX_CM_ItemInfo( _
+                            ClsTag_CM = New CYRIBEXControlMove.NSD_CM_ItemInfo( _
                                             Ctrl_MainCtrl, .Int_CStyle, .Int_MIndex, True, ClsVal_Info.Bln_NothingMove, _
                                             .Ctrl_TabPage, _
                                             .Int_BeforeMoveCount, .Int_BeforeMoveSkipCount, _
@@ -616,7 +616,7 @@ Partial Public Class SFrm_UriageMain
                             'データをコントロールに設定
 
                             '数量欄の情報をセットする
-                            ClsTextDeninfo = New CYRIBEX_PG_Text_DenpyoInfo
+                            ClsTextDeninfo = New NSD_PG_Text_DenpyoInfo
                             ClsTextDeninfo.Int_TextIndex = -1
                             ' For a check box, the item index comes from the running move index
                             ' Int_MIndex, not from Int_CheckBoxIndex. Int_TextIndex is -1 because

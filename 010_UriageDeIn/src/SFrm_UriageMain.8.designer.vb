@@ -17,10 +17,10 @@ Partial Class SFrm_UriageMain
     Friend WithEvents Lbl_Hyakaten02_GoodsNo As System.Windows.Forms.Label
     Friend WithEvents Lbl_Hyakaten02_GyouNo As System.Windows.Forms.Label
     Friend WithEvents GB_Footer_Hyakaten02 As SyneLin.CYRIBEXGroupBox
-    Friend WithEvents CyribexD_Footer_Hyakaten02 As RalmeLia.NSDD_Footer_Hyakaten02
+    Friend WithEvents NsdD_Footer_Hyakaten02 As RalmeLia.NSDD_Footer_Hyakaten02
     Friend WithEvents Lbl_Kagu_GyouNo As System.Windows.Forms.Label
     Friend WithEvents GB_Footer_Kagu As SyneLin.CYRIBEXGroupBox
-    Friend WithEvents CyribexD_Footer_Kagu1 As RalmeLia.NSDD_Footer_Kagu
+    Friend WithEvents NsdD_Footer_Kagu1 As RalmeLia.NSDD_Footer_Kagu
     Friend WithEvents P_Meisai_Kagu As System.Windows.Forms.Panel
     Friend WithEvents Lbl_Kagu_Bikou As System.Windows.Forms.Label
     Friend WithEvents Lbl_Kagu_BaikaKin As System.Windows.Forms.Label
@@ -52,11 +52,11 @@ Partial Class SFrm_UriageMain
     Friend WithEvents Lbl_Kashi_GoodsNo As System.Windows.Forms.Label
     Friend WithEvents Lbl_Kashi_GyouNo As System.Windows.Forms.Label
     Friend WithEvents GB_Footer_Kashi As SyneLin.CYRIBEXGroupBox
-    Friend WithEvents CyribexD_Footer_Kashi1 As RalmeLia.NSDD_Footer_Kashi
+    Friend WithEvents NsdD_Footer_Kashi1 As RalmeLia.NSDD_Footer_Kashi
     Friend WithEvents P_Meisai_Kashi As System.Windows.Forms.Panel
     Friend WithEvents GB_Meisai_Sport As SyneLin.CYRIBEXGroupBox
     Friend WithEvents GB_Footer_Gyousai As SyneLin.CYRIBEXGroupBox
-    Friend WithEvents CyribexD_Footer_Gyousai1 As RalmeLia.NSDD_Footer_Gyousai
+    Friend WithEvents NsdD_Footer_Gyousai1 As RalmeLia.NSDD_Footer_Gyousai
     Friend WithEvents P_Meisai_Gyousai As System.Windows.Forms.Panel
     Friend WithEvents Lbl_Gyousai_Bikou As System.Windows.Forms.Label
     Friend WithEvents Lbl_Gyousai_Kin As System.Windows.Forms.Label
@@ -70,7 +70,7 @@ Partial Class SFrm_UriageMain
     Friend WithEvents Lbl_Gyousai_GoodsNo As System.Windows.Forms.Label
     Friend WithEvents Lbl_Gyousai_GyouNo As System.Windows.Forms.Label
     Friend WithEvents GB_Footer_TypeC As SyneLin.CYRIBEXGroupBox
-    Friend WithEvents CyribexD_Footer_TypeC1 As RalmeLia.NSDD_Footer_TypeC
+    Friend WithEvents NsdD_Footer_TypeC1 As RalmeLia.NSDD_Footer_TypeC
     Friend WithEvents P_Meisai_TypeC As System.Windows.Forms.Panel
     Friend WithEvents Lbl_TypeC_Bikou As System.Windows.Forms.Label
     Friend WithEvents Lbl_TypeC_BaikaKin As System.Windows.Forms.Label
@@ -83,7 +83,7 @@ Partial Class SFrm_UriageMain
     Friend WithEvents Lbl_TypeC_GoodsNo As System.Windows.Forms.Label
     Friend WithEvents Lbl_TypeC_GyouNo As System.Windows.Forms.Label
     Friend WithEvents GB_Footer_TypeE As SyneLin.CYRIBEXGroupBox
-    Friend WithEvents CyribexD_Footer_TypeE1 As RalmeLia.NSDD_Footer_TypeE
+    Friend WithEvents NsdD_Footer_TypeE1 As RalmeLia.NSDD_Footer_TypeE
     Friend WithEvents P_Meisai_TypeE As System.Windows.Forms.Panel
     Friend WithEvents Lbl_TypeE_Tekiyou As System.Windows.Forms.Label
     Friend WithEvents Lbl_TypeE_Check As System.Windows.Forms.Label

@@ -10,12 +10,6 @@ Partial Public Class SFrm_UriageMain
     'Windows フォーム デザイナーで必要です。
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents NsdD_Footer_Hyakaten02 As RalmeLia.NSDD_Footer_Hyakaten02
-    Friend WithEvents NsdD_Footer_Kagu1 As RalmeLia.NSDD_Footer_Kagu
-    Friend WithEvents NsdD_Footer_Kashi1 As RalmeLia.NSDD_Footer_Kashi
-    Friend WithEvents NsdD_Footer_Gyousai1 As RalmeLia.NSDD_Footer_Gyousai
-    Friend WithEvents NsdD_Footer_TypeC1 As RalmeLia.NSDD_Footer_TypeC
-    Friend WithEvents NsdD_Footer_TypeE1 As RalmeLia.NSDD_Footer_TypeE
     Friend WithEvents Lbl_TypeE_Suu As System.Windows.Forms.Label
     Friend WithEvents Lbl_TypeE_KataBan As System.Windows.Forms.Label
     Friend WithEvents Lbl_TypeE_SyouhinName As System.Windows.Forms.Label
@@ -264,7 +258,7 @@ Partial Public Class SFrm_UriageMain
     Private Cls_ClsMyTextBox_CustomerNo As NSDTextBox
 
     '伝票No情報管理クラス
-    Private Cls_DenpyouNoInfo As NSDSystemTable.NSDDenpyouNo_Info
+    Private Cls_DenpyouNoInfo As NSDSystemTable.CYRIBEXDenpyouNo_Info
 
     'プレビューキーダウンイベントをスキップするフラグ
 

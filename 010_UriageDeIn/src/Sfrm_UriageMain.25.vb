@@ -28,7 +28,7 @@ Partial Public Class SFrm_UriageMain
             Dim Bln_EqualFocus As Boolean = ClsVal_TextChangedArgInfo.Bln_EqualFocus
 
             With DispData
-                If ClsVal_TextChangedArgInfo.Cls_DInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai Then
+                If ClsVal_TextChangedArgInfo.Cls_DInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai Then
                     ' Skipped while BlnCls_ReadDispData is True, so loading a slip onto the screen
                     ' does not refill or clear the values being loaded.
                     If BlnCls_ReadDispData = False Then     'データ表示中ではない 2014 9/4 追加
@@ -41,7 +41,7 @@ Partial Public Class SFrm_UriageMain
                         Dim Str_InputData As String = Nothing   '入力データ
                         Dim Int_Index As Integer = Nothing
                         Dim DispData_Kubun As CYRIBEXTextBox        '商品区分名称
-                        Dim Rec_GoodsInfo As CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo = Nothing      '単価を元に設定する
+                        Dim Rec_GoodsInfo As CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo = Nothing      '単価を元に設定する
                         Dim Bln_Tanka As Boolean = False     '単価が設定されているか？
 
                         Int_Index = Int_StartIndex + 2
@@ -114,14 +114,14 @@ Partial Public Class SFrm_UriageMain
             Dim Bln_EqualFocus As Boolean = ClsVal_TextChangedArgInfo.Bln_EqualFocus
 
             With DispData
-                If ClsVal_TextChangedArgInfo.Cls_DInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai Then
+                If ClsVal_TextChangedArgInfo.Cls_DInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai Then
                     If BlnCls_ReadDispData = False Then     'データ表示中ではない 2014 9/4 追加
                         Dim Int_MaxDigit As Integer = UBound(Cls_NowDenpyouKind.Int_MeisaiTextIndexList, 2)
                         Dim Int_StartIndex As Integer = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(ClsVal_TextChangedArgInfo.Cls_DInfo.Int_GyouNo - 1)
                         Dim Str_InputData As String = Nothing   '入力データ
                         Dim Int_Index As Integer = Nothing
                         Dim DispData_Goods As CYRIBEXTextBox        '商品区分名称
-                        Dim Rec_GoodsInfo As CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo = Nothing       '単価から取得
+                        Dim Rec_GoodsInfo As CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo = Nothing       '単価から取得
                         Dim Bln_Jyuryou As Boolean = False
                         Dim Bln_Tanka As Boolean = False
 
@@ -239,14 +239,14 @@ Partial Public Class SFrm_UriageMain
             Dim Bln_EqualFocus As Boolean = ClsVal_TextChangedArgInfo.Bln_EqualFocus
 
             With DispData
-                If ClsVal_TextChangedArgInfo.Cls_DInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai Then
+                If ClsVal_TextChangedArgInfo.Cls_DInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai Then
                     If BlnCls_ReadDispData = False Then     'データ表示中の場合は行わない 2014 9/4 
                         Dim Int_MaxDigit As Integer = UBound(Cls_NowDenpyouKind.Int_MeisaiTextIndexList, 2)
                         Dim Int_StartIndex As Integer = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(ClsVal_TextChangedArgInfo.Cls_DInfo.Int_GyouNo - 1)
                         Dim Str_InputData As String = Nothing   '入力データ
                         Dim Int_Index As Integer = Nothing
                         Dim DispData_Kubun As CYRIBEXTextBox        '商品区分名称
-                        Dim Rec_GoodsInfo As CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo = Nothing      '単価を元に設定する
+                        Dim Rec_GoodsInfo As CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo = Nothing      '単価を元に設定する
                         Dim Bln_Tanka As Boolean = False     '単価が設定されているか？
 
                         Int_Index = 0
@@ -317,19 +317,19 @@ Partial Public Class SFrm_UriageMain
                     ' Header field 3 rebuilds the controls through ChangeCtrl_Sports. This runs
                     ' before the detail handling and regardless of BlnCls_ReadDispData.
                     Case 3
-                        If ClsVal_TextChangedArgInfo.Cls_DInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Header Then
+                        If ClsVal_TextChangedArgInfo.Cls_DInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header Then
                             ChangeCtrl_Sports()
                         End If
                 End Select
 
-                If ClsVal_TextChangedArgInfo.Cls_DInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEXControlMove.CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai Then
+                If ClsVal_TextChangedArgInfo.Cls_DInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEXControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai Then
                     If BlnCls_ReadDispData = False Then     'データ表示中の場合は行わない 2014 9/4 
                         Dim Int_MaxDigit As Integer = UBound(Cls_NowDenpyouKind.Int_MeisaiTextIndexList, 2)
                         Dim Int_StartIndex As Integer = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(ClsVal_TextChangedArgInfo.Cls_DInfo.Int_GyouNo - 1)
                         Dim Str_InputData As String = Nothing   '入力データ
                         Dim Int_Index As Integer = Nothing
                         Dim DispData_Kubun As CYRIBEXTextBox        '商品区分名称
-                        Dim Rec_GoodsInfo As CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo = Nothing      '単価を元に設定する
+                        Dim Rec_GoodsInfo As CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo = Nothing      '単価を元に設定する
                         Dim Bln_Tanka As Boolean = False     '単価が設定されているか？
 
                         Int_Index = 0

@@ -129,7 +129,7 @@ Partial Public Class SFrm_UriageMain
 								End If
 							Else
 								If .TableInfo IsNot Nothing Then
-									Dim Info As CYRIBEX_PG_TableInfo = DirectCast(.TableInfo, CYRIBEX_PG_TableInfo)
+									Dim Info As NSD_PG_TableInfo = DirectCast(.TableInfo, NSD_PG_TableInfo)
 									Cls_InpuCommon.StdIndex = Info.StdIndex
 									Cls_InpuCommon.MainTableNo = Info.TableNo
 								End If
@@ -137,14 +137,14 @@ Partial Public Class SFrm_UriageMain
 								' CYRIBEX_PG_TextBoxGeneralStyleNo.
 								Dim WW_Tbl As TableNo = TableNo.Tbl_Unknown
 								If .GeneralStyleNo IsNot Nothing AndAlso _
-											TypeOf (.GeneralStyleNo) Is CYRIBEX_PG_TextBoxGeneralStyleNo Then
-									With DirectCast(.GeneralStyleNo, CYRIBEX_PG_TextBoxGeneralStyleNo)
+											TypeOf (.GeneralStyleNo) Is NSD_PG_TextBoxGeneralStyleNo Then
+									With DirectCast(.GeneralStyleNo, NSD_PG_TextBoxGeneralStyleNo)
 										WW_Tbl = .Int_TableNo
 									End With
 								End If
 
 								If DirectCast(sender, CYRIBEXTextBox).TableInfo IsNot Nothing Then
-									Cls_InpuCommon.MainTableNo = DirectCast(DirectCast(sender, CYRIBEXTextBox).TableInfo, CYRIBEX_PG_TableInfo).TableNo
+									Cls_InpuCommon.MainTableNo = DirectCast(DirectCast(sender, CYRIBEXTextBox).TableInfo, NSD_PG_TableInfo).TableNo
 									Cls_InpuCommon.OneDenpyouCtrlInfo = DirectCast(Text_Info.ParentInfo, NSD_DenpyouKindCtrlInfo)
 									Cls_InpuCommon.SearchLinkData(Text_Info, WW_Tbl)
 								End If
@@ -241,7 +241,7 @@ Partial Public Class SFrm_UriageMain
 									' until the code changes.
 									Dim TCode As Long = CLng(.SetTextBox.Tag)
 									If .GeneralStyleNo IsNot Nothing AndAlso _
-														DirectCast(.GeneralStyleNo, CYRIBEX_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo <> TCode Then
+														DirectCast(.GeneralStyleNo, NSD_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo <> TCode Then
 										'得意先詳細・・・
 										Dim WW_CustomerInfo As Object = Nothing
 										Dim FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerInfo)
@@ -251,9 +251,9 @@ Partial Public Class SFrm_UriageMain
 											' read.
 											Int64Prv_CustomerID = TCode
 
-											SetControl_CustomerInfo(DirectCast(WW_CustomerInfo, CYRIBEXSystemTable.CYRIBEXTbl_CustomerCommonInfo))
+											SetControl_CustomerInfo(DirectCast(WW_CustomerInfo, CYRIBEXSystemTable.NSDTbl_CustomerCommonInfo))
 										End If
-										DirectCast(.GeneralStyleNo, CYRIBEX_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo = TCode
+										DirectCast(.GeneralStyleNo, NSD_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo = TCode
 									End If
 								End If
 
@@ -265,47 +265,47 @@ Partial Public Class SFrm_UriageMain
 								Select Case Cls_NowDenpyouKind.Int_Kind
 									Case NSD_DENPYOU_KIND.D_Hyakaten_01
 										P_Meisai_Hyakaten01.ScrollControlIntoView(Cls_InputMeisai_Hyakaten01(0))
-										WW_Focus = CyribexD_Footer_Hyakaten011.Ctrl_Txt(NSDD_Footer_Hyakaten01.SyneLinIndex.IndxTxt_SyouhinName).Text
+										WW_Focus = NsdD_Footer_Hyakaten011.Ctrl_Txt(NSDD_Footer_Hyakaten01.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Hyakaten01.SyneLinIndex.IndxTxt_SyouhinName
 									Case NSD_DENPYOU_KIND.D_Hyakaten_02
 										P_Meisai_Hyakaten02.ScrollControlIntoView(Cls_InputMeisai_Hyakaten02(0))
 
-										WW_Focus = CyribexD_Footer_Hyakaten02.Ctrl_Txt(NSDD_Footer_Hyakaten02.SyneLinIndex.IndxTxt_SyouhinName).Text
+										WW_Focus = NsdD_Footer_Hyakaten02.Ctrl_Txt(NSDD_Footer_Hyakaten02.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Hyakaten02.SyneLinIndex.IndxTxt_SyouhinName
 									Case NSD_DENPYOU_KIND.D_Kagu
 										P_Meisai_Kagu.ScrollControlIntoView(Cls_InputMeisai_Kagu(0))
 
-										WW_Focus = CyribexD_Footer_Kagu1.Ctrl_Txt(NSDD_Footer_Kagu.SyneLinIndex.IndxTxt_SyouhinName).Text
+										WW_Focus = NsdD_Footer_Kagu1.Ctrl_Txt(NSDD_Footer_Kagu.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Kagu.SyneLinIndex.IndxTxt_SyouhinName
 									Case NSD_DENPYOU_KIND.D_Kashi
 										P_Meisai_Kashi.ScrollControlIntoView(Cls_InputMeisai_Kashi(0))
 
-										WW_Focus = CyribexD_Footer_Kashi1.Ctrl_Txt(NSDD_Footer_Kashi.SyneLinIndex.IndxTxt_SyouhinName).Text
+										WW_Focus = NsdD_Footer_Kashi1.Ctrl_Txt(NSDD_Footer_Kashi.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Kashi.SyneLinIndex.IndxTxt_SyouhinName
 									Case NSD_DENPYOU_KIND.D_Gyousai
 										P_Meisai_Gyousai.ScrollControlIntoView(Cls_InputMeisai_Gyousai(0))
 
-										WW_Focus = CyribexD_Footer_Gyousai1.Ctrl_Txt(NSDD_Footer_Gyousai.SyneLinIndex.IndxTxt_SyouhinName).Text
+										WW_Focus = NsdD_Footer_Gyousai1.Ctrl_Txt(NSDD_Footer_Gyousai.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Gyousai.SyneLinIndex.IndxTxt_SyouhinName
 									Case NSD_DENPYOU_KIND.D_Type_C
 										P_Meisai_TypeC.ScrollControlIntoView(Cls_InputMeisai_TypeC(0))
 
-										WW_Focus = CyribexD_Footer_TypeC1.Ctrl_Txt(NSDD_Footer_TypeC.SyneLinIndex.IndxTxt_SyouhinName).Text
+										WW_Focus = NsdD_Footer_TypeC1.Ctrl_Txt(NSDD_Footer_TypeC.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_TypeC.SyneLinIndex.IndxTxt_SyouhinName
 									Case NSD_DENPYOU_KIND.D_Type_E
 										P_Meisai_TypeE.ScrollControlIntoView(Cls_InputMeisai_TypeE(0))
 
-										WW_Focus = CyribexD_Footer_TypeE1.Ctrl_Txt(NSDD_Footer_TypeE.SyneLinIndex.IndxTxt_SyouhinName).Text
+										WW_Focus = NsdD_Footer_TypeE1.Ctrl_Txt(NSDD_Footer_TypeE.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_TypeE.SyneLinIndex.IndxTxt_SyouhinName
 									Case NSD_DENPYOU_KIND.D_Sports
 										P_Meisai_Sport.ScrollControlIntoView(Cls_InputMeisai_Sports(0))
 
-										WW_Focus = CyribexD_Footer_Sport1.Ctrl_Txt(NSDD_Footer_Sport.SyneLinIndex.IndxTxt_SyouhinName).Text
+										WW_Focus = NsdD_Footer_Sport1.Ctrl_Txt(NSDD_Footer_Sport.SyneLinIndex.IndxTxt_SyouhinName).Text
 										FocusCount = NSDD_Footer_Sport.SyneLinIndex.IndxTxt_SyouhinName
 									Case NSD_DENPYOU_KIND.D_Turnaround
 										P_Meisai_Turnaround.ScrollControlIntoView(Cls_InputMeisai_Turnaround(0))
 
-										WW_Focus = CyribexD_Footer_Turnaround1.Ctrl_Txt(NSDD_Footer_Turnaround.SyneLinIndex.IndxTxt_SyouhinCode).Text
+										WW_Focus = NsdD_Footer_Turnaround1.Ctrl_Txt(NSDD_Footer_Turnaround.SyneLinIndex.IndxTxt_SyouhinCode).Text
 										FocusCount = NSDD_Footer_Turnaround.SyneLinIndex.IndxTxt_SyouhinCode
 								End Select
 
@@ -348,8 +348,8 @@ Partial Public Class SFrm_UriageMain
 
 								Case NSD_DENPYOU_KIND.D_Kashi
 									If .SetObject IsNot Nothing Then
-										Dim ObjectInfo As CYRIBEX_PG_Text_DenpyoInfo = _
-											DirectCast(.SetObject, CYRIBEX_PG_Text_DenpyoInfo)
+										Dim ObjectInfo As NSD_PG_Text_DenpyoInfo = _
+											DirectCast(.SetObject, NSD_PG_Text_DenpyoInfo)
 
 										Index = ConvertSing(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(17), CYRIBEXTextBox).SetTextBox.Text)
 									End If
@@ -383,15 +383,15 @@ Partial Public Class SFrm_UriageMain
 
 										' Goods are reloaded only when the record number changed.
 										' The number is stored even if the read fails.
-										If .GeneralStyleNo IsNot Nothing AndAlso DirectCast(.GeneralStyleNo, CYRIBEX_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo <> WW_GoodsInfoID Then
+										If .GeneralStyleNo IsNot Nothing AndAlso DirectCast(.GeneralStyleNo, NSD_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo <> WW_GoodsInfoID Then
 											Dim data As Object = Nothing
 											Dim FileInfo1 As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_GoodsInfo)
 											Dim WW_DataLength1 As Integer = 0
 											If ClsPub_DataFile.Read_DataFile(data, WW_DataLength1, FileInfo1.FileNo, WW_GoodsInfoID, Nothing) = True Then
 												Int64Prv_GoodsID = WW_GoodsInfoID
-												SetControl_GoodsInfo(Count, DirectCast(data, CYRIBEXSystemTable.CYRIBEXTbl_GoodsCommonInfo), Index)
+												SetControl_GoodsInfo(Count, DirectCast(data, CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo), Index)
 											End If
-											DirectCast(.GeneralStyleNo, CYRIBEX_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo = WW_GoodsInfoID
+											DirectCast(.GeneralStyleNo, NSD_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo = WW_GoodsInfoID
 										End If
 									End If
 									Exit For
@@ -401,7 +401,7 @@ Partial Public Class SFrm_UriageMain
 						End If
 
 						If .SetObject IsNot Nothing Then
-							Dim DenpyoInfo As CYRIBEX_PG_Text_DenpyoInfo = DirectCast(.SetObject, CYRIBEX_PG_Text_DenpyoInfo)
+							Dim DenpyoInfo As NSD_PG_Text_DenpyoInfo = DirectCast(.SetObject, NSD_PG_Text_DenpyoInfo)
 							'訂正対象外・・・複写元がある場合
 
 							Dim WW_Item As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item = DenpyoInfo.Cls_Item
@@ -498,7 +498,7 @@ Partial Public Class SFrm_UriageMain
 
 							If Cls_NowDenpyouKind.Int_Kind = NSD_DENPYOU_KIND.D_Kashi Then
 								'空白でない場合
-								If DenpyoInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai AndAlso _
+								If DenpyoInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai AndAlso _
 									NSDIsNullOrEmpty(.SetTextBox.Text) = False Then
 									'「ケース数」・・「ボール数」・・「バラ数」の変更の場合
 									If DenpyoInfo.Cls_FieldInfo.Int_FieldNo = 9 OrElse DenpyoInfo.Cls_FieldInfo.Int_FieldNo = 10 OrElse _
@@ -522,11 +522,11 @@ Partial Public Class SFrm_UriageMain
 										ConvesionCase = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(WW_Index), CYRIBEXTextBox).SetTextBox.Text
 
 										'計算方法を取得
-										Dim WW_CalcKey As CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo.CYRIBEX_CALC_STYLE = _
-								 CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo.CYRIBEX_CALC_STYLE.STYLE_UNIT
+										Dim WW_CalcKey As CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo.NSD_CALC_STYLE = _
+								 CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo.NSD_CALC_STYLE.STYLE_UNIT
 
 										WW_Index = 17
-										WW_CalcKey = CType(ConvertSing(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(WW_Index), CYRIBEXTextBox).SetTextBox.Text), CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo.CYRIBEX_CALC_STYLE)
+										WW_CalcKey = CType(ConvertSing(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(WW_Index), CYRIBEXTextBox).SetTextBox.Text), CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo.NSD_CALC_STYLE)
 
 										' Set only under STYLE_UNIT, and only when the matching
 										' StrCls_ value is empty. STYLE_BARA never sets it.
@@ -539,25 +539,25 @@ Partial Public Class SFrm_UriageMain
 
 											'計算方法をよる
 											Select Case WW_CalcKey
-												Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo.CYRIBEX_CALC_STYLE.STYLE_UNIT
+												Case CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo.NSD_CALC_STYLE.STYLE_UNIT
 													If String.IsNullOrEmpty(StrCls_CIndex_Kashi_Txt_CaseSuu) = False Then
 														Exit Select
 													End If
 													'ケース数入力・・単位数の同じだったら、設定しない
 													FoundFlg = True
 
-												Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo.CYRIBEX_CALC_STYLE.STYLE_BARA
+												Case CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo.NSD_CALC_STYLE.STYLE_BARA
 											End Select
 										ElseIf String.IsNullOrEmpty(ConvesionCase) = False Then
 											WW_Index = WW_SI + 39
 											StrValue1 = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(WW_Index), CYRIBEXTextBox).SetTextBox.Text
 											'計算方法をよる
 											Select Case WW_CalcKey
-												Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo.CYRIBEX_CALC_STYLE.STYLE_UNIT
+												Case CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo.NSD_CALC_STYLE.STYLE_UNIT
 													If String.IsNullOrEmpty(StrCls_CIndex_Kashi_Txt_BallSuu) Then
 														FoundFlg = True
 													End If
-												Case CYRIBEXSystemTable.CYRIBEXTbl_CustomerKashiInfo.CYRIBEX_CALC_STYLE.STYLE_BARA
+												Case CYRIBEXSystemTable.NSDTbl_CustomerKashiInfo.NSD_CALC_STYLE.STYLE_BARA
 											End Select
 										End If
 
@@ -575,7 +575,7 @@ Partial Public Class SFrm_UriageMain
 
 							End If
 
-							If DenpyoInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = CYRIBEX_CM_HEADER_MEISAI_STYLE.Style_Meisai AndAlso _
+							If DenpyoInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai AndAlso _
 									Cls_CalcInfo.Bln_Check_CheckTeiseiEqualSuu AndAlso Cls_CalcInfo.Bln_CheckTeiseiEqualSuu AndAlso _
 									Cls_NowDenpyouKind.Cls_Ctrl_TeiseiList IsNot Nothing Then
 								' If a quantity and its correction quantity are numerically equal
