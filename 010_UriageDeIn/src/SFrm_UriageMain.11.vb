@@ -86,13 +86,13 @@ Partial Public Class SFrm_UriageMain
 			MaxTextBoxCount = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(MeisaiTableNo, ColNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 			FooterTextBoxCount = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(FooterTableNo, ColNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
-			Dim HeaderItems As NSDSystemTableWrite.NSDTableItemInputInfo = Mdl_Common.ClsPub_SystemTableWrite.Item(HeaderTableNo, ColNo)
+			Dim HeaderItems As NSDSystemTableWrite.NSDTableItemInputInfo = Mdl_Common.ClsPub_SystemTableWrite.TableInfo(HeaderTableNo, ColNo)
 			Dim HeaderTbInd As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(HeaderTableNo, ColNo)
 
-			Dim MeisaiItems As NSDSystemTableWrite.NSDTableItemInputInfo = Mdl_Common.ClsPub_SystemTableWrite.Item(MeisaiTableNo, ColNo)
+			Dim MeisaiItems As NSDSystemTableWrite.NSDTableItemInputInfo = Mdl_Common.ClsPub_SystemTableWrite.TableInfo(MeisaiTableNo, ColNo)
 			Dim MeisaiTbInd As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(MeisaiTableNo, ColNo)
 
-			Dim FooterItems As NSDSystemTableWrite.NSDTableItemInputInfo = Mdl_Common.ClsPub_SystemTableWrite.Item(FooterTableNo, ColNo)
+			Dim FooterItems As NSDSystemTableWrite.NSDTableItemInputInfo = Mdl_Common.ClsPub_SystemTableWrite.TableInfo(FooterTableNo, ColNo)
 			Dim FooterTbInd As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(FooterTableNo, ColNo)
 
 

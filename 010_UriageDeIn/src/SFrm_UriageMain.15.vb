@@ -69,7 +69,7 @@ Partial Public Class SFrm_UriageMain
                 ' in the full list. The item's position in the combo is not i once any entry has
                 ' been filtered out.
                 For i As Integer = 0 To Cls_LargeDenpyouKind(Const_LargeDenpyouKind).Count - 1
-                    Dim Cls As NSDSystemTable.NSDMyCompany_Info.NSDMyInfo_MyName = Cls_LargeDenpyouKind(Const_LargeDenpyouKind).Item(i)
+                    Dim Cls As NSDSystemTable.NSDMyCompany_Info.CYRIBEXMyInfo_MyName = Cls_LargeDenpyouKind(Const_LargeDenpyouKind).Item(i)
                     If Cls.UriageDenpyouHeaderStyle = NSD_URIAGE_DENPYOU_HEADER_KIND.D_Sports Then
                         CtrlD_Head.Ctrl_Cmb(NsdD_Head_Sport.SyneLinIndex.Cmb_Kyougi).Items.Add(New NSD_PG_Denpyou_StyleInfo(Cls.DenpyouName, i))
                     End If
@@ -98,13 +98,13 @@ Partial Public Class SFrm_UriageMain
             Dim FooterMaxIndex As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(FieldHeadFootTNo, Int_KindIndex, NSD_MAX_INDEX_STYLE.Style_All, NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)  '明細行の後にあるコントロール数
 
             Dim CompHeaderFoot As NSDSystemTableWrite.NSDTableItemInputInfo = ClsPub_SystemTableWrite(FieldTNo, Int_KindIndex)
-            Dim CompHeaderFootInd As NSDSystemTableWrite.NSDTableItemIndexInfo = ClsPub_SystemTableWrite.get_TableCtrlIndex(FieldTNo, Int_KindIndex)
+            Dim CompHeaderFootInd As NSDSystemTableWrite.NSDTableItemIndexInfo = ClsPub_SystemTableWrite.TableCtrlIndex(FieldTNo, Int_KindIndex)
 
             Dim CompMeisai As NSDSystemTableWrite.NSDTableItemInputInfo = ClsPub_SystemTableWrite(FieldMeisaiTNo, Int_KindIndex)
-            Dim CompMeisaiInd As NSDSystemTableWrite.NSDTableItemIndexInfo = ClsPub_SystemTableWrite.get_TableCtrlIndex(FieldMeisaiTNo, Int_KindIndex)
+            Dim CompMeisaiInd As NSDSystemTableWrite.NSDTableItemIndexInfo = ClsPub_SystemTableWrite.TableCtrlIndex(FieldMeisaiTNo, Int_KindIndex)
 
             Dim CompFooter As NSDSystemTableWrite.NSDTableItemInputInfo = ClsPub_SystemTableWrite(FieldHeadFootTNo, Int_KindIndex)
-            Dim CompFooterInd As NSDSystemTableWrite.NSDTableItemIndexInfo = ClsPub_SystemTableWrite.get_TableCtrlIndex(FieldHeadFootTNo, Int_KindIndex)
+            Dim CompFooterInd As NSDSystemTableWrite.NSDTableItemIndexInfo = ClsPub_SystemTableWrite.TableCtrlIndex(FieldHeadFootTNo, Int_KindIndex)
 
             ' The slot array holds header boxes, then one block per detail row, then footer boxes.
             ' Only text-box fields are counted here. For example, 20 header, 15 per row, 8 rows
@@ -704,7 +704,7 @@ Partial Public Class SFrm_UriageMain
             PgDInfo.Cls_DKind = ClsRef_DKind
 #Region "ヘッダ部分のコントロール移動情報の設定"
 
-            Dim NSD_CM_MInfo_DInfo As NSD_CM_MoveInfo_List = ClsPub_SystemTableWrite.get_DenpyouMeisaiMoveInfo( _
+            Dim NSD_CM_MInfo_DInfo As NSD_CM_MoveInfo_List = ClsPub_SystemTableWrite.DenpyouMeisaiMoveInfo( _
                                                              NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports, NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, Int_MoveKindIndex)
 
             Dim TableCtrl_List As NSDSystemTableWrite.NSD_PG_TableFieldInfo

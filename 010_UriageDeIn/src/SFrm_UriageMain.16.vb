@@ -148,7 +148,7 @@ Partial Public Class SFrm_UriageMain
                 ' values are 0 and 2, so the selected position and the stored value can
                 ' differ.
                 For CmbIndex = 0 To Cls_LargeDenpyouKind(LargeKindNo_Turnaround).Count - 1
-                    Dim CPanyInfo As NSDSystemTable.NSDMyCompany_Info.NSDMyInfo_MyName = _
+                    Dim CPanyInfo As NSDSystemTable.NSDMyCompany_Info.CYRIBEXMyInfo_MyName = _
                          Cls_LargeDenpyouKind(LargeKindNo_Turnaround)(CmbIndex)
                     If CPanyInfo.UriageDenpyouHeaderStyle = NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround Then
                         Cls_Turnaround_HeadCtrl.Ctrl_Cmb(RalmeLia.NSDD_Head_Turnaround.SyneLinIndex.Index_TyousaTao).Items.Add( _

@@ -54,7 +54,7 @@ Partial Public Class SFrm_UriageMain
             ClsPub_DenpyouPrint.PrintPage_Start(sender, e, IntLib_CtlKindNo, IsError_Main, IsOK_Print, IntCls_DenpyouExclusiveNo)
 
             '画面の伝票情報をバッファに移し変え
-            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CONTROL_TO_BUFF, ClsPub_UriageDenpyou_Header_Kagu_Data, ClsPub_UriageDenpyou_Meisai_Kagu_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_Kagu)
+            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsPub_UriageDenpyou_Header_Kagu_Data, ClsPub_UriageDenpyou_Meisai_Kagu_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_Kagu)
 
             '得意先のグループ番号を取得
             ClsPub_UriageDenpyou_Kagu.GetGroupNo(ClsPub_UriageDenpyou_Header_Kagu_Data.Str_CustomerLinkNo)
@@ -106,7 +106,7 @@ Partial Public Class SFrm_UriageMain
             ClsPub_DenpyouPrint.PrintPage_Start(sender, e, IntLib_CtlKindNo, IsError_Main, IsOK_Print, IntCls_DenpyouExclusiveNo)
 
             '画面の伝票情報をバッファに移し変え
-            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CONTROL_TO_BUFF, ClsPub_UriageDenpyou_Header_Kashi_Data, ClsPub_UriageDenpyou_Meisai_Kashi_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_Kashi)
+            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsPub_UriageDenpyou_Header_Kashi_Data, ClsPub_UriageDenpyou_Meisai_Kashi_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_Kashi)
 
             '得意先のグループ番号を取得
             ClsPub_UriageDenpyou_Kashi.GetGroupNo(ClsPub_UriageDenpyou_Header_Kashi_Data.Str_CustomerLinkNo)
@@ -157,7 +157,7 @@ Partial Public Class SFrm_UriageMain
             ClsPub_DenpyouPrint.PrintPage_Start(sender, e, IntLib_CtlKindNo, IsError_Main, IsOK_Print, IntCls_DenpyouExclusiveNo)
 
             '画面の伝票情報をバッファに移し変え
-            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CONTROL_TO_BUFF, ClsPub_UriageDenpyou_Header_Gyousai_Data, ClsPub_UriageDenpyou_Meisai_Gyousai_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_Gyousai)
+            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsPub_UriageDenpyou_Header_Gyousai_Data, ClsPub_UriageDenpyou_Meisai_Gyousai_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_Gyousai)
 
             '得意先のグループ番号を取得
             ClsPub_UriageDenpyou_Gyousai.GetGroupNo(ClsPub_UriageDenpyou_Header_Gyousai_Data.Str_CustomerLinkNo)
@@ -206,7 +206,7 @@ Partial Public Class SFrm_UriageMain
             ClsPub_DenpyouPrint.PrintPage_Start(sender, e, IntLib_CtlKindNo, IsError_Main, IsOK_Print, IntCls_DenpyouExclusiveNo)
 
             '画面の伝票情報をバッファに移し変え
-            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CONTROL_TO_BUFF, ClsPub_UriageDenpyou_Header_TypeC_Data, ClsPub_UriageDenpyou_Meisai_TypeC_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_TypeC)
+            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsPub_UriageDenpyou_Header_TypeC_Data, ClsPub_UriageDenpyou_Meisai_TypeC_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_TypeC)
 
             '得意先のグループ番号を取得
             ClsPub_UriageDenpyou_TypeC.GetGroupNo(ClsPub_UriageDenpyou_Header_TypeC_Data.Str_CustomerLinkNo)
@@ -255,7 +255,7 @@ Partial Public Class SFrm_UriageMain
             ClsPub_DenpyouPrint.PrintPage_Start(sender, e, IntLib_CtlKindNo, IsError_Main, IsOK_Print, IntCls_DenpyouExclusiveNo)
 
             '画面の伝票情報をバッファに移し変え
-            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CONTROL_TO_BUFF, ClsPub_UriageDenpyou_Header_TypeE_Data, ClsPub_UriageDenpyou_Meisai_TypeE_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_TypeE)
+            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsPub_UriageDenpyou_Header_TypeE_Data, ClsPub_UriageDenpyou_Meisai_TypeE_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_TypeE)
 
             '得意先のグループ番号を取得
             ClsPub_UriageDenpyou_TypeE.GetGroupNo(ClsPub_UriageDenpyou_Header_TypeE_Data.Str_CustomerLinkNo)
@@ -304,7 +304,7 @@ Partial Public Class SFrm_UriageMain
             ClsPub_DenpyouPrint.PrintPage_Start(sender, e, IntLib_CtlKindNo, IsError_Main, IsOK_Print, IntCls_DenpyouExclusiveNo)
 
             '画面の伝票情報をバッファに移し変え
-            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CONTROL_TO_BUFF, ClsPub_UriageDenpyou_Header_Sports_Data, ClsPub_UriageDenpyou_Meisai_Sports_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_Sports)
+            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsPub_UriageDenpyou_Header_Sports_Data, ClsPub_UriageDenpyou_Meisai_Sports_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_Sports)
 
             '得意先のグループ番号を取得
             ClsPub_UriageDenpyou_Sports.GetGroupNo(ClsPub_UriageDenpyou_Header_Sports_Data.Str_CustomerLinkNo)
@@ -354,7 +354,7 @@ Partial Public Class SFrm_UriageMain
             ClsPub_DenpyouPrint.PrintPage_Start(sender, e, IntLib_CtlKindNo, IsError_Main, IsOK_Print, IntCls_DenpyouExclusiveNo)
 
             '画面の伝票情報をバッファに移し変え
-            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CONTROL_TO_BUFF, ClsPub_UriageDenpyou_Header_Turnaround_Data, ClsPub_UriageDenpyou_Meisai_Turnaround_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_Turnaround)
+            Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsPub_UriageDenpyou_Header_Turnaround_Data, ClsPub_UriageDenpyou_Meisai_Turnaround_Data, IntLib_CtlKindNo, NSD_PG_DenpyouKind_Cmb_Style.D_Turnaround)
 
             '得意先のグループ番号を取得
             ClsPub_UriageDenpyou_Turnaround.GetGroupNo(ClsPub_UriageDenpyou_Header_Turnaround_Data.Str_CustomerLinkNo)
@@ -433,7 +433,7 @@ Partial Public Class SFrm_UriageMain
 
 
                 '画面からバッファに移し変え
-                Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CONTROL_TO_BUFF, ClsRef_Header, ClsRef_Meisai, ClsLib_KindCtlInfo, NSD_PG_DenpyouKind_Cmb_Style.D_Hyakaten01)
+                Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsRef_Header, ClsRef_Meisai, ClsLib_KindCtlInfo, NSD_PG_DenpyouKind_Cmb_Style.D_Hyakaten01)
 
             Catch ThisException As Exception
                 '例外が発生した時の処理
@@ -500,7 +500,7 @@ Partial Public Class SFrm_UriageMain
 
 
                 '画面からバッファに移し変え
-                Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CONTROL_TO_BUFF, ClsRef_Header, ClsRef_Meisai, ClsLib_KindCtlInfo, NSD_PG_DenpyouKind_Cmb_Style.D_Hyakaten02)
+                Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsRef_Header, ClsRef_Meisai, ClsLib_KindCtlInfo, NSD_PG_DenpyouKind_Cmb_Style.D_Hyakaten02)
 
             Catch ThisException As Exception
                 '例外が発生した時の処理
@@ -567,7 +567,7 @@ Partial Public Class SFrm_UriageMain
 
 
                 '画面からバッファに移し変え
-                Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CONTROL_TO_BUFF, ClsRef_Header, ClsRef_Meisai, ClsLib_KindCtlInfo, NSD_PG_DenpyouKind_Cmb_Style.D_Kagu)
+                Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsRef_Header, ClsRef_Meisai, ClsLib_KindCtlInfo, NSD_PG_DenpyouKind_Cmb_Style.D_Kagu)
 
             Catch ThisException As Exception
                 '例外が発生した時の処理
@@ -634,7 +634,7 @@ Partial Public Class SFrm_UriageMain
 
 
                 '画面からバッファに移し変え
-                Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CONTROL_TO_BUFF, ClsRef_Header, ClsRef_Meisai, ClsLib_KindCtlInfo, NSD_PG_DenpyouKind_Cmb_Style.D_Kashi)
+                Call SetControlToBuff_DenpyouHeaderMesai(NSDClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsRef_Header, ClsRef_Meisai, ClsLib_KindCtlInfo, NSD_PG_DenpyouKind_Cmb_Style.D_Kashi)
 
             Catch ThisException As Exception
                 '例外が発生した時の処理

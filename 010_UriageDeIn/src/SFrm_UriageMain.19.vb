@@ -24,7 +24,7 @@ Partial Public Class SFrm_UriageMain
             Dim intMaxMeisaiGyouCount As Integer
 
             '伝票種類ハンドル取得
-            intセットtextbox = GetDenpyouItemNo(CYRIBEX_PG_DenpyouKind_Cmb_Style.D_Gyousai)
+            intセットtextbox = GetDenpyouItemNo(NSD_PG_DenpyouKind_Cmb_Style.D_Gyousai)
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
 
@@ -69,7 +69,7 @@ Partial Public Class SFrm_UriageMain
             Dim intMaxMeisaiGyouCount As Integer
 
             '伝票種類ハンドル取得
-            intセットtextbox = GetDenpyouItemNo(CYRIBEX_PG_DenpyouKind_Cmb_Style.D_TypeC)
+            intセットtextbox = GetDenpyouItemNo(NSD_PG_DenpyouKind_Cmb_Style.D_TypeC)
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
 
@@ -108,7 +108,7 @@ Partial Public Class SFrm_UriageMain
             Dim intMaxMeisaiGyouCount As Integer
 
             '伝票種類ハンドル取得
-            intセットtextbox = GetDenpyouItemNo(CYRIBEX_PG_DenpyouKind_Cmb_Style.D_TypeE)
+            intセットtextbox = GetDenpyouItemNo(NSD_PG_DenpyouKind_Cmb_Style.D_TypeE)
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
 
@@ -145,7 +145,7 @@ Partial Public Class SFrm_UriageMain
             Dim intMaxMeisaiGyouCount As Integer
 
             '伝票種類ハンドル取得
-            intセットtextbox = GetDenpyouItemNo(CYRIBEX_PG_DenpyouKind_Cmb_Style.D_Sports)
+            intセットtextbox = GetDenpyouItemNo(NSD_PG_DenpyouKind_Cmb_Style.D_Sports)
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
 
@@ -182,7 +182,7 @@ Partial Public Class SFrm_UriageMain
             Dim intMaxMeisaiGyouCount As Integer
 
             '伝票種類ハンドル取得
-            intセットtextbox = GetDenpyouItemNo(CYRIBEX_PG_DenpyouKind_Cmb_Style.D_Turnaround)
+            intセットtextbox = GetDenpyouItemNo(NSD_PG_DenpyouKind_Cmb_Style.D_Turnaround)
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
 

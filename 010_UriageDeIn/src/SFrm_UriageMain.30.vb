@@ -213,7 +213,7 @@ Partial Public Class SFrm_UriageMain
                         If .SetLinkInfoObject IsNot Nothing Then
 
                             '入力情報を取得
-                            Cls_TableItemInputInfo = ClsPub_SystemTableWrite.Item(IntCls_MainHeaderTableNo, Ctrl_TextBoxs.StyleNo)
+                            Cls_TableItemInputInfo = ClsPub_SystemTableWrite.TableInfo(IntCls_MainHeaderTableNo, Ctrl_TextBoxs.StyleNo)
                             Cls_TableItemIndexInfo = ClsPub_SystemTableWrite.TableCtrlIndex(IntCls_MainHeaderTableNo, Ctrl_TextBoxs.StyleNo)
 
                             'テーブル０番の同グループのコントロールを削除

@@ -109,7 +109,7 @@ Partial Public Class SFrm_UriageMain
                 ' of the header table is paired with Cls_TextBox(i), so their order must match.
                 For IntLoop = 0 To IntKomokuMaxNo
                     Dim EnpyoKomokuInfo As NSDSystemTableWrite.NSDTableItemInputInfo_Entry
-                    EnpyoKomokuInfo = ClsPub_SystemTableWrite.Item(IntTableNo_Denpyou, IntTableDataTypeNo).Items(IntLoop)
+                    EnpyoKomokuInfo = ClsPub_SystemTableWrite.TableInfo(IntTableNo_Denpyou, IntTableDataTypeNo).Items(IntLoop)
 
                     Select Case EnpyoKomokuInfo.Int_NecessaryInput
                         Case NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_ON, NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_FixON
@@ -301,7 +301,7 @@ Partial Public Class SFrm_UriageMain
                     '明細行内の項目数だけループ
                     For IntCtrlLoop = StartCtrlNo To EndCtrlNo
                         Dim MeisaiKomokuInfo As NSDSystemTableWrite.NSDTableItemInputInfo_Entry
-                        MeisaiKomokuInfo = ClsPub_SystemTableWrite.Item(IntTableNo_Meisai, IntTableDataTypeNo).Items(IntKomoku)
+                        MeisaiKomokuInfo = ClsPub_SystemTableWrite.TableInfo(IntTableNo_Meisai, IntTableDataTypeNo).Items(IntKomoku)
 
                         Select Case MeisaiKomokuInfo.Int_NecessaryInput
                             Case NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_ON, NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_FixON

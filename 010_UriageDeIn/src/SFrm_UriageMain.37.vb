@@ -194,9 +194,9 @@ Partial Public Class SFrm_UriageMain
                         ' attempts have run. After the last failure the loop ends and the function
                         ' still returns True.
                         IntWk_LoopCount += 1
-                        If IntWk_LoopCount < Mdl_Common.IntPub_FileReadWriteRetryCount Then
+                        If IntWk_LoopCount < Mdl_SystemFileCommon.IntPub_FileReadWriteRetryCount Then
                             blnLoopError = True
-                            Threading.Thread.Sleep(Mdl_Common.IntPub_FileReadWriteRetryTime)
+                            Threading.Thread.Sleep(Mdl_SystemFileCommon.IntPub_FileReadWriteRetryTime)
                         End If
 
                     Finally
@@ -257,9 +257,9 @@ Partial Public Class SFrm_UriageMain
                     ' Write failures are retried with a sleep between attempts. After the last
                     ' one, the save gives up with no error raised.
                     IntWk_LoopCount += 1
-                    If IntWk_LoopCount < Mdl_Common.IntPub_FileReadWriteRetryCount Then
+                    If IntWk_LoopCount < Mdl_SystemFileCommon.IntPub_FileReadWriteRetryCount Then
                         blnLoopError = True
-                        System.Threading.Thread.Sleep(Mdl_Common.IntPub_FileReadWriteRetryTime)
+                        System.Threading.Thread.Sleep(Mdl_SystemFileCommon.IntPub_FileReadWriteRetryTime)
                     End If
 
                 Finally

@@ -283,7 +283,7 @@ Partial Public Class SFrm_UriageMain
             Dim w_HyakatenInfo As NSDSystemTable.NSDTbl_CustomerHyakaten1Info
             Dim w_SysTableIndex As NSDSystemTableWrite.NSDTableItemIndexInfo
             Dim CIntC_TableIndex As Integer = 1
-            w_SysTableIndex = ClsPub_SystemTableWrite.get_TableCtrlIndex( _
+            w_SysTableIndex = ClsPub_SystemTableWrite.TableCtrlIndex( _
                                                 NSDSystemTable.TableNo.Tbl_UriageDenpyou, _
                                                 CIntC_TableIndex)
 
@@ -291,7 +291,7 @@ Partial Public Class SFrm_UriageMain
             Dim w_CtrlIndex As Integer = 0
             ' The starting value is never used, because every Case overwrites it before the
             ' lookup.
-            Dim w_CtrlInfo As NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_JisyaDenpyouNo
+            Dim w_CtrlInfo As NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_JisyaDenpyouNo
 
             w_HyakatenInfo = ClsVal_CustomerInfo
             ' With no stored record, the loop runs against a newly created record instead of
@@ -313,81 +313,81 @@ Partial Public Class SFrm_UriageMain
                 Select Case w_count
                     Case 0
                         ' 伝票区分
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_DenpyouSubKind
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_DenpyouSubKind
                         ' An Integer assigned to a String is converted implicitly, so 0 becomes
                         ' "0". This field is therefore never skipped as empty.
                         w_Str = w_HyakatenInfo.Int_Denpyou_Style
 
                     Case 1
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_HyakatenCode
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_HyakatenCode
                         w_Str = w_HyakatenInfo.Str_HCode
 
                     Case 2
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_MiseBetu
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_MiseBetu
                         w_Str = w_HyakatenInfo.Str_MiseBetu
 
                     Case 3
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_HyakatenName
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_HyakatenName
                         w_Str = w_HyakatenInfo.Str_Name
 
                     Case 4
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_HinbetuNo
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_HinbetuNo
                         w_Str = w_HyakatenInfo.Str_HinbetuNo
 
                     Case 5
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TaxKind
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TaxKind
                         w_Str = w_HyakatenInfo.Str_TaxKind
 
                     Case 6
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Syubetu1
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Syubetu1
                         w_Str = w_HyakatenInfo.Str_Syubetu1
 
                     Case 7
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Syubetu2
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Syubetu2
                         w_Str = w_HyakatenInfo.Str_Syubetu2
 
                     Case 8
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TorihikisakiCode
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TorihikisakiCode
                         w_Str = w_HyakatenInfo.Str_TCode
 
                     Case 9
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TorihikisakiName
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_TorihikisakiName
                         w_Str = w_HyakatenInfo.Str_TName
 
                     Case 10
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_NouhinArea
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_NouhinArea
                         w_Str = w_HyakatenInfo.Str_NouhinArea
 
                     Case 11
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_MisedasiArea
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_MisedasiArea
                         w_Str = w_HyakatenInfo.Str_MisedashiArea
 
                     Case 12
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_UribaArea
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_UribaArea
                         w_Str = w_HyakatenInfo.Str_UribaName
 
                     Case 13
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_NaisenTEL
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_NaisenTEL
                         w_Str = w_HyakatenInfo.Str_NaisenNo
 
                     Case 14
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Tantousya
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Tantousya
                         w_Str = w_HyakatenInfo.Str_Tantousya
 
                     Case 15
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Meisai_Field_A
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Meisai_Field_A
                         w_Str = w_HyakatenInfo.Str_MeisaiColumnA
 
                     Case 16
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Field_B
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Field_B
                         w_Str = w_HyakatenInfo.Str_ColumnB
 
                     Case 17
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Field_C
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Field_C
                         w_Str = w_HyakatenInfo.Str_ColumnC
 
                     Case 18
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Tekiyo
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Hyakaten01_Info_TextIndex.Txt_Tekiyo
                         w_Str = w_HyakatenInfo.Str_ColumnD
 
                     Case Else
@@ -430,7 +430,7 @@ GOTONEXTRECORD:
             Dim w_HyakatenInfo As NSDSystemTable.NSDTbl_CustomerHyakaten02Info
             Dim w_SysTableIndex As NSDSystemTableWrite.NSDTableItemIndexInfo
             Dim CIntC_TableIndex As Integer = 2
-            w_SysTableIndex = ClsPub_SystemTableWrite.get_TableCtrlIndex( _
+            w_SysTableIndex = ClsPub_SystemTableWrite.TableCtrlIndex( _
                                                NSDSystemTable.TableNo.Tbl_UriageDenpyou, _
                                                CIntC_TableIndex)
 
@@ -576,13 +576,13 @@ GOTONEXTRECORD:
             Dim w_KaguInfo As NSDSystemTable.NSDTbl_CustomerKaguInfo
             Dim w_SysTableIndex As NSDSystemTableWrite.NSDTableItemIndexInfo
             Dim CIntC_TableIndex As Integer = 3
-            w_SysTableIndex = ClsPub_SystemTableWrite.get_TableCtrlIndex( _
+            w_SysTableIndex = ClsPub_SystemTableWrite.TableCtrlIndex( _
                                                NSDSystemTable.TableNo.Tbl_UriageDenpyou, _
                                                CIntC_TableIndex)
 
             Dim w_count As Integer = 0
             Dim w_CtrlIndex As Integer = 0
-            Dim w_CtrlInfo As NSDSystemTableWrite.NSD_Uriage_Header_Kagu_Info_TextIndex = NSDSystemTableWrite.NSD_Uriage_Header_Kagu_Info_TextIndex.Txt_JisyaDenpyouNo
+            Dim w_CtrlInfo As NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_JisyaDenpyouNo
 
             w_KaguInfo = ClsVal_CustomerInfo
             If w_KaguInfo Is Nothing Then
@@ -599,37 +599,37 @@ GOTONEXTRECORD:
                 w_Str = ""
                 Select Case w_count
                     Case 0
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kagu_Info_TextIndex.Txt_CustomerName1
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_CustomerName1
                         w_Str = w_KaguInfo.Str_Name
 
                     Case 1
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kagu_Info_TextIndex.Txt_EigyousyoCode
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_EigyousyoCode
                         w_Str = w_KaguInfo.Str_EigyousyoCode
 
                     Case 2
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kagu_Info_TextIndex.Txt_EigyousyoName
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_EigyousyoName
                         w_Str = w_KaguInfo.Str_EigyousyoName
 
                     Case 3
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kagu_Info_TextIndex.Txt_TorihikiKbun
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TorihikiKbun
                         w_Str = w_KaguInfo.Str_TorihikiKbn
 
                     Case 4
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kagu_Info_TextIndex.Txt_OderName
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_OderName
                         w_Str = w_KaguInfo.Str_OrderName
 
                     Case 5
                         '家具得意先選択内容が取引先コード名の場合です
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kagu_Info_TextIndex.Txt_TorihikisakiCode
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TorihikisakiCode
                         w_Str = w_KaguInfo.Str_TCode
 
                     Case 6
                         '家具得意先選択内容が取引先コード名の場合です
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kagu_Info_TextIndex.Txt_TorihikisakiName
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_TorihikisakiName
                         w_Str = w_KaguInfo.Str_TName
 
                     Case 7
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kagu_Info_TextIndex.Txt_MeisaiBikou
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_MeisaiBikou
                         w_Str = w_KaguInfo.Str_MeisaiBikou
 
                     Case Else
@@ -682,13 +682,13 @@ GOTONEXTRECORD:
             Dim w_KashiInfo As NSDSystemTable.NSDTbl_CustomerKashiInfo
             Dim w_SysTableIndex As NSDSystemTableWrite.NSDTableItemIndexInfo
             Dim CIntC_TableIndex As Integer = 4
-            w_SysTableIndex = ClsPub_SystemTableWrite.get_TableCtrlIndex( _
+            w_SysTableIndex = ClsPub_SystemTableWrite.TableCtrlIndex( _
                                                 NSDSystemTable.TableNo.Tbl_UriageDenpyou, _
                                                 CIntC_TableIndex)
 
             Dim w_count As Integer = 0
             Dim w_CtrlIndex As Integer = 0
-            Dim w_CtrlInfo As NSDSystemTableWrite.NSD_Uriage_Header_Kashi_Info_TextIndex = NSDSystemTableWrite.NSD_Uriage_Header_Kashi_Info_TextIndex.Txt_JisyaDenpyouNo
+            Dim w_CtrlInfo As NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_JisyaDenpyouNo
 
             w_KashiInfo = ClsVal_CustomerInfo
             If w_KashiInfo Is Nothing Then
@@ -705,39 +705,39 @@ GOTONEXTRECORD:
                 w_Str = ""
                 Select Case w_count
                     Case 0
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kashi_Info_TextIndex.Txt_TokuisakiName
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TokuisakiName
                         w_Str = w_KashiInfo.Str_Name
 
                     Case 1
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kashi_Info_TextIndex.Txt_1Code
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_1Code
                         w_Str = w_KashiInfo.Str_1Code
 
                     Case 2
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kashi_Info_TextIndex.Txt_3Code
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_3Code
                         w_Str = w_KashiInfo.Str_3Code
 
                     Case 3
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kashi_Info_TextIndex.Txt_OtodokeCode
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_OtodokeCode
                         w_Str = w_KashiInfo.Str_OtodokeCode
 
                     Case 4
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kashi_Info_TextIndex.Txt_ChainCode
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_ChainCode
                         w_Str = w_KashiInfo.Str_ChainCode
 
                     Case 5
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kashi_Info_TextIndex.Txt_TorihikisakiCode
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TorihikisakiCode
                         w_Str = w_KashiInfo.Str_TCode
 
                     Case 6
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kashi_Info_TextIndex.Txt_TorihikisakiName
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TorihikisakiName
                         w_Str = w_KashiInfo.Str_TName
 
                     Case 7
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kashi_Info_TextIndex.Txt_MakerCode
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_MakerCode
                         w_Str = w_KashiInfo.Str_MakerCode
 
                     Case 8
-                        w_CtrlInfo = NSDSystemTableWrite.NSD_Uriage_Header_Kashi_Info_TextIndex.Txt_CalcStyle
+                        w_CtrlInfo = NSDSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_CalcStyle
                         ' ToString always produces digits for an Integer, so the calc style is
                         ' always written, and a stored 0 is written as "0".
                         w_Str = w_KashiInfo.Int_CalcStyle.ToString

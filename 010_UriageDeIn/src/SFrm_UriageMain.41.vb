@@ -39,7 +39,7 @@ Partial Public Class SFrm_UriageMain
             Dim E_Index As CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Gyousai_Info_TextIndex
 
             '指定伝票の情報格納テーブルのインデックス情報を取得する
-            ClsTableIndex = ClsPub_SystemTableWrite.Get_TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
+            ClsTableIndex = ClsPub_SystemTableWrite.TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
                                                                        CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouBodyType.Type_TypeGyousai_Info)
 
             N_SetCount = 0
@@ -160,7 +160,7 @@ Partial Public Class SFrm_UriageMain
             CulT_DummySysTable = Nothing
 
             '取得するマスタ情報の格納ファイル情報を取得
-            Cls_Dsys_FileInfo = ClsPub_DataFile.GetFileInfo(CYRIBEXSystemTable.TableNo.Tbl_OtodokeM)
+            Cls_Dsys_FileInfo = ClsPub_DataFile.GetFileInfo(CYRIBEXSystemTable.TableNo.Tbl_OtodokeInfo)
 
             ' N_SetCount is reused as the open flag for this read. It is set back to 0 below
             ' before any other use.
@@ -175,7 +175,7 @@ Partial Public Class SFrm_UriageMain
             End If
 
             '指定伝票の情報格納テーブルのインデックス情報を取得する
-            ClsTableIndex = ClsPub_SystemTableWrite.Get_TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
+            ClsTableIndex = ClsPub_SystemTableWrite.TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
                                                                        CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouBodyType.Type_TypeGyousai_Info)
 
             N_SetCount = 0
@@ -248,7 +248,7 @@ Partial Public Class SFrm_UriageMain
             Dim E_Index As CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeC_Info_TextIndex
 
             '指定伝票の情報格納テーブルのインデックス情報を取得する
-            ClsTableIndex = ClsPub_SystemTableWrite.Get_TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
+            ClsTableIndex = ClsPub_SystemTableWrite.TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
                                                                        CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouBodyType.Type_TypeC_Info)
 
             N_SetCount = 0
@@ -326,7 +326,7 @@ Partial Public Class SFrm_UriageMain
             Dim E_Index As CYRIBEXSystemTableWrite.NSD_Uriage_Header_TypeE_Info_TextIndex
 
             '指定伝票の情報格納テーブルのインデックス情報を取得する
-            ClsTableIndex = ClsPub_SystemTableWrite.Get_TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
+            ClsTableIndex = ClsPub_SystemTableWrite.TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
                                                                        CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouBodyType.Type_TypeE_Info)
 
             N_SetCount = 0
@@ -428,7 +428,7 @@ Partial Public Class SFrm_UriageMain
             Dim E_Index As CYRIBEXSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex
 
             '指定伝票の情報格納テーブルのインデックス情報を取得する
-            ClsTableIndex = ClsPub_SystemTableWrite.Get_TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
+            ClsTableIndex = ClsPub_SystemTableWrite.TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
                                                                        CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouBodyType.Type_TypeSports_Info)
 
             N_SetCount = 0
@@ -525,7 +525,7 @@ Partial Public Class SFrm_UriageMain
             Dim E_Index As CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Turnaround_Info_TextIndex
 
             '指定伝票の情報格納テーブルのインデックス情報を取得する
-            ClsTableIndex = ClsPub_SystemTableWrite.Get_TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
+            ClsTableIndex = ClsPub_SystemTableWrite.TableCtrlIndex(CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou, _
                                                                        CYRIBEX_DenpyoDataInfo.CYRIBEX_DenpyouBodyType.Type_TypeTurnaroundInfo)
 
             N_SetCount = 0

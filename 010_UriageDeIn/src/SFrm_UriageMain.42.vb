@@ -170,7 +170,7 @@ Partial Public Class SFrm_UriageMain
             Dim FieldMax_m As Integer
             Dim Disp_index As Integer
 
-            Dim Disp_Status As NSD_Uriage_Meisai_Kagu_Info_TextIndex
+            Dim Disp_Status As CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex
 
             Dim wk_Tbl_No As Integer
             Dim Disp_str As String
@@ -187,7 +187,7 @@ Partial Public Class SFrm_UriageMain
             d_m_index = 0
             Disp_index = 0
 
-            Disp_Status = NSD_Uriage_Meisai_Kagu_Info_TextIndex.Txt_DAtamagaki_LinkNo
+            Disp_Status = CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_DAtamagaki_LinkNo
 
             If ClsVal_GoodsInfo Is Nothing Then
                 GoodsInfo = New NSDSystemTable.NSDTbl_GoodsKaguInfo
@@ -203,24 +203,24 @@ Partial Public Class SFrm_UriageMain
 
                     ' Numbering starts at the name here, and this layout takes no goods code.
                     Case 0
-                        Disp_Status = NSD_Uriage_Meisai_Kagu_Info_TextIndex.Txt_HinName
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_HinName
                         Disp_str = GoodsInfo.Str_HinName
                     Case 1
-                        Disp_Status = NSD_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Kikaku
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Kikaku
                         Disp_str = GoodsInfo.Str_Kikaku
                     Case 2
-                        Disp_Status = NSD_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Hikiai
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Hikiai
                         Disp_str = GoodsInfo.Str_Reference
                     Case 3
-                        Disp_Status = NSD_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Bikou
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_Bikou
                         Disp_str = GoodsInfo.Str_MeisaiBikou
 
                     Case 4
-                        Disp_Status = NSD_Uriage_Meisai_Kagu_Info_TextIndex.Txt_GenkaTanka
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_GenkaTanka
                         Disp_str = ClsVal_GoodsCommonInfo.Str_GenkaTanka1
 
                     Case 5
-                        Disp_Status = NSD_Uriage_Meisai_Kagu_Info_TextIndex.Txt_BaikaTanka
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kagu_Info_TextIndex.Txt_BaikaTanka
                         Disp_str = ClsVal_GoodsCommonInfo.Str_Tanka1
 
                     Case Else
@@ -277,7 +277,7 @@ Partial Public Class SFrm_UriageMain
             Dim FieldMax_m As Integer
             Dim Disp_index As Integer
 
-            Dim Disp_Status As NSD_Uriage_Meisai_Kashi_Info_TextIndex
+            Dim Disp_Status As CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex
 
             Dim wk_Tbl_No As Integer
             Dim Disp_str As String
@@ -292,7 +292,7 @@ Partial Public Class SFrm_UriageMain
             d_m_index = 0
             Disp_index = 0
 
-            Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_DAtamagaki_LinkNo
+            Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_DAtamagaki_LinkNo
 
             If ClsVal_GoodsInfo Is Nothing Then
                 GoodsInfo = New NSDSystemTable.NSDTbl_GoodsKashiInfo
@@ -305,22 +305,22 @@ Partial Public Class SFrm_UriageMain
                 Disp_str = Nothing
                 Select Case d_m_index
                     Case 0
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_HinName
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_HinName
                         Disp_str = GoodsInfo.Str_HinName
                     Case 1
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_CommonCode
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_CommonCode
                         Disp_str = GoodsInfo.Str_CommonCode
                     Case 2
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Hikiai
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Hikiai
                         Disp_str = GoodsInfo.Str_Reference
                     Case 3
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Bikou
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Bikou
                         Disp_str = GoodsInfo.Str_MeisaiBikou
 
                     ' Str_GenkaTanka1 fills this box and also the Bara cost box in case 7. The two
                     ' boxes can differ only when the kind is 0, which leaves this one untouched.
                     Case 4
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_NoTaxTanka
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_NoTaxTanka
                         ' When IntVal_Denpyou_Kind_Info is 0 this sets "", and the empty check
                         ' below skips it. The box keeps its current text instead of being cleared.
                         If IntVal_Denpyou_Kind_Info = 0 Then
@@ -333,21 +333,21 @@ Partial Public Class SFrm_UriageMain
                     ' to the Bool box and GenkaTanka1 to the Bara box. Selling prices in cases 9
                     ' to 11 use the same 3/2/1 pairing.
                     Case 5
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Case_GenkaTanka
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Case_GenkaTanka
                         Disp_str = ClsVal_GoodsCommonInfo.Str_GenkaTanka3
 
                     Case 6
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bool_GenkaTanka
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bool_GenkaTanka
                         Disp_str = ClsVal_GoodsCommonInfo.Str_GenkaTanka2
 
                     Case 7
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bara_GenkaTanka
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bara_GenkaTanka
                         Disp_str = ClsVal_GoodsCommonInfo.Str_GenkaTanka1
 
                     ' Str_Tanka1 fills this box and the Bara selling price in case 11, with the
                     ' same kind-0 exception as case 4.
                     Case 8
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_BaikaTanka
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_BaikaTanka
                         ' As in case 4, a kind of 0 gives "", so the selling price box is left
                         ' untouched rather than emptied.
                         If IntVal_Denpyou_Kind_Info = 0 Then
@@ -357,42 +357,42 @@ Partial Public Class SFrm_UriageMain
                         End If
 
                     Case 9
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Case_Tanka
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Case_Tanka
                         Disp_str = ClsVal_GoodsCommonInfo.Str_Tanka3
 
                     Case 10
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bool_Tanka
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bool_Tanka
                         Disp_str = ClsVal_GoodsCommonInfo.Str_Tanka2
 
                     Case 11
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bara_Tanka
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bara_Tanka
                         Disp_str = ClsVal_GoodsCommonInfo.Str_Tanka1
 
                     ' Case and Bool each take two quantities, Irisuu and TankaIrisuu, numbered 3
                     ' and 2. Bara takes only Irisuu1.
                     Case 12
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Case_Irisuu1
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Case_Irisuu1
                         Disp_str = ClsVal_GoodsCommonInfo.Str_Irisuu3
                     Case 13
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Case_Irisuu2
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Case_Irisuu2
                         Disp_str = ClsVal_GoodsCommonInfo.Str_TankaIrisuu3
                     Case 14
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bool_Irisuu1
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bool_Irisuu1
                         Disp_str = ClsVal_GoodsCommonInfo.Str_Irisuu2
                     Case 15
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bool_Irisuu2
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bool_Irisuu2
                         Disp_str = ClsVal_GoodsCommonInfo.Str_TankaIrisuu2
                     Case 16
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bara_Irisuu
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bara_Irisuu
                         Disp_str = ClsVal_GoodsCommonInfo.Str_Irisuu1
                     ' Content1 goes to the Bool box and Content2 to the Case box. This is a
                     ' different numbering from the 3-for-Case order used by the prices and
                     ' quantities.
                     Case 17
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_BoolContents
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_BoolContents
                         Disp_str = GoodsInfo.Str_Content1
                     Case 18
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_CaseContents
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_CaseContents
                         Disp_str = GoodsInfo.Str_Content2
 
                     Case Else
@@ -451,7 +451,7 @@ Partial Public Class SFrm_UriageMain
             Dim FieldMax_m As Integer
             Dim Disp_index As Integer
 
-            Dim Disp_Status As NSD_Uriage_Meisai_Kashi_Info_TextIndex
+            Dim Disp_Status As CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex
 
             Dim Disp_str As String
             Dim no_write_Flg As Boolean
@@ -470,7 +470,7 @@ Partial Public Class SFrm_UriageMain
             d_m_index = 0
             Disp_index = 0
 
-            Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_DAtamagaki_LinkNo
+            Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_DAtamagaki_LinkNo
 
             If ClsVal_GoodsInfo Is Nothing Then
                 GoodsInfo = New NSDSystemTable.NSDTbl_GoodsKashiInfo
@@ -512,19 +512,19 @@ Partial Public Class SFrm_UriageMain
                     Case 11
                         no_write_Flg = True
                     Case 12
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Case_Irisuu1
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Case_Irisuu1
                         Disp_str = ClsVal_GoodsCommonInfo.Str_Irisuu3
                     Case 13
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Case_Irisuu2
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Case_Irisuu2
                         Disp_str = ClsVal_GoodsCommonInfo.Str_TankaIrisuu3
                     Case 14
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bool_Irisuu1
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bool_Irisuu1
                         Disp_str = ClsVal_GoodsCommonInfo.Str_Irisuu2
                     Case 15
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bool_Irisuu2
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bool_Irisuu2
                         Disp_str = ClsVal_GoodsCommonInfo.Str_TankaIrisuu2
                     Case 16
-                        Disp_Status = NSD_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bara_Irisuu
+                        Disp_Status = CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Goods_Bara_Irisuu
                         Disp_str = ClsVal_GoodsCommonInfo.Str_Irisuu1
                     Case 17
                         no_write_Flg = True

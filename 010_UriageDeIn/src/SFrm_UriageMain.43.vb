@@ -35,7 +35,7 @@ Partial Public Class SFrm_UriageMain
             Const Const_DenpyoTable As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageMeisai
 
 
-            Dim ClsPub_SystemTableIndex_M As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.get_TableCtrlIndex(Const_DenpyoTable, Const_SystemTableIndex)
+            Dim ClsPub_SystemTableIndex_M As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(Const_DenpyoTable, Const_SystemTableIndex)
             Dim IntLocal_T_HeadFootItemMaxCount As Integer
             Dim IntLocal_D_HeadFootItemMaxCount As Integer
             ' Header/footer text box count, read from the slip table (Tbl_UriageDenpyou), added
@@ -125,7 +125,7 @@ Partial Public Class SFrm_UriageMain
             Const Const_DenpyoTable As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageMeisai
 
 
-            Dim ClsPub_SystemTableIndex_M As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.get_TableCtrlIndex(Const_DenpyoTable, Const_SystemTableIndex)
+            Dim ClsPub_SystemTableIndex_M As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(Const_DenpyoTable, Const_SystemTableIndex)
             Dim IntLocal_T_HeadFootItemMaxCount As Integer
             Dim IntLocal_D_HeadFootItemMaxCount As Integer
             IntLocal_D_HeadFootItemMaxCount = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(Const_DenpyoTable_K, _
@@ -216,7 +216,7 @@ Partial Public Class SFrm_UriageMain
             Const Const_DenpyoTable As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageMeisai
 
 
-            Dim ClsPub_SystemTableIndex_M As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.get_TableCtrlIndex(Const_DenpyoTable, Const_SystemTableIndex)
+            Dim ClsPub_SystemTableIndex_M As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(Const_DenpyoTable, Const_SystemTableIndex)
             Dim IntLocal_T_HeadFootItemMaxCount As Integer
             Dim IntLocal_D_HeadFootItemMaxCount As Integer
             IntLocal_D_HeadFootItemMaxCount = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(Const_DenpyoTable_K, _

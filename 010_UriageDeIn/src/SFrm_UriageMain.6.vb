@@ -221,31 +221,31 @@ Partial Public Class SFrm_UriageMain
                         Select Case Typ_TableData.Cls_HeaerData(0).Int_DenpyouKind
 
                             Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01 '百貨店０１
-                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.DENPYOU_KIND_Cmb_Style_Hyakaten01
+                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.D_Hyakaten01
 
                             Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten02 '百貨店０２
-                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.DENPYOU_KIND_Cmb_Style_Hyakaten02
+                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.D_Hyakaten02
 
                             Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kagu '家具
-                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.DENPYOU_KIND_Cmb_Style_Kagu
+                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.D_Kagu
 
                             Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
-                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.DENPYOU_KIND_Cmb_Style_Kasihukin
+                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.D_Kashi
 
                             Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
-                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.DENPYOU_KIND_Cmb_Style_Gyoubu
+                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.D_Gyousai
 
                             Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_C 'タイプC
-                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.DENPYOU_KIND_Cmb_Style_TypeC
+                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.D_TypeC
 
                             Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_E 'タイプＥ
-                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.DENPYOU_KIND_Cmb_Style_TypeE
+                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.D_TypeE
 
                             Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Sports 'スポーツ
-                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.DENPYOU_KIND_Cmb_Style_Sports
+                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.D_Sports
 
                             Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround 'ターンアラウンド
-                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.DENPYOU_KIND_Cmb_Style_Turnaround
+                                LocDenpyouKind = NSD_PG_DenpyouKind_Cmb_Style.D_Turnaround
 
                         End Select
 

@@ -244,7 +244,7 @@ Partial Public Class SFrm_UriageMain
 														DirectCast(.GeneralStyleNo, NSD_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo <> TCode Then
 										'得意先詳細・・・
 										Dim WW_CustomerInfo As Object = Nothing
-										Dim FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerInfo)
+										Dim FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerCommonInfo)
 										Dim WW_DataLength As Integer = 0
 										If ClsPub_DataFile.Read_DataFile(WW_CustomerInfo, WW_DataLength, FileInfo.FileNo, TCode, Nothing) = True Then
 											' The customer ID is updated only on a successful
@@ -371,7 +371,7 @@ Partial Public Class SFrm_UriageMain
 
 										'得意先詳細・・・
 										Dim WW_Customer As Object = Nothing
-										Dim FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerInfo)
+										Dim FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_CustomerCommonInfo)
 										Dim WW_DataLength As Integer = 0
 										' A successful read only updates Int64Prv_CustomerID; the
 										' record itself is not used here.
@@ -385,7 +385,7 @@ Partial Public Class SFrm_UriageMain
 										' The number is stored even if the read fails.
 										If .GeneralStyleNo IsNot Nothing AndAlso DirectCast(.GeneralStyleNo, NSD_PG_TextBoxGeneralStyleNo).Int64_DataRecodeNo <> WW_GoodsInfoID Then
 											Dim data As Object = Nothing
-											Dim FileInfo1 As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_GoodsInfo)
+											Dim FileInfo1 As CYRIBEXDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(TableNo.Tbl_GoodsCommonInfo)
 											Dim WW_DataLength1 As Integer = 0
 											If ClsPub_DataFile.Read_DataFile(data, WW_DataLength1, FileInfo1.FileNo, WW_GoodsInfoID, Nothing) = True Then
 												Int64Prv_GoodsID = WW_GoodsInfoID
