@@ -226,14 +226,14 @@ Public Class Dialog_SelectDenpyouKind
                                     .RunInfo = Me.Cls_DKind.Cls_RunInfo
                                     ' The editor gets copies of the arrays, so the stored lists
                                     ' are replaced only when it returns OK.
-                                    .PrintLayOutInfoList = CType(Cls_PInfoWk.Cls_PPI_List.Clone(), CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo())
-                                    .InitPrintLayOutInfo = CType(Cls_PInfoWk.Cls_PPI_InitData.Clone(), CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo)
+                                    .PrintLayOutInfoList = CType(Cls_PInfoWk.Cls_PPI_List.Clone(), CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo())
+                                    .InitPrintLayOutInfo = CType(Cls_PInfoWk.Cls_PPI_InitData.Clone(), CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo)
                                     .PrintSettingInfoList = CType(Cls_PInfoWk.Cls_Printer_SettingInfoList.Clone(), CYRIBEXPrinterInfo.SettingInfo())
                                     .Event_P_PrintPreviewShow = Cls_PInfoWk.Int_Instance_Event_PrintPreviewShow
                                     .InformationFolder = Cls_PInfoWk.Str_PrinterInformationFolder
                                     If .ShowDialog(Me) = DialogResult.OK Then
                                         '印刷項目編集ダイアログの表示データを取得する
-                                        Cls_PInfoWk.Cls_PPI_List = CType(.PrintLayOutInfoList.Clone(), CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo())
+                                        Cls_PInfoWk.Cls_PPI_List = CType(.PrintLayOutInfoList.Clone(), CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo())
 
                                         Cls_PInfoWk.Cls_Printer_SettingInfoList = CType(.PrintSettingInfoList.Clone(), CYRIBEXPrinterInfo.SettingInfo())
 
@@ -256,13 +256,13 @@ Public Class Dialog_SelectDenpyouKind
                                     .RunInfo = Me.Cls_DKind.Cls_RunInfo
 
                                     .PrintSettingInfoList = CType(Cls_PInfoWk.Cls_Printer_SettingInfoList.Clone(), CYRIBEXPrinterInfo.SettingInfo())
-                                    .PrintLayoutInfoList = CType(Cls_PInfoWk.Cls_PPI_List.Clone(), CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo())
-                                    .InitPrintLayOutInfo = CType(Cls_PInfoWk.Cls_PPI_InitData.Clone(), CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo)
+                                    .PrintLayoutInfoList = CType(Cls_PInfoWk.Cls_PPI_List.Clone(), CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo())
+                                    .InitPrintLayOutInfo = CType(Cls_PInfoWk.Cls_PPI_InitData.Clone(), CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo)
 
                                     .Event_P_PrintPreviewShow = Cls_PInfoWk.Int_Instance_Event_PrintPreviewShow
 
                                     If .ShowDialog(Me) = DialogResult.OK Then
-                                        Cls_PInfoWk.Cls_PPI_List = CType(.PrintLayoutInfoList.Clone(), CYRIBEXPrinterPrintInfo.CYRIBEX_P_LayoutInfo())
+                                        Cls_PInfoWk.Cls_PPI_List = CType(.PrintLayoutInfoList.Clone(), CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo())
 
                                         Cls_PInfoWk.Cls_Printer_SettingInfoList = CType(.PrintSettingInfoList.Clone(), CYRIBEXPrinterInfo.SettingInfo())
 

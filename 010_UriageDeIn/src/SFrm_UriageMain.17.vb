@@ -432,7 +432,7 @@ Partial Public Class SFrm_UriageMain
     ''' テキストコントロールをリセットする
     ''' </summary>
     ''' <param name="CtrlRef_TextBox">対象テキストボックス参照</param>
-    Private Sub InitCtrol_TextBoxValue(ByRef CtrlRef_TextBox As CYRIBEXTextBox)
+    Private Sub InitCtrol_TextBoxValue(ByVal CtrlRef_TextBox As CYRIBEXTextBox)
         Try
             With CtrlRef_TextBox.SetTextBox
                 .Text = Nothing

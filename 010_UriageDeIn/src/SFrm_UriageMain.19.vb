@@ -397,7 +397,7 @@ Partial Public Class SFrm_UriageMain
                                                         ' TextBox.Text returns an empty string rather than
                                                         ' Nothing, so empty or unparsable input ends up as
                                                         ' Nothing here.
-                                                        objSetVal = Format(CDate(objSetVal), "yyyy/MM/dd")
+                                                        objSetVal = Strings.Format(CDate(objSetVal), "yyyy/MM/dd")
                                                     Else
                                                         objSetVal = Nothing
                                                     End If

@@ -191,9 +191,9 @@ JUMP_NEXT:
                                                                             If Cls_CalcInfo.Bln_AutoSettingTeiseiAri Then
                                                                                 With NsdD_Head_Turnaround1
                                                                                     If Blnnull Then
-                                                                                        .Ctrl_Txt(RalmeLia.NSDD_Head_Turnaround.SyneLinIndex.DHD_Teisei_Kbn).Text = "0"
+                                                                                        .Ctrl_Txt(RalmeLia.NSDD_Head_Turnaround.SyneLinIndex.Txt_Teisei).Text = "0"
                                                                                     Else
-                                                                                        .Ctrl_Txt(RalmeLia.NSDD_Head_Turnaround.SyneLinIndex.DHD_Teisei_Kbn).Text = "1"
+                                                                                        .Ctrl_Txt(RalmeLia.NSDD_Head_Turnaround.SyneLinIndex.Txt_Teisei).Text = "1"
                                                                                     End If
                                                                                 End With
                                                                             End If

@@ -36,7 +36,7 @@ Partial Public Class SFrm_UriageMain
                 Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_ShowWritePg, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_ShowWritePg2
 
                     ' The handler expects the sender to be an NSDTextBox.
-                    Dim CtrlInfo As NSDC.NSDTextBox = sender
+                    Dim CtrlInfo As NSDTextBox = sender
                     If CtrlInfo.SetOtherFormObject IsNot Nothing Then
                         If CType(CtrlInfo.SetOtherFormObject, NSD_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button IsNot Nothing Then
                             FromShow_Button_Click(CType(CtrlInfo.SetOtherFormObject, NSD_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button, Nothing)
@@ -257,7 +257,7 @@ Partial Public Class SFrm_UriageMain
                                         ' in their StrPub_Field_Name_DenpyouMeisaiID field, using
                                         ' search key 0.
                                         .Int64_HeaderRecodeNo(0) = Me.IntCls64_ReadDataID 'データは1件<=なので添字０に伝票ID設定
-                                        .Int_DataStyle = NSD_DENPYOU_DATA_STYLE.STYLE_HEAD_MEISAI
+                                        .Int_DataStyle = NSDDataFile.NSD_DENPYOU_DATA_STYLE.STYLE_HEAD_MEISAI
                                         .Int_HeaderMeisaiLinkStyle = NSD_DENPYOU_DATA_LINK_STYLE.STYLE_HEAD_DATA_IN_MEISAI_ID
                                         .Int_MeisaiHeaderID_SearchNo = 0 '検索キー番号0を使用する(伝票IDで検索している)
                                         .Str_HeaderMeisaiId_Field = StrPub_Field_Name_DenpyouMeisaiID

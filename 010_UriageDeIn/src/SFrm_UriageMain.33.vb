@@ -566,7 +566,7 @@ Partial Public Class SFrm_UriageMain
                     .Int64_HeaderRecodeNo(0) = IntCls64_ReadDataID
                     ReDim .Int_HeaderFileNo(0)   'ヘッダー部のファイルNo
                     .Int_HeaderFileNo(0) = ClsDenpyoInfo.Int_HeaderFileNo
-                    .Int_DataStyle = NSD_DENPYOU_DATA_STYLE.STYLE_HEAD_MEISAI
+                    .Int_DataStyle = NSDDataFile.NSD_DENPYOU_DATA_STYLE.STYLE_HEAD_MEISAI
                     .Str_DenpyouNoField = StrPub_Field_Name_JisyaDenpyouNo '自社伝票№フィールド名
                     .Str_HeaderMeisaiId_Field = StrPub_Field_Name_DenpyouMeisaiID
 

@@ -500,7 +500,7 @@ Partial Public Class SFrm_UriageMain
                         Using Dlg_SelectKind As New Dialog_SelectDenpyouKind
                             With Dlg_SelectKind
                                 .DKind = Cls_NowDenpyouKind
-                                .FormStyle = Dialog_SelectDenpyouKind.NSD_PG_SelectPrnFormStyle.Style_PrnCoord
+                                .FormStyle = Dialog_SelectDenpyouKind.CYRIBEX_PG_SelectPrnFormStyle.Style_PrnCoord
 
                                 .SourceForm = Me
                                 .PatternNo = Cmb_PrintPattern.SelectedIndex
@@ -608,7 +608,7 @@ Partial Public Class SFrm_UriageMain
                             With Dlg_SelectKind
                                 BlnCls_NotSetDenpyouExclusiveNo = True
                                 .DKind = Cls_NowDenpyouKind
-                                .FormStyle = Dialog_SelectDenpyouKind.NSD_PG_SelectPrnFormStyle.Style_SetPrinter
+                                .FormStyle = Dialog_SelectDenpyouKind.CYRIBEX_PG_SelectPrnFormStyle.Style_SetPrinter
                                 .PatternNo = Cmb_PrintPattern.SelectedIndex
 
                                 .SourceForm = Me

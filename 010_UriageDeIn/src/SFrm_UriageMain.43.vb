@@ -97,10 +97,10 @@ Partial Public Class SFrm_UriageMain
                 ' An empty or missing value leaves the box's current text alone and skips the
                 ' lost-focus handling, so selecting a product never clears a field.
                 If Not String.IsNullOrEmpty(Str_SetValue) Then
-                    ClsRef_DKind.Cls_TextBox.Item(CtrlNo).SetTextBox.Text = Str_SetValue
+                    ClsRef_DKind.Cls_TextBox(CtrlNo).SetTextBox.Text = Str_SetValue
                     ' Setting Text from code raises no LostFocus event, so the handler is run here
                     ' to give the box the same treatment as a typed entry.
-                    TextBox_LostFocus_Sub(ClsRef_DKind.Cls_TextBox.Item(CtrlNo))
+                    TextBox_LostFocus_Sub(ClsRef_DKind.Cls_TextBox(CtrlNo))
                 End If
 
                 IntLocal_M_StartNo += 1
@@ -189,8 +189,8 @@ Partial Public Class SFrm_UriageMain
                 CtrlNo = ClsPub_SystemTableIndex_M.Items(CIndex_M)
                 CtrlNo += (IntLocal_D_HeadFootItemMaxCount + IntLocal_T_HeadFootItemMaxCount * IntVal_GyouNo)
                 If Not String.IsNullOrEmpty(Str_SetValue) Then
-                    ClsRef_DKind.Cls_TextBox.Item(CtrlNo).SetTextBox.Text = Str_SetValue
-                    TextBox_LostFocus_Sub(ClsRef_DKind.Cls_TextBox.Item(CtrlNo))
+                    ClsRef_DKind.Cls_TextBox(CtrlNo).SetTextBox.Text = Str_SetValue
+                    TextBox_LostFocus_Sub(ClsRef_DKind.Cls_TextBox(CtrlNo))
                 End If
 
                 IntLocal_M_StartNo += 1
@@ -276,8 +276,8 @@ Partial Public Class SFrm_UriageMain
                 CtrlNo = ClsPub_SystemTableIndex_M.Items(CIndex_M)
                 CtrlNo += (IntLocal_D_HeadFootItemMaxCount + IntLocal_T_HeadFootItemMaxCount * IntVal_GyouNo)
                 If Not String.IsNullOrEmpty(Str_SetValue) Then
-                    ClsRef_DKind.Cls_TextBox.Item(CtrlNo).SetTextBox.Text = Str_SetValue
-                    TextBox_LostFocus_Sub(ClsRef_DKind.Cls_TextBox.Item(CtrlNo))
+                    ClsRef_DKind.Cls_TextBox(CtrlNo).SetTextBox.Text = Str_SetValue
+                    TextBox_LostFocus_Sub(ClsRef_DKind.Cls_TextBox(CtrlNo))
                 End If
 
                 IntLocal_M_StartNo += 1

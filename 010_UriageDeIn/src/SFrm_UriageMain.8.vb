@@ -1,6 +1,6 @@
 Imports ShainInfo = NSDSystemTable.NSDMyCompany_Info.NSDMyInfo_Shain
 Imports BumonInfo = NSDSystemTable.NSDMyCompany_Info.NSDMyInfo_Bumon
-Imports MyNameInfo = NSDSystemTable.NSDMyCompany_Info.NSDMyInfo_MyName
+Imports MyNameInfo = Menu.NSDSystemTable.NSDMyCompany_Info.CYRIBEXMyInfo_MyName
 Imports DenpyouKeiyakuKindInfo = NSDSystemTable.NSDMyCompany_Info.NSDMyInfo_DenpyouKeiyakuInfo
 Imports MyNameKindInfo = NSDSystemTable.NSDMyCompany_Info.NSDMyInfo_DenpyouKindInfo
 

@@ -139,7 +139,7 @@ Partial Public Class SFrm_UriageMain
                     Cls_LargeDenpyouKind(i) = New System.Collections.ArrayList
                 Next
                 For i As Integer = 0 To .Cls_MyName.Length - 1
-                    If .Used(CType(i, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO)) AndAlso .Cls_MyName(i) IsNot Nothing Then
+                    If .ExclusiveDenpyouStyle(CType(i, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO)) AndAlso .Cls_MyName(i) IsNot Nothing Then
                         Cls_LargeDenpyouKind(.Cls_MyName(i).DenpyouLargeStyle).Add(.Cls_MyName(i))
                     End If
                 Next

@@ -260,53 +260,53 @@ Partial Public Class SFrm_UriageMain
 								Dim WW_Focus As String = Nothing
 								Dim FocusCount As Integer = 0
 								' Scroll the first detail row into view and take the footer
-								' product name as the edit-style key. Turnaround uses the product
-								' code instead. Kinds not listed leave the key as Nothing.
+								' billing day as the day the edit style is checked for.
+								' Kinds not listed leave the day as Nothing.
 								Select Case Cls_NowDenpyouKind.Int_Kind
 									Case NSD_DENPYOU_KIND.D_Hyakaten_01
 										P_Meisai_Hyakaten01.ScrollControlIntoView(Cls_InputMeisai_Hyakaten01(0))
-										WW_Focus = NsdD_Footer_Hyakaten011.Ctrl_Txt(NSDD_Footer_Hyakaten01.SyneLinIndex.IndxTxt_SyouhinName).Text
-										FocusCount = NSDD_Footer_Hyakaten01.SyneLinIndex.IndxTxt_SyouhinName
+										WW_Focus = NsdD_Footer_Hyakaten011.Ctrl_Txt(NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_UriageDate).Text
+										FocusCount = NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_UriageDate
 									Case NSD_DENPYOU_KIND.D_Hyakaten_02
 										P_Meisai_Hyakaten02.ScrollControlIntoView(Cls_InputMeisai_Hyakaten02(0))
 
-										WW_Focus = NsdD_Footer_Hyakaten02.Ctrl_Txt(NSDD_Footer_Hyakaten02.SyneLinIndex.IndxTxt_SyouhinName).Text
-										FocusCount = NSDD_Footer_Hyakaten02.SyneLinIndex.IndxTxt_SyouhinName
+										WW_Focus = NsdD_Footer_Hyakaten02.Ctrl_Txt(NSDD_Footer_Hyakaten02.SyneLinIndex.Txt_SeikyuDay).Text
+										FocusCount = NSDD_Footer_Hyakaten02.SyneLinIndex.Txt_SeikyuDay
 									Case NSD_DENPYOU_KIND.D_Kagu
 										P_Meisai_Kagu.ScrollControlIntoView(Cls_InputMeisai_Kagu(0))
 
-										WW_Focus = NsdD_Footer_Kagu1.Ctrl_Txt(NSDD_Footer_Kagu.SyneLinIndex.IndxTxt_SyouhinName).Text
-										FocusCount = NSDD_Footer_Kagu.SyneLinIndex.IndxTxt_SyouhinName
+										WW_Focus = NsdD_Footer_Kagu1.Ctrl_Txt(NSDD_Footer_Kagu.SyneLinIndex.Txt_SeikyuDay).Text
+										FocusCount = NSDD_Footer_Kagu.SyneLinIndex.Txt_SeikyuDay
 									Case NSD_DENPYOU_KIND.D_Kashi
 										P_Meisai_Kashi.ScrollControlIntoView(Cls_InputMeisai_Kashi(0))
 
-										WW_Focus = NsdD_Footer_Kashi1.Ctrl_Txt(NSDD_Footer_Kashi.SyneLinIndex.IndxTxt_SyouhinName).Text
-										FocusCount = NSDD_Footer_Kashi.SyneLinIndex.IndxTxt_SyouhinName
+										WW_Focus = NsdD_Footer_Kashi1.Ctrl_Txt(NSDD_Footer_Kashi.SyneLinIndex.Txt_SeikyuDay).Text
+										FocusCount = NSDD_Footer_Kashi.SyneLinIndex.Txt_SeikyuDay
 									Case NSD_DENPYOU_KIND.D_Gyousai
 										P_Meisai_Gyousai.ScrollControlIntoView(Cls_InputMeisai_Gyousai(0))
 
-										WW_Focus = NsdD_Footer_Gyousai1.Ctrl_Txt(NSDD_Footer_Gyousai.SyneLinIndex.IndxTxt_SyouhinName).Text
-										FocusCount = NSDD_Footer_Gyousai.SyneLinIndex.IndxTxt_SyouhinName
+										WW_Focus = NsdD_Footer_Gyousai1.Ctrl_Txt(NSDD_Footer_Gyousai.SyneLinIndex.Txt_SeikyuDay).Text
+										FocusCount = NSDD_Footer_Gyousai.SyneLinIndex.Txt_SeikyuDay
 									Case NSD_DENPYOU_KIND.D_Type_C
 										P_Meisai_TypeC.ScrollControlIntoView(Cls_InputMeisai_TypeC(0))
 
-										WW_Focus = NsdD_Footer_TypeC1.Ctrl_Txt(NSDD_Footer_TypeC.SyneLinIndex.IndxTxt_SyouhinName).Text
-										FocusCount = NSDD_Footer_TypeC.SyneLinIndex.IndxTxt_SyouhinName
+										WW_Focus = NsdD_Footer_TypeC1.Ctrl_Txt(NSDD_Footer_TypeC.SyneLinIndex.Txt_SeikyuDay).Text
+										FocusCount = NSDD_Footer_TypeC.SyneLinIndex.Txt_SeikyuDay
 									Case NSD_DENPYOU_KIND.D_Type_E
 										P_Meisai_TypeE.ScrollControlIntoView(Cls_InputMeisai_TypeE(0))
 
-										WW_Focus = NsdD_Footer_TypeE1.Ctrl_Txt(NSDD_Footer_TypeE.SyneLinIndex.IndxTxt_SyouhinName).Text
-										FocusCount = NSDD_Footer_TypeE.SyneLinIndex.IndxTxt_SyouhinName
+										WW_Focus = NsdD_Footer_TypeE1.Ctrl_Txt(NSDD_Footer_TypeE.SyneLinIndex.Txt_SeikyuDay).Text
+										FocusCount = NSDD_Footer_TypeE.SyneLinIndex.Txt_SeikyuDay
 									Case NSD_DENPYOU_KIND.D_Sports
 										P_Meisai_Sport.ScrollControlIntoView(Cls_InputMeisai_Sports(0))
 
-										WW_Focus = NsdD_Footer_Sport1.Ctrl_Txt(NSDD_Footer_Sport.SyneLinIndex.IndxTxt_SyouhinName).Text
-										FocusCount = NSDD_Footer_Sport.SyneLinIndex.IndxTxt_SyouhinName
+										WW_Focus = NsdD_Footer_Sport1.Ctrl_Txt(NSDD_Footer_Sport.SyneLinIndex.Txt_SeikyuDay).Text
+										FocusCount = NSDD_Footer_Sport.SyneLinIndex.Txt_SeikyuDay
 									Case NSD_DENPYOU_KIND.D_Turnaround
 										P_Meisai_Turnaround.ScrollControlIntoView(Cls_InputMeisai_Turnaround(0))
 
-										WW_Focus = NsdD_Footer_Turnaround1.Ctrl_Txt(NSDD_Footer_Turnaround.SyneLinIndex.IndxTxt_SyouhinCode).Text
-										FocusCount = NSDD_Footer_Turnaround.SyneLinIndex.IndxTxt_SyouhinCode
+										WW_Focus = NsdD_Footer_Turnaround1.Ctrl_Txt(NSDD_Footer_Turnaround.SyneLinIndex.Txt_SeikyuDay).Text
+										FocusCount = NSDD_Footer_Turnaround.SyneLinIndex.Txt_SeikyuDay
 								End Select
 
 								Dim WW_GoodsInfoID As Long = 0
