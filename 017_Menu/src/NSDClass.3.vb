@@ -698,22 +698,20 @@ Partial Public Class NSDClass
 
                 If ReadIConFileName Is Nothing = False Then
                     Dim IntLoc_Lp As Integer
-                    ' Inside the function a name with an index calls it again, so the list is indexed through a local.
-                    Dim StrLoc_Names() As String = ReadIConFileName
                     For IntLoc_Lp = 0 To ReadIConFileName.Length - 1
                         ' A name that exists as given is replaced by its full path. A relative
                         ' path resolves against the current directory. Otherwise the name is tried
                         ' next to the executable. If neither exists, the name is left unchanged
                         ' and Image.FromFile fails later.
-                        Dim FileInfoLoc_File As System.IO.FileInfo = New System.IO.FileInfo(StrLoc_Names(IntLoc_Lp))
+                        Dim FileInfoLoc_File As System.IO.FileInfo = New System.IO.FileInfo(ReadIConFileName(IntLoc_Lp))
                         If FileInfoLoc_File.Exists = False Then
-                            Dim StrLoc_NewPath As String = FileInfoLoc_App.Directory.FullName & System.IO.Path.DirectorySeparatorChar & StrLoc_Names(IntLoc_Lp)
+                            Dim StrLoc_NewPath As String = FileInfoLoc_App.Directory.FullName & System.IO.Path.DirectorySeparatorChar & ReadIConFileName(IntLoc_Lp)
                             Dim FileInfoLoc_2File As System.IO.FileInfo = New System.IO.FileInfo(StrLoc_NewPath)
                             If FileInfoLoc_2File.Exists = True Then
-                                StrLoc_Names(IntLoc_Lp) = StrLoc_NewPath
+                                ReadIConFileName(IntLoc_Lp) = StrLoc_NewPath
                             End If
                         Else
-                            StrLoc_Names(IntLoc_Lp) = FileInfoLoc_File.FullName
+                            ReadIConFileName(IntLoc_Lp) = FileInfoLoc_File.FullName
                         End If
                     Next
                 End If
