@@ -83,7 +83,7 @@ Partial Class SFrm_NyukinMain
         Me.HPToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator
         Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
-        Me.GB_Search = New SyneLin.CYRIBEXGroupBox
+        Me.GB_Search = New SyneLin.NSDGroupBox
         Me.Txt_Search05 = New System.Windows.Forms.TextBox
         Me.Txt_Search04 = New System.Windows.Forms.TextBox
         Me.Txt_Search03 = New System.Windows.Forms.TextBox
@@ -149,9 +149,9 @@ Partial Class SFrm_NyukinMain
         Me.Lbl_TotalKin = New System.Windows.Forms.Label
         Me.Lbl_Total = New System.Windows.Forms.Label
         Me.P_KeyInfo = New System.Windows.Forms.Panel
-        Me.GB_Denpyou = New SyneLin.CYRIBEXGroupBox
-        Me.GB_Customer = New SyneLin.CYRIBEXGroupBox
-        Me.GB_Meisai = New SyneLin.CYRIBEXGroupBox
+        Me.GB_Denpyou = New SyneLin.NSDGroupBox
+        Me.GB_Customer = New SyneLin.NSDGroupBox
+        Me.GB_Meisai = New SyneLin.NSDGroupBox
         Me.MenuStrip = New System.Windows.Forms.MenuStrip
         Me.GB_Search.SuspendLayout()
         Me.P_Search.SuspendLayout()
