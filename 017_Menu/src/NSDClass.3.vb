@@ -697,21 +697,23 @@ Partial Public Class NSDClass
 
 
                 If ReadIConFileName Is Nothing = False Then
+                    ' 関数名に添字を付けると自分自身の呼出しになるため、読込んだ一覧(戻り値と同じ配列)を変数で扱う
+                    Dim StrLoc_FileList() As String = ReadIConFileName
                     Dim IntLoc_Lp As Integer
                     For IntLoc_Lp = 0 To ReadIConFileName.Length - 1
                         ' A name that exists as given is replaced by its full path. A relative
                         ' path resolves against the current directory. Otherwise the name is tried
                         ' next to the executable. If neither exists, the name is left unchanged
                         ' and Image.FromFile fails later.
-                        Dim FileInfoLoc_File As System.IO.FileInfo = New System.IO.FileInfo(ReadIConFileName(IntLoc_Lp))
+                        Dim FileInfoLoc_File As System.IO.FileInfo = New System.IO.FileInfo(StrLoc_FileList(IntLoc_Lp))
                         If FileInfoLoc_File.Exists = False Then
-                            Dim StrLoc_NewPath As String = FileInfoLoc_App.Directory.FullName & System.IO.Path.DirectorySeparatorChar & ReadIConFileName(IntLoc_Lp)
+                            Dim StrLoc_NewPath As String = FileInfoLoc_App.Directory.FullName & System.IO.Path.DirectorySeparatorChar & StrLoc_FileList(IntLoc_Lp)
                             Dim FileInfoLoc_2File As System.IO.FileInfo = New System.IO.FileInfo(StrLoc_NewPath)
                             If FileInfoLoc_2File.Exists = True Then
-                                ReadIConFileName(IntLoc_Lp) = StrLoc_NewPath
+                                StrLoc_FileList(IntLoc_Lp) = StrLoc_NewPath
                             End If
                         Else
-                            ReadIConFileName(IntLoc_Lp) = FileInfoLoc_File.FullName
+                            StrLoc_FileList(IntLoc_Lp) = FileInfoLoc_File.FullName
                         End If
                     Next
                 End If
