@@ -22,7 +22,7 @@ Namespace My
         
         <System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateSplashScreen()
-            Me.SplashScreen = Global.Uriage_DeIn.SplashScreen1
+            Me.SplashScreen = New Global.UriageSyukei.SplashScreen1
         End Sub
     End Class
 End Namespace
