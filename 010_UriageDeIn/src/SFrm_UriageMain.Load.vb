@@ -47,7 +47,7 @@ Partial Public Class SFrm_UriageMain
 
             SplashScreen1.SetInitMessage("IMAGE ON")
 
-            Call Pg_Initialize(Me, Cls_Main_Init.NSD_Program_Style.PG_DataWrite)
+            Call Pg_Initialize(Me, Cls_Main_Init.NSD_Program_Style.PG_DataWrite Or Cls_Main_Init.NSD_Program_Style.PG_DataPrint)
             Call SetDefaultPgInfo(ClsPub_PgInfo)
 
             ' Each early exit sets BlnCls_Restart and BlnCls_WriteProgramIni_NotSave before Close,
@@ -189,6 +189,9 @@ Partial Public Class SFrm_UriageMain
             Call SetSearchKeyName()
 
             Call Init_DenpyouComboBox()
+
+            ' 伝票種類ごとの印刷情報と印刷ページ処理
+            Call Init_DenpyouPrintInfo()
 
             ' 各コントロールの初期設定状態(伝票種類ごとの入力部品も作成)
             Call Init_Control()
