@@ -76,15 +76,40 @@ Public Class UriageTests
     <Fact>
     Public Sub SlipFormStartsOnARegisteredDataFolder()
         NewData()
+        AddHandler AppDomain.CurrentDomain.FirstChanceException, Sub(o, ea)
+                                                                     Dim St = New Diagnostics.StackTrace(ea.Exception, False)
+                                                                     Dim Fr = If(St.FrameCount > 0, St.GetFrame(0).GetMethod(), Nothing)
+                                                                     Console.WriteLine("FCE " & ea.Exception.GetType().Name & ": " & ea.Exception.Message & " @ " & If(Fr Is Nothing, "?", Fr.DeclaringType.Name & "." & Fr.Name))
+                                                                 End Sub
         Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
             Using Frm = OpenForm()
                 Console.WriteLine("MSGS: " & String.Join(" / ", Driver.Messages))
                 Console.WriteLine("Kinds=" & Frm.Cmb_DenpyouKind.Items.Count & " Kind=" & Frm.Cmb_DenpyouKind.Text)
-                For Each C As Control In Frm.Controls
-                    If C.Visible Then Console.WriteLine("C: " & C.GetType().Name & " " & C.Name)
-                Next
+                Dump(Frm, 0)
+                Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+                Console.WriteLine("NowKind=" & If(DK Is Nothing, "nothing", DK.Str_Name & " tb=" & If(DK.Cls_TextBox Is Nothing, -1, DK.Cls_TextBox.Length)))
+                If DK IsNot Nothing AndAlso DK.Cls_TextBox IsNot Nothing Then
+                    For I As Integer = 0 To DK.Cls_TextBox.Length - 1
+                        Dim T = DK.Cls_TextBox(I)
+                        If T Is Nothing OrElse T.SetTextBox Is Nothing Then Continue For
+                        Console.WriteLine("TB " & I & " " & T.SetTextBox.Name & " lbl=" & If(T.SetLabel Is Nothing, "", T.SetLabel.Text) & " txt=" & T.SetTextBox.Text & " vis=" & T.SetTextBox.Visible)
+                    Next
+                End If
             End Using
         End Using
+    End Sub
+
+    Private Shared Function Field(Of T)(ByVal Obj As Object, ByVal StrVal_Name As String) As T
+        Return CType(Obj.GetType().GetField(StrVal_Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Obj), T)
+    End Function
+
+    Private Shared Sub Dump(ByVal C As Control, ByVal Lv As Integer)
+        For Each Ch As Control In C.Controls
+            If Ch.Visible AndAlso Lv < 3 Then
+                Console.WriteLine(New String(" "c, Lv * 2) & Ch.GetType().Name & " " & Ch.Name & " [" & Ch.Text & "]")
+                Dump(Ch, Lv + 1)
+            End If
+        Next
     End Sub
 
 End Class
