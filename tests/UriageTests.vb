@@ -28,7 +28,7 @@ Public Class UriageTests
         Directory.CreateDirectory(StrFolder)
 
         ' The programs read their icon list next to the running exe (here the test runner).
-        For Each StrFile As String In New String() {"IConFile.xml", "NSDBlank.ico"}
+        For Each StrFile As String In New String() {"IConFile.xml", "NSDBlank.ico", "PicFile.xml", "NSDBlankSlip.png"}
             Dim StrTo As String = Path.Combine(Application.StartupPath, StrFile)
             If Not File.Exists(StrTo) Then File.Copy(Path.Combine(BinDir, StrFile), StrTo)
         Next
@@ -87,6 +87,7 @@ Public Class UriageTests
                 Console.WriteLine("Kinds=" & Frm.Cmb_DenpyouKind.Items.Count & " Kind=" & Frm.Cmb_DenpyouKind.Text)
                 Dump(Frm, 0)
                 Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+                Console.WriteLine("PI=" & If(DK.Cls_PrintInfo Is Nothing, "nothing", DK.Cls_PrintInfo.Length.ToString) & " RFI=" & If(DK.Cls_Read_FileInfo Is Nothing, "nothing", If(DK.Cls_Read_FileInfo.Cls_Csv_Info Is Nothing, "nocsv", "csv")))
                 Console.WriteLine("NowKind=" & If(DK Is Nothing, "nothing", DK.Str_Name & " tb=" & If(DK.Cls_TextBox Is Nothing, -1, DK.Cls_TextBox.Length)))
                 If DK IsNot Nothing AndAlso DK.Cls_TextBox IsNot Nothing Then
                     For I As Integer = 0 To DK.Cls_TextBox.Length - 1

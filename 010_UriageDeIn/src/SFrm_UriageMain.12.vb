@@ -102,7 +102,7 @@ Partial Public Class SFrm_UriageMain
             ' Every IntCls_NowTextIndex and Int_MeisaiTextIndex written below must fall in this
             ' range.
             Int_MeisaiAllFieldCount = Int_HeaderFieldCount + Int_MeisaiFieldCount * Me.IntCls_MaxMeisaiGyouCount(PrintRei_Style) + Int_FooterFieldCount
-            ClsRef_DKind.Cls_TextBox = New CYRIBEXTextBox(Int_MeisaiAllFieldCount - 1) {}
+            ClsRef_DKind.Cls_TextBox = New NSDTextBox(Int_MeisaiAllFieldCount - 1) {}
             ' An existing list is kept, so repeated calls add to it rather than replace it.
             If ClsRef_DKind.Cls_TextBoxList Is Nothing Then ClsRef_DKind.Cls_TextBoxList = New ArrayList
 
@@ -133,7 +133,7 @@ Partial Public Class SFrm_UriageMain
                     ' its value across fields and into the detail loop.
                     StartRowIndexChecked = False
                     'Ûèðûs
-                    ClsRef_DKind.Cls_TextBox(IntCls_NowTextIndex) = New CYRIBEXTextBox
+                    ClsRef_DKind.Cls_TextBox(IntCls_NowTextIndex) = New NSDTextBox
                     'ÌÛèÄ³¸ÙÌÚ²Ô°îñÝè
                     InitControl_OneTextBox(ClsRef_DKind, IntCls_NowTextIndex, i1, PrintRei_Style, CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou)
 
@@ -517,7 +517,7 @@ Partial Public Class SFrm_UriageMain
                     Int_MeisaiTextIndex = Int_MeisaiTextIndex + (Int_HeaderFieldCount + Int_MeisaiFieldCount * Int_MeisaiGyou)
 
                     MeisaiStartRowIndexChecked = False
-                    ClsRef_DKind.Cls_TextBox(Int_MeisaiTextIndex) = New CYRIBEXTextBox
+                    ClsRef_DKind.Cls_TextBox(Int_MeisaiTextIndex) = New NSDTextBox
                     InitControl_OneTextBox(ClsRef_DKind, Int_MeisaiTextIndex, Int_MeisaiColIndex, PrintRei_Style, CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai)
 
                     ' All boxes in a detail row share StdIndex, which is the index of the row's

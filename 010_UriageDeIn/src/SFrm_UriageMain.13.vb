@@ -96,7 +96,7 @@ Partial Public Class SFrm_UriageMain
             Dim Int_Max_CtrlCount As Integer = HFMaxCount + (MFMaxCount * Me.IntCls_MaxMeisaiGyouCount(HMStyle)) + TFMaxCount1
             ' A VB array declared with upper bound n - 1 has n elements, here indexes 0 to 169 in
             ' the example.
-            ClsRef_DKind.Cls_TextBox = New CYRIBEXTextBox(Int_Max_CtrlCount - 1) {}
+            ClsRef_DKind.Cls_TextBox = New NSDTextBox(Int_Max_CtrlCount - 1) {}
 
             If ClsRef_DKind.Cls_TextBoxList Is Nothing Then ClsRef_DKind.Cls_TextBoxList = New ArrayList
 
@@ -132,7 +132,7 @@ Partial Public Class SFrm_UriageMain
 
                         ' The box must exist before InitControl_OneTextBox and the property
                         ' settings below use the slot.
-                        ClsRef_DKind.Cls_TextBox(I) = New CYRIBEXTextBox
+                        ClsRef_DKind.Cls_TextBox(I) = New NSDTextBox
                         InitControl_OneTextBox(ClsRef_DKind, I, VCnt, HMStyle, CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou)
                         Dim Tableinfo_1 As New CYRIBEX_PG_CtrlInfo.NSD_PG_TableInfo
                         Tableinfo_1.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
@@ -379,7 +379,7 @@ Partial Public Class SFrm_UriageMain
                         CtrlReturn = False
 
                         'コントロール作成
-                        ClsRef_DKind.Cls_TextBox(I) = New CYRIBEXTextBox
+                        ClsRef_DKind.Cls_TextBox(I) = New NSDTextBox
                         InitControl_OneTextBox(ClsRef_DKind, I, MCnt, HMStyle, CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai)
 
 

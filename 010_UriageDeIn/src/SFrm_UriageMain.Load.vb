@@ -145,6 +145,12 @@ Partial Public Class SFrm_UriageMain
                 Next
             End With
 
+            ' 伝票(ヘッダ種類)ごとの明細行数(各伝票の明細行コントロールの数)
+            ReDim IntCls_MaxMeisaiGyouCount(ClsPub_Table.MyCompanyInfo.DenpyouUsedHeader.Length - 1)
+            For i As Integer = 0 To IntCls_MaxMeisaiGyouCount.Length - 1
+                IntCls_MaxMeisaiGyouCount(i) = ClsPub_SystemTableWrite.GetMaxMeisaiCount(CType(i, NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND), 0)
+            Next
+
             ' ファンクションキーの作成
             If Cls_KeyInfo Is Nothing Then
                 Cls_KeyInfo = New NSDClass.NSD_ControlFKeyInfo(Me.Handle)
