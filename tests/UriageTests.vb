@@ -34,6 +34,8 @@ Public Class UriageTests
         Next
 
         Call SetSystemLProgramName(CstClsStr_SystemName)
+        ' The settings file's place, as the program's start computes it.
+        Call System_Initialize(CstClsStr_SystemName, CstClsStr_SystemOldName, True)
         ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
         Call SetDefaultPgInfo(ClsPub_PgInfo)
         ClsPub_PgInfo.Str_SystemDataFolder = StrFolder
@@ -49,6 +51,10 @@ Public Class UriageTests
         Mng.Int64_Version_Major = IntPub64_DataVersion_Major
         ClsPub_DataFile.ReadWrite_ManagementRecode(NSDDataFile.NSD_FILE_READ_WRITE.FILE_WRITE, Mng)
         Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+        ' The slip numbering the ledger program writes with the data folder (numbers only).
+        Dim ClsNoInfo As New NSDSystemTable.CYRIBEXDenpyouNo_Info
+        ClsNoInfo.Int_DenpyoNoStyle = NSDDataFile.NSD_DENPYOU_NO_STYLE.STYLE_NO
+        Call WriteDenpyouNoInfo(ClsNoInfo, NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage)
 
         Dim C1 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
         C1.Str_No = "000001" : C1.Str_Name = "第一商店" : C1.Str_RName = "第一商店" : C1.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
@@ -73,44 +79,79 @@ Public Class UriageTests
         Return Frm
     End Function
 
+    ''' <summary>The text box number I of the slip on screen.</summary>
+    Private Shared Function Box(ByVal Frm As SFrm_UriageMain, ByVal I As Integer) As TextBox
+        Return Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind").Cls_TextBox(I).SetTextBox
+    End Function
+
+    ' 統一伝票C様式の項目番号: 1 得意先, 11 合計数量, 13 売価合計, 明細1行目 27 商品№ 29 数量 34 売金額, 2行目は +19
+    Private Const TxtCustomer As Integer = 1
+    Private Const TxtTotalSuu As Integer = 11
+    Private Const TxtTotalBaika As Integer = 13
+    Private Const TxtGoods1 As Integer = 27
+    Private Const TxtSuu1 As Integer = 29
+    Private Const TxtKin1 As Integer = 34
+    Private Const LineStep As Integer = 19
+
+    ''' <summary>Enters a slip with the customer and two goods lines (2 pencils, 3 erasers).</summary>
+    Private Shared Sub EnterSlip(ByVal Frm As SFrm_UriageMain)
+        TypeInto(Frm, TxtCustomer, "000001")
+        TypeInto(Frm, TxtGoods1, "000001")
+        TypeInto(Frm, TxtSuu1, "2")
+        TypeInto(Frm, TxtGoods1 + LineStep, "000002")
+        TypeInto(Frm, TxtSuu1 + LineStep, "3")
+    End Sub
+
+    ' 1. 得意先と商品2行の伝票: 得意先名・単価・金額・合計が計算され、登録すると伝票№が振られ編集になる
     <Fact>
-    Public Sub SlipFormStartsOnARegisteredDataFolder()
+    Public Sub SlipWithCustomerAndTwoLinesIsComputedAndSaved()
         NewData()
-        AddHandler AppDomain.CurrentDomain.FirstChanceException, Sub(o, ea)
-                                                                     Dim St = New Diagnostics.StackTrace(ea.Exception, False)
-                                                                     Dim Fr = If(St.FrameCount > 0, St.GetFrame(0).GetMethod(), Nothing)
-                                                                     Console.WriteLine("FCE " & ea.Exception.GetType().Name & ": " & ea.Exception.Message & " @ " & If(Fr Is Nothing, "?", Fr.DeclaringType.Name & "." & Fr.Name))
-                                                                 End Sub
-        Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
             Using Frm = OpenForm()
-                Console.WriteLine("MSGS: " & String.Join(" / ", Driver.Messages))
-                Console.WriteLine("Kinds=" & Frm.Cmb_DenpyouKind.Items.Count & " Kind=" & Frm.Cmb_DenpyouKind.Text)
-                Dump(Frm, 0)
-                Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
-                Console.WriteLine("PI=" & If(DK.Cls_PrintInfo Is Nothing, "nothing", DK.Cls_PrintInfo.Length.ToString) & " RFI=" & If(DK.Cls_Read_FileInfo Is Nothing, "nothing", If(DK.Cls_Read_FileInfo.Cls_Csv_Info Is Nothing, "nocsv", "csv")))
-                Console.WriteLine("NowKind=" & If(DK Is Nothing, "nothing", DK.Str_Name & " tb=" & If(DK.Cls_TextBox Is Nothing, -1, DK.Cls_TextBox.Length)))
-                If DK IsNot Nothing AndAlso DK.Cls_TextBox IsNot Nothing Then
-                    For I As Integer = 0 To DK.Cls_TextBox.Length - 1
-                        Dim T = DK.Cls_TextBox(I)
-                        If T Is Nothing OrElse T.SetTextBox Is Nothing Then Continue For
-                        Console.WriteLine("TB " & I & " " & T.SetTextBox.Name & " lbl=" & If(T.SetLabel Is Nothing, "", T.SetLabel.Text) & " txt=" & T.SetTextBox.Text & " vis=" & T.SetTextBox.Visible)
-                    Next
-                End If
+                Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+                EnterSlip(Frm)
+                Assert.Equal("第一商店", Box(Frm, TxtCustomer + 1).Text)
+                Assert.Equal("200", Box(Frm, TxtKin1).Text)
+                Assert.Equal("150", Box(Frm, TxtKin1 + LineStep).Text)
+                Assert.Equal("5", Box(Frm, TxtTotalSuu).Text)
+                Assert.Equal("350", Box(Frm, TxtTotalBaika).Text)
+
+                Frm.TSMI_Write.PerformClick()
+                Dim Until As Date = Now.AddSeconds(2)
+                Do While Now < Until AndAlso Driver.Messages.Count < 2
+                    Application.DoEvents()
+                Loop
+                Console.WriteLine("SAVE: " & String.Join(" / ", Driver.Messages) & " No=" & Frm.Txt_JisyaDenpyouNo.Text & " " & Frm.Lbl_EditKind.Text)
+                Assert.Contains("登録しました。", String.Join("/", Driver.Messages))
+                Assert.Contains("自社伝票№：00000001", String.Join("/", Driver.Messages))
+                Assert.Equal("00000001", Frm.Txt_JisyaDenpyouNo.Text)
+                Assert.Equal("編集", Frm.Lbl_EditKind.Text)
             End Using
         End Using
+    End Sub
+
+    ''' <summary>Types a value into the slip's text box number I and leaves it, as the form's focus handlers do.</summary>
+    Private Shared Sub TypeInto(ByVal Frm As SFrm_UriageMain, ByVal I As Integer, ByVal StrVal As String)
+        Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+        Dim Txt As TextBox = DK.Cls_TextBox(I).SetTextBox
+        Txt.Focus()
+        Application.DoEvents()
+        Txt.Text = StrVal
+        ' Leaving the box (focus to the search box) runs the form's checks and look-ups.
+        Frm.Txt_Search01.Focus()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Closes a help list that opens by itself (Cancel).</summary>
+    Private Shared Sub CloseLists(ByVal F As Form)
+        If F.Modal AndAlso F.GetType().Name <> "SFrm_UriageMain" Then
+            Console.WriteLine("closed " & F.GetType().Name)
+            F.DialogResult = DialogResult.Cancel
+        End If
     End Sub
 
     Private Shared Function Field(Of T)(ByVal Obj As Object, ByVal StrVal_Name As String) As T
         Return CType(Obj.GetType().GetField(StrVal_Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Obj), T)
     End Function
-
-    Private Shared Sub Dump(ByVal C As Control, ByVal Lv As Integer)
-        For Each Ch As Control In C.Controls
-            If Ch.Visible AndAlso Lv < 3 Then
-                Console.WriteLine(New String(" "c, Lv * 2) & Ch.GetType().Name & " " & Ch.Name & " [" & Ch.Text & "]")
-                Dump(Ch, Lv + 1)
-            End If
-        Next
-    End Sub
 
 End Class
