@@ -3,7 +3,7 @@ Imports Menu
 
 ' The system tables' own settings on a data folder the test makes, set up the way the programs
 ' start (Cls_Main_Init, then NSDSystemTableWrite.Init_InputInfo) and changed the way KanriIn's
-' setting dialogs save them.
+' setting dialogs save them; and the data folder's client check the programs run first.
 <Collection("WinForms")>
 Public Class CoreTableTests
 
@@ -74,6 +74,29 @@ Public Class CoreTableTests
         StartProgram(StrFolder)
         Assert.Equal(NSDSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_Cut, ClsPub_Table.MyCustomerGroupInfo.Cls_NoGroupItem(0).Cls_CalcPrintInfo.Int_HasuuStyle)
         Assert.Equal(BlnUsed, ClsPub_Table.MyCompanyInfo.ExclusiveDenpyouStyle(IntStyle))
+    End Sub
+
+    <Fact>
+    Public Sub DataFolderTakesNoMoreClientsThanTheLicenceAllows()
+        Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "coretable_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(StrFolder)
+        Dim ClsPg As New ClsSystemMain.NSDPgInfo
+        ClsPg.Str_SystemDataFolder = StrFolder
+        Dim StrClientFile As String = IO.Path.Combine(StrFolder, GetCCheckFileName())
+
+        ' The first client to open the folder is recorded in the client file.
+        Dim IntOk As NSDPGName.NSD_ANY_CLIENT.NSD_OK_CLIENT_STYLE = NSDPGName.NSD_ANY_CLIENT.NSD_OK_CLIENT_STYLE.STYLE_NoCheck
+        Assert.True(IsSetOkMainDataFolder(ClsPg, False, IntOk))
+        Assert.Equal(NSDPGName.NSD_ANY_CLIENT.NSD_OK_CLIENT_STYLE.STYLE_OkClient, IntOk)
+        Assert.Contains(Environment.MachineName, IO.File.ReadAllLines(StrClientFile))
+
+        ' Another machine already holds the one client the licence allows: the folder is refused,
+        ' and only KanriIn (which offers to remove a client) gets past with the answer.
+        IO.File.WriteAllLines(StrClientFile, {"OTHER-PC"})
+        Assert.False(IsSetOkMainDataFolder(ClsPg, False, IntOk))
+        Assert.Equal(NSDPGName.NSD_ANY_CLIENT.NSD_OK_CLIENT_STYLE.STYLE_NotUseClient, IntOk)
+        Assert.True(IsSetOkMainDataFolder(ClsPg, True, IntOk))
+        Assert.Equal(NSDPGName.NSD_ANY_CLIENT.NSD_OK_CLIENT_STYLE.STYLE_NotUseClient, IntOk)
     End Sub
 
 End Class
