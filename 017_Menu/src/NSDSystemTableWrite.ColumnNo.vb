@@ -6,7 +6,7 @@ Option Explicit On
 Partial Public Class NSDSystemTableWrite
 
     ''' <summary>売上伝票ヘッダ(スポーツ)の項目番号</summary>
-    Public Enum Field_Kind As Integer
+    Private Enum Field_Kind As Integer
         Str_JisyaDenpyouNo = NSD_Uriage_Header_Sports_Info_TextIndex.Txt_JisyaDenpyouNo         '自社伝票№
         Str_CustomerLinkNo = NSD_Uriage_Header_Sports_Info_TextIndex.Txt_CustomerLinkNo         '得意先№
         Str_CustomerName = NSD_Uriage_Header_Sports_Info_TextIndex.Txt_CustomerName             '得意先名
@@ -42,7 +42,7 @@ Partial Public Class NSDSystemTableWrite
     End Enum
 
     ''' <summary>売上伝票明細(スポーツ)の項目番号</summary>
-    Public Enum Uriage_Meisai_Sports As Integer
+    Private Enum Uriage_Meisai_Sports As Integer
         Column_DATAMAGAKI_LINKNO = NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_DAtamagaki_LinkNo  '伝票ID
         Column_GYONO = NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_GyouNo                         '行番号
         Column_GOODS_LINKNO = NSD_Uriage_Meisai_Sports_Info_TextIndex.Txt_Goods_LinkNo            '商品№
@@ -74,7 +74,7 @@ Partial Public Class NSDSystemTableWrite
     End Enum
 
     ''' <summary>売上伝票明細(ターンアラウンド)の項目番号</summary>
-    Public Enum Uriage_Meisai_Turnaround As Integer
+    Private Enum Uriage_Meisai_Turnaround As Integer
         Column_DATAMAGAKI_LINKNO = NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_DAtamagaki_LinkNo
         Column_GYONO = NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_GyouNo
         Column_GOODS_LINKNO = NSD_Uriage_Meisai_Turnaround_Info_TextIndex.Txt_Goods_LinkNo
@@ -108,30 +108,30 @@ Partial Public Class NSDSystemTableWrite
     End Enum
 
     ''' <summary>商品(共通)テーブルの項目番号(明細の商品№の連動先)</summary>
-    Public Enum Goods As Integer
+    Private Enum Goods As Integer
         Column_GOODS_LINKID = CYRIBEX_GoodsCommonInfo_TextIndex.Txt_No                         '商品№
     End Enum
 
     ''' <summary>得意先(共通)テーブルの項目番号(伝票ヘッダの得意先の連動先)</summary>
-    Public Enum SysTbl_Jdn_Pos As Integer
+    Private Enum SysTbl_Jdn_Pos As Integer
         TokuisakiNo = NSD_CustomerCommonInfo_TextIndex.Txt_No                              '得意先№
         TokuisakiName = NSD_CustomerCommonInfo_TextIndex.Txt_RName                         '得意先名(略称)
     End Enum
 
     ''' <summary>得意先(共通)テーブルの項目番号(ターンアラウンドのヘッダの連動先)</summary>
-    Public Enum StrNo As Integer
+    Private Enum StrNo As Integer
         CustorName = NSD_CustomerCommonInfo_TextIndex.Txt_No                               '得意先№
         CustorRyakuName = NSD_CustomerCommonInfo_TextIndex.Txt_RName                       '得意先名(略称)
     End Enum
 
     ''' <summary>得意先(共通)テーブルの項目番号(業際のヘッダの連動先)</summary>
-    Public Enum KEI_TOKUISAKI As Integer
+    Private Enum KEI_TOKUISAKI As Integer
         T = NSD_CustomerCommonInfo_TextIndex.Txt_No                                        '得意先№
         NM = NSD_CustomerCommonInfo_TextIndex.Txt_RName                                    '得意先名(略称)
     End Enum
 
     ''' <summary>お届け先テーブルの項目番号(業際のヘッダのお届け先の連動先)</summary>
-    Public Enum TOKUISAKI_OTODOKE As Integer
+    Private Enum TOKUISAKI_OTODOKE As Integer
         CD = NSD_OtodokeInfo_TextIndex.Txt_No                                              'お届先コード
         NM = NSD_OtodokeInfo_TextIndex.Txt_Name                                            'お届先名
         ADD3 = NSD_OtodokeInfo_TextIndex.Txt_Address                                       'お届先住所
@@ -141,7 +141,7 @@ Partial Public Class NSDSystemTableWrite
     ''' 伝票の大分類番号(NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO と同じ番号)。
     ''' 大分類ごとの伝票明細移動情報の配列の上限に使う。
     ''' </summary>
-    Public Enum NSD_DENPYOU_STYLE_NO As Integer
+    Private Enum NSD_DENPYOU_STYLE_NO As Integer
         STYLE_Manifest_Galdenex_ShukkaraiIraisyo = NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.MAX_Index   '最後の大分類
     End Enum
 
@@ -150,7 +150,7 @@ End Class
 Partial Public Class NSDSystemTable
 
     ''' <summary>マニフェスト伝票一覧(出力)の項目の並び(0 から連番)</summary>
-    Public Enum Enum_NSDOut_Upd_ManifestDenpyou As Integer
+    Private Enum Enum_NSDOut_Upd_ManifestDenpyou As Integer
         Num_No = 0                          '自社伝票№
         Num_GrantDay                        '交付年月日
         Num_GrantNo                         '交付番号
@@ -160,7 +160,7 @@ Partial Public Class NSDSystemTable
     End Enum
 
     ''' <summary>検索キーデータの内部検索スタイル(SearchKeyDataStyle の値。NSD_SEARCH_DATA_STYLE と同じ番号)</summary>
-    Public Enum ENm_SearchKeyDataInsideSearchStyle As Integer
+    Private Enum ENm_SearchKeyDataInsideSearchStyle As Integer
         Style_ItemName_Match = NSDDataFile.NSD_SEARCH_DATA_STYLE.STYLE_NORMAL               '項目の値のまま
     End Enum
 
