@@ -65,6 +65,7 @@ Public Class CoreTableTests
         Assert.True(Write_CustomerGroupInfo(ClsPub_Table.MyCustomerGroupInfo))
 
         With ClsPub_Table.MyCompanyInfo
+            .MyName(IntStyle) = "テスト商会"
             .ExclusiveDenpyouStyle(IntStyle) = Not .ExclusiveDenpyouStyle(IntStyle)
         End With
         Dim BlnUsed As Boolean = ClsPub_Table.MyCompanyInfo.ExclusiveDenpyouStyle(IntStyle)
@@ -73,6 +74,7 @@ Public Class CoreTableTests
         ' A program starting next finds the files and keeps what was saved.
         StartProgram(StrFolder)
         Assert.Equal(NSDSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_Cut, ClsPub_Table.MyCustomerGroupInfo.Cls_NoGroupItem(0).Cls_CalcPrintInfo.Int_HasuuStyle)
+        Assert.Equal("テスト商会", ClsPub_Table.MyCompanyInfo.MyName(IntStyle))
         Assert.Equal(BlnUsed, ClsPub_Table.MyCompanyInfo.ExclusiveDenpyouStyle(IntStyle))
     End Sub
 

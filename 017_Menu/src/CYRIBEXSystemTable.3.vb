@@ -400,7 +400,7 @@ Partial Public Class NSDSystemTable
         ''' 自社情報の名称
         ''' </summary>
         ''' <remarks></remarks>
-        <System.Xml.Serialization.XmlElement(ElementName:="N003", Order:=3)>
+        <System.Xml.Serialization.XmlElement(ElementName:="N003", Order:=3, IsNullable:=True)>
         Public StrCls_MyInfoName() As String = Nothing
 
         ''' <summary>
