@@ -57,6 +57,7 @@ Public Class CorePrintTests
         Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "coreprint_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(StrFolder)
         ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        SetDefaultPgInfo(ClsPub_PgInfo)
         ClsPub_PgInfo.Str_SystemDataFolder = StrFolder
         ClsPub_PgInfo.Str_SystemClientDataFolder = IO.Path.Combine(StrFolder, "ClientData")
         ClsPub_Table = New NSDSystemTable
@@ -65,7 +66,7 @@ Public Class CorePrintTests
         End Using
     End Sub
 
-    ' 家具伝票1枚: 010 の PrintPage_Kagu と同じ順で、開始・データの印字域への移し替え・終了
+    ' 家具伝票1枚: 010 の PrintPage_Kagu と同じ順で、開始・得意先グループ・データの印字域への移し替え・終了
     <Fact>
     Public Sub SlipPrintsToThePdfPrinterAndShowsInPreview()
         NewDataFolder()
@@ -85,8 +86,9 @@ Public Class CorePrintTests
                 Dim BlnSample As Boolean = False
                 ClsPub_DenpyouPrint.PrintPage_Start(sender, e, DK, BlnNext, BlnSample, 0)
                 Dim Mode = ClsPub_Denpyou_PRunInfo(3).Cls_RunInfo(0).Int_Mode
+                ClsPub_UriageDenpyou_Kagu.GetGroupNo(ClsPub_UriageDenpyou_Header_Kagu_Data.Str_CustomerLinkNo)
                 ClsPub_UriageDenpyou_Kagu.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Kagu_Data, ClsPub_UriageDenpyou_Meisai_Kagu_Data,
-                    DK.Cls_PrintInfo(0).Cls_PPI, True, Mode = NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview,
+                    DK.Cls_PrintInfo(0).Cls_PPI, BlnSample, ClsPub_DenpyouPrint.IsPrintPreview(0),
                     NSD_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
                 ClsPub_DenpyouPrint.PrintPage_End(sender, e, DK, BlnNext, False)
                 Pages.Add(Mode)
@@ -96,6 +98,7 @@ Public Class CorePrintTests
         Dim Since As Date = Now.AddSeconds(-1)
         ClsPub_DenpyouPrint.DispDenpyou_Print(DKind, 0)
         Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrinterPrint, Pages)
+        Assert.Contains(DKind.Cls_PrintInfo(0).Cls_PPI.EntryItems, Function(Item) Item IsNot Nothing AndAlso Item.Str_PrintData IsNot Nothing AndAlso Item.Str_PrintData.Contains("123456"))
         Assert.NotNull(NewPdfSince(Since))
 
         Pages.Clear()
