@@ -1,7 +1,7 @@
 Option Explicit On
 
 
-Imports NSDClass
+Imports Menu.NSDClass
 
 ''' <summary>
 ''' This is the start-up form. It validates or registers the data folder, and only unlocks the Tools
@@ -159,10 +159,10 @@ Public Class SFrm_Main
 
             End If
 
-            Dim UriageDenpyouNoInfo As New NSDSystemTable.NSDDenpyouNo_Info
-            Dim NyukinDenpyouNoInfo As New NSDSystemTable.NSDDenpyouNo_Info
-            Dim SiireDenpyouNoInfo As New NSDSystemTable.NSDDenpyouNo_Info
-            Dim SiharaiDenpyouNoInfo As New NSDSystemTable.NSDDenpyouNo_Info
+            Dim UriageDenpyouNoInfo As New NSDSystemTable.CYRIBEXDenpyouNo_Info
+            Dim NyukinDenpyouNoInfo As New NSDSystemTable.CYRIBEXDenpyouNo_Info
+            Dim SiireDenpyouNoInfo As New NSDSystemTable.CYRIBEXDenpyouNo_Info
+            Dim SiharaiDenpyouNoInfo As New NSDSystemTable.CYRIBEXDenpyouNo_Info
 
             Dim MngRecInfo_Ver001 As New NSDDataFile.NSD_DATA_ManagementRecodeInfo
 

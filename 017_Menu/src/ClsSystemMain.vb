@@ -31,6 +31,12 @@ Public Class ClsSystemMain
         Public Str_SystemClientDataFolder As String = Nothing       'クライアント毎のデータフォルダー
         Public Str_SystemPrinterInfoFolder As String = Nothing      '印刷情報フォルダー
         Public Cls_SystemInfo As New NSDPgSystemInfo                'システム設定
+        <XmlIgnore()> Public Cls_SystemProgramName As New NSDPgSystemProgramName 'メッセージに出すプログラム名
+    End Class
+
+    ''' <summary>メッセージに出すプログラム(台帳)名</summary>
+    Public Class NSDPgSystemProgramName
+        Public K_Mst As String = "管理台帳"                         '管理台帳(KanriIn)
     End Class
 
     ''' <summary>システム設定情報(データフォルダーのシステム設定ファイル)</summary>
@@ -187,8 +193,8 @@ Public Class ClsSystemMain
 
     ''' <summary>表示サイズ</summary>
     Public Class NSDPgSystemDispSizeInfo
-        Public Int_DispSize As Integer = 0                          '画面の表示サイズ
-        Public Int_InputTextSize As Integer = 0                     '入力文字のサイズ
+        Public Int_DispSize As NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE = NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_NORMAL  '画面の表示サイズ
+        Public Int_InputTextSize As SyneLin.NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE = SyneLin.NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL  '入力文字のサイズ
     End Class
 
     ''' <summary>色(ファイルには HTML 形式の文字列、画面には Color を使う)</summary>
