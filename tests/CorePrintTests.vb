@@ -53,7 +53,7 @@ Public Class CorePrintTests
     End Sub
 
     ' A data folder made for the test, set up the way the programs start (Cls_Main_Init).
-    Private Shared Sub NewDataFolder()
+    Friend Shared Sub NewDataFolder()
         Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "coreprint_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(StrFolder)
         ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
@@ -149,53 +149,6 @@ Public Class CorePrintTests
         Args.PrinterSeikyuLayoutInfo = Layout
         ClosePreviewWhenDrawn(Function() Modes.Count > 0, Sub() ClsPub_DenpyouPrint.Seikyu_PrintPreview(Nothing, Args))
         Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview, Modes)
-    End Sub
-
-    ' 得意先2件: 一覧に出て、列見出しの押下で並び替わり、選んだ1件のレコード番号が返る
-    <Fact>
-    Public Sub HelpListListsSortsAndReturnsThePickedRecord()
-        NewDataFolder()
-        Dim IntFileNo As NSDDataFile.NSD_FILE_NO = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
-        Dim LngNo As New Dictionary(Of String, Long)
-        For Each StrNo As String In {"000002", "000001"}
-            Dim ObjCustomer As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = StrNo, .Str_RName = "得意先" & StrNo}
-            Dim IntChange As Integer = 0
-            Dim LngRecord As Long = 0
-            Assert.True(ClsPub_DataFile.Write_DataFile(ObjCustomer, IntChange, IntFileNo, LngRecord))
-            LngNo(StrNo) = LngRecord
-        Next
-
-        Using Frm As New SFrm_HelpList
-            Frm.Title = "得意先一覧"
-            Frm.FileInfo = ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo))
-            Frm.SearchInfoNo = 0
-            Frm.UseKind = False
-            Frm.Show()
-            Application.DoEvents()
-            Frm.Btn_SearchData.PerformClick()
-            For Wait As Integer = 0 To 50
-                If Frm.LV_Data.Items.Count >= 2 Then Exit For
-                Application.DoEvents()
-                Threading.Thread.Sleep(100)
-            Next
-            Assert.Equal(2, Frm.LV_Data.Items.Count)
-
-            ' A click on the first column header sorts the rows by it, ascending.
-            Dim OnColumnClick As Reflection.MethodInfo = GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-            OnColumnClick.Invoke(Frm.LV_Data, New Object() {New ColumnClickEventArgs(0)})
-            Dim StrFirst As String = Frm.LV_Data.Items(0).Text
-            Dim StrSecond As String = Frm.LV_Data.Items(1).Text
-            Assert.True(String.CompareOrdinal(StrFirst, StrSecond) <= 0)
-
-            ' The second row is picked; OK hands back its record number.
-            Dim StrRow As String = String.Join(",", Frm.LV_Data.Items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(Item) Item.Text))
-            Dim StrExpected As String = If(StrRow.Contains("000002"), "000002", "000001")
-            Frm.LV_Data.Items(1).Selected = True
-            Frm.OK_Button.PerformClick()
-            Assert.Equal(DialogResult.OK, Frm.DialogResult)
-            Assert.Single(Frm.SearchKeyList)
-            Assert.Equal(LngNo(StrExpected), Frm.SearchKeyList(0).Int64_RecodeNo)
-        End Using
     End Sub
 
     <Fact>
