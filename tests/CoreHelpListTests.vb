@@ -18,7 +18,7 @@ Public Class CoreHelpListTests
         Dim IntFileNo As NSDDataFile.NSD_FILE_NO = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
         Dim LngNo As New Dictionary(Of String, Long)
         For Each StrNo As String In {"000002", "000001"}
-            Dim ObjCustomer As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = StrNo, .Str_RName = "得意先" & StrNo}
+            Dim ObjCustomer As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = StrNo, .Str_RName = "得意先" & StrNo, .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
             Dim IntChange As Integer = 0
             Dim LngRecord As Long = 0
             Assert.True(ClsPub_DataFile.Write_DataFile(ObjCustomer, IntChange, IntFileNo, LngRecord))
@@ -51,21 +51,20 @@ Public Class CoreHelpListTests
             Next
             Assert.Equal(2, Frm.LV_Data.Items.Count)
 
-            ' A click on the first column header sorts the rows by it, ascending.
+            ' The search lists the records in key order. A click on the first column header sorts the
+            ' rows by it, and a second click turns the order round.
             Dim OnColumnClick As Reflection.MethodInfo = GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
             OnColumnClick.Invoke(Frm.LV_Data, New Object() {New ColumnClickEventArgs(0)})
-            Dim StrFirst As String = Frm.LV_Data.Items(0).Text
-            Dim StrSecond As String = Frm.LV_Data.Items(1).Text
-            Assert.True(String.CompareOrdinal(StrFirst, StrSecond) <= 0)
+            Assert.Equal({"000002", "000001"}, {Frm.LV_Data.Items(0).Text, Frm.LV_Data.Items(1).Text})
+            OnColumnClick.Invoke(Frm.LV_Data, New Object() {New ColumnClickEventArgs(0)})
+            Assert.Equal({"000001", "000002"}, {Frm.LV_Data.Items(0).Text, Frm.LV_Data.Items(1).Text})
 
-            ' The second row is picked; OK hands back its record number.
-            Dim StrRow As String = String.Join(",", Frm.LV_Data.Items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(Item) Item.Text))
-            Dim StrExpected As String = If(StrRow.Contains("000002"), "000002", "000001")
+            ' The second row (000002) is picked; OK hands back its record number.
             Frm.LV_Data.Items(1).Selected = True
             Frm.OK_Button.PerformClick()
             Assert.Equal(DialogResult.OK, Frm.DialogResult)
             Assert.Single(Frm.SearchKeyList)
-            Assert.Equal(LngNo(StrExpected), Frm.SearchKeyList(0).Int64_RecodeNo)
+            Assert.Equal(LngNo("000002"), Frm.SearchKeyList(0).Int64_RecodeNo)
             Tmr.Stop()
         End Using
     End Sub
