@@ -509,6 +509,5 @@ Partial Public Class NSD_SeikyuPrint
     Partial Public Class NSDSeikyu_Kashi
         Implements IDisposable
         'Disposable変数の定義------------------------------------------------------------------------------------------------------------------------
-        Private Cls_NSDString As NSDClass.NSD_StringInfo                        '文字列クラス
     End Class
 End Class
