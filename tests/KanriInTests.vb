@@ -1,0 +1,312 @@
+Imports System.IO
+Imports Xunit
+Imports Menu
+Imports KanriIn
+
+''' <summary>
+''' The management program's jobs, driven through its real forms. One data folder is registered
+''' through SFrm_Main for the whole class; message boxes are answered by KanriDriver.
+''' </summary>
+<Collection("WinForms")>
+Public Class KanriInTests
+
+    Private Shared StrDataFolder As String = Nothing
+    Private Shared MainForm As SFrm_Main = Nothing
+
+    ''' <summary>
+    ''' Answers every message box with Answer(text) and hands every other open form to OnForm,
+    ''' from a timer that runs inside the modal loops.
+    ''' </summary>
+    Private Class KanriDriver
+        Implements IDisposable
+
+        Public ReadOnly Messages As New List(Of String)
+        Public Answer As Func(Of String, DialogResult) = Function(m) DialogResult.Yes
+        Public OnForm As Action(Of Form)
+        Private WithEvents Tick As New Timer With {.Interval = 100}
+
+        Public Sub New()
+            Tick.Start()
+        End Sub
+
+        Private Sub Tick_Tick(sender As Object, e As EventArgs) Handles Tick.Tick
+            For Each F As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If F.GetType().Name = "MessageBoxForm" Then
+                    If F.Visible AndAlso F.Tag Is Nothing Then
+                        F.Tag = "answered"
+                        Dim Fld = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                        Dim Text As String = CStr(Fld.GetValue(F))
+                        Messages.Add(Text)
+                        F.DialogResult = Answer(Text)
+                    End If
+                ElseIf F.Visible AndAlso TypeOf F Is SFrm_RegKeyInput AndAlso F.Tag Is Nothing Then
+                    ' The registration check stays in force: no key, the trial goes on.
+                    F.Tag = "cancelled"
+                    Dim Dlg = DirectCast(F, SFrm_RegKeyInput)
+                    Dlg.BeginInvoke(New Action(Sub() Dlg._Command1_1.PerformClick()))
+                ElseIf OnForm IsNot Nothing AndAlso F.Visible Then
+                    OnForm.Invoke(F)
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Tick.Stop()
+            Tick.Dispose()
+        End Sub
+    End Class
+
+    Private Shared Function NewFolder(ByVal StrVal_Name As String) As String
+        Dim StrFolder As String = Path.Combine(Path.GetTempPath(), "KanriInTests_" & StrVal_Name & "_" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Directory.CreateDirectory(StrFolder)
+        Return StrFolder
+    End Function
+
+    ''' <summary>Starts SFrm_Main once (trial) and registers one data folder through it.</summary>
+    Private Shared Sub EnsureRegistered()
+        If StrDataFolder IsNot Nothing Then Return
+        Using Driver As New KanriDriver
+            Driver.OnForm = Sub(f)
+                                Dim Dlg = TryCast(f, Dialog_DenpyouNo)
+                                If Dlg Is Nothing OrElse Dlg.Tag IsNot Nothing Then Return
+                                Dlg.Tag = "ok"
+                                Dlg.BeginInvoke(New Action(Sub() Dlg.OK_Button.PerformClick()))
+                            End Sub
+            MainForm = New SFrm_Main
+            MainForm.Show()
+            Application.DoEvents()
+
+            StrDataFolder = NewFolder("Data")
+            MainForm.Chk_DataFolder.Checked = True
+            MainForm.Txt_DataFolder.Text = StrDataFolder
+            MainForm.OK_Button.PerformClick()
+            Application.DoEvents()
+            Assert.Contains("データ用フォルダを登録しました。", Driver.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RegisterDataFolderCreatesInitialDataAndAnotherProgramFindsIt()
+        EnsureRegistered()
+        ' The initial data files are in the folder and the tools menu opened.
+        Assert.True(File.Exists(Path.Combine(StrDataFolder, New NSDDataFile().GetManagementFileName())))
+        Assert.True(Directory.GetFiles(StrDataFolder, "*", SearchOption.AllDirectories).Length > 1)
+        Assert.False(MainForm.Chk_DataFolder.Checked)
+        Assert.True(MainForm.TSMI_Tool.Enabled)
+
+        ' A second program reads the same settings and finds the folder.
+        Dim Info As New ClsSystemMain.NSDPgInfo
+        Call ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, Info)
+        Assert.Equal(StrDataFolder, Info.Str_SystemDataFolder)
+    End Sub
+
+    <Fact>
+    Public Sub RegisterWarnsOfDesktopAndEmptyFolder()
+        EnsureRegistered()
+        Using Driver As New KanriDriver
+            ' A slip-number dialog would mean the check let the folder through: cancel it.
+            Driver.OnForm = Sub(f)
+                                Dim Dlg = TryCast(f, Dialog_DenpyouNo)
+                                If Dlg Is Nothing OrElse Dlg.Tag IsNot Nothing Then Return
+                                Dlg.Tag = "cancel"
+                                Dlg.BeginInvoke(New Action(Sub() Dlg.Cancel_Button.PerformClick()))
+                            End Sub
+            ' Yes to "another folder?" stops the registration (the check looks for the
+            ' Windows separator after the desktop folder).
+            MainForm.Chk_DataFolder.Checked = True
+            MainForm.Txt_DataFolder.Text = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory) & "\Data"
+            MainForm.OK_Button.PerformClick()
+            Application.DoEvents()
+            Assert.Contains(Driver.Messages, Function(m) m.Contains("「デスクトップ」の階層下フォルダーが指定されています。"))
+            Assert.DoesNotContain("データ用フォルダを登録しました。", Driver.Messages)
+
+            Driver.Messages.Clear()
+            MainForm.Txt_DataFolder.Text = ""
+            MainForm.OK_Button.PerformClick()
+            Application.DoEvents()
+            Assert.Contains("データ用フォルダを入力してください。", Driver.Messages)
+
+            MainForm.Txt_DataFolder.Text = StrDataFolder
+            MainForm.Chk_DataFolder.Checked = False
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OwnCompanyInfoIsSavedAndReadBack()
+        EnsureRegistered()
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_MyCompanyInfo
+                Dlg.Show()
+                Application.DoEvents()
+                Assert.True(Dlg.Cmb_Denpyou.Items.Count > 0)
+                Dlg.Cmb_Denpyou.SelectedIndex = 0
+                Dlg.DGV_Item.Rows(0).Cells(1).Value = "テスト商事"
+                Dlg.OK_Button_Click_Sub()
+            End Using
+        End Using
+        Dim Info As Object = New NSDSystemTable.NSDMyCompany_Info
+        Assert.True(Read_MyCompanyInfo(Info))
+        Dim Read = DirectCast(Info, NSDSystemTable.NSDMyCompany_Info)
+        Assert.Contains(Read.Cls_MyName, Function(n) n IsNot Nothing AndAlso n.Cls_PrintInfo IsNot Nothing AndAlso n.Cls_PrintInfo(0).Str_Value = "テスト商事")
+    End Sub
+
+    <Fact>
+    Public Sub KeyAndInputSettingsAreSavedAndReadBack()
+        EnsureRegistered()
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_KeyInfo
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.DGV_Key.Rows(8).Cells(1).Value = "F8"
+                Dlg.DGV_Key.Rows(7).Cells(1).Value = "F9"
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Using Dlg As New Dialog_InputWrite
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Chk_All_01.Checked = Not Dlg.Chk_All_01.Checked
+                Dlg.OK_Button.PerformClick()
+            End Using
+        End Using
+        Dim Info As New ClsSystemMain.NSDPgInfo
+        Call ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, Info)
+        Assert.Equal(Keys.F8, Info.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_END)
+        Assert.Equal(ClsPub_PgInfo.Cls_SystemInfo.Bln_WriteAfterNewData, Info.Cls_SystemInfo.Bln_WriteAfterNewData)
+
+        ' A key name that is not a key gets the dialog's message.
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_KeyInfo
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.DGV_Key.Rows(0).Cells(1).Value = "あ"
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Assert.Contains("「一覧」のキーの指定が正しくありません。", Driver.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConsumptionTaxIsSavedAndALetterIsRefused()
+        EnsureRegistered()
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_Tax
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.DGV_Tax.Rows.Add("2030/04/01", "12", "8", "0")
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Using Dlg As New Dialog_Tax
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.DGV_Tax.Rows(0).Cells(1).Value = "a"
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Assert.Contains("税率は０～９９の数字で入力してください。", Driver.Messages)
+        End Using
+        Dim Info As New ClsSystemMain.NSDPgInfo
+        Call ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, Info)
+        Dim Last = Info.Cls_SystemInfo.Cls_TaxInfo.Cls_Item.Last()
+        Assert.Equal("2030/04/01", Last.Str_YMD)
+        Assert.Equal(12.0F, Last.Sng_Ritu1)
+    End Sub
+
+    <Fact>
+    Public Sub CustomerGroupIsAddedWithItsCalcPrintSettings()
+        EnsureRegistered()
+        Using Driver As New KanriDriver
+            Driver.OnForm = Sub(f)
+                                Dim Dlg = TryCast(f, Dialog_CalcPrint)
+                                If Dlg Is Nothing OrElse Dlg.Tag IsNot Nothing Then Return
+                                Dlg.Tag = "ok"
+                                Dlg.Chk_OverFlow.Checked = True
+                                Dlg.BeginInvoke(New Action(Sub() Dlg.OK_Button.PerformClick()))
+                            End Sub
+            Using Dlg As New Dialog_GroupInfo
+                Dlg.Show()
+                Application.DoEvents()
+                Assert.True(Dlg.Cmb_Style.Items.Count > 0)
+                Dlg.Txt_Name.Text = "テストグループ"
+                Dlg.Cmb_Style.SelectedIndex = 0
+                Dlg.Btn_Add.PerformClick()
+                Assert.True(Dlg.Lst_Group.SelectedIndex >= 0)
+                Dlg.Btn_CalcPrint.PerformClick()
+                Application.DoEvents()
+            End Using
+        End Using
+        Dim Info As Object = New NSDSystemTable.NSDCustomerGroup_Info
+        Assert.True(Read_CustomerGroupInfo(Info))
+        Dim Item = DirectCast(Info, NSDSystemTable.NSDCustomerGroup_Info).Cls_Item.First(Function(i) i.Str_Name = "テストグループ")
+        Assert.NotEqual(NSDSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_Unknown, Item.Int_CustomerStyle)
+        Assert.True(Item.Cls_CalcPrintInfo.Bln_OverFlow)
+    End Sub
+
+    <Fact>
+    Public Sub BackupRestoreAndInitialiseTheData()
+        EnsureRegistered()
+        Dim StrBackupTo As String = NewFolder("Backup")
+        Dim StrMarker As String = Path.Combine(StrDataFolder, "marker.txt")
+        File.WriteAllText(StrMarker, "before")
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_Backup
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Btn_Backup.PerformClick()
+                Assert.Contains("バックアップ先のフォルダを入力してください。", Driver.Messages)
+
+                Dlg.Txt_BackupFolder.Text = StrBackupTo
+                Dim StrCopy As String = Dlg.Backup()
+                Assert.Equal("before", File.ReadAllText(Path.Combine(StrCopy, "marker.txt")))
+
+                File.WriteAllText(StrMarker, "after")
+                Dlg.Txt_RestoreFolder.Text = StrCopy
+                Assert.True(Dlg.Restore())
+                Assert.Equal("before", File.ReadAllText(StrMarker))
+            End Using
+
+            Using Dlg As New Dialog_DataInit
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.OK_Button_Click_Sub()
+                Assert.Contains("初期化する台帳を選択してください。", Driver.Messages)
+                Assert.True(Dlg.Clb_Table.Items.Count > 0)
+                Dlg.Clb_Table.SetItemChecked(0, True)
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Assert.Contains("データを初期化しました。", Driver.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SearchKeysAreRebuiltAndOldDataAsksForAFile()
+        EnsureRegistered()
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_KeyRefresh
+                Dlg.Show()
+                Application.DoEvents()
+                For I As Integer = 0 To Dlg.Clb_Table.Items.Count - 1
+                    Dlg.Clb_Table.SetItemChecked(I, True)
+                Next
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Assert.Contains("検索キーを再作成しました。", Driver.Messages)
+
+            Using Dlg As New Dialog_DataConv
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Assert.Contains("旧データのファイルを選択してください。", Driver.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheVersion()
+        EnsureRegistered()
+        Using Dlg As New SFrm_About
+            Dlg.Show()
+            Application.DoEvents()
+            Assert.Equal(String.Format("Version {0}.{1:0}.{2:0}", IntPub_SystemVersion_MajorNo, IntPub_SystemVersion_MinorNo, IntPub_SystemVersion_RevisionNo), Dlg.Lbl_Version.Text)
+        End Using
+    End Sub
+
+End Class
