@@ -131,7 +131,13 @@ Public Class Dialog_Backup
             End If
 
             Me.Cursor = Cursors.WaitCursor
-            If CopyFolder(StrFolder, StrDataFolder, True) = False Then
+            '開いているデータファイルを閉じてから置き換え、置き換えたデータで台帳の情報を作り直す
+            Call ClsPub_DataFile.CloseAllFile()
+            Dim BlnCopy As Boolean = CopyFolder(StrFolder, StrDataFolder, True)
+            Using ClsMainInit As New Cls_Main_Init
+                Call ClsMainInit.InitDataFileInfo(ClsPub_PgInfo.Str_SystemDataFolder, ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.PG_DataWrite)
+            End Using
+            If BlnCopy = False Then
                 Me.Cursor = Cursors.Default
                 Call NSDMsgBox("復元できませんでした。", _
                                MessageBoxButtons.OK, Nothing, _
