@@ -186,6 +186,43 @@ Public Class KanriInTests
     End Sub
 
     <Fact>
+    Public Sub SlipCursorOrderAndItemSettingsAreSaved()
+        EnsureRegistered()
+        Dim StrFirst As String = Nothing
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_DenpyouMove
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Cmb_DenpyouName.SelectedIndex = 0
+                Assert.True(Dlg.LV_List1.Items.Count > 1)
+                Dlg.Chk_Change.Checked = True
+                StrFirst = Dlg.LV_List1.Items(0).SubItems(1).Text
+                Dlg.LV_List1.Items(1).Selected = True
+                Dlg.Btn_Up.PerformClick()
+                Dlg.OK_Button.PerformClick()
+            End Using
+            Assert.Contains("登録しました。", Driver.Messages)
+            Using Dlg As New Dialog_DenpyouMove
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Cmb_DenpyouName.SelectedIndex = 0
+                Assert.Equal(StrFirst, Dlg.LV_List1.Items(1).SubItems(1).Text)
+            End Using
+
+            Driver.Messages.Clear()
+            Using Dlg As New Dialog_ItemIme
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Cmb_TableName.SelectedIndex = 0
+                Assert.True(Dlg.DGV_InputInfo.Rows.Count > 0)
+                Dlg.Chk_Change.Checked = True
+                Dlg.OK_Button.PerformClick()
+            End Using
+            Assert.Contains("設定内容を登録しました。", Driver.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ConsumptionTaxIsSavedAndALetterIsRefused()
         EnsureRegistered()
         Using Driver As New KanriDriver
