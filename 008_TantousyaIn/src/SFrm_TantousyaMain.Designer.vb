@@ -182,7 +182,6 @@ Partial Class SFrm_TantousyaMain
         Me.NUD_DispData.Name = "NUD_DispData"
         Me.NUD_DispData.Size = New System.Drawing.Size(80, 19)
         Me.NUD_DispData.TabIndex = 5
-        Me.NUD_DispData.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Btn_NextData
         '
