@@ -141,7 +141,7 @@ Partial Public Class SFrm_CustomerMain
 
                     ' Only entries with their Item flag set add a style. A large style shared by
                     ' several company names is added once.
-                    If .Item(Int_L_Count) AndAlso Not Arry_C_Work(.Cls_MyName(Int_L_Count).DenpyouLargeStyle) Then
+                    If .BlnCls_Used(Int_L_Count) AndAlso Not Arry_C_Work(.Cls_MyName(Int_L_Count).DenpyouLargeStyle) Then
 
                         Infty_HelpList_Kind = Nothing
 
@@ -199,7 +199,7 @@ Partial Public Class SFrm_CustomerMain
             Call InitControl_GetMaxCount(IntVal_TableIndex, 0, Int_Maxcount, IntVal_TextBoxLMaxCount, IntVal_CheckBoxMaxCount)
             ArList_Data = New ArrayList(Int_Maxcount) {}
 
-            Cls_TableFieldWriteInfo = ClsPub_SystemTableWrite.Item(IntVal_TableIndex, 0)
+            Cls_TableFieldWriteInfo = ClsPub_SystemTableWrite.TableInfo(IntVal_TableIndex, 0)
             Cls_TextBoxIndexInfo = ClsPub_SystemTableWrite.TableCtrlIndex(IntVal_TableIndex, 0)
             Cls_OneTableInfo = Cls_MainCtrlInfo.Cls_OneTableInfo(IntVal_Index)
             ' Sized to the text box count from InitControl_GetMaxCount, and the slots from
