@@ -47,7 +47,7 @@ Partial Public Class SFrm_UriageMain
 
             SplashScreen1.SetInitMessage("IMAGE ON")
 
-            Call Pg_Initialize(Me, Cls_Main_Init.NSD_Program_Style.PG_DataWrite)
+            Call Pg_Initialize(Me, Cls_Main_Init.NSD_Program_Style.PG_DataWrite Or Cls_Main_Init.NSD_Program_Style.PG_DataPrint)
             Call SetDefaultPgInfo(ClsPub_PgInfo)
 
             ' Each early exit sets BlnCls_Restart and BlnCls_WriteProgramIni_NotSave before Close,
@@ -139,7 +139,7 @@ Partial Public Class SFrm_UriageMain
                     Cls_LargeDenpyouKind(i) = New System.Collections.ArrayList
                 Next
                 For i As Integer = 0 To .Cls_MyName.Length - 1
-                    If .BlnCls_Used(i) AndAlso .Cls_MyName(i) IsNot Nothing Then
+                    If .ExclusiveDenpyouStyle(CType(i, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO)) AndAlso .Cls_MyName(i) IsNot Nothing Then
                         Cls_LargeDenpyouKind(.Cls_MyName(i).DenpyouLargeStyle).Add(.Cls_MyName(i))
                     End If
                 Next
@@ -189,6 +189,9 @@ Partial Public Class SFrm_UriageMain
             Call SetSearchKeyName()
 
             Call Init_DenpyouComboBox()
+
+            ' 伝票種類ごとの印刷情報と印刷ページ処理
+            Call Init_DenpyouPrintInfo()
 
             ' 各コントロールの初期設定状態(伝票種類ごとの入力部品も作成)
             Call Init_Control()
