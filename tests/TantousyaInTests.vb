@@ -167,42 +167,81 @@ Public Class TantousyaInTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub ASlipOpensTheFormAndFindsTheNewStaffMember()
-        NewDataFolder()
-        Using Slip As New Form, Frm As New SFrm_TantousyaMain
-            Slip.Show()
-            ' As the slips' write buttons do (FromShow_Button_Click): CallDenpyouIn, then modal.
-            Frm.CallDenpyouIn = True
-            Dim Done As Boolean = False
-            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
-                Driver.OnForm = Sub(f)
-                                    If f IsNot Frm OrElse Done Then Return
-                                    Done = True
-                                    Frm.Txt_No.Text = "7"
-                                    Frm.Txt_Name.Text = "鈴木一郎"
-                                    Frm.BeginInvoke(New Action(Sub()
-                                                                   Frm.Btn_Write.PerformClick()
-                                                                   Frm.Close()
-                                                               End Sub))
-                                End Sub
-                Frm.ShowDialog(Slip)
-                Assert.Contains("登録しました。", Driver.Messages)
-            End Using
-            Assert.False(Frm.IsDisposed)
-            Assert.Equal("鈴木一郎", FindStaff("7").Str_PersonalName)
+    ''' <summary>
+    ''' A data folder registered as the ledger program registers one (program settings, data
+    ''' version), so that a slip program starts on it.
+    ''' </summary>
+    Private Shared Sub NewRegisteredDataFolder()
+        Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "tantousya_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(StrFolder)
+        ' The programs read their icon list next to the running exe (here the test runner).
+        For Each StrFile As String In New String() {"IConFile.xml", "NSDBlank.ico"}
+            Dim StrTo As String = IO.Path.Combine(Application.StartupPath, StrFile)
+            If Not IO.File.Exists(StrTo) Then IO.File.Copy(IO.Path.Combine(BinDir, StrFile), StrTo)
+        Next
+        Call SetSystemLProgramName(CstClsStr_SystemName)
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        Call SetDefaultPgInfo(ClsPub_PgInfo)
+        ClsPub_PgInfo.Str_SystemDataFolder = StrFolder
+        ClsPub_PgInfo.Str_SystemClientDataFolder = IO.Path.Combine(StrFolder, "ClientData")
+        ClsPub_PgInfo.Str_SystemPrinterInfoFolder = IO.Path.Combine(StrFolder, "PrinterInfo")
+        ClsPub_Table = New NSDSystemTable
+        ClsPub_SystemTableWrite = Nothing
+        Using ClsInit As New Cls_Main_Init
+            Assert.True(ClsInit.InitDataFileInfo(StrFolder, ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.PG_DataWrite))
+        End Using
+        Dim Mng As New NSDDataFile.NSD_DATA_ManagementRecodeInfo
+        ClsPub_DataFile.ReadWrite_ManagementRecode(NSDDataFile.NSD_FILE_READ_WRITE.FILE_READ, Mng)
+        Mng.Int64_Version_Major = IntPub64_DataVersion_Major
+        ClsPub_DataFile.ReadWrite_ManagementRecode(NSDDataFile.NSD_FILE_READ_WRITE.FILE_WRITE, Mng)
+        Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+    End Sub
 
-            ' Opened again, it starts from a new record and counts the one added.
-            Using Driver As New DialogDriver
-                Dim Count As String = Nothing
-                Driver.OnForm = Sub(f)
-                                    If f IsNot Frm OrElse Count IsNot Nothing Then Return
-                                    Count = Frm.Lbl_MaxDataCount.Text
-                                    Frm.BeginInvoke(New Action(Sub() Frm.Close()))
-                                End Sub
-                Frm.ShowDialog(Slip)
-                Assert.Equal("/ 1件", Count)
-            End Using
+    Private Shared ReadOnly BinDir As String = IO.Path.GetDirectoryName(New Uri(GetType(TantousyaInTests).Assembly.CodeBase).LocalPath)
+
+    <Fact>
+    Public Sub APaymentSlipOpensTheFormAndFindsTheNewStaffMember()
+        NewRegisteredDataFolder()
+        ' The slip program started registered (the test's own state).
+        BlnPub_SampleProgram = True
+        ClsPub_PG_RUN_INFO.Int32_Priority01 = 2
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+            Dim Staff As SFrm_TantousyaMain = Nothing
+            Driver.OnForm = Sub(f)
+                                If Staff IsNot Nothing OrElse TypeOf f IsNot SFrm_TantousyaMain Then Return
+                                Staff = CType(f, SFrm_TantousyaMain)
+                                Staff.Txt_No.Text = "7"
+                                Staff.Txt_Name.Text = "鈴木一郎"
+                                Staff.BeginInvoke(New Action(Sub()
+                                                                 Staff.Btn_Write.PerformClick()
+                                                                 Staff.Close()
+                                                             End Sub))
+                            End Sub
+            Dim Slip As New Nyukin_DeIn.SFrm_NyukinMain
+            Try
+                Slip.Show()
+                Application.DoEvents()
+                Assert.True(Slip.Visible, "the slip closed at start")
+
+                ' The staff write button beside the slip's staff box opens the staff master modally.
+                Slip.Btn_Write_Tantousya.PerformClick()
+                Assert.NotNull(Staff)
+                Assert.True(Staff.CallDenpyouIn)
+                Assert.Equal({"登録します。" & vbCrLf & "よろしいですか？", "登録しました。"}, Driver.Messages.ToArray)
+
+                ' Back on the slip, the new staff number brings up the name.
+                Slip.Txt_Tantousya.Focus()
+                Slip.Txt_Tantousya.Text = "7"
+                Slip.Txt_Search01.Focus()
+                Application.DoEvents()
+                Assert.Equal("鈴木一郎", Slip.Txt_TantousyaName.Text)
+            Finally
+                Slip.Close()
+                Slip.Dispose()
+                ' The payment slip keeps the staff form it opened and does not dispose it on close;
+                ' a shown form left to Mono's finalizer stalls the test run's end.
+                If Staff IsNot Nothing Then Staff.Dispose()
+            End Try
         End Using
     End Sub
 End Class
