@@ -1,7 +1,15 @@
 #!/bin/bash
 # Builds every project of the suite into bin/ and runs the tests under Mono and Xvfb.
+# Each test class runs in its own process: the programs keep their state in modules, as each program
+# process does, so a class starts from a fresh program state.
 set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build Suite.slnx -nologo -v q
 export MONO_IOMAP=all
-xvfb-run -a mono "$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe" bin/Tests.dll -parallel none -noshadow
+RUNNER="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+FAILED=0
+for CLASS in $(grep -l "<Fact" tests/*.vb | xargs grep -hoE "^Public (NotInheritable )?Class \w+" | awk '{print $NF}'); do
+  echo "== $CLASS"
+  xvfb-run -a mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS" || FAILED=1
+done
+exit $FAILED
