@@ -43,6 +43,7 @@ Public Class UriageTests
         ClsPub_PgInfo.Str_SystemPrinterInfoFolder = Path.Combine(StrFolder, "PrinterInfo")
         ClsPub_Table = New NSDSystemTable
         ClsPub_SystemTableWrite = Nothing
+        Call ResetProcessState()
         Using ClsInit As New Cls_Main_Init
             Assert.True(ClsInit.InitDataFileInfo(StrFolder, ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.PG_DataWrite))
         End Using
@@ -67,6 +68,25 @@ Public Class UriageTests
         WriteRecord(G2, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo)
         Return StrFolder
     End Function
+
+    ''' <summary>
+    ''' Each program runs in its own process; in the one test process the slip classes, the print run
+    ''' info, the icon list and the slip style list that another test (or a form's closing) released are made anew.
+    ''' </summary>
+    Private Shared Sub ResetProcessState()
+        ClsPub_Denpyou_PRunInfo = Nothing
+        If ClsPub_PgImage Is Nothing Then ClsPub_PgImage = New NSDClass.NSD_ImageList
+        If ClsPub_DenpyouStyleInfo Is Nothing Then ClsPub_DenpyouStyleInfo = New ClsSystemMain.NSDDenpyouStyleInfo
+        ClsPub_UriageDenpyou_Hyakaten01 = Nothing
+        ClsPub_UriageDenpyou_Hyakaten02 = Nothing
+        ClsPub_UriageDenpyou_Kagu = Nothing
+        ClsPub_UriageDenpyou_Kashi = Nothing
+        ClsPub_UriageDenpyou_Gyousai = Nothing
+        ClsPub_UriageDenpyou_TypeC = Nothing
+        ClsPub_UriageDenpyou_TypeE = Nothing
+        ClsPub_UriageDenpyou_Sports = Nothing
+        ClsPub_UriageDenpyou_Turnaround = Nothing
+    End Sub
 
     ''' <summary>Shows the slip form as the menu starts it, registered (the test's own state).</summary>
     Private Shared Function OpenForm() As SFrm_UriageMain
@@ -128,6 +148,7 @@ Public Class UriageTests
                 Assert.Equal("編集", Frm.Lbl_EditKind.Text)
             End Using
         End Using
+        Call ResetProcessState()
     End Sub
 
     ''' <summary>Types a value into the slip's text box number I and leaves it, as the form's focus handlers do.</summary>
