@@ -137,7 +137,7 @@ Public Class UriageTests
                 Assert.Equal("350", Box(Frm, TxtTotalBaika).Text)
 
                 Frm.TSMI_Write.PerformClick()
-                Dim Until As Date = Now.AddSeconds(2)
+                Dim Until As Date = Now.AddSeconds(10)
                 Do While Now < Until AndAlso Driver.Messages.Count < 2
                     Application.DoEvents()
                 Loop
@@ -149,6 +149,43 @@ Public Class UriageTests
             End Using
         End Using
         Call ResetProcessState()
+    End Sub
+
+    ' 3. 登録した伝票を PDF プリンターに印刷する(印刷するプリンターの設定を聞かれたら設定しない)
+    <Fact>
+    Public Sub SavedSlipPrintsToThePdfPrinter()
+        NewData()
+        Dim Since As Date = Now.AddSeconds(-1)
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                EnterSlip(Frm)
+                Frm.TSMI_Write.PerformClick()
+                Dim Until As Date = Now.AddSeconds(10)
+                Do While Now < Until AndAlso Driver.Messages.Count < 2
+                    Application.DoEvents()
+                Loop
+                Assert.Equal("00000001", Frm.Txt_JisyaDenpyouNo.Text)
+
+                Driver.Messages.Clear()
+                Frm.TSMI_Print.PerformClick()
+                Until = Now.AddSeconds(3)
+                Do While Now < Until
+                    Application.DoEvents()
+                Loop
+                Console.WriteLine("PRINT: " & String.Join(" / ", Driver.Messages))
+                Assert.Contains("伝票を印刷します。", String.Join("/", Driver.Messages))
+            End Using
+        End Using
+        Call ResetProcessState()
+        Dim Pdf As String = Nothing
+        Dim Wait As Date = Now.AddSeconds(15)
+        Do While Pdf Is Nothing AndAlso Now < Wait
+            Dim Dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+            If Directory.Exists(Dir) Then Pdf = Directory.GetFiles(Dir, "*.pdf").FirstOrDefault(Function(F) File.GetLastWriteTime(F) >= Since)
+            Threading.Thread.Sleep(200)
+        Loop
+        Console.WriteLine("PDF: " & Pdf)
+        Assert.NotNull(Pdf)
     End Sub
 
     ''' <summary>Types a value into the slip's text box number I and leaves it, as the form's focus handlers do.</summary>
