@@ -314,6 +314,30 @@ Public Class KanriInTests
     End Sub
 
     <Fact>
+    Public Sub CompressedFileIsReadIntoTheDataFolder()
+        EnsureRegistered()
+        Dim StrGz As String = Path.Combine(NewFolder("Gz"), "memo.txt.gz")
+        Using Fs As New FileStream(StrGz, FileMode.Create)
+            Using Gz As New IO.Compression.GZipStream(Fs, IO.Compression.CompressionMode.Compress)
+                Dim Bytes = Text.Encoding.UTF8.GetBytes("圧縮")
+                Gz.Write(Bytes, 0, Bytes.Length)
+            End Using
+        End Using
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_ReadZipCode
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.OK_Button_Click_Sub()
+                Assert.Contains("圧縮ファイルを選択してください。", Driver.Messages)
+                Dlg.Txt_File.Text = StrGz
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Assert.Contains("「memo.txt」を読み込みました。", Driver.Messages)
+        End Using
+        Assert.Equal("圧縮", File.ReadAllText(Path.Combine(StrDataFolder, "memo.txt")))
+    End Sub
+
+    <Fact>
     Public Sub SearchKeysAreRebuiltAndOldDataAsksForAFile()
         EnsureRegistered()
         Using Driver As New KanriDriver

@@ -34,7 +34,7 @@ Partial Class Dialog_ReadZipCode
         Me.Lbl_File.Name = "Lbl_File"
         Me.Lbl_File.Size = New System.Drawing.Size(436, 20)
         Me.Lbl_File.TabIndex = 0
-        Me.Lbl_File.Text = "読み込む郵便番号データのファイル"
+        Me.Lbl_File.Text = "読み込む圧縮ファイル(gz)"
         '
         'Txt_File
         '
@@ -95,7 +95,7 @@ Partial Class Dialog_ReadZipCode
         Me.Name = "Dialog_ReadZipCode"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "郵便番号データの読込"
+        Me.Text = "圧縮ファイル読込"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
