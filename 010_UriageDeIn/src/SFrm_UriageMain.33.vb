@@ -109,7 +109,7 @@ Partial Public Class SFrm_UriageMain
                 ' of the header table is paired with Cls_TextBox(i), so their order must match.
                 For IntLoop = 0 To IntKomokuMaxNo
                     Dim EnpyoKomokuInfo As NSDSystemTableWrite.NSDTableItemInputInfo_Entry
-                    EnpyoKomokuInfo = ClsPub_SystemTableWrite.Item(IntTableNo_Denpyou, IntTableDataTypeNo).Items(IntLoop)
+                    EnpyoKomokuInfo = ClsPub_SystemTableWrite.TableInfo(IntTableNo_Denpyou, IntTableDataTypeNo).Items(IntLoop)
 
                     Select Case EnpyoKomokuInfo.Int_NecessaryInput
                         Case NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_ON, NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_FixON
@@ -301,7 +301,7 @@ Partial Public Class SFrm_UriageMain
                     '明細行内の項目数だけループ
                     For IntCtrlLoop = StartCtrlNo To EndCtrlNo
                         Dim MeisaiKomokuInfo As NSDSystemTableWrite.NSDTableItemInputInfo_Entry
-                        MeisaiKomokuInfo = ClsPub_SystemTableWrite.Item(IntTableNo_Meisai, IntTableDataTypeNo).Items(IntKomoku)
+                        MeisaiKomokuInfo = ClsPub_SystemTableWrite.TableInfo(IntTableNo_Meisai, IntTableDataTypeNo).Items(IntKomoku)
 
                         Select Case MeisaiKomokuInfo.Int_NecessaryInput
                             Case NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_ON, NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_FixON
@@ -566,7 +566,7 @@ Partial Public Class SFrm_UriageMain
                     .Int64_HeaderRecodeNo(0) = IntCls64_ReadDataID
                     ReDim .Int_HeaderFileNo(0)   'ヘッダー部のファイルNo
                     .Int_HeaderFileNo(0) = ClsDenpyoInfo.Int_HeaderFileNo
-                    .Int_DataStyle = NSD_DENPYOU_DATA_STYLE.STYLE_HEAD_MEISAI
+                    .Int_DataStyle = NSDDataFile.NSD_DENPYOU_DATA_STYLE.STYLE_HEAD_MEISAI
                     .Str_DenpyouNoField = StrPub_Field_Name_JisyaDenpyouNo '自社伝票№フィールド名
                     .Str_HeaderMeisaiId_Field = StrPub_Field_Name_DenpyouMeisaiID
 

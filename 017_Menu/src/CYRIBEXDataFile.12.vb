@@ -356,6 +356,18 @@ Partial Public Class NSDDataFile
         <XmlEnum("90")> USE_LASTNO = 90     '求めた最後の候補(サーバー)
         <XmlEnum("90")> USE_DELETE = 90
         <XmlEnum("100")> USE_ALL = 100      'すべて
+        '得意先台帳の基準伝票スタイル(020 SFrm_CustomerMain: 百貨店[仕入]=USE_OK、家具=USE_ALL と並ぶ値)
+        <XmlEnum("11")> Hyakaten2 = 11      '百貨店[タイプ用Ⅱ型]
+        <XmlEnum("12")> Kashi = 12          '菓子統一伝票
+        <XmlEnum("13")> Gyousai = 13        '業際統一伝票
+        <XmlEnum("14")> Type_C = 14         '統一伝票C様式
+        <XmlEnum("15")> Type_E = 15         '統一伝票E様式
+        <XmlEnum("16")> Sports = 16         'スポーツ統一伝票
+        <XmlEnum("17")> Turnaround = 17     'ターンアラウンド用
+        '商品台帳の税金区分(015 SFrm_GoodsMain: テーブルの選択肢 "0:外税①:11|1:外税②:12|2:外税③:13")
+        OutTax_Use1 = 11                    '外税①
+        OutTax_Use2 = 12                    '外税②
+        OutTax_Use3 = 13                    '外税③
     End Enum
 
     'CYRIBEX_DATA_DELETE.
