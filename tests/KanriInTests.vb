@@ -64,7 +64,17 @@ Public Class KanriInTests
 
     ''' <summary>Starts SFrm_Main once (trial) and registers one data folder through it.</summary>
     Private Shared Sub EnsureRegistered()
-        If StrDataFolder IsNot Nothing Then Return
+        If StrDataFolder IsNot Nothing Then
+            ' Other programs' tests in this process may have registered their own folder since.
+            If ClsPub_PgInfo.Str_SystemDataFolder <> StrDataFolder Then
+                ClsPub_PgInfo.Str_SystemDataFolder = StrDataFolder
+                Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+                Using ClsMainInit As New Cls_Main_Init
+                    Call ClsMainInit.InitDataFileInfo(StrDataFolder, ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.PG_DataWrite)
+                End Using
+            End If
+            Return
+        End If
         Using Driver As New KanriDriver
             Driver.OnForm = Sub(f)
                                 Dim Dlg = TryCast(f, Dialog_DenpyouNo)
