@@ -347,6 +347,89 @@ Public Class KanriInTests
         Assert.Equal("圧縮", File.ReadAllText(Path.Combine(StrDataFolder, "memo.txt")))
     End Sub
 
+    ''' <summary>Answers a file dialog (Mono's own form): types the file name and presses its open/save button.</summary>
+    Private Shared Function AnswerFileDialog(ByVal F As Form, ByVal StrVal_File As String) As Boolean
+        If Not F.GetType().FullName.Contains("DialogForm") OrElse F.Tag IsNot Nothing Then Return False
+        F.Tag = "answered"
+        Dim Controls As New List(Of Control)
+        Dim Walk As Action(Of Control) = Nothing
+        Walk = Sub(c)
+                   For Each Child As Control In c.Controls
+                       Controls.Add(Child)
+                       Walk(Child)
+                   Next
+               End Sub
+        Walk(F)
+        Dim NameBox = Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+        NameBox.Text = StrVal_File
+        Dim OkButton = DirectCast(F.AcceptButton, Button)
+        F.BeginInvoke(New Action(Sub() OkButton.PerformClick()))
+        Return True
+    End Function
+
+    ' The customer ledger in the import's ledger list.
+    Private Shared Function LedgerIndex(ByVal Dlg As Dialog_ReadOtherSystemData) As Integer
+        For I As Integer = 0 To Dlg.Cmb_TableName.Items.Count - 1
+            If Dlg.Cmb_TableName.Items(I).ToString().Contains("取引先") Then Return I
+        Next
+        Return 0
+    End Function
+
+    <Fact>
+    Public Sub CsvIsImportedWithAMappingThatIsSavedAndLoaded()
+        EnsureRegistered()
+        Dim StrFolder As String = NewFolder("Csv")
+        Dim StrCsv As String = Path.Combine(StrFolder, "customer.csv")
+        File.WriteAllText(StrCsv, "番号,名称" & vbCrLf & "901,取込商事" & vbCrLf & "902,取込物産" & vbCrLf, Text.Encoding.Default)
+        Dim StrOdgf As String = Path.Combine(StrFolder, "customer.ODGF")
+        Dim ReadCsv = GetType(Dialog_ReadOtherSystemData).GetMethod("Read_CSVFile", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+
+        Using Driver As New KanriDriver
+            Driver.OnForm = Sub(f) AnswerFileDialog(f, StrOdgf)
+            Dim StrMapped As String = Nothing
+            Using Dlg As New Dialog_ReadOtherSystemData
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Cmb_TableName.SelectedIndex = LedgerIndex(Dlg)
+                Dlg.Txt_File.Text = StrCsv
+                ReadCsv.Invoke(Dlg, Nothing)
+                Assert.Equal(2, Dlg.DGV_Data.ColumnCount)
+
+                ' Map the first CSV column the way the user does: pick an item in row 0's combo.
+                Dlg.DGV_Data.CurrentCell = Dlg.DGV_Data.Rows(0).Cells(0)
+                Dlg.DGV_Data.BeginEdit(True)
+                Dim Combo = DirectCast(Dlg.DGV_Data.EditingControl, ComboBox)
+                Combo.SelectedIndex = 1
+                StrMapped = CType(Combo.SelectedItem, NSD_DenpyoDataInfo.ItemInfo).Name
+                Dlg.DGV_Data.EndEdit()
+                ' Mono's combo cell keeps the item itself; the framework's keeps its display name.
+                Dlg.DGV_Data.Rows(0).Cells(0).Value = StrMapped
+
+                Dlg.Btn_Setting_Write.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Contains("設定ファイルを書き込みました。", Driver.Messages)
+            Assert.True(File.Exists(StrOdgf))
+
+            Driver.Messages.Clear()
+            Using Dlg As New Dialog_ReadOtherSystemData
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Cmb_TableName.SelectedIndex = LedgerIndex(Dlg)
+                Dlg.Txt_File.Text = StrCsv
+                ReadCsv.Invoke(Dlg, Nothing)
+                Dlg.Btn_Setting_Read.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("設定ファイルを読込ました。", Driver.Messages)
+                Assert.Equal(StrMapped, CStr(Dlg.DGV_Data.Rows(0).Cells(0).Value))
+
+                Dlg.OK_Button.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Contains(Driver.Messages, Function(m) m.Contains("取込データ件数：2"))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SearchKeysAreRebuiltAndOldDataAsksForAFile()
         EnsureRegistered()
