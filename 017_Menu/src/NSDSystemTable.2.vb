@@ -259,6 +259,7 @@ Partial Public Class NSDSystemTable
                     If Mdl_Common.ClsPub_Table.MyCompanyInfo.BlnCls_DenpyouUsedHeader(N) = True Then
                         ' The result grows by one element for each enabled flag. For example,
                         ' flags set at 0 and 3 give two entries, with header kinds 0 and 3.
+<<<<<<< HEAD
                         ReDim Preserve ClsLoc_List(IntCount)
                         ClsLoc_List(IntCount) = New NSD_GroupItemInfo
                         ' The flag index is used directly as the header kind. Indices above 13
@@ -293,6 +294,42 @@ Partial Public Class NSDSystemTable
                                 ClsLoc_List(IntCount).StrCls_Name = "西濃運輸"
                             Case 13
                                 ClsLoc_List(IntCount).StrCls_Name = "日本郵便"
+=======
+                        ReDim Preserve GetDenpyouStyleList(IntCount)
+                        Dim ItemWk As New NSD_GroupItemInfo : GetDenpyouStyleList.SetValue(ItemWk, IntCount)
+                        ' The flag index is used directly as the header kind. Indices above 13
+                        ' still get an entry, but with no name set.
+                        ItemWk.IntCls_HeaderStyle = CType(N, NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND)
+                        Select Case N
+                            Case 0
+                                ItemWk.StrCls_Name = "未選択"
+                            Case 1
+                                ItemWk.StrCls_Name = "百貨店[仕入]"
+                            Case 2
+                                ItemWk.StrCls_Name = "百貨店[タイプⅡ型]"
+                            Case 3
+                                ItemWk.StrCls_Name = "家具統一伝票"
+                            Case 4
+                                ItemWk.StrCls_Name = "菓子統一伝票"
+                            Case 5
+                                ItemWk.StrCls_Name = "業際統一伝票"
+                            Case 6
+                                ItemWk.StrCls_Name = "統一伝票C様式"
+                            Case 7
+                                ItemWk.StrCls_Name = "統一伝票E様式"
+                            Case 8
+                                ItemWk.StrCls_Name = "スポーツ用品統一伝票"
+                            Case 9
+                                ItemWk.StrCls_Name = "ターンアラウンド用"
+                            Case 10
+                                ItemWk.StrCls_Name = "ヤマト運輸"
+                            Case 11
+                                ItemWk.StrCls_Name = "佐川急便"
+                            Case 12
+                                ItemWk.StrCls_Name = "西濃運輸"
+                            Case 13
+                                ItemWk.StrCls_Name = "日本郵便"
+>>>>>>> main
                         End Select
 
                         IntCount += 1
