@@ -252,49 +252,12 @@ Partial Public Class NSDSystemTable
         ''' </summary>
         Public Function GetDenpyouStyleList() As NSD_GroupItemInfo()
             GetDenpyouStyleList = Nothing
-            Dim ClsLoc_List() As NSD_GroupItemInfo = Nothing
             Try
                 Dim IntCount As Integer = 0
                 For N As Integer = 0 To Mdl_Common.ClsPub_Table.MyCompanyInfo.BlnCls_DenpyouUsedHeader.Length - 1
                     If Mdl_Common.ClsPub_Table.MyCompanyInfo.BlnCls_DenpyouUsedHeader(N) = True Then
                         ' The result grows by one element for each enabled flag. For example,
                         ' flags set at 0 and 3 give two entries, with header kinds 0 and 3.
-<<<<<<< HEAD
-                        ReDim Preserve ClsLoc_List(IntCount)
-                        ClsLoc_List(IntCount) = New NSD_GroupItemInfo
-                        ' The flag index is used directly as the header kind. Indices above 13
-                        ' still get an entry, but with no name set.
-                        ClsLoc_List(IntCount).IntCls_HeaderStyle = CType(N, NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND)
-                        Select Case N
-                            Case 0
-                                ClsLoc_List(IntCount).StrCls_Name = "未選択"
-                            Case 1
-                                ClsLoc_List(IntCount).StrCls_Name = "百貨店[仕入]"
-                            Case 2
-                                ClsLoc_List(IntCount).StrCls_Name = "百貨店[タイプⅡ型]"
-                            Case 3
-                                ClsLoc_List(IntCount).StrCls_Name = "家具統一伝票"
-                            Case 4
-                                ClsLoc_List(IntCount).StrCls_Name = "菓子統一伝票"
-                            Case 5
-                                ClsLoc_List(IntCount).StrCls_Name = "業際統一伝票"
-                            Case 6
-                                ClsLoc_List(IntCount).StrCls_Name = "統一伝票C様式"
-                            Case 7
-                                ClsLoc_List(IntCount).StrCls_Name = "統一伝票E様式"
-                            Case 8
-                                ClsLoc_List(IntCount).StrCls_Name = "スポーツ用品統一伝票"
-                            Case 9
-                                ClsLoc_List(IntCount).StrCls_Name = "ターンアラウンド用"
-                            Case 10
-                                ClsLoc_List(IntCount).StrCls_Name = "ヤマト運輸"
-                            Case 11
-                                ClsLoc_List(IntCount).StrCls_Name = "佐川急便"
-                            Case 12
-                                ClsLoc_List(IntCount).StrCls_Name = "西濃運輸"
-                            Case 13
-                                ClsLoc_List(IntCount).StrCls_Name = "日本郵便"
-=======
                         ReDim Preserve GetDenpyouStyleList(IntCount)
                         Dim ItemWk As New NSD_GroupItemInfo : GetDenpyouStyleList.SetValue(ItemWk, IntCount)
                         ' The flag index is used directly as the header kind. Indices above 13
@@ -329,14 +292,12 @@ Partial Public Class NSDSystemTable
                                 ItemWk.StrCls_Name = "西濃運輸"
                             Case 13
                                 ItemWk.StrCls_Name = "日本郵便"
->>>>>>> main
                         End Select
 
                         IntCount += 1
                     End If
                 Next
 
-            GetDenpyouStyleList = ClsLoc_List
             Catch ex As Exception
 
             End Try
