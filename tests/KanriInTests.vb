@@ -454,6 +454,21 @@ Public Class KanriInTests
     End Sub
 
     <Fact>
+    Public Sub DisplayColoursAreSavedForTheClient()
+        EnsureRegistered()
+        Using Dlg As New Dialog_Color
+            Dlg.Show()
+            Application.DoEvents()
+            Dlg.ColorInfo.Str_InputTextBackColor = "#00FF00"
+            Dlg.OK_Button_Click_Sub()
+        End Using
+        Assert.Equal(Color.FromArgb(0, 255, 0).ToArgb(), ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_InputTextBackColor.ToArgb())
+        Dim Info As New ClsSystemMain.NSDPgInfo
+        Call ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, Info)
+        Assert.Equal("#00FF00", Info.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Str_InputTextBackColor)
+    End Sub
+
+    <Fact>
     Public Sub AboutShowsTheVersion()
         EnsureRegistered()
         Using Dlg As New SFrm_About
