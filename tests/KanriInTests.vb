@@ -469,6 +469,43 @@ Public Class KanriInTests
     End Sub
 
     <Fact>
+    Public Sub PostcodeDataIsCreatedAndAClientIsFreed()
+        EnsureRegistered()
+        Dim StrFolder As String = NewFolder("Zip")
+        Dim StrCsv As String = Path.Combine(StrFolder, "KEN_ALL.CSV")
+        File.WriteAllText(StrCsv, "13101,""100  "",""1000001"",""ﾄｳｷｮｳﾄ"",""ﾁﾖﾀﾞｸ"",""ﾁﾖﾀﾞ"",""東京都"",""千代田区"",""千代田"",0,0,0,0,0,0" & vbCrLf &
+                                  "13101,""102  "",""1020072"",""ﾄｳｷｮｳﾄ"",""ﾁﾖﾀﾞｸ"",""ｲｲﾀﾞﾊﾞｼ"",""東京都"",""千代田区"",""飯田橋"",0,0,1,0,0,0" & vbCrLf,
+                          Text.Encoding.GetEncoding("shift_jis"))
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_CreateZipData
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Txt_File.Text = StrCsv
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Assert.Contains("郵便番号データを作成しました。(2 件)", Driver.Messages)
+
+            ' Over the client limit: the dialog lists the recorded clients and frees one.
+            Dim StrClientFile As String = Path.Combine(StrFolder, "Kanri_C.NSD")
+            File.WriteAllLines(StrClientFile, {"PC-A", "PC-B"})
+            Dim StrOldClientFile As String = ClsPub_PG_AnyClient.ClientFile
+            ClsPub_PG_AnyClient.ClientFile = StrClientFile
+            Using Dlg As New Dialog_UsedClient
+                Dlg.Show()
+                Application.DoEvents()
+                Assert.Equal(2, Dlg.Lst_Client.Items.Count)
+                Dlg.OK_Button_Click_Sub()
+                Assert.Contains("削除するクライアントを選択してください。", Driver.Messages)
+                Dlg.Lst_Client.SelectedIndex = 0
+                Dlg.OK_Button_Click_Sub()
+                Assert.True(Dlg.DeleteClient)
+            End Using
+            ClsPub_PG_AnyClient.ClientFile = StrOldClientFile
+            Assert.Equal({"PC-B"}, File.ReadAllLines(StrClientFile))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AboutShowsTheVersion()
         EnsureRegistered()
         Using Dlg As New SFrm_About
