@@ -121,10 +121,9 @@ Public Class KanriInTests
                                 Dlg.Tag = "cancel"
                                 Dlg.BeginInvoke(New Action(Sub() Dlg.Cancel_Button.PerformClick()))
                             End Sub
-            ' Yes to "another folder?" stops the registration (the check looks for the
-            ' Windows separator after the desktop folder).
+            ' Yes to "another folder?" stops the registration.
             MainForm.Chk_DataFolder.Checked = True
-            MainForm.Txt_DataFolder.Text = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory) & "\Data"
+            MainForm.Txt_DataFolder.Text = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory), "Data")
             MainForm.OK_Button.PerformClick()
             Application.DoEvents()
             Assert.Contains(Driver.Messages, Function(m) m.Contains("「デスクトップ」の階層下フォルダーが指定されています。"))

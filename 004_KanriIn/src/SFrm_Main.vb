@@ -118,7 +118,7 @@ Public Class SFrm_Main
                         If StrData_DataFolder.Length = SpcStr.Length Then
                             BlnDataFolderChk = False
                             Exit Do
-                        ElseIf StrData_DataFolder.Substring(SpcStr.Length, 1) = "\" Then
+                        ElseIf StrData_DataFolder.Substring(SpcStr.Length, 1) = System.IO.Path.DirectorySeparatorChar Then
                             BlnDataFolderChk = False
                             Exit Do
                         End If
