@@ -401,8 +401,6 @@ Public Class KanriInTests
                 Combo.SelectedIndex = 1
                 StrMapped = CType(Combo.SelectedItem, NSD_DenpyoDataInfo.ItemInfo).Name
                 Dlg.DGV_Data.EndEdit()
-                ' Mono's combo cell keeps the item itself; the framework's keeps its display name.
-                Dlg.DGV_Data.Rows(0).Cells(0).Value = StrMapped
 
                 Dlg.Btn_Setting_Write.PerformClick()
                 Application.DoEvents()
