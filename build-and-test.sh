@@ -6,10 +6,12 @@ set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build Suite.slnx -nologo -v q
 export MONO_IOMAP=all
-RUNNER="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
-FAILED=0
-for CLASS in $(grep -l "<Fact" tests/*.vb | xargs grep -hoE "^Public (NotInheritable )?Class \w+" | awk '{print $NF}'); do
-  echo "== $CLASS"
-  xvfb-run -a mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS" || FAILED=1
-done
-exit $FAILED
+CLASSES=$(grep -l "<Fact" tests/*.vb | xargs grep -hoE "^Public (NotInheritable )?Class \w+" | awk '{print $NF}')
+xvfb-run -a bash -c '
+  RUNNER="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+  FAILED=0
+  for CLASS in '"$(echo $CLASSES)"'; do
+    echo "== $CLASS"
+    mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS" || FAILED=1
+  done
+  exit $FAILED'
