@@ -40,7 +40,9 @@ Public Class NyukinTests
             If Not File.Exists(StrTo) Then File.Copy(Path.Combine(BinDir, StrFile), StrTo)
         Next
 
+        ' The settings file is the system's, as the programs' start names it.
         Call SetSystemLProgramName(CstClsStr_SystemName)
+        Call System_Initialize(CstClsStr_SystemName, CstClsStr_SystemOldName, True)
         ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
         Call SetDefaultPgInfo(ClsPub_PgInfo)
         ClsPub_PgInfo.Str_SystemDataFolder = Data.Folder
@@ -56,6 +58,9 @@ Public Class NyukinTests
         Mng.Int64_Version_Major = IntPub64_DataVersion_Major
         ClsPub_DataFile.ReadWrite_ManagementRecode(NSDDataFile.NSD_FILE_READ_WRITE.FILE_WRITE, Mng)
         Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+        ' Payment slips numbered by number only, from 1 (the ledger program's slip-number setting).
+        Call WriteDenpyouNoInfo(New NSDSystemTable.CYRIBEXDenpyouNo_Info With {.Int_DenpyoNoStyle = NSDDataFile.NSD_DENPYOU_NO_STYLE.STYLE_NO},
+                                NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin)
 
         Dim C1 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
         C1.Str_No = "000001" : C1.Str_Name = "第一商店" : C1.Str_RName = "第一商店" : C1.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
@@ -63,19 +68,31 @@ Public Class NyukinTests
         Dim C2 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
         C2.Str_No = "000002" : C2.Str_Name = "第二商会" : C2.Str_RName = "第二商会" : C2.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
         Data.Customer2 = WriteRecord(C2, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        For Each Kind As String() In New String()() {New String() {"001", "現金"}, New String() {"002", "振込"}}
+            Dim K As New NSDSystemTable.CYRIBEXTbl_NyuukinStyle
+            K.Str_No = Kind(0) : K.Str_Name = Kind(1) : K.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+            WriteRecord(K, NSDSystemTable.TableNo.Tbl_NyuukinStyle)
+        Next
         Return Data
     End Function
 
     Private Shared ReadOnly BinDir As String = Path.GetDirectoryName(New Uri(GetType(NyukinTests).Assembly.CodeBase).LocalPath)
 
     ''' <summary>Shows a program's main form as the menu starts it, registered (the test's own state).</summary>
-    Private Shared Function OpenForm(Of T As {Form, New})() As T
+    Private Shared Function OpenForm(Of T As {Form, New})(ByVal Data As TestData) As T
+        ' The settings file names the data folder; it is written again just before the start
+        ' (every program of the suite shares it).
+        ClsPub_PgInfo.Str_SystemDataFolder = Data.Folder
+        ClsPub_PgInfo.Str_SystemClientDataFolder = Path.Combine(Data.Folder, "ClientData")
+        ClsPub_PgInfo.Str_SystemPrinterInfoFolder = Path.Combine(Data.Folder, "PrinterInfo")
+        Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
         BlnPub_SampleProgram = True
         ClsPub_PG_RUN_INFO.Int32_Priority01 = 2
         Dim Frm As New T
         Frm.Show()
         Application.DoEvents()
         Assert.True(Frm.Visible, "the form closed at start")
+        Assert.Equal(Data.Folder, ClsPub_PgInfo.Str_SystemDataFolder)
         Return Frm
     End Function
 
@@ -83,16 +100,52 @@ Public Class NyukinTests
         Return CType(Obj.GetType().GetField(StrVal_Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Obj), T)
     End Function
 
+    ''' <summary>Types into a box as a user does: focus, text, then focus leaves (the form's LostFocus work runs).</summary>
+    Private Shared Sub TypeInto(ByVal Box As TextBox, ByVal StrText As String)
+        Box.Focus()
+        Application.DoEvents()
+        Box.Text = StrText
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub CallPrivate(ByVal Obj As Object, ByVal StrVal_Name As String, ParamArray ObjArgs() As Object)
+        Obj.GetType().GetMethod(StrVal_Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Obj, ObjArgs)
+    End Sub
+
+    ''' <summary>Presses a key on the form (its KeyDown work, e.g. the function keys).</summary>
+    Private Shared Sub PressKey(ByVal Frm As Form, ByVal IntKey As Keys)
+        CallPrivate(Frm, Frm.GetType().Name & "_KeyDown", Frm, New KeyEventArgs(IntKey))
+        Application.DoEvents()
+    End Sub
+
+    Private Shared ReadOnly Property FKey As ClsSystemMain.NSDPgSystemKeyInfo
+        Get
+            Return ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo
+        End Get
+    End Property
+
     <Fact>
     Public Sub PaymentSlipDebug()
-        NewData()
+        Dim Data = NewData()
         Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
-            Using Frm = OpenForm(Of SFrm_NyukinMain)()
+            Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+                Dim Lines = Field(Of GalvoDex.NSDInputLine())(Frm, "Cls_InputMeisai")
+                TypeInto(Frm.Txt_NyukinDay, "2024/05/10")
+                TypeInto(Frm.Txt_NCustomer, "000001")
+                TypeInto(Frm.Txt_Memo, "五月分")
+                TypeInto(Lines(0).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.KBn), "1")
+                TypeInto(Lines(0).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.Kin), "1000")
+                TypeInto(Lines(0).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.TegataDay), "2024/06/30")
+                TypeInto(Lines(0).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.MeisaiMemo), "手形")
+                TypeInto(Lines(1).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.KBn), "2")
+                TypeInto(Lines(1).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.Kin), "2500")
+                TypeInto(Frm.Txt_Memo, "五月分")
+                Console.WriteLine("Customer name=" & Frm.Txt_N_Name.Text & " total=" & Frm.Txt_H_TotalMoney.Text & " kbn0=" & Lines(0).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.KBnText).Text)
+                Console.WriteLine("write enabled=" & Frm.Btn_Write.Enabled & " visible=" & Frm.Btn_Write.Visible)
+                PressKey(Frm, FKey.Int_Key_Write)
+                Application.DoEvents()
                 Console.WriteLine("MSGS: " & String.Join(" / ", Driver.Messages))
-                Console.WriteLine("EditKind=" & Frm.Lbl_EditKind.Text & " No=" & Frm.Txt_JisyaDenpyouNo.Text & " Kind=" & Frm.Cmb_DenpyouKind.Text)
-                For Each C As Control In Frm.P_Meisai.Controls
-                    Console.WriteLine("M: " & C.GetType().Name & " " & C.Name)
-                Next
+                Console.WriteLine("EditKind=" & Frm.Lbl_EditKind.Text & " No=" & Frm.Txt_JisyaDenpyouNo.Text & " Max=" & Frm.Lbl_MaxDataCount.Text)
             End Using
         End Using
     End Sub
