@@ -124,29 +124,101 @@ Public Class NyukinTests
         End Get
     End Property
 
+    Private Shared Function Line(ByVal Frm As SFrm_NyukinMain, ByVal IntRow As Integer, ByVal IntCol As GalvoDex.NSDInputLine.NSDTextIndex) As TextBox
+        Return Field(Of GalvoDex.NSDInputLine())(Frm, "Cls_InputMeisai")(IntRow).Ctrl_Txt(IntCol)
+    End Function
+
+    ''' <summary>Fills a slip: date, customer, memo and detail lines (kind, amount, bill date, memo).</summary>
+    Private Shared Sub FillSlip(ByVal Frm As SFrm_NyukinMain, ByVal StrCustomer As String, ByVal StrMemo As String, ByVal ParamArray Lines()() As String)
+        TypeInto(Frm.Txt_NyukinDay, "2024/05/10")
+        TypeInto(Frm.Txt_NCustomer, StrCustomer)
+        TypeInto(Frm.Txt_Memo, StrMemo)
+        For IntRow As Integer = 0 To Lines.Length - 1
+            TypeInto(Line(Frm, IntRow, GalvoDex.NSDInputLine.NSDTextIndex.KBn), Lines(IntRow)(0))
+            TypeInto(Line(Frm, IntRow, GalvoDex.NSDInputLine.NSDTextIndex.Kin), Lines(IntRow)(1))
+            TypeInto(Line(Frm, IntRow, GalvoDex.NSDInputLine.NSDTextIndex.TegataDay), Lines(IntRow)(2))
+            TypeInto(Line(Frm, IntRow, GalvoDex.NSDInputLine.NSDTextIndex.MeisaiMemo), Lines(IntRow)(3))
+        Next
+        TypeInto(Frm.Txt_Memo, StrMemo)
+    End Sub
+
+    Private Shared Function Save(ByVal Frm As SFrm_NyukinMain) As List(Of String)
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+            PressKey(Frm, FKey.Int_Key_Write)
+            Return Driver.Messages
+        End Using
+    End Function
+
+    ' 入金伝票: 得意先・明細2行(区分・金額・手形期日・備考)を入力して登録し、送りと検索キーで呼び出す
     <Fact>
-    Public Sub PaymentSlipDebug()
+    Public Sub PaymentSlipIsSavedBrowsedAndSearched()
         Dim Data = NewData()
-        Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
-            Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
-                Dim Lines = Field(Of GalvoDex.NSDInputLine())(Frm, "Cls_InputMeisai")
-                TypeInto(Frm.Txt_NyukinDay, "2024/05/10")
-                TypeInto(Frm.Txt_NCustomer, "000001")
-                TypeInto(Frm.Txt_Memo, "五月分")
-                TypeInto(Lines(0).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.KBn), "1")
-                TypeInto(Lines(0).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.Kin), "1000")
-                TypeInto(Lines(0).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.TegataDay), "2024/06/30")
-                TypeInto(Lines(0).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.MeisaiMemo), "手形")
-                TypeInto(Lines(1).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.KBn), "2")
-                TypeInto(Lines(1).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.Kin), "2500")
-                TypeInto(Frm.Txt_Memo, "五月分")
-                Console.WriteLine("Customer name=" & Frm.Txt_N_Name.Text & " total=" & Frm.Txt_H_TotalMoney.Text & " kbn0=" & Lines(0).Ctrl_Txt(GalvoDex.NSDInputLine.NSDTextIndex.KBnText).Text)
-                Console.WriteLine("write enabled=" & Frm.Btn_Write.Enabled & " visible=" & Frm.Btn_Write.Visible)
-                PressKey(Frm, FKey.Int_Key_Write)
-                Application.DoEvents()
-                Console.WriteLine("MSGS: " & String.Join(" / ", Driver.Messages))
-                Console.WriteLine("EditKind=" & Frm.Lbl_EditKind.Text & " No=" & Frm.Txt_JisyaDenpyouNo.Text & " Max=" & Frm.Lbl_MaxDataCount.Text)
-            End Using
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "五月分", New String() {"001", "1000", "2024/06/30", "手形"}, New String() {"002", "2500", "", "振込分"})
+            Assert.Equal("第一商店", Frm.Txt_N_Name.Text)
+            Assert.Equal("現金", Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.KBnText).Text)
+            Assert.Equal("3,500", Frm.Txt_H_TotalMoney.Text)
+            Dim Msgs = Save(Frm)
+            Assert.Equal("登録しました。", Msgs.Last.Split(ControlChars.Lf)(0).Trim)
+            Assert.Contains("伝票№：00000001", Msgs.Last)
+            Assert.Equal("/1", Frm.Lbl_MaxDataCount.Text.Replace(" ", ""))
+
+            ' A second slip for the other customer.
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000002", "六月分", New String() {"002", "700", "", ""})
+            Save(Frm)
+            Assert.Equal("/2", Frm.Lbl_MaxDataCount.Text.Replace(" ", ""))
+
+            ' Browse: first slip, then the next.
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("00000001", Frm.Txt_JisyaDenpyouNo.Text)
+            Assert.Equal("000001", Frm.Txt_NCustomer.Text)
+            Assert.Equal("第一商店", Frm.Txt_N_Name.Text)
+            Assert.Equal("五月分", Frm.Txt_Memo.Text)
+            Assert.Equal("2,500", Line(Frm, 1, GalvoDex.NSDInputLine.NSDTextIndex.Kin).Text)
+            Assert.Equal("振込", Line(Frm, 1, GalvoDex.NSDInputLine.NSDTextIndex.KBnText).Text)
+            Assert.Equal("手形", Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.MeisaiMemo).Text)
+            Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("00000002", Frm.Txt_JisyaDenpyouNo.Text)
+            Assert.Equal("六月分", Frm.Txt_Memo.Text)
+
+            ' Search key: the slip number.
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Assert.Equal("伝票№", Frm.Cmb_SearchKeyName.Text)
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "1"
+            CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+            Application.DoEvents()
+            Assert.Equal("00000001", Frm.Txt_JisyaDenpyouNo.Text)
+            Assert.Equal("五月分", Frm.Txt_Memo.Text)
+        End Using
+    End Sub
+
+    ''' <summary>Presses a character key in a box (its KeyPress work); True when the box refused it.</summary>
+    Private Shared Function KeyRefused(ByVal Box As TextBox, ByVal ChrKey As Char) As Boolean
+        Box.Focus()
+        Dim Args As New KeyPressEventArgs(ChrKey)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Box, New Object() {Args})
+        Return Args.Handled
+    End Function
+
+    ' 入金先の無い伝票は(台帳の項目設定で入金先が必須の時)メッセージで止まり、金額の欄は文字を受け付けない
+    <Fact>
+    Public Sub SlipWithoutCustomerOrWithLetterInAmountIsRefused()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            ' The ledger's item setting: the payer (入金先, header item 3) must be entered.
+            ClsPub_SystemTableWrite.TableInfo(NSDSystemTable.TableNo.Tbl_NyukinDenpyou, 0).Items(3).Int_NecessaryInput = NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_ON
+            FillSlip(Frm, "", "メモ", New String() {"001", "1000", "", ""})
+            Dim Msgs = Save(Frm)
+            Assert.Equal({"「入金先」を入力してください。"}, Msgs.ToArray)
+            Assert.Equal("/0", Frm.Lbl_MaxDataCount.Text.Replace(" ", ""))
+            Dim Amount As TextBox = Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.Kin)
+            Assert.True(KeyRefused(Amount, "a"c))
+            Assert.False(KeyRefused(Amount, "5"c))
         End Using
     End Sub
 
