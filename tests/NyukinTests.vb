@@ -80,20 +80,29 @@ Public Class NyukinTests
 
     ''' <summary>Shows a program's main form as the menu starts it, registered (the test's own state).</summary>
     Private Shared Function OpenForm(Of T As {Form, New})(ByVal Data As TestData) As T
-        ' The settings file names the data folder; it is written again just before the start
-        ' (every program of the suite shares it).
-        ClsPub_PgInfo.Str_SystemDataFolder = Data.Folder
-        ClsPub_PgInfo.Str_SystemClientDataFolder = Path.Combine(Data.Folder, "ClientData")
-        ClsPub_PgInfo.Str_SystemPrinterInfoFolder = Path.Combine(Data.Folder, "PrinterInfo")
-        Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
-        BlnPub_SampleProgram = True
-        ClsPub_PG_RUN_INFO.Int32_Priority01 = 2
-        Dim Frm As New T
-        Frm.Show()
-        Application.DoEvents()
-        Assert.True(Frm.Visible, "the form closed at start")
-        Assert.Equal(Data.Folder, ClsPub_PgInfo.Str_SystemDataFolder)
-        Return Frm
+        ' The settings file that names the data folder is the whole system's (every program and
+        ' every other test writes it), so it is written just before the start, and the start is
+        ' tried again when another writer got in between.
+        For IntTry As Integer = 1 To 5
+            ClsPub_PgInfo.Str_SystemDataFolder = Data.Folder
+            ClsPub_PgInfo.Str_SystemClientDataFolder = Path.Combine(Data.Folder, "ClientData")
+            ClsPub_PgInfo.Str_SystemPrinterInfoFolder = Path.Combine(Data.Folder, "PrinterInfo")
+            Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+            BlnPub_SampleProgram = True
+            ClsPub_PG_RUN_INFO.Int32_Priority01 = 2
+            Dim Frm As New T
+            Frm.Show()
+            Application.DoEvents()
+            Assert.True(Frm.Visible, "the form closed at start")
+            If Data.Folder = ClsPub_PgInfo.Str_SystemDataFolder OrElse IntTry = 5 Then
+                Assert.Equal(Data.Folder, ClsPub_PgInfo.Str_SystemDataFolder)
+                Return Frm
+            End If
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                Frm.Dispose()
+            End Using
+        Next
+        Return Nothing
     End Function
 
     Private Shared Function Field(Of T)(ByVal Obj As Object, ByVal StrVal_Name As String) As T
