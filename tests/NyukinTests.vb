@@ -151,6 +151,11 @@ Public Class NyukinTests
         TypeInto(Frm.Txt_Memo, StrMemo)
     End Sub
 
+    ''' <summary>Payment slips in the data folder.</summary>
+    Private Shared Function SlipCount() As Long
+        Return ClsPub_DataFile.GetDataCount(ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_NyukinDenpyou)), NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN)
+    End Function
+
     Private Shared Function Save(ByVal Frm As SFrm_NyukinMain) As List(Of String)
         Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
             PressKey(Frm, FKey.Int_Key_Write)
@@ -170,13 +175,13 @@ Public Class NyukinTests
             Dim Msgs = Save(Frm)
             Assert.Equal("登録しました。", Msgs.Last.Split(ControlChars.Lf)(0).Trim)
             Assert.Contains("伝票№：00000001", Msgs.Last)
-            Assert.Equal("/1", Frm.Lbl_MaxDataCount.Text.Replace(" ", ""))
+            Assert.Equal(1L, SlipCount())
 
             ' A second slip for the other customer.
             PressKey(Frm, FKey.Int_Key_NEWData)
             FillSlip(Frm, "000002", "六月分", New String() {"002", "700", "", ""})
             Save(Frm)
-            Assert.Equal("/2", Frm.Lbl_MaxDataCount.Text.Replace(" ", ""))
+            Assert.Equal(2L, SlipCount())
 
             ' Browse: first slip, then the next.
             Frm.Btn_FirstData.PerformClick()
@@ -224,10 +229,75 @@ Public Class NyukinTests
             FillSlip(Frm, "", "メモ", New String() {"001", "1000", "", ""})
             Dim Msgs = Save(Frm)
             Assert.Equal({"「入金先」を入力してください。"}, Msgs.ToArray)
-            Assert.Equal("/0", Frm.Lbl_MaxDataCount.Text.Replace(" ", ""))
+            Assert.Equal(0L, SlipCount())
             Dim Amount As TextBox = Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.Kin)
             Assert.True(KeyRefused(Amount, "a"c))
             Assert.False(KeyRefused(Amount, "5"c))
+        End Using
+    End Sub
+
+    ''' <summary>The slip form's own input box (the wrapper its key handlers receive) behind a header text box.</summary>
+    Private Shared Function HeaderBox(ByVal Frm As SFrm_NyukinMain, ByVal Box As TextBox) As SyneLin.NSDTextBox
+        Dim Kind = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+        Return Kind.Cls_TextBox.First(Function(t) t IsNot Nothing AndAlso t.SetTextBox Is Box)
+    End Function
+
+    ' 新規(ファンクションキーとボタン)、伝票の削除、伝票種類と検索キーの切替
+    <Fact>
+    Public Sub NewSlipDeleteSlipAndKindAndSearchKeyChange()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "五月分", New String() {"001", "1000", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000002", "六月分", New String() {"002", "700", "", ""})
+            Save(Frm)
+            Assert.Equal(2L, SlipCount())
+
+            ' New by the function key clears the slip.
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+            Assert.Equal("", Frm.Txt_NCustomer.Text)
+            Assert.Equal("", Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.Kin).Text)
+            ' ... and by the button.
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("000001", Frm.Txt_NCustomer.Text)
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                CallPrivate(Frm, "Btn_New_Click", Frm.Btn_New, EventArgs.Empty)
+                Application.DoEvents()
+            End Using
+            Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+            Assert.Equal("", Frm.Txt_Memo.Text)
+
+            ' Delete: the first slip, called up, with the delete key in the payer box.
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Dim Customer As SyneLin.NSDTextBox = HeaderBox(Frm, Frm.Txt_NCustomer)
+            Customer.SetTextBox.Focus()
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                CallPrivate(Frm, "TextBox_PreviewKeyDown", Customer, New PreviewKeyDownEventArgs(FKey.Int_Key_Delete))
+                Application.DoEvents()
+                Assert.Equal("伝票を削除しました。", Driver.Messages.Last)
+            End Using
+            Assert.Equal(1L, SlipCount())
+            Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+
+            ' Slip kind and search key.
+            Frm.Cmb_DenpyouKind.SelectedIndex = 0
+            Application.DoEvents()
+            Assert.Equal("入金伝票", Frm.Cmb_DenpyouKind.Text)
+            Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("入金先")
+            Application.DoEvents()
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "000002"
+            CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+            Application.DoEvents()
+            Assert.Equal("00000002", Frm.Txt_JisyaDenpyouNo.Text)
+            Assert.Equal("六月分", Frm.Txt_Memo.Text)
         End Using
     End Sub
 
