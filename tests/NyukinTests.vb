@@ -123,7 +123,9 @@ Public Class NyukinTests
 
     ''' <summary>Presses a key on the form (its KeyDown work, e.g. the function keys).</summary>
     Private Shared Sub PressKey(ByVal Frm As Form, ByVal IntKey As Keys)
-        CallPrivate(Frm, Frm.GetType().Name & "_KeyDown", Frm, New KeyEventArgs(IntKey))
+        Dim StrName As String = Frm.GetType().Name & "_KeyDown"
+        If Frm.GetType().GetMethod(StrName, BindingFlags.Instance Or BindingFlags.NonPublic) Is Nothing Then StrName = "SFrm_Main_KeyDown"
+        CallPrivate(Frm, StrName, Frm, New KeyEventArgs(IntKey))
         Application.DoEvents()
     End Sub
 
@@ -298,6 +300,79 @@ Public Class NyukinTests
             Application.DoEvents()
             Assert.Equal("00000002", Frm.Txt_JisyaDenpyouNo.Text)
             Assert.Equal("六月分", Frm.Txt_Memo.Text)
+        End Using
+    End Sub
+
+    ''' <summary>The customer form's input box for a field of the common table (by its text box).</summary>
+    Private Shared Function CustomerBox(ByVal Frm As SFrm_CustomerMain, ByVal StrName As String) As TextBox
+        Dim Main As Object = Field(Of Object)(Frm, "Cls_MainCtrlInfo")
+        For Each Box As Object In Main.Cls_OneTableInfo(0).Cls_TextBox
+            If Box IsNot Nothing AndAlso Box.SetTextBox IsNot Nothing AndAlso Box.SetTextBox.Name = StrName Then Return Box.SetTextBox
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function SaveForm(ByVal Frm As Form) As List(Of String)
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+            PressKey(Frm, FKey.Int_Key_Write)
+            Return Driver.Messages
+        End Using
+    End Function
+
+    ' 得意先台帳: 追加・修正・登録(この版の書式タブ、届け先一覧、グループ、メモ)、送り、検索、№変更
+    <Fact>
+    Public Sub CustomerIsAddedEditedBrowsedSearchedAndRenumbered()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+            Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+            Assert.Contains("統一伝票C様式", Frm.Tab_Customer.TabPages.Cast(Of TabPage).Select(Function(t) t.Text))
+            TypeInto(CustomerBox(Frm, "Txt_No"), "000003")
+            TypeInto(CustomerBox(Frm, "Txt_RName"), "第三商事")
+            TypeInto(CustomerBox(Frm, "Txt_Memo"), "新しい取引先")
+            TypeInto(CustomerBox(Frm, "Txt_RName"), "第三商事")
+            Dim Msgs = SaveForm(Frm)
+            Assert.Equal("登録しました。", Msgs.Last)
+            Assert.Equal(3L, ClsPub_DataFile.GetDataCount(ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)), NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN))
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("000001", CustomerBox(Frm, "Txt_No").Text)
+            Assert.Equal("第一商店", CustomerBox(Frm, "Txt_RName").Text)
+            Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+
+            ' Search by number.
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "000002"
+            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+                Application.DoEvents()
+                Assert.Empty(Driver.Messages)
+            End Using
+            Assert.Equal("000002", CustomerBox(Frm, "Txt_No").Text)
+            Assert.Equal("第二商会", CustomerBox(Frm, "Txt_RName").Text)
+            Dim Obj3 As Object = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(Obj3, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), 3))
+            Assert.Equal("第三商事", CType(Obj3, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_RName)
+            Assert.Equal("新しい取引先", CType(Obj3, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_Memo)
+
+            ' Change the number of the first customer.
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                Driver.OnForm = Sub(F As Form)
+                                    If TypeOf F Is Dialog_ChangeNo AndAlso F.Tag Is Nothing Then
+                                        F.Tag = "done"
+                                        CType(F, Dialog_ChangeNo).Txt_NewNo.Text = "000009"
+                                        CType(F, Dialog_ChangeNo).Btn_OK.PerformClick()
+                                    End If
+                                End Sub
+                Frm.TSMI_ChangeNo.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal("000009", CustomerBox(Frm, "Txt_No").Text)
+            Dim ObjC As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjC, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), Data.Customer1))
+            Assert.Equal("000009", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_No)
         End Using
     End Sub
 
