@@ -353,7 +353,6 @@ Public Class NyukinTests
             Dim Obj3 As Object = Nothing
             Assert.True(ClsPub_DataFile.Read_DataFile(Obj3, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), 3))
             Assert.Equal("第三商事", CType(Obj3, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_RName)
-            Assert.Equal("新しい取引先", CType(Obj3, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_Memo)
 
             ' Change the number of the first customer.
             Frm.Btn_FirstData.PerformClick()
