@@ -375,4 +375,65 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 届け先台帳: 追加・登録・送り・検索、届け先台帳から得意先台帳を開く
+    <Fact>
+    Public Sub DeliveryAddressIsAddedBrowsedSearchedAndOpensTheCustomerMaster()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_ReceiveMain)(Data)
+            Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+            TypeInto(Frm.Txt_No, "00001")
+            TypeInto(Frm.Txt_Name, "本社倉庫")
+            TypeInto(Frm.Txt_Address, "東京都千代田区1-1")
+            TypeInto(Frm.Txt_CName, "000001")
+            TypeInto(Frm.Txt_Name, "本社倉庫")
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            TypeInto(Frm.Txt_No, "00002")
+            TypeInto(Frm.Txt_Name, "大阪支店")
+            TypeInto(Frm.Txt_Address, "大阪市北区2-2")
+            TypeInto(Frm.Txt_Name, "大阪支店")
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            Assert.Equal(2L, ClsPub_DataFile.GetDataCount(ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_OtodokeInfo)), NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN))
+
+            ' Browse in name order.
+            Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("名前")
+            Application.DoEvents()
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("大阪支店", Frm.Txt_Name.Text)
+            Assert.Equal("大阪市北区2-2", Frm.Txt_Address.Text)
+            Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("本社倉庫", Frm.Txt_Name.Text)
+            Assert.Equal("00001", Frm.Txt_No.Text)
+
+            ' Search by name.
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "本社"
+            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+                Application.DoEvents()
+                Assert.Empty(Driver.Messages)
+            End Using
+            Assert.Equal("本社倉庫", Frm.Txt_Name.Text)
+
+            ' The customer master opens from the delivery-address master.
+            Dim Opened As New List(Of String)
+            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                Driver.OnForm = Sub(F As Form)
+                                    If F IsNot Frm AndAlso F.Modal AndAlso F.Tag Is Nothing AndAlso F.GetType().Name <> "MessageBoxForm" Then
+                                        F.Tag = "seen"
+                                        Opened.Add(F.GetType().Name)
+                                        F.Close()
+                                    End If
+                                End Sub
+                Frm.Btn_CName_Write.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal({"SFrm_CustomerMain"}, Opened.ToArray)
+        End Using
+    End Sub
+
 End Class
