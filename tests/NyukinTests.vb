@@ -436,4 +436,54 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ''' <summary>Clicks a button and closes the modal forms it opens; returns their class names.</summary>
+    Private Shared Function OpenedBy(ByVal Frm As Form, ByVal Act As Action, Optional ByVal OnOpen As Action(Of Form) = Nothing) As List(Of String)
+        Dim Opened As New List(Of String)
+        Dim Seen As New List(Of Form)
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+            Driver.OnForm = Sub(F As Form)
+                                If F IsNot Frm AndAlso F.Modal AndAlso Not Seen.Contains(F) AndAlso F.GetType().Name <> "MessageBoxForm" Then
+                                    Seen.Add(F)
+                                    Opened.Add(F.GetType().Name)
+                                    If OnOpen IsNot Nothing Then OnOpen(F) Else F.Close()
+                                End If
+                            End Sub
+            Act()
+            Application.DoEvents()
+        End Using
+        Return Opened
+    End Function
+
+    ' 入金伝票から得意先台帳・担当者台帳を開く、カレンダーで日付を選ぶ、文字サイズ・配色・画面サイズ
+    <Fact>
+    Public Sub MastersCalendarAndDisplaySettingsFromThePaymentSlip()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            Assert.Equal({"SFrm_CustomerMain"}, OpenedBy(Frm, Sub() Frm.Btn_Write_NCustomer.PerformClick()).ToArray)
+            Assert.Equal({"SFrm_TantousyaMain"}, OpenedBy(Frm, Sub() Frm.Btn_Write_Tantousya.PerformClick()).ToArray)
+            Assert.Equal({"Dialog_Calender"}, OpenedBy(Frm, Sub() Frm.Btn_Help_NyukinDay.PerformClick(),
+                Sub(F As Form)
+                    CType(F, SyneLin.Dialog_Calender).Month_Calender.SetDate(New Date(2024, 7, 15))
+                    CType(F.Controls.Find("OK_Button", True)(0), Button).PerformClick()
+                End Sub).ToArray)
+            Assert.Equal("2024/07/15", Frm.Txt_NyukinDay.Text)
+            Frm.TSMI_InputTxtSize_04.PerformClick()
+            Application.DoEvents()
+            ' Text size: the setting is kept and the input boxes take the larger font.
+            Assert.Equal(3, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize)
+            Assert.Equal(GetTextFontSize(), HeaderBox(Frm, Frm.Txt_Memo).SetInputFont.Size)
+            Assert.True(HeaderBox(Frm, Frm.Txt_Memo).SetInputFont.Size > Frm.Txt_Memo.Font.Size)
+            ' Colours: the core's colour dialog.
+            Assert.Equal({"Dialog_Color"}, OpenedBy(Frm, Sub() Frm.TSMI_DispColor.PerformClick()).ToArray)
+            ' Window size: asks first (a restart is needed); No keeps the setting.
+            Dim IntSize As Integer = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize
+            Using Driver As New DialogDriver With {.Answer = DialogResult.No}
+                Frm.TSMI_Size_Middle.PerformClick()
+                Application.DoEvents()
+                Assert.StartsWith("画面サイズを変更する場合は、プログラムの再起動が必要になります。", Driver.Messages.Single)
+            End Using
+            Assert.Equal(IntSize, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
+        End Using
+    End Sub
+
 End Class
