@@ -319,9 +319,9 @@ Public Class NyukinTests
         End Using
     End Function
 
-    ' 得意先台帳: 追加・修正・登録(この版の書式タブ、届け先一覧、グループ、メモ)、送り、検索、№変更
+    ' 得意先台帳: 追加・登録(この版の書式タブ)、送り、検索、№変更
     <Fact>
-    Public Sub CustomerIsAddedEditedBrowsedSearchedAndRenumbered()
+    Public Sub CustomerIsAddedBrowsedSearchedAndRenumbered()
         Dim Data = NewData()
         Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
             Assert.Equal("新規", Frm.Lbl_EditKind.Text)
