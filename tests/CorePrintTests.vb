@@ -53,10 +53,11 @@ Public Class CorePrintTests
     End Sub
 
     ' A data folder made for the test, set up the way the programs start (Cls_Main_Init).
-    Private Shared Sub NewDataFolder()
+    Friend Shared Sub NewDataFolder()
         Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "coreprint_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(StrFolder)
         ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        SetDefaultPgInfo(ClsPub_PgInfo)
         ClsPub_PgInfo.Str_SystemDataFolder = StrFolder
         ClsPub_PgInfo.Str_SystemClientDataFolder = IO.Path.Combine(StrFolder, "ClientData")
         ClsPub_Table = New NSDSystemTable
@@ -65,7 +66,7 @@ Public Class CorePrintTests
         End Using
     End Sub
 
-    ' 家具伝票1枚: 010 の PrintPage_Kagu と同じ順で、開始・データの印字域への移し替え・終了
+    ' 家具伝票1枚: 010 の PrintPage_Kagu と同じ順で、開始・得意先グループ・データの印字域への移し替え・終了
     <Fact>
     Public Sub SlipPrintsToThePdfPrinterAndShowsInPreview()
         NewDataFolder()
@@ -85,8 +86,9 @@ Public Class CorePrintTests
                 Dim BlnSample As Boolean = False
                 ClsPub_DenpyouPrint.PrintPage_Start(sender, e, DK, BlnNext, BlnSample, 0)
                 Dim Mode = ClsPub_Denpyou_PRunInfo(3).Cls_RunInfo(0).Int_Mode
+                ClsPub_UriageDenpyou_Kagu.GetGroupNo(ClsPub_UriageDenpyou_Header_Kagu_Data.Str_CustomerLinkNo)
                 ClsPub_UriageDenpyou_Kagu.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Kagu_Data, ClsPub_UriageDenpyou_Meisai_Kagu_Data,
-                    DK.Cls_PrintInfo(0).Cls_PPI, True, Mode = NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview,
+                    DK.Cls_PrintInfo(0).Cls_PPI, BlnSample, ClsPub_DenpyouPrint.IsPrintPreview(0),
                     NSD_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
                 ClsPub_DenpyouPrint.PrintPage_End(sender, e, DK, BlnNext, False)
                 Pages.Add(Mode)
@@ -96,6 +98,7 @@ Public Class CorePrintTests
         Dim Since As Date = Now.AddSeconds(-1)
         ClsPub_DenpyouPrint.DispDenpyou_Print(DKind, 0)
         Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrinterPrint, Pages)
+        Assert.Contains(DKind.Cls_PrintInfo(0).Cls_PPI.EntryItems, Function(Item) Item IsNot Nothing AndAlso Item.Str_PrintData IsNot Nothing AndAlso Item.Str_PrintData.Contains("123456"))
         Assert.NotNull(NewPdfSince(Since))
 
         Pages.Clear()
@@ -146,53 +149,6 @@ Public Class CorePrintTests
         Args.PrinterSeikyuLayoutInfo = Layout
         ClosePreviewWhenDrawn(Function() Modes.Count > 0, Sub() ClsPub_DenpyouPrint.Seikyu_PrintPreview(Nothing, Args))
         Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview, Modes)
-    End Sub
-
-    ' 得意先2件: 一覧に出て、列見出しの押下で並び替わり、選んだ1件のレコード番号が返る
-    <Fact>
-    Public Sub HelpListListsSortsAndReturnsThePickedRecord()
-        NewDataFolder()
-        Dim IntFileNo As NSDDataFile.NSD_FILE_NO = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
-        Dim LngNo As New Dictionary(Of String, Long)
-        For Each StrNo As String In {"000002", "000001"}
-            Dim ObjCustomer As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = StrNo, .Str_RName = "得意先" & StrNo}
-            Dim IntChange As Integer = 0
-            Dim LngRecord As Long = 0
-            Assert.True(ClsPub_DataFile.Write_DataFile(ObjCustomer, IntChange, IntFileNo, LngRecord))
-            LngNo(StrNo) = LngRecord
-        Next
-
-        Using Frm As New SFrm_HelpList
-            Frm.Title = "得意先一覧"
-            Frm.FileInfo = ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo))
-            Frm.SearchInfoNo = 0
-            Frm.UseKind = False
-            Frm.Show()
-            Application.DoEvents()
-            Frm.Btn_SearchData.PerformClick()
-            For Wait As Integer = 0 To 50
-                If Frm.LV_Data.Items.Count >= 2 Then Exit For
-                Application.DoEvents()
-                Threading.Thread.Sleep(100)
-            Next
-            Assert.Equal(2, Frm.LV_Data.Items.Count)
-
-            ' A click on the first column header sorts the rows by it, ascending.
-            Dim OnColumnClick As Reflection.MethodInfo = GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-            OnColumnClick.Invoke(Frm.LV_Data, New Object() {New ColumnClickEventArgs(0)})
-            Dim StrFirst As String = Frm.LV_Data.Items(0).Text
-            Dim StrSecond As String = Frm.LV_Data.Items(1).Text
-            Assert.True(String.CompareOrdinal(StrFirst, StrSecond) <= 0)
-
-            ' The second row is picked; OK hands back its record number.
-            Dim StrRow As String = String.Join(",", Frm.LV_Data.Items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(Item) Item.Text))
-            Dim StrExpected As String = If(StrRow.Contains("000002"), "000002", "000001")
-            Frm.LV_Data.Items(1).Selected = True
-            Frm.OK_Button.PerformClick()
-            Assert.Equal(DialogResult.OK, Frm.DialogResult)
-            Assert.Single(Frm.SearchKeyList)
-            Assert.Equal(LngNo(StrExpected), Frm.SearchKeyList(0).Int64_RecodeNo)
-        End Using
     End Sub
 
     <Fact>
