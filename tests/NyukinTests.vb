@@ -185,7 +185,8 @@ Public Class NyukinTests
             Save(Frm)
             Assert.Equal(2L, SlipCount())
 
-            ' Browse: first slip, then the next.
+            ' Browse: first slip, then the next (from a new slip, which counts the slips again).
+            PressKey(Frm, FKey.Int_Key_NEWData)
             Frm.Btn_FirstData.PerformClick()
             Application.DoEvents()
             Assert.Equal("00000001", Frm.Txt_JisyaDenpyouNo.Text)
@@ -257,6 +258,7 @@ Public Class NyukinTests
             Assert.Equal(2L, SlipCount())
 
             ' New by the function key clears the slip.
+            PressKey(Frm, FKey.Int_Key_NEWData)
             Frm.Btn_FirstData.PerformClick()
             Application.DoEvents()
             Assert.Equal("編集", Frm.Lbl_EditKind.Text)
