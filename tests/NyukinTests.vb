@@ -40,7 +40,9 @@ Public Class NyukinTests
             If Not File.Exists(StrTo) Then File.Copy(Path.Combine(BinDir, StrFile), StrTo)
         Next
 
+        ' The settings file is the system's, as the programs' start names it.
         Call SetSystemLProgramName(CstClsStr_SystemName)
+        Call System_Initialize(CstClsStr_SystemName, CstClsStr_SystemOldName, True)
         ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
         Call SetDefaultPgInfo(ClsPub_PgInfo)
         ClsPub_PgInfo.Str_SystemDataFolder = Data.Folder
@@ -56,6 +58,9 @@ Public Class NyukinTests
         Mng.Int64_Version_Major = IntPub64_DataVersion_Major
         ClsPub_DataFile.ReadWrite_ManagementRecode(NSDDataFile.NSD_FILE_READ_WRITE.FILE_WRITE, Mng)
         Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+        ' Payment slips numbered by number only, from 1 (the ledger program's slip-number setting).
+        Call WriteDenpyouNoInfo(New NSDSystemTable.CYRIBEXDenpyouNo_Info With {.Int_DenpyoNoStyle = NSDDataFile.NSD_DENPYOU_NO_STYLE.STYLE_NO},
+                                NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin)
 
         Dim C1 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
         C1.Str_No = "000001" : C1.Str_Name = "第一商店" : C1.Str_RName = "第一商店" : C1.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
@@ -63,37 +68,423 @@ Public Class NyukinTests
         Dim C2 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
         C2.Str_No = "000002" : C2.Str_Name = "第二商会" : C2.Str_RName = "第二商会" : C2.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
         Data.Customer2 = WriteRecord(C2, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        For Each Kind As String() In New String()() {New String() {"001", "現金"}, New String() {"002", "振込"}}
+            Dim K As New NSDSystemTable.CYRIBEXTbl_NyuukinStyle
+            K.Str_No = Kind(0) : K.Str_Name = Kind(1) : K.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+            WriteRecord(K, NSDSystemTable.TableNo.Tbl_NyuukinStyle)
+        Next
         Return Data
     End Function
 
     Private Shared ReadOnly BinDir As String = Path.GetDirectoryName(New Uri(GetType(NyukinTests).Assembly.CodeBase).LocalPath)
 
     ''' <summary>Shows a program's main form as the menu starts it, registered (the test's own state).</summary>
-    Private Shared Function OpenForm(Of T As {Form, New})() As T
-        BlnPub_SampleProgram = True
-        ClsPub_PG_RUN_INFO.Int32_Priority01 = 2
-        Dim Frm As New T
-        Frm.Show()
-        Application.DoEvents()
-        Assert.True(Frm.Visible, "the form closed at start")
-        Return Frm
+    Private Shared Function OpenForm(Of T As {Form, New})(ByVal Data As TestData) As T
+        ' The settings file that names the data folder is the whole system's (every program and
+        ' every other test writes it), so it is written just before the start, and the start is
+        ' tried again when another writer got in between.
+        For IntTry As Integer = 1 To 5
+            ClsPub_PgInfo.Str_SystemDataFolder = Data.Folder
+            ClsPub_PgInfo.Str_SystemClientDataFolder = Path.Combine(Data.Folder, "ClientData")
+            ClsPub_PgInfo.Str_SystemPrinterInfoFolder = Path.Combine(Data.Folder, "PrinterInfo")
+            Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+            BlnPub_SampleProgram = True
+            ClsPub_PG_RUN_INFO.Int32_Priority01 = 2
+            Dim Frm As New T
+            Frm.Show()
+            Application.DoEvents()
+            Assert.True(Frm.Visible, "the form closed at start")
+            If Data.Folder = ClsPub_PgInfo.Str_SystemDataFolder OrElse IntTry = 5 Then
+                Assert.Equal(Data.Folder, ClsPub_PgInfo.Str_SystemDataFolder)
+                Return Frm
+            End If
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                Frm.Dispose()
+            End Using
+        Next
+        Return Nothing
     End Function
 
     Private Shared Function Field(Of T)(ByVal Obj As Object, ByVal StrVal_Name As String) As T
         Return CType(Obj.GetType().GetField(StrVal_Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Obj), T)
     End Function
 
+    ''' <summary>Types into a box as a user does: focus, text, then focus leaves (the form's LostFocus work runs).</summary>
+    Private Shared Sub TypeInto(ByVal Box As TextBox, ByVal StrText As String)
+        Box.Focus()
+        Application.DoEvents()
+        Box.Text = StrText
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub CallPrivate(ByVal Obj As Object, ByVal StrVal_Name As String, ParamArray ObjArgs() As Object)
+        Obj.GetType().GetMethod(StrVal_Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Obj, ObjArgs)
+    End Sub
+
+    ''' <summary>Presses a key on the form (its KeyDown work, e.g. the function keys).</summary>
+    Private Shared Sub PressKey(ByVal Frm As Form, ByVal IntKey As Keys)
+        Dim StrName As String = Frm.GetType().Name & "_KeyDown"
+        If Frm.GetType().GetMethod(StrName, BindingFlags.Instance Or BindingFlags.NonPublic) Is Nothing Then StrName = "SFrm_Main_KeyDown"
+        CallPrivate(Frm, StrName, Frm, New KeyEventArgs(IntKey))
+        Application.DoEvents()
+    End Sub
+
+    Private Shared ReadOnly Property FKey As ClsSystemMain.NSDPgSystemKeyInfo
+        Get
+            Return ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo
+        End Get
+    End Property
+
+    Private Shared Function Line(ByVal Frm As SFrm_NyukinMain, ByVal IntRow As Integer, ByVal IntCol As GalvoDex.NSDInputLine.NSDTextIndex) As TextBox
+        Return Field(Of GalvoDex.NSDInputLine())(Frm, "Cls_InputMeisai")(IntRow).Ctrl_Txt(IntCol)
+    End Function
+
+    ''' <summary>Fills a slip: date, customer, memo and detail lines (kind, amount, bill date, memo).</summary>
+    Private Shared Sub FillSlip(ByVal Frm As SFrm_NyukinMain, ByVal StrCustomer As String, ByVal StrMemo As String, ByVal ParamArray Lines()() As String)
+        TypeInto(Frm.Txt_NyukinDay, "2024/05/10")
+        TypeInto(Frm.Txt_NCustomer, StrCustomer)
+        TypeInto(Frm.Txt_Memo, StrMemo)
+        For IntRow As Integer = 0 To Lines.Length - 1
+            TypeInto(Line(Frm, IntRow, GalvoDex.NSDInputLine.NSDTextIndex.KBn), Lines(IntRow)(0))
+            TypeInto(Line(Frm, IntRow, GalvoDex.NSDInputLine.NSDTextIndex.Kin), Lines(IntRow)(1))
+            TypeInto(Line(Frm, IntRow, GalvoDex.NSDInputLine.NSDTextIndex.TegataDay), Lines(IntRow)(2))
+            TypeInto(Line(Frm, IntRow, GalvoDex.NSDInputLine.NSDTextIndex.MeisaiMemo), Lines(IntRow)(3))
+        Next
+        TypeInto(Frm.Txt_Memo, StrMemo)
+    End Sub
+
+    ''' <summary>Payment slips in the data folder.</summary>
+    Private Shared Function SlipCount() As Long
+        Return ClsPub_DataFile.GetDataCount(ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_NyukinDenpyou)), NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN)
+    End Function
+
+    Private Shared Function Save(ByVal Frm As SFrm_NyukinMain) As List(Of String)
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+            PressKey(Frm, FKey.Int_Key_Write)
+            Return Driver.Messages
+        End Using
+    End Function
+
+    ' 入金伝票: 得意先・明細2行(区分・金額・手形期日・備考)を入力して登録し、送りと検索キーで呼び出す
     <Fact>
-    Public Sub PaymentSlipDebug()
-        NewData()
-        Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
-            Using Frm = OpenForm(Of SFrm_NyukinMain)()
-                Console.WriteLine("MSGS: " & String.Join(" / ", Driver.Messages))
-                Console.WriteLine("EditKind=" & Frm.Lbl_EditKind.Text & " No=" & Frm.Txt_JisyaDenpyouNo.Text & " Kind=" & Frm.Cmb_DenpyouKind.Text)
-                For Each C As Control In Frm.P_Meisai.Controls
-                    Console.WriteLine("M: " & C.GetType().Name & " " & C.Name)
-                Next
+    Public Sub PaymentSlipIsSavedBrowsedAndSearched()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "五月分", New String() {"001", "1000", "2024/06/30", "手形"}, New String() {"002", "2500", "", "振込分"})
+            Assert.Equal("第一商店", Frm.Txt_N_Name.Text)
+            Assert.Equal("現金", Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.KBnText).Text)
+            Assert.Equal("3,500", Frm.Txt_H_TotalMoney.Text)
+            Dim Msgs = Save(Frm)
+            Assert.Equal("登録しました。", Msgs.Last.Split(ControlChars.Lf)(0).Trim)
+            Assert.Contains("伝票№：00000001", Msgs.Last)
+            Assert.Equal(1L, SlipCount())
+
+            ' A second slip for the other customer.
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000002", "六月分", New String() {"002", "700", "", ""})
+            Save(Frm)
+            Assert.Equal(2L, SlipCount())
+
+            ' Browse: first slip, then the next (from a new slip, which counts the slips again).
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("00000001", Frm.Txt_JisyaDenpyouNo.Text)
+            Assert.Equal("000001", Frm.Txt_NCustomer.Text)
+            Assert.Equal("第一商店", Frm.Txt_N_Name.Text)
+            Assert.Equal("五月分", Frm.Txt_Memo.Text)
+            Assert.Equal("2,500", Line(Frm, 1, GalvoDex.NSDInputLine.NSDTextIndex.Kin).Text)
+            Assert.Equal("振込", Line(Frm, 1, GalvoDex.NSDInputLine.NSDTextIndex.KBnText).Text)
+            Assert.Equal("手形", Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.MeisaiMemo).Text)
+            Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("00000002", Frm.Txt_JisyaDenpyouNo.Text)
+            Assert.Equal("六月分", Frm.Txt_Memo.Text)
+
+            ' Search key: the slip number.
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Assert.Equal("伝票№", Frm.Cmb_SearchKeyName.Text)
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "1"
+            CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+            Application.DoEvents()
+            Assert.Equal("00000001", Frm.Txt_JisyaDenpyouNo.Text)
+            Assert.Equal("五月分", Frm.Txt_Memo.Text)
+        End Using
+    End Sub
+
+    ''' <summary>Presses a character key in a box (its KeyPress work); True when the box refused it.</summary>
+    Private Shared Function KeyRefused(ByVal Box As TextBox, ByVal ChrKey As Char) As Boolean
+        Box.Focus()
+        Dim Args As New KeyPressEventArgs(ChrKey)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Box, New Object() {Args})
+        Return Args.Handled
+    End Function
+
+    ' 入金先の無い伝票は(台帳の項目設定で入金先が必須の時)メッセージで止まり、金額の欄は文字を受け付けない
+    <Fact>
+    Public Sub SlipWithoutCustomerOrWithLetterInAmountIsRefused()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            ' The ledger's item setting: the payer (入金先, header item 3) must be entered.
+            ClsPub_SystemTableWrite.TableInfo(NSDSystemTable.TableNo.Tbl_NyukinDenpyou, 0).Items(3).Int_NecessaryInput = NSDSystemTableWrite.NSD_NecessaryInput_Style.Style_ON
+            FillSlip(Frm, "", "メモ", New String() {"001", "1000", "", ""})
+            Dim Msgs = Save(Frm)
+            Assert.Equal({"「入金先」を入力してください。"}, Msgs.ToArray)
+            Assert.Equal(0L, SlipCount())
+            Dim Amount As TextBox = Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.Kin)
+            Assert.True(KeyRefused(Amount, "a"c))
+            Assert.False(KeyRefused(Amount, "5"c))
+        End Using
+    End Sub
+
+    ''' <summary>The slip form's own input box (the wrapper its key handlers receive) behind a header text box.</summary>
+    Private Shared Function HeaderBox(ByVal Frm As SFrm_NyukinMain, ByVal Box As TextBox) As SyneLin.NSDTextBox
+        Dim Kind = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+        Return Kind.Cls_TextBox.First(Function(t) t IsNot Nothing AndAlso t.SetTextBox Is Box)
+    End Function
+
+    ' 新規(ファンクションキーとボタン)、伝票の削除、伝票種類と検索キーの切替
+    <Fact>
+    Public Sub NewSlipDeleteSlipAndKindAndSearchKeyChange()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "五月分", New String() {"001", "1000", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000002", "六月分", New String() {"002", "700", "", ""})
+            Save(Frm)
+            Assert.Equal(2L, SlipCount())
+
+            ' New by the function key clears the slip.
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+            Assert.Equal("", Frm.Txt_NCustomer.Text)
+            Assert.Equal("", Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.Kin).Text)
+            ' ... and by the button.
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("000001", Frm.Txt_NCustomer.Text)
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                CallPrivate(Frm, "Btn_New_Click", Frm.Btn_New, EventArgs.Empty)
+                Application.DoEvents()
             End Using
+            Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+            Assert.Equal("", Frm.Txt_Memo.Text)
+
+            ' Delete: the first slip, called up, with the delete key in the payer box.
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Dim Customer As SyneLin.NSDTextBox = HeaderBox(Frm, Frm.Txt_NCustomer)
+            Customer.SetTextBox.Focus()
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                CallPrivate(Frm, "TextBox_PreviewKeyDown", Customer, New PreviewKeyDownEventArgs(FKey.Int_Key_Delete))
+                Application.DoEvents()
+                Assert.Equal("伝票を削除しました。", Driver.Messages.Last)
+            End Using
+            Assert.Equal(1L, SlipCount())
+            Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+
+            ' Slip kind and search key.
+            Frm.Cmb_DenpyouKind.SelectedIndex = 0
+            Application.DoEvents()
+            Assert.Equal("入金伝票", Frm.Cmb_DenpyouKind.Text)
+            Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("入金先")
+            Application.DoEvents()
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "000002"
+            CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+            Application.DoEvents()
+            Assert.Equal("00000002", Frm.Txt_JisyaDenpyouNo.Text)
+            Assert.Equal("六月分", Frm.Txt_Memo.Text)
+        End Using
+    End Sub
+
+    ''' <summary>The customer form's input box for a field of the common table (by its text box).</summary>
+    Private Shared Function CustomerBox(ByVal Frm As SFrm_CustomerMain, ByVal StrName As String) As TextBox
+        Dim Main As Object = Field(Of Object)(Frm, "Cls_MainCtrlInfo")
+        For Each Box As Object In Main.Cls_OneTableInfo(0).Cls_TextBox
+            If Box IsNot Nothing AndAlso Box.SetTextBox IsNot Nothing AndAlso Box.SetTextBox.Name = StrName Then Return Box.SetTextBox
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function SaveForm(ByVal Frm As Form) As List(Of String)
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+            PressKey(Frm, FKey.Int_Key_Write)
+            Return Driver.Messages
+        End Using
+    End Function
+
+    ' 得意先台帳: 追加・登録(この版の書式タブ)、送り、検索、№変更
+    <Fact>
+    Public Sub CustomerIsAddedBrowsedSearchedAndRenumbered()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+            Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+            Assert.Contains("統一伝票C様式", Frm.Tab_Customer.TabPages.Cast(Of TabPage).Select(Function(t) t.Text))
+            TypeInto(CustomerBox(Frm, "Txt_No"), "000003")
+            TypeInto(CustomerBox(Frm, "Txt_RName"), "第三商事")
+            TypeInto(CustomerBox(Frm, "Txt_Memo"), "新しい取引先")
+            TypeInto(CustomerBox(Frm, "Txt_RName"), "第三商事")
+            Dim Msgs = SaveForm(Frm)
+            Assert.Equal("登録しました。", Msgs.Last)
+            Assert.Equal(3L, ClsPub_DataFile.GetDataCount(ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)), NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN))
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("000001", CustomerBox(Frm, "Txt_No").Text)
+            Assert.Equal("第一商店", CustomerBox(Frm, "Txt_RName").Text)
+            Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+
+            ' Search by number.
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "000002"
+            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+                Application.DoEvents()
+                Assert.Empty(Driver.Messages)
+            End Using
+            Assert.Equal("000002", CustomerBox(Frm, "Txt_No").Text)
+            Assert.Equal("第二商会", CustomerBox(Frm, "Txt_RName").Text)
+            Dim Obj3 As Object = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(Obj3, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), 3))
+            Assert.Equal("第三商事", CType(Obj3, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_RName)
+
+            ' Change the number of the first customer.
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                Driver.OnForm = Sub(F As Form)
+                                    If TypeOf F Is Dialog_ChangeNo AndAlso F.Tag Is Nothing Then
+                                        F.Tag = "done"
+                                        CType(F, Dialog_ChangeNo).Txt_NewNo.Text = "000009"
+                                        CType(F, Dialog_ChangeNo).Btn_OK.PerformClick()
+                                    End If
+                                End Sub
+                Frm.TSMI_ChangeNo.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal("000009", CustomerBox(Frm, "Txt_No").Text)
+            Dim ObjC As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjC, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), Data.Customer1))
+            Assert.Equal("000009", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_No)
+        End Using
+    End Sub
+
+    ' 届け先台帳: 追加・登録・送り・検索、届け先台帳から得意先台帳を開く
+    <Fact>
+    Public Sub DeliveryAddressIsAddedBrowsedSearchedAndOpensTheCustomerMaster()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_ReceiveMain)(Data)
+            Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+            TypeInto(Frm.Txt_No, "00001")
+            TypeInto(Frm.Txt_Name, "本社倉庫")
+            TypeInto(Frm.Txt_Address, "東京都千代田区1-1")
+            TypeInto(Frm.Txt_CName, "000001")
+            TypeInto(Frm.Txt_Name, "本社倉庫")
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            TypeInto(Frm.Txt_No, "00002")
+            TypeInto(Frm.Txt_Name, "大阪支店")
+            TypeInto(Frm.Txt_Address, "大阪市北区2-2")
+            TypeInto(Frm.Txt_Name, "大阪支店")
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            Assert.Equal(2L, ClsPub_DataFile.GetDataCount(ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_OtodokeInfo)), NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN))
+
+            ' Browse in name order.
+            Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("名前")
+            Application.DoEvents()
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("大阪支店", Frm.Txt_Name.Text)
+            Assert.Equal("大阪市北区2-2", Frm.Txt_Address.Text)
+            Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("本社倉庫", Frm.Txt_Name.Text)
+            Assert.Equal("00001", Frm.Txt_No.Text)
+
+            ' Search by name.
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "本社"
+            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+                Application.DoEvents()
+                Assert.Empty(Driver.Messages)
+            End Using
+            Assert.Equal("本社倉庫", Frm.Txt_Name.Text)
+
+            ' The customer master opens from the delivery-address master.
+            Dim Opened As New List(Of String)
+            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                Driver.OnForm = Sub(F As Form)
+                                    If F IsNot Frm AndAlso F.Modal AndAlso F.Tag Is Nothing AndAlso F.GetType().Name <> "MessageBoxForm" Then
+                                        F.Tag = "seen"
+                                        Opened.Add(F.GetType().Name)
+                                        F.Close()
+                                    End If
+                                End Sub
+                Frm.Btn_CName_Write.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal({"SFrm_CustomerMain"}, Opened.ToArray)
+        End Using
+    End Sub
+
+    ''' <summary>Clicks a button and closes the modal forms it opens; returns their class names.</summary>
+    Private Shared Function OpenedBy(ByVal Frm As Form, ByVal Act As Action, Optional ByVal OnOpen As Action(Of Form) = Nothing) As List(Of String)
+        Dim Opened As New List(Of String)
+        Dim Seen As New List(Of Form)
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+            Driver.OnForm = Sub(F As Form)
+                                If F IsNot Frm AndAlso F.Modal AndAlso Not Seen.Contains(F) AndAlso F.GetType().Name <> "MessageBoxForm" Then
+                                    Seen.Add(F)
+                                    Opened.Add(F.GetType().Name)
+                                    If OnOpen IsNot Nothing Then OnOpen(F) Else F.Close()
+                                End If
+                            End Sub
+            Act()
+            Application.DoEvents()
+        End Using
+        Return Opened
+    End Function
+
+    ' 入金伝票から得意先台帳・担当者台帳を開く、カレンダーで日付を選ぶ、文字サイズ・配色・画面サイズ
+    <Fact>
+    Public Sub MastersCalendarAndDisplaySettingsFromThePaymentSlip()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            Assert.Equal({"SFrm_CustomerMain"}, OpenedBy(Frm, Sub() Frm.Btn_Write_NCustomer.PerformClick()).ToArray)
+            Assert.Equal({"SFrm_TantousyaMain"}, OpenedBy(Frm, Sub() Frm.Btn_Write_Tantousya.PerformClick()).ToArray)
+            Assert.Equal({"Dialog_Calender"}, OpenedBy(Frm, Sub() Frm.Btn_Help_NyukinDay.PerformClick(),
+                Sub(F As Form)
+                    CType(F, SyneLin.Dialog_Calender).Month_Calender.SetDate(New Date(2024, 7, 15))
+                    CType(F.Controls.Find("OK_Button", True)(0), Button).PerformClick()
+                End Sub).ToArray)
+            Assert.Equal("2024/07/15", Frm.Txt_NyukinDay.Text)
+            Frm.TSMI_InputTxtSize_04.PerformClick()
+            Application.DoEvents()
+            ' Text size: the setting is kept and the input boxes take the larger font.
+            Assert.Equal(3, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize)
+            Assert.Equal(GetTextFontSize(), HeaderBox(Frm, Frm.Txt_Memo).SetInputFont.Size)
+            Assert.True(HeaderBox(Frm, Frm.Txt_Memo).SetInputFont.Size > Frm.Txt_Memo.Font.Size)
+            ' Colours: the core's colour dialog.
+            Assert.Equal({"Dialog_Color"}, OpenedBy(Frm, Sub() Frm.TSMI_DispColor.PerformClick()).ToArray)
+            ' Window size: asks first (a restart is needed); No keeps the setting.
+            Dim IntSize As Integer = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize
+            Using Driver As New DialogDriver With {.Answer = DialogResult.No}
+                Frm.TSMI_Size_Middle.PerformClick()
+                Application.DoEvents()
+                Assert.StartsWith("画面サイズを変更する場合は、プログラムの再起動が必要になります。", Driver.Messages.Single)
+            End Using
+            Assert.Equal(IntSize, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
         End Using
     End Sub
 
