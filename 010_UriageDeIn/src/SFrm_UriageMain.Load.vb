@@ -47,7 +47,7 @@ Partial Public Class SFrm_UriageMain
 
             SplashScreen1.SetInitMessage("IMAGE ON")
 
-            Call Pg_Initialize(Me, Cls_Main_Init.NSD_Program_Style.PG_DataWrite)
+            Call Pg_Initialize(Me, Cls_Main_Init.NSD_Program_Style.PG_DataWrite Or Cls_Main_Init.NSD_Program_Style.PG_DataPrint)
             Call SetDefaultPgInfo(ClsPub_PgInfo)
 
             ' Each early exit sets BlnCls_Restart and BlnCls_WriteProgramIni_NotSave before Close,
@@ -139,11 +139,17 @@ Partial Public Class SFrm_UriageMain
                     Cls_LargeDenpyouKind(i) = New System.Collections.ArrayList
                 Next
                 For i As Integer = 0 To .Cls_MyName.Length - 1
-                    If .BlnCls_Used(i) AndAlso .Cls_MyName(i) IsNot Nothing Then
+                    If .ExclusiveDenpyouStyle(CType(i, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO)) AndAlso .Cls_MyName(i) IsNot Nothing Then
                         Cls_LargeDenpyouKind(.Cls_MyName(i).DenpyouLargeStyle).Add(.Cls_MyName(i))
                     End If
                 Next
             End With
+
+            ' 伝票(ヘッダ種類)ごとの明細行数(各伝票の明細行コントロールの数)
+            ReDim IntCls_MaxMeisaiGyouCount(ClsPub_Table.MyCompanyInfo.DenpyouUsedHeader.Length - 1)
+            For i As Integer = 0 To IntCls_MaxMeisaiGyouCount.Length - 1
+                IntCls_MaxMeisaiGyouCount(i) = ClsPub_SystemTableWrite.GetMaxMeisaiCount(CType(i, NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND), 0)
+            Next
 
             ' ファンクションキーの作成
             If Cls_KeyInfo Is Nothing Then
@@ -189,6 +195,9 @@ Partial Public Class SFrm_UriageMain
             Call SetSearchKeyName()
 
             Call Init_DenpyouComboBox()
+
+            ' 伝票種類ごとの印刷情報と印刷ページ処理
+            Call Init_DenpyouPrintInfo()
 
             ' 各コントロールの初期設定状態(伝票種類ごとの入力部品も作成)
             Call Init_Control()

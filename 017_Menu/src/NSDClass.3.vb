@@ -373,8 +373,6 @@ Partial Public Class NSDClass
             <System.Xml.Serialization.XmlEnum("1")> STATE_MIDDLE = 1
             <System.Xml.Serialization.XmlEnum("2")> STATE_LARGE = 2
             <System.Xml.Serialization.XmlEnum("3")> STATE_SP_LARGE = 3
-            '省略(-1):システム設定の表示サイズを使う(Mdl_Common.GetTextFontSize、009 単価登録)
-            STYLE_UNKNOWN = -1
 
             ''' <summary>
             ''' MAXINDEX has the same value as STATE_SP_LARGE.
@@ -699,23 +697,23 @@ Partial Public Class NSDClass
 
 
                 If ReadIConFileName Is Nothing = False Then
+                    ' 関数名に添字を付けると自分自身の呼出しになるため、読込んだ一覧(戻り値と同じ配列)を変数で扱う
+                    Dim StrLoc_FileList() As String = ReadIConFileName
                     Dim IntLoc_Lp As Integer
-                    ' 関数名に ( ) を付けると自分の呼び出しになる(無限に呼ぶ)ので、同じ配列を変数で指す
-                    Dim StrLoc_IconFileName() As String = ReadIConFileName
                     For IntLoc_Lp = 0 To ReadIConFileName.Length - 1
                         ' A name that exists as given is replaced by its full path. A relative
                         ' path resolves against the current directory. Otherwise the name is tried
                         ' next to the executable. If neither exists, the name is left unchanged
                         ' and Image.FromFile fails later.
-                        Dim FileInfoLoc_File As System.IO.FileInfo = New System.IO.FileInfo(StrLoc_IconFileName(IntLoc_Lp))
+                        Dim FileInfoLoc_File As System.IO.FileInfo = New System.IO.FileInfo(StrLoc_FileList(IntLoc_Lp))
                         If FileInfoLoc_File.Exists = False Then
-                            Dim StrLoc_NewPath As String = FileInfoLoc_App.Directory.FullName & System.IO.Path.DirectorySeparatorChar & StrLoc_IconFileName(IntLoc_Lp)
+                            Dim StrLoc_NewPath As String = FileInfoLoc_App.Directory.FullName & System.IO.Path.DirectorySeparatorChar & StrLoc_FileList(IntLoc_Lp)
                             Dim FileInfoLoc_2File As System.IO.FileInfo = New System.IO.FileInfo(StrLoc_NewPath)
                             If FileInfoLoc_2File.Exists = True Then
-                                StrLoc_IconFileName(IntLoc_Lp) = StrLoc_NewPath
+                                StrLoc_FileList(IntLoc_Lp) = StrLoc_NewPath
                             End If
                         Else
-                            StrLoc_IconFileName(IntLoc_Lp) = FileInfoLoc_File.FullName
+                            StrLoc_FileList(IntLoc_Lp) = FileInfoLoc_File.FullName
                         End If
                     Next
                 End If

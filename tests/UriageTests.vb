@@ -1,0 +1,216 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+Imports Menu
+Imports Uriage_DeIn
+
+''' <summary>
+''' Sales slips (010 SFrm_UriageMain) through the real form, on a data folder registered the way
+''' the ledger program registers one. Message boxes are answered by DialogDriver (MenuTests.vb).
+''' </summary>
+<Collection("WinForms")>
+Public Class UriageTests
+
+    Private Shared ReadOnly BinDir As String = Path.GetDirectoryName(New Uri(GetType(UriageTests).Assembly.CodeBase).LocalPath)
+
+    Private Shared Function WriteRecord(ByVal Obj As Object, ByVal Table As NSDSystemTable.TableNo) As Long
+        Dim LngNo As Long = 0
+        Assert.True(ClsPub_DataFile.Write_DataFile(Obj, 0, ClsPub_Table.IntPub_TableFileNo(Table), LngNo))
+        Return LngNo
+    End Function
+
+    ''' <summary>
+    ''' Registers a new data folder (program settings, data files, data version, as the ledger
+    ''' program does) holding a customer and two goods.
+    ''' </summary>
+    Private Shared Function NewData() As String
+        Dim StrFolder As String = Path.Combine(Path.GetTempPath(), "uriage_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(StrFolder)
+
+        ' The programs read their icon list next to the running exe (here the test runner).
+        For Each StrFile As String In New String() {"IConFile.xml", "NSDBlank.ico", "PicFile.xml", "NSDBlankSlip.png"}
+            Dim StrTo As String = Path.Combine(Application.StartupPath, StrFile)
+            If Not File.Exists(StrTo) Then File.Copy(Path.Combine(BinDir, StrFile), StrTo)
+        Next
+
+        Call SetSystemLProgramName(CstClsStr_SystemName)
+        ' The settings file's place, as the program's start computes it.
+        Call System_Initialize(CstClsStr_SystemName, CstClsStr_SystemOldName, True)
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        Call SetDefaultPgInfo(ClsPub_PgInfo)
+        ClsPub_PgInfo.Str_SystemDataFolder = StrFolder
+        ClsPub_PgInfo.Str_SystemClientDataFolder = Path.Combine(StrFolder, "ClientData")
+        ClsPub_PgInfo.Str_SystemPrinterInfoFolder = Path.Combine(StrFolder, "PrinterInfo")
+        ClsPub_Table = New NSDSystemTable
+        ClsPub_SystemTableWrite = Nothing
+        Call ResetProcessState()
+        Using ClsInit As New Cls_Main_Init
+            Assert.True(ClsInit.InitDataFileInfo(StrFolder, ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.PG_DataWrite))
+        End Using
+        Dim Mng As New NSDDataFile.NSD_DATA_ManagementRecodeInfo
+        ClsPub_DataFile.ReadWrite_ManagementRecode(NSDDataFile.NSD_FILE_READ_WRITE.FILE_READ, Mng)
+        Mng.Int64_Version_Major = IntPub64_DataVersion_Major
+        ClsPub_DataFile.ReadWrite_ManagementRecode(NSDDataFile.NSD_FILE_READ_WRITE.FILE_WRITE, Mng)
+        Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+        ' The slip numbering the ledger program writes with the data folder (numbers only).
+        Dim ClsNoInfo As New NSDSystemTable.CYRIBEXDenpyouNo_Info
+        ClsNoInfo.Int_DenpyoNoStyle = NSDDataFile.NSD_DENPYOU_NO_STYLE.STYLE_NO
+        Call WriteDenpyouNoInfo(ClsNoInfo, NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage)
+
+        Dim C1 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
+        C1.Str_No = "000001" : C1.Str_Name = "第一商店" : C1.Str_RName = "第一商店" : C1.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        WriteRecord(C1, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        Dim G1 As New NSDSystemTable.NSDTbl_GoodsCommonInfo
+        G1.Str_No = "000001" : G1.Str_RName = "鉛筆" : G1.Str_Tanka1 = "100" : G1.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        WriteRecord(G1, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo)
+        Dim G2 As New NSDSystemTable.NSDTbl_GoodsCommonInfo
+        G2.Str_No = "000002" : G2.Str_RName = "消しゴム" : G2.Str_Tanka1 = "50" : G2.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        WriteRecord(G2, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo)
+        Return StrFolder
+    End Function
+
+    ''' <summary>
+    ''' Each program runs in its own process; in the one test process the slip classes, the print run
+    ''' info, the icon list and the slip style list that another test (or a form's closing) released are made anew.
+    ''' </summary>
+    Private Shared Sub ResetProcessState()
+        ClsPub_Denpyou_PRunInfo = Nothing
+        If ClsPub_PgImage Is Nothing Then ClsPub_PgImage = New NSDClass.NSD_ImageList
+        If ClsPub_DenpyouStyleInfo Is Nothing Then ClsPub_DenpyouStyleInfo = New ClsSystemMain.NSDDenpyouStyleInfo
+        ClsPub_UriageDenpyou_Hyakaten01 = Nothing
+        ClsPub_UriageDenpyou_Hyakaten02 = Nothing
+        ClsPub_UriageDenpyou_Kagu = Nothing
+        ClsPub_UriageDenpyou_Kashi = Nothing
+        ClsPub_UriageDenpyou_Gyousai = Nothing
+        ClsPub_UriageDenpyou_TypeC = Nothing
+        ClsPub_UriageDenpyou_TypeE = Nothing
+        ClsPub_UriageDenpyou_Sports = Nothing
+        ClsPub_UriageDenpyou_Turnaround = Nothing
+    End Sub
+
+    ''' <summary>Shows the slip form as the menu starts it, registered (the test's own state).</summary>
+    Private Shared Function OpenForm() As SFrm_UriageMain
+        BlnPub_SampleProgram = True
+        ClsPub_PG_RUN_INFO.Int32_Priority01 = 2
+        Dim Frm As New SFrm_UriageMain
+        Frm.Show()
+        Application.DoEvents()
+        Assert.True(Frm.Visible, "the form closed at start")
+        Return Frm
+    End Function
+
+    ''' <summary>The text box number I of the slip on screen.</summary>
+    Private Shared Function Box(ByVal Frm As SFrm_UriageMain, ByVal I As Integer) As TextBox
+        Return Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind").Cls_TextBox(I).SetTextBox
+    End Function
+
+    ' 統一伝票C様式の項目番号: 1 得意先, 11 合計数量, 13 売価合計, 明細1行目 27 商品№ 29 数量 34 売金額, 2行目は +19
+    Private Const TxtCustomer As Integer = 1
+    Private Const TxtTotalSuu As Integer = 11
+    Private Const TxtTotalBaika As Integer = 13
+    Private Const TxtGoods1 As Integer = 27
+    Private Const TxtSuu1 As Integer = 29
+    Private Const TxtKin1 As Integer = 34
+    Private Const LineStep As Integer = 19
+
+    ''' <summary>Enters a slip with the customer and two goods lines (2 pencils, 3 erasers).</summary>
+    Private Shared Sub EnterSlip(ByVal Frm As SFrm_UriageMain)
+        TypeInto(Frm, TxtCustomer, "000001")
+        TypeInto(Frm, TxtGoods1, "000001")
+        TypeInto(Frm, TxtSuu1, "2")
+        TypeInto(Frm, TxtGoods1 + LineStep, "000002")
+        TypeInto(Frm, TxtSuu1 + LineStep, "3")
+    End Sub
+
+    ' 1. 得意先と商品2行の伝票: 得意先名・単価・金額・合計が計算され、登録すると伝票№が振られる
+    <Fact>
+    Public Sub SlipWithCustomerAndTwoLinesIsComputedAndSaved()
+        NewData()
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+                EnterSlip(Frm)
+                Assert.Equal("第一商店", Box(Frm, TxtCustomer + 1).Text)
+                Assert.Equal("200", Box(Frm, TxtKin1).Text)
+                Assert.Equal("150", Box(Frm, TxtKin1 + LineStep).Text)
+                Assert.Equal("5", Box(Frm, TxtTotalSuu).Text)
+                Assert.Equal("350", Box(Frm, TxtTotalBaika).Text)
+
+                Frm.TSMI_Write.PerformClick()
+                Dim Until As Date = Now.AddSeconds(10)
+                Do While Now < Until AndAlso Driver.Messages.Count < 2
+                    Application.DoEvents()
+                Loop
+                Console.WriteLine("SAVE: " & String.Join(" / ", Driver.Messages) & " No=" & Frm.Txt_JisyaDenpyouNo.Text & " " & Frm.Lbl_EditKind.Text)
+                Assert.Contains("登録しました。", String.Join("/", Driver.Messages))
+                Assert.Contains("自社伝票№：00000001", String.Join("/", Driver.Messages))
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
+    ' 3. 登録した伝票を PDF プリンターに印刷する(印刷するプリンターの設定を聞かれたら設定しない)
+    <Fact>
+    Public Sub SavedSlipPrintsToThePdfPrinter()
+        NewData()
+        Dim Since As Date = Now.AddSeconds(-1)
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                EnterSlip(Frm)
+                Frm.TSMI_Write.PerformClick()
+                Dim Until As Date = Now.AddSeconds(10)
+                Do While Now < Until AndAlso Driver.Messages.Count < 2
+                    Application.DoEvents()
+                Loop
+                Assert.Contains("自社伝票№：00000001", String.Join("/", Driver.Messages))
+
+                ' 登録した伝票を呼び出して印刷する
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Driver.Messages.Clear()
+                Frm.TSMI_Print.PerformClick()
+                Until = Now.AddSeconds(3)
+                Do While Now < Until
+                    Application.DoEvents()
+                Loop
+                Console.WriteLine("PRINT: " & String.Join(" / ", Driver.Messages))
+                Assert.Contains("伝票を印刷します。", String.Join("/", Driver.Messages))
+            End Using
+        End Using
+        Call ResetProcessState()
+        Dim Pdf As String = Nothing
+        Dim Wait As Date = Now.AddSeconds(15)
+        Do While Pdf Is Nothing AndAlso Now < Wait
+            Dim Dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+            If Directory.Exists(Dir) Then Pdf = Directory.GetFiles(Dir, "*.pdf").FirstOrDefault(Function(F) File.GetLastWriteTime(F) >= Since)
+            Threading.Thread.Sleep(200)
+        Loop
+        Console.WriteLine("PDF: " & Pdf)
+        Assert.NotNull(Pdf)
+    End Sub
+
+    ''' <summary>Types a value into the slip's text box number I and leaves it, as the form's focus handlers do.</summary>
+    Private Shared Sub TypeInto(ByVal Frm As SFrm_UriageMain, ByVal I As Integer, ByVal StrVal As String)
+        Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+        Dim Txt As TextBox = DK.Cls_TextBox(I).SetTextBox
+        Txt.Focus()
+        Application.DoEvents()
+        Txt.Text = StrVal
+        ' Leaving the box (focus to the search box) runs the form's checks and look-ups.
+        Frm.Txt_Search01.Focus()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Closes a help list that opens by itself (Cancel).</summary>
+    Private Shared Sub CloseLists(ByVal F As Form)
+        If F.Modal AndAlso F.GetType().Name <> "SFrm_UriageMain" Then
+            Console.WriteLine("closed " & F.GetType().Name)
+            F.DialogResult = DialogResult.Cancel
+        End If
+    End Sub
+
+    Private Shared Function Field(Of T)(ByVal Obj As Object, ByVal StrVal_Name As String) As T
+        Return CType(Obj.GetType().GetField(StrVal_Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Obj), T)
+    End Function
+
+End Class
