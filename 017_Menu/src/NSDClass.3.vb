@@ -373,6 +373,8 @@ Partial Public Class NSDClass
             <System.Xml.Serialization.XmlEnum("1")> STATE_MIDDLE = 1
             <System.Xml.Serialization.XmlEnum("2")> STATE_LARGE = 2
             <System.Xml.Serialization.XmlEnum("3")> STATE_SP_LARGE = 3
+            '省略(-1):システム設定の表示サイズを使う(Mdl_Common.GetTextFontSize、009 単価登録)
+            STYLE_UNKNOWN = -1
 
             ''' <summary>
             ''' MAXINDEX has the same value as STATE_SP_LARGE.
