@@ -111,7 +111,7 @@ Public Class TankaGoodsTests
     ''' the given sale price, then OK. Message boxes are answered Yes, except "register more?" (No).
     ''' </summary>
     ''' <summary>Presses a function key on a form (the dialog's register button is its F-key, not a visible button).</summary>
-    Private Shared Sub PressKey(ByVal Frm As Form, ByVal IntKey As Keys)
+    Private Shared Sub PressKey(ByVal Frm As Control, ByVal IntKey As Keys)
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm, New Object() {New KeyEventArgs(IntKey)})
     End Sub
 
@@ -310,6 +310,79 @@ Public Class TankaGoodsTests
                 Assert.Equal(2, Drv.Messages.Count)
             End Using
             Assert.Equal(CInt(Frm.TSMI_Size_Large.Tag), CInt(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AGoodsRecordIsSearchedRenumberedAndGivenAMemo()
+        NewDataFolder()
+        Using Frm = OpenGoods()
+            AddGoods(Frm, "100", "りんご", "120")
+            AddGoods(Frm, "200", "みかん", "90")
+
+            ' Search by number from a new record.
+            Frm.TSMI_New.PerformClick()
+            Application.DoEvents()
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "200"
+            PressKey(Frm.Txt_Search01, Keys.Enter)
+            Application.DoEvents()
+            Assert.Equal("みかん", Frm.Txt_RName.Text)
+
+            ' Change its number (Dialog_ChangeNo).
+            Using Driver As New AnswerBy With {
+                .Answer = Function(StrMsg) DialogResult.Yes,
+                .OnForm = Sub(F)
+                              Dim Dlg As Nyukin_DeIn.Dialog_ChangeNo = TryCast(F, Nyukin_DeIn.Dialog_ChangeNo)
+                              If Dlg Is Nothing OrElse Dlg.Tag IsNot Nothing Then Exit Sub
+                              Dlg.Tag = "done"
+                              Dlg.BeginInvoke(New Action(Sub()
+                                                             Dlg.Txt_NewNo.Text = "300"
+                                                             Dlg.Btn_OK.PerformClick()
+                                                         End Sub))
+                          End Sub}
+                Frm.TSMI_ChangeNo.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal("300", Frm.Txt_No.Text.TrimStart("0"c))
+
+            ' Edit its memo (Dialog_Memo) and save.
+            Using Driver As New AnswerBy With {
+                .Answer = Function(StrMsg) DialogResult.Yes,
+                .OnForm = Sub(F)
+                              Dim Dlg As Nyukin_DeIn.Dialog_Memo = TryCast(F, Nyukin_DeIn.Dialog_Memo)
+                              If Dlg Is Nothing OrElse Dlg.Tag IsNot Nothing Then Exit Sub
+                              Dlg.Tag = "done"
+                              Dlg.BeginInvoke(New Action(Sub()
+                                                             Dlg.Txt_Memo.Text = "甘い"
+                                                             Dlg.OK_Button.PerformClick()
+                                                         End Sub))
+                          End Sub}
+                ' The memo button sits on the "other" tab, which the user opens first.
+                Dim Ctl As Control = Frm.Btn_Memo
+                Do Until Ctl Is Nothing OrElse TypeOf Ctl Is TabPage
+                    Ctl = Ctl.Parent
+                Loop
+                If Ctl IsNot Nothing Then Frm.Tab_Goods.SelectedTab = CType(Ctl, TabPage)
+                Application.DoEvents()
+                Frm.Btn_Memo.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal("甘い", Frm.Txt_Memo.Text)
+            ' The memo dialog alone does not enable saving; the name is edited too.
+            TypeInto(Frm, Frm.Txt_RName, "みかん大")
+            Using Driver As New AnswerBy With {.Answer = Function(StrMsg) DialogResult.Yes}
+                Frm.TSMI_Write.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("登録しました。", Driver.Messages)
+            End Using
+            Dim ObjGoods As Object = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjGoods, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo), 2))
+            With CType(ObjGoods, NSDSystemTable.NSDTbl_GoodsCommonInfo)
+                Assert.Equal("300", .Str_No.TrimStart("0"c))
+                Assert.Equal("みかん大", .Str_RName)
+                Assert.Equal("甘い", .Str_Memo)
+            End With
         End Using
     End Sub
 
