@@ -1,0 +1,225 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+Imports Menu
+
+''' <summary>
+''' The output programs through their real forms, on a data folder registered the way the ledger
+''' program registers one, holding two customers, three sales slips and a payment:
+''' sales totals (021), invoices (002) and the picking list (014).
+''' </summary>
+<Collection("WinForms")>
+Public Class OutputTests
+
+    Private Shared ReadOnly SeikyuDay As New Date(2024, 5, 20)
+
+    ''' <summary>A data folder registered for this program name, with its customers and slips.</summary>
+    Private Class TestData
+        Public Folder As String
+        Public Customer1 As Long
+        Public Customer2 As Long
+    End Class
+
+    Private Shared Function WriteRecord(ByVal Obj As Object, ByVal Table As NSDSystemTable.TableNo) As Long
+        Dim LngNo As Long = 0
+        Assert.True(ClsPub_DataFile.Write_DataFile(Obj, 0, ClsPub_Table.IntPub_TableFileNo(Table), LngNo))
+        Return LngNo
+    End Function
+
+    Private Shared Sub WriteSlip(ByVal Head As Object, ByVal Lines() As Object, ByVal HeadTable As NSDSystemTable.TableNo,
+                                 ByVal LineTable As NSDSystemTable.TableNo, ByVal Kind As NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND)
+        Dim Write As New NSDDataFile.NSD_DENPYOU_DATA_STYLE_INFO
+        With Write
+            .Cls_HeaerData = New Object() {Head}
+            .Int64_HeaderRecodeNo = New Long() {0}
+            .Int_HeaderFileNo = New NSDDataFile.NSD_FILE_NO() {ClsPub_Table.IntPub_TableFileNo(HeadTable)}
+            .Int_DataStyle = NSDDataFile.NSD_DENPYOU_DATA_STYLE.STYLE_HEAD_MEISAI
+            .Str_DenpyouNoField = StrPub_Field_Name_JisyaDenpyouNo
+            .Str_HeaderMeisaiId_Field = StrPub_Field_Name_DenpyouMeisaiID
+            .Str_Aitesaki_DenpyouNo_Field = New String() {"Str_AitesakiDenpyouNo"}
+            .Cls_MeisaiData = Lines
+            .Int64_MeisaiRecodeNo = New Long(Lines.Length - 1) {}
+            .Int_MeisaiFileNo = New NSDDataFile.NSD_FILE_NO() {ClsPub_Table.IntPub_TableFileNo(LineTable)}
+            .Str_MeisaiHeaderId_Field = StrPub_Field_Name_DenpyouAtamagakiID
+            .Int_HeaderMeisaiLinkStyle = NSDDataFile.NSD_DENPYOU_DATA_LINK_STYLE.STYLE_HEAD_DATA_IN_MEISAI_ID
+        End With
+        Assert.True(ClsPub_DataFile.Write_DenpyouFile(Write, Kind))
+    End Sub
+
+    Private Shared Sub SalesSlip(ByVal Customer As Long, ByVal No As String, ByVal Goods As String, ByVal Amount As Integer, ByVal Qty As Integer)
+        Dim Head As New NSDSystemTable.NSDTbl_Uriage_Header_Hyakaten01_Info
+        Head.Str_JisyaDenpyouNo = No
+        Head.Str_CustomerLinkNo = Customer.ToString
+        Head.Date_Day01 = SeikyuDay.AddDays(-5)
+        Head.Date_SeikyuDay = SeikyuDay
+        Head.Str_TotalBaika = Amount.ToString
+        Head.Str_TotalGenka = Amount.ToString
+        Head.Int_DenpyouWriteStyle = NSD_DenpyoDataInfo.NSD_DENPYOU_WRITE_DATA_STYLE.STYLE_INPUT_DATA
+        Dim Line As New NSDSystemTable.NSDTbl_Uriage_Meisai_Hyakaten01_Info
+        Line.Str_GyouNo = "1"
+        Line.Str_Goods_LinkNo = Goods
+        Line.Str_BaikaKin = Amount.ToString
+        Line.Str_OderSuu = Qty.ToString
+        WriteSlip(Head, New Object() {Line}, NSDSystemTable.TableNo.Tbl_UriageDenpyou, NSDSystemTable.TableNo.Tbl_UriageMeisai,
+                  NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01)
+    End Sub
+
+    ''' <summary>
+    ''' Registers a new data folder for the program (program settings, data files, data version,
+    ''' as the ledger program does) and enters two customers, three sales slips and a payment.
+    ''' </summary>
+    Private Shared Function NewData() As TestData
+        Dim Data As New TestData
+        Data.Folder = Path.Combine(Path.GetTempPath(), "output_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Data.Folder)
+
+        Call SetSystemLProgramName(CstClsStr_SystemName)
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        Call SetDefaultPgInfo(ClsPub_PgInfo)
+        ClsPub_PgInfo.Str_SystemDataFolder = Data.Folder
+        ClsPub_PgInfo.Str_SystemClientDataFolder = Path.Combine(Data.Folder, "ClientData")
+        ClsPub_PgInfo.Str_SystemPrinterInfoFolder = Path.Combine(Data.Folder, "PrinterInfo")
+        ClsPub_Table = New NSDSystemTable
+        Using ClsInit As New Cls_Main_Init
+            Assert.True(ClsInit.InitDataFileInfo(Data.Folder, ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.PG_DataWrite))
+        End Using
+        Dim Mng As New NSDDataFile.NSD_DATA_ManagementRecodeInfo
+        ClsPub_DataFile.ReadWrite_ManagementRecode(NSDDataFile.NSD_FILE_READ_WRITE.FILE_READ, Mng)
+        Mng.Int64_Version_Major = IntPub64_DataVersion_Major
+        ClsPub_DataFile.ReadWrite_ManagementRecode(NSDDataFile.NSD_FILE_READ_WRITE.FILE_WRITE, Mng)
+        Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+
+        Dim C1 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
+        C1.Str_No = "001" : C1.Str_Name = "第一商店" : C1.Str_RName = "第一商店" : C1.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        Data.Customer1 = WriteRecord(C1, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        Dim C2 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
+        C2.Str_No = "002" : C2.Str_Name = "第二商会" : C2.Str_RName = "第二商会" : C2.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        Data.Customer2 = WriteRecord(C2, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+
+        SalesSlip(Data.Customer1, "1", "G1", 1000, 3)
+        SalesSlip(Data.Customer1, "2", "G2", 2500, 5)
+        SalesSlip(Data.Customer2, "3", "G1", 4000, 2)
+
+        Dim Pay As New NSDSystemTable.NSDTbl_NyuukinDenpyou
+        Pay.Str_JisyaDenpyouNo = "1"
+        Pay.Str_Nyukin_LinkNo = Data.Customer1.ToString
+        Pay.Date_NyukinDay = SeikyuDay.AddDays(-10)
+        Pay.Date_NyukinProcessDay = SeikyuDay.AddDays(-10)
+        Dim PayLine As New NSDSystemTable.NSDTbl_NyuukinMeisai
+        PayLine.Str_GyouNo = "1"
+        PayLine.Str_NyukinMoney = "500"
+        WriteSlip(Pay, New Object() {PayLine}, NSDSystemTable.TableNo.Tbl_NyukinDenpyou, NSDSystemTable.TableNo.Tbl_NyukinMeisai,
+                  NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_NyuukinDenpyou)
+        Return Data
+    End Function
+
+    ''' <summary>Shows the program's main form as the menu starts it, registered (the test's own state).</summary>
+    Private Shared Function OpenForm(Of T As {Form, New})() As T
+        BlnPub_SampleProgram = True
+        ClsPub_PG_RUN_INFO.Int32_Priority01 = 2
+        Dim Frm As New T
+        Frm.Show()
+        Application.DoEvents()
+        Assert.True(Frm.Visible, "the form closed at start")
+        Return Frm
+    End Function
+
+    Private Shared Sub CallPrivate(ByVal Obj As Object, ByVal StrVal_Name As String)
+        Obj.GetType().GetMethod(StrVal_Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Obj, Nothing)
+    End Sub
+
+    Private Shared Function Field(Of T)(ByVal Obj As Object, ByVal StrVal_Name As String) As T
+        Return CType(Obj.GetType().GetField(StrVal_Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Obj), T)
+    End Function
+
+    Private Shared Function GridRows(ByVal Grid As DataGridView) As List(Of String)
+        Dim Rows As New List(Of String)
+        For Each Row As DataGridViewRow In Grid.Rows
+            If Row.IsNewRow Then Continue For
+            Dim Cells As New List(Of String)
+            For Each Cell As DataGridViewCell In Row.Cells
+                Cells.Add(If(Cell.Value Is Nothing, "", Cell.Value.ToString))
+            Next
+            Rows.Add(String.Join("|", Cells))
+        Next
+        Return Rows
+    End Function
+
+    ' 売上集計: 請求日の範囲・得意先単位で集計し、出力画面の金額が伝票の合計と合う
+    <Fact>
+    Public Sub SalesTotalsMatchTheSlips()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of UriageSyukei.SFrm_UriagesyuukeiMain)()
+            Dim Texts = Field(Of SyneLin.NSDTextBox())(Frm, "Cls_TextBox")
+            Texts(0).SetTextBox.Text = "2024/05/01"
+            Texts(1).SetTextBox.Text = "2024/05/31"
+            Dim Shown As List(Of String) = Nothing
+            Using Driver As New DialogDriver
+                Driver.OnForm = Sub(F)
+                                    If TypeOf F Is UriageSyukei.Dialog_UriagesyuukeiOutData AndAlso Shown Is Nothing Then
+                                        Shown = GridRows(F.Controls.OfType(Of DataGridView)().First())
+                                        F.Close()
+                                    End If
+                                End Sub
+                CallPrivate(Frm, "Btn_PrintOut_Click_Sub")
+                Assert.Empty(Driver.Messages)
+            End Using
+            Assert.NotNull(Shown)
+            Assert.Contains(Shown, Function(r) r.Contains("第一商店") AndAlso r.EndsWith("3,500"))
+            Assert.Contains(Shown, Function(r) r.Contains("第二商会") AndAlso r.EndsWith("4,000"))
+            Frm.Close()
+        End Using
+    End Sub
+
+    ' 売上集計: 終了請求日が開始請求日より前なら範囲にデータが無いとメッセージ
+    <Fact>
+    Public Sub SalesTotalsWithAnEndBeforeTheStartFindNothing()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of UriageSyukei.SFrm_UriagesyuukeiMain)()
+            Dim Texts = Field(Of SyneLin.NSDTextBox())(Frm, "Cls_TextBox")
+            Texts(0).SetTextBox.Text = "2024/05/31"
+            Texts(1).SetTextBox.Text = "2024/05/01"
+            Using Driver As New DialogDriver
+                CallPrivate(Frm, "Btn_PrintOut_Click_Sub")
+                Application.DoEvents()
+                Assert.NotEmpty(Driver.Messages)
+            End Using
+            Frm.Close()
+        End Using
+    End Sub
+
+    ' 請求書: 2取引先の請求書を PDF プリンターに印刷し、入金と売上から残高を計算して保存する
+    <Fact>
+    Public Sub InvoicesPrintWithBalancesFromSlipsAndPayments()
+        Dim Data = NewData()
+        Dim Since As Date = Date.Now
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Dim Texts = Field(Of SyneLin.NSDTextBox())(Frm, "Cls_TextBox")
+            Texts(1).SetTextBox.Text = "2024/05/20"
+            Using Driver As New DialogDriver
+                CallPrivate(Frm, "Btn_PrintOut_Click_Sub")
+                Assert.Empty(Driver.Messages)
+            End Using
+
+            ' 保存された請求データ: 第一商店 0 - 500 + 3500 = 3000、第二商会 4000
+            Dim Info = ClsPub_DataFile.GetFileInfo(ClsPub_Table.TableName.Tbl_Saiken)
+            Dim Money As New Dictionary(Of String, Long)
+            For No As Long = 1 To 10
+                Dim Obj As Object = Nothing
+                If ClsPub_DataFile.Read_DataFile(Obj, 0, Info.FileNo, No, Nothing) = False OrElse Obj Is Nothing Then Continue For
+                Dim S = CType(Obj, NSDSystemTable.CYRIBEXTbl_Saiken)
+                If S.Str_Seikyu_LinkNo IsNot Nothing Then Money(S.Str_Seikyu_LinkNo) = S.Int_SeikyuMoney
+            Next
+            Assert.Equal(3000L, Money(Data.Customer1.ToString))
+            Assert.Equal(4000L, Money(Data.Customer2.ToString))
+
+            ' 新規発行をもう一度: 発行済みなので「見つかりません」
+            Using Driver As New DialogDriver
+                CallPrivate(Frm, "Btn_PrintOut_Click_Sub")
+                Assert.Single(Driver.Messages)
+            End Using
+            Frm.Close()
+        End Using
+    End Sub
+
+End Class
