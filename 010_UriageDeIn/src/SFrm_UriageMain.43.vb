@@ -35,7 +35,7 @@ Partial Public Class SFrm_UriageMain
             Const Const_DenpyoTable As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageMeisai
 
 
-            Dim ClsPub_SystemTableIndex_M As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.get_TableCtrlIndex(Const_DenpyoTable, Const_SystemTableIndex)
+            Dim ClsPub_SystemTableIndex_M As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(Const_DenpyoTable, Const_SystemTableIndex)
             Dim IntLocal_T_HeadFootItemMaxCount As Integer
             Dim IntLocal_D_HeadFootItemMaxCount As Integer
             ' Header/footer text box count, read from the slip table (Tbl_UriageDenpyou), added
@@ -97,10 +97,10 @@ Partial Public Class SFrm_UriageMain
                 ' An empty or missing value leaves the box's current text alone and skips the
                 ' lost-focus handling, so selecting a product never clears a field.
                 If Not String.IsNullOrEmpty(Str_SetValue) Then
-                    ClsRef_DKind.Cls_TextBox.Item(CtrlNo).SetTextBox.Text = Str_SetValue
+                    ClsRef_DKind.Cls_TextBox(CtrlNo).SetTextBox.Text = Str_SetValue
                     ' Setting Text from code raises no LostFocus event, so the handler is run here
                     ' to give the box the same treatment as a typed entry.
-                    TextBox_LostFocus_Sub(ClsRef_DKind.Cls_TextBox.Item(CtrlNo))
+                    TextBox_LostFocus_Sub(ClsRef_DKind.Cls_TextBox(CtrlNo))
                 End If
 
                 IntLocal_M_StartNo += 1
@@ -125,7 +125,7 @@ Partial Public Class SFrm_UriageMain
             Const Const_DenpyoTable As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageMeisai
 
 
-            Dim ClsPub_SystemTableIndex_M As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.get_TableCtrlIndex(Const_DenpyoTable, Const_SystemTableIndex)
+            Dim ClsPub_SystemTableIndex_M As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(Const_DenpyoTable, Const_SystemTableIndex)
             Dim IntLocal_T_HeadFootItemMaxCount As Integer
             Dim IntLocal_D_HeadFootItemMaxCount As Integer
             IntLocal_D_HeadFootItemMaxCount = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(Const_DenpyoTable_K, _
@@ -189,8 +189,8 @@ Partial Public Class SFrm_UriageMain
                 CtrlNo = ClsPub_SystemTableIndex_M.Items(CIndex_M)
                 CtrlNo += (IntLocal_D_HeadFootItemMaxCount + IntLocal_T_HeadFootItemMaxCount * IntVal_GyouNo)
                 If Not String.IsNullOrEmpty(Str_SetValue) Then
-                    ClsRef_DKind.Cls_TextBox.Item(CtrlNo).SetTextBox.Text = Str_SetValue
-                    TextBox_LostFocus_Sub(ClsRef_DKind.Cls_TextBox.Item(CtrlNo))
+                    ClsRef_DKind.Cls_TextBox(CtrlNo).SetTextBox.Text = Str_SetValue
+                    TextBox_LostFocus_Sub(ClsRef_DKind.Cls_TextBox(CtrlNo))
                 End If
 
                 IntLocal_M_StartNo += 1
@@ -216,7 +216,7 @@ Partial Public Class SFrm_UriageMain
             Const Const_DenpyoTable As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageMeisai
 
 
-            Dim ClsPub_SystemTableIndex_M As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.get_TableCtrlIndex(Const_DenpyoTable, Const_SystemTableIndex)
+            Dim ClsPub_SystemTableIndex_M As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(Const_DenpyoTable, Const_SystemTableIndex)
             Dim IntLocal_T_HeadFootItemMaxCount As Integer
             Dim IntLocal_D_HeadFootItemMaxCount As Integer
             IntLocal_D_HeadFootItemMaxCount = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(Const_DenpyoTable_K, _
@@ -276,8 +276,8 @@ Partial Public Class SFrm_UriageMain
                 CtrlNo = ClsPub_SystemTableIndex_M.Items(CIndex_M)
                 CtrlNo += (IntLocal_D_HeadFootItemMaxCount + IntLocal_T_HeadFootItemMaxCount * IntVal_GyouNo)
                 If Not String.IsNullOrEmpty(Str_SetValue) Then
-                    ClsRef_DKind.Cls_TextBox.Item(CtrlNo).SetTextBox.Text = Str_SetValue
-                    TextBox_LostFocus_Sub(ClsRef_DKind.Cls_TextBox.Item(CtrlNo))
+                    ClsRef_DKind.Cls_TextBox(CtrlNo).SetTextBox.Text = Str_SetValue
+                    TextBox_LostFocus_Sub(ClsRef_DKind.Cls_TextBox(CtrlNo))
                 End If
 
                 IntLocal_M_StartNo += 1
