@@ -481,7 +481,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
                 If ClsLocal_Uriage.ChangeStdDenpyou(ClsLocal_Denpyou.Cls_HeaerData(0), ClsLocal_Denpyou.Cls_MeisaiData, ClsLocal_StdHeader, ClsLocal_StdMeisai) = False Then Continue For
 
                 '取引先の指定(得意先)
-                Dim Int64Local_CustomerID As Long = ConvertInt64(ClsLocal_StdHeader.Str_CustomerLinkNo)
+                Dim Int64Local_CustomerID As Long = ConvertInt64(ClsLocal_Denpyou.Cls_HeaerData(0).Str_CustomerLinkNo)
                 If IntCls_CustomerID <> 0 AndAlso IntCls_CustomerID <> Int64Local_CustomerID Then Continue For
 
                 'グループの指定(得意先のグループ、0は全て)
