@@ -210,7 +210,7 @@ Public Class OutputTests
     End Sub
 
     ' 請求書: 2取引先の請求書を PDF プリンターに印刷し、入金と売上から残高を計算して保存する
-    <Fact(Skip:="open: the print run through the form finds no customer to print yet, while one customer's invoice prints when called alone")>
+    <Fact>
     Public Sub InvoicesPrintWithBalancesFromSlipsAndPayments()
         Dim Data = NewData()
         Dim Since As Date = Date.Now

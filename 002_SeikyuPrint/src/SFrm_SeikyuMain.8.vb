@@ -262,12 +262,13 @@ Partial Public Class SFrm_SeikyuMain
             Dim ClsLocal_Saiken As New CYRIBEX_PG_SearchSaikenArgumentInfo
             ClsLocal_Saiken.IntCls_CustomerID = Int64Val_CustomerNo
             ClsLocal_Saiken.DateCls_EndDay = DateCls_SeikyuYMD
+            ' (請求〆切日で検索し、請求先はデータを読んで絞る)
             Dim ClsLocal_SaikenArg As New CYRIBEX_PG_SetSearchArgumentInfo
             With ClsLocal_SaikenArg
-                .IntCls_SearchInfoNo = NSDSystemTable.NSDSearch_Saiken.NSD_SearchIndexNo.Index_Seikyu_LinkNo_EndDay
+                .IntCls_SearchInfoNo = NSDSystemTable.NSDSearch_Saiken.NSD_SearchIndexNo.Index_Seikyu_EndDay
                 .Cls_FileInfo = Cls_SaikenFileInfo
-                .StrCls_StartData = New String() {StrLocal_LinkNo, Nothing}
-                .StrCls_EndData = New String() {StrLocal_LinkNo, StrCls_SeikyuYMD}
+                .StrCls_StartData = New String() {Nothing}
+                .StrCls_EndData = New String() {StrCls_SeikyuYMD}
             End With
             Dim ClsLocal_SaikenKeys() As NSDDataFile.NSD_DATA_SearchKeyInfo = GetSearchKeyList(ClsLocal_SaikenArg, AddressOf SearchGetOneDataEventHandler)
             If ClsLocal_SaikenKeys IsNot Nothing Then
@@ -307,25 +308,27 @@ Partial Public Class SFrm_SeikyuMain
                 StrLocal_Start = Cls_Date.GetDay_DateFormat("yyyy/MM/dd", DateLocal_Start)
             End If
 
-            '入金伝票(入金先+入金処理日)
+            '入金伝票(入金処理日で検索し、入金先は伝票を読んで絞る)
             Dim ClsLocal_NyukinArg As New CYRIBEX_PG_SetSearchArgumentInfo
             With ClsLocal_NyukinArg
-                .IntCls_SearchInfoNo = NSDSystemTable.NSDSearch_NyuukinDenpyou.NSD_SearchIndexNo.Index_LinkNoProcessDay
+                .IntCls_SearchInfoNo = NSDSystemTable.NSDSearch_NyuukinDenpyou.NSD_SearchIndexNo.Index_NyukinProcessDay
                 .Cls_FileInfo = Cls_NyuukinDenpyouHeaderFileInfo
-                .StrCls_StartData = New String() {StrLocal_LinkNo, StrLocal_Start}
-                .StrCls_EndData = New String() {StrLocal_LinkNo, StrCls_SeikyuYMD}
+                .StrCls_StartData = New String() {StrLocal_Start}
+                .StrCls_EndData = New String() {StrCls_SeikyuYMD}
             End With
-            ClsLocal_NyukinArg.Cls_SearchKeyList = GetSearchKeyList(ClsLocal_NyukinArg, AddressOf SearchGetOneDataEventHandler)
+            ClsLocal_NyukinArg.Cls_SearchKeyList = GetCustomerDenpyouKeys(GetSearchKeyList(ClsLocal_NyukinArg, AddressOf SearchGetOneDataEventHandler), _
+                                                                          NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin, "Str_Nyukin_LinkNo", StrLocal_LinkNo)
 
-            '売上伝票(得意先+請求日+日付1)
+            '売上伝票(請求日で検索し、得意先は伝票を読んで絞る)
             Dim ClsLocal_UriageArg As New CYRIBEX_PG_SetSearchArgumentInfo
             With ClsLocal_UriageArg
-                .IntCls_SearchInfoNo = NSDSystemTable.NSDSearch_UriageCommonHeader.NSD_SearchIndexNo.Index_CustomerSeikyuDayDay1
+                .IntCls_SearchInfoNo = NSDSystemTable.NSDSearch_UriageCommonHeader.NSD_SearchIndexNo.Index_SeikyuDay
                 .Cls_FileInfo = Cls_UriageDenpyouHeaderFileInfo
-                .StrCls_StartData = New String() {StrLocal_LinkNo, StrLocal_Start, Nothing}
-                .StrCls_EndData = New String() {StrLocal_LinkNo, StrCls_SeikyuYMD, Nothing}
+                .StrCls_StartData = New String() {StrLocal_Start}
+                .StrCls_EndData = New String() {StrCls_SeikyuYMD}
             End With
-            ClsLocal_UriageArg.Cls_SearchKeyList = GetSearchKeyList(ClsLocal_UriageArg, AddressOf SearchGetOneDataEventHandler)
+            ClsLocal_UriageArg.Cls_SearchKeyList = GetCustomerDenpyouKeys(GetSearchKeyList(ClsLocal_UriageArg, AddressOf SearchGetOneDataEventHandler), _
+                                                                          NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, "Str_CustomerLinkNo", StrLocal_LinkNo)
             If IsStop() = True Then Exit Function
 
             '請求(債権)データを作る
@@ -400,6 +403,32 @@ Partial Public Class SFrm_SeikyuMain
             Call ClsPub_DataFile.Write_DataFile(ClsLocal_New, IntLocal_Change, Cls_SaikenFileInfo.FileNo, Int64Local_WriteNo)
 
             PrintOneCustomer = True
+        Catch ex As Exception
+
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' 伝票のキー一覧から、ヘッダーの取引先(StrVal_LinkField)が StrVal_LinkNo の伝票だけを返す(無ければ Nothing)
+    ''' </summary>
+    Private Function GetCustomerDenpyouKeys(ByVal ClsVal_Keys() As NSDDataFile.NSD_DATA_SearchKeyInfo, ByVal IntVal_SaikenStyle As NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE, _
+                                            ByVal StrVal_LinkField As String, ByVal StrVal_LinkNo As String) As NSDDataFile.NSD_DATA_SearchKeyInfo()
+        GetCustomerDenpyouKeys = Nothing
+        Try
+            If ClsVal_Keys Is Nothing Then Exit Function
+            Dim ClsLocal_List As New List(Of NSDDataFile.NSD_DATA_SearchKeyInfo)
+            Dim ClsLocal_Read As New NSD_DenpyoDataInfo
+            For Each ClsLocal_Key As NSDDataFile.NSD_DATA_SearchKeyInfo In ClsVal_Keys
+                Dim ClsLocal_Denpyou As NSDDataFile.NSD_DENPYOU_DATA_STYLE_INFO = Nothing
+                If ClsLocal_Read.ReadDenpyouData(ClsLocal_Key.Int64_RecodeNo, IntVal_SaikenStyle, ClsLocal_Denpyou) = False Then Continue For
+                Dim ClsLocal_Field As System.Reflection.FieldInfo = ClsLocal_Denpyou.Cls_HeaerData(0).GetType.GetField(StrVal_LinkField)
+                If ClsLocal_Field IsNot Nothing AndAlso CStr(ClsLocal_Field.GetValue(ClsLocal_Denpyou.Cls_HeaerData(0))) = StrVal_LinkNo Then
+                    ClsLocal_List.Add(ClsLocal_Key)
+                End If
+            Next
+            If ClsLocal_List.Count > 0 Then
+                GetCustomerDenpyouKeys = ClsLocal_List.ToArray
+            End If
         Catch ex As Exception
 
         End Try
