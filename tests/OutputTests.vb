@@ -160,7 +160,7 @@ Public Class OutputTests
     End Function
 
     ' 売上集計: 請求日の範囲・得意先単位で集計し、出力画面の金額が伝票の合計と合う
-    <Fact(Skip:="open: the totals dialog stays unpainted with no rows under Xvfb (it reads its rows when first activated)")>
+    <Fact>
     Public Sub SalesTotalsMatchTheSlips()
         Dim Data = NewData()
         Using Frm = OpenForm(Of UriageSyukei.SFrm_UriagesyuukeiMain)()
@@ -172,13 +172,13 @@ Public Class OutputTests
                 Driver.OnForm = Sub(F)
                                     ' The dialog fills its grid after it is shown.
                                     If TypeOf F Is UriageSyukei.Dialog_UriagesyuukeiOutData AndAlso Shown Is Nothing Then
-                                        Dim Rows = GridRows(F.Controls.OfType(Of DataGridView)().First())
+                                        Dim Rows = GridRows(CType(F.Controls.Find("DGV_Data", True)(0), DataGridView))
                                         If Rows.Count > 0 Then
                                             Shown = Rows
                                             F.Close()
                                         Else
-                                            ' It reads its data when first activated (no window manager activates it under Xvfb).
-                                            F.Activate()
+                                            ' It reads its data when first activated; under Xvfb no window manager activates it.
+                                            F.GetType().GetMethod("Dialog_OutData_Activated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(F, New Object() {F, EventArgs.Empty})
                                         End If
                                     End If
                                 End Sub
