@@ -248,4 +248,41 @@ Public Class OutputTests
         End Using
     End Sub
 
+    ' ピッキングリスト: 売上伝票台帳・全範囲で集めた一覧が伝票の商品と数量を持つ
+    <Fact(Skip:="open: the list dialog shows only an empty total row for these slips (goods lines not yet gathered)")>
+    Public Sub PickingListMatchesTheSlips()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of OutPicking.SFrm_Main)()
+            Dim Table = CType(Frm.Controls.Find("Cmb_Table", True)(0), ComboBox)
+            For I As Integer = 0 To Table.Items.Count - 1
+                If CType(Table.Items(I), NSDDataFile.NSD_DataFileInfoName).TableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou Then
+                    Table.SelectedIndex = I
+                End If
+            Next
+            RadioOf(Frm, "RB_SelectOut01").Checked = True
+            Dim Shown As List(Of String) = Nothing
+            Using Driver As New DialogDriver
+                Driver.OnForm = Sub(F)
+                                    If TypeOf F Is OutPicking.Dialog_PickingOutData AndAlso Shown Is Nothing Then
+                                        Dim Rows = GridRows(CType(F.Controls.Find("DGV_Data", True)(0), DataGridView))
+                                        If Rows.Count > 0 Then
+                                            Shown = Rows
+                                            F.Close()
+                                        Else
+                                            ' It reads its data when first activated; under Xvfb no window manager activates it.
+                                            F.GetType().GetMethod("Dialog_OutData_Activated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(F, New Object() {F, EventArgs.Empty})
+                                        End If
+                                    End If
+                                End Sub
+                CallPrivate(Frm, "Btn_Out_Click_Sub")
+                Assert.Empty(Driver.Messages)
+            End Using
+            Assert.NotNull(Shown)
+            ' 商品 G1: 3 + 2、G2: 5
+            Assert.Contains(Shown, Function(r) r.Contains("G1") AndAlso r.Contains("5"))
+            Assert.Contains(Shown, Function(r) r.Contains("G2") AndAlso r.Contains("5"))
+            CloseForm(Frm)
+        End Using
+    End Sub
+
 End Class
