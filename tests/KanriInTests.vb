@@ -64,7 +64,17 @@ Public Class KanriInTests
 
     ''' <summary>Starts SFrm_Main once (trial) and registers one data folder through it.</summary>
     Private Shared Sub EnsureRegistered()
-        If StrDataFolder IsNot Nothing Then Return
+        If StrDataFolder IsNot Nothing Then
+            ' Other programs' tests in this process may have registered their own folder since.
+            If ClsPub_PgInfo.Str_SystemDataFolder <> StrDataFolder Then
+                ClsPub_PgInfo.Str_SystemDataFolder = StrDataFolder
+                Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+                Using ClsMainInit As New Cls_Main_Init
+                    Call ClsMainInit.InitDataFileInfo(StrDataFolder, ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.PG_DataWrite)
+                End Using
+            End If
+            Return
+        End If
         Using Driver As New KanriDriver
             Driver.OnForm = Sub(f)
                                 Dim Dlg = TryCast(f, Dialog_DenpyouNo)
@@ -111,10 +121,9 @@ Public Class KanriInTests
                                 Dlg.Tag = "cancel"
                                 Dlg.BeginInvoke(New Action(Sub() Dlg.Cancel_Button.PerformClick()))
                             End Sub
-            ' Yes to "another folder?" stops the registration (the check looks for the
-            ' Windows separator after the desktop folder).
+            ' Yes to "another folder?" stops the registration.
             MainForm.Chk_DataFolder.Checked = True
-            MainForm.Txt_DataFolder.Text = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory) & "\Data"
+            MainForm.Txt_DataFolder.Text = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory), "Data")
             MainForm.OK_Button.PerformClick()
             Application.DoEvents()
             Assert.Contains(Driver.Messages, Function(m) m.Contains("「デスクトップ」の階層下フォルダーが指定されています。"))
@@ -314,6 +323,111 @@ Public Class KanriInTests
     End Sub
 
     <Fact>
+    Public Sub CompressedFileIsReadIntoTheDataFolder()
+        EnsureRegistered()
+        Dim StrGz As String = Path.Combine(NewFolder("Gz"), "memo.txt.gz")
+        Using Fs As New FileStream(StrGz, FileMode.Create)
+            Using Gz As New IO.Compression.GZipStream(Fs, IO.Compression.CompressionMode.Compress)
+                Dim Bytes = Text.Encoding.UTF8.GetBytes("圧縮")
+                Gz.Write(Bytes, 0, Bytes.Length)
+            End Using
+        End Using
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_ReadZipCode
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.OK_Button_Click_Sub()
+                Assert.Contains("圧縮ファイルを選択してください。", Driver.Messages)
+                Dlg.Txt_File.Text = StrGz
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Assert.Contains("「memo.txt」を読み込みました。", Driver.Messages)
+        End Using
+        Assert.Equal("圧縮", File.ReadAllText(Path.Combine(StrDataFolder, "memo.txt")))
+    End Sub
+
+    ''' <summary>Answers a file dialog (Mono's own form): types the file name and presses its open/save button.</summary>
+    Private Shared Function AnswerFileDialog(ByVal F As Form, ByVal StrVal_File As String) As Boolean
+        If Not F.GetType().FullName.Contains("DialogForm") OrElse F.Tag IsNot Nothing Then Return False
+        F.Tag = "answered"
+        Dim Controls As New List(Of Control)
+        Dim Walk As Action(Of Control) = Nothing
+        Walk = Sub(c)
+                   For Each Child As Control In c.Controls
+                       Controls.Add(Child)
+                       Walk(Child)
+                   Next
+               End Sub
+        Walk(F)
+        Dim NameBox = Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+        NameBox.Text = StrVal_File
+        Dim OkButton = DirectCast(F.AcceptButton, Button)
+        F.BeginInvoke(New Action(Sub() OkButton.PerformClick()))
+        Return True
+    End Function
+
+    ' The customer ledger in the import's ledger list.
+    Private Shared Function LedgerIndex(ByVal Dlg As Dialog_ReadOtherSystemData) As Integer
+        For I As Integer = 0 To Dlg.Cmb_TableName.Items.Count - 1
+            If Dlg.Cmb_TableName.Items(I).ToString().Contains("取引先") Then Return I
+        Next
+        Return 0
+    End Function
+
+    <Fact>
+    Public Sub CsvIsImportedWithAMappingThatIsSavedAndLoaded()
+        EnsureRegistered()
+        Dim StrFolder As String = NewFolder("Csv")
+        Dim StrCsv As String = Path.Combine(StrFolder, "customer.csv")
+        File.WriteAllText(StrCsv, "番号,名称" & vbCrLf & "901,取込商事" & vbCrLf & "902,取込物産" & vbCrLf, Text.Encoding.Default)
+        Dim StrOdgf As String = Path.Combine(StrFolder, "customer.ODGF")
+        Dim ReadCsv = GetType(Dialog_ReadOtherSystemData).GetMethod("Read_CSVFile", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+
+        Using Driver As New KanriDriver
+            Driver.OnForm = Sub(f) AnswerFileDialog(f, StrOdgf)
+            Dim StrMapped As String = Nothing
+            Using Dlg As New Dialog_ReadOtherSystemData
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Cmb_TableName.SelectedIndex = LedgerIndex(Dlg)
+                Dlg.Txt_File.Text = StrCsv
+                ReadCsv.Invoke(Dlg, Nothing)
+                Assert.Equal(2, Dlg.DGV_Data.ColumnCount)
+
+                ' Map the first CSV column the way the user does: pick an item in row 0's combo.
+                Dlg.DGV_Data.CurrentCell = Dlg.DGV_Data.Rows(0).Cells(0)
+                Dlg.DGV_Data.BeginEdit(True)
+                Dim Combo = DirectCast(Dlg.DGV_Data.EditingControl, ComboBox)
+                Combo.SelectedIndex = 1
+                StrMapped = CType(Combo.SelectedItem, NSD_DenpyoDataInfo.ItemInfo).Name
+                Dlg.DGV_Data.EndEdit()
+
+                Dlg.Btn_Setting_Write.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Contains("設定ファイルを書き込みました。", Driver.Messages)
+            Assert.True(File.Exists(StrOdgf))
+
+            Driver.Messages.Clear()
+            Using Dlg As New Dialog_ReadOtherSystemData
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Cmb_TableName.SelectedIndex = LedgerIndex(Dlg)
+                Dlg.Txt_File.Text = StrCsv
+                ReadCsv.Invoke(Dlg, Nothing)
+                Dlg.Btn_Setting_Read.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("設定ファイルを読込ました。", Driver.Messages)
+                Assert.Equal(StrMapped, CStr(Dlg.DGV_Data.Rows(0).Cells(0).Value))
+
+                Dlg.OK_Button.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Contains(Driver.Messages, Function(m) m.Contains("取込データ件数：2"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SearchKeysAreRebuiltAndOldDataAsksForAFile()
         EnsureRegistered()
         Using Driver As New KanriDriver
@@ -333,6 +447,58 @@ Public Class KanriInTests
                 Dlg.OK_Button_Click_Sub()
             End Using
             Assert.Contains("旧データのファイルを選択してください。", Driver.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DisplayColoursAreSavedForTheClient()
+        EnsureRegistered()
+        Using Dlg As New Dialog_Color
+            Dlg.Show()
+            Application.DoEvents()
+            Dlg.ColorInfo.Str_InputTextBackColor = "#00FF00"
+            Dlg.OK_Button_Click_Sub()
+        End Using
+        Assert.Equal(Color.FromArgb(0, 255, 0).ToArgb(), ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_InputTextBackColor.ToArgb())
+        Dim Info As New ClsSystemMain.NSDPgInfo
+        Call ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, Info)
+        Assert.Equal("#00FF00", Info.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Str_InputTextBackColor)
+    End Sub
+
+    <Fact>
+    Public Sub PostcodeDataIsCreatedAndAClientIsFreed()
+        EnsureRegistered()
+        Dim StrFolder As String = NewFolder("Zip")
+        Dim StrCsv As String = Path.Combine(StrFolder, "KEN_ALL.CSV")
+        File.WriteAllText(StrCsv, "13101,""100  "",""1000001"",""ﾄｳｷｮｳﾄ"",""ﾁﾖﾀﾞｸ"",""ﾁﾖﾀﾞ"",""東京都"",""千代田区"",""千代田"",0,0,0,0,0,0" & vbCrLf &
+                                  "13101,""102  "",""1020072"",""ﾄｳｷｮｳﾄ"",""ﾁﾖﾀﾞｸ"",""ｲｲﾀﾞﾊﾞｼ"",""東京都"",""千代田区"",""飯田橋"",0,0,1,0,0,0" & vbCrLf,
+                          Text.Encoding.GetEncoding("shift_jis"))
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_CreateZipData
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Txt_File.Text = StrCsv
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Assert.Contains("郵便番号データを作成しました。(2 件)", Driver.Messages)
+
+            ' Over the client limit: the dialog lists the recorded clients and frees one.
+            Dim StrClientFile As String = Path.Combine(StrFolder, "Kanri_C.NSD")
+            File.WriteAllLines(StrClientFile, {"PC-A", "PC-B"})
+            Dim StrOldClientFile As String = ClsPub_PG_AnyClient.ClientFile
+            ClsPub_PG_AnyClient.ClientFile = StrClientFile
+            Using Dlg As New Dialog_UsedClient
+                Dlg.Show()
+                Application.DoEvents()
+                Assert.Equal(2, Dlg.Lst_Client.Items.Count)
+                Dlg.OK_Button_Click_Sub()
+                Assert.Contains("削除するクライアントを選択してください。", Driver.Messages)
+                Dlg.Lst_Client.SelectedIndex = 0
+                Dlg.OK_Button_Click_Sub()
+                Assert.True(Dlg.DeleteClient)
+            End Using
+            ClsPub_PG_AnyClient.ClientFile = StrOldClientFile
+            Assert.Equal({"PC-B"}, File.ReadAllLines(StrClientFile))
         End Using
     End Sub
 

@@ -1,0 +1,424 @@
+Imports Xunit
+Imports Menu
+
+''' <summary>
+''' The goods master (015, SFrm_GoodsMain) and the unit prices (009, SFrm_Tanka) on a data folder
+''' the test makes, opened the way the slips open them (CallDenpyouIn) and driven through their
+''' own controls. Message boxes are answered by DialogDriver (MenuTests.vb).
+''' </summary>
+<Collection("WinForms")>
+Public Class TankaGoodsTests
+
+    Private Shared Sub NewDataFolder()
+        Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "tankagoods_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(StrFolder)
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        ClsPub_PgInfo.Str_SystemDataFolder = StrFolder
+        ClsPub_PgInfo.Str_SystemClientDataFolder = IO.Path.Combine(StrFolder, "ClientData")
+        Mdl_SystemMain.SetDefaultPgInfo(ClsPub_PgInfo)
+        ClsPub_Table = New NSDSystemTable
+        ClsPub_SystemTableWrite = Nothing
+        Using ClsInit As New Cls_Main_Init
+            Assert.True(ClsInit.InitDataFileInfo(StrFolder, ClsPub_PgInfo.Str_SystemClientDataFolder, Cls_Main_Init.NSD_Program_Style.PG_DataWrite))
+        End Using
+    End Sub
+
+    Private Shared Function OpenGoods() As GoodsIn.SFrm_GoodsMain
+        Dim Frm As New GoodsIn.SFrm_GoodsMain
+        Frm.CallDenpyouIn = True
+        Frm.Show()
+        Application.DoEvents()
+        Return Frm
+    End Function
+
+    ''' <summary>Types into a box the way a user does: focus it, enter the text, leave it.</summary>
+    Private Shared Sub TypeInto(ByVal Frm As Form, ByVal Txt As TextBox, ByVal StrValue As String)
+        Frm.Activate()
+        Txt.Focus()
+        Application.DoEvents()
+        Txt.Text = StrValue
+        Frm.SelectNextControl(Txt, True, True, True, True)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Fills a new goods record and saves it; returns the messages shown.</summary>
+    Private Shared Function AddGoods(ByVal Frm As GoodsIn.SFrm_GoodsMain, ByVal StrNo As String, ByVal StrName As String, ByVal StrTanka As String) As List(Of String)
+        Frm.TSMI_New.PerformClick()
+        Application.DoEvents()
+        TypeInto(Frm, Frm.Txt_No, StrNo)
+        TypeInto(Frm, Frm.Txt_RName, StrName)
+        TypeInto(Frm, Frm.Txt_GenTanka1, "80")
+        TypeInto(Frm, Frm.Txt_Tanka1, StrTanka)
+        TypeInto(Frm, Frm.Txt_Irisuu1, "12")
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+            Frm.TSMI_Write.PerformClick()
+            Application.DoEvents()
+            Return Driver.Messages
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub AGoodsRecordIsEnteredSavedBrowsedAndRefused()
+        NewDataFolder()
+        Using Frm = OpenGoods()
+            Dim Msg As List(Of String) = AddGoods(Frm, "100", "りんご", "120")
+            Assert.Contains("登録しました。", String.Join("|", Msg))
+            AddGoods(Frm, "200", "みかん", "90")
+            Frm.Btn_FirstData.PerformClick()
+            Assert.Equal("りんご", Frm.Txt_RName.Text)
+            Frm.Btn_NextData.PerformClick()
+            Assert.Equal("みかん", Frm.Txt_RName.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AGoodsRecordWithNoNumberGetsTheMessage()
+        NewDataFolder()
+        Using Frm = OpenGoods()
+            Frm.TSMI_New.PerformClick()
+            TypeInto(Frm, Frm.Txt_RName, "もも")
+            TypeInto(Frm, Frm.Txt_Tanka1, "150")
+            Frm.Txt_No.Text = ""
+            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                Frm.TSMI_Write.PerformClick()
+                Application.DoEvents()
+                Assert.Single(Driver.Messages)
+                Assert.EndsWith("」を入力してください。", Driver.Messages(0))
+            End Using
+            Assert.Equal("/0", Frm.Lbl_MaxDataCount.Text)
+        End Using
+    End Sub
+
+    ''' <summary>A customer and a goods record written the way the masters write them; returns their record numbers.</summary>
+    Private Shared Sub AddCustomerAndGoods(ByRef LngCustomer As Long, ByRef LngGoods As Long)
+        Dim IntChange As Integer = 0
+        Dim ObjCustomer As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = "000001", .Str_RName = "山田商店", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
+        Assert.True(ClsPub_DataFile.Write_DataFile(ObjCustomer, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), LngCustomer))
+        Dim ObjGoods As Object = New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "000100", .Str_RName = "りんご", .Str_Tanka1 = "120", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
+        Assert.True(ClsPub_DataFile.Write_DataFile(ObjGoods, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo), LngGoods))
+    End Sub
+
+    Private Shared Function OpenTanka() As TankaIn.SFrm_Tanka
+        Dim Frm As New TankaIn.SFrm_Tanka
+        Frm.CallDenpyouIn = True
+        Frm.Show()
+        Application.DoEvents()
+        Return Frm
+    End Function
+
+    ''' <summary>
+    ''' Fills the price dialog (Dialog_TankaWrite) when it shows: the customer of the first record,
+    ''' the given sale price, then OK. Message boxes are answered Yes, except "register more?" (No).
+    ''' </summary>
+    ''' <summary>Presses a function key on a form (the dialog's register button is its F-key, not a visible button).</summary>
+    Private Shared Sub PressKey(ByVal Frm As Control, ByVal IntKey As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm, New Object() {New KeyEventArgs(IntKey)})
+    End Sub
+
+    Private Shared Function PriceDialog(ByVal StrTanka As String, ByVal BlnNewCustomer As Boolean) As AnswerBy
+        Dim BlnDone As Boolean = False
+        Return New AnswerBy With {
+            .Answer = Function(StrMsg)
+                          Return If(StrMsg.StartsWith("他の"), DialogResult.No, DialogResult.Yes)
+                      End Function,
+            .OnForm = Sub(F)
+                          Dim Dlg As TankaIn.Dialog_TankaWrite = TryCast(F, TankaIn.Dialog_TankaWrite)
+                          If Dlg Is Nothing OrElse BlnDone Then Exit Sub
+                          BlnDone = True
+                          ' Queued, so the message boxes these steps show are answered by later ticks.
+                          Dlg.BeginInvoke(New Action(Sub()
+                                                         If BlnNewCustomer Then
+                                                             Dlg.Cmb_SelectStd.SelectedIndex = 1   '取引先
+                                                             Application.DoEvents()
+                                                             Dlg.Btn_FirstData.PerformClick()
+                                                             Application.DoEvents()
+                                                         End If
+                                                         TypeInto(Dlg, Dlg.Txt_Tanka1, StrTanka)
+                                                         PressKey(Dlg, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write)
+                                                     End Sub))
+                      End Sub}
+    End Function
+
+    <Fact>
+    Public Sub APriceIsAddedEditedAndDeletedForAGoodsRecord()
+        NewDataFolder()
+        Dim LngCustomer As Long = 0, LngGoods As Long = 0
+        AddCustomerAndGoods(LngCustomer, LngGoods)
+        Using Frm = OpenTanka()
+            ' Unit prices per goods: find the goods record, no prices yet.
+            Frm.Cmb_SelectStd.SelectedIndex = 2   '商品
+            Application.DoEvents()
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("りんご", Frm.Lbl_SelectNameValue.Text)
+            Assert.Equal(0, Frm.LV_Data.Items.Count)
+
+            ' Add the customer's price of this goods.
+            Using Driver = PriceDialog("100", True)
+                Frm.Btn_Edit.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("登録しました。", Driver.Messages)
+            End Using
+            Assert.Equal(1, Frm.LV_Data.Items.Count)
+            Dim ObjTanka As Object = Nothing
+            Dim IntChange As Integer = 0
+            Dim LngTanka As Long = CLng(Frm.LV_Data.Items(0).Tag)
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjTanka, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_Tanka), LngTanka))
+            Assert.Equal("100.00", CType(ObjTanka, NSDSystemTable.NSDTbl_Tanka).Str_Tanka1)
+            Assert.Equal(LngCustomer.ToString, CType(ObjTanka, NSDSystemTable.NSDTbl_Tanka).Str_CustomerID)
+
+            ' Edit it.
+            Frm.LV_Data.Items(0).Selected = True
+            Using Driver = PriceDialog("95", False)
+                Frm.Btn_Edit.PerformClick()
+                Application.DoEvents()
+            End Using
+            ObjTanka = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjTanka, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_Tanka), LngTanka))
+            Assert.Equal("95.00", CType(ObjTanka, NSDSystemTable.NSDTbl_Tanka).Str_Tanka1)
+
+            ' Delete it.
+            Frm.LV_Data.Items(0).Selected = True
+            Using Driver As New AnswerBy With {.Answer = Function(StrMsg) DialogResult.Yes}
+                Frm.Btn_Delete.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("単価を削除しました。", Driver.Messages.Last)
+            End Using
+            Assert.Equal(0, Frm.LV_Data.Items.Count)
+        End Using
+    End Sub
+
+    ''' <summary>A customer price of the goods record, written the way the price dialog writes it.</summary>
+    Private Shared Sub AddPrice(ByVal LngCustomer As Long, ByVal LngGoods As Long, ByVal StrTanka As String)
+        Dim IntChange As Integer = 0
+        Dim LngNo As Long = 0
+        Dim ObjTanka As Object = New NSDSystemTable.NSDTbl_Tanka With {
+            .Str_DataKbn = CInt(NSDSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Customer).ToString,
+            .Str_CustomerID = LngCustomer.ToString, .Str_GoodsID = LngGoods.ToString, .Str_Tanka1 = StrTanka, .Str_TaxKind = "1", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
+        Assert.True(ClsPub_DataFile.Write_DataFile(ObjTanka, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_Tanka), LngNo))
+    End Sub
+
+    ''' <summary>Opens the export dialog from the price form, optionally edits the pattern, exports; returns the messages.</summary>
+    Private Shared Function Export(ByVal Frm As TankaIn.SFrm_Tanka, ByVal StrPatternItems() As String) As List(Of String)
+        Dim BlnDone As Boolean = False, BlnPatternDone As Boolean = False
+        Using Driver As New AnswerBy With {
+            .Answer = Function(StrMsg) DialogResult.OK,
+            .OnForm = Sub(F)
+                          Dim Pat As TankaIn.Dialog_Pattern = TryCast(F, TankaIn.Dialog_Pattern)
+                          If Pat IsNot Nothing AndAlso Not BlnPatternDone Then
+                              BlnPatternDone = True
+                              Pat.BeginInvoke(New Action(Sub()
+                                                             ' A new pattern of the listed items only.
+                                                             For I As Integer = 0 To Pat.Clb_Item.Items.Count - 1
+                                                                 Pat.Clb_Item.SetItemChecked(I, StrPatternItems.Contains(Pat.Clb_Item.Items(I).ToString))
+                                                             Next
+                                                             Pat.Txt_Name.Text = "売単価だけ"
+                                                             Pat.Btn_Add.PerformClick()
+                                                             Pat.OK_Button.PerformClick()
+                                                         End Sub))
+                          End If
+                          Dim Dlg As TankaIn.Dialog_PatternSelect = TryCast(F, TankaIn.Dialog_PatternSelect)
+                          If Dlg Is Nothing OrElse BlnDone Then Exit Sub
+                          BlnDone = True
+                          Dlg.BeginInvoke(New Action(Sub()
+                                                         If StrPatternItems IsNot Nothing Then Dlg.Btn_Pattern.PerformClick()
+                                                         Dlg.OK_Button.PerformClick()
+                                                     End Sub))
+                      End Sub}
+            Frm.Btn_OutPut.PerformClick()
+            Application.DoEvents()
+            Return Driver.Messages
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub PricesAreExportedByAnOutputPattern()
+        NewDataFolder()
+        Dim LngCustomer As Long = 0, LngGoods As Long = 0
+        AddCustomerAndGoods(LngCustomer, LngGoods)
+        AddPrice(LngCustomer, LngGoods, "100.00")
+        Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "ExcelStandIn")
+        Using Frm = OpenTanka()
+            Frm.Cmb_SelectStd.SelectedIndex = 2   '商品
+            Application.DoEvents()
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(1, Frm.LV_Data.Items.Count)
+
+            ' In trial the code refuses the export.
+            Assert.Equal({"試用状態では、Excelに出力はできません。"}, Export(Frm, Nothing).ToArray)
+
+            ' Registered (set for this call only): the pattern is edited and the rows go to the Excel stand-in.
+            Dim DtmStart As DateTime = DateTime.Now
+            BlnPub_SampleProgram = True
+            Try
+                Export(Frm, {"単価1", "名前"})
+            Finally
+                BlnPub_SampleProgram = False
+            End Try
+            Dim StrBook As String = IO.Directory.GetFiles(StrFolder, "Book_*.txt").Where(Function(S) IO.File.GetLastWriteTime(S) >= DtmStart.AddSeconds(-1)).OrderBy(Function(S) S).Last
+            Dim StrText As String = IO.File.ReadAllText(StrBook)
+            Assert.Contains("100.00", StrText)
+            Assert.Contains("山田商店", StrText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MastersOpenFromThePriceFormAndDisplaySettingsChange()
+        NewDataFolder()
+        Dim LngCustomer As Long = 0, LngGoods As Long = 0
+        AddCustomerAndGoods(LngCustomer, LngGoods)
+        Using Frm = OpenTanka()
+            Dim LstShown As New List(Of String)
+            Dim DrvOpen As Func(Of AnswerBy) = Function() New AnswerBy With {
+                .Answer = Function(StrMsg) DialogResult.OK,
+                .OnForm = Sub(F)
+                              If F Is Frm OrElse LstShown.Contains(F.GetType.Name) Then Exit Sub
+                              LstShown.Add(F.GetType.Name)
+                              F.BeginInvoke(New Action(Sub() F.Close()))
+                          End Sub}
+
+            ' The goods master, then the customer master, from the ledger key of the price form.
+            Frm.Cmb_SelectStd.SelectedIndex = 2   '商品
+            Application.DoEvents()
+            Using Drv = DrvOpen()
+                Frm.Btn_HelpList_Write.PerformClick()
+                Application.DoEvents()
+            End Using
+            Frm.Cmb_SelectStd.SelectedIndex = 1   '取引先
+            Application.DoEvents()
+            Using Drv = DrvOpen()
+                Frm.Btn_HelpList_Write.PerformClick()
+                Application.DoEvents()
+            End Using
+            ' Colours: the colour dialog opens.
+            Using Drv = DrvOpen()
+                Frm.TSMI_DispColor.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal({"SFrm_GoodsMain", "SFrm_CustomerMain", "Dialog_Color"}, LstShown.ToArray)
+
+            ' Text size.
+            Frm.TSMI_InputTxtSize_03.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(CInt(Frm.TSMI_InputTxtSize_03.Tag), CInt(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize))
+
+            ' Window size: change it, do not restart now.
+            Using Drv As New AnswerBy With {.Answer = Function(StrMsg) If(StrMsg.StartsWith("プログラムを再起動"), DialogResult.No, DialogResult.Yes)}
+                Frm.TSMI_Size_Large.PerformClick()
+                Application.DoEvents()
+                Assert.Equal(2, Drv.Messages.Count)
+            End Using
+            Assert.Equal(CInt(Frm.TSMI_Size_Large.Tag), CInt(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AGoodsRecordIsSearchedRenumberedAndGivenAMemo()
+        NewDataFolder()
+        Using Frm = OpenGoods()
+            AddGoods(Frm, "100", "りんご", "120")
+            AddGoods(Frm, "200", "みかん", "90")
+
+            ' Search by number from a new record.
+            Frm.TSMI_New.PerformClick()
+            Application.DoEvents()
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "200"
+            PressKey(Frm.Txt_Search01, Keys.Enter)
+            Application.DoEvents()
+            Assert.Equal("みかん", Frm.Txt_RName.Text)
+
+            ' Change its number (Dialog_ChangeNo).
+            Using Driver As New AnswerBy With {
+                .Answer = Function(StrMsg) DialogResult.Yes,
+                .OnForm = Sub(F)
+                              Dim Dlg As Nyukin_DeIn.Dialog_ChangeNo = TryCast(F, Nyukin_DeIn.Dialog_ChangeNo)
+                              If Dlg Is Nothing OrElse Dlg.Tag IsNot Nothing Then Exit Sub
+                              Dlg.Tag = "done"
+                              Dlg.BeginInvoke(New Action(Sub()
+                                                             Dlg.Txt_NewNo.Text = "300"
+                                                             Dlg.Btn_OK.PerformClick()
+                                                         End Sub))
+                          End Sub}
+                Frm.TSMI_ChangeNo.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal("300", Frm.Txt_No.Text.TrimStart("0"c))
+
+            ' Edit its memo (Dialog_Memo) and save.
+            Using Driver As New AnswerBy With {
+                .Answer = Function(StrMsg) DialogResult.Yes,
+                .OnForm = Sub(F)
+                              Dim Dlg As Nyukin_DeIn.Dialog_Memo = TryCast(F, Nyukin_DeIn.Dialog_Memo)
+                              If Dlg Is Nothing OrElse Dlg.Tag IsNot Nothing Then Exit Sub
+                              Dlg.Tag = "done"
+                              Dlg.BeginInvoke(New Action(Sub()
+                                                             Dlg.Txt_Memo.Text = "甘い"
+                                                             Dlg.OK_Button.PerformClick()
+                                                         End Sub))
+                          End Sub}
+                ' The memo button sits on the "other" tab, which the user opens first.
+                Dim Ctl As Control = Frm.Btn_Memo
+                Do Until Ctl Is Nothing OrElse TypeOf Ctl Is TabPage
+                    Ctl = Ctl.Parent
+                Loop
+                If Ctl IsNot Nothing Then Frm.Tab_Goods.SelectedTab = CType(Ctl, TabPage)
+                Application.DoEvents()
+                Frm.Btn_Memo.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal("甘い", Frm.Txt_Memo.Text)
+            ' The memo dialog alone does not enable saving; the name is edited too.
+            TypeInto(Frm, Frm.Txt_RName, "みかん大")
+            Using Driver As New AnswerBy With {.Answer = Function(StrMsg) DialogResult.Yes}
+                Frm.TSMI_Write.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("登録しました。", Driver.Messages)
+            End Using
+            Dim ObjGoods As Object = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjGoods, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo), 2))
+            With CType(ObjGoods, NSDSystemTable.NSDTbl_GoodsCommonInfo)
+                Assert.Equal("300", .Str_No.TrimStart("0"c))
+                Assert.Equal("みかん大", .Str_RName)
+                Assert.Equal("甘い", .Str_Memo)
+            End With
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>Answers each message box by its text (DialogDriver answers all alike) and hands other shown forms to OnForm.</summary>
+Friend Class AnswerBy
+    Implements IDisposable
+
+    Public ReadOnly Messages As New List(Of String)
+    Public Property Answer As Func(Of String, DialogResult)
+    Public Property OnForm As Action(Of Form)
+    Private WithEvents Tick As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        Tick.Start()
+    End Sub
+
+    Private Sub Tick_Tick(sender As Object, e As EventArgs) Handles Tick.Tick
+        For Each F As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If F.GetType().Name = "MessageBoxForm" Then
+                If F.Visible AndAlso F.Tag Is Nothing Then
+                    F.Tag = "answered"
+                    Dim Fld = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                    Dim StrMsg As String = CStr(Fld.GetValue(F))
+                    Messages.Add(StrMsg)
+                    F.DialogResult = Answer(StrMsg)
+                End If
+            ElseIf OnForm IsNot Nothing AndAlso F.Visible Then
+                OnForm.Invoke(F)
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Tick.Stop()
+        Tick.Dispose()
+    End Sub
+End Class
