@@ -305,6 +305,25 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 得意先の債権(前回請求)を表示し、請求〆が2回以上済んだ日付の伝票は登録できない
+    <Fact>
+    Public Sub ReceivablesShowAndClosedPeriodSlipIsLocked()
+        Dim Data = NewData()
+        ' Two billing closings (as the billing program writes them: link = the customer's record number) after the slip date.
+        For Each StrEnd As String In New String() {"2024/05/15", "2024/05/31"}
+            Dim S As New NSDSystemTable.CYRIBEXTbl_Saiken
+            S.Str_Seikyu_LinkNo = Data.Customer1.ToString : S.Date_Seikyu_EndDay = CDate(StrEnd) : S.Int_SeikyuMoney = 12345 : S.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+            WriteRecord(S, NSDSystemTable.TableNo.Tbl_Saiken)
+        Next
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "五月分", New String() {"001", "1000", "", ""})
+            Assert.Equal("2024/05/15", Frm.Lbl_Saiken01_Kin.Text)
+            Assert.Equal("12,345", Frm.Lbl_Saiken02_Kin.Text)
+            Assert.True(Field(Of Boolean)(Frm, "BlnCls_EditLock"))
+            Assert.False(Field(Of ToolStripMenuItem)(Frm, "_TSMI_Write").Enabled)
+        End Using
+    End Sub
+
     ''' <summary>The customer form's input box for a field of the common table (by its text box).</summary>
     Private Shared Function CustomerBox(ByVal Frm As SFrm_CustomerMain, ByVal StrName As String) As TextBox
         Dim Main As Object = Field(Of Object)(Frm, "Cls_MainCtrlInfo")

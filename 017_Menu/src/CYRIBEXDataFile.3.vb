@@ -319,10 +319,11 @@ Partial Public Class NSDDataFile
                                             End Select
 
 
-                                        ' Other styles leave intIsMatching False for string keys,
-                                        ' so the loop stops at this key.
+                                        ' Other styles (=, <, >, <=, >=) compare the whole value; an equal key goes on to the next key.
                                         Case Else
-
+                                            intRe = String.Compare(ClsVal_SearchKey1.Obj_Data(i), ClsVal_SearchKey2.Obj_Data(i), ClsVal_SearchInfo.ComparisonType)
+                                            intIsMatching = (intRe = 0)
+                                            If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then intRe *= -1
                                     End Select
                                 Case Else
                                     Dim objectType1 As String = Nothing

@@ -41,6 +41,11 @@ Partial Public Class NSDDataFile
             System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
 
             BlnPrv_SearchStop = False
+            ' 範囲(GET_GT_EQUAL_LE_EQUAL)は開始キー以上(>=)、終了キー以下(<=)で検索する(終了キーが無い時は開始キーの値以下)
+            If Array.IndexOf(IntVal_GetStyle, NSD_SEARCH_GET_STYLE.GET_GT_EQUAL_LE_EQUAL) >= 0 Then
+                IntVal_GetEndStyle = Array.ConvertAll(IntVal_GetStyle, Function(S) If(S = NSD_SEARCH_GET_STYLE.GET_GT_EQUAL_LE_EQUAL, NSD_SEARCH_GET_STYLE.GET_LT_EQUAL, S))
+                IntVal_GetStyle = Array.ConvertAll(IntVal_GetStyle, Function(S) If(S = NSD_SEARCH_GET_STYLE.GET_GT_EQUAL_LE_EQUAL, If(ClsVal_SearchArgument.SearchEndKey Is Nothing, NSD_SEARCH_GET_STYLE.GET_LT_EQUAL, NSD_SEARCH_GET_STYLE.GET_GT_EQUAL), S))
+            End If
 
             ' When BlnVal_SkipOpen is True, the caller has already opened the management and
             ' search files. They are then neither opened nor closed here.
