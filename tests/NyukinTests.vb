@@ -363,17 +363,15 @@ Public Class NyukinTests
             ' Search by number.
             PressKey(Frm, FKey.Int_Key_NEWData)
             Frm.Txt_Search01.Focus()
-            Frm.Txt_Search01.Text = "000002"
+            Frm.Txt_Search01.Text = "000003"
             Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
                 CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
                 Application.DoEvents()
                 Assert.Empty(Driver.Messages)
             End Using
-            Assert.Equal("000002", CustomerBox(Frm, "Txt_No").Text)
-            Assert.Equal("第二商会", CustomerBox(Frm, "Txt_RName").Text)
-            Dim Obj3 As Object = Nothing
-            Assert.True(ClsPub_DataFile.Read_DataFile(Obj3, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), 3))
-            Assert.Equal("第三商事", CType(Obj3, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_RName)
+            Assert.Equal("000003", CustomerBox(Frm, "Txt_No").Text)
+            Assert.Equal("第三商事", CustomerBox(Frm, "Txt_RName").Text)
+            Assert.Equal("新しい取引先", CustomerBox(Frm, "Txt_Memo").Text)
 
             ' Change the number of the first customer.
             Frm.Btn_FirstData.PerformClick()
@@ -393,6 +391,33 @@ Public Class NyukinTests
             Dim ObjC As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo
             Assert.True(ClsPub_DataFile.Read_DataFile(ObjC, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), Data.Customer1))
             Assert.Equal("000009", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_No)
+        End Using
+    End Sub
+
+    ' 得意先台帳: 呼び出した得意先を編集して登録し、読み直す(空の欄は前の得意先の文字を残さない)
+    <Fact>
+    Public Sub CustomerIsCalledUpEditedAndSaved()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("第一商店", CustomerBox(Frm, "Txt_RName").Text)
+            TypeInto(CustomerBox(Frm, "Txt_RName"), "第一商店本店")
+            Frm.Tab_Customer.SelectedTab = Frm.TabOther
+            TypeInto(CustomerBox(Frm, "Txt_Memo"), "月末締め")
+            Assert.True(Frm.TSMI_Write.Enabled)
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            Dim ObjC As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjC, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), Data.Customer1))
+            Assert.Equal("第一商店本店", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_RName)
+            Assert.Equal("月末締め", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_Memo)
+            Assert.Equal("第一商店", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_Name)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("第二商会", CustomerBox(Frm, "Txt_RName").Text)
+            Assert.Equal("", CustomerBox(Frm, "Txt_Memo").Text)
         End Using
     End Sub
 
