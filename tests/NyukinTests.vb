@@ -305,6 +305,25 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 得意先の債権(前回請求)を表示し、請求〆が2回以上済んだ日付の伝票は登録できない
+    <Fact>
+    Public Sub ReceivablesShowAndClosedPeriodSlipIsLocked()
+        Dim Data = NewData()
+        ' Two billing closings (as the billing program writes them: link = the customer's record number) after the slip date.
+        For Each StrEnd As String In New String() {"2024/05/15", "2024/05/31"}
+            Dim S As New NSDSystemTable.CYRIBEXTbl_Saiken
+            S.Str_Seikyu_LinkNo = Data.Customer1.ToString : S.Date_Seikyu_EndDay = CDate(StrEnd) : S.Int_SeikyuMoney = 12345 : S.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+            WriteRecord(S, NSDSystemTable.TableNo.Tbl_Saiken)
+        Next
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "五月分", New String() {"001", "1000", "", ""})
+            Assert.Equal("2024/05/15", Frm.Lbl_Saiken01_Kin.Text)
+            Assert.Equal("12,345", Frm.Lbl_Saiken02_Kin.Text)
+            Assert.True(Field(Of Boolean)(Frm, "BlnCls_EditLock"))
+            Assert.False(Field(Of ToolStripMenuItem)(Frm, "_TSMI_Write").Enabled)
+        End Using
+    End Sub
+
     ''' <summary>The customer form's input box for a field of the common table (by its text box).</summary>
     Private Shared Function CustomerBox(ByVal Frm As SFrm_CustomerMain, ByVal StrName As String) As TextBox
         Dim Main As Object = Field(Of Object)(Frm, "Cls_MainCtrlInfo")
@@ -344,17 +363,15 @@ Public Class NyukinTests
             ' Search by number.
             PressKey(Frm, FKey.Int_Key_NEWData)
             Frm.Txt_Search01.Focus()
-            Frm.Txt_Search01.Text = "000002"
+            Frm.Txt_Search01.Text = "000003"
             Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
                 CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
                 Application.DoEvents()
                 Assert.Empty(Driver.Messages)
             End Using
-            Assert.Equal("000002", CustomerBox(Frm, "Txt_No").Text)
-            Assert.Equal("第二商会", CustomerBox(Frm, "Txt_RName").Text)
-            Dim Obj3 As Object = Nothing
-            Assert.True(ClsPub_DataFile.Read_DataFile(Obj3, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), 3))
-            Assert.Equal("第三商事", CType(Obj3, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_RName)
+            Assert.Equal("000003", CustomerBox(Frm, "Txt_No").Text)
+            Assert.Equal("第三商事", CustomerBox(Frm, "Txt_RName").Text)
+            Assert.Equal("新しい取引先", CustomerBox(Frm, "Txt_Memo").Text)
 
             ' Change the number of the first customer.
             Frm.Btn_FirstData.PerformClick()
@@ -374,6 +391,33 @@ Public Class NyukinTests
             Dim ObjC As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo
             Assert.True(ClsPub_DataFile.Read_DataFile(ObjC, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), Data.Customer1))
             Assert.Equal("000009", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_No)
+        End Using
+    End Sub
+
+    ' 得意先台帳: 呼び出した得意先を編集して登録し、読み直す(空の欄は前の得意先の文字を残さない)
+    <Fact>
+    Public Sub CustomerIsCalledUpEditedAndSaved()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("第一商店", CustomerBox(Frm, "Txt_RName").Text)
+            TypeInto(CustomerBox(Frm, "Txt_RName"), "第一商店本店")
+            Frm.Tab_Customer.SelectedTab = Frm.TabOther
+            TypeInto(CustomerBox(Frm, "Txt_Memo"), "月末締め")
+            Assert.True(Frm.TSMI_Write.Enabled)
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            Dim ObjC As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjC, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), Data.Customer1))
+            Assert.Equal("第一商店本店", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_RName)
+            Assert.Equal("月末締め", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_Memo)
+            Assert.Equal("第一商店", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_Name)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("第二商会", CustomerBox(Frm, "Txt_RName").Text)
+            Assert.Equal("", CustomerBox(Frm, "Txt_Memo").Text)
         End Using
     End Sub
 
