@@ -189,6 +189,59 @@ Public Class UriageTests
         Assert.NotNull(Pdf)
     End Sub
 
+    ''' <summary>Saves the slip on screen and waits for the save message.</summary>
+    Private Shared Sub Save(ByVal Frm As SFrm_UriageMain, ByVal Driver As DialogDriver)
+        Driver.Messages.Clear()
+        Frm.TSMI_Write.PerformClick()
+        Dim Until As Date = Now.AddSeconds(10)
+        Do While Now < Until AndAlso Driver.Messages.Count < 2
+            Application.DoEvents()
+        Loop
+        Assert.Contains("登録しました。", String.Join("/", Driver.Messages))
+    End Sub
+
+    Private Shared Sub PressKey(ByVal Frm As SFrm_UriageMain, ByVal IntKey As Keys)
+        CallPrivate(Frm, "SFrm_UriageMain_KeyDown", Frm, New KeyEventArgs(IntKey))
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub CallPrivate(ByVal Obj As Object, ByVal StrName As String, ParamArray Args() As Object)
+        Obj.GetType().GetMethod(StrName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Obj, Args)
+    End Sub
+
+    ' 1. 登録した伝票を先頭ボタンと検索キー(伝票№)で呼び出すと、得意先と明細が表示される
+    <Fact>
+    Public Sub SavedSlipIsFoundByBrowsingAndSearchKey()
+        NewData()
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                EnterSlip(Frm)
+                Save(Frm, Driver)
+                ' Browse from a new slip (the slip count is taken there).
+                PressKey(Frm, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_NEWData)
+                Assert.Equal("", Box(Frm, TxtCustomer).Text)
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+                Assert.Equal("000001", Box(Frm, TxtCustomer).Text)
+                Assert.Equal("第一商店", Box(Frm, TxtCustomer + 1).Text)
+                Assert.Equal("000002", Box(Frm, TxtGoods1 + LineStep).Text)
+                Assert.Equal("350", Box(Frm, TxtTotalBaika).Text)
+
+                PressKey(Frm, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_NEWData)
+                Assert.Equal("自社伝票№", Frm.Cmb_SearchKeyName.Text)
+                Frm.Txt_Search01.Focus()
+                Frm.Txt_Search01.Text = "1"
+                CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+                Application.DoEvents()
+                Assert.Equal("00000001", Frm.Txt_JisyaDenpyouNo.Text)
+                Assert.Equal("000001", Box(Frm, TxtCustomer).Text)
+                Assert.Equal("000001", Box(Frm, TxtGoods1).Text)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
     ''' <summary>Types a value into the slip's text box number I and leaves it, as the form's focus handlers do.</summary>
     Private Shared Sub TypeInto(ByVal Frm As SFrm_UriageMain, ByVal I As Integer, ByVal StrVal As String)
         Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")

@@ -49,7 +49,7 @@ Partial Public Class SFrm_UriageMain
 
             ' BufferToCtrl copies the header and rows onto the controls. The data number 5 must
             ' match the IntCls_MaxMeisaiGyouCount element used above, so change both together.
-            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl,
+            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer,
                                                 ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 5)
 
         Catch ex As Exception
@@ -89,7 +89,7 @@ Partial Public Class SFrm_UriageMain
             Next
 
             ' Data number 6 must match the row-count element 6 used above.
-            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl,
+            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer,
                                                ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 6)
 
         Catch ex As Exception
@@ -126,7 +126,7 @@ Partial Public Class SFrm_UriageMain
             Next
 
             ' Data number 7 must match the row-count element 7 used above.
-            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl,
+            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer,
                                            ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 7)
 
         Catch ex As Exception
@@ -163,7 +163,7 @@ Partial Public Class SFrm_UriageMain
             Next
 
             ' Data number 8 must match the row-count element 8 used above.
-            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl,
+            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer,
                                                 ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 8)
 
         Catch ex As Exception
@@ -200,7 +200,7 @@ Partial Public Class SFrm_UriageMain
             Next
 
             ' Data number 9 must match the row-count element 9 used above.
-            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl,
+            SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer,
                                                 ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 9)
 
         Catch ex As Exception
