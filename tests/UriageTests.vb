@@ -242,6 +242,56 @@ Public Class UriageTests
         Call ResetProcessState()
     End Sub
 
+    ' 2. 新規(F キー・メニュー)で伝票が空になり、明細行と伝票を削除キーで削除できる。数量の欄は文字を受け付けない
+    <Fact>
+    Public Sub NewSlipDeleteLineAndSlipAndLetterInQuantity()
+        NewData()
+        Dim FKey = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+                ' A letter typed in a quantity box is refused by the box.
+                Dim Suu As TextBox = Box(Frm, TxtSuu1)
+                Suu.Focus()
+                Dim Args As New KeyPressEventArgs("a"c)
+                GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Suu, New Object() {Args})
+                Assert.True(Args.Handled)
+
+                EnterSlip(Frm)
+                Save(Frm, Driver)
+                PressKey(Frm, FKey.Int_Key_NEWData)
+                Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+                Assert.Equal("", Box(Frm, TxtGoods1).Text)
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("000001", Box(Frm, TxtCustomer).Text)
+                Frm.TSMI_New.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+                Assert.Equal("", Box(Frm, TxtCustomer).Text)
+
+                ' Delete the first detail line: the second moves up.
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                DK.Cls_TextBox(TxtGoods1).SetTextBox.Focus()
+                CallPrivate(Frm, "TextBox_PreviewKeyDown", DK.Cls_TextBox(TxtGoods1), New PreviewKeyDownEventArgs(FKey.Int_Key_Delete))
+                Application.DoEvents()
+                Assert.Equal("000002", Box(Frm, TxtGoods1).Text)
+                Assert.Equal("", Box(Frm, TxtGoods1 + LineStep).Text)
+
+                ' Delete the slip from the customer box.
+                Driver.Messages.Clear()
+                DK.Cls_TextBox(TxtCustomer).SetTextBox.Focus()
+                CallPrivate(Frm, "TextBox_PreviewKeyDown", DK.Cls_TextBox(TxtCustomer), New PreviewKeyDownEventArgs(FKey.Int_Key_Delete))
+                Application.DoEvents()
+                Assert.Equal("伝票を削除しました。", Driver.Messages.Last)
+                Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+                Assert.Equal(0L, ClsPub_DataFile.GetDataCount(Field(Of NSDDataFile.NSD_DataFileInfo)(Frm, "Cls_FileInfo"), NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN))
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
     ''' <summary>Types a value into the slip's text box number I and leaves it, as the form's focus handlers do.</summary>
     Private Shared Sub TypeInto(ByVal Frm As SFrm_UriageMain, ByVal I As Integer, ByVal StrVal As String)
         Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
