@@ -99,9 +99,12 @@ Public Class OutputTests
         C2.Str_No = "002" : C2.Str_Name = "第二商会" : C2.Str_RName = "第二商会" : C2.Str_SimeDay1 = "20" : C2.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
         Data.Customer2 = WriteRecord(C2, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
 
-        SalesSlip(Data.Customer1, "1", "G1", 1000, 3)
-        SalesSlip(Data.Customer1, "2", "G2", 2500, 5)
-        SalesSlip(Data.Customer2, "3", "G1", 4000, 2)
+        ' 商品 G1, G2: 明細は商品のレコード№で結ぶ
+        Dim G1 = WriteRecord(New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "G1", .Str_RName = "机", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo).ToString
+        Dim G2 = WriteRecord(New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "G2", .Str_RName = "椅子", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo).ToString
+        SalesSlip(Data.Customer1, "1", G1, 1000, 3)
+        SalesSlip(Data.Customer1, "2", G2, 2500, 5)
+        SalesSlip(Data.Customer2, "3", G1, 4000, 2)
 
         Dim Pay As New NSDSystemTable.NSDTbl_NyuukinDenpyou
         Pay.Str_JisyaDenpyouNo = "1"
@@ -249,7 +252,7 @@ Public Class OutputTests
     End Sub
 
     ' ピッキングリスト: 売上伝票台帳・全範囲で集めた一覧が伝票の商品と数量を持つ
-    <Fact(Skip:="open: the list dialog shows only an empty total row for these slips (goods lines not yet gathered)")>
+    <Fact>
     Public Sub PickingListMatchesTheSlips()
         Dim Data = NewData()
         Using Frm = OpenForm(Of OutPicking.SFrm_Main)()
