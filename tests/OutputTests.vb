@@ -73,7 +73,9 @@ Public Class OutputTests
         Data.Folder = Path.Combine(Path.GetTempPath(), "output_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Data.Folder)
 
-        ' The names the programs' Load sets before it reads the settings.
+        ' The names the programs' Load sets before it reads the settings; the print-size helper a
+        ' new process holds (an earlier program's end released it).
+        ClsPub_NSDPBPS = New NSDPrintOut
         Call SetStartResetFlag()
         Call SetSystemLProgramName(CstClsStr_SystemName)
         Call System_Initialize(CstClsStr_SystemName, CstClsStr_SystemOldName, True)
