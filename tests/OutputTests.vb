@@ -172,6 +172,7 @@ Public Class OutputTests
             Dim Texts = Field(Of SyneLin.NSDTextBox())(Frm, "Cls_TextBox")
             Texts(0).SetTextBox.Text = "2024/05/01"
             Texts(1).SetTextBox.Text = "2024/05/31"
+            CType(Frm.Controls.Find("Cmb_OutStyle", True)(0), ComboBox).SelectedIndex = 0   '画面
             Dim Shown As List(Of String) = Nothing
             Using Driver As New DialogDriver
                 Driver.OnForm = Sub(F)
@@ -210,6 +211,48 @@ Public Class OutputTests
                 Application.DoEvents()
                 Assert.NotEmpty(Driver.Messages)
             End Using
+            CloseForm(Frm)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Exports through the form's output key to Excel (no decoration): in trial the code refuses it;
+    ''' registered (set for this call only) the Excel stand-in writes the book, whose text is returned.
+    ''' </summary>
+    Private Shared Function ExportToExcel(ByVal Frm As Form, ByVal StrVal_OutKey As String) As String
+        CType(Frm.Controls.Find("Cmb_OutStyle", True)(0), ComboBox).SelectedIndex = 1
+        RadioOf(Frm, "RB_Ornament01").Checked = True
+        BlnPub_SampleProgram = False
+        Try
+            Using Driver As New DialogDriver
+                CallPrivate(Frm, StrVal_OutKey)
+                Assert.Equal({"試用状態では、Excelに出力はできません。"}, Driver.Messages.ToArray)
+            End Using
+        Finally
+            BlnPub_SampleProgram = True
+        End Try
+        Dim DtmStart As DateTime = DateTime.Now
+        Using Driver As New DialogDriver
+            CallPrivate(Frm, StrVal_OutKey)
+            Assert.Empty(Driver.Messages)
+        End Using
+        Dim StrFolder As String = Path.Combine(Path.GetTempPath(), "ExcelStandIn")
+        Dim StrBook As String = Directory.GetFiles(StrFolder, "Book_*.txt").Where(Function(S) File.GetLastWriteTime(S) >= DtmStart.AddSeconds(-1)).OrderBy(Function(S) S).Last
+        Return File.ReadAllText(StrBook)
+    End Function
+
+    ' 売上集計: 請求日の範囲で集計し、Excel に出力する（試用状態では出力しない）
+    <Fact>
+    Public Sub SalesTotalsExportToExcel()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of UriageSyukei.SFrm_UriagesyuukeiMain)()
+            Dim Texts = Field(Of SyneLin.NSDTextBox())(Frm, "Cls_TextBox")
+            Texts(0).SetTextBox.Text = "2024/05/01"
+            Texts(1).SetTextBox.Text = "2024/05/31"
+            Dim StrText = ExportToExcel(Frm, "Btn_PrintOut_Click_Sub")
+            Assert.Contains("第一商店", StrText)
+            Assert.Contains("第二商会", StrText)
+            Assert.Contains("3500", StrText.Replace(",", ""))
             CloseForm(Frm)
         End Using
     End Sub
@@ -265,6 +308,7 @@ Public Class OutputTests
                 End If
             Next
             RadioOf(Frm, "RB_SelectOut01").Checked = True
+            CType(Frm.Controls.Find("Cmb_OutStyle", True)(0), ComboBox).SelectedIndex = 0   '画面
             Dim Shown As List(Of String) = Nothing
             Using Driver As New DialogDriver
                 Driver.OnForm = Sub(F)
@@ -286,6 +330,26 @@ Public Class OutputTests
             ' 商品 G1: 3 + 2、G2: 5
             Assert.Contains(Shown, Function(r) r.Contains("G1") AndAlso r.Contains("5"))
             Assert.Contains(Shown, Function(r) r.Contains("G2") AndAlso r.Contains("5"))
+            CloseForm(Frm)
+        End Using
+    End Sub
+
+    ' ピッキングリスト: 売上伝票台帳・全範囲の一覧を Excel に出力する（試用状態では出力しない）
+    <Fact>
+    Public Sub PickingListExportToExcel()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of OutPicking.SFrm_Main)()
+            Dim Table = CType(Frm.Controls.Find("Cmb_Table", True)(0), ComboBox)
+            For I As Integer = 0 To Table.Items.Count - 1
+                If CType(Table.Items(I), NSDDataFile.NSD_DataFileInfoName).TableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou Then
+                    Table.SelectedIndex = I
+                End If
+            Next
+            RadioOf(Frm, "RB_SelectOut01").Checked = True
+            Dim StrText = ExportToExcel(Frm, "Btn_Out_Click_Sub")
+            Assert.Contains("G1", StrText)
+            Assert.Contains("G2", StrText)
+            Assert.Contains("第一商店", StrText)
             CloseForm(Frm)
         End Using
     End Sub
