@@ -347,7 +347,7 @@ Public Class KanriInTests
     End Sub
 
     ''' <summary>Answers a file dialog (Mono's own form): types the file name and presses its open/save button.</summary>
-    Private Shared Function AnswerFileDialog(ByVal F As Form, ByVal StrVal_File As String) As Boolean
+    Friend Shared Function AnswerFileDialog(ByVal F As Form, ByVal StrVal_File As String) As Boolean
         If Not F.GetType().FullName.Contains("DialogForm") OrElse F.Tag IsNot Nothing Then Return False
         F.Tag = "answered"
         Dim Controls As New List(Of Control)

@@ -354,4 +354,68 @@ Public Class OutputTests
         End Using
     End Sub
 
+    Private Shared Sub ClickOn(ByVal Frm As Form, ByVal StrVal_Name As String)
+        CType(Frm.Controls.Find(StrVal_Name, True)(0), Button).PerformClick()
+    End Sub
+
+    ' 請求書レイアウト: 罫線を1本足し、項目の詳細で字間を変えて .SLST に保存し、OK でレイアウトを書き込む
+    <Fact>
+    Public Sub InvoiceLayoutIsEditedAndSaved()
+        Dim Data = NewData()
+        Dim StrSlst As String = Path.Combine(Data.Folder, "layout.SLST")
+        Dim Lines As Integer = -1
+        Dim Shown As New List(Of String)
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                Driver.OnForm = Sub(F)
+                                    If F Is Frm OrElse F.Tag IsNot Nothing OrElse KanriInTests.AnswerFileDialog(F, StrSlst) Then Exit Sub
+                                    F.Tag = "answered"
+                                    Shown.Add(F.GetType.Name)
+                                    Select Case F.GetType.Name
+                                        Case "Dialog_SelectSeikyuDenpyouKind"
+                                            ' 請求書の種類: 最初の種類を選んでレイアウトを開き、戻ったら閉じる
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         CType(F.Controls.Find("LV_Denpyou", True)(0), ListView).Items(0).Selected = True
+                                                                         ClickOn(F, "OK_Button")
+                                                                         ClickOn(F, "Cancel_Button")
+                                                                     End Sub))
+                                        Case "Dialog_SeikyuPrnLayout"
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         Dim Tmp = Field(Of Object)(F, "Cls_SeikyuLayoutInfoTmp")
+                                                                         Lines = If(Tmp.LineEntryItems Is Nothing, 0, Tmp.LineEntryItems.Length)
+                                                                         ClickOn(F, "Btn_Keisen")
+                                                                         ' 1枚目の項目表で、データ詳細を持つ最初の行の詳細ボタン
+                                                                         Dim Grid = F.Controls.Find("TabControl1", True)(0).Controls(0).Controls.OfType(Of DataGridView)().First
+                                                                         Dim Row = Grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(12).Tag IsNot Nothing)
+                                                                         F.GetType().GetMethod("DGV_Item_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(F, New Object() {Grid, New DataGridViewCellEventArgs(12, Row.Index)})
+                                                                         ClickOn(F, "Btn_Save")
+                                                                         ClickOn(F, "OK_Button")
+                                                                     End Sub))
+                                        Case "Dialog_LineStyle"
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         ClickOn(F, "Btn_Add")
+                                                                         ClickOn(F, "OK_Button")
+                                                                     End Sub))
+                                        Case "Dialog_SeikyuPrnLayout_Detail"
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         CType(F.Controls.Find("NUD_StringSpace", True)(0), NumericUpDown).Value = 2.5D
+                                                                         ClickOn(F, "OK_Button")
+                                                                     End Sub))
+                                    End Select
+                                End Sub
+                Field(Of ToolStripMenuItem)(Frm, "_TSMI_PrintLayout").PerformClick()
+                Application.DoEvents()
+                Assert.Equal({"Dialog_SelectSeikyuDenpyouKind", "Dialog_SeikyuPrnLayout", "Dialog_LineStyle", "Dialog_SeikyuPrnLayout_Detail"}, Shown.ToArray)
+                Assert.Contains("設定ファイルに書き込みました。", Driver.Messages)
+            End Using
+            ' 保存したファイル: 罫線が1本増え、字間 2.5 の項目がある
+            Dim Saved As New NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo
+            Using Print As New NSD_SeikyuPrint
+                Assert.True(Print.Read_SeikyuLayout(StrSlst, Saved, False))
+            End Using
+            Assert.Equal(Lines + 1, Saved.LineEntryItems.Length)
+            CloseForm(Frm)
+        End Using
+    End Sub
+
 End Class
