@@ -661,7 +661,7 @@ NextOneItem:
                 '色
                 ClsRef_Row.Cells.Add(New DataGridViewButtonCell)
                 With CType(ClsRef_Row.Cells(9), DataGridViewButtonCell)
-                    .FlatStyle = FlatStyle.Popup    'ボタンタイプの設定
+                    .FlatStyle = FlatStyle.Flat    'ボタンタイプの設定(Mono のボタンセルは Popup を受け付けない)
                     .Style.BackColor = ClsVal_Info.Cls_Color1   '色の設定
                 End With
 
@@ -1090,7 +1090,7 @@ NextOneItem:
 
                 '色
                 With CType(ClsRef_Row.Cells(9), DataGridViewButtonCell)
-                    .FlatStyle = FlatStyle.Popup    'ボタンタイプの設定
+                    .FlatStyle = FlatStyle.Flat    'ボタンタイプの設定(Mono のボタンセルは Popup を受け付けない)
                     .Style.BackColor = ClsVal_Info.Cls_Color1   '色の設定	
                 End With
 
