@@ -414,6 +414,43 @@ Public Class OutputTests
                 Assert.True(Print.Read_SeikyuLayout(StrSlst, Saved, False))
             End Using
             Assert.Equal(Lines + 1, Saved.LineEntryItems.Length)
+            Dim Items = {Saved.MyCompany_EntryItems, Saved.CustomerAddress_EntryItems, Saved.SeikyuMoney_EntryItems, Saved.Meisai_EntryItems, Saved.PageTotal_EntryItems}
+            Assert.Contains(Items.Where(Function(A) A IsNot Nothing).SelectMany(Function(A) A.Cast(Of NSDPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo)()),
+                            Function(I) I IsNot Nothing AndAlso I.Sng_Print_Width_Space = 2.5F)
+            CloseForm(Frm)
+        End Using
+    End Sub
+
+    ' 請求書のプリンター設定: 横向きを指定して .PST に保存し、OK でプリンター設定に書き込む
+    <Fact>
+    Public Sub InvoicePrinterSetupIsSaved()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Dim StrInfo As String = Field(Of Object)(Frm, "Cls_PrinterInfo").PrinterInfoFilePath
+            Dim StrPst As String = Path.Combine(Data.Folder, "printer.PST")
+            Dim DtmStart As DateTime = DateTime.Now.AddSeconds(-1)
+            Dim Shown As New List(Of String)
+            Using Driver As New DialogDriver
+                Driver.OnForm = Sub(F)
+                                    If F Is Frm OrElse F.Tag IsNot Nothing OrElse KanriInTests.AnswerFileDialog(F, StrPst) Then Exit Sub
+                                    F.Tag = "answered"
+                                    Shown.Add(F.GetType.Name)
+                                    F.BeginInvoke(New Action(Sub()
+                                                                 CType(F.Controls.Find("Chk_Landscape", True)(0), CheckBox).Checked = True
+                                                                 RadioOf(F, "RB_Landscape02").Checked = True
+                                                                 ClickOn(F, "Btn_Save")
+                                                                 ClickOn(F, "OK_Button")
+                                                             End Sub))
+                                End Sub
+                Field(Of ToolStripMenuItem)(Frm, "_TSMI_SetPrinter").PerformClick()
+                Application.DoEvents()
+                Assert.Equal({"設定ファイルに書き込みました。"}, Driver.Messages.ToArray)
+            End Using
+            Assert.Equal({"Dialog_SetSeikyuPrinter"}, Shown.ToArray)
+            ' 横向き(Paper_Horizontal)が .PST とプリンター設定の両方に入る
+            Assert.Contains("Paper_Horizontal", File.ReadAllText(StrPst))
+            Assert.True(File.GetLastWriteTime(StrInfo) >= DtmStart)
+            Assert.Contains("Paper_Horizontal", File.ReadAllText(StrInfo))
             CloseForm(Frm)
         End Using
     End Sub
