@@ -132,11 +132,16 @@ Public Class OutputTests
         Return Frm
     End Function
 
-    ''' <summary>Closes the program as the end key does, answering its end confirmation.</summary>
+    ''' <summary>
+    ''' Closes the program as the end key does, answering its end confirmation; then gives the process
+    ''' back the state it had (trial, and the print-size helper the program's end released).
+    ''' </summary>
     Private Shared Sub CloseForm(ByVal Frm As Form)
         Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
             Frm.Close()
         End Using
+        BlnPub_SampleProgram = False
+        ClsPub_NSDPBPS = New NSDPrintOut
     End Sub
 
     Private Shared Function RadioOf(ByVal Frm As Form, ByVal StrVal_Name As String) As RadioButton
@@ -368,7 +373,7 @@ Public Class OutputTests
         Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
             Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
                 Driver.OnForm = Sub(F)
-                                    If F Is Frm OrElse F.Tag IsNot Nothing OrElse KanriInTests.AnswerFileDialog(F, StrSlst) Then Exit Sub
+                                    If F Is Frm OrElse F.Tag IsNot Nothing OrElse KanriInTests.AnswerFileDialog(F, StrSlst) OrElse F.GetType.Namespace <> "SeikyuPrint" Then Exit Sub
                                     F.Tag = "answered"
                                     Shown.Add(F.GetType.Name)
                                     Select Case F.GetType.Name
@@ -432,7 +437,7 @@ Public Class OutputTests
             Dim Shown As New List(Of String)
             Using Driver As New DialogDriver
                 Driver.OnForm = Sub(F)
-                                    If F Is Frm OrElse F.Tag IsNot Nothing OrElse KanriInTests.AnswerFileDialog(F, StrPst) Then Exit Sub
+                                    If F Is Frm OrElse F.Tag IsNot Nothing OrElse KanriInTests.AnswerFileDialog(F, StrPst) OrElse F.GetType.Namespace <> "SeikyuPrint" Then Exit Sub
                                     F.Tag = "answered"
                                     Shown.Add(F.GetType.Name)
                                     F.BeginInvoke(New Action(Sub()
