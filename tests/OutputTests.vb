@@ -134,7 +134,7 @@ Public Class OutputTests
 
     ''' <summary>
     ''' Closes the program as the end key does, answering its end confirmation; then gives the process
-    ''' back the state it had (trial, and the print-size helper the program's end released).
+    ''' back the state it had (trial, and the print-size helper, fonts and icons the program's end released).
     ''' </summary>
     Private Shared Sub CloseForm(ByVal Frm As Form)
         Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
@@ -142,6 +142,9 @@ Public Class OutputTests
         End Using
         BlnPub_SampleProgram = False
         ClsPub_NSDPBPS = New NSDPrintOut
+        ClsPub_AllFont = New NSDClass.NSD_FontInfo.NSDFontInfo
+        ClsPub_CheckFont = New NSDClass.NSD_FontInfo
+        ClsPub_PgImage = New NSDClass.NSD_ImageList
     End Sub
 
     Private Shared Function RadioOf(ByVal Frm As Form, ByVal StrVal_Name As String) As RadioButton
