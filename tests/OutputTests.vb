@@ -73,7 +73,9 @@ Public Class OutputTests
         Data.Folder = Path.Combine(Path.GetTempPath(), "output_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Data.Folder)
 
-        ' The names the programs' Load sets before it reads the settings.
+        ' The names the programs' Load sets before it reads the settings; the print-size helper a
+        ' new process holds (an earlier program's end released it).
+        ClsPub_NSDPBPS = New NSDPrintOut
         Call SetStartResetFlag()
         Call SetSystemLProgramName(CstClsStr_SystemName)
         Call System_Initialize(CstClsStr_SystemName, CstClsStr_SystemOldName, True)
@@ -99,9 +101,12 @@ Public Class OutputTests
         C2.Str_No = "002" : C2.Str_Name = "第二商会" : C2.Str_RName = "第二商会" : C2.Str_SimeDay1 = "20" : C2.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
         Data.Customer2 = WriteRecord(C2, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
 
-        SalesSlip(Data.Customer1, "1", "G1", 1000, 3)
-        SalesSlip(Data.Customer1, "2", "G2", 2500, 5)
-        SalesSlip(Data.Customer2, "3", "G1", 4000, 2)
+        ' 商品 G1, G2: 明細は商品のレコード№で結ぶ
+        Dim G1 = WriteRecord(New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "G1", .Str_RName = "机", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo).ToString
+        Dim G2 = WriteRecord(New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "G2", .Str_RName = "椅子", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo).ToString
+        SalesSlip(Data.Customer1, "1", G1, 1000, 3)
+        SalesSlip(Data.Customer1, "2", G2, 2500, 5)
+        SalesSlip(Data.Customer2, "3", G1, 4000, 2)
 
         Dim Pay As New NSDSystemTable.NSDTbl_NyuukinDenpyou
         Pay.Str_JisyaDenpyouNo = "1"
@@ -127,11 +132,19 @@ Public Class OutputTests
         Return Frm
     End Function
 
-    ''' <summary>Closes the program as the end key does, answering its end confirmation.</summary>
+    ''' <summary>
+    ''' Closes the program as the end key does, answering its end confirmation; then gives the process
+    ''' back the state it had (trial, and the print-size helper, fonts and icons the program's end released).
+    ''' </summary>
     Private Shared Sub CloseForm(ByVal Frm As Form)
         Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
             Frm.Close()
         End Using
+        BlnPub_SampleProgram = False
+        ClsPub_NSDPBPS = New NSDPrintOut
+        ClsPub_AllFont = New NSDClass.NSD_FontInfo.NSDFontInfo
+        ClsPub_CheckFont = New NSDClass.NSD_FontInfo
+        ClsPub_PgImage = New NSDClass.NSD_ImageList
     End Sub
 
     Private Shared Function RadioOf(ByVal Frm As Form, ByVal StrVal_Name As String) As RadioButton
@@ -167,6 +180,7 @@ Public Class OutputTests
             Dim Texts = Field(Of SyneLin.NSDTextBox())(Frm, "Cls_TextBox")
             Texts(0).SetTextBox.Text = "2024/05/01"
             Texts(1).SetTextBox.Text = "2024/05/31"
+            CType(Frm.Controls.Find("Cmb_OutStyle", True)(0), ComboBox).SelectedIndex = 0   '画面
             Dim Shown As List(Of String) = Nothing
             Using Driver As New DialogDriver
                 Driver.OnForm = Sub(F)
@@ -205,6 +219,48 @@ Public Class OutputTests
                 Application.DoEvents()
                 Assert.NotEmpty(Driver.Messages)
             End Using
+            CloseForm(Frm)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Exports through the form's output key to Excel (no decoration): in trial the code refuses it;
+    ''' registered (set for this call only) the Excel stand-in writes the book, whose text is returned.
+    ''' </summary>
+    Private Shared Function ExportToExcel(ByVal Frm As Form, ByVal StrVal_OutKey As String) As String
+        CType(Frm.Controls.Find("Cmb_OutStyle", True)(0), ComboBox).SelectedIndex = 1
+        RadioOf(Frm, "RB_Ornament01").Checked = True
+        BlnPub_SampleProgram = False
+        Try
+            Using Driver As New DialogDriver
+                CallPrivate(Frm, StrVal_OutKey)
+                Assert.Equal({"試用状態では、Excelに出力はできません。"}, Driver.Messages.ToArray)
+            End Using
+        Finally
+            BlnPub_SampleProgram = True
+        End Try
+        Dim DtmStart As DateTime = DateTime.Now
+        Using Driver As New DialogDriver
+            CallPrivate(Frm, StrVal_OutKey)
+            Assert.Empty(Driver.Messages)
+        End Using
+        Dim StrFolder As String = Path.Combine(Path.GetTempPath(), "ExcelStandIn")
+        Dim StrBook As String = Directory.GetFiles(StrFolder, "Book_*.txt").Where(Function(S) File.GetLastWriteTime(S) >= DtmStart.AddSeconds(-1)).OrderBy(Function(S) S).Last
+        Return File.ReadAllText(StrBook)
+    End Function
+
+    ' 売上集計: 請求日の範囲で集計し、Excel に出力する（試用状態では出力しない）
+    <Fact>
+    Public Sub SalesTotalsExportToExcel()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of UriageSyukei.SFrm_UriagesyuukeiMain)()
+            Dim Texts = Field(Of SyneLin.NSDTextBox())(Frm, "Cls_TextBox")
+            Texts(0).SetTextBox.Text = "2024/05/01"
+            Texts(1).SetTextBox.Text = "2024/05/31"
+            Dim StrText = ExportToExcel(Frm, "Btn_PrintOut_Click_Sub")
+            Assert.Contains("第一商店", StrText)
+            Assert.Contains("第二商会", StrText)
+            Assert.Contains("3500", StrText.Replace(",", ""))
             CloseForm(Frm)
         End Using
     End Sub
@@ -249,7 +305,7 @@ Public Class OutputTests
     End Sub
 
     ' ピッキングリスト: 売上伝票台帳・全範囲で集めた一覧が伝票の商品と数量を持つ
-    <Fact(Skip:="open: the list dialog shows only an empty total row for these slips (goods lines not yet gathered)")>
+    <Fact>
     Public Sub PickingListMatchesTheSlips()
         Dim Data = NewData()
         Using Frm = OpenForm(Of OutPicking.SFrm_Main)()
@@ -260,6 +316,7 @@ Public Class OutputTests
                 End If
             Next
             RadioOf(Frm, "RB_SelectOut01").Checked = True
+            CType(Frm.Controls.Find("Cmb_OutStyle", True)(0), ComboBox).SelectedIndex = 0   '画面
             Dim Shown As List(Of String) = Nothing
             Using Driver As New DialogDriver
                 Driver.OnForm = Sub(F)
@@ -281,6 +338,127 @@ Public Class OutputTests
             ' 商品 G1: 3 + 2、G2: 5
             Assert.Contains(Shown, Function(r) r.Contains("G1") AndAlso r.Contains("5"))
             Assert.Contains(Shown, Function(r) r.Contains("G2") AndAlso r.Contains("5"))
+            CloseForm(Frm)
+        End Using
+    End Sub
+
+    ' ピッキングリスト: 売上伝票台帳・全範囲の一覧を Excel に出力する（試用状態では出力しない）
+    <Fact>
+    Public Sub PickingListExportToExcel()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of OutPicking.SFrm_Main)()
+            Dim Table = CType(Frm.Controls.Find("Cmb_Table", True)(0), ComboBox)
+            For I As Integer = 0 To Table.Items.Count - 1
+                If CType(Table.Items(I), NSDDataFile.NSD_DataFileInfoName).TableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou Then
+                    Table.SelectedIndex = I
+                End If
+            Next
+            RadioOf(Frm, "RB_SelectOut01").Checked = True
+            Dim StrText = ExportToExcel(Frm, "Btn_Out_Click_Sub")
+            Assert.Contains("G1", StrText)
+            Assert.Contains("G2", StrText)
+            Assert.Contains("第一商店", StrText)
+            CloseForm(Frm)
+        End Using
+    End Sub
+
+    Private Shared Sub ClickOn(ByVal Frm As Form, ByVal StrVal_Name As String)
+        CType(Frm.Controls.Find(StrVal_Name, True)(0), Button).PerformClick()
+    End Sub
+
+    ' 請求書レイアウト: 罫線を1本足し、項目の詳細で字間を変えて .SLST に保存し、OK でレイアウトを書き込む
+    <Fact>
+    Public Sub InvoiceLayoutIsEditedAndSaved()
+        Dim Data = NewData()
+        Dim StrSlst As String = Path.Combine(Data.Folder, "layout.SLST")
+        Dim Lines As Integer = -1
+        Dim Shown As New List(Of String)
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                Driver.OnForm = Sub(F)
+                                    If F Is Frm OrElse F.Tag IsNot Nothing OrElse KanriInTests.AnswerFileDialog(F, StrSlst) OrElse F.GetType.Namespace <> "SeikyuPrint" Then Exit Sub
+                                    F.Tag = "answered"
+                                    Shown.Add(F.GetType.Name)
+                                    Select Case F.GetType.Name
+                                        Case "Dialog_SelectSeikyuDenpyouKind"
+                                            ' 請求書の種類: 最初の種類を選んでレイアウトを開き、戻ったら閉じる
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         CType(F.Controls.Find("LV_Denpyou", True)(0), ListView).Items(0).Selected = True
+                                                                         ClickOn(F, "OK_Button")
+                                                                         ClickOn(F, "Cancel_Button")
+                                                                     End Sub))
+                                        Case "Dialog_SeikyuPrnLayout"
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         Dim Tmp = Field(Of Object)(F, "Cls_SeikyuLayoutInfoTmp")
+                                                                         Lines = If(Tmp.LineEntryItems Is Nothing, 0, Tmp.LineEntryItems.Length)
+                                                                         ClickOn(F, "Btn_Keisen")
+                                                                         ' 1枚目の項目表で、データ詳細を持つ最初の行の詳細ボタン
+                                                                         Dim Grid = F.Controls.Find("TabControl1", True)(0).Controls(0).Controls.OfType(Of DataGridView)().First
+                                                                         Dim Row = Grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(12).Tag IsNot Nothing)
+                                                                         F.GetType().GetMethod("DGV_Item_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(F, New Object() {Grid, New DataGridViewCellEventArgs(12, Row.Index)})
+                                                                         ClickOn(F, "Btn_Save")
+                                                                         ClickOn(F, "OK_Button")
+                                                                     End Sub))
+                                        Case "Dialog_LineStyle"
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         ClickOn(F, "Btn_Add")
+                                                                         ClickOn(F, "OK_Button")
+                                                                     End Sub))
+                                        Case "Dialog_SeikyuPrnLayout_Detail"
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         CType(F.Controls.Find("NUD_StringSpace", True)(0), NumericUpDown).Value = 2.5D
+                                                                         ClickOn(F, "OK_Button")
+                                                                     End Sub))
+                                    End Select
+                                End Sub
+                Field(Of ToolStripMenuItem)(Frm, "_TSMI_PrintLayout").PerformClick()
+                Application.DoEvents()
+                Assert.Equal({"Dialog_SelectSeikyuDenpyouKind", "Dialog_SeikyuPrnLayout", "Dialog_LineStyle", "Dialog_SeikyuPrnLayout_Detail"}, Shown.ToArray)
+                Assert.Contains("設定ファイルに書き込みました。", Driver.Messages)
+            End Using
+            ' 保存したファイル: 罫線が1本増え、字間 2.5 の項目がある
+            Dim Saved As New NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo
+            Using Print As New NSD_SeikyuPrint
+                Assert.True(Print.Read_SeikyuLayout(StrSlst, Saved, False))
+            End Using
+            Assert.Equal(Lines + 1, Saved.LineEntryItems.Length)
+            Dim Items = {Saved.MyCompany_EntryItems, Saved.CustomerAddress_EntryItems, Saved.SeikyuMoney_EntryItems, Saved.Meisai_EntryItems, Saved.PageTotal_EntryItems}
+            Assert.Contains(Items.Where(Function(A) A IsNot Nothing).SelectMany(Function(A) A.Cast(Of NSDPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo)()),
+                            Function(I) I IsNot Nothing AndAlso I.Sng_Print_Width_Space = 2.5F)
+            CloseForm(Frm)
+        End Using
+    End Sub
+
+    ' 請求書のプリンター設定: 横向きを指定して .PST に保存し、OK でプリンター設定に書き込む
+    <Fact>
+    Public Sub InvoicePrinterSetupIsSaved()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Dim StrInfo As String = Field(Of Object)(Frm, "Cls_PrinterInfo").PrinterInfoFilePath
+            Dim StrPst As String = Path.Combine(Data.Folder, "printer.PST")
+            Dim DtmStart As DateTime = DateTime.Now.AddSeconds(-1)
+            Dim Shown As New List(Of String)
+            Using Driver As New DialogDriver
+                Driver.OnForm = Sub(F)
+                                    If F Is Frm OrElse F.Tag IsNot Nothing OrElse KanriInTests.AnswerFileDialog(F, StrPst) OrElse F.GetType.Namespace <> "SeikyuPrint" Then Exit Sub
+                                    F.Tag = "answered"
+                                    Shown.Add(F.GetType.Name)
+                                    F.BeginInvoke(New Action(Sub()
+                                                                 CType(F.Controls.Find("Chk_Landscape", True)(0), CheckBox).Checked = True
+                                                                 RadioOf(F, "RB_Landscape02").Checked = True
+                                                                 ClickOn(F, "Btn_Save")
+                                                                 ClickOn(F, "OK_Button")
+                                                             End Sub))
+                                End Sub
+                Field(Of ToolStripMenuItem)(Frm, "_TSMI_SetPrinter").PerformClick()
+                Application.DoEvents()
+                Assert.Equal({"設定ファイルに書き込みました。"}, Driver.Messages.ToArray)
+            End Using
+            Assert.Equal({"Dialog_SetSeikyuPrinter"}, Shown.ToArray)
+            ' 横向き(Paper_Horizontal)が .PST とプリンター設定の両方に入る
+            Assert.Contains("Paper_Horizontal", File.ReadAllText(StrPst))
+            Assert.True(File.GetLastWriteTime(StrInfo) >= DtmStart)
+            Assert.Contains("Paper_Horizontal", File.ReadAllText(StrInfo))
             CloseForm(Frm)
         End Using
     End Sub
