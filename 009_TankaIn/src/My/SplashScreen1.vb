@@ -11,18 +11,9 @@ Namespace My
     Partial Module MyProject
         Partial Friend NotInheritable Class MyForms
 
-            Private Cls_NotShownSplashScreen As Global.UriageSyukei.SplashScreen1 = Nothing
-
             Public ReadOnly Property SplashScreen1() As Global.UriageSyukei.SplashScreen1
                 Get
-                    Dim ClsRtn As Global.UriageSyukei.SplashScreen1 = TryCast(My.Application.SplashScreen, Global.UriageSyukei.SplashScreen1)
-                    If ClsRtn Is Nothing Then
-                        If Cls_NotShownSplashScreen Is Nothing OrElse Cls_NotShownSplashScreen.IsDisposed Then
-                            Cls_NotShownSplashScreen = New Global.UriageSyukei.SplashScreen1
-                        End If
-                        ClsRtn = Cls_NotShownSplashScreen
-                    End If
-                    Return ClsRtn
+                    Return Global.UriageSyukei.Shown.Mdl_SplashScreen.SplashScreen1
                 End Get
             End Property
 

@@ -1,7 +1,9 @@
+Namespace Shown
+
 ''' <summary>
 ''' 起動画面(021 UriageSyukei の SplashScreen1)
 ''' フォームの Load が SplashScreen1.SetInitMessage などで呼ぶ、起動中のプログラムの起動画面を返す
-''' (005 ReceiveIn / 007 CustomerIn / 010 からフォームを開いた時も同じ)
+''' (SplashScreen1 を起動画面にする各プログラムが、Imports UriageSyukei.Shown で使う)
 ''' </summary>
 Public Module Mdl_SplashScreen
 
@@ -26,3 +28,5 @@ Public Module Mdl_SplashScreen
     End Property
 
 End Module
+
+End Namespace
