@@ -292,6 +292,36 @@ Public Class UriageTests
         Call ResetProcessState()
     End Sub
 
+    ' 2. 新規で「現在の内容をコピー」に答えると、得意先と明細が残った新規伝票になり、別の伝票として登録される
+    <Fact>
+    Public Sub NewSlipCopiesTheCurrentOne()
+        NewData()
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                ClsPub_PgInfo.Cls_SystemInfo.Bln_CheckNewDataUseReadData = True
+                EnterSlip(Frm)
+                Save(Frm, Driver)
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+                Driver.Messages.Clear()
+                Frm.TSMI_New.PerformClick()
+                Application.DoEvents()
+                Console.WriteLine("COPY: " & String.Join(" / ", Driver.Messages))
+                Assert.Contains("現在の内容をコピーして新しい伝票を作成しますか？", Driver.Messages)
+                Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+                Assert.Equal("000001", Box(Frm, TxtCustomer).Text)
+                Assert.Equal("000002", Box(Frm, TxtGoods1 + LineStep).Text)
+                Assert.Equal("350", Box(Frm, TxtTotalBaika).Text)
+                Save(Frm, Driver)
+                Console.WriteLine("SAVE2: " & String.Join(" / ", Driver.Messages))
+                Assert.Contains("自社伝票№：00000002", String.Join("/", Driver.Messages))
+                Assert.Equal(2L, ClsPub_DataFile.GetDataCount(Field(Of NSDDataFile.NSD_DataFileInfo)(Frm, "Cls_FileInfo"), NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN))
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
     ''' <summary>Types a value into the slip's text box number I and leaves it, as the form's focus handlers do.</summary>
     Private Shared Sub TypeInto(ByVal Frm As SFrm_UriageMain, ByVal I As Integer, ByVal StrVal As String)
         Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
