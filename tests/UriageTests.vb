@@ -322,6 +322,42 @@ Public Class UriageTests
         Call ResetProcessState()
     End Sub
 
+    ''' <summary>Picks the first record the help list shows (searching all when it shows none) and answers OK.</summary>
+    Private Shared Sub PickFirst(ByVal F As Form)
+        Dim Lst As SFrm_HelpList = TryCast(F, SFrm_HelpList)
+        If Lst Is Nothing OrElse Not Lst.Modal OrElse Lst.Tag Is Nothing Then Return
+        If Lst.LV_Data.Items.Count = 0 Then Lst.Btn_SearchData.PerformClick()
+        If Lst.LV_Data.Items.Count = 0 Then Return
+        Console.WriteLine("picked " & Lst.Text & " " & Lst.LV_Data.Items(0).Text)
+        Lst.LV_Data.Items(0).Selected = True
+        Lst.OK_Button.PerformClick()
+    End Sub
+
+    ' 4. 得意先と商品を一覧ボタンで選ぶと、得意先名・品名・単価が伝票に入る
+    <Fact>
+    Public Sub CustomerAndGoodsArePickedFromTheHelpLists()
+        NewData()
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf PickFirst}
+            Using Frm = OpenForm()
+                Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+                Box(Frm, TxtCustomer).Focus()
+                DK.Cls_TextBox(TxtCustomer).SetButton.PerformClick()
+                Application.DoEvents()
+                Console.WriteLine("CUST: " & Box(Frm, TxtCustomer).Text & " " & Box(Frm, TxtCustomer + 1).Text & " / " & String.Join(" / ", Driver.Messages))
+                Box(Frm, TxtGoods1).Focus()
+                DK.Cls_TextBox(TxtGoods1).SetButton.PerformClick()
+                Application.DoEvents()
+                TypeInto(Frm, TxtSuu1, "2")
+                Console.WriteLine("GOODS: " & Box(Frm, TxtGoods1).Text & " " & Box(Frm, TxtGoods1 + 1).Text & " " & Box(Frm, TxtKin1).Text & " / " & String.Join(" / ", Driver.Messages))
+                Assert.Equal("000001", Box(Frm, TxtCustomer).Text)
+                Assert.Equal("第一商店", Box(Frm, TxtCustomer + 1).Text)
+                Assert.Equal("000001", Box(Frm, TxtGoods1).Text)
+                Assert.Equal("200", Box(Frm, TxtKin1).Text)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
     ''' <summary>Types a value into the slip's text box number I and leaves it, as the form's focus handlers do.</summary>
     Private Shared Sub TypeInto(ByVal Frm As SFrm_UriageMain, ByVal I As Integer, ByVal StrVal As String)
         Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")

@@ -75,9 +75,9 @@ Partial Public Class SFrm_HelpList
                     Next
                     ' DialogResult and the caller fields are set before the event is raised, so a
                     ' handler can read them. The event fires before the settings are saved.
-                    DialogResult = DialogResult.OK
-                    '呼び出し元Formデータの設定
+                    '呼び出し元Formデータの設定 (Mono closes a modal form when DialogResult is set, and the closing clears Tag)
                     Cls_Caller = Me.Tag
+                    DialogResult = DialogResult.OK
                     '呼び出し元に返す値の設定
                     Cls_DialogResult = DialogResult
                     RaiseEvent Event_HelpListResult(Me, NSD_HELPLIST_RESULT_STYLE.Style_OK)
