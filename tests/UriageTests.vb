@@ -358,6 +358,51 @@ Public Class UriageTests
         Call ResetProcessState()
     End Sub
 
+    ' 4. 伝票の台帳ボタンから得意先・商品台帳が、Ctrl を押しながら商品の台帳ボタンで単価台帳が開く
+    <Fact>
+    Public Sub MastersOpenFromTheSlip()
+        NewData()
+        Dim Opened As New List(Of String)
+        Dim CloseMaster As Action(Of Form) = Sub(F As Form)
+                                                 If F.Modal AndAlso F.GetType().Name <> "SFrm_UriageMain" AndAlso Not Opened.Contains(F.GetType().Name) Then
+                                                     Opened.Add(F.GetType().Name)
+                                                     Console.WriteLine("opened " & F.GetType().Name & " " & F.Text)
+                                                     F.Close()
+                                                 End If
+                                             End Sub
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = CloseMaster}
+            Using Frm = OpenForm()
+                Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+                Box(Frm, TxtCustomer).Focus()
+                Frm.Btn_Write_Customer.PerformClick()
+                Application.DoEvents()
+                Console.WriteLine("MSG: " & String.Join(" / ", Driver.Messages))
+                Dim GoodsWrite As Button = CType(DK.Cls_TextBox(TxtGoods1).SetOtherFormObject, NSD_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button
+                GoodsWrite.PerformClick()
+                Application.DoEvents()
+                Console.WriteLine("MSG: " & String.Join(" / ", Driver.Messages))
+                ' Ctrl held (Mono's X11 key state) while the goods button is clicked
+                Dim KeyState As Byte() = CtrlKeyState()
+                KeyState(Keys.ControlKey) = &H80
+                Try
+                    GoodsWrite.PerformClick()
+                    Application.DoEvents()
+                Finally
+                    KeyState(Keys.ControlKey) = 0
+                End Try
+                Assert.Equal({"SFrm_CustomerMain", "SFrm_GoodsMain", "SFrm_Tanka"}, Opened.ToArray)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
+    ''' <summary>Mono's table of held keys, which Control.ModifierKeys reads.</summary>
+    Private Shared Function CtrlKeyState() As Byte()
+        Dim Asm As Assembly = GetType(Form).Assembly
+        Dim Kb As Object = Asm.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Return CType(Kb.GetType().GetField("key_state_table", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Kb), Byte())
+    End Function
+
     ''' <summary>Types a value into the slip's text box number I and leaves it, as the form's focus handlers do.</summary>
     Private Shared Sub TypeInto(ByVal Frm As SFrm_UriageMain, ByVal I As Integer, ByVal StrVal As String)
         Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
