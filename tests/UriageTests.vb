@@ -112,6 +112,7 @@ Public Class UriageTests
     Private Const TxtSuu1 As Integer = 29
     Private Const TxtKin1 As Integer = 34
     Private Const LineStep As Integer = 19
+    Private Const TxtNouhinDay As Integer = 14
 
     ''' <summary>Enters a slip with the customer and two goods lines (2 pencils, 3 erasers).</summary>
     Private Shared Sub EnterSlip(ByVal Frm As SFrm_UriageMain)
@@ -402,6 +403,36 @@ Public Class UriageTests
         Dim Kb As Object = Asm.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
         Return CType(Kb.GetType().GetField("key_state_table", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Kb), Byte())
     End Function
+
+    ' 5. 登録した伝票の請求日(納品日)以降に請求〆が2回済むと、呼び出した伝票は編集できず登録できない
+    <Fact>
+    Public Sub SlipInABilledPeriodCannotBeEdited()
+        NewData()
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                EnterSlip(Frm)
+                TypeInto(Frm, TxtNouhinDay, "2024/05/20")
+                Assert.False(Field(Of Boolean)(Frm, "BlnCls_EditLock"))
+                Save(Frm, Driver)
+                ' Two billing closings for the customer (link = its record number) after the slip's billing date.
+                Dim LngCustomer As Long = Field(Of Long)(Frm, "Int64Prv_CustomerID")
+                For Each StrEnd As String In New String() {"2024/05/31", "2024/06/30"}
+                    Dim S As New NSDSystemTable.CYRIBEXTbl_Saiken
+                    S.Str_Seikyu_LinkNo = LngCustomer.ToString : S.Date_Seikyu_EndDay = CDate(StrEnd) : S.Int_SeikyuMoney = 12345 : S.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+                    WriteRecord(S, NSDSystemTable.TableNo.Tbl_Saiken)
+                Next
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Console.WriteLine("LOCK: " & LngCustomer & " " & Frm.Lbl_EditKind.Text & " " & Box(Frm, TxtNouhinDay).Text & " " & Frm.Lbl_SaikenMsg.Text & " " & Field(Of Boolean)(Frm, "BlnCls_EditLock") & " " & Frm.TSMI_Write.Enabled)
+                Assert.Equal("2024/05/20", Box(Frm, TxtNouhinDay).Text)
+                Assert.True(Field(Of Boolean)(Frm, "BlnCls_EditLock"))
+                Assert.True(Frm.Lbl_SaikenMsg.Visible)
+                Assert.Contains("登録はできません。", Frm.Lbl_SaikenMsg.Text)
+                Assert.False(Frm.TSMI_Write.Enabled)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
 
     ''' <summary>Types a value into the slip's text box number I and leaves it, as the form's focus handlers do.</summary>
     Private Shared Sub TypeInto(ByVal Frm As SFrm_UriageMain, ByVal I As Integer, ByVal StrVal As String)
