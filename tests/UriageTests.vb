@@ -434,6 +434,65 @@ Public Class UriageTests
         Call ResetProcessState()
     End Sub
 
+    ' 6. 入力文字サイズ・表示色・画面サイズを変えると設定に保存され、次に開いた伝票画面で使われる
+    <Fact>
+    Public Sub DisplaySettingsChangeAndAreKept()
+        NewData()
+        DefaultDisplaySettings()
+        Try
+            Dim SetColor As Action(Of Form) = Sub(F As Form)
+                                                  Dim Dlg As Dialog_Color = TryCast(F, Dialog_Color)
+                                                  If Dlg Is Nothing Then
+                                                      CloseLists(F)
+                                                  ElseIf Dlg.Visible AndAlso Dlg.ColorInfo.Str_InputTextBackColor <> "#FFFF00" Then
+                                                      Dlg.ColorInfo.Str_InputTextBackColor = "#FFFF00"
+                                                      Dlg.OK_Button_Click_Sub()
+                                                  End If
+                                              End Sub
+            Dim IntWidth As Integer
+            Dim SngFont As Single
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = SetColor}
+                Using Frm = OpenForm()
+                    IntWidth = Frm.Width
+                    SngFont = Box(Frm, TxtCustomer).Font.Size
+                    Frm.TSMI_InputTxtSize_04.PerformClick()
+                    ' The input text size is used at once: a box being entered takes it.
+                    Box(Frm, TxtCustomer).Focus()
+                    Application.DoEvents()
+                    Assert.True(Box(Frm, TxtCustomer).Font.Size > SngFont)
+                    Frm.Txt_Search01.Focus()
+                    Application.DoEvents()
+                    Frm.TSMI_DispColor.PerformClick()
+                    ' Screen size: yes to the change, no to the restart.
+                    Dim Tmr As New Timer With {.Interval = 10}
+                    AddHandler Tmr.Tick, Sub() If Driver.Messages.Count >= 1 Then Driver.Answer = DialogResult.No
+                    Tmr.Start()
+                    Frm.TSMI_Size_Middle.PerformClick()
+                    Tmr.Stop()
+                    Driver.Answer = DialogResult.Yes
+                End Using
+                Call ResetProcessState()
+                Using Frm = OpenForm()
+                    Console.WriteLine("AGAIN: width " & IntWidth & " -> " & Frm.Width & " font " & Box(Frm, TxtCustomer).Font.Size)
+                    Assert.True(Frm.TSMI_InputTxtSize_04.Checked)
+                    Assert.True(Frm.TSMI_Size_Middle.Checked)
+                    Assert.Equal(Color.FromArgb(255, 255, 0).ToArgb, Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind").Cls_TextBox(TxtCustomer).GotFocusColor.ToArgb)
+                    Assert.True(Frm.Width > IntWidth)
+                End Using
+            End Using
+        Finally
+            Call ResetProcessState()
+            DefaultDisplaySettings()
+        End Try
+    End Sub
+
+    ''' <summary>Puts the input text size, screen size and colours back to their defaults in the kept settings.</summary>
+    Private Shared Sub DefaultDisplaySettings()
+        ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize = New ClsSystemMain.NSDPgSystemDispSizeInfo
+        ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo = New ClsSystemMain.NSDPgSystemColorInfo
+        Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+    End Sub
+
     ''' <summary>Types a value into the slip's text box number I and leaves it, as the form's focus handlers do.</summary>
     Private Shared Sub TypeInto(ByVal Frm As SFrm_UriageMain, ByVal I As Integer, ByVal StrVal As String)
         Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
