@@ -86,7 +86,8 @@ Public Class ClsSystemMain
         Public Bln_KashiDenpyouTankaChange As Boolean = False       '菓子伝票の単価訂正
         '(0):元の日付 (1):入れる日付 (2):加える日数
         Public IntCls_SetDay2_TextBoxIndex() As Integer = New Integer() {-1, -1, 0}
-        Public IntCls_SetDay3_TextBoxIndex() As Integer = New Integer() {-1, -1, 0}
+        '(0):元の日付の選択(0:(3) 1:(4)) (1):入れる日付 (2):加える日数 (3)(4):元の日付の候補(業務用伝票)
+        Public IntCls_SetDay3_TextBoxIndex() As Integer = New Integer() {-1, -1, 0, -1, -1}
         Public Int_SeikyuTaisyouDay As Integer = 0                  '請求の対象日(0:１番目の日付 1:２番目)
         Public Int_TaxTaisyouDay As Integer = 0                     '消費税の対象日
         Public Int_HasuuStyle As Integer = 0                        '端数処理(0:切り捨て 1:四捨五入 2:切り上げ)
