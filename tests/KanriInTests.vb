@@ -450,6 +450,108 @@ Public Class KanriInTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' An old-format slip layout file as NSD_OLD_FILE_CONVERT reads it (GetOldDataHeader, GetOldData): version 2,
+    ''' "NSD", the slip number, a 257-byte header of zeros (CSV, layout 0), 10 bytes skipped, then two layout sets of
+    ''' IntVal_Items items (148 bytes each; item IntVal_Used in use, read from CSV column IntVal_Column), a footer
+    ''' flag and an empty relation block.
+    ''' </summary>
+    Private Shared Sub WriteOldLayoutFile(ByVal StrVal_File As String, ByVal IntVal_PrintDenpyou As Integer, ByVal IntVal_Items As Integer, ByVal IntVal_Used As Integer, ByVal IntVal_Column As Short)
+        Using W As New BinaryWriter(File.Create(StrVal_File))
+            W.Write(2)
+            W.Write(Text.Encoding.ASCII.GetBytes("NSD"))
+            W.Write(IntVal_PrintDenpyou)
+            W.Write(New Byte(257 - 11 + 10 - 1) {})
+            For IntSet As Integer = 0 To 1
+                For I As Integer = 0 To IntVal_Items - 1
+                    W.Write(CShort(I))                                  ' データ番号
+                    W.Write(CShort(If(I = IntVal_Used, 1, 0)))          ' 使用有無
+                    W.Write(New Byte(64 + 30 + 2 * 2 - 1) {})           ' 名称, 定型値, 計算項目, 計算有無
+                    W.Write(CShort(1))                                  ' 開始位置
+                    W.Write(IntVal_Column)                              ' 桁数 (CSV: 列番号)
+                    W.Write(New Byte(13 * 2 + 4 * 4 - 1) {})
+                Next
+                W.Write(CShort(0))                                      ' フッター
+                W.Write(0)                                              ' 関連の件数
+                W.Write(New Byte(11) {})
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OldFormatSlipLayoutIsConverted()
+        EnsureRegistered()
+        Dim StrOld As String = Path.Combine(NewFolder("Old"), "MITS.DAT")
+        WriteOldLayoutFile(StrOld, 1, 65, 16, 7)                         ' 百貨店形式１: 65 items, 伝票No from column 7
+        Dim StrAfter As String = Path.Combine(StrDataFolder, "D_ReadDataInfo")
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_DataConv
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Txt_File.Text = StrOld
+                Dlg.OK_Button.PerformClick()
+                Assert.Contains("変換後のファイルを指定してください。", Driver.Messages)
+                Dlg.Txt_After.Text = StrAfter
+                Dlg.Cmb_Kind.SelectedIndex = 1                      ' 百貨店形式２: another kind's file
+                Dlg.OK_Button.PerformClick()
+                Assert.Contains("旧データを変換できませんでした。" & vbCrLf & "選択した伝票の種類のデータではありません。", Driver.Messages)
+                Assert.False(File.Exists(StrAfter))
+                Dlg.Cmb_Kind.SelectedIndex = 0
+                Dlg.OK_Button.PerformClick()
+            End Using
+            Assert.Contains("旧データを変換しました。", Driver.Messages)
+        End Using
+        Dim Info As New NSD_Denpyo_ReadData_Info
+        Call New NSD_DenpyoDataInfo().ReadInfo_DenpyouReadData(StrAfter, Info, False, True)
+        Assert.Equal(NSD_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Hyakaten_01, Info.IntCls_DenpyouStyle)
+        Dim Item = Assert.Single(Info.Cls_Csv_Info.Cls_DenpyouData_SelectedItemInfo)
+        Assert.Equal(7, Item.GetNo)
+    End Sub
+
+    <Fact>
+    Public Sub EmptyOrWrongEntriesGetTheirMessages()
+        EnsureRegistered()
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_DenpyouNo With {.SaikenStyle = NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage}
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Txt_StartNo.Text = "a"
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Using Dlg As New Dialog_KeyRefresh
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Using Dlg As New Dialog_CreateZipData
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Using Dlg As New Dialog_GroupInfo
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Txt_Name.Text = ""
+                Dlg.Btn_Add.PerformClick()
+            End Using
+            Using Dlg As New Dialog_ReadOtherSystemData
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.OK_Button.PerformClick()
+            End Using
+            Using Dlg As New Dialog_FileInfo With {.ReadDataInfo = New NSD_Denpyo_ReadData_Info With {.Cls_Csv_Info = New NSD_Denpyou_CSV_Info.NSD_CSV_FileInfo}}
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Cmb_Delimiters.SelectedIndex = NSD_Denpyou_CSV_Info.NSD_D_CSV_DELIMITERS_STYLE.STYLE_OTHER
+                Dlg.Txt_Delimiters.Text = ""
+                Dlg.OK_Button_Click_Sub()
+            End Using
+            Assert.Equal({"開始番号は１以上の数字で入力してください。", "検索キーを再作成する台帳を選択してください。",
+                          "郵便番号データ(CSV)のファイルを選択してください。", "グループ名を入力してください。",
+                          "外部データファイルが見つかりません。", "区切り文字を１文字入力してください。"}, Driver.Messages)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub DisplayColoursAreSavedForTheClient()
         EnsureRegistered()

@@ -14,6 +14,12 @@ Public Class Dialog_DataConv
         Try
             Call Init_PGControl(Me)
 
+            ' 伝票の項目数は変換(Init_*_ReadData_Info)がここから読む
+            If ClsPub_SystemTableWrite Is Nothing Then
+                ClsPub_SystemTableWrite = New NSDSystemTableWrite
+                ClsPub_SystemTableWrite.Init_InputInfo(Nothing, -1, -1)
+            End If
+
             Cmb_Kind.Items.Clear()
             Cmb_Kind.Items.AddRange(StrCls_KindName)
             Cmb_Kind.SelectedIndex = 0
