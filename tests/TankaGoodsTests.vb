@@ -41,8 +41,13 @@ Public Class TankaGoodsTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Fills a new goods record and saves it; returns the messages shown.</summary>
-    Private Shared Function AddGoods(ByVal Frm As GoodsIn.SFrm_GoodsMain, ByVal StrNo As String, ByVal StrName As String, ByVal StrTanka As String) As List(Of String)
+    ''' <summary>The goods name box on this edition's format tab (統一伝票C様式, 016's NSDG_TypeC panel).</summary>
+    Private Shared Function TypeCName(ByVal Frm As GoodsIn.SFrm_GoodsMain) As TextBox
+        Return CType(Frm.TabCType.Controls.Find("Txt_HinName", True).Single, TextBox)
+    End Function
+
+    ''' <summary>Fills a new goods record (and its format-tab name if given) and saves it; returns the messages shown.</summary>
+    Private Shared Function AddGoods(ByVal Frm As GoodsIn.SFrm_GoodsMain, ByVal StrNo As String, ByVal StrName As String, ByVal StrTanka As String, Optional ByVal StrTypeCName As String = Nothing) As List(Of String)
         Frm.TSMI_New.PerformClick()
         Application.DoEvents()
         TypeInto(Frm, Frm.Txt_No, StrNo)
@@ -50,6 +55,11 @@ Public Class TankaGoodsTests
         TypeInto(Frm, Frm.Txt_GenTanka1, "80")
         TypeInto(Frm, Frm.Txt_Tanka1, StrTanka)
         TypeInto(Frm, Frm.Txt_Irisuu1, "12")
+        If StrTypeCName IsNot Nothing Then
+            Frm.Tab_Goods.SelectedTab = Frm.TabCType
+            Application.DoEvents()
+            TypeInto(Frm, TypeCName(Frm), StrTypeCName)
+        End If
         Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
             Frm.TSMI_Write.PerformClick()
             Application.DoEvents()
@@ -61,21 +71,32 @@ Public Class TankaGoodsTests
     Public Sub AGoodsRecordIsEnteredSavedBrowsedAndRefused()
         NewDataFolder()
         Using Frm = OpenGoods()
-            Dim Msg As List(Of String) = AddGoods(Frm, "100", "りんご", "120")
+            Dim Msg As List(Of String) = AddGoods(Frm, "100", "りんご", "120", "青森りんご")
             Assert.Contains("登録しました。", String.Join("|", Msg))
             AddGoods(Frm, "200", "みかん", "90")
             Frm.Btn_FirstData.PerformClick()
             Assert.Equal("りんご", Frm.Txt_RName.Text)
+            Assert.Equal("青森りんご", TypeCName(Frm).Text)
             Frm.Btn_NextData.PerformClick()
             Assert.Equal("みかん", Frm.Txt_RName.Text)
+            Assert.Equal("", TypeCName(Frm).Text)
         End Using
     End Sub
 
     <Fact>
-    Public Sub AGoodsRecordWithNoNumberGetsTheMessage()
+    Public Sub AGoodsRecordWithNoNumberOrALetterInAPriceIsRefused()
         NewDataFolder()
         Using Frm = OpenGoods()
             Frm.TSMI_New.PerformClick()
+            ' A letter typed in a price box is refused by the box; a digit is taken.
+            For Each Txt As TextBox In {Frm.Txt_Tanka1, Frm.Txt_GenTanka1}
+                Txt.Focus()
+                For Each C As Char In "a5"
+                    Dim Args As New KeyPressEventArgs(C)
+                    GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Txt, New Object() {Args})
+                    Assert.Equal(C = "a"c, Args.Handled)
+                Next
+            Next
             TypeInto(Frm, Frm.Txt_RName, "もも")
             TypeInto(Frm, Frm.Txt_Tanka1, "150")
             Frm.Txt_No.Text = ""
@@ -369,8 +390,8 @@ Public Class TankaGoodsTests
                 Application.DoEvents()
             End Using
             Assert.Equal("甘い", Frm.Txt_Memo.Text)
-            ' The memo dialog alone does not enable saving; the name is edited too.
-            TypeInto(Frm, Frm.Txt_RName, "みかん大")
+            ' The memo alone is a change to save.
+            Assert.True(Frm.TSMI_Write.Enabled)
             Using Driver As New AnswerBy With {.Answer = Function(StrMsg) DialogResult.Yes}
                 Frm.TSMI_Write.PerformClick()
                 Application.DoEvents()
@@ -380,7 +401,7 @@ Public Class TankaGoodsTests
             Assert.True(ClsPub_DataFile.Read_DataFile(ObjGoods, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo), 2))
             With CType(ObjGoods, NSDSystemTable.NSDTbl_GoodsCommonInfo)
                 Assert.Equal("300", .Str_No.TrimStart("0"c))
-                Assert.Equal("みかん大", .Str_RName)
+                Assert.Equal("みかん", .Str_RName)
                 Assert.Equal("甘い", .Str_Memo)
             End With
         End Using

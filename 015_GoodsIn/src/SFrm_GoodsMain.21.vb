@@ -181,6 +181,7 @@ Partial Public Class SFrm_GoodsMain
                     .MemoText = CtrlWk_TextBox.SetTextBox.Text
                     If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                         CtrlWk_TextBox.SetTextBox.Text = .MemoText
+                        Call TextBox_LostFocus_Sub(CtrlWk_TextBox)
                     End If
                 End With
             End Using
