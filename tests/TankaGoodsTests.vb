@@ -319,10 +319,12 @@ Public Class TankaGoodsTests
             End Using
             Assert.Equal({"SFrm_GoodsMain", "SFrm_CustomerMain", "Dialog_Color"}, LstShown.ToArray)
 
-            ' Text size.
+            ' Text size: saved, and the search box takes it at once.
+            Dim Search As SyneLin.NSDTextBox = CType(GetType(TankaIn.SFrm_Tanka).GetField("Cls_SearchTextBox", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Frm), SyneLin.NSDTextBox())(0)
             Frm.TSMI_InputTxtSize_03.PerformClick()
             Application.DoEvents()
             Assert.Equal(CInt(Frm.TSMI_InputTxtSize_03.Tag), CInt(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize))
+            Assert.Equal(GetTextFontSize(), Search.SetInputFont.Size)
 
             ' Window size: change it, do not restart now.
             Using Drv As New AnswerBy With {.Answer = Function(StrMsg) If(StrMsg.StartsWith("プログラムを再起動"), DialogResult.No, DialogResult.Yes)}
