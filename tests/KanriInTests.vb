@@ -452,7 +452,7 @@ Public Class KanriInTests
 
     ''' <summary>
     ''' An old-format slip layout file as NSD_OLD_FILE_CONVERT reads it (GetOldDataHeader, GetOldData): version 2,
-    ''' "NSD", the slip number, a 257-byte header of zeros (CSV, layout 0), 10 bytes skipped, then two layout sets of
+    ''' "NSD", the slip number, the rest of the 257-byte header zeros (CSV, layout 0), 10 bytes skipped, then two layout sets of
     ''' IntVal_Items items (148 bytes each; item IntVal_Used in use, read from CSV column IntVal_Column), a footer
     ''' flag and an empty relation block.
     ''' </summary>
