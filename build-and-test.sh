@@ -6,6 +6,8 @@ set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build Suite.slnx -nologo -v q
 export MONO_IOMAP=all
+# Mono's file dialog opens in the last folder it kept; one that is gone leaves its Save button dead.
+rm -f "$HOME/.mono/mwf_config"
 CLASSES=$(grep -l "<Fact" tests/*.vb | xargs grep -hoE "^Public (NotInheritable )?Class \w+" | awk '{print $NF}')
 xvfb-run -a bash -c '
   RUNNER="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
