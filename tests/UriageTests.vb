@@ -23,7 +23,7 @@ Public Class UriageTests
     ''' Registers a new data folder (program settings, data files, data version, as the ledger
     ''' program does) holding a customer and two goods.
     ''' </summary>
-    Private Shared Function NewData() As String
+    Friend Shared Function NewData() As String
         Dim StrFolder As String = Path.Combine(Path.GetTempPath(), "uriage_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(StrFolder)
 
@@ -73,7 +73,7 @@ Public Class UriageTests
     ''' Each program runs in its own process; in the one test process the slip classes, the print run
     ''' info, the icon list and the slip style list that another test (or a form's closing) released are made anew.
     ''' </summary>
-    Private Shared Sub ResetProcessState()
+    Friend Shared Sub ResetProcessState()
         ClsPub_Denpyou_PRunInfo = Nothing
         If ClsPub_PgImage Is Nothing Then ClsPub_PgImage = New NSDClass.NSD_ImageList
         If ClsPub_DenpyouStyleInfo Is Nothing Then ClsPub_DenpyouStyleInfo = New ClsSystemMain.NSDDenpyouStyleInfo
@@ -89,7 +89,7 @@ Public Class UriageTests
     End Sub
 
     ''' <summary>Shows the slip form as the menu starts it, registered (the test's own state).</summary>
-    Private Shared Function OpenForm() As SFrm_UriageMain
+    Friend Shared Function OpenForm() As SFrm_UriageMain
         BlnPub_SampleProgram = True
         ClsPub_PG_RUN_INFO.Int32_Priority01 = 2
         Dim Frm As New SFrm_UriageMain
@@ -114,7 +114,7 @@ Public Class UriageTests
     Private Const LineStep As Integer = 19
 
     ''' <summary>Enters a slip with the customer and two goods lines (2 pencils, 3 erasers).</summary>
-    Private Shared Sub EnterSlip(ByVal Frm As SFrm_UriageMain)
+    Friend Shared Sub EnterSlip(ByVal Frm As SFrm_UriageMain)
         TypeInto(Frm, TxtCustomer, "000001")
         TypeInto(Frm, TxtGoods1, "000001")
         TypeInto(Frm, TxtSuu1, "2")
@@ -190,7 +190,7 @@ Public Class UriageTests
     End Sub
 
     ''' <summary>Saves the slip on screen and waits for the save message.</summary>
-    Private Shared Sub Save(ByVal Frm As SFrm_UriageMain, ByVal Driver As DialogDriver)
+    Friend Shared Sub Save(ByVal Frm As SFrm_UriageMain, ByVal Driver As DialogDriver)
         Driver.Messages.Clear()
         Frm.TSMI_Write.PerformClick()
         Dim Until As Date = Now.AddSeconds(10)
@@ -305,14 +305,14 @@ Public Class UriageTests
     End Sub
 
     ''' <summary>Closes a help list that opens by itself (Cancel).</summary>
-    Private Shared Sub CloseLists(ByVal F As Form)
+    Friend Shared Sub CloseLists(ByVal F As Form)
         If F.Modal AndAlso F.GetType().Name <> "SFrm_UriageMain" Then
             Console.WriteLine("closed " & F.GetType().Name)
             F.DialogResult = DialogResult.Cancel
         End If
     End Sub
 
-    Private Shared Function Field(Of T)(ByVal Obj As Object, ByVal StrVal_Name As String) As T
+    Friend Shared Function Field(Of T)(ByVal Obj As Object, ByVal StrVal_Name As String) As T
         Return CType(Obj.GetType().GetField(StrVal_Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Obj), T)
     End Function
 
