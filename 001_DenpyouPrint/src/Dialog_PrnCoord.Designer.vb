@@ -26,6 +26,7 @@ Partial Class Dialog_PrnCoord
         Me.NUD_MarginLeft = New System.Windows.Forms.NumericUpDown()
         Me.DGV_Item = New System.Windows.Forms.DataGridView()
         Me.Btn_ReturnStd = New System.Windows.Forms.Button()
+        Me.Btn_Preview = New System.Windows.Forms.Button()
         Me.OK_Button = New System.Windows.Forms.Button()
         Me.Cancel_Button = New System.Windows.Forms.Button()
         CType(Me.NUD_MarginTop, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -63,6 +64,9 @@ Partial Class Dialog_PrnCoord
         Me.Btn_ReturnStd.Location = New System.Drawing.Point(12, 415)
         Me.Btn_ReturnStd.Size = New System.Drawing.Size(100, 26)
         Me.Btn_ReturnStd.Text = "標準に戻す"
+        Me.Btn_Preview.Location = New System.Drawing.Point(118, 415)
+        Me.Btn_Preview.Size = New System.Drawing.Size(110, 26)
+        Me.Btn_Preview.Text = "印刷プレビュー"
         Me.OK_Button.Location = New System.Drawing.Point(454, 415)
         Me.OK_Button.Size = New System.Drawing.Size(80, 26)
         Me.OK_Button.Text = "OK"
@@ -72,7 +76,7 @@ Partial Class Dialog_PrnCoord
         Me.Cancel_Button.Text = "キャンセル"
         Me.CancelButton = Me.Cancel_Button
         Me.ClientSize = New System.Drawing.Size(632, 452)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Lbl_Pattern, Me.Cmb_Pattern, Me.Lbl_PatternName, Me.Txt_PatternName, Me.Lbl_Margin, Me.NUD_MarginTop, Me.NUD_MarginLeft, Me.DGV_Item, Me.Btn_ReturnStd, Me.OK_Button, Me.Cancel_Button})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Lbl_Pattern, Me.Cmb_Pattern, Me.Lbl_PatternName, Me.Txt_PatternName, Me.Lbl_Margin, Me.NUD_MarginTop, Me.NUD_MarginLeft, Me.DGV_Item, Me.Btn_ReturnStd, Me.Btn_Preview, Me.OK_Button, Me.Cancel_Button})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -94,6 +98,7 @@ Partial Class Dialog_PrnCoord
     Friend WithEvents NUD_MarginLeft As System.Windows.Forms.NumericUpDown
     Friend WithEvents DGV_Item As System.Windows.Forms.DataGridView
     Friend WithEvents Btn_ReturnStd As System.Windows.Forms.Button
+    Friend WithEvents Btn_Preview As System.Windows.Forms.Button
     Friend WithEvents OK_Button As System.Windows.Forms.Button
     Friend WithEvents Cancel_Button As System.Windows.Forms.Button
 End Class

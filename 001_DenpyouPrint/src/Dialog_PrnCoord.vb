@@ -105,6 +105,20 @@ Public Class Dialog_PrnCoord
         End Try
     End Sub
 
+    '印刷プレビュー(編集中のレイアウトで、呼び出し元の伝票を表示する)
+    Private Sub Btn_Preview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Preview.Click
+        Try
+            If Event_P_PrintPreviewShow Is Nothing OrElse IntCls_NowPattern < 0 Then Exit Sub
+            Call SetInputData(IntCls_NowPattern)
+            Dim Cls_Layout As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo = Nothing
+            PrintLayOutInfoList(IntCls_NowPattern).Copy(Cls_Layout)
+            Dim PreviewArgs As New CYRIBEXClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs(CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_Input, 0,
+                Cls_Layout, CType(PrintSettingInfoList(IntCls_NowPattern).Clone, CYRIBEXPrinterInfo.SettingInfo), DenpyouExclusiveNo)
+            Event_P_PrintPreviewShow.Invoke(Me, PreviewArgs)
+        Catch ex As Exception
+        End Try
+    End Sub
+
     'レイアウトを画面に表示
     Private Sub SetCtrlData(ByVal Cls_Layout As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo)
         Try
