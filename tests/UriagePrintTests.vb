@@ -130,6 +130,46 @@ Public Class UriagePrintTests
         UriageTests.ResetProcessState()
     End Sub
 
+    ' 伝票種類の選択(001): 伝票の用紙を選んで印刷項目設定を開き、変えた余白(左)が伝票の印刷情報とファイルに書かれる
+    ' (この版の伝票は1種類1用紙なので、メニューは選択を飛ばす。選択はメニューと同じ伝票種類で開く)
+    <Fact>
+    Public Sub LayoutChangeThroughSlipKindDialogIsWritten()
+        UriageTests.NewData()
+        Dim Shown As New List(Of String)
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+            Using Frm = UriageTests.OpenForm()
+                Dim PI = PrintInfo(Frm)
+                Dim Margin As Single = If(PI.Cls_PPI_List(0).Sng_Margin_LEFT = 2.5!, 3.5!, 2.5!)
+                Driver.OnForm = Sub(F)
+                                    If F Is Frm OrElse F.Tag IsNot Nothing OrElse Not F.Visible Then Exit Sub
+                                    F.Tag = "answered"
+                                    Shown.Add(F.GetType.Name)
+                                    If TypeOf F Is DenpyouPrint.Dialog_SelectDenpyouKind Then
+                                        F.BeginInvoke(New Action(Sub()
+                                                                     Ctl(Of Button)(F, "OK_Button").PerformClick()
+                                                                     Ctl(Of Button)(F, "Cancel_Button").PerformClick()
+                                                                 End Sub))
+                                    Else
+                                        F.BeginInvoke(New Action(Sub()
+                                                                     Ctl(Of NumericUpDown)(F, "NUD_MarginLeft").Value = CDec(Margin)
+                                                                     Ctl(Of Button)(F, "OK_Button").PerformClick()
+                                                                 End Sub))
+                                    End If
+                                End Sub
+                Using Dlg As New DenpyouPrint.Dialog_SelectDenpyouKind
+                    Dlg.DKind = UriageTests.Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+                    Dlg.FormStyle = DenpyouPrint.Dialog_SelectDenpyouKind.CYRIBEX_PG_SelectPrnFormStyle.Style_PrnCoord
+                    Dlg.PatternNo = Frm.Cmb_PrintPattern.SelectedIndex
+                    Dlg.ShowDialog(Frm)
+                End Using
+                Assert.Equal({"Dialog_SelectDenpyouKind", "Dialog_PrnCoord"}, Shown.ToArray)
+                Assert.Equal(Margin, PI.Cls_PPI_List(0).Sng_Margin_LEFT)
+                Assert.Contains("<MLEFT>" & Margin & "</MLEFT>", File.ReadAllText(Path.Combine(PI.Str_PrinterInformationFolder, "P_Layout_0")))
+            End Using
+        End Using
+        UriageTests.ResetProcessState()
+    End Sub
+
     ' プリンター設定: PDF プリンター・用紙(リーガル)・向き(横)を選んで OK すると、ファイルに書かれ、
     ' 開き直した画面もその値を読み、次の印刷はプリンターを聞かずにその用紙で PDF に印刷する
     <Fact>
