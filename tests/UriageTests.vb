@@ -421,6 +421,7 @@ Public Class UriageTests
                     S.Str_Seikyu_LinkNo = LngCustomer.ToString : S.Date_Seikyu_EndDay = CDate(StrEnd) : S.Int_SeikyuMoney = 12345 : S.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
                     WriteRecord(S, NSDSystemTable.TableNo.Tbl_Saiken)
                 Next
+                PressKey(Frm, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_NEWData)
                 Frm.Btn_FirstData.PerformClick()
                 Application.DoEvents()
                 Console.WriteLine("LOCK: " & LngCustomer & " " & Frm.Lbl_EditKind.Text & " " & Box(Frm, TxtNouhinDay).Text & " " & Frm.Lbl_SaikenMsg.Text & " " & Field(Of Boolean)(Frm, "BlnCls_EditLock") & " " & Frm.TSMI_Write.Enabled)
