@@ -334,7 +334,7 @@ Public Class UriageTests
         Lst.OK_Button.PerformClick()
     End Sub
 
-    ' 4. 得意先と商品を一覧ボタンで選ぶと、得意先名・品名・単価が伝票に入る
+    ' 4. 得意先と商品を一覧ボタンで選ぶと、得意先名と単価(金額)が伝票に入る
     <Fact>
     Public Sub CustomerAndGoodsArePickedFromTheHelpLists()
         NewData()
@@ -344,12 +344,10 @@ Public Class UriageTests
                 Box(Frm, TxtCustomer).Focus()
                 DK.Cls_TextBox(TxtCustomer).SetButton.PerformClick()
                 Application.DoEvents()
-                Console.WriteLine("CUST: " & Box(Frm, TxtCustomer).Text & " " & Box(Frm, TxtCustomer + 1).Text & " / " & String.Join(" / ", Driver.Messages))
                 Box(Frm, TxtGoods1).Focus()
                 DK.Cls_TextBox(TxtGoods1).SetButton.PerformClick()
                 Application.DoEvents()
                 TypeInto(Frm, TxtSuu1, "2")
-                Console.WriteLine("GOODS: " & Box(Frm, TxtGoods1).Text & " " & Box(Frm, TxtGoods1 + 1).Text & " " & Box(Frm, TxtKin1).Text & " / " & String.Join(" / ", Driver.Messages))
                 Assert.Equal("000001", Box(Frm, TxtCustomer).Text)
                 Assert.Equal("第一商店", Box(Frm, TxtCustomer + 1).Text)
                 Assert.Equal("000001", Box(Frm, TxtGoods1).Text)
@@ -377,11 +375,9 @@ Public Class UriageTests
                 Box(Frm, TxtCustomer).Focus()
                 Frm.Btn_Write_Customer.PerformClick()
                 Application.DoEvents()
-                Console.WriteLine("MSG: " & String.Join(" / ", Driver.Messages))
                 Dim GoodsWrite As Button = CType(DK.Cls_TextBox(TxtGoods1).SetOtherFormObject, NSD_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button
                 GoodsWrite.PerformClick()
                 Application.DoEvents()
-                Console.WriteLine("MSG: " & String.Join(" / ", Driver.Messages))
                 ' Ctrl held (Mono's X11 key state) while the goods button is clicked
                 Dim KeyState As Byte() = CtrlKeyState()
                 KeyState(Keys.ControlKey) = &H80
