@@ -421,6 +421,82 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    Private Shared Function TypeC(ByVal Frm As SFrm_CustomerMain, ByVal IntIndex As VelveNex.NSDC_TypeC.SyneLinIndex) As TextBox
+        Return Frm.NsdC_TypeC1.Ctrl_Txt(IntIndex)
+    End Function
+
+    ' 得意先台帳: この版の書式タブ(統一伝票C様式)、メモ(Dialog_Memo)、グループ(Dialog_GroupInfo で選ぶ・№を打つ)を
+    ' 付けて登録し読み直す。この版はお届け先リストの伝票様式を使わないのでそのタブは出ない。
+    <Fact>
+    Public Sub CustomerFormatTabMemoAndGroupAreSaved()
+        Dim Data = NewData()
+        With ClsPub_Table.MyCustomerGroupInfo
+            .SetInitStyle(1, NSDSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_TypeCInfo)
+            .Cls_Item(1).Str_Name = "卸売"
+            .SetInitStyle(2, NSDSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_TypeCInfo)
+            .Cls_Item(2).Str_Name = "小売"
+        End With
+        Assert.True(Write_CustomerGroupInfo(ClsPub_Table.MyCustomerGroupInfo))
+        Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+            Assert.DoesNotContain(Frm.TabOtodoke, Frm.Tab_Customer.TabPages.Cast(Of TabPage))
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Frm.Tab_Customer.SelectedTab = Frm.TabCType
+            TypeInto(TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_Name), "食品売場")
+            TypeInto(TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_BunruiCodeA), "12")
+            Frm.Tab_Customer.SelectedTab = Frm.TabOther
+            Application.DoEvents()
+            Assert.Equal({"Dialog_Memo"}, OpenedBy(Frm, Sub() Frm.Btn_Memo.PerformClick(), Sub(F As Form)
+                                                                                         CType(F, Dialog_Memo).Txt_Memo.Text = "締め日注意" & vbCrLf
+                                                                                         CType(F, Dialog_Memo).OK_Button.PerformClick()
+                                                                                     End Sub).ToArray)
+            Assert.Equal("締め日注意", Frm.Txt_Memo.Text)
+            Assert.Equal({"Dialog_GroupInfo"}, OpenedBy(Frm, Sub() Frm.Btn_GroupNo_Help.PerformClick(), Sub(F As Form)
+                                                                                                  Dim G = CType(F, Dialog_GroupInfo)
+                                                                                                  G.Lst_Group.SelectedIndex = G.Lst_Group.FindStringExact("002 小売")
+                                                                                                  G.OK_Button.PerformClick()
+                                                                                              End Sub).ToArray)
+            Assert.Equal("2", Frm.Txt_GroupNo.Text)
+            Assert.Equal("小売", Frm.Lbl_GroupNo_Help.Text)
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            ' Cleared for the next customer: no group, and its name goes with it.
+            Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+            Assert.Equal("グループ指定なし", Frm.Lbl_GroupNo_Help.Text)
+
+            Dim ObjC As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjC, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), Data.Customer1))
+            Dim C As NSDSystemTable.NSDTbl_CustomerCommonInfo = CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo)
+            Assert.Equal(2, C.Int_GroupNo)
+            Assert.Equal("締め日注意", C.Str_Memo)
+            Dim ObjT As Object = New NSDSystemTable.NSDTbl_CustomerTypeCInfo
+            ' The common record holds each linked record's number one place after its link ID.
+            Dim LngTypeC As Long = C.Int64_LinkDataID(NSDSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerTypeCInfo + 1)
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjT, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerTypeCInfo), LngTypeC))
+            Assert.Equal("食品売場", CType(ObjT, NSDSystemTable.NSDTbl_CustomerTypeCInfo).Str_Name)
+            Assert.Equal("12", CType(ObjT, NSDSystemTable.NSDTbl_CustomerTypeCInfo).Str_BunruiCodeA)
+
+            ' Browse: the second customer has none of it, the first all of it again.
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("第二商会", CustomerBox(Frm, "Txt_RName").Text)
+            Assert.Equal("", TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_Name).Text)
+            Assert.Equal("グループ指定なし", Frm.Lbl_GroupNo_Help.Text)
+            ' A group number typed in shows its name when the box is left.
+            TypeInto(Frm.Txt_GroupNo, "1")
+            TypeInto(Frm.Txt_Bikou1, "")
+            Assert.Equal("卸売", Frm.Lbl_GroupNo_Help.Text)
+            Frm.Btn_BeforeData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("第一商店", CustomerBox(Frm, "Txt_RName").Text)
+            Assert.Equal("食品売場", TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_Name).Text)
+            Assert.Equal("12", TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_BunruiCodeA).Text)
+            Assert.Equal("小売", Frm.Lbl_GroupNo_Help.Text)
+            Assert.Equal("締め日注意", Frm.Txt_Memo.Text)
+        End Using
+    End Sub
+
     ' 届け先台帳: 追加・登録・送り・検索、届け先台帳から得意先台帳を開く
     <Fact>
     Public Sub DeliveryAddressIsAddedBrowsedSearchedAndOpensTheCustomerMaster()

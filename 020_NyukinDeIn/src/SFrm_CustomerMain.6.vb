@@ -588,6 +588,12 @@ Partial Public Class SFrm_CustomerMain
                 ' The number-change menu stays disabled while the form is cleared for a new entry.
                 TSMI_ChangeNo.Enabled = False
 
+                'グループ名をクリア後のグループ№に合わせる(読込時と同じ)
+                If Cls_CustomerGroupList IsNot Nothing AndAlso Cls_CustomerGroupList.GroupNoCodeTextBox IsNot Nothing Then
+                    Cls_CustomerGroupList.GroupNoCodeTextBox.GotLostTextChange = True
+                    Call TextBox_LostFocus_Sub(Cls_CustomerGroupList.GroupNoCodeTextBox)
+                End If
+
                 ' Runs after the controls are cleared and the new number is set, so the stored
                 ' before-values reflect the blank or copied form, not the old record.
                 SetTextBoxChangeBeforeValue()
