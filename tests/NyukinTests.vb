@@ -595,16 +595,28 @@ Public Class NyukinTests
             Assert.Equal(3, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize)
             Assert.Equal(GetTextFontSize(), HeaderBox(Frm, Frm.Txt_Memo).SetInputFont.Size)
             Assert.True(HeaderBox(Frm, Frm.Txt_Memo).SetInputFont.Size > Frm.Txt_Memo.Font.Size)
-            ' Colours: the core's colour dialog.
-            Assert.Equal({"Dialog_Color"}, OpenedBy(Frm, Sub() Frm.TSMI_DispColor.PerformClick()).ToArray)
-            ' Window size: asks first (a restart is needed); No keeps the setting.
-            Dim IntSize As Integer = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize
-            Using Driver As New DialogDriver With {.Answer = DialogResult.No}
+            ' Colours: chosen in the core's colour dialog.
+            Assert.Equal({"Dialog_Color"}, OpenedBy(Frm, Sub() Frm.TSMI_DispColor.PerformClick(), Sub(F As Form)
+                                                                                              CType(F, Dialog_Color).ColorInfo.Str_InputTextBackColor = "#00FF00"
+                                                                                              CType(F, Dialog_Color).OK_Button.PerformClick()
+                                                                                          End Sub).ToArray)
+            ' Window size: asks first (a restart is needed); Yes keeps the size, No to the restart goes on.
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                Driver.OnForm = Sub(F As Form)
+                                    If Driver.Messages.Count > 0 Then Driver.Answer = DialogResult.No
+                                End Sub
                 Frm.TSMI_Size_Middle.PerformClick()
                 Application.DoEvents()
-                Assert.StartsWith("画面サイズを変更する場合は、プログラムの再起動が必要になります。", Driver.Messages.Single)
+                Assert.StartsWith("画面サイズを変更する場合は、プログラムの再起動が必要になります。", Driver.Messages(0))
+                Assert.StartsWith("プログラムを再起動します。", Driver.Messages(1))
             End Using
-            Assert.Equal(IntSize, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
+            Assert.True(Frm.Visible)
+            ' All three are kept in the settings file for the next start.
+            Dim Info As New ClsSystemMain.NSDPgInfo
+            Call ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, Info)
+            Assert.Equal(3, Info.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize)
+            Assert.Equal("#00FF00", Info.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Str_InputTextBackColor)
+            Assert.Equal(CInt(NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_MIDDLE), Info.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
         End Using
     End Sub
 
