@@ -373,21 +373,26 @@ Public Class NyukinTests
             Assert.Equal("第三商事", CustomerBox(Frm, "Txt_RName").Text)
             Assert.Equal("新しい取引先", CustomerBox(Frm, "Txt_Memo").Text)
 
-            ' Change the number of the first customer.
+            ' Change the number of the first customer: a number in use is refused, a short one is padded.
             Frm.Btn_FirstData.PerformClick()
             Application.DoEvents()
-            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
-                Driver.OnForm = Sub(F As Form)
-                                    If TypeOf F Is Dialog_ChangeNo AndAlso F.Tag Is Nothing Then
-                                        F.Tag = "done"
-                                        CType(F, Dialog_ChangeNo).Txt_NewNo.Text = "000009"
-                                        CType(F, Dialog_ChangeNo).Btn_OK.PerformClick()
-                                    End If
-                                End Sub
-                Frm.TSMI_ChangeNo.PerformClick()
-                Application.DoEvents()
-            End Using
-            Assert.Equal("000009", CustomerBox(Frm, "Txt_No").Text)
+            For Each StrNo As String() In New String()() {New String() {"000002", "同一の番号のデータが存在します。", "000001"}, New String() {"9", Nothing, "000009"}}
+                Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                    Driver.OnForm = Sub(F As Form)
+                                        If TypeOf F Is Dialog_ChangeNo AndAlso F.Tag Is Nothing Then
+                                            F.Tag = "done"
+                                            CType(F, Dialog_ChangeNo).Txt_NewNo.Text = StrNo(0)
+                                            F.BeginInvoke(New Action(Sub() CType(F, Dialog_ChangeNo).Btn_OK.PerformClick()))
+                                        ElseIf TypeOf F Is Dialog_ChangeNo AndAlso Driver.Messages.Count > 0 Then
+                                            F.Close()
+                                        End If
+                                    End Sub
+                    Frm.TSMI_ChangeNo.PerformClick()
+                    Application.DoEvents()
+                    Assert.Equal(If(StrNo(1) Is Nothing, New String() {}, New String() {StrNo(1)}), Driver.Messages.ToArray)
+                End Using
+                Assert.Equal(StrNo(2), CustomerBox(Frm, "Txt_No").Text)
+            Next
             Dim ObjC As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo
             Assert.True(ClsPub_DataFile.Read_DataFile(ObjC, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), Data.Customer1))
             Assert.Equal("000009", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_No)
