@@ -446,16 +446,20 @@ Public Class NyukinTests
             Assert.DoesNotContain(Frm.TabOtodoke, Frm.Tab_Customer.TabPages.Cast(Of TabPage))
             Frm.Btn_FirstData.PerformClick()
             Application.DoEvents()
-            Frm.Tab_Customer.SelectedTab = Frm.TabCType
-            TypeInto(TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_Name), "食品売場")
-            TypeInto(TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_BunruiCodeA), "12")
             Frm.Tab_Customer.SelectedTab = Frm.TabOther
             Application.DoEvents()
             Assert.Equal({"Dialog_Memo"}, OpenedBy(Frm, Sub() Frm.Btn_Memo.PerformClick(), Sub(F As Form)
                                                                                          CType(F, Dialog_Memo).Txt_Memo.Text = "締め日注意" & vbCrLf
                                                                                          CType(F, Dialog_Memo).OK_Button.PerformClick()
                                                                                      End Sub).ToArray)
+            ' A memo changed in its dialog alone is a change to save.
             Assert.Equal("締め日注意", Frm.Txt_Memo.Text)
+            Assert.True(Frm.TSMI_Write.Enabled)
+            Frm.Tab_Customer.SelectedTab = Frm.TabCType
+            TypeInto(TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_Name), "食品売場")
+            TypeInto(TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_BunruiCodeA), "12")
+            Frm.Tab_Customer.SelectedTab = Frm.TabOther
+            Application.DoEvents()
             Assert.Equal({"Dialog_GroupInfo"}, OpenedBy(Frm, Sub() Frm.Btn_GroupNo_Help.PerformClick(), Sub(F As Form)
                                                                                                   Dim G = CType(F, Dialog_GroupInfo)
                                                                                                   G.Lst_Group.SelectedIndex = G.Lst_Group.FindStringExact("002 小売")

@@ -639,6 +639,7 @@ Partial Public Class SFrm_CustomerMain
                     ' The dialog edits a copy. The text box changes only on OK.
                     If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                         TempTextbox.SetTextBox.Text = .MemoText
+                        Call TextBox_LostFocus_Sub(TempTextbox)
                     End If
                 End With
             End Using
