@@ -463,4 +463,112 @@ Public Class OutputTests
         End Using
     End Sub
 
+    ' 請求書のプレビュー: レイアウト設定のイメージボタンで、請求書の印刷ページ(サンプル値)がプレビューに描かれる
+    <Fact>
+    Public Sub InvoiceLayoutShowsInPrintPreview()
+        Dim Data = NewData()
+        Dim Title As String = Nothing
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Using Driver As New DialogDriver
+                Driver.OnForm = Sub(F)
+                                    If TypeOf F Is PrintPreview Then
+                                        ' 1ページ描いたら閉じる
+                                        If ClsPub_DenpyouPrint.PrintPageNo > 0 AndAlso Title Is Nothing Then
+                                            Title = F.Text
+                                            F.Close()
+                                        End If
+                                        Exit Sub
+                                    End If
+                                    If F Is Frm OrElse F.Tag IsNot Nothing OrElse F.GetType.Namespace <> "SeikyuPrint" Then Exit Sub
+                                    F.Tag = "answered"
+                                    Select Case F.GetType.Name
+                                        Case "Dialog_SelectSeikyuDenpyouKind"
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         CType(F.Controls.Find("LV_Denpyou", True)(0), ListView).Items(0).Selected = True
+                                                                         ClickOn(F, "OK_Button")
+                                                                         ClickOn(F, "Cancel_Button")
+                                                                     End Sub))
+                                        Case "Dialog_SeikyuPrnLayout"
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         ClickOn(F, "Btn_Image01")
+                                                                         ClickOn(F, "Cancel_Button")
+                                                                     End Sub))
+                                    End Select
+                                End Sub
+                Field(Of ToolStripMenuItem)(Frm, "_TSMI_PrintLayout").PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.StartsWith("印刷プレビュー [", Title)
+            CloseForm(Frm)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' 表示設定: 入力文字のサイズ・色の設定(Dialog_Color)・画面サイズを表示メニューから変え、
+    ''' 閉じて次に起動したときに設定ファイルから読み戻されていること。
+    ''' </summary>
+    Private Shared Sub DisplayOptionsAreKept(Of T As {Form, New})(ByVal InputBox As Func(Of Form, SyneLin.NSDTextBox))
+        Dim Data = NewData()
+        Dim IntWidth As Integer
+        Call SetDisplayDefaults()
+        Using Frm = OpenForm(Of T)()
+            IntWidth = Frm.Width
+            Field(Of ToolStripMenuItem)(Frm, "_TSMI_InputTxtSize_04").PerformClick()
+            Using Driver As New DialogDriver
+                Driver.OnForm = Sub(F)
+                                    If TypeOf F Is Dialog_Color AndAlso F.Tag Is Nothing Then
+                                        F.Tag = "answered"
+                                        F.BeginInvoke(New Action(Sub()
+                                                                     CType(F, Dialog_Color).ColorInfo.Str_InputTextBackColor = "#00FF00"
+                                                                     ClickOn(F, "OK_Button")
+                                                                 End Sub))
+                                    End If
+                                End Sub
+                Field(Of ToolStripMenuItem)(Frm, "_TSMI_DispColor").PerformClick()
+                Application.DoEvents()
+            End Using
+            ' 画面サイズ: 変更は「はい」、再起動は「いいえ」(次の起動から)
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                Driver.OnForm = Sub(F) If Driver.Messages.Count > 0 Then Driver.Answer = DialogResult.No
+                Field(Of ToolStripMenuItem)(Frm, "_TSMI_Size_Middle").PerformClick()
+                Application.DoEvents()
+                Assert.Equal(2, Driver.Messages.Count)
+            End Using
+            CloseForm(Frm)
+        End Using
+
+        ' 次の起動: 設定はファイルから読む
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        Using Frm = OpenForm(Of T)()
+            Assert.True(Field(Of ToolStripMenuItem)(Frm, "_TSMI_InputTxtSize_04").Checked)
+            Assert.True(Field(Of ToolStripMenuItem)(Frm, "_TSMI_Size_Middle").Checked)
+            Dim Box = InputBox(Frm)
+            Assert.Equal(GetTextFontSize(NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_MIDDLE, SyneLin.NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_03), Box.SetInputFont.Size)
+            Assert.Equal(Color.FromArgb(0, 255, 0).ToArgb, Box.GotFocusColor.ToArgb)
+            Assert.True(Frm.Width > IntWidth, "the window is not larger")
+            CloseForm(Frm)
+        End Using
+    End Sub
+
+    ''' <summary>The display settings as a new client has them (the settings file outlives the test).</summary>
+    Private Shared Sub SetDisplayDefaults()
+        With ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo
+            .Cls_DispSize = New ClsSystemMain.NSDPgSystemDispSizeInfo
+            .Cls_SystemColorInfo = New ClsSystemMain.NSDPgSystemColorInfo
+        End With
+        Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+    End Sub
+
+    ' 表示設定(文字サイズ・色・画面サイズ)が、請求書・売上集計・ピッキングリストの各プログラムで保存され次の起動で戻る
+    <Fact>
+    Public Sub DisplayOptionsAreKeptInEachProgram()
+        Try
+            DisplayOptionsAreKept(Of SeikyuPrint.SFrm_SeikyuMain)(Function(F) Field(Of SyneLin.NSDTextBox())(F, "Cls_TextBox")(0))
+            DisplayOptionsAreKept(Of UriageSyukei.SFrm_UriagesyuukeiMain)(Function(F) Field(Of SyneLin.NSDTextBox())(F, "Cls_TextBox")(0))
+            DisplayOptionsAreKept(Of OutPicking.SFrm_Main)(Function(F) Field(Of SyneLin.NSDTextBox)(F, "Cls_UseTextBox"))
+        Finally
+            Call SetDisplayDefaults()
+        End Try
+    End Sub
+
 End Class
