@@ -539,6 +539,14 @@ Public Class NyukinTests
             Assert.Equal("本社倉庫", Frm.Txt_Name.Text)
             Assert.Equal("00001", Frm.Txt_No.Text)
 
+            ' A memo changed in its dialog alone is a change to save.
+            Assert.False(Frm.TSMI_Write.Enabled)
+            Assert.Equal({"Dialog_Memo"}, OpenedBy(Frm, Sub() Frm.Btn_Memo.PerformClick(), Sub(F As Form)
+                                                                                         CType(F, Dialog_Memo).Txt_Memo.Text = "裏口から"
+                                                                                         CType(F, Dialog_Memo).OK_Button.PerformClick()
+                                                                                     End Sub).ToArray)
+            Assert.True(Frm.TSMI_Write.Enabled)
+
             ' Search by name.
             PressKey(Frm, FKey.Int_Key_NEWData)
             Frm.Txt_Search01.Focus()

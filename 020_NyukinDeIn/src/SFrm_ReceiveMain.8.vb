@@ -819,6 +819,7 @@ Partial Public Class SFrm_ReceiveMain
           .MemoText = Cls_CtrlInfo.Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_TextIndex_Memo).SetTextBox.Text
           If .ShowDialog(Me) = DialogResult.OK Then
             Cls_CtrlInfo.Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_TextIndex_Memo).SetTextBox.Text = .MemoText
+            Call TextBox_LostFocus_Sub(Cls_CtrlInfo.Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_TextIndex_Memo))
           End If
         End With
       End Using
