@@ -373,21 +373,26 @@ Public Class NyukinTests
             Assert.Equal("第三商事", CustomerBox(Frm, "Txt_RName").Text)
             Assert.Equal("新しい取引先", CustomerBox(Frm, "Txt_Memo").Text)
 
-            ' Change the number of the first customer.
+            ' Change the number of the first customer: a number in use is refused, a short one is padded.
             Frm.Btn_FirstData.PerformClick()
             Application.DoEvents()
-            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
-                Driver.OnForm = Sub(F As Form)
-                                    If TypeOf F Is Dialog_ChangeNo AndAlso F.Tag Is Nothing Then
-                                        F.Tag = "done"
-                                        CType(F, Dialog_ChangeNo).Txt_NewNo.Text = "000009"
-                                        CType(F, Dialog_ChangeNo).Btn_OK.PerformClick()
-                                    End If
-                                End Sub
-                Frm.TSMI_ChangeNo.PerformClick()
-                Application.DoEvents()
-            End Using
-            Assert.Equal("000009", CustomerBox(Frm, "Txt_No").Text)
+            For Each StrNo As String() In New String()() {New String() {"000002", "同一の番号のデータが存在します。", "000001"}, New String() {"9", Nothing, "000009"}}
+                Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                    Driver.OnForm = Sub(F As Form)
+                                        If TypeOf F Is Dialog_ChangeNo AndAlso F.Tag Is Nothing Then
+                                            F.Tag = "done"
+                                            CType(F, Dialog_ChangeNo).Txt_NewNo.Text = StrNo(0)
+                                            F.BeginInvoke(New Action(Sub() CType(F, Dialog_ChangeNo).Btn_OK.PerformClick()))
+                                        ElseIf TypeOf F Is Dialog_ChangeNo AndAlso Driver.Messages.Count > 0 Then
+                                            F.Close()
+                                        End If
+                                    End Sub
+                    Frm.TSMI_ChangeNo.PerformClick()
+                    Application.DoEvents()
+                    Assert.Equal(If(StrNo(1) Is Nothing, New String() {}, New String() {StrNo(1)}), Driver.Messages.ToArray)
+                End Using
+                Assert.Equal(StrNo(2), CustomerBox(Frm, "Txt_No").Text)
+            Next
             Dim ObjC As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo
             Assert.True(ClsPub_DataFile.Read_DataFile(ObjC, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), Data.Customer1))
             Assert.Equal("000009", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_No)
@@ -418,6 +423,86 @@ Public Class NyukinTests
             Application.DoEvents()
             Assert.Equal("第二商会", CustomerBox(Frm, "Txt_RName").Text)
             Assert.Equal("", CustomerBox(Frm, "Txt_Memo").Text)
+        End Using
+    End Sub
+
+    Private Shared Function TypeC(ByVal Frm As SFrm_CustomerMain, ByVal IntIndex As VelveNex.NSDC_TypeC.SyneLinIndex) As TextBox
+        Return Frm.NsdC_TypeC1.Ctrl_Txt(IntIndex)
+    End Function
+
+    ' 得意先台帳: この版の書式タブ(統一伝票C様式)、メモ(Dialog_Memo)、グループ(Dialog_GroupInfo で選ぶ・№を打つ)を
+    ' 付けて登録し読み直す。この版はお届け先リストの伝票様式を使わないのでそのタブは出ない。
+    <Fact>
+    Public Sub CustomerFormatTabMemoAndGroupAreSaved()
+        Dim Data = NewData()
+        With ClsPub_Table.MyCustomerGroupInfo
+            .SetInitStyle(1, NSDSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_TypeCInfo)
+            .Cls_Item(1).Str_Name = "卸売"
+            .SetInitStyle(2, NSDSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_TypeCInfo)
+            .Cls_Item(2).Str_Name = "小売"
+        End With
+        Assert.True(Write_CustomerGroupInfo(ClsPub_Table.MyCustomerGroupInfo))
+        Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+            Assert.DoesNotContain(Frm.TabOtodoke, Frm.Tab_Customer.TabPages.Cast(Of TabPage))
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Frm.Tab_Customer.SelectedTab = Frm.TabOther
+            Application.DoEvents()
+            Assert.Equal({"Dialog_Memo"}, OpenedBy(Frm, Sub() Frm.Btn_Memo.PerformClick(), Sub(F As Form)
+                                                                                         CType(F, Dialog_Memo).Txt_Memo.Text = "締め日注意" & vbCrLf
+                                                                                         CType(F, Dialog_Memo).OK_Button.PerformClick()
+                                                                                     End Sub).ToArray)
+            ' A memo changed in its dialog alone is a change to save.
+            Assert.Equal("締め日注意", Frm.Txt_Memo.Text)
+            Assert.True(Frm.TSMI_Write.Enabled)
+            Frm.Tab_Customer.SelectedTab = Frm.TabCType
+            TypeInto(TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_Name), "食品売場")
+            TypeInto(TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_BunruiCodeA), "12")
+            Frm.Tab_Customer.SelectedTab = Frm.TabOther
+            Application.DoEvents()
+            Assert.Equal({"Dialog_GroupInfo"}, OpenedBy(Frm, Sub() Frm.Btn_GroupNo_Help.PerformClick(), Sub(F As Form)
+                                                                                                  Dim G = CType(F, Dialog_GroupInfo)
+                                                                                                  G.Lst_Group.SelectedIndex = G.Lst_Group.FindStringExact("002 小売")
+                                                                                                  G.OK_Button.PerformClick()
+                                                                                              End Sub).ToArray)
+            Assert.Equal("2", Frm.Txt_GroupNo.Text)
+            Assert.Equal("小売", Frm.Lbl_GroupNo_Help.Text)
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            ' Cleared for the next customer: no group, and its name goes with it.
+            Assert.Equal("新規", Frm.Lbl_EditKind.Text)
+            Assert.Equal("グループ指定なし", Frm.Lbl_GroupNo_Help.Text)
+
+            Dim ObjC As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjC, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), Data.Customer1))
+            Dim C As NSDSystemTable.NSDTbl_CustomerCommonInfo = CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo)
+            Assert.Equal(2, C.Int_GroupNo)
+            Assert.Equal("締め日注意", C.Str_Memo)
+            Dim ObjT As Object = New NSDSystemTable.NSDTbl_CustomerTypeCInfo
+            ' The common record holds each linked record's number one place after its link ID.
+            Dim LngTypeC As Long = C.Int64_LinkDataID(NSDSystemTableWrite.NSD_CustomerCommonInfo_LinkDataID.ID_CustomerTypeCInfo + 1)
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjT, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerTypeCInfo), LngTypeC))
+            Assert.Equal("食品売場", CType(ObjT, NSDSystemTable.NSDTbl_CustomerTypeCInfo).Str_Name)
+            Assert.Equal("12", CType(ObjT, NSDSystemTable.NSDTbl_CustomerTypeCInfo).Str_BunruiCodeA)
+
+            ' Browse: the second customer has none of it, the first all of it again.
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("第二商会", CustomerBox(Frm, "Txt_RName").Text)
+            Assert.Equal("", TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_Name).Text)
+            Assert.Equal("グループ指定なし", Frm.Lbl_GroupNo_Help.Text)
+            ' A group number typed in shows its name when the box is left.
+            TypeInto(Frm.Txt_GroupNo, "1")
+            TypeInto(Frm.Txt_Bikou1, "")
+            Assert.Equal("卸売", Frm.Lbl_GroupNo_Help.Text)
+            Frm.Btn_BeforeData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("第一商店", CustomerBox(Frm, "Txt_RName").Text)
+            Assert.Equal("食品売場", TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_Name).Text)
+            Assert.Equal("12", TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_BunruiCodeA).Text)
+            Assert.Equal("小売", Frm.Lbl_GroupNo_Help.Text)
+            Assert.Equal("締め日注意", Frm.Txt_Memo.Text)
         End Using
     End Sub
 
@@ -453,6 +538,14 @@ Public Class NyukinTests
             Application.DoEvents()
             Assert.Equal("本社倉庫", Frm.Txt_Name.Text)
             Assert.Equal("00001", Frm.Txt_No.Text)
+
+            ' A memo changed in its dialog alone is a change to save.
+            Assert.False(Frm.TSMI_Write.Enabled)
+            Assert.Equal({"Dialog_Memo"}, OpenedBy(Frm, Sub() Frm.Btn_Memo.PerformClick(), Sub(F As Form)
+                                                                                         CType(F, Dialog_Memo).Txt_Memo.Text = "裏口から"
+                                                                                         CType(F, Dialog_Memo).OK_Button.PerformClick()
+                                                                                     End Sub).ToArray)
+            Assert.True(Frm.TSMI_Write.Enabled)
 
             ' Search by name.
             PressKey(Frm, FKey.Int_Key_NEWData)
@@ -519,16 +612,28 @@ Public Class NyukinTests
             Assert.Equal(3, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize)
             Assert.Equal(GetTextFontSize(), HeaderBox(Frm, Frm.Txt_Memo).SetInputFont.Size)
             Assert.True(HeaderBox(Frm, Frm.Txt_Memo).SetInputFont.Size > Frm.Txt_Memo.Font.Size)
-            ' Colours: the core's colour dialog.
-            Assert.Equal({"Dialog_Color"}, OpenedBy(Frm, Sub() Frm.TSMI_DispColor.PerformClick()).ToArray)
-            ' Window size: asks first (a restart is needed); No keeps the setting.
-            Dim IntSize As Integer = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize
-            Using Driver As New DialogDriver With {.Answer = DialogResult.No}
+            ' Colours: chosen in the core's colour dialog.
+            Assert.Equal({"Dialog_Color"}, OpenedBy(Frm, Sub() Frm.TSMI_DispColor.PerformClick(), Sub(F As Form)
+                                                                                              CType(F, Dialog_Color).ColorInfo.Str_InputTextBackColor = "#00FF00"
+                                                                                              CType(F, Dialog_Color).OK_Button.PerformClick()
+                                                                                          End Sub).ToArray)
+            ' Window size: asks first (a restart is needed); Yes keeps the size, No to the restart goes on.
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                Driver.OnForm = Sub(F As Form)
+                                    If Driver.Messages.Count > 0 Then Driver.Answer = DialogResult.No
+                                End Sub
                 Frm.TSMI_Size_Middle.PerformClick()
                 Application.DoEvents()
-                Assert.StartsWith("画面サイズを変更する場合は、プログラムの再起動が必要になります。", Driver.Messages.Single)
+                Assert.StartsWith("画面サイズを変更する場合は、プログラムの再起動が必要になります。", Driver.Messages(0))
+                Assert.StartsWith("プログラムを再起動します。", Driver.Messages(1))
             End Using
-            Assert.Equal(IntSize, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
+            Assert.True(Frm.Visible)
+            ' All three are kept in the settings file for the next start.
+            Dim Info As New ClsSystemMain.NSDPgInfo
+            Call ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, Info)
+            Assert.Equal(3, Info.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize)
+            Assert.Equal("#00FF00", Info.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Str_InputTextBackColor)
+            Assert.Equal(CInt(NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_MIDDLE), Info.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
         End Using
     End Sub
 
