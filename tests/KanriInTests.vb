@@ -191,6 +191,14 @@ Public Class KanriInTests
                 Dlg.OK_Button_Click_Sub()
             End Using
             Assert.Contains("「一覧」のキーの指定が正しくありません。", Driver.Messages)
+
+            ' The shared settings go back as they were for the other programs' tests.
+            Using Dlg As New Dialog_InputWrite
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Chk_All_01.Checked = Not Dlg.Chk_All_01.Checked
+                Dlg.OK_Button.PerformClick()
+            End Using
         End Using
     End Sub
 
