@@ -304,6 +304,97 @@ Public Class OutputTests
         End Using
     End Sub
 
+    ''' <summary>保存された請求データ: 取引先のレコード№ → {請求額, 変更回数}</summary>
+    Private Shared Function Invoices() As Dictionary(Of String, Long())
+        Dim Info = ClsPub_DataFile.GetFileInfo(ClsPub_Table.TableName.Tbl_Saiken)
+        Dim Saved As New Dictionary(Of String, Long())
+        For No As Long = 1 To 10
+            Dim Obj As Object = Nothing
+            Dim Count As Integer = 0
+            If ClsPub_DataFile.Read_DataFile(Obj, Count, Info.FileNo, No, Nothing) = False OrElse Obj Is Nothing Then Continue For
+            Dim S = CType(Obj, NSDSystemTable.CYRIBEXTbl_Saiken)
+            If S.Str_Seikyu_LinkNo IsNot Nothing Then Saved(S.Str_Seikyu_LinkNo) = {S.Int_SeikyuMoney, Count}
+        Next
+        Return Saved
+    End Function
+
+    ''' <summary>
+    ''' 20日締め・請求日 2024/05/20 で、発行区分・請求額0円・取引先の範囲・グループを選んで印刷し、出たメッセージを返す
+    ''' </summary>
+    Private Shared Function IssueInvoices(ByVal Frm As Form, ByVal StrVal_Style As String, ByVal StrVal_Zero As String,
+                                          Optional ByVal StrVal_From As String = "", Optional ByVal StrVal_To As String = "",
+                                          Optional ByVal StrVal_Group As String = "") As List(Of String)
+        Dim Texts = Field(Of SyneLin.NSDTextBox())(Frm, "Cls_TextBox")
+        Texts(0).SetTextBox.Text = "20"
+        Texts(1).SetTextBox.Text = "2024/05/20"
+        Texts(2).SetTextBox.Text = StrVal_From
+        Texts(3).SetTextBox.Text = StrVal_To
+        Texts(4).SetTextBox.Text = StrVal_Group
+        ' グループの欄は入力を離れたときの処理(登録されたグループ№か確かめる)を通す
+        Frm.GetType().GetMethod("TextBox_LostFocus_Sub", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Frm, New Object() {Texts(4)})
+        RadioOf(Frm, StrVal_Style).Checked = True
+        RadioOf(Frm, StrVal_Zero).Checked = True
+        ClsPub_DenpyouPrint.PrintPageNo = 0
+        Using Driver As New DialogDriver
+            CallPrivate(Frm, "Btn_PrintOut_Click_Sub")
+            Return Driver.Messages
+        End Using
+    End Function
+
+    ''' <summary>請求の無い取引先 003 (グループ 1)</summary>
+    Private Shared Function CustomerWithoutBill() As String
+        Dim C3 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
+        C3.Str_No = "003" : C3.Str_Name = "第三物産" : C3.Str_RName = "第三物産" : C3.Str_SimeDay1 = "20" : C3.Int_GroupNo = 1 : C3.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        Return WriteRecord(C3, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo).ToString
+    End Function
+
+    ' 請求書: 取引先 002～002 だけ、次にグループ 1 だけを新規発行する(範囲・グループの外は発行しない、逆の範囲はメッセージ)
+    <Fact>
+    Public Sub InvoicesOnlyForTheCustomerRangeAndGroup()
+        Dim Data = NewData()
+        Dim C3 = CustomerWithoutBill()
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Assert.StartsWith("取引先の範囲が正しくありません。", IssueInvoices(Frm, "RB_PrintStyle01", "RB_SeikyuZero02", "002", "001").Single)
+            Assert.Empty(Invoices)
+            Assert.Empty(IssueInvoices(Frm, "RB_PrintStyle01", "RB_SeikyuZero02", "002", "002"))
+            Assert.Equal({Data.Customer2.ToString}, Invoices.Keys.ToArray)
+            Assert.Empty(IssueInvoices(Frm, "RB_PrintStyle01", "RB_SeikyuZero02", StrVal_Group:="1"))
+            Assert.Equal({Data.Customer2.ToString, C3}, Invoices.Keys.OrderBy(Function(K) K).ToArray)
+            CloseForm(Frm)
+        End Using
+    End Sub
+
+    ' 請求書: 請求額0円は「印刷しない」なら飛ばし「印刷する」なら発行する。再発行(全て)は同じ残高で印刷し直し、
+    ' 再発行(変更があるときのみ)は何も印刷しない
+    <Fact>
+    Public Sub InvoicesReissueAndZeroAmounts()
+        Dim Data = NewData()
+        Dim C3 = CustomerWithoutBill()
+        Dim C1 = Data.Customer1.ToString, C2 = Data.Customer2.ToString
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Assert.Empty(IssueInvoices(Frm, "RB_PrintStyle01", "RB_SeikyuZero01"))
+            Assert.False(Invoices.ContainsKey(C3))
+            Assert.Empty(IssueInvoices(Frm, "RB_PrintStyle01", "RB_SeikyuZero02"))
+            Dim First = Invoices()
+            Assert.Equal(0L, First(C3)(0))
+
+            RadioOf(Frm, "RB_Check2").Checked = True
+            Assert.Empty(IssueInvoices(Frm, "RB_PrintStyle02", "RB_SeikyuZero02"))
+            Assert.True(ClsPub_DenpyouPrint.PrintPageNo > 0, "nothing printed")
+            Dim Again = Invoices()
+            For Each K In {C1, C2, C3}
+                Assert.Equal(First(K)(0), Again(K)(0))
+                Assert.True(Again(K)(1) > First(K)(1), "not issued again: " & K)
+            Next
+            Assert.Equal(3000L, Again(C1)(0))
+
+            RadioOf(Frm, "RB_Check1").Checked = True
+            Assert.Single(IssueInvoices(Frm, "RB_PrintStyle02", "RB_SeikyuZero02"))
+            Assert.Equal(0, ClsPub_DenpyouPrint.PrintPageNo)
+            CloseForm(Frm)
+        End Using
+    End Sub
+
     ' ピッキングリスト: 売上伝票台帳・全範囲で集めた一覧が伝票の商品と数量を持つ
     <Fact>
     Public Sub PickingListMatchesTheSlips()
