@@ -319,7 +319,7 @@ Public Class OutputTests
     End Function
 
     ''' <summary>
-    ''' 20日締め・請求日 2024/05/20 で、発行区分・請求額0円・取引先の範囲・グループを選んで印刷し、出たメッセージを返す
+    ''' 20日締め・請求日 2024/05/20 で、発行区分・請求額0円・取引先の範囲・グループを選んで印刷メニューで印刷し、出たメッセージを返す
     ''' </summary>
     Private Shared Function IssueInvoices(ByVal Frm As Form, ByVal StrVal_Style As String, ByVal StrVal_Zero As String,
                                           Optional ByVal StrVal_From As String = "", Optional ByVal StrVal_To As String = "",
@@ -336,7 +336,7 @@ Public Class OutputTests
         RadioOf(Frm, StrVal_Zero).Checked = True
         ClsPub_DenpyouPrint.PrintPageNo = 0
         Using Driver As New DialogDriver
-            CallPrivate(Frm, "Btn_PrintOut_Click_Sub")
+            Field(Of ToolStripMenuItem)(Frm, "_TSMI_PrintOut").PerformClick()
             Return Driver.Messages
         End Using
     End Function
@@ -365,7 +365,7 @@ Public Class OutputTests
     End Sub
 
     ' 請求書: 請求額0円は「印刷しない」なら飛ばし「印刷する」なら発行する。再発行(全て)は同じ残高で印刷し直し、
-    ' 再発行(変更があるときのみ)は何も印刷しない
+    ' 再発行(変更があるときのみ)は変わった請求書だけを印刷する
     <Fact>
     Public Sub InvoicesReissueAndZeroAmounts()
         Dim Data = NewData()
@@ -391,6 +391,12 @@ Public Class OutputTests
             RadioOf(Frm, "RB_Check1").Checked = True
             Assert.Single(IssueInvoices(Frm, "RB_PrintStyle02", "RB_SeikyuZero02"))
             Assert.Equal(0, ClsPub_DenpyouPrint.PrintPageNo)
+            ' 売上が1件増えた第二商会だけを発行し直す
+            SalesSlip(Data.Customer2, "4", "1", 600, 1)
+            Assert.Empty(IssueInvoices(Frm, "RB_PrintStyle02", "RB_SeikyuZero02"))
+            Dim Changed = Invoices()
+            Assert.Equal(4600L, Changed(C2)(0))
+            Assert.Equal(Again(C1)(1), Changed(C1)(1))
             CloseForm(Frm)
         End Using
     End Sub
