@@ -1,0 +1,177 @@
+Option Strict Off
+Option Explicit On
+Imports SyneLin
+
+Partial Module Mdl_SystemMain
+
+    ''' <summary>
+    ''' 検索キー情報代入処理
+    ''' 検索用テキストボックスの入力から伝票を検索し、最初に見つかったレコード番号を返す(0:該当なし)。売上伝票・入金伝票の画面が呼ぶ
+    ''' </summary>
+    Public Function GetSearchDataList(ByVal Cls_FileInfo As NSDDataFile.NSD_DataFileInfo, ByVal IntCls_MainHeaderTableNo As NSDSystemTable.TableNo, _
+                                      ByVal IntCls_SearchInfoNo As Integer, ByVal Cls_DenpyouNoInfo As NSDSystemTable.CYRIBEXDenpyouNo_Info, _
+                                      ByVal Cls_SearchTextBox() As NSDTextBox, ByVal Cls_SearchInfo As NSDDataFile.NSD_SEARCH_DATA_NAME_INFO, _
+                                      ByRef Cls_SearchKey As NSDDataFile.NSD_DATA_SearchKeyInfo, ByVal FrmVal_Owner As Form) As Long
+        ' Stays 0 when nothing was entered, nothing matched or an exception occurred. Callers must
+        ' treat 0 as no record.
+        Dim Return_Int64_RecodeNo As Long = 0
+        Try
+
+            Dim IntLoopCount As Integer
+
+            Dim IntNowLoopCt As Integer
+            Dim IntNowLoopCt2 As Integer
+            Dim IntGetStyle() As NSDDataFile.NSD_SEARCH_GET_STYLE
+
+
+            '現在の入力数取得
+            IntLoopCount = 0
+            Try
+
+
+                ' The field count comes from the selected search definition. Cls_SearchTextBox
+                ' must have at least that many entries, because it is indexed by the same counter.
+                IntLoopCount = Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo).FieldNames.Length
+
+                ReDim IntGetStyle(IntLoopCount - 1)
+                '初期値設定
+                For IntNowLoopCt2 = 0 To IntGetStyle.Length - 1
+                    IntGetStyle(IntNowLoopCt2) = NSDDataFile.NSD_SEARCH_GET_STYLE.GET_GT_EQUAL
+                Next
+
+                SetAutoNoCount(Cls_FileInfo, IntCls_MainHeaderTableNo, IntCls_SearchInfoNo, Cls_DenpyouNoInfo, Cls_SearchTextBox)
+
+                Dim BlnDataInputChkOK As Boolean = False
+
+                ' The search runs only if at least one visible box holds non-blank text. A box
+                ' containing only spaces counts as empty; if every box is empty, 0 is returned
+                ' without a message.
+                For IntNowLoopCt = 0 To IntLoopCount - 1 Step 1
+
+                    With Cls_SearchTextBox(IntNowLoopCt)
+                        '入力用テキストボックス項目の表示可否チェック
+                        If .SetTextBox.Visible = True Then
+                            '入力用テキストボックス項目の入力値チェック
+                            Dim StrVal As String
+                            StrVal = .SetTextBox.Text
+
+                            If Not String.IsNullOrEmpty(StrVal) Then
+                                If Not String.IsNullOrEmpty(StrVal.Trim) Then
+                                    BlnDataInputChkOK = True
+                                    Exit For
+                                End If
+                            End If
+                        End If
+                    End With
+                Next
+
+
+                If BlnDataInputChkOK = True Then
+
+                    'それぞれのキーを設定
+                    'データ状態　通常
+                    Dim StrSearchStyle(1) As String
+                    ' Two-digit state prefixes: index 0 goes on the start key and index 1 on the
+                    ' end key. They are "00" and "01" when the file has no DataUseFieldName,
+                    ' otherwise "10" and "11", as in Convert.ToString(1).PadLeft(2, "0"c) = "01".
+                    If Cls_FileInfo.DataUseFieldName Is Nothing Then
+                        StrSearchStyle(0) = Convert.ToString(0).PadLeft(2, "0"c)
+                        StrSearchStyle(1) = Convert.ToString(1).PadLeft(2, "0"c)
+                    Else
+                        StrSearchStyle(0) = Convert.ToString(10).PadLeft(2, "0"c)
+                        StrSearchStyle(1) = Convert.ToString(11).PadLeft(2, "0"c)
+                    End If
+
+
+                    Dim FildNameInfo(1) As NSDDataFile.NSD_SEARCH_KEY_FIELDS_INFO
+                    For IntNowLoopCt = 0 To FildNameInfo.Length - 1 Step 1
+
+                        FildNameInfo(IntNowLoopCt) = New NSDDataFile.NSD_SEARCH_KEY_FIELDS_INFO
+
+                        ReDim FildNameInfo(IntNowLoopCt).Item(IntLoopCount - 1)
+
+                        For IntNowLoopCt2 = 0 To IntLoopCount - 1 Step 1
+
+                            FildNameInfo(IntNowLoopCt).Item(IntNowLoopCt2) = New NSDDataFile.NSD_SEARCH_KEY_FIELD_INFO
+
+                            With FildNameInfo(IntNowLoopCt).Item(IntNowLoopCt2)
+
+                                .FieldName = CStr(Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo).FieldNames(IntNowLoopCt2).Clone)
+
+                                '検索キー項目値を取得
+                                ReDim .SearchData(0)
+                                .SearchData(0) = StrSearchStyle(IntNowLoopCt)
+
+                                ' Start key: the prefix plus the box text, e.g. "10" & "123" gives
+                                ' "10123". A hidden box contributes the prefix alone.
+                                If IntNowLoopCt = 0 Then
+                                    '検索データ
+                                    If Cls_SearchTextBox(IntNowLoopCt2).SetTextBox.Visible = True Then
+                                        .SearchData(0) &= CObj(Cls_SearchTextBox(IntNowLoopCt2).SetTextBox.Text.Clone)
+                                    End If
+                                Else
+                                    ' Every style here is GET_GT_EQUAL, so each end-key field
+                                    ' holds only its state prefix, with no entered text.
+                                    Select Case IntGetStyle(IntNowLoopCt2)
+                                        Case NSDDataFile.NSD_SEARCH_GET_STYLE.GET_LT, NSDDataFile.NSD_SEARCH_GET_STYLE.GET_LT_EQUAL
+                                            '検索開始条件
+                                        Case NSDDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL, NSDDataFile.NSD_SEARCH_GET_STYLE.GET_GT, NSDDataFile.NSD_SEARCH_GET_STYLE.GET_GT_EQUAL
+                                            '検索終了条件
+                                        Case Else
+                                            .SearchData(0) = StrSearchStyle(0)
+                                    End Select
+                                End If
+
+                            End With
+                        Next
+
+
+                    Next
+
+                    Dim NowData(1) As Object
+                    NowData(0) = ClsPub_DataFile.SetDataClassSearchKeyData(Cls_FileInfo, FildNameInfo(0))
+                    NowData(1) = ClsPub_DataFile.SetDataClassSearchKeyData(Cls_FileInfo, FildNameInfo(1))
+
+                    Dim NowArgInfo As New NSDDataFile.NSD_SEARCH_ARGUMENT_INFO
+
+                    ' The two keys are passed as the start and end of a range over search
+                    ' definition IntCls_SearchInfoNo.
+                    NowArgInfo = ClsPub_DataFile.GetArgumentInfo(Cls_FileInfo, IntCls_SearchInfoNo, _
+                                                                0, NowData(0), Cls_SearchInfo, NowData(1), -1)
+
+                    '1ページの総データ数取得
+                    Dim IntPerPageDataCount As Integer = 1
+                    Dim NowSearchKeyList() As NSDDataFile.NSD_DATA_SearchKeyInfo = Nothing
+
+                    '検索条件より、検索キーリストを取得
+                    If ClsPub_DataFile.GetInputSearchKeyData(NowArgInfo, IntGetStyle, Cls_SearchInfo, IntCls_SearchInfoNo, _
+                                                     NowSearchKeyList, IntPerPageDataCount, NSDDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False) = True AndAlso _
+                        Not NowSearchKeyList Is Nothing Then
+
+                        '検索キー情報
+                        Cls_SearchKey = Nothing
+                        ' Only the first key found is used; its record number is returned and the
+                        ' key is kept in Cls_SearchKey.
+                        Cls_SearchKey = NowSearchKeyList(0)
+                        Return_Int64_RecodeNo = Cls_SearchKey.Int64_RecodeNo
+
+                    Else
+                        Mdl_Msg.NSDMsgBox("検索データが見つかりません。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, FrmVal_Owner)
+                    End If
+
+                End If
+
+
+            Catch ex As Exception
+                ' ----- ADD 2011/01/19 障害対応(No.191)
+            End Try
+        Catch ex As Exception
+            ' ----- ADD 2011/01/19 障害対応(No.191)
+        Finally
+
+        End Try
+
+        Return Return_Int64_RecodeNo
+    End Function
+
+End Module
