@@ -142,7 +142,6 @@ Public Class UriageTests
                 Do While Now < Until AndAlso Driver.Messages.Count < 2
                     Application.DoEvents()
                 Loop
-                Console.WriteLine("SAVE: " & String.Join(" / ", Driver.Messages) & " No=" & Frm.Txt_JisyaDenpyouNo.Text & " " & Frm.Lbl_EditKind.Text)
                 Assert.Contains("登録しました。", String.Join("/", Driver.Messages))
                 Assert.Contains("自社伝票№：00000001", String.Join("/", Driver.Messages))
             End Using
@@ -174,7 +173,6 @@ Public Class UriageTests
                 Do While Now < Until
                     Application.DoEvents()
                 Loop
-                Console.WriteLine("PRINT: " & String.Join(" / ", Driver.Messages))
                 Assert.Contains("伝票を印刷します。", String.Join("/", Driver.Messages))
             End Using
         End Using
@@ -186,7 +184,6 @@ Public Class UriageTests
             If Directory.Exists(Dir) Then Pdf = Directory.GetFiles(Dir, "*.pdf").FirstOrDefault(Function(F) File.GetLastWriteTime(F) >= Since)
             Threading.Thread.Sleep(200)
         Loop
-        Console.WriteLine("PDF: " & Pdf)
         Assert.NotNull(Pdf)
     End Sub
 
@@ -308,14 +305,12 @@ Public Class UriageTests
                 Driver.Messages.Clear()
                 Frm.TSMI_New.PerformClick()
                 Application.DoEvents()
-                Console.WriteLine("COPY: " & String.Join(" / ", Driver.Messages))
                 Assert.Contains("現在の内容をコピーして新しい伝票を作成しますか？", Driver.Messages)
                 Assert.Equal("新規", Frm.Lbl_EditKind.Text)
                 Assert.Equal("000001", Box(Frm, TxtCustomer).Text)
                 Assert.Equal("000002", Box(Frm, TxtGoods1 + LineStep).Text)
                 Assert.Equal("350", Box(Frm, TxtTotalBaika).Text)
                 Save(Frm, Driver)
-                Console.WriteLine("SAVE2: " & String.Join(" / ", Driver.Messages))
                 Assert.Contains("自社伝票№：00000002", String.Join("/", Driver.Messages))
                 Assert.Equal(2L, ClsPub_DataFile.GetDataCount(Field(Of NSDDataFile.NSD_DataFileInfo)(Frm, "Cls_FileInfo"), NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN))
             End Using
@@ -329,7 +324,6 @@ Public Class UriageTests
         If Lst Is Nothing OrElse Not Lst.Modal OrElse Lst.Tag Is Nothing Then Return
         If Lst.LV_Data.Items.Count = 0 Then Lst.Btn_SearchData.PerformClick()
         If Lst.LV_Data.Items.Count = 0 Then Return
-        Console.WriteLine("picked " & Lst.Text & " " & Lst.LV_Data.Items(0).Text)
         Lst.LV_Data.Items(0).Selected = True
         Lst.OK_Button.PerformClick()
     End Sub
@@ -365,7 +359,6 @@ Public Class UriageTests
         Dim CloseMaster As Action(Of Form) = Sub(F As Form)
                                                  If F.Modal AndAlso F.GetType().Name <> "SFrm_UriageMain" AndAlso Not Opened.Contains(F.GetType().Name) Then
                                                      Opened.Add(F.GetType().Name)
-                                                     Console.WriteLine("opened " & F.GetType().Name & " " & F.Text)
                                                      F.Close()
                                                  End If
                                              End Sub
@@ -420,7 +413,6 @@ Public Class UriageTests
                 PressKey(Frm, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_NEWData)
                 Frm.Btn_FirstData.PerformClick()
                 Application.DoEvents()
-                Console.WriteLine("LOCK: " & LngCustomer & " " & Frm.Lbl_EditKind.Text & " " & Box(Frm, TxtNouhinDay).Text & " " & Frm.Lbl_SaikenMsg.Text & " " & Field(Of Boolean)(Frm, "BlnCls_EditLock") & " " & Frm.TSMI_Write.Enabled)
                 Assert.Equal("2024/05/20", Box(Frm, TxtNouhinDay).Text)
                 Assert.True(Field(Of Boolean)(Frm, "BlnCls_EditLock"))
                 Assert.True(Frm.Lbl_SaikenMsg.Visible)
@@ -470,7 +462,6 @@ Public Class UriageTests
                 End Using
                 Call ResetProcessState()
                 Using Frm = OpenForm()
-                    Console.WriteLine("AGAIN: width " & IntWidth & " -> " & Frm.Width & " font " & Box(Frm, TxtCustomer).Font.Size)
                     Assert.True(Frm.TSMI_InputTxtSize_04.Checked)
                     Assert.True(Frm.TSMI_Size_Middle.Checked)
                     Assert.Equal(Color.FromArgb(255, 255, 0).ToArgb, Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind").Cls_TextBox(TxtCustomer).GotFocusColor.ToArgb)
@@ -505,7 +496,6 @@ Public Class UriageTests
     ''' <summary>Closes a help list that opens by itself (Cancel).</summary>
     Friend Shared Sub CloseLists(ByVal F As Form)
         If F.Modal AndAlso F.GetType().Name <> "SFrm_UriageMain" Then
-            Console.WriteLine("closed " & F.GetType().Name)
             F.DialogResult = DialogResult.Cancel
         End If
     End Sub
