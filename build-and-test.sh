@@ -14,6 +14,8 @@ xvfb-run -a bash -c '
   FAILED=0
   for CLASS in '"$(echo $CLASSES)"'; do
     echo "== $CLASS"
-    mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS" || FAILED=1
+    # Mono 6.8 now and then stops in native code (seen at the end of a class): such a run is ended and the class runs once more.
+    timeout 600 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS" \
+      || { [ $? -eq 124 ] && timeout 600 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS"; } || FAILED=1
   done
   exit $FAILED'
