@@ -14,8 +14,10 @@ xvfb-run -a bash -c '
   FAILED=0
   for CLASS in '"$(echo $CLASSES)"'; do
     echo "== $CLASS"
-    # Mono 6.8 now and then stops in native code (seen at the end of a class): such a run is ended and the class runs once more.
+    # Mono 6.8 and libgdiplus now and then hang or crash in native code (a timeout, or a signal such as
+    # SIGABRT from a heap check in GdipDeleteStringFormat): such a run is ended and the class runs once more.
+    # A failed test (exit 1) is not run again.
     timeout 600 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS" \
-      || { [ $? -eq 124 ] && timeout 600 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS"; } || FAILED=1
+      || { [ $? -ge 124 ] && timeout 600 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS"; } || FAILED=1
   done
   exit $FAILED'
