@@ -276,3 +276,45 @@ Friend Class DialogDriver
         Tick.Dispose()
     End Sub
 End Class
+
+''' <summary>
+''' Waits for the state a test asserts (the form loaded, the amount computed, the dialog open) as
+''' the program reaches it: pumps the message loop until the condition holds, or the time is up on
+''' a slow or busy machine. A condition that throws (the form not built yet) does not hold yet.
+''' </summary>
+Friend Module Waiting
+    Public Function WaitUntil(ByVal Condition As Func(Of Boolean), Optional ByVal IntSeconds As Integer = 30) As Boolean
+        Dim Limit As Date = Now.AddSeconds(IntSeconds)
+        Do
+            Application.DoEvents()
+            Try
+                If Condition() Then Return True
+            Catch ex As Exception
+            End Try
+            If Now > Limit Then Return False
+            Threading.Thread.Sleep(10)
+        Loop
+    End Function
+
+    ''' <summary>
+    ''' The programs read their icon list (and slip pictures) next to the running exe, here the test
+    ''' runner, and the core reads the icon list when its module starts, maybe before a test's first
+    ''' line: a class that opens a program's form puts them there and has the list read again.
+    ''' </summary>
+    Public Sub PutProgramFilesNextToRunner()
+        Dim BinDir As String = IO.Path.GetDirectoryName(New Uri(GetType(Waiting).Assembly.CodeBase).LocalPath)
+        For Each StrFile As String In New String() {"IConFile.xml", "NSDBlank.ico", "PicFile.xml", "NSDBlankSlip.png"}
+            Dim StrTo As String = IO.Path.Combine(Application.StartupPath, StrFile)
+            If IO.File.Exists(StrTo) Then Continue For
+            ' Copied whole under another name first: a program starting beside it never reads half a file.
+            Dim StrTmp As String = StrTo & "." & Guid.NewGuid().ToString("N")
+            IO.File.Copy(IO.Path.Combine(BinDir, StrFile), StrTmp)
+            Try
+                IO.File.Move(StrTmp, StrTo)
+            Catch ex As IO.IOException
+                IO.File.Delete(StrTmp)
+            End Try
+        Next
+        ClsPub_PgImage = New NSDClass.NSD_ImageList
+    End Sub
+End Module

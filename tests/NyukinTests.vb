@@ -34,11 +34,7 @@ Public Class NyukinTests
         Data.Folder = Path.Combine(Path.GetTempPath(), "nyukin_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Data.Folder)
 
-        ' The programs read their icon list next to the running exe (here the test runner).
-        For Each StrFile As String In New String() {"IConFile.xml", "NSDBlank.ico"}
-            Dim StrTo As String = Path.Combine(Application.StartupPath, StrFile)
-            If Not File.Exists(StrTo) Then File.Copy(Path.Combine(BinDir, StrFile), StrTo)
-        Next
+        Call PutProgramFilesNextToRunner()
 
         ' The settings file is the system's, as the programs' start names it.
         Call SetSystemLProgramName(CstClsStr_SystemName)

@@ -12,6 +12,7 @@ Public Class TankaGoodsTests
     Private Shared Sub NewDataFolder()
         Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "tankagoods_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(StrFolder)
+        Call PutProgramFilesNextToRunner()
         ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
         ClsPub_PgInfo.Str_SystemDataFolder = StrFolder
         ClsPub_PgInfo.Str_SystemClientDataFolder = IO.Path.Combine(StrFolder, "ClientData")

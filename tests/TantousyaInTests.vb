@@ -174,11 +174,7 @@ Public Class TantousyaInTests
     Private Shared Sub NewRegisteredDataFolder()
         Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "tantousya_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(StrFolder)
-        ' The programs read their icon list next to the running exe (here the test runner).
-        For Each StrFile As String In New String() {"IConFile.xml", "NSDBlank.ico"}
-            Dim StrTo As String = IO.Path.Combine(Application.StartupPath, StrFile)
-            If Not IO.File.Exists(StrTo) Then IO.File.Copy(IO.Path.Combine(BinDir, StrFile), StrTo)
-        Next
+        Call PutProgramFilesNextToRunner()
         Call SetSystemLProgramName(CstClsStr_SystemName)
         ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
         Call SetDefaultPgInfo(ClsPub_PgInfo)

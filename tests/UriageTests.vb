@@ -27,11 +27,7 @@ Public Class UriageTests
         Dim StrFolder As String = Path.Combine(Path.GetTempPath(), "uriage_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(StrFolder)
 
-        ' The programs read their icon list next to the running exe (here the test runner).
-        For Each StrFile As String In New String() {"IConFile.xml", "NSDBlank.ico", "PicFile.xml", "NSDBlankSlip.png"}
-            Dim StrTo As String = Path.Combine(Application.StartupPath, StrFile)
-            If Not File.Exists(StrTo) Then File.Copy(Path.Combine(BinDir, StrFile), StrTo)
-        Next
+        Call PutProgramFilesNextToRunner()
 
         Call SetSystemLProgramName(CstClsStr_SystemName)
         ' The settings file's place, as the program's start computes it.
