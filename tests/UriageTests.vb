@@ -187,6 +187,31 @@ Public Class UriageTests
         Assert.NotNull(Pdf)
     End Sub
 
+    ' 1. 1,000円以上の明細: 金額は「1,100」と表示され、合計が続き、その伝票が登録できる
+    <Fact>
+    Public Sub SlipOverAThousandYenIsComputedAndSaved()
+        NewData()
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                TypeInto(Frm, TxtCustomer, "000001")
+                TypeInto(Frm, TxtGoods1, "000001")
+                TypeInto(Frm, TxtSuu1, "11")
+                Assert.Equal("1,100", Box(Frm, TxtKin1).Text)
+                Assert.Equal("1,100", Box(Frm, TxtTotalBaika).Text)
+                Save(Frm, Driver)
+                ' 呼び出した伝票の数量を上げても同じく計算される
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("1,100", Box(Frm, TxtTotalBaika).Text)
+                TypeInto(Frm, TxtSuu1, "12")
+                Assert.Equal("1,200", Box(Frm, TxtKin1).Text)
+                Assert.Equal("1,200", Box(Frm, TxtTotalBaika).Text)
+                Save(Frm, Driver)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
     ''' <summary>Saves the slip on screen and waits for the save message.</summary>
     Friend Shared Sub Save(ByVal Frm As SFrm_UriageMain, ByVal Driver As DialogDriver)
         Driver.Messages.Clear()

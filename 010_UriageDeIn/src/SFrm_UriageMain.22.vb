@@ -45,22 +45,26 @@ Partial Public Class SFrm_UriageMain
                         StrArg.Cls_DInfo = Cls_DInfo
 
                         If Cls_DDI_DCI IsNot Nothing Then
+                            Dim BlnSetTextChanged As Boolean = False
                             Try
                                 ' Re-entry guard. While this item's handler is running, a nested
                                 ' call with the text it saved returns at once. A nested call with
                                 ' different text carries on without setting the flag again.
-                                ' Leaving by GoTo still runs the Finally below, which clears the
-                                ' flag.
+                                ' The "#,0" shape of a money box (1100 shown as 1,100) is the same
+                                ' text here, so the formatting does not start the handler again.
+                                ' Only the call that set the flag clears it in the Finally below, so
+                                ' a nested call leaving by GoTo does not end the outer call's guard.
                                 If Cls_DDI_DCI.Bln_TextBox_TextChanged Then
                                     '実行中に戻る人は、前回とデータが異なるかチェック
                                     '結果、データが異なる場合にのみ、このイベントを続ける
-                                    If Not (Cls_DDI_DCI.Str_TextBox_TextChanged = .SetTextBox.Text) Then GoTo JUMP_NEXT
+                                    If Replace(Cls_DDI_DCI.Str_TextBox_TextChanged, ",", "") <> Replace(.SetTextBox.Text, ",", "") Then GoTo JUMP_NEXT
 
                                     '結果が同じなら、テキストチェンジイベントは起動させない
                                     GoTo JUMP_TextChange
                                 Else
                                     '実行中フラグをセットしてからデータチェック
                                     Cls_DDI_DCI.Bln_TextBox_TextChanged = True
+                                    BlnSetTextChanged = True
                                 End If
 JUMP_NEXT:
                                 '入力されたテキストを保存
@@ -422,9 +426,9 @@ JUMP_ItemChange:
                                 End If
                             Catch ex As Exception
                             Finally
-                                ' Always cleared, so that a later change to this item is processed
-                                ' again.
-                                Cls_DDI_DCI.Bln_TextBox_TextChanged = False
+                                ' Cleared by the call that set it, so that a later change to this
+                                ' item is processed again.
+                                If BlnSetTextChanged Then Cls_DDI_DCI.Bln_TextBox_TextChanged = False
                             End Try
                         End If
                     End If
