@@ -212,6 +212,34 @@ Public Class UriageTests
         Call ResetProcessState()
     End Sub
 
+    ' 2. 登録した伝票の明細行を削除キーで消すと登録できるようになり、残った行と新しい合計で登録される
+    <Fact>
+    Public Sub SavedSlipWithADeletedLineIsSaved()
+        NewData()
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+                EnterSlip(Frm)
+                Save(Frm, Driver)
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.False(Frm.TSMI_Write.Enabled)
+                DK.Cls_TextBox(TxtGoods1).SetTextBox.Focus()
+                CallPrivate(Frm, "TextBox_PreviewKeyDown", DK.Cls_TextBox(TxtGoods1), New PreviewKeyDownEventArgs(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Delete))
+                Application.DoEvents()
+                Assert.Equal("150", Box(Frm, TxtTotalBaika).Text)
+                Assert.True(Frm.TSMI_Write.Enabled)
+                Save(Frm, Driver)
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("000002", Box(Frm, TxtGoods1).Text)
+                Assert.Equal("", Box(Frm, TxtGoods1 + LineStep).Text)
+                Assert.Equal("150", Box(Frm, TxtTotalBaika).Text)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
     ''' <summary>Saves the slip on screen and waits for the save message.</summary>
     Friend Shared Sub Save(ByVal Frm As SFrm_UriageMain, ByVal Driver As DialogDriver)
         Driver.Messages.Clear()

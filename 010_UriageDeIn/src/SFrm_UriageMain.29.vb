@@ -421,6 +421,15 @@ Partial Public Class SFrm_UriageMain
                                     End Try
                                     Me.IntCls_TextChanged_Skip = NSD_PG_TextChanged_Skip_No.Type_Nothing
                                 End With
+                                ' The saved lines' record numbers and change counts move up with the
+                                ' lines, so the slip is written with the lines left on screen.
+                                For Each Ary As Array In New Array() {IntCls64_ReadMeisaiDataID, IntCls32_MeisaiChangeCount}
+                                    If Ary IsNot Nothing AndAlso FindInt < Ary.Length Then
+                                        Array.Copy(Ary, FindInt + 1, Ary, FindInt, Ary.Length - FindInt - 1)
+                                        Array.Clear(Ary, Ary.Length - 1, 1)
+                                    End If
+                                Next
+                                Call SetEnabled_WriteButton(True)
                             End If
                         End If
                     End If
