@@ -183,6 +183,59 @@ Public Class UriageTests
         Assert.NotNull(Pdf)
     End Sub
 
+    ' 1. 1,000円以上の明細: 金額は「1,100」と表示され、合計が続き、その伝票が登録できる
+    <Fact>
+    Public Sub SlipOverAThousandYenIsComputedAndSaved()
+        NewData()
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                TypeInto(Frm, TxtCustomer, "000001")
+                TypeInto(Frm, TxtGoods1, "000001")
+                TypeInto(Frm, TxtSuu1, "11")
+                Assert.Equal("1,100", Box(Frm, TxtKin1).Text)
+                Assert.Equal("1,100", Box(Frm, TxtTotalBaika).Text)
+                Save(Frm, Driver)
+                ' 呼び出した伝票の数量を上げても同じく計算される
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("1,100", Box(Frm, TxtTotalBaika).Text)
+                TypeInto(Frm, TxtSuu1, "12")
+                Assert.Equal("1,200", Box(Frm, TxtKin1).Text)
+                Assert.Equal("1,200", Box(Frm, TxtTotalBaika).Text)
+                Save(Frm, Driver)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
+    ' 2. 登録した伝票の明細行を削除キーで消すと登録できるようになり、残った行と新しい合計で登録される
+    <Fact>
+    Public Sub SavedSlipWithADeletedLineIsSaved()
+        NewData()
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+                EnterSlip(Frm)
+                Save(Frm, Driver)
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.False(Frm.TSMI_Write.Enabled)
+                DK.Cls_TextBox(TxtGoods1).SetTextBox.Focus()
+                CallPrivate(Frm, "TextBox_PreviewKeyDown", DK.Cls_TextBox(TxtGoods1), New PreviewKeyDownEventArgs(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Delete))
+                Application.DoEvents()
+                Assert.Equal("150", Box(Frm, TxtTotalBaika).Text)
+                Assert.True(Frm.TSMI_Write.Enabled)
+                Save(Frm, Driver)
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("000002", Box(Frm, TxtGoods1).Text)
+                Assert.Equal("", Box(Frm, TxtGoods1 + LineStep).Text)
+                Assert.Equal("150", Box(Frm, TxtTotalBaika).Text)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
     ''' <summary>Saves the slip on screen and waits for the save message.</summary>
     Friend Shared Sub Save(ByVal Frm As SFrm_UriageMain, ByVal Driver As DialogDriver)
         Driver.Messages.Clear()
