@@ -637,4 +637,26 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 得意先台帳: 使用種類を「削除」にして登録すると削除され、送りで飛ばされる
+    <Fact>
+    Public Sub CustomerIsDeletedThroughTheUseKindList()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("第一商店", CustomerBox(Frm, "Txt_RName").Text)
+            Frm.Tab_Customer.SelectedTab = Frm.TabOther
+            Frm.Cmb_UseKind.SelectedIndex = 2
+            Application.DoEvents()
+            Assert.Equal("2", Frm.Txt_UseKind.Text)
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            Dim ObjC As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjC, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), Data.Customer1))
+            Assert.Equal(CInt(NSDDataFile.NSD_DATA_USE_KIND.USE_DELETE), CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Int_UseKind)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("第二商会", CustomerBox(Frm, "Txt_RName").Text)
+        End Using
+    End Sub
+
 End Class

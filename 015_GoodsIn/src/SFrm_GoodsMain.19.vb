@@ -740,6 +740,8 @@ Partial Public Class SFrm_GoodsMain
             If Not (StrWk_InputCheckObject = CType(sender, ComboBox).SelectedIndex.ToString) Then
                 Call SetEnabled_WriteButton(True)
             End If
+            '選んだ項目を対になるテキストボックスへ(登録時の変更チェックはテキストボックスを見る)
+            ClsWk_Text.SetTextBox.Text = CType(sender, ComboBox).SelectedIndex.ToString
 
         Catch ex As Exception
 

@@ -238,6 +238,8 @@ Partial Public Class SFrm_CustomerMain
             If StrTmpBeforeName <> DirectCast(sender, System.Windows.Forms.ComboBox).SelectedIndex.ToString Then
                 SetEnabled_WriteButton(True)
             End If
+            '選んだ項目を対になるテキストボックスへ(登録時の変更チェックはテキストボックスを見る)
+            TmpCtrl.SetTextBox.Text = DirectCast(sender, System.Windows.Forms.ComboBox).SelectedIndex.ToString
 
         Catch ex As Exception
         End Try

@@ -361,6 +361,8 @@ Partial Public Class SFrm_ReceiveMain
 						'更新ボタン　イベント許可
 						SetEnabled_WriteButton(True)
 					End If
+					'選んだ項目を対になるテキストボックスへ(登録時の変更チェックはテキストボックスを見る)
+					Cls_CtrlInfo.Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_CmbValue_TextIndex).SetTextBox.Text = CType(sender, ComboBox).SelectedIndex.ToString()
 				End If
 			End If
 		Catch ex As Exception
