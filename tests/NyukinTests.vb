@@ -659,4 +659,16 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 得意先台帳: 入力テキストのサイズは選んだ項目にチェックが付く
+    <Fact>
+    Public Sub CustomerMasterChecksTheChosenTextSize()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+            Frm.TSMI_InputTxtSize_04.PerformClick()
+            Frm.TSMI_Visible.PerformClick()
+            Application.DoEvents()
+            Assert.Equal({False, False, False, True, False, False}, {Frm.TSMI_InputTxtSize_01, Frm.TSMI_InputTxtSize_02, Frm.TSMI_InputTxtSize_03, Frm.TSMI_InputTxtSize_04, Frm.TSMI_InputTxtSize_05, Frm.TSMI_InputTxtSize_06}.Select(Function(t) t.Checked).ToArray)
+        End Using
+    End Sub
+
 End Class

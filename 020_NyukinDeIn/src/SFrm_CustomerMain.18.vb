@@ -394,11 +394,12 @@ Partial Public Class SFrm_CustomerMain
             TSMI_InputTxtSize_05.Text = GetTextFontSize(TempStyle, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_04).ToString & "Point"
             TSMI_InputTxtSize_06.Text = GetTextFontSize(TempStyle, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_05).ToString & "Point"
 
-            Arry_Bln(0) = InputTextStyle = NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_01
-            Arry_Bln(1) = InputTextStyle = NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_02
-            Arry_Bln(2) = InputTextStyle = NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_03
-            Arry_Bln(3) = InputTextStyle = NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_04
-            Arry_Bln(4) = InputTextStyle = NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_05
+            Arry_Bln(0) = InputTextStyle = NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL
+            Arry_Bln(1) = InputTextStyle = NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_01
+            Arry_Bln(2) = InputTextStyle = NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_02
+            Arry_Bln(3) = InputTextStyle = NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_03
+            Arry_Bln(4) = InputTextStyle = NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_04
+            Arry_Bln(5) = InputTextStyle = NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_05
 
             TSMI_InputTxtSize_01.Checked = Arry_Bln(0)
             TSMI_InputTxtSize_02.Checked = Arry_Bln(1)
