@@ -82,6 +82,13 @@ Public Class KanriInTests
                                 Dlg.Tag = "ok"
                                 Dlg.BeginInvoke(New Action(Sub() Dlg.OK_Button.PerformClick()))
                             End Sub
+            ' The programs read their icon list next to the running exe (here the test runner) when
+            ' the image list is made: made anew once the files are there.
+            For Each StrFile As String In {"IConFile.xml", "NSDBlank.ico", "PicFile.xml", "NSDBlankSlip.png"}
+                Dim StrTo As String = Path.Combine(Application.StartupPath, StrFile)
+                If Not File.Exists(StrTo) Then File.Copy(Path.Combine(Path.GetDirectoryName(New Uri(GetType(KanriInTests).Assembly.CodeBase).LocalPath), StrFile), StrTo)
+            Next
+            ClsPub_PgImage = New NSDClass.NSD_ImageList
             MainForm = New SFrm_Main
             MainForm.Show()
             Application.DoEvents()
@@ -199,43 +206,6 @@ Public Class KanriInTests
                 Dlg.Chk_All_01.Checked = Not Dlg.Chk_All_01.Checked
                 Dlg.OK_Button.PerformClick()
             End Using
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub SlipCursorOrderAndItemSettingsAreSaved()
-        EnsureRegistered()
-        Dim StrFirst As String = Nothing
-        Using Driver As New KanriDriver
-            Using Dlg As New Dialog_DenpyouMove
-                Dlg.Show()
-                Application.DoEvents()
-                Dlg.Cmb_DenpyouName.SelectedIndex = 0
-                Assert.True(Dlg.LV_List1.Items.Count > 1)
-                Dlg.Chk_Change.Checked = True
-                StrFirst = Dlg.LV_List1.Items(0).SubItems(1).Text
-                Dlg.LV_List1.Items(1).Selected = True
-                Dlg.Btn_Up.PerformClick()
-                Dlg.OK_Button.PerformClick()
-            End Using
-            Assert.Contains("登録しました。", Driver.Messages)
-            Using Dlg As New Dialog_DenpyouMove
-                Dlg.Show()
-                Application.DoEvents()
-                Dlg.Cmb_DenpyouName.SelectedIndex = 0
-                Assert.Equal(StrFirst, Dlg.LV_List1.Items(1).SubItems(1).Text)
-            End Using
-
-            Driver.Messages.Clear()
-            Using Dlg As New Dialog_ItemIme
-                Dlg.Show()
-                Application.DoEvents()
-                Dlg.Cmb_TableName.SelectedIndex = 0
-                Assert.True(Dlg.DGV_InputInfo.Rows.Count > 0)
-                Dlg.Chk_Change.Checked = True
-                Dlg.OK_Button.PerformClick()
-            End Using
-            Assert.Contains("設定内容を登録しました。", Driver.Messages)
         End Using
     End Sub
 
@@ -620,6 +590,199 @@ Public Class KanriInTests
             Application.DoEvents()
             Assert.Equal(String.Format("Version {0}.{1:0}.{2:0}", IntPub_SystemVersion_MajorNo, IntPub_SystemVersion_MinorNo, IntPub_SystemVersion_RevisionNo), Dlg.Lbl_Version.Text)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Opens a dialog from SFrm_Main's menu as the user does (modal) and runs Act on it once inside
+    ''' its modal loop; the dialog is closed after Act if Act left it open. A file dialog opened on
+    ''' the way is answered with StrVal_File.
+    ''' </summary>
+    Private Shared Sub FromMenu(Of T As Form)(ByVal Driver As KanriDriver, ByVal Item As ToolStripItem, ByVal Act As Action(Of T), Optional ByVal StrVal_File As String = Nothing)
+        Dim Failure As Exception = Nothing
+        Driver.OnForm = Sub(f)
+                            If StrVal_File IsNot Nothing AndAlso AnswerFileDialog(f, StrVal_File) Then Return
+                            Dim Dlg = TryCast(f, T)
+                            If Dlg Is Nothing OrElse Dlg.Tag IsNot Nothing Then Return
+                            Dlg.Tag = "driven"
+                            Dlg.BeginInvoke(New Action(Sub()
+                                                           Try
+                                                               Act(Dlg)
+                                                           Catch ex As Exception
+                                                               Failure = ex
+                                                           Finally
+                                                               If Dlg.Visible Then Dlg.Close()
+                                                           End Try
+                                                       End Sub))
+                        End Sub
+        Item.PerformClick()
+        Driver.OnForm = Nothing
+        If Failure IsNot Nothing Then Throw New Exception("In the dialog: " & Failure.Message, Failure)
+    End Sub
+
+    <Fact>
+    Public Sub SlipCursorOrderIsSavedByTheRegisterButtonOfTheModalDialog()
+        EnsureRegistered()
+        Dim StrFirst As String = Nothing
+        Dim StrSecond As String = Nothing
+        Using Driver As New KanriDriver
+            FromMenu(Of Dialog_DenpyouMove)(Driver, MainForm.DDM_TSMI,
+                                            Sub(Dlg)
+                                                Dlg.Cmb_DenpyouName.SelectedIndex = 0
+                                                Dlg.Chk_Change.Checked = True
+                                                StrFirst = Dlg.LV_List1.Items(0).SubItems(1).Text
+                                                Dlg.LV_List1.Items(1).Selected = True
+                                                Dlg.Btn_Up.PerformClick()
+                                                Dlg.OK_Button.PerformClick()
+                                            End Sub)
+            Assert.Contains("登録しました。", Driver.Messages)
+            FromMenu(Of Dialog_DenpyouMove)(Driver, MainForm.DDM_TSMI,
+                                            Sub(Dlg)
+                                                Dlg.Cmb_DenpyouName.SelectedIndex = 0
+                                                StrSecond = Dlg.LV_List1.Items(1).SubItems(1).Text
+                                            End Sub)
+        End Using
+        Assert.Equal(StrFirst, StrSecond)
+    End Sub
+
+    ''' <summary>Edits a cell of the item-settings grid as the user does: types into it, or picks the entry shown as StrVal_Text.</summary>
+    Private Shared Sub EditCell(ByVal Grid As DataGridView, ByVal Cell As DataGridViewCell, ByVal StrVal_Text As String)
+        Grid.CurrentCell = Cell
+        Grid.BeginEdit(True)
+        Dim Cmb = TryCast(Grid.EditingControl, ComboBox)
+        If Cmb Is Nothing Then
+            Grid.EditingControl.Text = StrVal_Text
+        Else
+            Cmb.DroppedDown = False
+            Cmb.SelectedIndex = Cmb.FindStringExact(StrVal_Text)
+        End If
+        Grid.EndEdit()
+    End Sub
+
+    <Fact>
+    Public Sub ItemSettingsTakeEffectInTheCustomerMaster()
+        EnsureRegistered()
+        Dim Shown As New List(Of String)
+        Using Driver As New KanriDriver
+            FromMenu(Of Dialog_ItemIme)(Driver, MainForm.DII_TSMI,
+                                        Sub(Dlg)
+                                            For I As Integer = 0 To Dlg.Cmb_TableName.Items.Count - 1
+                                                If CType(Dlg.Cmb_TableName.Items(I), NSDDataFile.NSD_DataFileInfoName).TableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo Then Dlg.Cmb_TableName.SelectedIndex = I
+                                            Next
+                                            Dlg.Chk_Change.Checked = True
+                                            Dim Row = Function(StrName As String) Dlg.DGV_InputInfo.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Tag IsNot Nothing AndAlso CType(r.Tag, Dialog_ItemIme.NSD_RowTagInfo).EntryInfo.Str_InsideName = StrName)
+                                            EditCell(Dlg.DGV_InputInfo, Row("Str_Address").Cells(5), "大阪府")
+                                            EditCell(Dlg.DGV_InputInfo, Row("Str_Bikou1").Cells(4), "ON")
+                                            EditCell(Dlg.DGV_InputInfo, Row("Str_ZipCode").Cells(1), "半角英数字")
+                                            Shown.Add(CStr(Row("Str_ZipCode").Cells(1).FormattedValue))
+                                            Dlg.OK_Button.PerformClick()
+                                        End Sub)
+            Assert.Contains("設定内容を登録しました。", Driver.Messages)
+        End Using
+        Assert.Equal({"半角英数字"}, Shown)
+
+        ' CustomerIn (007) starts the customer master: a new customer gets the initial address, the
+        ' zip code box the IME setting, and an empty 備考1 is refused.
+        Dim BlnOldSample As Boolean = BlnPub_SampleProgram
+        BlnPub_SampleProgram = True
+        ClsPub_PG_RUN_INFO.Int32_Priority01 = 2
+        ClsPub_SystemTableWrite = Nothing               ' read anew, as the program's own process does
+        Try
+            Using Driver As New KanriDriver With {.Answer = Function(m) DialogResult.OK}
+                Using Frm As New Nyukin_DeIn.SFrm_CustomerMain
+                    Frm.Show()
+                    Application.DoEvents()
+                    Assert.Equal("大阪府", Frm.Txt_Address.Text)
+                    Assert.Equal(ImeMode.Alpha, Frm.Txt_ZipCode.ImeMode)
+                    For Each Typed In {Tuple.Create(Frm.Txt_No, "000777"), Tuple.Create(Frm.Txt_RName, "必須商事"), Tuple.Create(Frm.Txt_No, "000777")}
+                        Typed.Item1.Focus()
+                        Application.DoEvents()
+                        Typed.Item1.Text = Typed.Item2
+                        Application.DoEvents()
+                    Next
+                    Frm.TSMI_Write.PerformClick()
+                    Dim Until As Date = Now.AddSeconds(10)
+                    Do While Now < Until AndAlso Driver.Messages.Count = 0
+                        Application.DoEvents()
+                    Loop
+                    Assert.Equal({"「備考1」を入力してください。"}, Driver.Messages)
+                End Using
+            End Using
+        Finally
+            BlnPub_SampleProgram = BlnOldSample
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CsvImportWithNoColumnMappedIsRefused()
+        EnsureRegistered()
+        Dim StrCsv As String = Path.Combine(NewFolder("NoMap"), "customer.csv")
+        File.WriteAllText(StrCsv, "番号,名称" & vbCrLf & "911,甲" & vbCrLf & "912,乙" & vbCrLf, Text.Encoding.Default)
+        Dim FileInfo = ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo))
+        Dim LngBefore As Long = ClsPub_DataFile.GetDataCount(FileInfo, NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN)
+        Using Driver As New KanriDriver
+            FromMenu(Of Dialog_ReadOtherSystemData)(Driver, MainForm.ReadOtherData_TSMI,
+                                                    Sub(Dlg)
+                                                        Dlg.Cmb_TableName.SelectedIndex = LedgerIndex(Dlg)
+                                                        Dlg.Btn_File.PerformClick()
+                                                        Assert.Equal(2, Dlg.DGV_Data.ColumnCount)
+                                                        Dlg.OK_Button.PerformClick()
+                                                    End Sub, StrCsv)
+            Assert.Contains("1列も項目指定が行われていません。", Driver.Messages)
+        End Using
+        Assert.Equal(LngBefore, ClsPub_DataFile.GetDataCount(FileInfo, NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN))
+    End Sub
+
+    <Fact>
+    Public Sub FirstSlipsTakeTheStartNumbersGivenAtRegistration()
+        EnsureRegistered()
+        ' A new data folder: sales slips from 3001, payment slips from 75. A dated number style
+        ' keeps no start number, so the dialog asks for none there.
+        Dim Asked As New List(Of Boolean)
+        Using Driver As New KanriDriver
+            Driver.OnForm = Sub(f)
+                                Dim Dlg = TryCast(f, Dialog_DenpyouNo)
+                                If Dlg Is Nothing OrElse Dlg.Tag IsNot Nothing Then Return
+                                Dlg.Tag = "ok"
+                                Dlg.Cmb_NoStyle.SelectedIndex = 1
+                                Asked.Add(Dlg.Txt_StartNo.Enabled)
+                                Dlg.Cmb_NoStyle.SelectedIndex = 0
+                                Asked.Add(Dlg.Txt_StartNo.Enabled)
+                                Dlg.Txt_StartNo.Text = If(Dlg.SaikenStyle = NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage, "3001", "75")
+                                Dlg.BeginInvoke(New Action(Sub() Dlg.OK_Button.PerformClick()))
+                            End Sub
+            MainForm.Chk_DataFolder.Checked = True
+            MainForm.Txt_DataFolder.Text = NewFolder("StartNo")
+            MainForm.OK_Button.PerformClick()
+            Assert.Contains("データ用フォルダを登録しました。", Driver.Messages)
+        End Using
+        Assert.Equal({False, True, False, True}, Asked)
+
+        ' What the first slips need: a customer, two goods and a payment kind.
+        Dim Write = Sub(Obj As Object, Table As NSDSystemTable.TableNo) Assert.True(ClsPub_DataFile.Write_DataFile(Obj, 0, ClsPub_Table.IntPub_TableFileNo(Table), 0))
+        Write(New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = "000001", .Str_Name = "第一商店", .Str_RName = "第一商店", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        Write(New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "000001", .Str_RName = "鉛筆", .Str_Tanka1 = "100", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo)
+        Write(New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "000002", .Str_RName = "消しゴム", .Str_Tanka1 = "50", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo)
+        Write(New NSDSystemTable.CYRIBEXTbl_NyuukinStyle With {.Str_No = "001", .Str_Name = "現金", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}, NSDSystemTable.TableNo.Tbl_NyuukinStyle)
+
+        Dim BlnOldSample As Boolean = BlnPub_SampleProgram
+        Try
+            UriageTests.ResetProcessState()
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf UriageTests.CloseLists}
+                Using Frm = UriageTests.OpenForm()
+                    UriageTests.EnterSlip(Frm)
+                    UriageTests.Save(Frm, Driver)
+                    Assert.Contains("自社伝票№：00003001", String.Join("/", Driver.Messages))
+                End Using
+            End Using
+            Using Frm As New Nyukin_DeIn.SFrm_NyukinMain
+                Frm.Show()
+                Application.DoEvents()
+                NyukinTests.FillSlip(Frm, "000001", "初回", New String() {"001", "1000", "", ""})
+                Assert.Contains("伝票№：00000075", NyukinTests.Save(Frm).Last)
+            End Using
+        Finally
+            BlnPub_SampleProgram = BlnOldSample
+        End Try
     End Sub
 
 End Class

@@ -140,7 +140,7 @@ Public Class NyukinTests
     End Function
 
     ''' <summary>Fills a slip: date, customer, memo and detail lines (kind, amount, bill date, memo).</summary>
-    Private Shared Sub FillSlip(ByVal Frm As SFrm_NyukinMain, ByVal StrCustomer As String, ByVal StrMemo As String, ByVal ParamArray Lines()() As String)
+    Friend Shared Sub FillSlip(ByVal Frm As SFrm_NyukinMain, ByVal StrCustomer As String, ByVal StrMemo As String, ByVal ParamArray Lines()() As String)
         TypeInto(Frm.Txt_NyukinDay, "2024/05/10")
         TypeInto(Frm.Txt_NCustomer, StrCustomer)
         TypeInto(Frm.Txt_Memo, StrMemo)
@@ -158,7 +158,7 @@ Public Class NyukinTests
         Return ClsPub_DataFile.GetDataCount(ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_NyukinDenpyou)), NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN)
     End Function
 
-    Private Shared Function Save(ByVal Frm As SFrm_NyukinMain) As List(Of String)
+    Friend Shared Function Save(ByVal Frm As SFrm_NyukinMain) As List(Of String)
         Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
             PressKey(Frm, FKey.Int_Key_Write)
             Return Driver.Messages

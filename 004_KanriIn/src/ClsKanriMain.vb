@@ -15,6 +15,8 @@ Public Class ClsKanriMain
     Public GetDataLable As Label = Nothing
     ''' <summary>進み具合(％)を表示するラベル</summary>
     Public ParsetLabel As Label = Nothing
+    ''' <summary>台帳ごとの採番の開始番号(台帳番号→番号。無い台帳は１から)</summary>
+    Public StartNo As New Dictionary(Of Integer, Long)
 
     ''' <summary>
     ''' 使用する台帳の一覧(ClsPub_DataFile に設定された台帳。管理ファイルは除く)
@@ -41,8 +43,8 @@ Public Class ClsKanriMain
     End Function
 
     ''' <summary>
-    ''' 初期データを作る。データファイルがまだ無い台帳を、番号を１から始める空の台帳として初期化する
-    ''' (既にデータがある台帳はそのまま)。
+    ''' 初期データを作る。データファイルがまだ無い台帳を、番号を１(StartNo にある台帳はその番号)から
+    ''' 始める空の台帳として初期化する(既にデータがある台帳はそのまま)。
     ''' </summary>
     ''' <param name="IntVal_TableNo">作る台帳の台帳番号(Nothing は全ての台帳)</param>
     ''' <param name="StrVal_Title">タイトルに表示する文字(Nothing は「初期データを作成しています。」)</param>
@@ -79,7 +81,7 @@ Public Class ClsKanriMain
                 End If
 
                 If ClsFileInfo IsNot Nothing AndAlso System.IO.File.Exists(ClsFileInfo.FullPath) = False Then
-                    If ClsPub_DataFile.DataFile_Initialization(ClsFileInfo.FileNo, True, 1) = False Then
+                    If ClsPub_DataFile.DataFile_Initialization(ClsFileInfo.FileNo, True, If(StartNo.ContainsKey(ClsList(I).TableNo), StartNo(ClsList(I).TableNo), 1)) = False Then
                         BlnAllOk = False
                     End If
                 End If

@@ -38,7 +38,6 @@ Partial Class Dialog_DenpyouMove
         '
         'OK_Button
         '
-        Me.OK_Button.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.OK_Button.Enabled = False
         Me.OK_Button.Location = New System.Drawing.Point(376, 259)
         Me.OK_Button.Name = "OK_Button"

@@ -92,6 +92,9 @@ Public Class Dialog_DenpyouMove
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Try
             OK_Button_Click_Sub()
+            ' The button carries no DialogResult (Mono would close the dialog before this handler
+            ' saves): the dialog closes here, after the save.
+            Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Catch ex As Exception
 
         End Try

@@ -2,7 +2,8 @@ Option Explicit On
 
 ''' <summary>
 ''' データ用フォルダを新しく登録するとき、伝票(売上・入金)ごとに伝票番号の付け方と開始番号を聞く。
-''' 結果は DenpyouNoInfo に入り、SFrm_Main が WriteDenpyouNoInfo で保存する。
+''' 結果は DenpyouNoInfo に入り、SFrm_Main が WriteDenpyouNoInfo で保存し、開始番号を伝票の台帳の
+''' 採番カウントに渡す。開始番号は「番号のみ」のときだけ(日付の付く番号は日付ごとに１から振られる)。
 ''' </summary>
 Public Class Dialog_DenpyouNo
 
@@ -89,9 +90,11 @@ Public Class Dialog_DenpyouNo
 
     Private Sub Cmb_NoStyle_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cmb_NoStyle.SelectedIndexChanged
         Try
-            '日付で番号を付けるときだけ日付の種類を選ぶ
+            '日付で番号を付けるときだけ日付の種類を選ぶ(開始番号は番号のみのとき)
             Cmb_YmdField.Enabled = (Cmb_NoStyle.SelectedIndex > 0)
             Lbl_YmdField.Enabled = Cmb_YmdField.Enabled
+            Txt_StartNo.Enabled = Not Cmb_YmdField.Enabled
+            Lbl_StartNo.Enabled = Txt_StartNo.Enabled
         Catch ex As Exception
 
         End Try
@@ -112,8 +115,8 @@ Public Class Dialog_DenpyouNo
                 StrStartNo = Info.NSDTrim(Txt_StartNo.Text)
             End Using
 
-            Dim Int64StartNo As Long = 0
-            If String.IsNullOrEmpty(StrStartNo) OrElse Long.TryParse(StrStartNo, Int64StartNo) = False OrElse Int64StartNo < 1 Then
+            Dim Int64StartNo As Long = 1
+            If Txt_StartNo.Enabled AndAlso (String.IsNullOrEmpty(StrStartNo) OrElse Long.TryParse(StrStartNo, Int64StartNo) = False OrElse Int64StartNo < 1) Then
                 Call NSDMsgBox("開始番号は１以上の数字で入力してください。", _
                                MessageBoxButtons.OK, Nothing, _
                                MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Me)

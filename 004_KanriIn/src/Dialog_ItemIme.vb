@@ -80,10 +80,10 @@ Public Class Dialog_ItemIme
         End Property
 
         ''' <summary>
-        ''' This is declared Overloads, not Overrides, so calls through an Object reference do not
-        ''' reach it. The combo cells show the name through DisplayMember "Display".
+        ''' The combo cells show the name (DisplayMember "Display", or ToString where the grid uses
+        ''' that), and a pick stores the name.
         ''' </summary>
-        Public Overloads Function ToString() As String
+        Public Overrides Function ToString() As String
             Return Str_Name
         End Function
     End Class
@@ -123,7 +123,7 @@ Public Class Dialog_ItemIme
 
         End Property
 
-        Public Overloads Function ToString() As String
+        Public Overrides Function ToString() As String
             Return Str_Name
         End Function
     End Class
@@ -159,7 +159,7 @@ Public Class Dialog_ItemIme
                 Bln_Value = value
             End Set
         End Property
-        Public Overloads Function ToString() As String
+        Public Overrides Function ToString() As String
             Return Str_Name
         End Function
     End Class
@@ -197,7 +197,7 @@ Public Class Dialog_ItemIme
                 Int_Value = value
             End Set
         End Property
-        Public Overloads Function ToString() As String
+        Public Overrides Function ToString() As String
             Return Str_Name
         End Function
     End Class
@@ -235,7 +235,7 @@ Public Class Dialog_ItemIme
                 Str_Value = value
             End Set
         End Property
-        Public Overloads Function ToString() As String
+        Public Overrides Function ToString() As String
             Return Str_Name
         End Function
     End Class
@@ -843,7 +843,8 @@ Public Class Dialog_ItemIme
                     Using ColLc_Info As New System.Windows.Forms.DataGridViewTextBoxColumn
                         With ColLc_Info
                             .HeaderText = "初期値"
-                            .ReadOnly = True
+                            ' Open: each cell locks itself (number and use-kind rows, hidden rows).
+                            .ReadOnly = False
                             .Width = 150
                         End With
                         .Columns.Add(ColLc_Info)

@@ -1584,6 +1584,9 @@ Public Class Dialog_ReadOtherSystemData
                                         Next
                                     End If
                                 Next
+                                ' The arrays keep only the entries offered (the fields left out above have none).
+                                ReDim Preserve IntCls_SelectedIndex(j - 1)
+                                ReDim Preserve IntCls_SelectedTableNo(j - 1)
 
                                 Dim Cls_cell As New DataGridViewComboBoxCell
 

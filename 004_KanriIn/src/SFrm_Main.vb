@@ -402,6 +402,11 @@ Public Class SFrm_Main
                         .ParsetLabel.Text = Nothing
                         Me.P_Init.Enabled = True
                         Me.P_Init.Visible = True
+                        ' The slip ledgers of new data count from the start numbers just asked for.
+                        If DenpyouNoAdd Then
+                            .StartNo(NSDSystemTable.TableNo.Tbl_UriageDenpyou) = UriageDenpyouNoInfo.Int64_StartNo
+                            .StartNo(NSDSystemTable.TableNo.Tbl_NyukinDenpyou) = NyukinDenpyouNoInfo.Int64_StartNo
+                        End If
                         .Create_InitData(Nothing, Nothing)
 
                     End With
