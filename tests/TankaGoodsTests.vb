@@ -409,6 +409,64 @@ Public Class TankaGoodsTests
         End Using
     End Sub
 
+    ' 商品台帳: 税区分(外税②)とメモを付けて登録し、呼び出すと税区分・メモ・使用種類・更新日が出る。
+    ' 使用種類を「削除」にして登録すると削除され、送りで飛ばされる。
+    <Fact>
+    Public Sub AGoodsRecordKeepsItsTaxKindAndMemoAndIsDeletedThroughTheUseKindList()
+        NewDataFolder()
+        Using Frm = OpenGoods()
+            AddGoods(Frm, "100", "りんご", "120")
+            Frm.TSMI_New.PerformClick()
+            Application.DoEvents()
+            TypeInto(Frm, Frm.Txt_No, "301")
+            TypeInto(Frm, Frm.Txt_RName, "生ハム")
+            TypeInto(Frm, Frm.Txt_Tanka1, "500")
+            Frm.Cmb_TaxKbn.SelectedIndex = 1   '外税②
+            Frm.Txt_Memo.Text = "冷暗所で保管"
+            Using Driver As New AnswerBy With {.Answer = Function(StrMsg) DialogResult.Yes}
+                Frm.TSMI_Write.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("登録しました。", Driver.Messages)
+            End Using
+            Dim ObjGoods As Object = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjGoods, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo), 2))
+            Assert.Equal("12", CType(ObjGoods, NSDSystemTable.NSDTbl_GoodsCommonInfo).Str_TaxKind)
+
+            Frm.Btn_FirstData.PerformClick()
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("生ハム", Frm.Txt_RName.Text)
+            Assert.Equal(1, Frm.Cmb_TaxKbn.SelectedIndex)
+            Assert.Equal("冷暗所で保管", Frm.Txt_Memo.Text)
+            Assert.Equal(0, Frm.Cmb_UseKind.SelectedIndex)
+            Assert.NotEqual("", Frm.Txt_LastWriteDay.Text)
+
+            ' Deleted through the use-kind list alone.
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            ' The user opens the list's tab and clicks the list.
+            Dim Ctl As Control = Frm.Cmb_UseKind
+            Do Until Ctl Is Nothing OrElse TypeOf Ctl Is TabPage
+                Ctl = Ctl.Parent
+            Loop
+            If Ctl IsNot Nothing Then Frm.Tab_Goods.SelectedTab = CType(Ctl, TabPage)
+            Frm.Cmb_UseKind.Focus()
+            Application.DoEvents()
+            Frm.Cmb_UseKind.SelectedIndex = 2
+            Using Driver As New AnswerBy With {.Answer = Function(StrMsg) DialogResult.Yes}
+                Frm.TSMI_Write.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("登録しました。", Driver.Messages)
+            End Using
+            ObjGoods = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjGoods, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo), 1))
+            Assert.Equal(CInt(NSDDataFile.NSD_DATA_USE_KIND.USE_DELETE), CType(ObjGoods, NSDSystemTable.NSDTbl_GoodsCommonInfo).Int_UseKind)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("生ハム", Frm.Txt_RName.Text)
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>Answers each message box by its text (DialogDriver answers all alike) and hands other shown forms to OnForm.</summary>

@@ -315,7 +315,8 @@ Partial Public Class NSDClass
                                                             ' selected.
                                                             If TypeOf .SetComboBox.SelectedItem Is NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo Then
 
-                                                                Obj_Value = CType(.SetComboBox.SelectedItem, NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind
+                                                                ' 数値で保存する(文字列の項目に列挙名を書かない)
+                                                                Obj_Value = CInt(CType(.SetComboBox.SelectedItem, NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind)
                                                             Else
                                                                 Obj_Value = CType(.SetComboBox.SelectedIndex, Object)
                                                             End If
