@@ -467,6 +467,58 @@ Public Class TankaGoodsTests
         End Using
     End Sub
 
+    ' 単価: 商品から取引先グループ2の単価を登録するとグループ2の単価になる。税区分は保存どおり税抜で出る。
+    <Fact>
+    Public Sub AGroupPriceEnteredFromAGoodsIsSavedUnderItsGroup()
+        NewDataFolder()
+        Dim LngCustomer As Long = 0, LngGoods As Long = 0
+        AddCustomerAndGoods(LngCustomer, LngGoods)
+        With ClsPub_Table.MyCustomerGroupInfo
+            .SetInitStyle(2, NSDSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_TypeCInfo)
+            .Cls_Item(2).Str_Name = "小売"
+        End With
+        Assert.True(Write_CustomerGroupInfo(ClsPub_Table.MyCustomerGroupInfo))
+        Using Frm = OpenTanka()
+            Frm.Cmb_SelectStd.SelectedIndex = 2   '商品
+            Application.DoEvents()
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Dim IntTaxIndex As Integer = -1
+            Dim StrGroupName As String = Nothing
+            Dim BlnDone As Boolean = False
+            Using Driver As New AnswerBy With {
+                .Answer = Function(StrMsg) If(StrMsg.StartsWith("他の"), DialogResult.No, DialogResult.Yes),
+                .OnForm = Sub(F)
+                              Dim Dlg As TankaIn.Dialog_TankaWrite = TryCast(F, TankaIn.Dialog_TankaWrite)
+                              If Dlg Is Nothing OrElse BlnDone Then Exit Sub
+                              BlnDone = True
+                              Dlg.BeginInvoke(New Action(Sub()
+                                                             IntTaxIndex = Dlg.Cmb_TaxKbn.SelectedIndex
+                                                             Dlg.Cmb_SelectStd.SelectedIndex = 0   '取引先グループ
+                                                             Application.DoEvents()
+                                                             TypeInto(Dlg, Dlg.Txt_GroupNo, "2")
+                                                             StrGroupName = Dlg.Lbl_GroupNo_Help.Text
+                                                             TypeInto(Dlg, Dlg.Txt_Tanka1, "800")
+                                                             PressKey(Dlg, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write)
+                                                         End Sub))
+                          End Sub}
+                Frm.Btn_Edit.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("登録しました。", Driver.Messages)
+            End Using
+            Assert.Equal(1, IntTaxIndex)   '税抜単価
+            Assert.Equal("小売", StrGroupName)
+            Assert.Equal(1, Frm.LV_Data.Items.Count)
+            Dim ObjTanka As Object = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjTanka, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_Tanka), CLng(Frm.LV_Data.Items(0).Tag)))
+            With CType(ObjTanka, NSDSystemTable.NSDTbl_Tanka)
+                Assert.Equal(CInt(NSDSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup).ToString, .Str_DataKbn)
+                Assert.Equal("2", .Str_CustomerID)
+                Assert.Equal("800.00", .Str_Tanka1)
+            End With
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>Answers each message box by its text (DialogDriver answers all alike) and hands other shown forms to OnForm.</summary>

@@ -78,6 +78,8 @@ Partial Public Class Dialog_TankaWrite
                 SetCtrlToDataBuffer(NSDClass.NSD_PG_SetCtrlBuffStyle.ClearCtrl, Int64Wk_RecodeNo, ObjVal_Data)
             Else
                 SetCtrlToDataBuffer(NSDClass.NSD_PG_SetCtrlBuffStyle.BufferToCtrl, Int64Wk_RecodeNo, ObjVal_Data)
+                '税区分のリストは対のテキストボックス(保存した区分 0:税込 1:税抜)に合わせる
+                Cmb_TaxKbn.SelectedIndex = CInt(Txt_TaxKbn.Text)
             End If
         Catch ex As Exception
         End Try

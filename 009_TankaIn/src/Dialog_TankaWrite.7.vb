@@ -435,6 +435,8 @@ Partial Public Class Dialog_TankaWrite
                                         ' shows as 0 together with the name of item 0.
                                         Me.Cls_CustomerGroupList.GroupNoCodeTextBox.SetTextBox.Text = NumberCount
                                         Me.Cls_CustomerGroupList.GroupNameLabel.Text = ClsPub_Table.MyCustomerGroupInfo.Cls_Item(NumberCount).Str_Name
+                                        '登録する単価の得意先側はこのグループ№
+                                        Me.Int64Cls_CustomerGoodsID = NumberCount
 
                                         '得意先グループのテキストボックスがフォーカス喪失イベントを所持しているので
                                         '得意先グループマスタからのリンク情報は作成されない。為に直接取ってくる。

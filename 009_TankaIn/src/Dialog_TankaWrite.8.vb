@@ -794,6 +794,7 @@ Partial Public Class Dialog_TankaWrite
             With CType(sender, Dialog_GroupInfo)
 
                 .GroupNoCodeTextBox.SetTextBox.Text = .SelectGroupNo
+                Me.Int64Cls_CustomerGoodsID = .SelectGroupNo
 
                 ' Group number 0 is shown as no group specified rather than by a group name.
                 If .SelectGroupNo = 0 Then
