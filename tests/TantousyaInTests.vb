@@ -244,4 +244,19 @@ Public Class TantousyaInTests
             End Try
         End Using
     End Sub
+    ' 担当者台帳: №の欄は他の台帳の№と同じく数字だけを受け付ける
+    <Fact>
+    Public Sub TheNumberBoxRefusesLetters()
+        NewDataFolder()
+        Using Frm = OpenForm()
+            Frm.Btn_New.PerformClick()
+            Frm.Txt_No.Focus()
+            For Each C As Char In "A5"
+                Dim Args As New KeyPressEventArgs(C)
+                GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Frm.Txt_No, New Object() {Args})
+                Assert.Equal(C = "A"c, Args.Handled)
+            Next
+        End Using
+    End Sub
+
 End Class

@@ -60,6 +60,9 @@ Partial Public Class SFrm_TantousyaMain
 
     ''' <summary>開始処理が終わっている</summary>
     Private BlnCls_Start As Boolean = False
+
+    ''' <summary>№の入力コントロール(他の台帳の№と同じくテーブルの入力設定で動く)</summary>
+    Private Cls_NoTextBox As SyneLin.NSDTextBox = Nothing
 #End Region
 
     ''' <summary>
@@ -270,6 +273,15 @@ Partial Public Class SFrm_TantousyaMain
                     End If
                 Next
             End With
+
+            '№はテーブルの入力設定(数字)どおりの入力コントロールにする
+            Cls_NoTextBox = New SyneLin.NSDTextBox With {.SetTextBox = Txt_No}
+            Using ClsInit As New NSDClass.NSD_ControlToBuffer_Info
+                ClsInit.SetTableNo = IntCls_MainTableNo
+                ClsInit.DataStyleNo = IntCls_DataStyleNo
+                ClsInit.SystemTableWrite = ClsPub_SystemTableWrite
+                ClsInit.InitControl_OneTextBoxItem(Cls_NoTextBox, 0, False, True, 0)
+            End Using
 
             '「使用種類」
             With Cmb_UseKind
