@@ -671,4 +671,33 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 届け先台帳: 次の空き番号が出る(取引先の内部番号ではない)。使用種類を「削除」にして登録すると削除される
+    <Fact>
+    Public Sub DeliveryAddressOffersTheNextNumberAndIsDeletedThroughTheUseKindList()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_ReceiveMain)(Data)
+            TypeInto(Frm.Txt_No, "00001")
+            TypeInto(Frm.Txt_Name, "本社倉庫")
+            TypeInto(Frm.Txt_CName, "000002")
+            TypeInto(Frm.Txt_Name, "本社倉庫")
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Assert.Equal("00002", Frm.Txt_No.Text)
+
+            Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("名前")
+            Application.DoEvents()
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("本社倉庫", Frm.Txt_Name.Text)
+            Frm.Cmb_UseKind.Focus()
+            Application.DoEvents()
+            Frm.Cmb_UseKind.SelectedIndex = 2
+            Application.DoEvents()
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            Dim ObjO As Object = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjO, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_OtodokeInfo), 1))
+            Assert.Equal(CInt(NSDDataFile.NSD_DATA_USE_KIND.USE_DELETE), CType(ObjO, NSDSystemTable.NSDTbl_OtodokeInfo).Int_UseKind)
+        End Using
+    End Sub
+
 End Class

@@ -287,9 +287,9 @@ Partial Public Class SFrm_ReceiveMain
               ClsLocVal_Tbl = Nothing
               If ClsPub_DataFile.Read_DataFile(ClsLocVal_Tbl, Int32Cls_ChangeCount, Cls_FileInfo.FileNo, ClsLocVal_SearchKeyBuff(0).Int64_RecodeNo, Nothing) = True Then
                 StrVal_Buff = Nothing
-                ' Only the first key field value is used for the number.
+                ' The number is the key's last field (the first is the customer link).
                 ClsPub_DataFile.GetSearchKeyDataValue(ClsLocVal_Tbl, Cls_FileInfo.SearchInfo(IntLocVal_SearchInfoNo).FieldNames, StrVal_Buff)
-                StrLocVal_Data = CStr(StrVal_Buff(0))
+                StrLocVal_Data = CStr(StrVal_Buff(StrVal_Buff.Length - 1))
                 ' When this table numbers with a decimal part, a point is inserted at the
                 ' configured position before the value is parsed. For example, "12345" with
                 ' position 3 becomes "123.45". A value no longer than that position is parsed as
