@@ -410,6 +410,116 @@ Public Class TankaGoodsTests
         End Using
     End Sub
 
+    ' 商品台帳: 税区分(外税②)とメモを付けて登録し、呼び出すと税区分・メモ・使用種類・更新日が出る。
+    ' 使用種類を「削除」にして登録すると削除され、送りで飛ばされる。
+    <Fact>
+    Public Sub AGoodsRecordKeepsItsTaxKindAndMemoAndIsDeletedThroughTheUseKindList()
+        NewDataFolder()
+        Using Frm = OpenGoods()
+            AddGoods(Frm, "100", "りんご", "120")
+            Frm.TSMI_New.PerformClick()
+            Application.DoEvents()
+            TypeInto(Frm, Frm.Txt_No, "301")
+            TypeInto(Frm, Frm.Txt_RName, "生ハム")
+            TypeInto(Frm, Frm.Txt_Tanka1, "500")
+            Frm.Cmb_TaxKbn.SelectedIndex = 1   '外税②
+            Frm.Txt_Memo.Text = "冷暗所で保管"
+            Using Driver As New AnswerBy With {.Answer = Function(StrMsg) DialogResult.Yes}
+                Frm.TSMI_Write.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("登録しました。", Driver.Messages)
+            End Using
+            Dim ObjGoods As Object = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjGoods, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo), 2))
+            Assert.Equal("12", CType(ObjGoods, NSDSystemTable.NSDTbl_GoodsCommonInfo).Str_TaxKind)
+
+            Frm.Btn_FirstData.PerformClick()
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("生ハム", Frm.Txt_RName.Text)
+            Assert.Equal(1, Frm.Cmb_TaxKbn.SelectedIndex)
+            Assert.Equal("冷暗所で保管", Frm.Txt_Memo.Text)
+            Assert.Equal(0, Frm.Cmb_UseKind.SelectedIndex)
+            Assert.NotEqual("", Frm.Txt_LastWriteDay.Text)
+
+            ' Deleted through the use-kind list alone.
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            ' The user opens the list's tab and clicks the list.
+            Dim Ctl As Control = Frm.Cmb_UseKind
+            Do Until Ctl Is Nothing OrElse TypeOf Ctl Is TabPage
+                Ctl = Ctl.Parent
+            Loop
+            If Ctl IsNot Nothing Then Frm.Tab_Goods.SelectedTab = CType(Ctl, TabPage)
+            Frm.Cmb_UseKind.Focus()
+            Application.DoEvents()
+            Frm.Cmb_UseKind.SelectedIndex = 2
+            Using Driver As New AnswerBy With {.Answer = Function(StrMsg) DialogResult.Yes}
+                Frm.TSMI_Write.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("登録しました。", Driver.Messages)
+            End Using
+            ObjGoods = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjGoods, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo), 1))
+            Assert.Equal(CInt(NSDDataFile.NSD_DATA_USE_KIND.USE_DELETE), CType(ObjGoods, NSDSystemTable.NSDTbl_GoodsCommonInfo).Int_UseKind)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("生ハム", Frm.Txt_RName.Text)
+        End Using
+    End Sub
+
+    ' 単価: 商品から取引先グループ2の単価を登録するとグループ2の単価になる。税区分は保存どおり税抜で出る。
+    <Fact>
+    Public Sub AGroupPriceEnteredFromAGoodsIsSavedUnderItsGroup()
+        NewDataFolder()
+        Dim LngCustomer As Long = 0, LngGoods As Long = 0
+        AddCustomerAndGoods(LngCustomer, LngGoods)
+        With ClsPub_Table.MyCustomerGroupInfo
+            .SetInitStyle(2, NSDSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_TypeCInfo)
+            .Cls_Item(2).Str_Name = "小売"
+        End With
+        Assert.True(Write_CustomerGroupInfo(ClsPub_Table.MyCustomerGroupInfo))
+        Using Frm = OpenTanka()
+            Frm.Cmb_SelectStd.SelectedIndex = 2   '商品
+            Application.DoEvents()
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Dim IntTaxIndex As Integer = -1
+            Dim StrGroupName As String = Nothing
+            Dim BlnDone As Boolean = False
+            Using Driver As New AnswerBy With {
+                .Answer = Function(StrMsg) If(StrMsg.StartsWith("他の"), DialogResult.No, DialogResult.Yes),
+                .OnForm = Sub(F)
+                              Dim Dlg As TankaIn.Dialog_TankaWrite = TryCast(F, TankaIn.Dialog_TankaWrite)
+                              If Dlg Is Nothing OrElse BlnDone Then Exit Sub
+                              BlnDone = True
+                              Dlg.BeginInvoke(New Action(Sub()
+                                                             IntTaxIndex = Dlg.Cmb_TaxKbn.SelectedIndex
+                                                             Dlg.Cmb_SelectStd.SelectedIndex = 0   '取引先グループ
+                                                             Application.DoEvents()
+                                                             TypeInto(Dlg, Dlg.Txt_GroupNo, "2")
+                                                             StrGroupName = Dlg.Lbl_GroupNo_Help.Text
+                                                             TypeInto(Dlg, Dlg.Txt_Tanka1, "800")
+                                                             PressKey(Dlg, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write)
+                                                         End Sub))
+                          End Sub}
+                Frm.Btn_Edit.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("登録しました。", Driver.Messages)
+            End Using
+            Assert.Equal(1, IntTaxIndex)   '税抜単価
+            Assert.Equal("小売", StrGroupName)
+            Assert.Equal(1, Frm.LV_Data.Items.Count)
+            Dim ObjTanka As Object = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjTanka, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_Tanka), CLng(Frm.LV_Data.Items(0).Tag)))
+            With CType(ObjTanka, NSDSystemTable.NSDTbl_Tanka)
+                Assert.Equal(CInt(NSDSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_CustomerGroup).ToString, .Str_DataKbn)
+                Assert.Equal("2", .Str_CustomerID)
+                Assert.Equal("800.00", .Str_Tanka1)
+            End With
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>Answers each message box by its text (DialogDriver answers all alike) and hands other shown forms to OnForm.</summary>
