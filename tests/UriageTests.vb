@@ -240,6 +240,18 @@ Public Class UriageTests
         Call ResetProcessState()
     End Sub
 
+    ''' <summary>
+    ''' A key pressed in a box as the message loop hands it on: the command keys of the box and the
+    ''' form first (ProcessCmdKey), then, when none took it, the box's own key handling.
+    ''' </summary>
+    Private Shared Sub KeyIn(ByVal Txt As TextBox, ByVal IntKey As Keys)
+        Dim Msg As Message = Message.Create(Txt.Handle, &H100, New IntPtr(CInt(IntKey)), IntPtr.Zero)
+        If Not Txt.PreProcessMessage(Msg) Then
+            GetType(TextBox).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Txt, New Object() {Msg})
+        End If
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>Saves the slip on screen and waits for the save message.</summary>
     Friend Shared Sub Save(ByVal Frm As SFrm_UriageMain, ByVal Driver As DialogDriver)
         Driver.Messages.Clear()
@@ -399,6 +411,48 @@ Public Class UriageTests
                 Assert.Equal("第一商店", Box(Frm, TxtCustomer + 1).Text)
                 Assert.Equal("000001", Box(Frm, TxtGoods1).Text)
                 Assert.Equal("200", Box(Frm, TxtKin1).Text)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
+    ' 4. 得意先・商品の欄で F1 を押すとその一覧が開き、選んだ商品は番号を打ったときと同じく品名と単価が入る
+    <Fact>
+    Public Sub F1OpensTheBoxListAndThePickedGoodsFillsTheLine()
+        NewData()
+        ' A goods as the goods program writes it: the common record linked to its Type C record.
+        Dim C As New NSDSystemTable.NSDTbl_GoodsTypeCInfo
+        C.Str_No = "000003" : C.Str_HinName = "ノート"
+        Dim G As New NSDSystemTable.NSDTbl_GoodsCommonInfo
+        G.Str_No = "000003" : G.Str_RName = "ノート" : G.Str_Tanka1 = "200" : G.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        G.Int64_LinkDataID = New Long(10) {}
+        G.Int64_LinkDataID(NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTypeCInfo + 1) = WriteRecord(C, NSDSystemTable.TableNo.Tbl_GoodsTypeCInfo)
+        WriteRecord(G, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo)
+        ' Picks the last record of the list (the one customer, the goods 000003).
+        Dim PickLast As Action(Of Form) = Sub(F As Form)
+                                              Dim Lst As SFrm_HelpList = TryCast(F, SFrm_HelpList)
+                                              If Lst Is Nothing OrElse Not Lst.Modal OrElse Lst.Tag Is Nothing Then Return
+                                              If Lst.LV_Data.Items.Count = 0 Then Lst.Btn_SearchData.PerformClick()
+                                              If Lst.LV_Data.Items.Count = 0 Then Return
+                                              Lst.LV_Data.Items(Lst.LV_Data.Items.Count - 1).Selected = True
+                                              Lst.OK_Button.PerformClick()
+                                          End Sub
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = PickLast}
+            Using Frm = OpenForm()
+                For Each I As Integer In {TxtCustomer, TxtGoods1}
+                    Box(Frm, I).Focus()
+                    Application.DoEvents()
+                    KeyIn(Box(Frm, I), Keys.F1)
+                    Dim Until As Date = Now.AddSeconds(10)
+                    Do While Now < Until AndAlso Box(Frm, I).Text = ""
+                        Application.DoEvents()
+                    Loop
+                Next
+                Assert.Equal("第一商店", Box(Frm, TxtCustomer + 1).Text)
+                Assert.Equal("000003", Box(Frm, TxtGoods1).Text)
+                ' 品名 and 単価 of the line
+                Assert.Equal("ノート", Box(Frm, TxtGoods1 + 1).Text)
+                Assert.Equal("200", Box(Frm, TxtGoods1 + 6).Text)
             End Using
         End Using
         Call ResetProcessState()

@@ -287,6 +287,10 @@ Partial Public Class SFrm_UriageMain
                                                                 CType(TableNo, Integer), _
                                                                 StyleIndex, SourceIndexNo, _
                                                                 MainTableNo)
+                            ' The picked record fills the slip (goods line, customer) as a typed
+                            ' number does when its box is left.
+                            CType(.Caller, CYRIBEXTextBox).GotLostTextChange = True
+                            Call TextBox_LostFocus_Sub(.Caller)
 
                         End If
 

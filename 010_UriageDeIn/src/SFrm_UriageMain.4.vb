@@ -206,11 +206,10 @@ Partial Public Class SFrm_UriageMain
 
                 ' Keys listed here are sent to SFrm_UriageMain_KeyDown_Sub and return True, so the
                 ' focused control never receives them. keyData carries modifier bits, so a key
-                ' only matches when its configured value has the same modifiers. Delete, HELPList,
+                ' only matches when its configured value has the same modifiers. Delete,
                 ' LookFolder and INSERT have no branch in that sub, so on this screen they are
-                ' only consumed.
+                ' only consumed. HELPList goes on to the focused box, which opens its list.
                 Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Delete, _
-                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList, _
                 ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Print, _
                 ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_NEWData, _
                 ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write, _
