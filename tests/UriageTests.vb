@@ -241,10 +241,11 @@ Public Class UriageTests
     End Sub
 
     ''' <summary>
-    ''' A key pressed in a box as the message loop hands it on: the command keys of the box and the
-    ''' form first (ProcessCmdKey), then, when none took it, the box's own key handling.
+    ''' A key pressed in a box as the message loop hands it on: PreviewKeyDown, the command keys of
+    ''' the box and the form (ProcessCmdKey), then, when none took it, the box's own key handling.
     ''' </summary>
     Private Shared Sub KeyIn(ByVal Txt As TextBox, ByVal IntKey As Keys)
+        GetType(Control).GetMethod("OnPreviewKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Txt, New Object() {New PreviewKeyDownEventArgs(IntKey)})
         Dim Msg As Message = Message.Create(Txt.Handle, &H100, New IntPtr(CInt(IntKey)), IntPtr.Zero)
         If Not Txt.PreProcessMessage(Msg) Then
             GetType(TextBox).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Txt, New Object() {Msg})
@@ -488,6 +489,30 @@ Public Class UriageTests
                     KeyState(Keys.ControlKey) = 0
                 End Try
                 Assert.Equal({"SFrm_CustomerMain", "SFrm_GoodsMain", "SFrm_Tanka"}, Opened.ToArray)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
+    ' 4. 商品の欄で F7 (台帳登録) は商品台帳を、F8 (単価登録) は単価台帳を開く
+    <Fact>
+    Public Sub F7AndF8OpenTheGoodsAndUnitPriceMasters()
+        NewData()
+        Dim Opened As New List(Of String)
+        Dim CloseMaster As Action(Of Form) = Sub(F As Form)
+                                                 If F.Modal AndAlso F.GetType().Name <> "SFrm_UriageMain" AndAlso F.Visible Then
+                                                     Opened.Add(F.GetType().Name)
+                                                     F.Close()
+                                                 End If
+                                             End Sub
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = CloseMaster}
+            Using Frm = OpenForm()
+                For Each IntKey As Keys In {Keys.F7, Keys.F8}
+                    Box(Frm, TxtGoods1).Focus()
+                    Application.DoEvents()
+                    KeyIn(Box(Frm, TxtGoods1), IntKey)
+                Next
+                Assert.Equal({"SFrm_GoodsMain", "SFrm_Tanka"}, Opened.ToArray)
             End Using
         End Using
         Call ResetProcessState()

@@ -31,15 +31,17 @@ Partial Public Class SFrm_UriageMain
                 '-------------------------------------------------------------------------             
                 Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write
 
-                ' Opens the linked sub-screen as if its button were clicked. Nothing happens when
-                ' the text box has no linked form info or the info has no button.
+                ' Opens the linked sub-screen as if its button were clicked, the second key as if
+                ' with Ctrl held (単価登録 in a goods box). Nothing happens when the text box has
+                ' no linked form info or the info has no button.
                 Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_ShowWritePg, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_ShowWritePg2
 
                     ' The handler expects the sender to be an NSDTextBox.
                     Dim CtrlInfo As NSDTextBox = sender
                     If CtrlInfo.SetOtherFormObject IsNot Nothing Then
                         If CType(CtrlInfo.SetOtherFormObject, NSD_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button IsNot Nothing Then
-                            FromShow_Button_Click(CType(CtrlInfo.SetOtherFormObject, NSD_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button, Nothing)
+                            FromShow_Button_Click(CType(CtrlInfo.SetOtherFormObject, NSD_PG_CtrlInfo.NSD_PG_OtherFormRunInfo).Cls_Button, _
+                                                  New KeyEventArgs(If(e.KeyData = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_ShowWritePg2, Keys.Control, Keys.None)))
                         End If
                     End If
 

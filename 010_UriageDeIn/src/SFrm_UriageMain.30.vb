@@ -871,7 +871,8 @@ Partial Public Class SFrm_UriageMain
                 TableNo_Send = CYRIBEXSystemTable.TableNo.Tbl_Unknown
 
                 'コントロール指定がある？
-                If (Control.ModifierKeys And Keys.Control) <> 0 AndAlso Cls_PG_WriteButtonInfo.Int_CtrlTableNo <> CYRIBEXSystemTable.TableNo.Tbl_Unknown Then
+                ' Ctrl held, or the key that stands for it (e carries the key's modifiers).
+                If ((Control.ModifierKeys And Keys.Control) <> 0 OrElse (TypeOf e Is KeyEventArgs AndAlso CType(e, KeyEventArgs).Control)) AndAlso Cls_PG_WriteButtonInfo.Int_CtrlTableNo <> CYRIBEXSystemTable.TableNo.Tbl_Unknown Then
                     TableNo_Send = Cls_PG_WriteButtonInfo.Int_CtrlTableNo
                 Else
                     TableNo_Send = Cls_PG_WriteButtonInfo.Int_TableNo
