@@ -555,6 +555,33 @@ Public Class UriageTests
         Call ResetProcessState()
     End Sub
 
+    ' 5. 年月日をそのままに締日のある得意先を入れると請求日が入り、その請求日で登録される
+    <Fact>
+    Public Sub BillDateFollowsTheCustomerEnteredAfterTheDate()
+        NewData()
+        ' 20日締め、当月20日請求の得意先
+        Dim C As New NSDSystemTable.NSDTbl_CustomerCommonInfo
+        C.Str_No = "000002" : C.Str_Name = "第二商店" : C.Str_RName = "第二商店" : C.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        C.Str_SimeDay1 = "20" : C.Str_SeikyuMonth1 = "0" : C.Str_SeikyuDay1 = "20"
+        WriteRecord(C, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                Dim IntSeikyuDay As Integer = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind").IntCls_SeikyuDayIndex
+                Assert.Equal("", Box(Frm, IntSeikyuDay).Text)
+                TypeInto(Frm, TxtCustomer, "000002")
+                TypeInto(Frm, TxtGoods1, "000001")
+                TypeInto(Frm, TxtSuu1, "2")
+                Dim StrSeikyuDay As String = Box(Frm, IntSeikyuDay).Text
+                Assert.True(IsDate(StrSeikyuDay), "no 請求日")
+                Save(Frm, Driver)
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal(StrSeikyuDay, Box(Frm, IntSeikyuDay).Text)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
     ' 6. 入力文字サイズ・表示色・画面サイズを変えると設定に保存され、次に開いた伝票画面で使われる
     <Fact>
     Public Sub DisplaySettingsChangeAndAreKept()

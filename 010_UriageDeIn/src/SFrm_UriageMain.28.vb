@@ -129,8 +129,8 @@ Partial Public Class SFrm_UriageMain
             ClsLow_Date = New NSDDate
             Dim StrLoc_SetSeikyuDay As String
             StrLoc_SetSeikyuDay = Nothing
-            '請求日データ用のチェック日の場合
-            If (ClsVal_TextBox.IndexNo = Cls_NowDenpyouKind.IntCls_SeikyuCheckDayIndex) Then
+            '請求日データ用のチェック日の場合（得意先を後から入れた時も）
+            If (ClsVal_TextBox.IndexNo = Cls_NowDenpyouKind.IntCls_SeikyuCheckDayIndex) OrElse (ClsVal_TextBox.IndexNo = IntCls_TextIndex_TCodeInput) Then
                 If (Cls_NowDenpyouKind.IntCls_SeikyuDayIndex <> -1) Then
                     Dim StrLoc_SeikyuDay As String
                     ' The billing date is recomputed when it is empty or when the slip is new
