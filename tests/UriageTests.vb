@@ -237,10 +237,11 @@ Public Class UriageTests
     End Sub
 
     ''' <summary>
-    ''' A key pressed in a box as the message loop hands it on: the command keys of the box and the
-    ''' form first (ProcessCmdKey), then, when none took it, the box's own key handling.
+    ''' A key pressed in a box as the message loop hands it on: PreviewKeyDown, the command keys of
+    ''' the box and the form (ProcessCmdKey), then, when none took it, the box's own key handling.
     ''' </summary>
     Private Shared Sub KeyIn(ByVal Txt As TextBox, ByVal IntKey As Keys)
+        GetType(Control).GetMethod("OnPreviewKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Txt, New Object() {New PreviewKeyDownEventArgs(IntKey)})
         Dim Msg As Message = Message.Create(Txt.Handle, &H100, New IntPtr(CInt(IntKey)), IntPtr.Zero)
         If Not Txt.PreProcessMessage(Msg) Then
             GetType(TextBox).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Txt, New Object() {Msg})
@@ -489,6 +490,30 @@ Public Class UriageTests
         Call ResetProcessState()
     End Sub
 
+    ' 4. 商品の欄で F7 (台帳登録) は商品台帳を、F8 (単価登録) は単価台帳を開く
+    <Fact>
+    Public Sub F7AndF8OpenTheGoodsAndUnitPriceMasters()
+        NewData()
+        Dim Opened As New List(Of String)
+        Dim CloseMaster As Action(Of Form) = Sub(F As Form)
+                                                 If F.Modal AndAlso F.GetType().Name <> "SFrm_UriageMain" AndAlso F.Visible Then
+                                                     Opened.Add(F.GetType().Name)
+                                                     F.Close()
+                                                 End If
+                                             End Sub
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = CloseMaster}
+            Using Frm = OpenForm()
+                For Each IntKey As Keys In {Keys.F7, Keys.F8}
+                    Box(Frm, TxtGoods1).Focus()
+                    Application.DoEvents()
+                    KeyIn(Box(Frm, TxtGoods1), IntKey)
+                Next
+                Assert.Equal({"SFrm_GoodsMain", "SFrm_Tanka"}, Opened.ToArray)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
     ''' <summary>Mono's table of held keys, which Control.ModifierKeys reads.</summary>
     Private Shared Function CtrlKeyState() As Byte()
         Dim Asm As Assembly = GetType(Form).Assembly
@@ -521,6 +546,33 @@ Public Class UriageTests
                 Assert.True(Frm.Lbl_SaikenMsg.Visible)
                 Assert.Contains("登録はできません。", Frm.Lbl_SaikenMsg.Text)
                 Assert.False(Frm.TSMI_Write.Enabled)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
+    ' 5. 年月日をそのままに締日のある得意先を入れると請求日が入り、その請求日で登録される
+    <Fact>
+    Public Sub BillDateFollowsTheCustomerEnteredAfterTheDate()
+        NewData()
+        ' 20日締め、当月20日請求の得意先
+        Dim C As New NSDSystemTable.NSDTbl_CustomerCommonInfo
+        C.Str_No = "000002" : C.Str_Name = "第二商店" : C.Str_RName = "第二商店" : C.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        C.Str_SimeDay1 = "20" : C.Str_SeikyuMonth1 = "0" : C.Str_SeikyuDay1 = "20"
+        WriteRecord(C, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                Dim IntSeikyuDay As Integer = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind").IntCls_SeikyuDayIndex
+                Assert.Equal("", Box(Frm, IntSeikyuDay).Text)
+                TypeInto(Frm, TxtCustomer, "000002")
+                TypeInto(Frm, TxtGoods1, "000001")
+                TypeInto(Frm, TxtSuu1, "2")
+                Dim StrSeikyuDay As String = Box(Frm, IntSeikyuDay).Text
+                Assert.True(IsDate(StrSeikyuDay), "no 請求日")
+                Save(Frm, Driver)
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal(StrSeikyuDay, Box(Frm, IntSeikyuDay).Text)
             End Using
         End Using
         Call ResetProcessState()
