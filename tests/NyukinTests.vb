@@ -214,6 +214,43 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 送りで各伝票が自分の明細と合計を出し、呼び出した伝票を直して登録でき、その後の新規伝票も登録できる
+    <Fact>
+    Public Sub CalledUpSlipShowsItsOwnLinesAndIsEditedAndSaved()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "一", New String() {"001", "1000", "", ""}, New String() {"001", "2000", "", ""}, New String() {"002", "3000", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000002", "二", New String() {"001", "500", "", ""}, New String() {"002", "700", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("6,000", Frm.Txt_H_TotalMoney.Text)
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("二", Frm.Txt_Memo.Text)
+            Assert.Equal("", Line(Frm, 2, GalvoDex.NSDInputLine.NSDTextIndex.Kin).Text)
+            Assert.Equal("1,200", Frm.Txt_H_TotalMoney.Text)
+
+            TypeInto(Frm.Txt_Memo, "二改")
+            TypeInto(Line(Frm, 1, GalvoDex.NSDInputLine.NSDTextIndex.Kin), "800")
+            Assert.Equal("登録しました。", Save(Frm).Last.Split(ControlChars.Lf)(0).Trim)
+            Assert.Equal(2L, SlipCount())
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Btn_LastData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("二改", Frm.Txt_Memo.Text)
+            Assert.Equal("1,300", Frm.Txt_H_TotalMoney.Text)
+
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000001", "三", New String() {"001", "900", "", ""})
+            Assert.Equal("登録しました。", Save(Frm).Last.Split(ControlChars.Lf)(0).Trim)
+            Assert.Equal(3L, SlipCount())
+        End Using
+    End Sub
+
     ''' <summary>Presses a character key in a box (its KeyPress work); True when the box refused it.</summary>
     Private Shared Function KeyRefused(ByVal Box As TextBox, ByVal ChrKey As Char) As Boolean
         Box.Focus()

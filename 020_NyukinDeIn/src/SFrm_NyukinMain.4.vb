@@ -600,14 +600,17 @@ Partial Public Class SFrm_NyukinMain
                 End With
 
                 Dim i As Integer = 0
-                ' i is filled by the read. The combo index is taken as i - 1.
                 If ClsPub_DataFile.Read_DenpyouFile(Cls_ReadDenpyouInfo, i, NSDDataFile.NSD_DENPYOU_READ_STYLE.STYLE_HEADER_AND_MEISAI) = True Then
                     Dim Cls_DenpyoInfo As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo = Nothing
 
                     ' Set before the combo selection changes, so that change happens while the
                     ' flag is True. Finally clears it.
                     BlnCls_NotClearDispDataNo = True
-                    Cmb_DenpyouKind.SelectedIndex = i - 1
+                    ' The slip shown before is cleared (the focus stays). Combo item i is data type i
+                    ' (Init_DenpyouComboBox); the read takes i by value and does not fill it.
+                    Call Btn_New_Click_Sub(False, False)
+                    i = Cls_ReadDenpyouInfo.Int_DenpyouHeaderDataStyleNo(0)
+                    Cmb_DenpyouKind.SelectedIndex = i
                     Cls_DenpyoInfo = DirectCast(Cmb_DenpyouKind.Items(0), NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
 
 
