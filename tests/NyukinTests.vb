@@ -251,6 +251,31 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 入金先の検索は得意先№で探し(レコード番号ではない)、呼び出した伝票の検索欄にも№を出す
+    <Fact>
+    Public Sub PayerSearchFindsTheCustomerNumber()
+        Dim Data = NewData()
+        Dim C3 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
+        C3.Str_No = "000005" : C3.Str_Name = "第五物産" : C3.Str_RName = "第五物産" : C3.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        WriteRecord(C3, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "一", New String() {"001", "1000", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000005", "五", New String() {"001", "500", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("入金先")
+            Application.DoEvents()
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "000005"
+            CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+            Application.DoEvents()
+            Assert.Equal("五", Frm.Txt_Memo.Text)
+            Assert.Equal("000005", Frm.Txt_Search01.Text)
+        End Using
+    End Sub
+
     ''' <summary>Presses a character key in a box (its KeyPress work); True when the box refused it.</summary>
     Private Shared Function KeyRefused(ByVal Box As TextBox, ByVal ChrKey As Char) As Boolean
         Box.Focus()

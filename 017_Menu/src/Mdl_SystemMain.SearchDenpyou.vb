@@ -107,7 +107,7 @@ Partial Module Mdl_SystemMain
                                 If IntNowLoopCt = 0 Then
                                     '検索データ
                                     If Cls_SearchTextBox(IntNowLoopCt2).SetTextBox.Visible = True Then
-                                        .SearchData(0) &= CObj(Cls_SearchTextBox(IntNowLoopCt2).SetTextBox.Text.Clone)
+                                        .SearchData(0) &= ChangeSearchIDValue(IntCls_MainHeaderTableNo, .FieldName, Cls_SearchTextBox(IntNowLoopCt2).SetTextBox.Text, True)
                                     End If
                                 Else
                                     ' Every style here is GET_GT_EQUAL, so each end-key field
@@ -172,6 +172,54 @@ Partial Module Mdl_SystemMain
         End Try
 
         Return Return_Int64_RecodeNo
+    End Function
+
+    ''' <summary>
+    ''' ID値の項目(入金先など、リンク先のレコード番号を持つ項目)の検索欄の値を変換する。
+    ''' BlnVal_CodeToID=True:入力された№をリンク先のレコード番号に / False:レコード番号をリンク先の№に。
+    ''' ID値の項目でない時、リンク先が見つからない時は値をそのまま返す
+    ''' </summary>
+    Public Function ChangeSearchIDValue(ByVal IntVal_TableNo As NSDSystemTable.TableNo, ByVal StrVal_FieldName As String, ByVal StrVal_Value As String, ByVal BlnVal_CodeToID As Boolean) As String
+        Try
+            If String.IsNullOrEmpty(StrVal_Value) OrElse String.IsNullOrEmpty(StrVal_Value.Trim) Then Return StrVal_Value
+            Dim Info As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
+            For IntField As Integer = 0 To ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntVal_TableNo, 0)
+                If ClsPub_SystemTableWrite.GetTableFieldName(IntVal_TableNo, IntField, Info, 0) = StrVal_FieldName Then Exit For
+                Info = Nothing
+            Next
+            If Info Is Nothing OrElse (Info.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue) = 0 Then Return StrVal_Value
+            Dim LinkTable As NSDSystemTable.TableNo = CType(Info.Int_LinkTableNo, NSDSystemTable.TableNo)
+            If Not BlnVal_CodeToID Then
+                Dim ObjLink As Object = Nothing
+                If ClsPub_DataFile.Read_TableDataFile(ObjLink, LinkTable, CLng(StrVal_Value)) Then
+                    Return CStr(ObjLink.GetType.GetField(ClsPub_SystemTableWrite.GetTableFieldName(LinkTable, CInt(Info.Str_LinkFieldNo), -1)).GetValue(ObjLink))
+                End If
+                Return StrVal_Value
+            End If
+            ' 入力された№は、伝票の入力欄と同じく桁数を補い、リンク先の検索キー0(№)で一致を探す
+            Dim StrCode As String = StrVal_Value.Trim
+            With ClsPub_PgInfo.Cls_SystemInfo
+                If .Bln_MasterTable_MasterCountNo(LinkTable) Then StrCode = StrCode.PadLeft(.Int_MasterTable_MasterCountNo(LinkTable), "0"c)
+            End With
+            Dim LinkFile As NSDDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(LinkTable)
+            Dim IntKeyCount As Integer = LinkFile.SearchInfo(0).FieldNames.Length
+            Dim Keys As New NSDDataFile.NSD_SEARCH_KEY_FIELDS_INFO
+            Dim Styles(IntKeyCount - 1) As NSDDataFile.NSD_SEARCH_GET_STYLE
+            ReDim Keys.Item(IntKeyCount - 1)
+            For IntKey As Integer = 0 To IntKeyCount - 1
+                Keys.Item(IntKey) = New NSDDataFile.NSD_SEARCH_KEY_FIELD_INFO
+                Keys.Item(IntKey).FieldName = LinkFile.SearchInfo(0).FieldNames(IntKey)
+                Keys.Item(IntKey).SearchData = New Object() {Convert.ToString(10) & StrCode}
+                Styles(IntKey) = NSDDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
+            Next
+            Dim Arg As NSDDataFile.NSD_SEARCH_ARGUMENT_INFO = ClsPub_DataFile.GetArgumentInfo(LinkFile, 0, 0, ClsPub_DataFile.SetDataClassSearchKeyData(LinkFile, Keys), LinkFile.SearchInfo(0), Nothing, -1)
+            Dim Found() As NSDDataFile.NSD_DATA_SearchKeyInfo = Nothing
+            If ClsPub_DataFile.GetInputSearchKeyData(Arg, Styles, LinkFile.SearchInfo(0), 0, Found, 1, NSDDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False) AndAlso Found IsNot Nothing AndAlso Found.Length > 0 Then
+                Return Found(0).Int64_RecodeNo.ToString
+            End If
+        Catch ex As Exception
+        End Try
+        Return StrVal_Value
     End Function
 
 End Module

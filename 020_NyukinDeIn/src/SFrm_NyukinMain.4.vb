@@ -626,7 +626,7 @@ Partial Public Class SFrm_NyukinMain
                     ' One search text box per search field value. Cls_SearchTextBox must have at
                     ' least as many entries as LcValue_Ary.
                     For IntLc_SearchNo = 0 To LcValue_Ary.Length - 1
-                        Cls_SearchTextBox(IntLc_SearchNo).SetTextBox.Text = CStr(LcValue_Ary(IntLc_SearchNo))
+                        Cls_SearchTextBox(IntLc_SearchNo).SetTextBox.Text = ChangeSearchIDValue(IntCls_MainTableNo, Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo).FieldNames(IntLc_SearchNo), CStr(LcValue_Ary(IntLc_SearchNo)), False)
                     Next
 
                     IntCls64_ReadDataID = Cls_ReadDenpyouInfo.Int64_HeaderRecodeNo(0)
