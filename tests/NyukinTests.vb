@@ -379,10 +379,33 @@ Public Class NyukinTests
         Next
         Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
             FillSlip(Frm, "000001", "五月分", New String() {"001", "1000", "", ""})
-            Assert.Equal("2024/05/15", Frm.Lbl_Saiken01_Kin.Text)
+            Assert.Equal("2024/05/31", Frm.Lbl_Saiken01_Kin.Text)
             Assert.Equal("12,345", Frm.Lbl_Saiken02_Kin.Text)
             Assert.True(Field(Of Boolean)(Frm, "BlnCls_EditLock"))
             Assert.False(Field(Of ToolStripMenuItem)(Frm, "_TSMI_Write").Enabled)
+        End Using
+    End Sub
+
+    ' 得意先ごとに最後の請求〆(日付と請求額)を出し、後から発行した前の〆があっても伝票は最後の〆から判定する
+    <Fact>
+    Public Sub LastCloseIsShownAndFlagsTheSlip()
+        Dim Data = NewData()
+        For Each Close As Object() In New Object()() {New Object() {Data.Customer1, "2024/03/31", 528}, New Object() {Data.Customer1, "2024/04/30", 400}, New Object() {Data.Customer1, "2024/05/31", 330},
+                                                      New Object() {Data.Customer2, "2024/05/31", 700}, New Object() {Data.Customer2, "2024/04/30", 600}}
+            Dim S As New NSDSystemTable.CYRIBEXTbl_Saiken
+            S.Str_Seikyu_LinkNo = Close(0).ToString : S.Date_Seikyu_EndDay = CDate(Close(1)) : S.Int_SeikyuMoney = CLng(Close(2)) : S.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+            WriteRecord(S, NSDSystemTable.TableNo.Tbl_Saiken)
+        Next
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "一", New String() {"001", "1000", "", ""})
+            Assert.Equal("2024/05/31", Frm.Lbl_Saiken01_Kin.Text)
+            Assert.Equal("330", Frm.Lbl_Saiken02_Kin.Text)
+            Assert.StartsWith("入力中の入金処理日は現在請求中です。", Frm.Lbl_SaikenMsg.Text)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000002", "二", New String() {"001", "1000", "", ""})
+            Assert.Equal("2024/05/31", Frm.Lbl_Saiken01_Kin.Text)
+            Assert.Equal("700", Frm.Lbl_Saiken02_Kin.Text)
+            Assert.StartsWith("入力中の入金処理日は現在請求中です。", Frm.Lbl_SaikenMsg.Text)
         End Using
     End Sub
 
