@@ -210,6 +210,68 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 送りで各伝票が自分の明細と合計を出し、呼び出した伝票を直して登録でき、その後の新規伝票も登録できる
+    <Fact>
+    Public Sub CalledUpSlipShowsItsOwnLinesAndIsEditedAndSaved()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "一", New String() {"001", "1000", "", ""}, New String() {"001", "2000", "", ""}, New String() {"002", "3000", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000002", "二", New String() {"001", "500", "", ""}, New String() {"002", "700", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("6,000", Frm.Txt_H_TotalMoney.Text)
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("二", Frm.Txt_Memo.Text)
+            Assert.Equal("", Line(Frm, 2, GalvoDex.NSDInputLine.NSDTextIndex.Kin).Text)
+            Assert.Equal("1,200", Frm.Txt_H_TotalMoney.Text)
+
+            TypeInto(Frm.Txt_Memo, "二改")
+            TypeInto(Line(Frm, 1, GalvoDex.NSDInputLine.NSDTextIndex.Kin), "800")
+            Assert.Equal("登録しました。", Save(Frm).Last.Split(ControlChars.Lf)(0).Trim)
+            Assert.Equal(2L, SlipCount())
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Btn_LastData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("二改", Frm.Txt_Memo.Text)
+            Assert.Equal("1,300", Frm.Txt_H_TotalMoney.Text)
+
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000001", "三", New String() {"001", "900", "", ""})
+            Assert.Equal("登録しました。", Save(Frm).Last.Split(ControlChars.Lf)(0).Trim)
+            Assert.Equal(3L, SlipCount())
+        End Using
+    End Sub
+
+    ' 入金先の検索は得意先№で探し(レコード番号ではない)、呼び出した伝票の検索欄にも№を出す
+    <Fact>
+    Public Sub PayerSearchFindsTheCustomerNumber()
+        Dim Data = NewData()
+        Dim C3 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
+        C3.Str_No = "000005" : C3.Str_Name = "第五物産" : C3.Str_RName = "第五物産" : C3.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        WriteRecord(C3, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "一", New String() {"001", "1000", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000005", "五", New String() {"001", "500", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("入金先")
+            Application.DoEvents()
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "000005"
+            CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+            Application.DoEvents()
+            Assert.Equal("五", Frm.Txt_Memo.Text)
+            Assert.Equal("000005", Frm.Txt_Search01.Text)
+        End Using
+    End Sub
+
     ''' <summary>Presses a character key in a box (its KeyPress work); True when the box refused it.</summary>
     Private Shared Function KeyRefused(ByVal Box As TextBox, ByVal ChrKey As Char) As Boolean
         Box.Focus()
@@ -313,10 +375,33 @@ Public Class NyukinTests
         Next
         Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
             FillSlip(Frm, "000001", "五月分", New String() {"001", "1000", "", ""})
-            Assert.Equal("2024/05/15", Frm.Lbl_Saiken01_Kin.Text)
+            Assert.Equal("2024/05/31", Frm.Lbl_Saiken01_Kin.Text)
             Assert.Equal("12,345", Frm.Lbl_Saiken02_Kin.Text)
             Assert.True(Field(Of Boolean)(Frm, "BlnCls_EditLock"))
             Assert.False(Field(Of ToolStripMenuItem)(Frm, "_TSMI_Write").Enabled)
+        End Using
+    End Sub
+
+    ' 得意先ごとに最後の請求〆(日付と請求額)を出し、後から発行した前の〆があっても伝票は最後の〆から判定する
+    <Fact>
+    Public Sub LastCloseIsShownAndFlagsTheSlip()
+        Dim Data = NewData()
+        For Each Close As Object() In New Object()() {New Object() {Data.Customer1, "2024/03/31", 528}, New Object() {Data.Customer1, "2024/04/30", 400}, New Object() {Data.Customer1, "2024/05/31", 330},
+                                                      New Object() {Data.Customer2, "2024/05/31", 700}, New Object() {Data.Customer2, "2024/04/30", 600}}
+            Dim S As New NSDSystemTable.CYRIBEXTbl_Saiken
+            S.Str_Seikyu_LinkNo = Close(0).ToString : S.Date_Seikyu_EndDay = CDate(Close(1)) : S.Int_SeikyuMoney = CLng(Close(2)) : S.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+            WriteRecord(S, NSDSystemTable.TableNo.Tbl_Saiken)
+        Next
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "一", New String() {"001", "1000", "", ""})
+            Assert.Equal("2024/05/31", Frm.Lbl_Saiken01_Kin.Text)
+            Assert.Equal("330", Frm.Lbl_Saiken02_Kin.Text)
+            Assert.StartsWith("入力中の入金処理日は現在請求中です。", Frm.Lbl_SaikenMsg.Text)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000002", "二", New String() {"001", "1000", "", ""})
+            Assert.Equal("2024/05/31", Frm.Lbl_Saiken01_Kin.Text)
+            Assert.Equal("700", Frm.Lbl_Saiken02_Kin.Text)
+            Assert.StartsWith("入力中の入金処理日は現在請求中です。", Frm.Lbl_SaikenMsg.Text)
         End Using
     End Sub
 

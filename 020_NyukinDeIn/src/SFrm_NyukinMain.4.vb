@@ -600,14 +600,17 @@ Partial Public Class SFrm_NyukinMain
                 End With
 
                 Dim i As Integer = 0
-                ' i is filled by the read. The combo index is taken as i - 1.
                 If ClsPub_DataFile.Read_DenpyouFile(Cls_ReadDenpyouInfo, i, NSDDataFile.NSD_DENPYOU_READ_STYLE.STYLE_HEADER_AND_MEISAI) = True Then
                     Dim Cls_DenpyoInfo As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo = Nothing
 
                     ' Set before the combo selection changes, so that change happens while the
                     ' flag is True. Finally clears it.
                     BlnCls_NotClearDispDataNo = True
-                    Cmb_DenpyouKind.SelectedIndex = i - 1
+                    ' The slip shown before is cleared (the focus stays). Combo item i is data type i
+                    ' (Init_DenpyouComboBox); the read takes i by value and does not fill it.
+                    Call Btn_New_Click_Sub(False, False)
+                    i = Cls_ReadDenpyouInfo.Int_DenpyouHeaderDataStyleNo(0)
+                    Cmb_DenpyouKind.SelectedIndex = i
                     Cls_DenpyoInfo = DirectCast(Cmb_DenpyouKind.Items(0), NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
 
 
@@ -623,7 +626,7 @@ Partial Public Class SFrm_NyukinMain
                     ' One search text box per search field value. Cls_SearchTextBox must have at
                     ' least as many entries as LcValue_Ary.
                     For IntLc_SearchNo = 0 To LcValue_Ary.Length - 1
-                        Cls_SearchTextBox(IntLc_SearchNo).SetTextBox.Text = CStr(LcValue_Ary(IntLc_SearchNo))
+                        Cls_SearchTextBox(IntLc_SearchNo).SetTextBox.Text = ChangeSearchIDValue(IntCls_MainTableNo, Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo).FieldNames(IntLc_SearchNo), CStr(LcValue_Ary(IntLc_SearchNo)), False)
                     Next
 
                     IntCls64_ReadDataID = Cls_ReadDenpyouInfo.Int64_HeaderRecodeNo(0)
