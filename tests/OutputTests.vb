@@ -601,6 +601,112 @@ Public Class OutputTests
     End Sub
 
     ''' <summary>
+    ''' 売上伝票で使う伝票の種類: 売上伝票の起動で種類ごとに作られる伝票クラスが伝票スタイル情報(PrinterInfo.NSD)に
+    ''' 登録する(プロセスは新しく起動したときの空の状態から)。
+    ''' </summary>
+    Private Shared Sub UseSlipKinds(ByVal ParamArray Kinds() As Func(Of IDisposable))
+        ClsPub_DenpyouStyleInfo = New ClsSystemMain.NSDDenpyouStyleInfo
+        For Each Kind In Kinds
+            Kind().Dispose()
+        Next
+        ClsPub_DenpyouStyleInfo = New ClsSystemMain.NSDDenpyouStyleInfo
+    End Sub
+
+    ''' <summary>取引先 003 の統一伝票C様式の売上伝票: ボールペン黒 5 × 60 = 300</summary>
+    Private Shared Function TypeCSlipCustomer() As String
+        Dim C3 = CustomerWithoutBill()
+        Dim Goods = WriteRecord(New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "G3", .Str_RName = "ボールペン黒", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo).ToString
+        Dim Head As New NSDSystemTable.NSDTbl_Uriage_Header_TypeC_Info With {.Str_JisyaDenpyouNo = "11", .Str_CustomerLinkNo = C3,
+            .Date_Day01 = SeikyuDay.AddDays(-5), .Date_SeikyuDay = SeikyuDay, .Str_TotalSuu = "5", .Str_TotalBaika = "300", .Str_TotalGenka = "300",
+            .Int_DenpyouWriteStyle = NSD_DenpyoDataInfo.NSD_DENPYOU_WRITE_DATA_STYLE.STYLE_INPUT_DATA}
+        Dim Line As New NSDSystemTable.NSDTbl_Uriage_Meisai_TypeC_Info With {.Str_GyouNo = "1", .Str_Goods_LinkNo = Goods, .Str_HinName = "ボールペン黒",
+            .Str_Suu = "5", .Str_GenkaTanka = "60", .Str_GenkaKin = "300", .Str_BaikaTanka = "60", .Str_BaikaKin = "300"}
+        WriteSlip(Head, New Object() {Line}, NSDSystemTable.TableNo.Tbl_UriageDenpyou, NSDSystemTable.TableNo.Tbl_UriageMeisai,
+                  NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C)
+        Return C3
+    End Function
+
+    ''' <summary>自社情報の欄だけを、請求書の PageNo ページ目として描いた画像</summary>
+    Private Shared Function MyCompanyBlock(ByVal Layout As NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo, ByVal PageNo As Integer) As Byte()
+        Using Bmp As New Bitmap(850, 1200), G As Graphics = Graphics.FromImage(Bmp), Stream As New MemoryStream
+            G.Clear(Color.White)
+            G.PageUnit = GraphicsUnit.Millimeter
+            ClsPub_DenpyouPrint.PrintPageNo = PageNo
+            ClsPub_DenpyouPrint.Print_Seikyuusyo_Info(New Printing.PrintPageEventArgs(G, New Rectangle(0, 0, 850, 1200), New Rectangle(0, 0, 850, 1200), New Printing.PageSettings),
+                                                      Layout, NSDDenpyouPrint.NSD_Seikyu_PrintItem_Style.Style_MyCompany, 0)
+            Bmp.Save(Stream, Imaging.ImageFormat.Png)
+            Return Stream.ToArray
+        End Using
+    End Function
+
+    ' 請求書(統一伝票C様式): 売上伝票で使う種類が C様式だけなら請求書も C様式になり、PDF プリンターへの印刷で
+    ' C様式の伝票の明細(品名・数量・金額)が請求書の明細に入る。「請求金額は1頁目に表示しています」は2枚目以降にだけ出る
+    <Fact>
+    Public Sub TypeCInvoiceFollowsTheSlipKindAndFillsItsLines()
+        NewData()
+        Dim C3 = TypeCSlipCustomer()
+        UseSlipKinds(Function() New NSDUriageDenpyou.NSDUriage_TypeC)
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Assert.Empty(IssueInvoices(Frm, "RB_PrintStyle01", "RB_SeikyuZero02", "003", "003"))
+            Assert.Equal(300L, Invoices(C3)(0))
+            Dim Layout = Field(Of NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo())(Frm, "Cls_SeikyuLayoutInfo")(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C)
+            Dim Printed = Function(I As NSD_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index) Layout.Meisai_EntryItems(I, 1).Str_PrintData
+            Assert.Contains("ボールペン黒", Printed(NSD_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_HinName))
+            Assert.Contains("5", Printed(NSD_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_Suu))
+            Assert.Contains("300", Printed(NSD_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_Kin))
+
+            ' 2枚目以降のメッセージ: 消した版と1枚目は同じ絵、2枚目は違う絵
+            Dim Msg = Layout.MyCompany_EntryItems(NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.Index_After_Msg1, 0)
+            Dim Page1 = MyCompanyBlock(Layout, 1), Page2 = MyCompanyBlock(Layout, 2)
+            Msg.Bln_Print = False
+            Assert.Equal(Page1, MyCompanyBlock(Layout, 1))
+            Assert.NotEqual(Page2, MyCompanyBlock(Layout, 2))
+            Msg.Bln_Print = True
+            CloseForm(Frm)
+        End Using
+    End Sub
+
+    ' 請求書の種類: 売上伝票で使う種類が2つなら、レイアウトの種類の一覧に種類の名前が出る。一覧で選んだ
+    ' 統一伝票C様式は次の起動でも請求書の種類になっている
+    <Fact>
+    Public Sub InvoiceKindIsNamedAndKeptForTheNextStart()
+        NewData()
+        UseSlipKinds(Function() New NSDUriageDenpyou.NSDUriage_Hyakaten01, Function() New NSDUriageDenpyou.NSDUriage_TypeC)
+        Dim Names As String() = Nothing
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Using Driver As New DialogDriver
+                Driver.OnForm = Sub(F)
+                                    If F Is Frm OrElse F.Tag IsNot Nothing OrElse F.GetType.Namespace <> "SeikyuPrint" Then Exit Sub
+                                    F.Tag = "answered"
+                                    Select Case F.GetType.Name
+                                        Case "Dialog_SelectSeikyuDenpyouKind"
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         Dim List = CType(F.Controls.Find("LV_Denpyou", True)(0), ListView)
+                                                                         Names = List.Items.Cast(Of ListViewItem).Select(Function(I) I.Text).ToArray
+                                                                         List.Items(1).Selected = True
+                                                                         ClickOn(F, "OK_Button")
+                                                                         ClickOn(F, "Cancel_Button")
+                                                                     End Sub))
+                                        Case "Dialog_SeikyuPrnLayout"
+                                            F.BeginInvoke(New Action(Sub() ClickOn(F, "Cancel_Button")))
+                                    End Select
+                                End Sub
+                Field(Of ToolStripMenuItem)(Frm, "_TSMI_PrintLayout").PerformClick()
+                Application.DoEvents()
+            End Using
+            CloseForm(Frm)
+        End Using
+        Assert.Equal({"百貨店統一伝票(仕入)", "統一伝票C様式"}, Names)
+        ' 次の起動: 設定はファイルから読む
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        UseSlipKinds()
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Assert.Equal(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C, Field(Of NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND)(Frm, "IntCls_SeikyuCustomerHeaderKind"))
+            CloseForm(Frm)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' 表示設定: 入力文字のサイズ・色の設定(Dialog_Color)・画面サイズを表示メニューから変え、
     ''' 閉じて次に起動したときに設定ファイルから読み戻されていること。
     ''' </summary>

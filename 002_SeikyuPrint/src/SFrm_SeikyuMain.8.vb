@@ -61,6 +61,7 @@ Partial Public Class SFrm_SeikyuMain
 
                 With ClsLocal_Layout
                     .Int_StyleNo = IntLocal_Kind
+                    .Str_Name = New NSD_DenpyoDataInfo().GetDenpyouHeaderKindName(IntLocal_Kind)
                     If .Cls_RunInfo Is Nothing Then
                         .Cls_RunInfo = New NSDPrinterInfo.RunInfoEntry
                     End If

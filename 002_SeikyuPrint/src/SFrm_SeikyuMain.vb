@@ -219,6 +219,8 @@ Partial Public Class SFrm_SeikyuMain
                 Next I
             End If
 
+            '前回選んだ請求書の種類(使っていない種類なら ReadSeikyuLayoutInfo が最初の種類にする)
+            IntCls_SeikyuCustomerHeaderKind = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Int_SeikyuHeaderKind
             Call ReadSeikyuLayoutInfo()
 
             '' 取り込んだデータの保存先フォルダ名
@@ -441,8 +443,8 @@ Partial Public Class SFrm_SeikyuMain
 
             '' プログラム情報の設定
             If BlnCls_WriteProgramIni_NotSave = False Then
-                ' Only the print check number is changed between reading and writing the ini.
-                ' Every other value is written as read.
+                ' Only the print check number and the invoice kind are changed between reading and
+                ' writing the ini. Every other value is written as read.
                 Call ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, ClsPub_PgInfo)
 
                 ' This mirrors the mapping in Load: RB_Check1 is 0 and anything else is 1.
@@ -451,6 +453,7 @@ Partial Public Class SFrm_SeikyuMain
                 Else
                     ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Int_Print_CheckNo = 1
                 End If
+                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Int_SeikyuHeaderKind = IntCls_SeikyuCustomerHeaderKind
                 Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, True)
 
             End If

@@ -176,6 +176,7 @@ Public Class ClsSystemMain
         Public Int_OutExcelStyle As Integer = XlFileFormat.xlWorkbookNormal 'Excel の保存形式
         Public Int_Print_CheckNo As Integer = 0                     '印刷の確認
         Public Int_StartDenpyouKind As Integer = 0                  '起動時の伝票種類
+        Public Int_SeikyuHeaderKind As Integer = -1                 '請求書の種類(ヘッダー種類)
 
         '売上集計
         Public Int_UriagesyuukeiOutStyle As Integer = 0

@@ -195,6 +195,9 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
                                                 Continue For
                                             End If
                                     End Select
+                                    'メッセージ(2枚目以降)は2枚目以降にだけ印字する(写真・請求額と同じページの判定)
+                                Case NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.Index_After_Msg1 To NSD_SeikyuPrint.CYRIBEX_MyCompanyInfo_Index.Index_After_Msg10
+                                    If Not If(IntVal_Mode = 1, IntCls_PrintPageNo = 2, IntCls_PrintPageNo >= 2) Then Continue For
                             End Select
                         Case NSD_Seikyu_PrintItem_Style.Style_SeikyuMoney
                             '2ページのみの対応なのでprintpage=2 は印字しない

@@ -143,6 +143,7 @@ Partial Public Class NSDUriageDenpyou
                 '-----------------------------------------------------------------------------
                 If Not ClsPub_DenpyouStyleInfo.IsStyleNo(IntVal_DStyle) Then
                     ClsPub_DenpyouStyleInfo.AddItem(StrVal_MyName, IntVal_DStyle, True)
+                    Call WriteDenpyouStyleInfo(ClsPub_DenpyouStyleInfo)
                 End If
 
                 '------------------------------------------------------------------------------
