@@ -44,11 +44,7 @@ Public Class CoreHelpListTests
             Frm.Cmb_SearchString01.SelectedIndex = 4
             Frm.Txt_SearchString01.Text = "000001"
             Frm.Btn_SearchData.PerformClick()
-            For Wait As Integer = 0 To 50
-                If Frm.LV_Data.Items.Count >= 2 Then Exit For
-                Application.DoEvents()
-                Threading.Thread.Sleep(100)
-            Next
+            WaitUntil(Function() Frm.LV_Data.Items.Count >= 2)
             Assert.Equal(2, Frm.LV_Data.Items.Count)
 
             ' The search lists the records in key order. A click on the first column header sorts the

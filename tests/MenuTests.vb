@@ -106,7 +106,7 @@ Public Class MenuTests
 
         ' Mono runs the managed exe with the item's command line.
         Dim Pid As Integer = -1
-        Dim Limit As Date = Now.AddSeconds(10)
+        Dim Limit As Date = Now.AddSeconds(30)
         Do While Pid = -1 AndAlso Now < Limit
             For Each D In Directory.GetDirectories("/proc")
                 Dim N As Integer

@@ -108,7 +108,7 @@ Public Class NyukinTests
     ''' <summary>Types into a box as a user does: focus, text, then focus leaves (the form's LostFocus work runs).</summary>
     Private Shared Sub TypeInto(ByVal Box As TextBox, ByVal StrText As String)
         Box.Focus()
-        Application.DoEvents()
+        WaitUntil(Function() Box.Focused OrElse Not Box.CanFocus)
         Box.Text = StrText
         Application.DoEvents()
     End Sub

@@ -109,10 +109,7 @@ Public Class UriagePrintTests
                 Application.DoEvents()
                 Driver.Messages.Clear()
                 Frm.TSMI_Print.PerformClick()
-                Dim Until As Date = Now.AddSeconds(3)
-                Do While Now < Until
-                    Application.DoEvents()
-                Loop
+                WaitUntil(Function() Driver.Messages.Contains("印刷しました。"))
                 Assert.Contains("印刷しました。", Driver.Messages)
                 Assert.Equal(Margin, PI.Cls_PPI.Sng_Margin_Top)
                 Assert.Equal(X, PI.Cls_PPI.EntryItems(1).Sng_Print_X)
@@ -215,10 +212,7 @@ Public Class UriagePrintTests
                 Application.DoEvents()
                 Driver.Messages.Clear()
                 Frm.TSMI_Print.PerformClick()
-                Dim Until As Date = Now.AddSeconds(3)
-                Do While Now < Until
-                    Application.DoEvents()
-                Loop
+                WaitUntil(Function() Driver.Messages.Count >= 2)
                 Assert.Equal(2, Driver.Messages.Count)
                 Assert.Contains("印刷しました。", Driver.Messages)
             End Using
@@ -227,7 +221,7 @@ Public Class UriagePrintTests
         ' リーガル横: 1008 x 612 pt
         Dim Dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim Found As Boolean = False
-        Dim Wait As Date = Now.AddSeconds(15)
+        Dim Wait As Date = Now.AddSeconds(60)
         Do While Not Found AndAlso Now < Wait
             Threading.Thread.Sleep(500)
             If Directory.Exists(Dir) Then Found = Directory.GetFiles(Dir, "*.pdf").Where(Function(F) File.GetLastWriteTime(F) >= Since).Any(

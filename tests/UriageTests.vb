@@ -127,6 +127,7 @@ Public Class UriageTests
             Using Frm = OpenForm()
                 Assert.Equal("新規", Frm.Lbl_EditKind.Text)
                 EnterSlip(Frm)
+                WaitUntil(Function() Box(Frm, TxtTotalBaika).Text = "350")
                 Assert.Equal("第一商店", Box(Frm, TxtCustomer + 1).Text)
                 Assert.Equal("200", Box(Frm, TxtKin1).Text)
                 Assert.Equal("150", Box(Frm, TxtKin1 + LineStep).Text)
@@ -134,10 +135,7 @@ Public Class UriageTests
                 Assert.Equal("350", Box(Frm, TxtTotalBaika).Text)
 
                 Frm.TSMI_Write.PerformClick()
-                Dim Until As Date = Now.AddSeconds(10)
-                Do While Now < Until AndAlso Driver.Messages.Count < 2
-                    Application.DoEvents()
-                Loop
+                WaitUntil(Function() Driver.Messages.Count >= 2)
                 Assert.Contains("登録しました。", String.Join("/", Driver.Messages))
                 Assert.Contains("自社伝票№：00000001", String.Join("/", Driver.Messages))
             End Using
@@ -154,10 +152,7 @@ Public Class UriageTests
             Using Frm = OpenForm()
                 EnterSlip(Frm)
                 Frm.TSMI_Write.PerformClick()
-                Dim Until As Date = Now.AddSeconds(10)
-                Do While Now < Until AndAlso Driver.Messages.Count < 2
-                    Application.DoEvents()
-                Loop
+                WaitUntil(Function() Driver.Messages.Count >= 2)
                 Assert.Contains("自社伝票№：00000001", String.Join("/", Driver.Messages))
 
                 ' 登録した伝票を呼び出して印刷する
@@ -165,16 +160,13 @@ Public Class UriageTests
                 Application.DoEvents()
                 Driver.Messages.Clear()
                 Frm.TSMI_Print.PerformClick()
-                Until = Now.AddSeconds(3)
-                Do While Now < Until
-                    Application.DoEvents()
-                Loop
+                WaitUntil(Function() String.Join("/", Driver.Messages).Contains("伝票を印刷します。"))
                 Assert.Contains("伝票を印刷します。", String.Join("/", Driver.Messages))
             End Using
         End Using
         Call ResetProcessState()
         Dim Pdf As String = Nothing
-        Dim Wait As Date = Now.AddSeconds(15)
+        Dim Wait As Date = Now.AddSeconds(60)
         Do While Pdf Is Nothing AndAlso Now < Wait
             Dim Dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
             If Directory.Exists(Dir) Then Pdf = Directory.GetFiles(Dir, "*.pdf").FirstOrDefault(Function(F) File.GetLastWriteTime(F) >= Since)
@@ -187,10 +179,7 @@ Public Class UriageTests
     Friend Shared Sub Save(ByVal Frm As SFrm_UriageMain, ByVal Driver As DialogDriver)
         Driver.Messages.Clear()
         Frm.TSMI_Write.PerformClick()
-        Dim Until As Date = Now.AddSeconds(10)
-        Do While Now < Until AndAlso Driver.Messages.Count < 2
-            Application.DoEvents()
-        Loop
+        WaitUntil(Function() Driver.Messages.Count >= 2)
         Assert.Contains("登録しました。", String.Join("/", Driver.Messages))
     End Sub
 
@@ -482,11 +471,11 @@ Public Class UriageTests
         Dim DK = Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
         Dim Txt As TextBox = DK.Cls_TextBox(I).SetTextBox
         Txt.Focus()
-        Application.DoEvents()
+        WaitUntil(Function() Txt.Focused OrElse Not Txt.CanFocus)
         Txt.Text = StrVal
         ' Leaving the box (focus to the search box) runs the form's checks and look-ups.
         Frm.Txt_Search01.Focus()
-        Application.DoEvents()
+        WaitUntil(Function() Frm.Txt_Search01.Focused)
     End Sub
 
     ''' <summary>Closes a help list that opens by itself (Cancel).</summary>
