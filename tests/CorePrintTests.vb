@@ -151,6 +151,39 @@ Public Class CorePrintTests
         Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview, Modes)
     End Sub
 
+    ' 請求書(統一伝票C様式)の明細: 右寄せの数量 "5" が、印刷と同じ mm 単位のページで数量の欄の中に描かれる
+    <Fact>
+    Public Sub InvoiceLineQuantityIsDrawnInItsBox()
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        ClsPub_DenpyouPrint = New NSDDenpyouPrint
+        Dim Layout As NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing
+        Using TypeC As New NSD_SeikyuPrint.NSDSeikyu_TypeC
+            TypeC.Init_SeikyuLayOut(Layout)
+        End Using
+        Layout.Cls_RunInfo = New NSDPrinterInfo.RunInfoEntry
+        For Each Item In Layout.Meisai_EntryItems
+            Item.Bln_Print = False
+        Next
+        Dim Suu = Layout.Meisai_EntryItems(NSD_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_Suu, 1)
+        Suu.Bln_Print = True
+        Suu.Str_PrintData = {"5"}
+        Using Bmp As New Bitmap(850, 1200), G As Graphics = Graphics.FromImage(Bmp)
+            G.Clear(Color.White)
+            G.PageUnit = GraphicsUnit.Millimeter
+            ClsPub_DenpyouPrint.Print_Seikyuusyo_Info(New Printing.PrintPageEventArgs(G, New Rectangle(0, 0, 850, 1200), New Rectangle(0, 0, 850, 1200), New Printing.PageSettings),
+                                                      Layout, NSDDenpyouPrint.NSD_Seikyu_PrintItem_Style.Style_Meisai, 0)
+            ' 欄の左右(mm): X は 1/10 インチ単位 + 補正・余白、幅は 7 桁 × 2.54
+            Dim BoxLeft As Double = Suu.Sng_Print_X / 10 * 25.4 + Suu.Sng_Print_Hosei_X + Layout.Sng_Margin_LEFT
+            Dim Ink As Integer = 0
+            For X As Integer = CInt(BoxLeft * G.DpiX / 25.4) To CInt((BoxLeft + 7 * 2.54) * G.DpiX / 25.4)
+                For Y As Integer = 0 To Bmp.Height - 1
+                    If Bmp.GetPixel(X, Y).GetBrightness < 0.5 Then Ink += 1
+                Next
+            Next
+            Assert.True(Ink > 10, "ink in the quantity box: " & Ink)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub EachBarcodeKindIsDrawn()
         Dim Values As New Dictionary(Of CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND, String) From {

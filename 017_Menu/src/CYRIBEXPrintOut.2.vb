@@ -187,8 +187,9 @@ Partial Public Class NSDPrintOut : Implements IDisposable
                     Using Format1 As New StringFormat
 
                         ' NoWrap keeps each line unbroken so the height stays line height × line
-                        ' count. FitBlackBox lets glyph overhangs extend past the box.
-                        Format1.FormatFlags = StringFormatFlags.FitBlackBox Or StringFormatFlags.NoWrap
+                        ' count. FitBlackBox lets glyph overhangs extend past the box. NoClip: on a
+                        ' mm page libgdiplus clips at RecF.X in mm but draws at RecF.X in pixels.
+                        Format1.FormatFlags = StringFormatFlags.FitBlackBox Or StringFormatFlags.NoWrap Or StringFormatFlags.NoClip
 
                         If BlnVal_Vertical Then
                             '縦書き
