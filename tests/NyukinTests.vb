@@ -696,4 +696,46 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 届け先台帳: 取引先と番号で呼び出す、同じ取引先に同じ番号は登録できない、既定の取引先順で送れる
+    <Fact>
+    Public Sub DeliveryAddressIsCalledUpByNumberRefusesADuplicateAndBrowsesInCustomerOrder()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_ReceiveMain)(Data)
+            For Each Rec As String() In {New String() {"000001", "本社倉庫"}, New String() {"000002", "大阪支店"}}
+                PressKey(Frm, FKey.Int_Key_NEWData)
+                TypeInto(Frm.Txt_CName, Rec(0))
+                TypeInto(Frm.Txt_No, "00001")
+                TypeInto(Frm.Txt_Name, Rec(1))
+                Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            Next
+
+            ' The customer's number typed on a new record calls that record up.
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            TypeInto(Frm.Txt_CName, "000002")
+            TypeInto(Frm.Txt_No, "00001")
+            Frm.Txt_Name.Focus()
+            Application.DoEvents()
+            Assert.Equal("大阪支店", Frm.Txt_Name.Text)
+            Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+
+            ' Moved to the customer that has 00001 already: refused.
+            TypeInto(Frm.Txt_CName, "000001")
+            Frm.Txt_Name.Focus()
+            Application.DoEvents()
+            Assert.Equal("同一の取引先が存在します。", SaveForm(Frm).Last)
+
+            ' Browsing in the default order (customer, number).
+            Assert.Equal("取引先", Frm.Cmb_SearchKeyName.Text)
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("本社倉庫", Frm.Txt_Name.Text)
+                Frm.Btn_NextData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("大阪支店", Frm.Txt_Name.Text)
+                Assert.DoesNotContain("データがありません。", Driver.Messages)
+            End Using
+        End Using
+    End Sub
+
 End Class

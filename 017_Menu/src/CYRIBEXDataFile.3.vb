@@ -192,7 +192,7 @@ Partial Public Class NSDDataFile
                                 intRe = 1
                             End If
                             '----< 2014/01/08 SearchCompea改修 >-----'
-
+                            intIsMatching = (intRe = 0)
                             If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                 intRe *= -1
                             End If
@@ -464,6 +464,9 @@ Partial Public Class NSDDataFile
                                                 If intRe >= 0 Then
                                                     intIsMatching = True
                                                 End If
+                                            Case Else
+                                                ' An equal key goes on to the next key, as a string key does.
+                                                intIsMatching = (intRe = 0)
                                         End Select
                                     End If
                             End Select
@@ -472,6 +475,10 @@ Partial Public Class NSDDataFile
                     ' key's slot.
                     IntRef_RetStyle(i) = CType(intRe, CYRIBEX_COMPEA_RET_STYLE)
                     If Not intIsMatching Then
+                        ' A key that differs decides the order, so the later keys take its result.
+                        For k = i + 1 To If(IntVal_CheckIndexNo = -1 AndAlso intRe <> 0, IntRef_RetStyle.Length - 1, i)
+                            IntRef_RetStyle(k) = IntRef_RetStyle(i)
+                        Next
                         Exit For
                     End If
                 Next

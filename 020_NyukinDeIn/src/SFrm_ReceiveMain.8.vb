@@ -113,6 +113,13 @@ Partial Public Class SFrm_ReceiveMain
         ClsLocVal_SearchStyle(IntLocVal_StyleCount) = CYRIBEXDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
       Next
 
+      ' The key's last field is the number typed; the fields before it (the customer link) are
+      ' the record's as entered, so a number is called up within its customer.
+      Dim ClsLocVal_Input As New NSDSystemTable.NSDTbl_OtodokeInfo
+      Dim ObjLocVal_Input() As Object = Nothing
+      SetCtrlToDataBuffer(NSDClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsLocVal_Input)
+      ClsPub_DataFile.GetSearchKeyDataValue(ClsLocVal_Input, ClsLocVal_SearchInfo.FieldNames, ObjLocVal_Input)
+
       ' Each use kind is tried in turn: OK, then stopped, then deleted. The first kind that yields
       ' a record wins, so an active record hides a stopped or deleted one with the same key.
       For IntLocVal_UseKindNo = 0 To 2
@@ -134,8 +141,7 @@ Partial Public Class SFrm_ReceiveMain
           With ClsLocVal_SearchKey.Item(IntLocVal_Count)
             .FieldName = CStr(Cls_FileInfo.SearchInfo(IntLocVal_SearchInfoNo).FieldNames(IntLocVal_Count).Clone)
             ReDim .SearchData(0)
-            ' Every key field of search info 0 gets the same single search value.
-            .SearchData(0) = StrLocVal_Data & StrVal_Data
+            .SearchData(0) = StrLocVal_Data & If(IntLocVal_Count < IntLocVal_KeyCount - 1, Convert.ToString(ObjLocVal_Input(IntLocVal_Count)), StrVal_Data)
           End With
         Next
 
