@@ -236,4 +236,64 @@ Public Class UriagePrintTests
         Assert.True(Found, "no Legal landscape PDF")
     End Sub
 
+    ' プリンター設定: Mono で RawKind 0 の用紙(A5)を選ぶと、開き直した設定画面もその用紙を示し、印刷もその用紙になる
+    <Fact>
+    Public Sub PaperWithRawKindZeroIsKept()
+        UriageTests.NewData()
+        Dim Shown As New List(Of String)
+        Dim Since As Date = Now.AddSeconds(-1)
+        Dim StrShown As String = Nothing
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+            Using Frm = UriageTests.OpenForm()
+                Driver.OnForm = Answer(Frm, "Dialog_SetPrinter", Sub(D)
+                                                                     Ctl(Of ComboBox)(D, "Cmb_PrinterName").SelectedItem = "PDF"
+                                                                     Ctl(Of CheckBox)(D, "Chk_PaperKind").Checked = True
+                                                                     Dim Paper = Ctl(Of ComboBox)(D, "Cmb_PaperKind")
+                                                                     Paper.SelectedItem = Paper.Items.Cast(Of Printing.PaperSize).First(Function(P) P.PaperName = "A5")
+                                                                     Ctl(Of CheckBox)(D, "Chk_Landscape").Checked = False
+                                                                     Ctl(Of Button)(D, "OK_Button").PerformClick()
+                                                                 End Sub, Shown)
+                Frm.TSMI_SerPrinter.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("<PNA>A5</PNA>", File.ReadAllText(Path.Combine(PrintInfo(Frm).Str_PrinterInformationFolder, "P_Setting_0")))
+            End Using
+        End Using
+        UriageTests.ResetProcessState()
+
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf UriageTests.CloseLists}
+            Using Frm = UriageTests.OpenForm()
+                Driver.OnForm = Answer(Frm, "Dialog_SetPrinter", Sub(D)
+                                                                     StrShown = CType(Ctl(Of ComboBox)(D, "Cmb_PaperKind").SelectedItem, Printing.PaperSize).PaperName
+                                                                     Ctl(Of Button)(D, "Cancel_Button").PerformClick()
+                                                                 End Sub, Shown)
+                Frm.TSMI_SerPrinter.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("A5", StrShown)
+                Driver.OnForm = AddressOf UriageTests.CloseLists
+                UriageTests.EnterSlip(Frm)
+                UriageTests.Save(Frm, Driver)
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Driver.Messages.Clear()
+                Frm.TSMI_Print.PerformClick()
+                Dim Until As Date = Now.AddSeconds(10)
+                Do While Now < Until AndAlso Not Driver.Messages.Contains("印刷しました。")
+                    Application.DoEvents()
+                Loop
+                Assert.Contains("印刷しました。", Driver.Messages)
+            End Using
+        End Using
+        UriageTests.ResetProcessState()
+        ' A5: 420 x 594 pt
+        Dim Dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim Found As Boolean = False
+        Dim Wait As Date = Now.AddSeconds(15)
+        Do While Not Found AndAlso Now < Wait
+            Threading.Thread.Sleep(500)
+            If Directory.Exists(Dir) Then Found = Directory.GetFiles(Dir, "*.pdf").Where(Function(F) File.GetLastWriteTime(F) >= Since).Any(
+                Function(F) File.ReadAllText(F, Text.Encoding.GetEncoding(28591)).Contains("/MediaBox [0 0 420 594]"))
+        Loop
+        Assert.True(Found, "no A5 PDF")
+    End Sub
+
 End Class

@@ -98,10 +98,13 @@ Public Class Dialog_SetPrinter
     Private Sub SetPaperKindList(ByVal SI As CYRIBEXPrinterInfo.SettingInfo)
         Try
             Dim IntRawKind As Integer = -1
+            Dim StrPaperName As String = Nothing
             If SI IsNot Nothing Then
                 IntRawKind = SI.Int_PaperKind
+                StrPaperName = SI.Str_PaperName
             ElseIf Cmb_PaperKind.SelectedItem IsNot Nothing Then
                 IntRawKind = CType(Cmb_PaperKind.SelectedItem, PaperSize).RawKind
+                StrPaperName = CType(Cmb_PaperKind.SelectedItem, PaperSize).PaperName
             End If
 
             Cmb_PaperKind.Items.Clear()
@@ -118,7 +121,8 @@ Public Class Dialog_SetPrinter
                 Dim IntSel As Integer = 0
                 For Each PS As PaperSize In PD.PrinterSettings.PaperSizes
                     Dim IntIndex As Integer = Cmb_PaperKind.Items.Add(PS)
-                    If PS.RawKind = IntRawKind Then IntSel = IntIndex
+                    ' Mono gives most sizes RawKind 0: those are told apart by name.
+                    If PS.RawKind = IntRawKind AndAlso (IntRawKind <> 0 OrElse PS.PaperName = StrPaperName) Then IntSel = IntIndex
                 Next
                 If Cmb_PaperKind.Items.Count <> 0 Then Cmb_PaperKind.SelectedIndex = IntSel
             End Using

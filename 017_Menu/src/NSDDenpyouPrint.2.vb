@@ -453,10 +453,11 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
                 '用紙種別
                 '-------------------------------------------------------------------------------
                 If .Bln_PaperKind Then
-                    ' The match is by RawKind against the sizes of the selected printer. If
-                    ' nothing matches, the default paper size stays.
+                    ' The match is by RawKind against the sizes of the selected printer, and by
+                    ' the saved name for the sizes that share RawKind 0 (Mono gives most sizes 0).
+                    ' If nothing matches, the default paper size stays.
                     For Each PaperS As PaperSize In ClsRef_PDocument.PrinterSettings.PaperSizes
-                        If PaperS.RawKind = .Int_PaperKind Then
+                        If PaperS.RawKind = .Int_PaperKind AndAlso (.Int_PaperKind <> 0 OrElse PaperS.PaperName = .Str_PaperName) Then
                             ClsRef_PDocument.DefaultPageSettings.PaperSize = PaperS
                             Exit For
                         End If
