@@ -247,6 +247,9 @@ Public Class UriageTests
         Frm.TSMI_Write.PerformClick()
         WaitUntil(Function() Driver.Messages.Count >= 2)
         Assert.Contains("登録しました。", String.Join("/", Driver.Messages))
+        ' The form moves the focus to the new slip's first box by a timer after the save: wait for it,
+        ' so that it does not take the focus from a box the test types into next.
+        WaitUntil(Function() Not Frm.Time_MoveFirstCtrol.Enabled)
     End Sub
 
     Private Shared Sub PressKey(ByVal Frm As SFrm_UriageMain, ByVal IntKey As Keys)
