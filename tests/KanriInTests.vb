@@ -82,13 +82,7 @@ Public Class KanriInTests
                                 Dlg.Tag = "ok"
                                 Dlg.BeginInvoke(New Action(Sub() Dlg.OK_Button.PerformClick()))
                             End Sub
-            ' The programs read their icon list next to the running exe (here the test runner) when
-            ' the image list is made: made anew once the files are there.
-            For Each StrFile As String In {"IConFile.xml", "NSDBlank.ico", "PicFile.xml", "NSDBlankSlip.png"}
-                Dim StrTo As String = Path.Combine(Application.StartupPath, StrFile)
-                If Not File.Exists(StrTo) Then File.Copy(Path.Combine(Path.GetDirectoryName(New Uri(GetType(KanriInTests).Assembly.CodeBase).LocalPath), StrFile), StrTo)
-            Next
-            ClsPub_PgImage = New NSDClass.NSD_ImageList
+            Call PutProgramFilesNextToRunner()
             MainForm = New SFrm_Main
             MainForm.Show()
             Application.DoEvents()

@@ -72,8 +72,6 @@ Public Class NyukinTests
         Return Data
     End Function
 
-    Private Shared ReadOnly BinDir As String = Path.GetDirectoryName(New Uri(GetType(NyukinTests).Assembly.CodeBase).LocalPath)
-
     ''' <summary>Shows a program's main form as the menu starts it, registered (the test's own state).</summary>
     Private Shared Function OpenForm(Of T As {Form, New})(ByVal Data As TestData) As T
         ' The settings file that names the data folder is the whole system's (every program and

@@ -193,8 +193,6 @@ Public Class TantousyaInTests
         Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
     End Sub
 
-    Private Shared ReadOnly BinDir As String = IO.Path.GetDirectoryName(New Uri(GetType(TantousyaInTests).Assembly.CodeBase).LocalPath)
-
     <Fact>
     Public Sub APaymentSlipOpensTheFormAndFindsTheNewStaffMember()
         NewRegisteredDataFolder()

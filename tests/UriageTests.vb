@@ -11,8 +11,6 @@ Imports Uriage_DeIn
 <Collection("WinForms")>
 Public Class UriageTests
 
-    Private Shared ReadOnly BinDir As String = Path.GetDirectoryName(New Uri(GetType(UriageTests).Assembly.CodeBase).LocalPath)
-
     Private Shared Function WriteRecord(ByVal Obj As Object, ByVal Table As NSDSystemTable.TableNo) As Long
         Dim LngNo As Long = 0
         Assert.True(ClsPub_DataFile.Write_DataFile(Obj, 0, ClsPub_Table.IntPub_TableFileNo(Table), LngNo))
