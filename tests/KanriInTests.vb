@@ -638,6 +638,40 @@ Public Class KanriInTests
         Assert.Equal(StrFirst, StrSecond)
     End Sub
 
+    <Fact>
+    Public Sub SalesSlipFollowsTheChangedOrderAndSkipsAnUntickedField()
+        EnsureRegistered()
+        Using Driver As New KanriDriver
+            FromMenu(Of Dialog_DenpyouMove)(Driver, MainForm.DDM_TSMI,
+                                            Sub(Dlg)
+                                                Dlg.Cmb_DenpyouName.SelectedIndex = 1
+                                                Dlg.Chk_Change.Checked = True
+                                                ' 伝票番号 three places up, under 自社伝票№; 得意先№ unticked.
+                                                Dlg.LV_List1.Items(4).Selected = True
+                                                For I = 1 To 3 : Dlg.Btn_Up.PerformClick() : Next
+                                                Assert.Equal("伝票番号", Dlg.LV_List1.Items(1).SubItems(2).Text)
+                                                Dlg.LV_List1.Items(2).Checked = False
+                                                Dlg.OK_Button.PerformClick()
+                                            End Sub)
+            Assert.Contains("登録しました。", Driver.Messages)
+        End Using
+        ' The slip reads the saved order at its start, as the program does.
+        ClsPub_SystemTableWrite = Nothing
+        UriageTests.ResetProcessState()
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf UriageTests.CloseLists}
+            Using Frm = UriageTests.OpenForm()
+                ' Boxes 4 伝票番号, 5 年月日, 1 得意先№. An empty box steps one field on: a number is typed.
+                Dim Txt As TextBox = UriageTests.Box(Frm, 4)
+                Txt.Focus()
+                WaitUntil(Function() Txt.Focused)
+                Txt.Text = "12"
+                UriageTests.KeyIn(Txt, Keys.Enter)
+                Assert.True(WaitUntil(Function() UriageTests.Box(Frm, 5).Focused, 5), "Enter from 伝票番号 went elsewhere; 得意先№ focused: " & UriageTests.Box(Frm, 1).Focused)
+            End Using
+        End Using
+        UriageTests.ResetProcessState()
+    End Sub
+
     ''' <summary>Edits a cell of the item-settings grid as the user does: types into it, or picks the entry shown as StrVal_Text.</summary>
     Private Shared Sub EditCell(ByVal Grid As DataGridView, ByVal Cell As DataGridViewCell, ByVal StrVal_Text As String)
         Grid.CurrentCell = Cell

@@ -94,7 +94,7 @@ Public Class UriageTests
     End Function
 
     ''' <summary>The text box number I of the slip on screen.</summary>
-    Private Shared Function Box(ByVal Frm As SFrm_UriageMain, ByVal I As Integer) As TextBox
+    Friend Shared Function Box(ByVal Frm As SFrm_UriageMain, ByVal I As Integer) As TextBox
         Return Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind").Cls_TextBox(I).SetTextBox
     End Function
 
@@ -230,7 +230,7 @@ Public Class UriageTests
     ''' A key pressed in a box as the message loop hands it on: PreviewKeyDown, the command keys of
     ''' the box and the form (ProcessCmdKey), then, when none took it, the box's own key handling.
     ''' </summary>
-    Private Shared Sub KeyIn(ByVal Txt As TextBox, ByVal IntKey As Keys)
+    Friend Shared Sub KeyIn(ByVal Txt As TextBox, ByVal IntKey As Keys)
         GetType(Control).GetMethod("OnPreviewKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Txt, New Object() {New PreviewKeyDownEventArgs(IntKey)})
         Dim Msg As Message = Message.Create(Txt.Handle, &H100, New IntPtr(CInt(IntKey)), IntPtr.Zero)
         If Not Txt.PreProcessMessage(Msg) Then

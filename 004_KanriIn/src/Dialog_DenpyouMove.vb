@@ -233,9 +233,9 @@ Public Class Dialog_DenpyouMove
 
                         '一つ先のIndexNoに移動する為、したのデータ入力時に移動数を入れる為、覚えておく
                         IntOKHeaderMeisaiStyle = Cls_PGItem.Cls_ItemInfo.IntCls_HeaderMeisaiStyle
-                        ' Holds the list position of this ticked row. The writes above use it as
-                        ' the buffer index when the next ticked row is reached.
-                        IntOKBuffIndexCount = IntCnt
+                        ' Holds the buffer slot of this ticked row, so the writes above put the
+                        ' count on this row when the next ticked row is reached, in any order.
+                        IntOKBuffIndexCount = Cls_PGItem.Int_BufferIndexNo
 
                         '移動がある場合だけ　移動数をカウントしています。
                         IntMoveNo = 0
