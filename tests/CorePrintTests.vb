@@ -151,9 +151,9 @@ Public Class CorePrintTests
         Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview, Modes)
     End Sub
 
-    ' 請求書(統一伝票C様式)の明細: 右寄せの数量 "5" が、印刷と同じ mm 単位のページで数量の欄の中に描かれる
+    ' 請求書(統一伝票C様式)の明細: 右寄せの数量 "5" が、印刷と同じ mm 単位のページで数量の欄の右端に描かれる
     <Fact>
-    Public Sub InvoiceLineQuantityIsDrawnInItsBox()
+    Public Sub InvoiceLineQuantityIsRightAlignedInItsBox()
         ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
         ClsPub_DenpyouPrint = New NSDDenpyouPrint
         Dim Layout As NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing
@@ -172,15 +172,16 @@ Public Class CorePrintTests
             G.PageUnit = GraphicsUnit.Millimeter
             ClsPub_DenpyouPrint.Print_Seikyuusyo_Info(New Printing.PrintPageEventArgs(G, New Rectangle(0, 0, 850, 1200), New Rectangle(0, 0, 850, 1200), New Printing.PageSettings),
                                                       Layout, NSDDenpyouPrint.NSD_Seikyu_PrintItem_Style.Style_Meisai, 0)
-            ' 欄の左右(mm): X は 1/10 インチ単位 + 補正・余白、幅は 7 桁 × 2.54
-            Dim BoxLeft As Double = Suu.Sng_Print_X / 10 * 25.4 + Suu.Sng_Print_Hosei_X + Layout.Sng_Margin_LEFT
-            Dim Ink As Integer = 0
-            For X As Integer = CInt(BoxLeft * G.DpiX / 25.4) To CInt((BoxLeft + 7 * 2.54) * G.DpiX / 25.4)
+            ' 欄の右端(mm): X は 1/10 インチ単位 + 補正・余白、幅は 7 桁 × 2.54
+            Dim BoxRight As Double = Suu.Sng_Print_X / 10 * 25.4 + Suu.Sng_Print_Hosei_X + Layout.Sng_Margin_LEFT + 7 * 2.54
+            Dim InkRight As Integer = -1
+            For X As Integer = 0 To Bmp.Width - 1
                 For Y As Integer = 0 To Bmp.Height - 1
-                    If Bmp.GetPixel(X, Y).GetBrightness < 0.5 Then Ink += 1
+                    If Bmp.GetPixel(X, Y).GetBrightness < 0.5 Then InkRight = X
                 Next
             Next
-            Assert.True(Ink > 10, "ink in the quantity box: " & Ink)
+            ' The ink ends within 2 mm of the box's right edge (measured in the page's unit, not in 1/96 inch).
+            Assert.InRange(InkRight * 25.4 / G.DpiX, BoxRight - 2, BoxRight + 0.5)
         End Using
     End Sub
 

@@ -48,7 +48,7 @@ Partial Public Class NSDPrintOut : Implements IDisposable
                 Dim Width As Single = SngVal_Width
                 ' A width of zero or below means auto: the measured width plus 1 unit of margin.
                 If Width <= 0 Then
-                    Width = Clg.MeasureString(StrVal_Text, Cls_Font).Width + 1
+                    Width = MeasurePageString(Clg, StrVal_Text, Cls_Font).Width + 1
                 End If
 
                 '描画する文字列の高さ
@@ -110,7 +110,7 @@ Partial Public Class NSDPrintOut : Implements IDisposable
 
                         '出力サイズより１行分のフォントの幅を計測しオートフォントの自動設定
                         '描画する文字列の幅
-                        Dim Width3 As Single = Clg.MeasureString(StrVal_Text, Cls_Font).Width + 1
+                        Dim Width3 As Single = MeasurePageString(Clg, StrVal_Text, Cls_Font).Width + 1
                         Dim FontSizeAutoFontSize1 As Single = 0
                         If Width < Width3 Then
                             FontSizeAutoFontSize1 = GetFontSizeStdWidth(Clg, Cls_Font.Name, Width, False, StrVal_Text, 15, 7.7F)
@@ -173,9 +173,9 @@ Partial Public Class NSDPrintOut : Implements IDisposable
                     End If
 
                     '自動調節１行分の文字列幅
-                    Dim AutoFontStrWidth1 As Single = Clg.MeasureString(StrVal_Text, Font1).Width
+                    Dim AutoFontStrWidth1 As Single = MeasurePageString(Clg, StrVal_Text, Font1).Width
                     '自動調節１行分の文字列の高さ
-                    Dim AutoFontStrHeight1 As Single = Clg.MeasureString(StrVal_Text, Font1).Height
+                    Dim AutoFontStrHeight1 As Single = MeasurePageString(Clg, StrVal_Text, Font1).Height
 
                     '１行分の文字列高さオートフォントの自動設定後
                     Dim FontHeight2 As Single = Font1.GetHeight(Clg)
@@ -188,7 +188,7 @@ Partial Public Class NSDPrintOut : Implements IDisposable
 
                         ' NoWrap keeps each line unbroken so the height stays line height × line
                         ' count. FitBlackBox lets glyph overhangs extend past the box. NoClip: on a
-                        ' mm page libgdiplus clips at RecF.X in mm but draws at RecF.X in pixels.
+                        ' printer's page libgdiplus draws text a third larger than it measures.
                         Format1.FormatFlags = StringFormatFlags.FitBlackBox Or StringFormatFlags.NoWrap Or StringFormatFlags.NoClip
 
                         If BlnVal_Vertical Then
@@ -371,7 +371,11 @@ Partial Public Class NSDPrintOut : Implements IDisposable
                                     Case NSDBackgroundStyle.Normal
                                         '通常の描画オプションの設定が通常の場合
                                         Using Brush As New SolidBrush(Val_Color)
-                                            Clg.DrawString(StrVal_Text, Font1, Brush, RecF, Format1) '文字の描画
+                                            ' libgdiplus places the rectangle in device units on a mm page; the
+                                            ' transform follows the page unit, so the box's place goes there.
+                                            Clg.TranslateTransform(RecF.X, RecF.Y)
+                                            Clg.DrawString(StrVal_Text, Font1, Brush, New RectangleF(0, 0, RecF.Width, RecF.Height), Format1) '文字の描画
+                                            Clg.TranslateTransform(-RecF.X, -RecF.Y)
                                         End Using
                                     Case NSDBackgroundStyle.Gradation
                                         SetGradationBrush(NSDBorderKind.Origin, RecF)
@@ -617,7 +621,7 @@ Partial Public Class NSDPrintOut : Implements IDisposable
                 '文字列描画方法を設定
                 Clg.TextRenderingHint = Val_TextRenderingHint
 
-                SngRef_Width = Clg.MeasureString(StrVal_Text, Cls_Font).Width
+                SngRef_Width = MeasurePageString(Clg, StrVal_Text, Cls_Font).Width
                 '幅に余裕を持たせるため１ポイント伸ばしておく
                 SngRef_Width = SngRef_Width + SngVal_AddHoseiValue_Width
 
@@ -630,7 +634,7 @@ Partial Public Class NSDPrintOut : Implements IDisposable
                         Dim FontHeight As Single = Cls_Font.GetHeight(Clg)
                         SngRef_Height = FontHeight * Gyosu
                     Case NSDTextHeightStyle.Style_MeasureStringHeight
-                        SngRef_Height = Clg.MeasureString(StrVal_Text, Cls_Font).Height
+                        SngRef_Height = MeasurePageString(Clg, StrVal_Text, Cls_Font).Height
                 End Select
                 '高さに余裕を持たせるため１ポイント伸ばしておく
                 SngRef_Height = SngRef_Height + SngVal_AddHoseiValue_Height

@@ -2,6 +2,19 @@ Partial Public Class NSDPrintOut
     Implements IDisposable
 
     ''' <summary>
+    ''' MeasureString in the page's unit. libgdiplus answers it in 1/96 inch whatever the PageUnit,
+    ''' while Font.GetHeight(Gr) follows the unit: a size that is nearer the font's height once scaled
+    ''' by GetHeight(Gr) / GetHeight(96) is scaled so; one already in page units is kept.
+    ''' </summary>
+    Friend Shared Function MeasurePageString(ByVal Gr As Graphics, ByVal StrVal_Text As String, ByVal F As Font) As SizeF
+        Dim Size As SizeF = Gr.MeasureString(StrVal_Text, F)
+        Dim Ritsu As Single = F.GetHeight(Gr) / F.GetHeight(96)
+        Dim LineHeight As Single = Gr.MeasureString("0", F).Height
+        If Math.Abs(LineHeight * Ritsu - F.GetHeight(Gr)) < Math.Abs(LineHeight - F.GetHeight(Gr)) Then Size = New SizeF(Size.Width * Ritsu, Size.Height * Ritsu)
+        Return Size
+    End Function
+
+    ''' <summary>
     ''' Finds a font size that fits the width, in steps of a tenth of a point. It grows by whole
     ''' points while the text fits, then shrinks by 0.1 until it fits again. With start 15: 15.0 and
     ''' 16.0 fit, 17.0 does not, and 16.9 down to 16.4 are tried. 16.4 fits, so the result is 16.4,
@@ -27,7 +40,7 @@ Partial Public Class NSDPrintOut
             SizeF_FontKbn = New SizeF
             Do
                 Using F As New Font(StrVal_FontName, CType(Int_Result, Single) / 10)
-                    SizeF_FontKbn = Ref_Gr.MeasureString(StrVal_Text, F)
+                    SizeF_FontKbn = MeasurePageString(Ref_Gr, StrVal_Text, F)
                     If SizeF_FontKbn.Width < SngVal_MaxWidth Then
                         If Bln_FirstOKCheck Then
                             Int_StartPoint += 10
@@ -90,7 +103,7 @@ Partial Public Class NSDPrintOut
                     Exit Do
                 Else
                     Using F As New Font(StrVal_FontName, CType(Int_Result, Single) / 10)
-                        SizeF_FontKbn = Ref_Gr.MeasureString(StrVal_Text, F)
+                        SizeF_FontKbn = MeasurePageString(Ref_Gr, StrVal_Text, F)
                         If SizeF_FontKbn.Height < IntVal_CheckSymbolHeight Then
                             If Bln_FirstOKCheck Then
                                 Int_StartPoint += 10
