@@ -520,6 +520,52 @@ Public Class TankaGoodsTests
         End Using
     End Sub
 
+    ' 単価: 商品から取引先グループを一覧(Dialog_GroupInfo)で選ぶと、打ったときと同じく単価欄が開き、そのグループの単価が登録できる。
+    <Fact>
+    Public Sub AGroupPickedFromTheListTakesAPriceAsATypedOne()
+        NewDataFolder()
+        Dim LngCustomer As Long = 0, LngGoods As Long = 0
+        AddCustomerAndGoods(LngCustomer, LngGoods)
+        ClsPub_Table.MyCustomerGroupInfo.SetInitStyle(1, NSDSystemTable.NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_TypeCInfo)
+        ClsPub_Table.MyCustomerGroupInfo.Cls_Item(1).Str_Name = "卸売"
+        Assert.True(Write_CustomerGroupInfo(ClsPub_Table.MyCustomerGroupInfo))
+        Using Frm = OpenTanka()
+            Frm.Cmb_SelectStd.SelectedIndex = 2   '商品
+            Application.DoEvents()
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Dim BlnDone As Boolean = False
+            Using Driver As New AnswerBy With {
+                .Answer = Function(StrMsg) If(StrMsg.StartsWith("他の"), DialogResult.No, DialogResult.Yes),
+                .OnForm = Sub(F)
+                              Dim G As Dialog_GroupInfo = TryCast(F, Dialog_GroupInfo)
+                              If G IsNot Nothing Then
+                                  G.Lst_Group.SelectedIndex = G.Lst_Group.FindStringExact("001 卸売")
+                                  G.OK_Button.PerformClick()
+                              End If
+                              Dim Dlg As TankaIn.Dialog_TankaWrite = TryCast(F, TankaIn.Dialog_TankaWrite)
+                              If Dlg Is Nothing OrElse BlnDone Then Exit Sub
+                              BlnDone = True
+                              Dlg.BeginInvoke(New Action(Sub()
+                                                             Dlg.Cmb_SelectStd.SelectedIndex = 0   '取引先グループ
+                                                             Application.DoEvents()
+                                                             Dlg.Btn_GroupNo_Help.PerformClick()
+                                                             TypeInto(Dlg, Dlg.Txt_Tanka1, "700")
+                                                             PressKey(Dlg, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write)
+                                                             If Dlg.Visible Then Dlg.Close()   'not saved: the test fails below instead of waiting
+                                                         End Sub))
+                          End Sub}
+                Frm.Btn_Edit.PerformClick()
+                Application.DoEvents()
+                Assert.Contains("登録しました。", Driver.Messages)
+            End Using
+            Dim ObjTanka As Object = Nothing
+            Assert.True(ClsPub_DataFile.Read_DataFile(ObjTanka, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_Tanka), CLng(Frm.LV_Data.Items(0).Tag)))
+            Assert.Equal("1", CType(ObjTanka, NSDSystemTable.NSDTbl_Tanka).Str_CustomerID)
+            Assert.Equal("700.00", CType(ObjTanka, NSDSystemTable.NSDTbl_Tanka).Str_Tanka1)
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>Answers each message box by its text (DialogDriver answers all alike) and hands other shown forms to OnForm.</summary>

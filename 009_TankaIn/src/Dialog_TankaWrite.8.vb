@@ -809,6 +809,10 @@ Partial Public Class Dialog_TankaWrite
 
             End With
 
+            ' A picked group is loaded as a typed one: its price is read and the price area opens.
+            Me.Cls_CustomerGroupTxtBox.GotLostTextChange = True
+            Me.TextBox_LostFocus_Sub(Me.Cls_CustomerGroupTxtBox)
+
 
         Catch ex As Exception
 
