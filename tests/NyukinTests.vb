@@ -738,6 +738,44 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 得意先台帳: 統一伝票C様式の欄もある得意先も、削除すると件数・送り・フリガナ検索から外れる
+    <Fact>
+    Public Sub CustomerWithATypeCRecordLeavesCountBrowseAndSearchWhenDeleted()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Frm.Tab_Customer.SelectedTab = Frm.TabCType
+            TypeInto(TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_Name), "食品売場")
+            Frm.Tab_Customer.SelectedTab = Frm.TabOther
+            TypeInto(Frm.Txt_KanaName, "ﾀﾞｲｲﾁ")
+            TypeInto(Frm.Txt_Memo, "")
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Frm.Cmb_UseKind.Focus()
+            Frm.Cmb_UseKind.SelectedIndex = 2
+            Application.DoEvents()
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            Assert.Equal("/1", Frm.Lbl_MaxDataCount.Text)
+            Frm.Btn_LastData.PerformClick()
+            Application.DoEvents()
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("第二商会", CustomerBox(Frm, "Txt_RName").Text)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("フリガナ")
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "ﾀﾞｲ"
+            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+                Application.DoEvents()
+                Assert.Equal({"検索データが見つかりません。"}, Driver.Messages.ToArray)
+            End Using
+            Assert.Equal("", CustomerBox(Frm, "Txt_RName").Text)
+        End Using
+    End Sub
+
     ' 得意先台帳: 入力テキストのサイズは選んだ項目にチェックが付く
     <Fact>
     Public Sub CustomerMasterChecksTheChosenTextSize()

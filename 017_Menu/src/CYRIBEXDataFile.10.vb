@@ -389,9 +389,9 @@ NewCheckJump:
                             Next i
                         End If
 
-                        ' Before the header write in the two-pass mode, slot 0 is replaced with
-                        ' the header's incoming state, so both slots carry the same value.
-                        If k = 1 AndAlso SearchEndNo = 2 AndAlso j = 0 Then
+                        ' Before the header write in the two-pass mode, a header made by the
+                        ' up-front write takes its incoming state in slot 0; others keep the stored.
+                        If k = 1 AndAlso SearchEndNo = 2 AndAlso j = 0 AndAlso NewDataWrite Then
                             Int64DataUseState(0) = Int64DataUseState(1)
                         End If
 

@@ -606,6 +606,7 @@ Partial Public Class SFrm_CustomerMain
                     BlnIsGetData = ClsPub_DataFile.GetInputSearchKeyData(
                                             TmpSearchArgumentInfo,
                                             TmpStlGetStyle,
+                                            Array.ConvertAll(TmpStlGetStyle, Function(S) CYRIBEX_SEARCH_GET_STYLE.GET_LT),
                                             Cls_SearchInfo,
                                             IntCls_SearchInfoNo,
                                             TmpSearchKey,
