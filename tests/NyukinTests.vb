@@ -817,6 +817,26 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 届け先台帳: 登録の後は空いた番号の新しい届け先になり、登録した届け先を呼び出さない(上書きしない)
+    <Fact>
+    Public Sub DeliveryAddressSavedOffersAFreeNumberOnAnEmptyNewAddress()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_ReceiveMain)(Data)
+            For Each Rec As String() In {New String() {"000002", "大阪支店", "00002"}, New String() {"000001", "本社倉庫", "00003"}}
+                TypeInto(Frm.Txt_CName, Rec(0))
+                TypeInto(Frm.Txt_Name, Rec(1))
+                TypeInto(Frm.Txt_Address, "")
+                Assert.Equal("登録しました。", SaveForm(Frm).Last)
+                Assert.Equal({Rec(2), "", "新規"}, {Frm.Txt_No.Text, Frm.Txt_Name.Text, Frm.Lbl_EditKind.Text})
+            Next
+            ' No customer is left behind: a number typed is not called up within the last one.
+            TypeInto(Frm.Txt_No, "00002")
+            Frm.Txt_Name.Focus()
+            Application.DoEvents()
+            Assert.Equal({"", "新規"}, {Frm.Txt_Name.Text, Frm.Lbl_EditKind.Text})
+        End Using
+    End Sub
+
     ' 届け先台帳: 取引先と番号で呼び出す、同じ取引先に同じ番号は登録できない、既定の取引先順で送れる
     <Fact>
     Public Sub DeliveryAddressIsCalledUpByNumberRefusesADuplicateAndBrowsesInCustomerOrder()

@@ -457,8 +457,9 @@ Partial Public Class NSDClass
                                                             End If
                                                         End If
                                                         ' The text box receives the configured initial value
-                                                        ' as a string. Its Tag is not reset here.
+                                                        ' as a string; an ID box also drops the ID in its Tag.
                                                         .SetTextBox.Text = Cls_SystemTableWrite.TableInfo(CInt(IntCls_SetTableNo), IntCls_DataStyleNo).Items(IntLoopCnt).Str_InitValue
+                                                        If FieldAttributeInfo.Int_Specially_InputStyle = NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue Then .SetTextBox.Tag = Nothing
                                                     End If
 
                                                 End If

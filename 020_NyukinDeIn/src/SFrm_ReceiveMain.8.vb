@@ -249,7 +249,7 @@ Partial Public Class SFrm_ReceiveMain
           ReDim UseKindArray(1)
           ' For each kind the search uses two prefixes: the next kind's two-digit code and the
           ' kind's own. For a kind with value 0 these are "01" and "00". Together with GET_LT and
-          ' a read count of 1, this asks for one record below the next kind's prefix.
+          ' no read limit, this asks for every record below the next kind's prefix.
           UseKindArray(0) = Convert.ToString(CInt(UseKind) + 1).PadLeft(2, "0"c)
           UseKindArray(1) = Convert.ToString(CInt(UseKind)).PadLeft(2, "0"c)
 
@@ -279,7 +279,9 @@ Partial Public Class SFrm_ReceiveMain
                                                               ClsLocVal_DataInfo(1), _
                                                               -1)
 
-          IntLocVal_ReadCount = 1
+          ' The key runs customer first, so its last record holds only the last customer's
+          ' highest number: every record is read (0 = no limit) for the file's highest.
+          IntLocVal_ReadCount = 0
           ClsLocVal_SearchKeyBuff = Nothing
           BlnLocVal_SearchData = ClsPub_DataFile.GetInputSearchKeyData(ClsLocVal_ArmInfo, _
                                                                        ClsLocVal_SearchStyle, _
@@ -289,9 +291,9 @@ Partial Public Class SFrm_ReceiveMain
                                                                        CYRIBEXDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, _
                                                                        False)
           If BlnLocVal_SearchData = True Then
-            If ClsLocVal_SearchKeyBuff IsNot Nothing Then
+            For Each ClsLocVal_Key As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo In If(ClsLocVal_SearchKeyBuff, New CYRIBEXDataFile.NSD_DATA_SearchKeyInfo() {})
               ClsLocVal_Tbl = Nothing
-              If ClsPub_DataFile.Read_DataFile(ClsLocVal_Tbl, Int32Cls_ChangeCount, Cls_FileInfo.FileNo, ClsLocVal_SearchKeyBuff(0).Int64_RecodeNo, Nothing) = True Then
+              If ClsPub_DataFile.Read_DataFile(ClsLocVal_Tbl, Int32Cls_ChangeCount, Cls_FileInfo.FileNo, ClsLocVal_Key.Int64_RecodeNo, Nothing) = True Then
                 StrVal_Buff = Nothing
                 ' The number is the key's last field (the first is the customer link).
                 ClsPub_DataFile.GetSearchKeyDataValue(ClsLocVal_Tbl, Cls_FileInfo.SearchInfo(IntLocVal_SearchInfoNo).FieldNames, StrVal_Buff)
@@ -311,7 +313,7 @@ Partial Public Class SFrm_ReceiveMain
                   SngLocVal_No = Convert.ToSingle(StrLocVal_Data)
                 End If
               End If
-            End If
+            Next
           End If
         Next
       Catch ex As Exception
