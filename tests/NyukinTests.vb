@@ -197,7 +197,9 @@ Public Class NyukinTests
             Assert.Equal("六月分", Frm.Txt_Memo.Text)
 
             ' Search key: the slip number.
-            PressKey(Frm, FKey.Int_Key_NEWData)
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                PressKey(Frm, FKey.Int_Key_NEWData)
+            End Using
             Assert.Equal("伝票№", Frm.Cmb_SearchKeyName.Text)
             Frm.Txt_Search01.Focus()
             Frm.Txt_Search01.Text = "1"
@@ -238,7 +240,9 @@ Public Class NyukinTests
             Assert.Equal("二改", Frm.Txt_Memo.Text)
             Assert.Equal("1,300", Frm.Txt_H_TotalMoney.Text)
 
-            PressKey(Frm, FKey.Int_Key_NEWData)
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                PressKey(Frm, FKey.Int_Key_NEWData)
+            End Using
             FillSlip(Frm, "000001", "三", New String() {"001", "900", "", ""})
             Assert.Equal("登録しました。", Save(Frm).Last.Split(ControlChars.Lf)(0).Trim)
             Assert.Equal(3L, SlipCount())
@@ -318,7 +322,9 @@ Public Class NyukinTests
             Frm.Btn_FirstData.PerformClick()
             Application.DoEvents()
             Assert.Equal("編集", Frm.Lbl_EditKind.Text)
-            PressKey(Frm, FKey.Int_Key_NEWData)
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                PressKey(Frm, FKey.Int_Key_NEWData)
+            End Using
             Assert.Equal("新規", Frm.Lbl_EditKind.Text)
             Assert.Equal("", Frm.Txt_NCustomer.Text)
             Assert.Equal("", Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.Kin).Text)
@@ -358,6 +364,26 @@ Public Class NyukinTests
             Application.DoEvents()
             Assert.Equal("00000002", Frm.Txt_JisyaDenpyouNo.Text)
             Assert.Equal("六月分", Frm.Txt_Memo.Text)
+        End Using
+    End Sub
+
+    ' 呼び出して直した伝票で新規(F2)を押すと確かめ、「いいえ」なら伝票と直した金額が残る
+    <Fact>
+    Public Sub NewOnAChangedCalledUpSlipAsksFirst()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "五月分", New String() {"001", "1000", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            TypeInto(Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.Kin), "1800")
+            Using Driver As New DialogDriver With {.Answer = DialogResult.No}
+                PressKey(Frm, FKey.Int_Key_NEWData)
+                Assert.Equal({"新規入力状態に戻します。" & vbCrLf & "よろしいですか？"}, Driver.Messages.ToArray)
+            End Using
+            Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+            Assert.Equal("1,800", Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.Kin).Text)
         End Using
     End Sub
 

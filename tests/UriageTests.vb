@@ -370,6 +370,28 @@ Public Class UriageTests
         Call ResetProcessState()
     End Sub
 
+    ' 2. 呼び出して直した伝票で新規(F2)を押すと確かめ、「いいえ」なら伝票と直した数量が残る
+    <Fact>
+    Public Sub NewOnAChangedCalledUpSlipAsksFirst()
+        NewData()
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                EnterSlip(Frm)
+                Save(Frm, Driver)
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                TypeInto(Frm, TxtSuu1, "4")
+                Driver.Messages.Clear()
+                Driver.Answer = DialogResult.No
+                PressKey(Frm, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_NEWData)
+                Assert.Equal({"新規入力状態に戻します。" & vbCrLf & "よろしいですか？"}, Driver.Messages.ToArray)
+                Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+                Assert.Equal("4", Box(Frm, TxtSuu1).Text)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
     ''' <summary>Picks the first record the help list shows (searching all when it shows none) and answers OK.</summary>
     Private Shared Sub PickFirst(ByVal F As Form)
         Dim Lst As SFrm_HelpList = TryCast(F, SFrm_HelpList)

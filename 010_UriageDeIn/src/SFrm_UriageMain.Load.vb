@@ -244,6 +244,8 @@ Partial Public Class SFrm_UriageMain
                 AddHandler Cls_ServerTimer.Elapsed, AddressOf CtrlTimer_Tick
             End If
 
+            BlnCls_Start = True
+
         Catch ex As Exception
         Finally
             Me.ResumeLayout()

@@ -278,6 +278,8 @@ Partial Public Class SFrm_NyukinMain
             ' The key panel is laid out again after the font size changes.
             Call Cls_KeyInfo.ReSetKeyPanel(P_KeyInfo)
 
+            BlnCls_Start = True
+
         Catch ex As Exception
         Finally
             Me.ResumeLayout()
