@@ -274,6 +274,27 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 入金先の検索で、無い得意先№は伝票を出さずに「検索データが見つかりません。」と言う
+    <Fact>
+    Public Sub PayerSearchWithAnUnknownNumberFindsNothing()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000002", "二", New String() {"001", "1000", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("入金先")
+            Application.DoEvents()
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "000009"
+            Using Driver As New DialogDriver
+                CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+                Application.DoEvents()
+                Assert.Equal({"検索データが見つかりません。"}, Driver.Messages.ToArray)
+            End Using
+            Assert.Equal("", Frm.Txt_Memo.Text)
+        End Using
+    End Sub
+
     ''' <summary>Presses a character key in a box (its KeyPress work); True when the box refused it.</summary>
     Private Shared Function KeyRefused(ByVal Box As TextBox, ByVal ChrKey As Char) As Boolean
         Box.Focus()

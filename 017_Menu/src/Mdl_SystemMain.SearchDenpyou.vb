@@ -107,7 +107,10 @@ Partial Module Mdl_SystemMain
                                 If IntNowLoopCt = 0 Then
                                     '検索データ
                                     If Cls_SearchTextBox(IntNowLoopCt2).SetTextBox.Visible = True Then
-                                        .SearchData(0) &= ChangeSearchIDValue(IntCls_MainHeaderTableNo, .FieldName, Cls_SearchTextBox(IntNowLoopCt2).SetTextBox.Text, True)
+                                        Dim StrIDValue As String = ChangeSearchIDValue(IntCls_MainHeaderTableNo, .FieldName, Cls_SearchTextBox(IntNowLoopCt2).SetTextBox.Text, True)
+                                        ' 入力された№のリンク先が無い時(Nothing)は検索せず、見つからない扱いにする
+                                        If StrIDValue Is Nothing Then BlnDataInputChkOK = False
+                                        .SearchData(0) &= StrIDValue
                                     End If
                                 Else
                                     ' Every style here is GET_GT_EQUAL, so each end-key field
@@ -144,7 +147,7 @@ Partial Module Mdl_SystemMain
                     Dim NowSearchKeyList() As NSDDataFile.NSD_DATA_SearchKeyInfo = Nothing
 
                     '検索条件より、検索キーリストを取得
-                    If ClsPub_DataFile.GetInputSearchKeyData(NowArgInfo, IntGetStyle, Cls_SearchInfo, IntCls_SearchInfoNo, _
+                    If BlnDataInputChkOK AndAlso ClsPub_DataFile.GetInputSearchKeyData(NowArgInfo, IntGetStyle, Cls_SearchInfo, IntCls_SearchInfoNo, _
                                                      NowSearchKeyList, IntPerPageDataCount, NSDDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False) = True AndAlso _
                         Not NowSearchKeyList Is Nothing Then
 
@@ -177,7 +180,7 @@ Partial Module Mdl_SystemMain
     ''' <summary>
     ''' ID値の項目(入金先など、リンク先のレコード番号を持つ項目)の検索欄の値を変換する。
     ''' BlnVal_CodeToID=True:入力された№をリンク先のレコード番号に / False:レコード番号をリンク先の№に。
-    ''' ID値の項目でない時、リンク先が見つからない時は値をそのまま返す
+    ''' ID値の項目でない時は値をそのまま返す。入力された№のリンク先が見つからない時はNothingを返す
     ''' </summary>
     Public Function ChangeSearchIDValue(ByVal IntVal_TableNo As NSDSystemTable.TableNo, ByVal StrVal_FieldName As String, ByVal StrVal_Value As String, ByVal BlnVal_CodeToID As Boolean) As String
         Try
@@ -217,6 +220,7 @@ Partial Module Mdl_SystemMain
             If ClsPub_DataFile.GetInputSearchKeyData(Arg, Styles, LinkFile.SearchInfo(0), 0, Found, 1, NSDDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False) AndAlso Found IsNot Nothing AndAlso Found.Length > 0 Then
                 Return Found(0).Int64_RecodeNo.ToString
             End If
+            Return Nothing
         Catch ex As Exception
         End Try
         Return StrVal_Value
