@@ -6,6 +6,9 @@ set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build Suite.slnx -nologo -v q
 export MONO_IOMAP=all
+# The programs run in the Japanese culture they are written for (dates as yyyy/MM/dd, also where they
+# compare dates as text).
+export LANG=ja_JP.UTF-8
 CLASSES=$(grep -l "<Fact" tests/*.vb | xargs grep -hoE "^Public (NotInheritable )?Class \w+" | awk '{print $NF}')
 xvfb-run -a bash -c '
   RUNNER="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
@@ -20,7 +23,7 @@ xvfb-run -a bash -c '
     # Mono 6.8 and libgdiplus now and then hang or crash in native code (a timeout, or a signal such as
     # SIGABRT from a heap check in GdipDeleteStringFormat): such a run is ended and the class runs once more.
     # A failed test (exit 1) is not run again.
-    timeout 600 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS" \
-      || { [ $? -ge 124 ] && clean && timeout 600 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS"; } || FAILED=1
+    timeout -k 10 600 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS" \
+      || { [ $? -ge 124 ] && clean && timeout -k 10 600 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS"; } || FAILED=1
   done
   exit $FAILED'
