@@ -249,7 +249,7 @@ Public Class NyukinTests
         End Using
     End Sub
 
-    ' 入金先の検索は得意先№で探し(レコード番号ではない)、呼び出した伝票の検索欄にも№を出す
+    ' 入金先の検索は得意先№で探し(レコード番号ではない、無い№は見つからない)、呼び出した伝票の検索欄にも№を出す
     <Fact>
     Public Sub PayerSearchFindsTheCustomerNumber()
         Dim Data = NewData()
@@ -266,32 +266,19 @@ Public Class NyukinTests
             Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("入金先")
             Application.DoEvents()
             Frm.Txt_Search01.Focus()
-            Frm.Txt_Search01.Text = "000005"
-            CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
-            Application.DoEvents()
-            Assert.Equal("五", Frm.Txt_Memo.Text)
-            Assert.Equal("000005", Frm.Txt_Search01.Text)
-        End Using
-    End Sub
-
-    ' 入金先の検索で、無い得意先№は伝票を出さずに「検索データが見つかりません。」と言う
-    <Fact>
-    Public Sub PayerSearchWithAnUnknownNumberFindsNothing()
-        Dim Data = NewData()
-        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
-            FillSlip(Frm, "000002", "二", New String() {"001", "1000", "", ""})
-            Save(Frm)
-            PressKey(Frm, FKey.Int_Key_NEWData)
-            Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("入金先")
-            Application.DoEvents()
-            Frm.Txt_Search01.Focus()
-            Frm.Txt_Search01.Text = "000009"
+            ' A № that no customer has finds nothing (record 3 is 000005's).
+            Frm.Txt_Search01.Text = "000003"
             Using Driver As New DialogDriver
                 CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
                 Application.DoEvents()
                 Assert.Equal({"検索データが見つかりません。"}, Driver.Messages.ToArray)
             End Using
             Assert.Equal("", Frm.Txt_Memo.Text)
+            Frm.Txt_Search01.Text = "000005"
+            CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+            Application.DoEvents()
+            Assert.Equal("五", Frm.Txt_Memo.Text)
+            Assert.Equal("000005", Frm.Txt_Search01.Text)
         End Using
     End Sub
 
