@@ -243,9 +243,9 @@ Partial Public Class NSDDataFile
                             ' キーデータ
                     End Select
                 Else
-                    ' Results beyond the requested styles must be key data. Any other result
-                    ' ends the check at that index.
-                    If IntVal_RetStyle(IntGetIndex) <> NSD_COMPEA_RET_STYLE.STYLE_KEY Then
+                    ' Results beyond the requested styles must be key data or equal (an equal key
+                    ' goes on to the next key). Any other result ends the check at that index.
+                    If IntVal_RetStyle(IntGetIndex) <> NSD_COMPEA_RET_STYLE.STYLE_KEY AndAlso IntVal_RetStyle(IntGetIndex) <> NSD_COMPEA_RET_STYLE.STYLE_EQUAL Then
                         BlnRetFlg = False
                         GetStyleCheckNo = IntGetIndex
                         Exit For
