@@ -197,7 +197,9 @@ Public Class NyukinTests
             Assert.Equal("六月分", Frm.Txt_Memo.Text)
 
             ' Search key: the slip number.
-            PressKey(Frm, FKey.Int_Key_NEWData)
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                PressKey(Frm, FKey.Int_Key_NEWData)
+            End Using
             Assert.Equal("伝票№", Frm.Cmb_SearchKeyName.Text)
             Frm.Txt_Search01.Focus()
             Frm.Txt_Search01.Text = "1"
@@ -238,7 +240,9 @@ Public Class NyukinTests
             Assert.Equal("二改", Frm.Txt_Memo.Text)
             Assert.Equal("1,300", Frm.Txt_H_TotalMoney.Text)
 
-            PressKey(Frm, FKey.Int_Key_NEWData)
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                PressKey(Frm, FKey.Int_Key_NEWData)
+            End Using
             FillSlip(Frm, "000001", "三", New String() {"001", "900", "", ""})
             Assert.Equal("登録しました。", Save(Frm).Last.Split(ControlChars.Lf)(0).Trim)
             Assert.Equal(3L, SlipCount())
@@ -267,6 +271,27 @@ Public Class NyukinTests
             Application.DoEvents()
             Assert.Equal("五", Frm.Txt_Memo.Text)
             Assert.Equal("000005", Frm.Txt_Search01.Text)
+        End Using
+    End Sub
+
+    ' 入金先の検索で、無い得意先№は伝票を出さずに「検索データが見つかりません。」と言う
+    <Fact>
+    Public Sub PayerSearchWithAnUnknownNumberFindsNothing()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000002", "二", New String() {"001", "1000", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("入金先")
+            Application.DoEvents()
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "000009"
+            Using Driver As New DialogDriver
+                CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+                Application.DoEvents()
+                Assert.Equal({"検索データが見つかりません。"}, Driver.Messages.ToArray)
+            End Using
+            Assert.Equal("", Frm.Txt_Memo.Text)
         End Using
     End Sub
 
@@ -318,7 +343,9 @@ Public Class NyukinTests
             Frm.Btn_FirstData.PerformClick()
             Application.DoEvents()
             Assert.Equal("編集", Frm.Lbl_EditKind.Text)
-            PressKey(Frm, FKey.Int_Key_NEWData)
+            Using Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+                PressKey(Frm, FKey.Int_Key_NEWData)
+            End Using
             Assert.Equal("新規", Frm.Lbl_EditKind.Text)
             Assert.Equal("", Frm.Txt_NCustomer.Text)
             Assert.Equal("", Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.Kin).Text)
@@ -358,6 +385,26 @@ Public Class NyukinTests
             Application.DoEvents()
             Assert.Equal("00000002", Frm.Txt_JisyaDenpyouNo.Text)
             Assert.Equal("六月分", Frm.Txt_Memo.Text)
+        End Using
+    End Sub
+
+    ' 呼び出して直した伝票で新規(F2)を押すと確かめ、「いいえ」なら伝票と直した金額が残る
+    <Fact>
+    Public Sub NewOnAChangedCalledUpSlipAsksFirst()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "五月分", New String() {"001", "1000", "", ""})
+            Save(Frm)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            TypeInto(Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.Kin), "1800")
+            Using Driver As New DialogDriver With {.Answer = DialogResult.No}
+                PressKey(Frm, FKey.Int_Key_NEWData)
+                Assert.Equal({"新規入力状態に戻します。" & vbCrLf & "よろしいですか？"}, Driver.Messages.ToArray)
+            End Using
+            Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+            Assert.Equal("1,800", Line(Frm, 0, GalvoDex.NSDInputLine.NSDTextIndex.Kin).Text)
         End Using
     End Sub
 
@@ -738,6 +785,44 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 得意先台帳: 統一伝票C様式の欄もある得意先も、削除すると件数・送り・フリガナ検索から外れる
+    <Fact>
+    Public Sub CustomerWithATypeCRecordLeavesCountBrowseAndSearchWhenDeleted()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Frm.Tab_Customer.SelectedTab = Frm.TabCType
+            TypeInto(TypeC(Frm, VelveNex.NSDC_TypeC.SyneLinIndex.Index_Name), "食品売場")
+            Frm.Tab_Customer.SelectedTab = Frm.TabOther
+            TypeInto(Frm.Txt_KanaName, "ﾀﾞｲｲﾁ")
+            TypeInto(Frm.Txt_Memo, "")
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Frm.Cmb_UseKind.Focus()
+            Frm.Cmb_UseKind.SelectedIndex = 2
+            Application.DoEvents()
+            Assert.Equal("登録しました。", SaveForm(Frm).Last)
+            Assert.Equal("/1", Frm.Lbl_MaxDataCount.Text)
+            Frm.Btn_LastData.PerformClick()
+            Application.DoEvents()
+            Frm.Btn_NextData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("第二商会", CustomerBox(Frm, "Txt_RName").Text)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Cmb_SearchKeyName.SelectedIndex = Frm.Cmb_SearchKeyName.FindStringExact("フリガナ")
+            Frm.Txt_Search01.Focus()
+            Frm.Txt_Search01.Text = "ﾀﾞｲ"
+            Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+                CallPrivate(Frm, "Txt_SearchTextBox_KeyDown", Frm.Txt_Search01, New KeyEventArgs(Keys.Return))
+                Application.DoEvents()
+                Assert.Equal({"検索データが見つかりません。"}, Driver.Messages.ToArray)
+            End Using
+            Assert.Equal("", CustomerBox(Frm, "Txt_RName").Text)
+        End Using
+    End Sub
+
     ' 得意先台帳: 入力テキストのサイズは選んだ項目にチェックが付く
     <Fact>
     Public Sub CustomerMasterChecksTheChosenTextSize()
@@ -776,6 +861,26 @@ Public Class NyukinTests
             Dim ObjO As Object = Nothing
             Assert.True(ClsPub_DataFile.Read_DataFile(ObjO, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_OtodokeInfo), 1))
             Assert.Equal(CInt(NSDDataFile.NSD_DATA_USE_KIND.USE_DELETE), CType(ObjO, NSDSystemTable.NSDTbl_OtodokeInfo).Int_UseKind)
+        End Using
+    End Sub
+
+    ' 届け先台帳: 登録の後は空いた番号の新しい届け先になり、登録した届け先を呼び出さない(上書きしない)
+    <Fact>
+    Public Sub DeliveryAddressSavedOffersAFreeNumberOnAnEmptyNewAddress()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_ReceiveMain)(Data)
+            For Each Rec As String() In {New String() {"000002", "大阪支店", "00002"}, New String() {"000001", "本社倉庫", "00003"}}
+                TypeInto(Frm.Txt_CName, Rec(0))
+                TypeInto(Frm.Txt_Name, Rec(1))
+                TypeInto(Frm.Txt_Address, "")
+                Assert.Equal("登録しました。", SaveForm(Frm).Last)
+                Assert.Equal({Rec(2), "", "新規"}, {Frm.Txt_No.Text, Frm.Txt_Name.Text, Frm.Lbl_EditKind.Text})
+            Next
+            ' No customer is left behind: a number typed is not called up within the last one.
+            TypeInto(Frm.Txt_No, "00002")
+            Frm.Txt_Name.Focus()
+            Application.DoEvents()
+            Assert.Equal({"", "新規"}, {Frm.Txt_Name.Text, Frm.Lbl_EditKind.Text})
         End Using
     End Sub
 

@@ -94,7 +94,7 @@ Public Class UriageTests
     End Function
 
     ''' <summary>The text box number I of the slip on screen.</summary>
-    Private Shared Function Box(ByVal Frm As SFrm_UriageMain, ByVal I As Integer) As TextBox
+    Friend Shared Function Box(ByVal Frm As SFrm_UriageMain, ByVal I As Integer) As TextBox
         Return Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind").Cls_TextBox(I).SetTextBox
     End Function
 
@@ -230,7 +230,7 @@ Public Class UriageTests
     ''' A key pressed in a box as the message loop hands it on: PreviewKeyDown, the command keys of
     ''' the box and the form (ProcessCmdKey), then, when none took it, the box's own key handling.
     ''' </summary>
-    Private Shared Sub KeyIn(ByVal Txt As TextBox, ByVal IntKey As Keys)
+    Friend Shared Sub KeyIn(ByVal Txt As TextBox, ByVal IntKey As Keys)
         GetType(Control).GetMethod("OnPreviewKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Txt, New Object() {New PreviewKeyDownEventArgs(IntKey)})
         Dim Msg As Message = Message.Create(Txt.Handle, &H100, New IntPtr(CInt(IntKey)), IntPtr.Zero)
         If Not Txt.PreProcessMessage(Msg) Then
@@ -365,6 +365,28 @@ Public Class UriageTests
                 Save(Frm, Driver)
                 Assert.Contains("自社伝票№：00000002", String.Join("/", Driver.Messages))
                 Assert.Equal(2L, ClsPub_DataFile.GetDataCount(Field(Of NSDDataFile.NSD_DataFileInfo)(Frm, "Cls_FileInfo"), NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN))
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
+    ' 2. 呼び出して直した伝票で新規(F2)を押すと確かめ、「いいえ」なら伝票と直した数量が残る
+    <Fact>
+    Public Sub NewOnAChangedCalledUpSlipAsksFirst()
+        NewData()
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                EnterSlip(Frm)
+                Save(Frm, Driver)
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                TypeInto(Frm, TxtSuu1, "4")
+                Driver.Messages.Clear()
+                Driver.Answer = DialogResult.No
+                PressKey(Frm, ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_NEWData)
+                Assert.Equal({"新規入力状態に戻します。" & vbCrLf & "よろしいですか？"}, Driver.Messages.ToArray)
+                Assert.Equal("編集", Frm.Lbl_EditKind.Text)
+                Assert.Equal("4", Box(Frm, TxtSuu1).Text)
             End Using
         End Using
         Call ResetProcessState()
