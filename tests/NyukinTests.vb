@@ -450,6 +450,29 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 年をまたぐ請求〆: 翌年の〆を先に、前年の〆を後から発行しても、最後の〆と伝票の判定は日付の順
+    <Fact>
+    Public Sub CloseOfTheNextYearMadeFirstIsStillTheLast()
+        Dim Data = NewData()
+        For Each Close As Object() In New Object()() {New Object() {Data.Customer1, "2025/01/31", 900}, New Object() {Data.Customer1, "2024/12/31", 800},
+                                                      New Object() {Data.Customer2, "2025/01/31", 700}, New Object() {Data.Customer2, "2024/04/30", 600}}
+            Dim S As New NSDSystemTable.CYRIBEXTbl_Saiken
+            S.Str_Seikyu_LinkNo = Close(0).ToString : S.Date_Seikyu_EndDay = CDate(Close(1)) : S.Int_SeikyuMoney = CLng(Close(2)) : S.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+            WriteRecord(S, NSDSystemTable.TableNo.Tbl_Saiken)
+        Next
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            FillSlip(Frm, "000001", "一", New String() {"001", "1000", "", ""})
+            Assert.Equal("2025/01/31", Frm.Lbl_Saiken01_Kin.Text)
+            Assert.Equal("900", Frm.Lbl_Saiken02_Kin.Text)
+            Assert.StartsWith("入力中の入金処理日では請求〆が2回以上行われています。", Frm.Lbl_SaikenMsg.Text)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            FillSlip(Frm, "000002", "二", New String() {"001", "1000", "", ""})
+            Assert.Equal("2025/01/31", Frm.Lbl_Saiken01_Kin.Text)
+            Assert.Equal("700", Frm.Lbl_Saiken02_Kin.Text)
+            Assert.StartsWith("入力中の入金処理日は現在請求中です。", Frm.Lbl_SaikenMsg.Text)
+        End Using
+    End Sub
+
     ''' <summary>The customer form's input box for a field of the common table (by its text box).</summary>
     Private Shared Function CustomerBox(ByVal Frm As SFrm_CustomerMain, ByVal StrName As String) As TextBox
         Dim Main As Object = Field(Of Object)(Frm, "Cls_MainCtrlInfo")

@@ -154,10 +154,9 @@ Partial Public Class NSDDataFile
                                 date1 = GetDateValue(str(0))
                                 date2 = GetDateValue(str(1))
                                 '値の比較
-
-                                intRe = String.Compare(date1, _
-                                                   date2, _
-                                                   ClsVal_SearchInfo.ComparisonType)
+                                ' Compared as dates: their text under the invariant culture set above is MM/dd/yyyy,
+                                ' not in date order. A date that did not parse (Nothing) counts as the earliest.
+                                intRe = Date.Compare(date1, date2)
                                 '一致している場合
                                 If intRe = 0 Then
                                     intIsMatching = True
