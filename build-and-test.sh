@@ -23,7 +23,7 @@ xvfb-run -a bash -c '
     # Mono 6.8 and libgdiplus now and then hang or crash in native code (a timeout, or a signal such as
     # SIGABRT from a heap check in GdipDeleteStringFormat): such a run is ended and the class runs once more.
     # A failed test (exit 1) is not run again.
-    timeout -k 10 600 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS" \
-      || { [ $? -ge 124 ] && clean && timeout -k 10 600 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS"; } || FAILED=1
+    timeout -k 10 240 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS" \
+      || { [ $? -ge 124 ] && clean && timeout -k 10 240 mono "$RUNNER" bin/Tests.dll -parallel none -noshadow -class "Tests.$CLASS"; } || FAILED=1
   done
   exit $FAILED'
