@@ -6,9 +6,6 @@ set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build Suite.slnx -nologo -v q
 export MONO_IOMAP=all
-# The programs run in the Japanese culture they are written for (dates as yyyy/MM/dd, also where they
-# compare dates as text).
-export LANG=ja_JP.UTF-8
 CLASSES=$(grep -l "<Fact" tests/*.vb | xargs grep -hoE "^Public (NotInheritable )?Class \w+" | awk '{print $NF}')
 xvfb-run -a bash -c '
   RUNNER="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
