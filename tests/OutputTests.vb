@@ -172,13 +172,15 @@ Public Class OutputTests
         Return Rows
     End Function
 
-    ' 売上集計: 請求日の範囲・得意先単位で集計し、出力画面の金額が伝票の合計と合う
-    <Fact>
-    Public Sub SalesTotalsMatchTheSlips()
+    ' 売上集計: 請求日の範囲・得意先単位で集計し、出力画面の金額が伝票の合計と合う(開始請求日が空なら最初から)
+    <Theory>
+    <InlineData("2024/05/01")>
+    <InlineData("")>
+    Public Sub SalesTotalsMatchTheSlips(ByVal StrStart As String)
         Dim Data = NewData()
         Using Frm = OpenForm(Of UriageSyukei.SFrm_UriagesyuukeiMain)()
             Dim Texts = Field(Of SyneLin.NSDTextBox())(Frm, "Cls_TextBox")
-            Texts(0).SetTextBox.Text = "2024/05/01"
+            Texts(0).SetTextBox.Text = StrStart
             Texts(1).SetTextBox.Text = "2024/05/31"
             CType(Frm.Controls.Find("Cmb_OutStyle", True)(0), ComboBox).SelectedIndex = 0   '画面
             Dim Shown As List(Of String) = Nothing

@@ -268,8 +268,7 @@ Partial Public Class SFrm_SeikyuMain
             With ClsLocal_SaikenArg
                 .IntCls_SearchInfoNo = NSDSystemTable.NSDSearch_Saiken.NSD_SearchIndexNo.Index_Seikyu_EndDay
                 .Cls_FileInfo = Cls_SaikenFileInfo
-                ' A blank start date is read as 1 January of this year, so the start is an early date.
-                .StrCls_StartData = New String() {"1900/01/01"}
+                .StrCls_StartData = New String() {Nothing}
                 .StrCls_EndData = New String() {StrCls_SeikyuYMD}
             End With
             Dim ClsLocal_SaikenKeys() As NSDDataFile.NSD_DATA_SearchKeyInfo = GetSearchKeyList(ClsLocal_SaikenArg, AddressOf SearchGetOneDataEventHandler)
@@ -305,7 +304,7 @@ Partial Public Class SFrm_SeikyuMain
             If ClsLocal_Saiken.Cls_Old_Tbl_Saiken IsNot Nothing Then
                 DateLocal_Start = ClsLocal_Saiken.Cls_Old_Tbl_Saiken.Date_Seikyu_EndDay.Date.AddDays(1)
             End If
-            Dim StrLocal_Start As String = "1900/01/01"
+            Dim StrLocal_Start As String = Nothing
             If DateLocal_Start <> Date.MinValue Then
                 StrLocal_Start = Cls_Date.GetDay_DateFormat("yyyy/MM/dd", DateLocal_Start)
             End If

@@ -317,7 +317,9 @@ Partial Public Class NSDDataFile
                 ' year first whatever the user culture is. The culture is restored in the Finally
                 ' block.
                 System.Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
-                If ObjRef_Value IsNot Nothing Then
+                ' A search key text holding only the use-kind prefix ("10", "100") has no date: Nothing,
+                ' which stands before every date (GetArgumentInfo puts a blank end after every date).
+                If ObjRef_Value IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(ObjRef_Value.ToString, "^\d{2,3}$") Then
 
                     StrVal_DateValue = ObjRef_Value.ToString.Clone
                     ' A six-digit year-like run followed by a full date and time, e.g.

@@ -153,6 +153,8 @@ Partial Public Class NSDDataFile
                         SearchStartEndData(0) = GetFieldObjectValue(ClsVal_Start, .Item(I))
                         If ClsVal_End IsNot Nothing Then
                             SearchStartEndData(1) = GetFieldObjectValue(ClsVal_End, .Item(I))
+                            ' An end date key with no date (only the use-kind prefix) stands after every date.
+                            If .ItemType(I) Is GetType(Date) AndAlso String.IsNullOrEmpty(CStr(SearchStartEndData(1))) Then SearchStartEndData(1) = Date.MaxValue
                         Else
                             SearchStartEndData(1) = Nothing
                         End If
