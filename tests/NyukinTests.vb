@@ -417,46 +417,40 @@ Public Class NyukinTests
     ' 得意先ごとに最後の請求〆(日付と請求額)を出し、後から発行した前の〆があっても伝票は最後の〆から判定する
     <Fact>
     Public Sub LastCloseIsShownAndFlagsTheSlip()
-        Dim Data = NewData()
-        For Each Close As Object() In New Object()() {New Object() {Data.Customer1, "2024/03/31", 528}, New Object() {Data.Customer1, "2024/04/30", 400}, New Object() {Data.Customer1, "2024/05/31", 330},
-                                                      New Object() {Data.Customer2, "2024/05/31", 700}, New Object() {Data.Customer2, "2024/04/30", 600}}
-            Dim S As New NSDSystemTable.CYRIBEXTbl_Saiken
-            S.Str_Seikyu_LinkNo = Close(0).ToString : S.Date_Seikyu_EndDay = CDate(Close(1)) : S.Int_SeikyuMoney = CLng(Close(2)) : S.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
-            WriteRecord(S, NSDSystemTable.TableNo.Tbl_Saiken)
-        Next
-        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
-            FillSlip(Frm, "000001", "一", New String() {"001", "1000", "", ""})
-            Assert.Equal("2024/05/31", Frm.Lbl_Saiken01_Kin.Text)
-            Assert.Equal("330", Frm.Lbl_Saiken02_Kin.Text)
-            Assert.StartsWith("入力中の入金処理日は現在請求中です。", Frm.Lbl_SaikenMsg.Text)
-            PressKey(Frm, FKey.Int_Key_NEWData)
-            FillSlip(Frm, "000002", "二", New String() {"001", "1000", "", ""})
-            Assert.Equal("2024/05/31", Frm.Lbl_Saiken01_Kin.Text)
-            Assert.Equal("700", Frm.Lbl_Saiken02_Kin.Text)
-            Assert.StartsWith("入力中の入金処理日は現在請求中です。", Frm.Lbl_SaikenMsg.Text)
-        End Using
+        CheckLastClose(New Object()() {New Object() {1, "2024/03/31", 528}, New Object() {1, "2024/04/30", 400}, New Object() {1, "2024/05/31", 330},
+                                       New Object() {2, "2024/05/31", 700}, New Object() {2, "2024/04/30", 600}},
+                       New String()() {New String() {"2024/05/31", "330", "入力中の入金処理日は現在請求中です。"},
+                                       New String() {"2024/05/31", "700", "入力中の入金処理日は現在請求中です。"}})
     End Sub
 
     ' 年をまたぐ請求〆: 翌年の〆を先に、前年の〆を後から発行しても、最後の〆と伝票の判定は日付の順
     <Fact>
     Public Sub CloseOfTheNextYearMadeFirstIsStillTheLast()
+        CheckLastClose(New Object()() {New Object() {1, "2025/01/31", 900}, New Object() {1, "2024/12/31", 800},
+                                       New Object() {2, "2025/01/31", 700}, New Object() {2, "2024/04/30", 600}},
+                       New String()() {New String() {"2025/01/31", "900", "入力中の入金処理日では請求〆が2回以上行われています。"},
+                                       New String() {"2025/01/31", "700", "入力中の入金処理日は現在請求中です。"}})
+    End Sub
+
+    ''' <summary>
+    ''' Writes billing closes {customer 1 or 2, close day, amount} in the order given, as the billing program does, then
+    ''' enters a slip for each customer and checks {last close, its amount, the slip's flag message} shown for it.
+    ''' </summary>
+    Private Shared Sub CheckLastClose(ByVal Closes As Object()(), ByVal Expected As String()())
         Dim Data = NewData()
-        For Each Close As Object() In New Object()() {New Object() {Data.Customer1, "2025/01/31", 900}, New Object() {Data.Customer1, "2024/12/31", 800},
-                                                      New Object() {Data.Customer2, "2025/01/31", 700}, New Object() {Data.Customer2, "2024/04/30", 600}}
+        For Each Close As Object() In Closes
             Dim S As New NSDSystemTable.CYRIBEXTbl_Saiken
-            S.Str_Seikyu_LinkNo = Close(0).ToString : S.Date_Seikyu_EndDay = CDate(Close(1)) : S.Int_SeikyuMoney = CLng(Close(2)) : S.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+            S.Str_Seikyu_LinkNo = If(CInt(Close(0)) = 1, Data.Customer1, Data.Customer2).ToString : S.Date_Seikyu_EndDay = CDate(Close(1)) : S.Int_SeikyuMoney = CLng(Close(2)) : S.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
             WriteRecord(S, NSDSystemTable.TableNo.Tbl_Saiken)
         Next
         Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
-            FillSlip(Frm, "000001", "一", New String() {"001", "1000", "", ""})
-            Assert.Equal("2025/01/31", Frm.Lbl_Saiken01_Kin.Text)
-            Assert.Equal("900", Frm.Lbl_Saiken02_Kin.Text)
-            Assert.StartsWith("入力中の入金処理日では請求〆が2回以上行われています。", Frm.Lbl_SaikenMsg.Text)
-            PressKey(Frm, FKey.Int_Key_NEWData)
-            FillSlip(Frm, "000002", "二", New String() {"001", "1000", "", ""})
-            Assert.Equal("2025/01/31", Frm.Lbl_Saiken01_Kin.Text)
-            Assert.Equal("700", Frm.Lbl_Saiken02_Kin.Text)
-            Assert.StartsWith("入力中の入金処理日は現在請求中です。", Frm.Lbl_SaikenMsg.Text)
+            For I As Integer = 0 To 1
+                If I > 0 Then PressKey(Frm, FKey.Int_Key_NEWData)
+                FillSlip(Frm, "00000" & (I + 1).ToString, "一", New String() {"001", "1000", "", ""})
+                Assert.Equal(Expected(I)(0), Frm.Lbl_Saiken01_Kin.Text)
+                Assert.Equal(Expected(I)(1), Frm.Lbl_Saiken02_Kin.Text)
+                Assert.StartsWith(Expected(I)(2), Frm.Lbl_SaikenMsg.Text)
+            Next
         End Using
     End Sub
 
