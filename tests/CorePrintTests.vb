@@ -19,21 +19,6 @@ Public Class CorePrintTests
         Return Edges
     End Function
 
-    Private Shared ReadOnly PdfFolder As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
-
-    ' Waits for a PDF that the printer wrote after the given time.
-    Private Shared Function NewPdfSince(ByVal Since As Date) As String
-        For Wait As Integer = 0 To 60
-            If IO.Directory.Exists(PdfFolder) Then
-                For Each StrFile As String In IO.Directory.GetFiles(PdfFolder, "*.pdf")
-                    If IO.File.GetLastWriteTime(StrFile) >= Since AndAlso New IO.FileInfo(StrFile).Length > 0 Then Return StrFile
-                Next
-            End If
-            Threading.Thread.Sleep(500)
-        Next
-        Return Nothing
-    End Function
-
     ' Runs a modal call and closes the PrintPreview it opens once the preview has drawn its pages.
     Private Shared Sub ClosePreviewWhenDrawn(ByVal Drawn As Func(Of Boolean), ByVal ShowModal As Action)
         Using Tmr As New Timer With {.Interval = 200}
@@ -99,7 +84,7 @@ Public Class CorePrintTests
         ClsPub_DenpyouPrint.DispDenpyou_Print(DKind, 0)
         Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrinterPrint, Pages)
         Assert.Contains(DKind.Cls_PrintInfo(0).Cls_PPI.EntryItems, Function(Item) Item IsNot Nothing AndAlso Item.Str_PrintData IsNot Nothing AndAlso Item.Str_PrintData.Contains("123456"))
-        Assert.NotNull(NewPdfSince(Since))
+        Assert.NotNull(NewPdfSince(Since, IntSeconds:=30))
 
         Pages.Clear()
         Dim Args As New NSDClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs(NSDClass.NSD_PrintPreview_ShowDataStyle.Data_Input, 0,
@@ -141,7 +126,7 @@ Public Class CorePrintTests
         Dim Since As Date = Now.AddSeconds(-1)
         ClsPub_DenpyouPrint.OneSeikyu_Print(New NSDPrinterInfo.SettingInfo, Layout, PrintPage)
         Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrinterPrint, Modes)
-        Assert.NotNull(NewPdfSince(Since))
+        Assert.NotNull(NewPdfSince(Since, IntSeconds:=30))
 
         Modes.Clear()
         Dim Args As New NSDClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs(NSDClass.NSD_PrintPreview_ShowDataStyle.Data_Sample, 0,

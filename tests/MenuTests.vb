@@ -297,6 +297,25 @@ Friend Module Waiting
     End Function
 
     ''' <summary>
+    ''' Waits for a PDF that the printer (CUPS-PDF, into ~/PDF) wrote after the given time, holding
+    ''' StrContains where one is given (e.g. its page size); Nothing when none comes in time.
+    ''' </summary>
+    Public Function NewPdfSince(ByVal Since As Date, Optional ByVal StrContains As String = Nothing, Optional ByVal IntSeconds As Integer = 60) As String
+        Dim Dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim Limit As Date = Now.AddSeconds(IntSeconds)
+        Do
+            If Directory.Exists(Dir) Then
+                For Each StrFile As String In Directory.GetFiles(Dir, "*.pdf")
+                    If File.GetLastWriteTime(StrFile) >= Since AndAlso New FileInfo(StrFile).Length > 0 AndAlso
+                       (StrContains Is Nothing OrElse File.ReadAllText(StrFile, Text.Encoding.GetEncoding(28591)).Contains(StrContains)) Then Return StrFile
+                Next
+            End If
+            If Now > Limit Then Return Nothing
+            Threading.Thread.Sleep(500)
+        Loop
+    End Function
+
+    ''' <summary>
     ''' The programs read their icon list (and slip pictures) next to the running exe, here the test
     ''' runner, and the core reads the icon list when its module starts, maybe before a test's first
     ''' line: a class that opens a program's form puts them there and has the list read again.

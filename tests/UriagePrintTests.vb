@@ -219,15 +219,7 @@ Public Class UriagePrintTests
         End Using
         UriageTests.ResetProcessState()
         ' リーガル横: 1008 x 612 pt
-        Dim Dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim Found As Boolean = False
-        Dim Wait As Date = Now.AddSeconds(60)
-        Do While Not Found AndAlso Now < Wait
-            Threading.Thread.Sleep(500)
-            If Directory.Exists(Dir) Then Found = Directory.GetFiles(Dir, "*.pdf").Where(Function(F) File.GetLastWriteTime(F) >= Since).Any(
-                Function(F) File.ReadAllText(F, Text.Encoding.GetEncoding(28591)).Contains("/MediaBox [0 0 1008 612]"))
-        Loop
-        Assert.True(Found, "no Legal landscape PDF")
+        Assert.True(NewPdfSince(Since, "/MediaBox [0 0 1008 612]") IsNot Nothing, "no Legal landscape PDF")
     End Sub
 
     ' プリンター設定: Mono で RawKind 0 の用紙(A5)を選ぶと、開き直した設定画面もその用紙を示し、印刷もその用紙になる
@@ -279,15 +271,7 @@ Public Class UriagePrintTests
         End Using
         UriageTests.ResetProcessState()
         ' A5: 420 x 594 pt
-        Dim Dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim Found As Boolean = False
-        Dim Wait As Date = Now.AddSeconds(15)
-        Do While Not Found AndAlso Now < Wait
-            Threading.Thread.Sleep(500)
-            If Directory.Exists(Dir) Then Found = Directory.GetFiles(Dir, "*.pdf").Where(Function(F) File.GetLastWriteTime(F) >= Since).Any(
-                Function(F) File.ReadAllText(F, Text.Encoding.GetEncoding(28591)).Contains("/MediaBox [0 0 420 594]"))
-        Loop
-        Assert.True(Found, "no A5 PDF")
+        Assert.True(NewPdfSince(Since, "/MediaBox [0 0 420 594]", 15) IsNot Nothing, "no A5 PDF")
     End Sub
 
 End Class

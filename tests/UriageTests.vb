@@ -163,14 +163,7 @@ Public Class UriageTests
             End Using
         End Using
         Call ResetProcessState()
-        Dim Pdf As String = Nothing
-        Dim Wait As Date = Now.AddSeconds(60)
-        Do While Pdf Is Nothing AndAlso Now < Wait
-            Dim Dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-            If Directory.Exists(Dir) Then Pdf = Directory.GetFiles(Dir, "*.pdf").FirstOrDefault(Function(F) File.GetLastWriteTime(F) >= Since)
-            Threading.Thread.Sleep(200)
-        Loop
-        Assert.NotNull(Pdf)
+        Assert.NotNull(NewPdfSince(Since))
     End Sub
 
     ' 1. 1,000円以上の明細: 金額は「1,100」と表示され、合計が続き、その伝票が登録できる
