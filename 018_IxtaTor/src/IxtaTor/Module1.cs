@@ -53,11 +53,15 @@ namespace IxtaTor
                             //郵便番号から住所に変換。
                             StrSource = objAdrs.GetZipCodeToAddress(StrSource);
 
+                            //変換後ファイルの書込み。
+                            string StrTempName = StrFileName + ".tmp";
+                            My.MyProject.Computer.FileSystem.WriteAllText(StrTempName, StrSource, false, System.Text.Encoding.GetEncoding("Shift_JIS"));
+
                             //ファイルの削除。
                             try
                             {
-                                // The old file is deleted before the new text is written.
-                                // WriteAllText with append false then creates the file again.
+                                // The old file is deleted only after the new text is written to a
+                                // temporary file, which is then moved into its place.
                                 System.IO.File.Delete(StrFileName);
                             }
                             catch (Exception)
@@ -65,8 +69,7 @@ namespace IxtaTor
 
                             }
 
-                            //変換後ファイルの書込み。
-                            My.MyProject.Computer.FileSystem.WriteAllText(StrFileName, StrSource, false, System.Text.Encoding.GetEncoding("Shift_JIS"));
+                            System.IO.File.Move(StrTempName, StrFileName);
 
                             break;
                         }
