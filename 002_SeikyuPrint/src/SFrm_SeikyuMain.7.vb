@@ -18,7 +18,7 @@ Partial Public Class SFrm_SeikyuMain
             Dim IntPG_FontSize As CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE
             Dim IntCtrl As Integer
             Dim BlnTbl() As Boolean
-            IntPG_DispSize = CType(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE)
+            IntPG_DispSize = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize
             ' Sized to STATE_LARGE + 1, so STATE_LARGE must stay the highest display size value. A
             ' stored size outside 0..STATE_LARGE leaves every size item unchecked.
             ReDim BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_LARGE)
@@ -28,7 +28,7 @@ Partial Public Class SFrm_SeikyuMain
             TSMI_Size_Normal.Checked = BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_NORMAL)
             TSMI_Size_Middle.Checked = BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_MIDDLE)
             TSMI_Size_Large.Checked = BlnTbl(CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_LARGE)
-            IntPG_FontSize = CType(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize, CYRIBEXTextBox.NSD_TEXT_INPUT_TEXT_SIZE)
+            IntPG_FontSize = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_InputTextSize
             ' Six flags for the six font menu items. The stored integer is used directly as the
             ' index, so a value of 2 checks TSMI_InputTxtSize_03. A value outside 0..5 checks
             ' none.
