@@ -329,7 +329,7 @@ Partial Public Class NSDSystemTableWrite
             For intLoop As Integer = 0 To CompanyInfo.Cls_MyName.Length - 1
 
                 ' The entry index is used as the style number for the existence check.
-                If CType(CompanyInfo.ExclusiveDenpyouStyle(CType(intLoop, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO)), Boolean) = True Then
+                If CompanyInfo.ExclusiveDenpyouStyle(CType(intLoop, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO)) = True Then
 
                     If Not (CompanyInfo.Cls_MyName(intLoop) Is Nothing) Then
                         ' The flag is set from DenpyouLargeStyle, not from the loop index, so
