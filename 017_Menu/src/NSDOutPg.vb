@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' データの出力（Excel など）で使う情報のクラス（呼び出し元から書き起こしたもの）
+''' データの出力（Excel など）で使う情報のクラス
 ''' 他の部分が使うメンバーは、同じ名前の Partial クラスとして別ファイルに足す。
 ''' </summary>
 Partial Public Class NSDOutPg
