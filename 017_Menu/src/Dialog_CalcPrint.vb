@@ -82,9 +82,9 @@ Public Class Dialog_CalcPrint
             Using ControlState As New CYRIBEXClass.NSD_ControlStateInfo
                 ControlState.GetInitState(Me)
                 '表示サイズを設定
-                Call ControlState.SetStateStyle(CType(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE))
+                Call ControlState.SetStateStyle(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
                 '表示サイズの比率を設定
-                SngPub_DispSizeRate = ControlState.GetStateRate(CType(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CYRIBEXClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE))
+                SngPub_DispSizeRate = ControlState.GetStateRate(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize)
             End Using
             '画面位置
             Using WinControl As New CYRIBEXClass.NSD_WindowsStartPosition
