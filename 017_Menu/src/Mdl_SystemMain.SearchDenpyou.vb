@@ -212,7 +212,7 @@ Partial Module Mdl_SystemMain
             For IntKey As Integer = 0 To IntKeyCount - 1
                 Keys.Item(IntKey) = New NSDDataFile.NSD_SEARCH_KEY_FIELD_INFO
                 Keys.Item(IntKey).FieldName = LinkFile.SearchInfo(0).FieldNames(IntKey)
-                Keys.Item(IntKey).SearchData = New Object() {Convert.ToString(10) & StrCode}
+                Keys.Item(IntKey).SearchData = New Object() {Convert.ToString(CInt(NSDDataFile.NSD_DATA_USE_KIND.USE_OK)) & StrCode}
                 Styles(IntKey) = NSDDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
             Next
             Dim Arg As NSDDataFile.NSD_SEARCH_ARGUMENT_INFO = ClsPub_DataFile.GetArgumentInfo(LinkFile, 0, 0, ClsPub_DataFile.SetDataClassSearchKeyData(LinkFile, Keys), LinkFile.SearchInfo(0), Nothing, -1)
