@@ -442,6 +442,8 @@ NextOneItem:
 
                 Next
 
+                Btn_Delete.Enabled = GetSelectDGV().RowCount <> 0
+
             Else
                 Exit Sub
             End If
@@ -1023,7 +1025,7 @@ NextOneItem:
             With Ref_DGV
 
                 '上にある行
-                Dim ClsUp As New CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo
+                Dim ClsUp As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo = CType(CType(.Rows(IntVal_StartRowNo).Tag, CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo).Clone(), CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo)
                 ' Both rows are read into separate objects before either is written. Writing one
                 ' row first would overwrite values still needed for the other.
                 Call SetOneLineInfo(ClsUp, .Rows(IntVal_StartRowNo))
@@ -1031,7 +1033,7 @@ NextOneItem:
                 ' The read-only flag of the data-linked number moves with its line, so a fixed
                 ' line keeps its locked number after it moves.
                 Dim BlnUp_DataConnectedNoReadOnly As Boolean = .Rows(IntVal_StartRowNo).Cells(1).ReadOnly
-                Dim ClsDown As New CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo
+                Dim ClsDown As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo = CType(CType(.Rows(IntVal_StartRowNo + 1).Tag, CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo).Clone(), CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_LineInfo)
                 Call SetOneLineInfo(ClsDown, .Rows(IntVal_StartRowNo + 1))
 
                 Dim BlnDown_DataConnectedNoReadOnly As Boolean = .Rows(IntVal_StartRowNo + 1).Cells(1).ReadOnly
@@ -1319,6 +1321,9 @@ NextOneItem:
                             End Select
 
                         End Using
+
+                    Case Else
+                        Exit Try
 
                 End Select
 
