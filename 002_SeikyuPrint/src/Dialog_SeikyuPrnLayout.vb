@@ -1421,8 +1421,9 @@ Public Class Dialog_SeikyuPrnLayout
             RaiseEvent Event_PrintPreviewShow(Me, PreviewArgs)
             PreviewArgs = Nothing
 
-            ' Restores the working copy to its state before the events.
+            ' Restores the working copy to its state before the events, and refills the grids from it.
             Cls_SeikyuLayoutInfoTmp = ClsTmp.Copy
+            Call SetCtrlData(Cls_SeikyuLayoutInfoTmp)
 
 
         Catch ex As Exception
@@ -1526,6 +1527,7 @@ Public Class Dialog_SeikyuPrnLayout
                         ' On OK, the settings file at Cls_PrinterInfo.PrinterInfoFilePath is
                         ' written through Cls_SPrinterInfo. PrinterInfo and SPrinterInfo must be
                         ' set before this button is used.
+                        Cls_SeikyuPrinterInfo = .PrinterSettingInfo
                         Cls_SPrinterInfo.WriteInfo_OnePrinterSetting(Cls_PrinterInfo.PrinterInfoFilePath, Cls_SeikyuPrinterInfo)
                     End If
                 End With
@@ -1533,6 +1535,19 @@ Public Class Dialog_SeikyuPrnLayout
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    ''' <summary>標準の項目情報を作業用へ複製</summary>
+    Private Sub CopyStdEntryItems(ByVal Dst(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo, ByVal Src(,) As CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo)
+        For i As Integer = 0 To UBound(Src, 1)
+            For j As Integer = 0 To UBound(Src, 2)
+                If Src(i, j) IsNot Nothing Then
+                    Dst(i, j) = DirectCast(Src(i, j).Clone, CYRIBEXPrinterPrintInfo.NSDPPI_Seikyu_ItemInfo)
+                Else
+                    Dst(i, j) = Nothing
+                End If
+            Next
+        Next
     End Sub
 
     Private Sub Btn_ReturnStd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_ReturnStd.Click
@@ -1549,10 +1564,22 @@ Public Class Dialog_SeikyuPrnLayout
                         MessageBoxButtons.YesNo, Nothing, MessageBoxIcon.Question, _
                         MessageBoxDefaultButton.Button1, Me) = Windows.Forms.DialogResult.Yes Then
 
-                    ' Refills only the selected grid from the standard layout, using the tab index
-                    ' as the grid index. The working copy changes only when the controls are next
-                    ' read, by OK, preview or save, and Cancel still discards it.
-                    SetCtrlData_OneGrid(Cls_SeikyuLayoutInfoInit, .SelectedIndex)
+                    ' Copies the standard entries of the selected tab into the working copy and
+                    ' refills only that grid, using the tab index as the grid index. Cancel still
+                    ' discards the working copy.
+                    Select Case .SelectedIndex
+                        Case CYRIBEXTabIndex.Index_MyCompany
+                            CopyStdEntryItems(Cls_SeikyuLayoutInfoTmp.MyCompany_EntryItems, Cls_SeikyuLayoutInfoInit.MyCompany_EntryItems)
+                        Case CYRIBEXTabIndex.Index_Customer
+                            CopyStdEntryItems(Cls_SeikyuLayoutInfoTmp.CustomerAddress_EntryItems, Cls_SeikyuLayoutInfoInit.CustomerAddress_EntryItems)
+                        Case CYRIBEXTabIndex.Index_SeikyuMoney
+                            CopyStdEntryItems(Cls_SeikyuLayoutInfoTmp.SeikyuMoney_EntryItems, Cls_SeikyuLayoutInfoInit.SeikyuMoney_EntryItems)
+                        Case CYRIBEXTabIndex.Index_Meisai
+                            CopyStdEntryItems(Cls_SeikyuLayoutInfoTmp.Meisai_EntryItems, Cls_SeikyuLayoutInfoInit.Meisai_EntryItems)
+                        Case CYRIBEXTabIndex.Index_PageTotal
+                            CopyStdEntryItems(Cls_SeikyuLayoutInfoTmp.PageTotal_EntryItems, Cls_SeikyuLayoutInfoInit.PageTotal_EntryItems)
+                    End Select
+                    SetCtrlData_OneGrid(Cls_SeikyuLayoutInfoTmp, .SelectedIndex)
                 End If
             End With
         Catch ex As Exception
