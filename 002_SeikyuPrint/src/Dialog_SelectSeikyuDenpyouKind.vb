@@ -52,7 +52,7 @@ Public Class Dialog_SelectSeikyuDenpyouKind
     Private Sub OK_Button_Click(ByVal sender As System.Object, _
                                 ByVal e As System.EventArgs) Handles OK_Button.Click
         Try
-            ' Any exception, including from the layout editor or the file write, is swallowed here
+            ' Any exception, including from the layout editor, is swallowed here
             ' without notice to the user.
             Call OK_Button_Click_Sub()
         Catch ex As Exception
@@ -99,10 +99,14 @@ Public Class Dialog_SelectSeikyuDenpyouKind
                             ' Only runs on OK. The file name comes from the edited layout itself,
                             ' so a layout whose Str_FileName is changed in the editor is saved
                             ' under the new name.
-                            IntCls_FileCtrl.Write_SeikyuLayout(.SeikyuLayoutInfo.Str_FileName, .SeikyuLayoutInfo)
+                            If IntCls_FileCtrl.Write_SeikyuLayout(.SeikyuLayoutInfo.Str_FileName, .SeikyuLayoutInfo) = False Then
+                                Call Mdl_Msg.CYRIBEXMsgBox("設定ファイルの書き込みに失敗しました。" _
+                                           , MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, _
+                                           MessageBoxDefaultButton.Button1, Me)
+                            End If
                         End Using
                     End If
-                    ' An exception from ShowDialog or the file write jumps to the catch and skips
+                    ' An exception from ShowDialog jumps to the catch and skips
                     ' this line.
                     .Event_P_PrintLayoutSet = Nothing
                 End With
