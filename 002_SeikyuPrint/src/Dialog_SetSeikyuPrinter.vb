@@ -339,6 +339,7 @@ Public Class Dialog_SetSeikyuPrinter
             Else
 
                 '選択されたプリンタの情報を取得
+                Dim StrPrevPrinterName As String = SC.Str_PrinterName
                 With Me.Cmb_PrinterName
                     ' Assigning PrinterName makes Cls_PD.PrinterSettings report this printer's
                     ' sources, sizes and resolutions, which are read next.
@@ -444,7 +445,7 @@ Public Class Dialog_SetSeikyuPrinter
                 '同一でなければ0　としておく
                 Dim StrDefaultPrinterName As String = Nothing
                 If SC IsNot Nothing Then
-                    StrDefaultPrinterName = CStr(SC.Str_PrinterName.Clone)
+                    StrDefaultPrinterName = StrPrevPrinterName
 
                 End If
                 ' An index of -1, meaning nothing was selected when the settings were taken, falls
@@ -865,7 +866,7 @@ Public Class Dialog_SetSeikyuPrinter
             ' - 請求書印刷 - PRN1.PST".
             If Cls.Str_PrinterName IsNot Nothing Then StrFilePath &= " - " & Cls.Str_PrinterName
             StrFilePath = StrFilePath.Replace("[", "(")
-            StrFilePath = StrFilePath.Replace(")", ")")
+            StrFilePath = StrFilePath.Replace("]", ")")
             StrFilePath &= ".PST"
 
             Using CLS_Sfd As New System.Windows.Forms.SaveFileDialog()
