@@ -115,11 +115,10 @@ Partial Public Class SFrm_SeikyuMain
                 End If
 
                 .Print_Seikyuusyo_Keisen(e, Cls_SeikyuLayoutInfo(IntCls_SeikyuCustomerHeaderKind)) '枠を印刷
-                ' In VB "/" divides as floating point and storing into an Integer rounds to
-                ' nearest, ties to even: 30 rows / 4 rows per line = 7.5 gives 8, and 26 / 4 = 6.5
-                ' gives 6. A zero row height makes the conversion throw, and the outer Catch then
-                ' ends the job with HasMorePages still False.
-                MeisaiMaxCount = Cls_SeikyuLayoutInfo(IntCls_SeikyuCustomerHeaderKind).Int_AllGyouCount / Cls_SeikyuLayoutInfo(IntCls_SeikyuCustomerHeaderKind).Int_OneMeisaiCount
+                ' In VB "\" divides as integers and drops the remainder: 30 rows / 4 rows per
+                ' line = 7, and 26 / 4 = 6. A zero row height makes the division throw, and the
+                ' outer Catch then ends the job with HasMorePages still False.
+                MeisaiMaxCount = Cls_SeikyuLayoutInfo(IntCls_SeikyuCustomerHeaderKind).Int_AllGyouCount \ Cls_SeikyuLayoutInfo(IntCls_SeikyuCustomerHeaderKind).Int_OneMeisaiCount
 
                 '控えのページなら
                 If .PrintHikaePage Then
@@ -200,10 +199,11 @@ Partial Public Class SFrm_SeikyuMain
                                         Nyuukin_Data = Nothing
                                         SaikenStyle = NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
                                         If NSDPrn.ReadDenpyouData(LngKey, SaikenStyle, Nyuukin_Data) = False Then
-                                            ' If a read fails, the loop stops here. The code after
-                                            ' the loop then marks every slip as done, so the
-                                            ' remaining payment slips are not printed.
-                                            Exit For
+                                            ' If a read fails, only this slip is passed over and
+                                            ' the remaining payment slips are still printed.
+                                            .NyuukinDenpyouCount += 1
+                                            .NyuukinMeisaiCount = 0
+                                            Continue For
                                         End If
 
                                         ' Assumes the first header of a payment read is a
@@ -348,9 +348,8 @@ Label_NyuukinEnd:
                                             .UriageDenpyouCount += 1
                                             .UriageMeisaiCount = 0
                                         Next
-                                        ' This has the same effect as the payment side. A failed
-                                        ' read or a normal finish marks all sales slips as
-                                        ' consumed.
+                                        ' A failed read or a normal finish marks all sales slips
+                                        ' as consumed.
                                         .UriageDenpyouCount = .Uriage_SearchKeyList.Length + 1
 ' The label comes after the consumed marker, so a page-full jump keeps the resume counters. The
 ' page total is set either way, but only while the sales list still had slips pending.
