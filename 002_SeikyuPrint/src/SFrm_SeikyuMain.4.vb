@@ -63,7 +63,7 @@ Partial Public Class SFrm_SeikyuMain
                                         ' last day, because the closing day has not come yet this
                                         ' month.
                                         IntLoc_LastDay = Cls_Date.GetLastDay(DteLoc_Now, -1)
-                                        If DteLoc_Now.Day >= IntLoc_LastDay Then
+                                        If IntLoc_Day >= IntLoc_LastDay Then
                                             DteLoc_Now = Cls_Date.GetLastYMDay(DteLoc_Now, -1)
                                         Else
                                             DteLoc_Now = Cls_Date.GetDateTimeAddMonth(DteLoc_Now, -1, IntLoc_Day)
@@ -790,11 +790,19 @@ Partial Public Class SFrm_SeikyuMain
                 Case Keys.Up
                     '１つ上へ移動
 
-                    If GB_PrintStyle.Enabled = True Then
+                    If GB_PrintCheck.Enabled = True Then
                         If RB_Check1.Checked = True Then
                             RB_Check1.Focus()
                         Else
                             RB_Check2.Focus()
+                        End If
+                    Else
+                        If RB_PrintStyle01.Checked = True Then
+                            RB_PrintStyle01.Focus()
+                        ElseIf RB_PrintStyle02.Checked = True Then
+                            RB_PrintStyle02.Focus()
+                        Else
+                            RB_PrintStyle03.Focus()
                         End If
                     End If
 
