@@ -467,20 +467,20 @@ Partial Public Class SFrm_SeikyuMain
                                             ' at 0.
                                             If SysTax.Sng_Ritu1 <> 0 Then
                                                 If Int64_Tax1(TaxNo) <> 0 Then
-                                                    Work_Tax1 = Int64_Tax1(TaxNo) * (SysTax.Sng_Ritu1 / 100)
-                                                    Work_Tax = Work_Tax + (Int64_Tax1(TaxNo) * (SysTax.Sng_Ritu1 / 100))
+                                                    Work_Tax1 = Int64_Tax1(TaxNo) * (CDec(SysTax.Sng_Ritu1) / 100)
+                                                    Work_Tax = Work_Tax + (Int64_Tax1(TaxNo) * (CDec(SysTax.Sng_Ritu1) / 100))
                                                 End If
                                             End If
                                             If SysTax.Sng_Ritu2 <> 0 Then
                                                 If Int64_Tax2(TaxNo) <> 0 Then
-                                                    Work_Tax2 = Int64_Tax2(TaxNo) * (SysTax.Sng_Ritu2 / 100)
-                                                    Work_Tax = Work_Tax + (Int64_Tax2(TaxNo) * (SysTax.Sng_Ritu2 / 100))
+                                                    Work_Tax2 = Int64_Tax2(TaxNo) * (CDec(SysTax.Sng_Ritu2) / 100)
+                                                    Work_Tax = Work_Tax + (Int64_Tax2(TaxNo) * (CDec(SysTax.Sng_Ritu2) / 100))
                                                 End If
                                             End If
                                             If SysTax.Sng_Ritu3 <> 0 Then
                                                 If Int64_Tax3(TaxNo) <> 0 Then
-                                                    Work_Tax3 = Int64_Tax3(TaxNo) * (SysTax.Sng_Ritu3 / 100)
-                                                    Work_Tax = Work_Tax + (Int64_Tax3(TaxNo) * (SysTax.Sng_Ritu3 / 100))
+                                                    Work_Tax3 = Int64_Tax3(TaxNo) * (CDec(SysTax.Sng_Ritu3) / 100)
+                                                    Work_Tax = Work_Tax + (Int64_Tax3(TaxNo) * (CDec(SysTax.Sng_Ritu3) / 100))
                                                 End If
                                             End If
 
@@ -494,14 +494,14 @@ Partial Public Class SFrm_SeikyuMain
                                             ' gives 1 for the total but 0 for each part.
                                             Select Case ClsVal_Customer.Int_TaxHasuu
                                                 Case CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_4Down5Up
-                                                    ' For a positive amount, adding 0.5 and truncating
-                                                    ' rounds half up. A base of 1,234 at rate 10 gives
+                                                    ' Rounds half away from zero. A base of 1,234 at
+                                                    ' rate 10 gives
                                                     ' 123.4, so 123 is added here, 124 under Style_Up,
                                                     ' and 123 under any other style.
-                                                    .Int_UriageTax += Fix(Work_Tax + 0.5)
-                                                    .Int_UriageTax1 += Fix(Work_Tax1 + 0.5)
-                                                    .Int_UriageTax2 += Fix(Work_Tax2 + 0.5)
-                                                    .Int_UriageTax3 += Fix(Work_Tax3 + 0.5)
+                                                    .Int_UriageTax += Math.Round(Work_Tax, MidpointRounding.AwayFromZero)
+                                                    .Int_UriageTax1 += Math.Round(Work_Tax1, MidpointRounding.AwayFromZero)
+                                                    .Int_UriageTax2 += Math.Round(Work_Tax2, MidpointRounding.AwayFromZero)
+                                                    .Int_UriageTax3 += Math.Round(Work_Tax3, MidpointRounding.AwayFromZero)
 
                                                 Case CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_Up
                                                     ' Rounds up only when a fraction remains. A whole
