@@ -621,9 +621,12 @@ SearchGetCustomerOneDataEventHandler_Next:
                             Next
 
                         Case Else
+                            Cls_Sender.ReadOk = False
 
                     End Select
 
+                Else
+                    Cls_Sender.ReadOk = False
                 End If
 
             End If
