@@ -182,7 +182,9 @@ Partial Public Class SFrm_SeikyuMain
                                     Using WkPrint As New CYRIBEX_SeikyuPrint
                                         ' Written only on OK, then the layouts are read back so
                                         ' the in-memory array matches the saved files.
-                                        WkPrint.Write_SeikyuLayout(.SeikyuLayoutInfo.Str_FileName, .SeikyuLayoutInfo)
+                                        If WkPrint.Write_SeikyuLayout(.SeikyuLayoutInfo.Str_FileName, .SeikyuLayoutInfo) = False Then
+                                            Throw New Exception("設定ファイルの書き込みに失敗しました。")
+                                        End If
                                         .SeikyuLayoutInfo.Copy_SeikyuMoney_EntryItems_Tmp()
                                     End Using
                                     ReadSeikyuLayoutInfo()
@@ -191,7 +193,8 @@ Partial Public Class SFrm_SeikyuMain
                                 End If
 
                             Catch ex As Exception
-
+                                BlnNG = True
+                                CYRIBEXMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
                             Finally
                                 ' Clears the callback so the dialog holds no reference to this
                                 ' form once it closes.
@@ -451,8 +454,8 @@ Partial Public Class SFrm_SeikyuMain
                 Dim IntAry2 As Integer
                 Int_DenpyouKindCount = Nothing
                 If Cls_DenpyouKindPrintList IsNot Nothing Then
-                    For IntAry = 0 To UBound(Cls_DenpyouKindPrintList, 1) - 1
-                        For IntAry2 = 0 To UBound(Cls_DenpyouKindPrintList, 2) - 1
+                    For IntAry = 0 To UBound(Cls_DenpyouKindPrintList, 1)
+                        For IntAry2 = 0 To UBound(Cls_DenpyouKindPrintList, 2)
                             If Cls_DenpyouKindPrintList(IntAry, IntAry2) IsNot Nothing Then
                                 ' Each list is cleared before its reference is dropped.
                                 Cls_DenpyouKindPrintList(IntAry, IntAry2).Clear()
