@@ -338,10 +338,11 @@ Partial Public Class SFrm_SeikyuMain
                     '' 0.75を1とした文字サイズの比率を求める
                     For I As Integer = 0 To SngCls_FontRate.Length - 1 Step 1
                         '' 基本サイズのフォントのサイズ
-                        Dim StdFontSize As System.Drawing.SizeF = g.MeasureString("Aあ", _
-                                       New Font(Me.Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CType(I, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE))))
+                        Using StdFont As New Font(Me.Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CType(I, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE)))
+                            Dim StdFontSize As System.Drawing.SizeF = g.MeasureString("Aあ", StdFont)
 
-                        SngCls_FontRate(I) = StdFontSize.Width
+                            SngCls_FontRate(I) = StdFontSize.Width
+                        End Using
 
                     Next I
                 Catch ex As Exception
