@@ -731,7 +731,7 @@ Partial Public Class CYRIBEXDenpyouPrint
                                     Case 0
                                         StrSetData = ClsLocal_TurnAroundInfo.Str_GenkaTanka
                                     Case 1
-                                        StrSetData = ClsLocal_TurnAroundInfo.Str_BaikaKin
+                                        StrSetData = ClsLocal_TurnAroundInfo.Str_BaikaTanka
                                 End Select
                             Case 16
                                 Select Case Me.Cls_CustomerCommonInfo.Int_SeikyuMoneyKbn
