@@ -176,8 +176,9 @@ Partial Public Class CYRIBEXDenpyouPrint
                                     Case CYRIBEX_VerticalAlignment.Justification
                                         ClsPub_NSDPBPS.TextVState = CYRIBEXTextPositionStyle.Position_V_TOP
                                         Sng_Print_Paragraph_X = .Sng_Print_Row_Count
+                                    Case Else
+                                        ClsPub_NSDPBPS.TextVState = CYRIBEXTextPositionStyle.Position_V_BOTTOM
                                 End Select
-                                ClsPub_NSDPBPS.TextVState = CYRIBEXTextPositionStyle.Position_V_BOTTOM
                             Else
                                 ClsPub_NSDPBPS.TextVState = CYRIBEXTextPositionStyle.Position_V_TOP
                             End If
@@ -306,7 +307,7 @@ Partial Public Class CYRIBEXDenpyouPrint
                         PrintData(e, ClsVal_PData,
                                   .Sng_Print_X + Sng_Print_AddX, .Sng_Print_Y + Sng_Print_AddY, Sng_Print_Width, Sng_Print_Hight,
                                   .Sng_Print_Hosei_X + Sing_X, .Sng_Print_Hosei_Y + Sing_Y, .Sng_Print_Width_Space, True,
-                                    .Cls_Font.FontColor, ClsRef_RunInfo, CYRIBEX_Strikethrough_LineStyle.Style_Nothing, Sng_Print_Paragraph_X, .Sng_Print_Paragraph_X)
+                                    ClsType_FontInfo.FontColor, ClsRef_RunInfo, CYRIBEX_Strikethrough_LineStyle.Style_Nothing, Sng_Print_Paragraph_X, .Sng_Print_Paragraph_X)
                         'データに関する罫線が有れば印刷する
                         If .Int_DataConnectedKeisenNo <> 0 Then
                             If ClsVal_SeikyuLayoutInfo.LineEntryDCItems IsNot Nothing Then
