@@ -267,7 +267,7 @@ Partial Public Class CYRIBEXSystemTable
                     Select Case ColNo
                         '項目名　          フィールド名    桁数
                         Case 0
-                            data = New Object() {"車両№", Mdl_Common.StrPub_Field_Name_No, 100, "", opt}
+                            data = New Object() {"車両№", Mdl_Common.StrPub_Field_Name_No, 100, "", "", opt}
                         Case 1
                             data = New Object() {"車両番号", "Str_SyaryouBangou", 100, "", "", opt}
                         Case 2
