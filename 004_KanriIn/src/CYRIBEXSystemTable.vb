@@ -211,7 +211,7 @@ Partial Public Class CYRIBEXSystemTable
     '送り先情報テーブル検索
     Public SearchOtodokeInfoName As IO_OtodokeInfo_Search = New CYRIBEXSearch_OtodokeInfo()
     '送り先情報テーブル出力
-    Public OutOtodokeInfoName As IO_OtodokeInfo_Out = New CYRIBEXOut_PBInfo()
+    Public OutOtodokeInfoName As IO_OtodokeInfo_Out = New CYRIBEXOut_OtodokeInfo()
     '送り先情報テーブル書き込み
     Public WriteOtodokeInfoName As IO_OtodokeInfo_Write = New CYRIBEXWrite_OtodokeInfo()
 
