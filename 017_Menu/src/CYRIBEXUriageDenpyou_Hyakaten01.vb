@@ -142,6 +142,10 @@ Partial Public Class NSDUriageDenpyou
             Catch ex As Exception
 
             Finally
+                If (DataVal Is Nothing = False) AndAlso (DataVal.Cls_PrintInfo Is Nothing = False) Then
+                    DataVal.Cls_PrintInfo.Dispose()
+                    DataVal.Cls_PrintInfo = Nothing
+                End If
                 DataVal = Nothing
             End Try
 
