@@ -264,8 +264,8 @@ Partial Public Class CYRIBEXUriageDenpyou
 
             Dim Bln_Rtn As Boolean = True
 
-            ' Any exception inside is swallowed. The return value then says only whether the index
-            ' was recognised, and ClsRef_Item may be left partly filled.
+            ' Any exception inside is caught and makes the return value False, and ClsRef_Item
+            ' may be left partly filled.
             Try
                 Dim Bln_Print As Boolean = True
                 Dim Str_ItemName As String = Nothing
@@ -712,6 +712,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                         ' The sample keeps the literal prefix "賞 " that the format string "賞 yyMM"
                         ' also carries.
                         Str_SampleData = "賞 9999"
+                        Int_HorizontalSetting = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
                         Int_Print_FixCount = 10
                         Int_DataMaxCount = ArrayMaxMeisaiCount : Sng_AddY = 2
                         Bln_DayChange = True
@@ -1042,7 +1043,7 @@ Partial Public Class CYRIBEXUriageDenpyou
 
                 End With
             Catch ex As Exception
-
+                Bln_Rtn = False
             End Try
 
             Return Bln_Rtn
