@@ -324,8 +324,8 @@ Partial Public Class CYRIBEXUriageDenpyou
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Function Init_DenpyouStyleNo(ByVal IntVal_StyleNo As Integer) As Boolean
-            ' BlnLoc_Ret is never changed, so this always returns True, even when creating the
-            ' folder throws.
+            ' BlnLoc_Ret stays True unless creating the folder throws, in which case False is
+            ' returned.
             Dim BlnLoc_Ret As Boolean = True
             Try
                 IntCls_StyleNo = IntVal_StyleNo
@@ -346,7 +346,7 @@ Partial Public Class CYRIBEXUriageDenpyou
                     Cls_Item.BlnCls_InitDenpyouStyleNo = True
                 End If
             Catch ex As Exception
-
+                BlnLoc_Ret = False
             End Try
             Return BlnLoc_Ret
         End Function
