@@ -494,8 +494,9 @@ Partial Public Class CYRIBEXUriageDenpyou
                 ' The flag is set only after the folder step has run without an exception.
                 Cls_Item.BlnCls_InitDenpyouStyleNo = True
             Catch ex As Exception
+                blnRtn = False
             End Try
-            ' blnRtn is never changed, so this always returns True.
+            ' blnRtn becomes False only when an exception is caught above.
             Return blnRtn
         End Function
 #End Region
