@@ -584,7 +584,7 @@ tugi_setei:
                         Dim blnSetdata As Boolean = False
                         Dim strData As String = Nothing
                         Dim blnCalc As Boolean = True
-                        Dim blnCalcItemFlag As Boolean = True
+                        Dim blnCalcItemFlag As Boolean = False
 
                         Dim intRow As Integer
                         ' The fixed values of all members are joined with CrLf in member order. A
