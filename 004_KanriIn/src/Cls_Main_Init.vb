@@ -217,7 +217,9 @@ Public Class Cls_Main_Init
             ' SetFileInfo fills ClsPub_DataFile.UseTableName, which the stop loop below reads by
             ' position ind_4, so this call must come first. The header count passed in decides
             ' whether the sales slip date captions are tailored.
-            SetFileInfo(IntVal_PgStyle, IntVal_UsedHeaderCount)
+            If SetFileInfo(IntVal_PgStyle, IntVal_UsedHeaderCount) = False AndAlso ClsPub_Table IsNot Nothing Then
+                Exit Try
+            End If
 
             Dim ind_4 As Integer = 0
             For ind_4 = 0 To ary_Chk_ExclusiveDes_Header.Length - 1
@@ -1733,6 +1735,7 @@ NCPCheck_NG:
                     ' Cleared on each pass, so a style whose case sets no table list stores
                     ' Nothing.
                     StrLoc_TableNo = Nothing
+                    eHeadStyle = NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Unknown
 
                     Select Case Exclusiv
                     Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.D_Hyakaten_Kaitori_5Line,
