@@ -86,11 +86,11 @@ Public Class Dialog_InputWrite
             Call SetControl(False)
             Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
             Me.DialogResult = Windows.Forms.DialogResult.OK
-            ' An exception anywhere above lands in the empty Catch, which leaves the dialog open
-            ' with no result set.
+            ' An exception anywhere above lands in the Catch, which shows its message and leaves
+            ' the dialog open with no result set.
             Me.Close()
         Catch ex As Exception
-
+            Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
     End Sub
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
@@ -239,16 +239,15 @@ Public Class Dialog_InputWrite
                 '-------------------------------------------
                 With DGV_Code
                     .Columns.Clear()
-                    ' A plain DataGridViewColumn has no cell template, so each row must supply its
-                    ' own cells, as the rows built below do.
-                    Using Col As New DataGridViewColumn
+                    ' Each row supplies its own cells, as the rows built below do.
+                    Using Col As New DataGridViewCheckBoxColumn
                         With Col
                             .Width = 40 * SngPub_DispSizeRate
                             .SortMode = DataGridViewColumnSortMode.NotSortable
                         End With
                         .Columns.Add(Col)
                     End Using
-                    Using Col As New DataGridViewColumn
+                    Using Col As New DataGridViewTextBoxColumn
                         With Col
                             .Width = 210 * SngPub_DispSizeRate
                             .SortMode = DataGridViewColumnSortMode.NotSortable
@@ -394,7 +393,7 @@ Public Class Dialog_InputWrite
                 ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Int_GetWriteTableSearchCount = NUD_ListCount03.Value
             End If
         Catch ex As Exception
-
+            If BlnVal_Set = False Then Throw
         End Try
 
 
