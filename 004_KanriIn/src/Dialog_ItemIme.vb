@@ -852,7 +852,7 @@ Public Class Dialog_ItemIme
                     Using ColLc_Info As New System.Windows.Forms.DataGridViewTextBoxColumn
                         With ColLc_Info
                             .HeaderText = "フォント名"
-                            .ReadOnly = True
+                            .ReadOnly = False
                             .Width = 500
                         End With
                         .Columns.Add(ColLc_Info)
@@ -1171,6 +1171,8 @@ Public Class Dialog_ItemIme
                     'なし'
                 Case System.Windows.Forms.ImeMode.Alpha
                     GetImeName = "半角英数字"
+                Case System.Windows.Forms.ImeMode.Inherit
+                    GetImeName = "自動"
             End Select
 
         Catch ex As Exception
@@ -1206,6 +1208,8 @@ Public Class Dialog_ItemIme
                     GetImeValue = System.Windows.Forms.ImeMode.AlphaFull
                 Case "半角英数字"
                     GetImeValue = System.Windows.Forms.ImeMode.Alpha
+                Case "自動"
+                    GetImeValue = System.Windows.Forms.ImeMode.Inherit
             End Select
 
         Catch ex As Exception
@@ -1248,6 +1252,8 @@ Public Class Dialog_ItemIme
                     GetInputStringName = "数字(Null=0)"
                 Case NSDTextBox.INPUT_STRING.Money_Null_Equal_Zero
                     GetInputStringName = "金額(Null=0)"
+                Case NSDTextBox.INPUT_STRING.Auto
+                    GetInputStringName = "自動"
                 Case NSDTextBox.INPUT_STRING.AlphabetAndNumber, _
                      NSDTextBox.INPUT_STRING.FileExtension, _
                      NSDTextBox.INPUT_STRING.FileNameOnly, _
@@ -1296,6 +1302,8 @@ Public Class Dialog_ItemIme
                     GetInputStringValue = NSDTextBox.INPUT_STRING.Number_Null_Equal_Zero
                 Case "金額(Null=0)"
                     GetInputStringValue = NSDTextBox.INPUT_STRING.Money_Null_Equal_Zero
+                Case "自動"
+                    GetInputStringValue = NSDTextBox.INPUT_STRING.Auto
             End Select
 
         Catch ex As Exception
