@@ -414,7 +414,7 @@ Public Class Dialog_ReadOtherSystemData
                                                                 "Str_SeikyuDay1", "Str_SeikyuDay2", "Str_SeikyuDay3"
                                                             Select Case StrBufData(IntCls_SelectedIndex(j))
                                                                 Case "99"
-                                                                    ObjSetData = CInt(31)
+                                                                    ObjSetData = "31"
                                                             End Select
 
                                                         ' "当月" or blank gives "0", "翌月" gives "1", and "翌々月"
@@ -576,7 +576,7 @@ Public Class Dialog_ReadOtherSystemData
                                             LngControlNo = LngControlNo + 1
                                         Else
                                             Dim searchkeyData As NSDDataFile.NSD_DATA_SearchKeyInfo = Nothing
-                                            If ClsPub_DataFile.GetLastSearchKeyData(NsearchinfoHeader, NSDDataFile.NSD_DATA_USE_KIND.USE_OK, LngSearchNo, Cls_FileInfo, searchkeyData) = True Then
+                                            If ClsPub_DataFile.GetLastSearchKeyData(NsearchinfoHeader, NSDDataFile.NSD_DATA_USE_KIND.USE_OK, LngSearchNo, NfileinfoHeader, searchkeyData) = True Then
                                                 If searchkeyData.Obj_DispData(0) Is Nothing = False AndAlso _
                                                          IsNumeric(searchkeyData.Obj_DispData(0)) = True Then
                                                     LngControlNo = Convert.ToInt32(searchkeyData.Obj_DispData(0))
@@ -921,13 +921,14 @@ Public Class Dialog_ReadOtherSystemData
             End Using
 
             ' Each table's data and search files are closed first, then every remaining file. This
-            ' runs only when the loop ends normally.
+            ' runs here when the loop ends normally; on any other exit Finally closes them.
             For i = 0 To IntCls_SetTableNo.Length - 1
                 If IntCls_SetTableNo(i) <> NSDSystemTable.TableNo.Tbl_Unknown Then
                     ClsPub_DataFile.CloseFile_DataAndSearchFile(ClsPub_Table.IntPub_TableFileNo(CType(IntCls_SetTableNo(i), Integer)), -1)
                 End If
             Next
             ClsPub_DataFile.CloseAllFile()
+            BlnCls_ReadData = False
             SetWaiteAnime(False)
             Lbl_ReadCount.Visible = False
 
@@ -945,9 +946,19 @@ Public Class Dialog_ReadOtherSystemData
             StrWork &= "取込失敗データ件数：" & IntWorkNGCount.ToString()
             NSDMsgBox(StrWork, MessageBoxButtons.OK, , MessageBoxIcon.Asterisk, , Me)
         Catch ex As Exception
+            NSDMsgBox("データの取り込み中にエラーが発生しました。" & vbCrLf & "一部のデータは書き込まれている可能性があります。", _
+                      MessageBoxButtons.OK, , MessageBoxIcon.Hand, , Me)
         Finally
             SetWaiteAnime(False)
             Lbl_ReadCount.Visible = False
+            If BlnCls_ReadData = True Then
+                For k As Integer = 0 To IntCls_SetTableNo.Length - 1
+                    If IntCls_SetTableNo(k) <> NSDSystemTable.TableNo.Tbl_Unknown Then
+                        ClsPub_DataFile.CloseFile_DataAndSearchFile(ClsPub_Table.IntPub_TableFileNo(CType(IntCls_SetTableNo(k), Integer)), -1)
+                    End If
+                Next
+                ClsPub_DataFile.CloseAllFile()
+            End If
             BlnCls_ReadData = False
             SetControlEnabled(True)
             OK_Button.Text = "取り込み"
@@ -1326,7 +1337,11 @@ Public Class Dialog_ReadOtherSystemData
             Select Case KeyCD
                 Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write
                     If OK_Button.Enabled = True Then
-                        OK_Button_Click_Sub()
+                        If BlnCls_ReadData = False Then
+                            OK_Button_Click_Sub()
+                        Else
+                            BlnCls_StopCheck = True
+                        End If
                     End If
                 Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_END
                     Dim BlnCombo As Boolean = False
