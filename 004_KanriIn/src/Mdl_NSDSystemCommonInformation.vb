@@ -229,7 +229,7 @@ Module Mdl_NSDSystemCommonInformation
             StrPub_SystemOldName = StrPara_SystemOldName
 
             '2017/11/17 Add Start
-            GetNSDSystemVersion(True)
+            GetNSDSystemVersion(BlnVal_SystemVersionIni)
 
         Catch ex As Exception
 
