@@ -57,6 +57,7 @@ Partial Module Mdl_SystemMain
                 ' one item does not carry over to the next.
                 DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 BlnVal_Check = False
+                StrVal_Sample = Nothing
                 Select Case IntLen_Count
                     ' The range is inclusive, so the position equal to the header maximum is still
                     ' a header item. The first detail item is one past it.
@@ -509,6 +510,8 @@ Partial Module Mdl_SystemMain
                         End Select
                     End With
                 Next
+            ElseIf ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                StrVal_DenpyoPrintStructureInformationFolder = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
             End If
 
             '------------------------------------------------
