@@ -77,6 +77,7 @@ Partial Module Mdl_SystemMain
                 '項目名設定--------------------------------------------------------------------------
                 dataDispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 BlnLoc_DispChange = False
+                StrLoc_SampleData = Nothing
 
 
                 Select Case IntLoc_ItemPosition
@@ -469,8 +470,8 @@ Partial Module Mdl_SystemMain
             End If
             Dim strpath As String = Nothing
             ' Print setup runs only while Cls_PrintInfo is Nothing, that is, on the first call for
-            ' this kind. Later calls keep the existing papers and run info, and strpath then stays
-            ' Nothing when it is passed to ReadInfo_DenpyouReadData below.
+            ' this kind. Later calls keep the existing papers and run info, and strpath is then
+            ' taken from the last existing paper before it is passed to ReadInfo_DenpyouReadData below.
             If ClsRef_DKind.Cls_PrintInfo Is Nothing Then
                 ' Runs before the ReDim below, which writes into the ClsPub_Denpyou_PRunInfo entry
                 ' for this style.
@@ -554,6 +555,10 @@ Partial Module Mdl_SystemMain
 
                     End With
                 Next
+            Else
+                If ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                    strpath = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
+                End If
             End If
 
             ClsRef_DKind.Cls_RunInfo = ClsPub_Denpyou_PRunInfo(DenpyouStyle)
