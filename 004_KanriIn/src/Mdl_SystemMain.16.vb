@@ -48,9 +48,12 @@ Partial Module Mdl_SystemMain
             End If
 
             ' Ends up holding the printer folder of the last paper built below; the slip data read
-            ' in the second pass uses it. It is assigned only when print info is built in this
-            ' call.
+            ' in the second pass uses it. When print info already exists, it is taken from the
+            ' last existing paper.
             Dim StrLoc_FolderPath As String = Nothing
+            If ClsRef_DKind.Cls_PrintInfo IsNot Nothing AndAlso ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                StrLoc_FolderPath = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
+            End If
 
             'プリント関連情報
             If ClsRef_DKind.Cls_PrintInfo Is Nothing Then
