@@ -81,6 +81,7 @@ Partial Module Mdl_SystemMain
                 'ヘッダー
                 EnumLocal_Disp = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 BlnLocal_ReadOnly = False
+                StrLocal_ItemSampleData = Nothing
 
                 Select Case IntLocal_MLIndex
                     Case 0 To (IntLocal_Header_FieldCount + 0)
@@ -390,7 +391,7 @@ Partial Module Mdl_SystemMain
                                 IntLocal_IDIndex = 19
 
                             ' Detail positions past 19 match no case, so they keep every value of
-                            ' the previous item.
+                            ' the previous item except the sample data.
                             Case Else
 
                                 Exit Select
