@@ -375,6 +375,7 @@ Partial Module Mdl_SystemMain
                 ' to the field whose case sets it.
                 DispKind = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 Chk = False
+                Smpl = Nothing
                 Select Case JLoop
                     ' The upper bound is inclusive, matching the LoopCount sum. A JLoop equal to
                     ' Header1KiariCount is still a header field, and the first line field gets ID
