@@ -198,6 +198,10 @@ Partial Module Mdl_SystemMain
                     End With
 
                 Next
+            Else
+                If ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                    StrLocal_Denpyou_PrinterInfoFolder = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
+                End If
             End If
             ' Runs even when print info already existed, so the kind always refers to the shared
             ' column 9 run info.
