@@ -36,9 +36,11 @@ Partial Module Mdl_SystemMain
             IntChar = StrDirectoryName.LastIndexOf(Path.DirectorySeparatorChar)
             If IntChar <> -1 Then
                 StrDirectoryName = StrDirectoryName.Substring(0, IntChar)
+            Else
+                StrDirectoryName = String.Empty
             End If
             'フォルダー作成
-            If Directory.Exists(StrDirectoryName) = False Then
+            If String.IsNullOrEmpty(StrDirectoryName) = False AndAlso Directory.Exists(StrDirectoryName) = False Then
                 Directory.CreateDirectory(StrDirectoryName)
             End If
 
