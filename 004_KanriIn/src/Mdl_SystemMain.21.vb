@@ -978,14 +978,16 @@ Partial Module Mdl_SystemMain
     Private Sub Init_DenpyouPRunInfo(ByVal IntVal_DStyleNo As Integer)
         Try
 
-            ' Runs only when the array is missing or too short. If the array is already long
-            ' enough, nothing is created, even when that slot is Nothing.
+            ' Grows the array only when it is missing or too short. The slot is then filled
+            ' whenever it is Nothing, even if the array was already long enough.
             If (ClsPub_Denpyou_PRunInfo Is Nothing) OrElse (ClsPub_Denpyou_PRunInfo.Length - 1 < IntVal_DStyleNo) Then
 
                 ' Preserve keeps existing slots. Slots between the old end and this number stay
-                ' Nothing, and only this slot gets a new RunInfo.
+                ' Nothing until their own style number is initialised.
                 ReDim Preserve ClsPub_Denpyou_PRunInfo(IntVal_DStyleNo)
+            End If
 
+            If (ClsPub_Denpyou_PRunInfo(IntVal_DStyleNo) Is Nothing) Then
                 ClsPub_Denpyou_PRunInfo(IntVal_DStyleNo) = New NSDPrinterInfo.RunInfo
             End If
 
