@@ -73,7 +73,7 @@ Partial Module Mdl_SystemMain
 
             ' Print layouts, printer settings and run entries are built only while Cls_PrintInfo
             ' is Nothing. On a later call with the same ClsRef_DKind they are kept, and
-            ' StrWkVal_PrinterInfoFolder stays Nothing when it reaches ReadInfo_DenpyouReadData.
+            ' StrWkVal_PrinterInfoFolder is taken from the last existing print entry.
             If ClsRef_DKind.Cls_PrintInfo Is Nothing Then
 
                 Call Init_DenpyouPRunInfo(IntVal_DenpyouStyle)
@@ -238,6 +238,8 @@ Partial Module Mdl_SystemMain
                         End Select
                     End With
                 Next
+            ElseIf ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                StrWkVal_PrinterInfoFolder = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
             End If
 
             ' Re-linked on every call, including calls that keep existing print information.
