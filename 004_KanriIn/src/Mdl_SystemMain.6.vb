@@ -296,9 +296,9 @@ Partial Module Mdl_SystemMain
 
 
 
-      ' This is set only inside the printer block below, and ends as the last paper's printer
-      ' folder. When Cls_PrintInfo already exists it stays Nothing, and the CSV read further down
-      ' receives Nothing as its folder.
+      ' This is set inside the printer block below, and ends as the last paper's printer
+      ' folder. When Cls_PrintInfo already exists it is taken from the last existing paper entry,
+      ' and the CSV read further down receives that folder.
       StrLoc_Path = Nothing
 
       ' Printer and paper data are built only while Cls_PrintInfo is Nothing. Later calls keep
@@ -391,6 +391,11 @@ Partial Module Mdl_SystemMain
 
         Next
 
+      Else
+        IntLoc_Count = ClsRef_DKind.Cls_PrintInfo.Length - 1
+        If IntLoc_Count >= 0 AndAlso ClsRef_DKind.Cls_PrintInfo(IntLoc_Count) Is Nothing = False Then
+          StrLoc_Path = ClsRef_DKind.Cls_PrintInfo(IntLoc_Count).Str_PrinterInformationFolder
+        End If
       End If
       ' This sits outside the If, so it runs on every call and points the kind at the shared run
       ' info.
