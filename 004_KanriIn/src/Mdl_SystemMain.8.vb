@@ -583,7 +583,7 @@ Partial Module Mdl_SystemMain
 
             If ClsRef_DKind.Cls_PrintInfo Is Nothing = True Then
                 ' Print info and run info are built only when ClsRef_DKind has none yet. A second
-                ' call reuses what is there, and StrLoc_PrefixFileInfo then stays Nothing.
+                ' call reuses what is there, and StrLoc_PrefixFileInfo is then taken from it.
                 Init_DenpyouPRunInfo(IntLoc_DenpyouStyle)
 
                 ClsLoc_PrinterPrefix = ClsLoc_LDenpyouData.GetDenpyouExclusiveName(IntLoc_DenpyouKind, False)
@@ -656,6 +656,8 @@ Partial Module Mdl_SystemMain
                         End Select
                     End With
                 Next
+            ElseIf ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                StrLoc_PrefixFileInfo = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
             End If
             ' Assigned even when print info was reused, so ClsRef_DKind always shares slot 3 of
             ' the module-level array.
