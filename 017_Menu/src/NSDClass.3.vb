@@ -186,6 +186,7 @@ Partial Public Class NSDClass
                 For IntLoop_RCtrlCnt = 0 To Cls_StateList.Count - 1
                     ClsOwn_OneCtrl = CType(Cls_StateList(IntLoop_RCtrlCnt), ControlState)
                     ClsOwn_OneCtrl.Ctrl.Anchor = AnchorStyles.Top Or AnchorStyles.Left
+                    ClsOwn_OneCtrl.Bln_Change = False
                 Next
 
                 '最低サイズを設定する
@@ -254,6 +255,7 @@ Partial Public Class NSDClass
                     SetOneStateStyle(ClsOwn_OneCtrl, SngLoc_Rate, SngLoc_FontSize)
 
                 Next
+                SetStateStyle = True
 
             Catch ex As Exception
 
@@ -459,7 +461,9 @@ Partial Public Class NSDClass
         Protected Overrides Sub Paint(ByVal graphics As System.Drawing.Graphics, ByVal clipBounds As System.Drawing.Rectangle, ByVal cellBounds As System.Drawing.Rectangle, ByVal rowIndex As Integer, ByVal cellState As System.Windows.Forms.DataGridViewElementStates, ByVal value As Object, ByVal formattedValue As Object, ByVal errorText As String, ByVal cellStyle As System.Windows.Forms.DataGridViewCellStyle, ByVal advancedBorderStyle As System.Windows.Forms.DataGridViewAdvancedBorderStyle, ByVal paintParts As System.Windows.Forms.DataGridViewPaintParts)
 
             ' Fills the cell with the style's back colour before the base class paints.
-            graphics.FillRectangle(New SolidBrush(cellStyle.BackColor), cellBounds)
+            Using BrushLoc_Back As New SolidBrush(cellStyle.BackColor)
+                graphics.FillRectangle(BrushLoc_Back, cellBounds)
+            End Using
 
             '親の背景以降の処理を行う
             Dim newPaintParts As DataGridViewPaintParts = paintParts And Not DataGridViewPaintParts.ContentBackground
@@ -632,7 +636,9 @@ Partial Public Class NSDClass
                 ' If any file fails to load, the loop stops at that file. Images added so far stay
                 ' in the list, and StrCls_IconFileName stays Nothing, so FName then throws.
                 For IntLoc_Lp = 0 To StrLoc_IconName.Length - 1
-                    Cls_ImageList.Images.Add(System.Drawing.Image.FromFile(StrLoc_IconName(IntLoc_Lp)))
+                    Using ImgLoc_File As System.Drawing.Image = System.Drawing.Image.FromFile(StrLoc_IconName(IntLoc_Lp))
+                        Cls_ImageList.Images.Add(New System.Drawing.Bitmap(ImgLoc_File))
+                    End Using
                 Next
                 StrCls_IconFileName = CType(StrLoc_IconName.Clone, String())
 
