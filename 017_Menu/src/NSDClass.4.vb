@@ -343,10 +343,9 @@ Partial Public Class NSDClass
                         End If
                     End If
 
-                    ' This is an equality test, not a bit test, so key codes are set only when
-                    ' Style_SetComboBoxValue is the sole special style. It reads data style 0
-                    ' rather than DataStyleNo.
-                    If Cls_SystemTableWrite(SetTableNo, 0).Items(IntVal_Index).Int_Specially_InputStyle = NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue Then
+                    ' This is a bit test, so key codes are set whenever Style_SetComboBoxValue
+                    ' is among the special styles. It reads DataStyleNo.
+                    If (Cls_SystemTableWrite(SetTableNo, DataStyleNo).Items(IntVal_Index).Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
 
                         If String.IsNullOrEmpty(Cls_SystemTableWrite(SetTableNo, 0).Items(IntVal_Index).Str_Explanation) = False Then
                             '' 入力説明
