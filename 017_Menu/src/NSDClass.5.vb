@@ -106,12 +106,11 @@ Partial Public Class NSDClass
                         ' 間隔を取得
                         Dim IntWork_Space As Integer = (ClsRef_Panel.Width - 2 - IntWork_AllWidth)
                         ' When the pictures are wider than the panel, the gap is 0 and items run
-                        ' past the right edge.
-                        If IntWork_Space >= 0 Then
+                        ' past the right edge. With fewer than two pictures the gap is also 0.
+                        If IntWork_Space >= 0 AndAlso IntWork_Cnt > 1 Then
                             ' With Option Strict Off, "/" yields a Double that is rounded back to
                             ' Integer. Example: panel 502, three pictures of 100 gives
-                            ' (502-2-300)/2 = 100 px per gap. With a single PictureBox the divisor
-                            ' is 0, the conversion throws, and the function returns False.
+                            ' (502-2-300)/2 = 100 px per gap.
                             IntWork_Space = IntWork_Space / (IntWork_Cnt - 1)
                         Else
                             IntWork_Space = 0
@@ -529,10 +528,11 @@ Partial Public Class NSDClass
                         Dim ArrList As ArrayList
                         ArrList = CType(.FKeyInfo, NSD_ControlFKeyInfo_EnabledInfo).Cls_Enabled_True_List
                         Dim IntWork_I As Integer
-                        ' Once BlnWork_Enabled is cleared, it stays False for every later key in
-                        ' the same list, so list order decides which keys are turned off.
+                        ' BlnWork_Enabled is reset for each key, so a cleared value applies only
+                        ' to the key whose check cleared it.
                         For IntWork_I = 0 To ArrList.Count - 1
                             IntKeysWork = CType(ArrList.Item(IntWork_I), System.Windows.Forms.Keys)
+                            BlnWork_Enabled = BlnVal_Enabled
                             ' Keys matching a Case with an empty body, or matching no Case, simply
                             ' receive the current BlnWork_Enabled. Only the first matching Case
                             ' runs, so if two settings hold the same key, the earlier Case wins.
@@ -584,6 +584,7 @@ Partial Public Class NSDClass
                         Dim IntWork_I As Integer
                         For IntWork_I = 0 To ArrList.Count - 1
                             IntKeysWork = CType(ArrList.Item(IntWork_I), System.Windows.Forms.Keys)
+                            BlnWork_Enabled = BlnVal_Enabled
                             Select Case IntKeysWork
                                 Case Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Delete
                                     ' DELETE
@@ -616,8 +617,7 @@ Partial Public Class NSDClass
                                     End If
                             End Select
 
-                            ' Mirrors the True-list loop, including the rule that a cleared value
-                            ' stays cleared.
+                            ' Mirrors the True-list loop, including the per-key reset of the value.
                             Me.Item(IntKeysWork) = BlnWork_Enabled
                         Next
                     End If
@@ -694,8 +694,13 @@ Partial Public Class NSDClass
                         ClsItemData = CType(Ref_Cmb.Items(IntWork_I), NSDClass.NSD_CommonItemDataInfo)
                         ' With Option Strict Off the comparison is late-bound, so values of
                         ' different types may be converted first. A pair that cannot be compared
-                        ' throws, which ends the search with the selection made so far.
-                        If ClsItemData.Data = Val_Data Then
+                        ' is treated as no match and the search goes on.
+                        Dim BlnWork_Match As Boolean = False
+                        Try
+                            BlnWork_Match = (ClsItemData.Data = Val_Data)
+                        Catch ex As InvalidCastException
+                        End Try
+                        If BlnWork_Match Then
                             Ref_Cmb.SelectedIndex = IntWork_I
                         End If
                     Next
