@@ -199,6 +199,7 @@ Partial Public Class NSDClass
                                                 ' stack lie before the replaced span, so their
                                                 ' positions stay valid.
                                                 IntLoc_LoopMax = StrLoc_CalcData.Length - 1
+                                                IntLoc_LoopCnt = StrLoc_CalcData.Length - Len(StrLoc_CalcBiriCode) - 1
 
                                                 ClsLoc_KakkoStack.RemoveAt(IntLoc_StackSeqNo)
                                             End If
@@ -214,7 +215,7 @@ Partial Public Class NSDClass
                     ' The rewritten formula is parsed again from the start, with the same value
                     ' and operator lists, until no bracket pair is left. The "name=" part has
                     ' already been removed, so the nested call does no assignment.
-                    Call Calc(StrLoc_CalcData, ClsRef_CalcValue, ClsRef_Calc)
+                    If Not Calc(StrLoc_CalcData, ClsRef_CalcValue, ClsRef_Calc) Then Exit Function
                 End If
 
                 If Not String.IsNullOrEmpty(StrLoc_SetVarName) Then
