@@ -15,7 +15,7 @@ Partial Public Class NSDClass
                                       Optional ByVal BlnVal_QuoteCheck As Boolean = True) As Boolean
             Dim BlnLoc_Result As Boolean = False
 
-            ' Any exception leaves the result False.
+            ' Any exception is passed on to the caller.
             Try
                 '計算データが存在しない場合
                 If ClsRef_CalcData.Count = 0 Then
@@ -499,6 +499,7 @@ Partial Public Class NSDClass
                 End If
 
             Catch ex As Exception
+                Throw
             End Try
 
 Calc_Exit:
