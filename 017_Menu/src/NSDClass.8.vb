@@ -269,7 +269,7 @@ Partial Public Class NSDClass
                         If Not String.IsNullOrEmpty(StrVal_NextOneData) Then StrVal_TrimWord = StrVal_TrimWord.Trim(ChrArr_Trim)
                         ' TRIM counts as an operator only when no token follows it. Otherwise this
                         ' returns False and the word is not treated as an operator.
-                        If String.IsNullOrEmpty(StrVal_NextOneData) Then
+                        If String.IsNullOrEmpty(StrVal_TrimWord) Then
                             IntRef_Style = NSDOperatorStyle.Operator_TRIM
                             IntRef_No = NSDOperatorNo.Operator_FIX
                         Else
@@ -589,7 +589,7 @@ Partial Public Class NSDClass
     Public Enum NSD_PrintPreview_ShowDataStyle
         <XmlEnum("0")> Data_Sample = 0
         <XmlEnum("1")> Data_Input = 1
-        <XmlEnum("1")> Data_SampleCheck = 2
+        <XmlEnum("2")> Data_SampleCheck = 2
     End Enum
 
     <XmlType("E_NSD_PHSS")>
