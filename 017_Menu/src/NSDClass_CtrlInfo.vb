@@ -546,9 +546,11 @@ Partial Public Class NSDClass
                     'キーコントロールが存在する場合値設定
                     Dim Cls_KeyItem As NSD_ControlFKeyInfo_KeyItem = Cls_KeyList.Item(IntKeyIndexNo)
                     ' Cls_Label is set only by SetKeyPanel, so reading this before SetKeyPanel has
-                    ' run for the key fails, since the getter has no Try. A key that is not
+                    ' run for the key reads as False. A key that is not
                     ' registered reads as False.
-                    Bln_Result = Cls_KeyItem.Cls_Label.CtrlEnabled
+                    If Cls_KeyItem.Cls_Label IsNot Nothing Then
+                        Bln_Result = Cls_KeyItem.Cls_Label.CtrlEnabled
+                    End If
                 End If
                 KeyEnabled = Bln_Result
             End Get
@@ -744,11 +746,25 @@ Partial Public Class NSDClass
                 Cls_Panel_Key.AutoScroll = True
                 Cls_Panel_Key.Visible = True
                 ' Each call creates a new label for every item in the list. Labels from an earlier
-                ' call are not removed here. Keys added after this call get no label until it runs
+                ' call are removed and replaced here. Keys added after this call get no label until it runs
                 ' again.
                 For IntListCount As Integer = 0 To Cls_KeyList.Count - 1
                     Dim ClsMain As NSD_ControlFKeyInfo_KeyItem = _
                              CType(Cls_KeyList.Item(IntListCount), NSD_ControlFKeyInfo_KeyItem)
+
+                    If ClsMain.Cls_Label IsNot Nothing Then
+                        If ClsMain.Bln_SetEvent_Label_Click = True Then
+                            RemoveHandler ClsMain.Cls_Label.Event_Label_Click, AddressOf Label_Click
+                            ClsMain.Bln_SetEvent_Label_Click = False
+                        End If
+                        ClsMain.Cls_Label.SetLabel.Parent.Controls.Remove(ClsMain.Cls_Label.SetLabel)
+                        ClsMain.Cls_Label.Dispose()
+                        ClsMain.Cls_Label = Nothing
+                    End If
+                    If ClsMain.Cls_AddLabel IsNot Nothing Then
+                        ClsMain.Cls_AddLabel.Dispose()
+                        ClsMain.Cls_AddLabel = Nothing
+                    End If
 
                     ClsMain.Cls_AddLabel = New Label
                     Dim Cls_NewLabel As New NSDLabel(CType(ClsMain.Cls_AddLabel, Object), 4, 4)
