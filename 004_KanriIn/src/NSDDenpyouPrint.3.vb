@@ -218,7 +218,7 @@ Partial Public Class NSDDenpyouPrint
     End Function
 
     Public Function GetSettingPrinter(ByRef ClsRef_DKind As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByVal IntVal_PrintPattern As Integer) As String
-        GetSettingPrinter = False
+        GetSettingPrinter = String.Empty
 
         Try
             GetSettingPrinter = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Int_DenpyouExclusiveNo).Cls_Printer_SettingInfoList(IntVal_PrintPattern).Str_PrinterName
@@ -286,7 +286,7 @@ Partial Public Class NSDDenpyouPrint
             End Using
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
