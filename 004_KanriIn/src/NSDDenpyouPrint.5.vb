@@ -35,8 +35,8 @@ Partial Public Class NSDDenpyouPrint
                          Optional ByVal SngVal_RowCount As Single = 0,
                          Optional ByVal SngVal_Paragraph As Single = 0)
 
-        ' Any exception is caught and dropped. Whatever was drawn before it stays on the page, and
-        ' in check mode Bln_SettingCheckResultErr keeps its previous value.
+        ' An exception in check mode sets Bln_SettingCheckResultErr. In other modes it is dropped,
+        ' and whatever was drawn before it stays on the page.
         Try
             '空白値の設定なし→黒設定なる
             If ClsVal_Color = Nothing Then ClsVal_Color = System.Drawing.Color.Black
@@ -152,7 +152,7 @@ Partial Public Class NSDDenpyouPrint
                                     ' included, becomes one mark per character, so "AB C " turns
                                     ' into five marks.
                                     Dim charSpace() As Char = {" "c, "　"c}
-                                    For intIdx = 0 To PrintString.Length - 1
+                                    For intIdx = intCounter To intCounter
                                         If String.IsNullOrEmpty(StrPrintData) = False Then StrPrintData &= vbCrLf
 
                                         Dim StrLeftSpaces As String = clsStringCheck.GetStartSpaceString(PrintString(intIdx))
@@ -165,7 +165,7 @@ Partial Public Class NSDDenpyouPrint
 
                                     Next
 
-                                    ClsPub_NSDPBPS.PrintDrawText(e, StrPrintData, SngVal_pX, SngVal_pY, SngVal_Width, SngVal_Height, ClsVal_Color, BlnVal_FontSizeAuto)
+                                    ClsPub_NSDPBPS.PrintDrawText(e, StrPrintData, SngVal_pX, SngVal_pY, SngVal_Width, SngVal_FontHeight, ClsVal_Color, BlnVal_FontSizeAuto)
 
                                 Case NSD_Strikethrough_LineStyle.Style_Nothing
 
@@ -303,6 +303,7 @@ Partial Public Class NSDDenpyouPrint
 
                     For intCounter = 0 To PrintRowCount - 1
                         SngVal_pX = intPosX
+                        blnContinueFlag = False
 
                         If intCounter >= 1 Then
                             Dim SngVal_TextWidth As Single = 0
@@ -326,9 +327,8 @@ Partial Public Class NSDDenpyouPrint
                             ClsPub_NSDPBPS.PrintDrawText(e, StrLine, SngVal_pX, SngVal_pY, SngVal_Width, sngHopeFontSizeH, ClsVal_Color, BlnVal_FontSizeAuto)
 
                             ' Spaces before the first visible character get no cancel mark; spaces
-                            ' after it do. blnContinueFlag is declared once for the whole text and
-                            ' is not reset per line, so on later lines even leading spaces are
-                            ' marked.
+                            ' after it do. blnContinueFlag is reset at the start of each line, so
+                            ' leading spaces of every line stay unmarked.
                             Dim blnLineCreateFlag As Boolean = True
                             Select Case StrLine
                                 Case " ", "　"
@@ -399,11 +399,11 @@ Partial Public Class NSDDenpyouPrint
                             ClsPub_NSDPBPS.GetPrintDrawTextSize(e, StrLineData, sngVal_LastString(intCounter), sngVal_LastStringH(intCounter), System.Drawing.Text.TextRenderingHint.ClearTypeGridFit, 0, 0, NSDPrintOut.NSDTextHeightStyle.Style_GetHeight)
                             ClsPub_NSDPBPS.GetPrintDrawTextSize(e, StrLineData.TrimStart(charSpace), sngVal_LastTrimStartString(intCounter), sngVal_LastTrimStartStringH(intCounter), System.Drawing.Text.TextRenderingHint.ClearTypeGridFit, 0, 0, NSDPrintOut.NSDTextHeightStyle.Style_GetHeight)
 
-                            ' At a fixed pitch, both widths become character counts times the
-                            ' pitch instead of measured sizes.
+                            ' At a fixed pitch, both widths are summed per character at the
+                            ' drawing pitch instead of measured sizes.
                             If SngVal_WidthSpace <> 0 Then
-                                sngVal_LastString(intCounter) = CSng(StrLineData.Length * (SngVal_WidthSpace * 2.54))
-                                sngVal_LastTrimStartString(intCounter) = CSng(StrLineData.TrimStart(charSpace).Length * (SngVal_WidthSpace * 2.54))
+                                sngVal_LastString(intCounter) = GetFixedPitchWidth(StrLineData, SngVal_WidthSpace)
+                                sngVal_LastTrimStartString(intCounter) = GetFixedPitchWidth(StrLineData.TrimStart(charSpace), SngVal_WidthSpace)
 
                             End If
                         Next
@@ -476,10 +476,27 @@ Partial Public Class NSDDenpyouPrint
 
             '20201126 印刷する内容をチェックする　▲
         Catch ex As Exception
+            If ClsRef_RunInfo IsNot Nothing AndAlso ClsRef_RunInfo.Int_Mode = NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck Then
+                ClsRef_RunInfo.Bln_SettingCheckResultErr = True
+            End If
 
         End Try
 
     End Sub
+
+    Private Function GetFixedPitchWidth(ByVal StrVal As String, ByVal SngVal_WidthSpace As Single) As Single
+        Dim SngVal_Result As Single = 0
+        For Each ChrVal As Char In StrVal
+            Select Case GetStringStyle(ChrVal.ToString())
+                Case NSD_STRING_STYLE.STYLE_UNKNOWN,
+                     NSD_STRING_STYLE.STYLE_HANKAKU
+                    SngVal_Result = CSng(SngVal_Result + SngVal_WidthSpace * 2.54)
+                Case Else
+                    SngVal_Result = CSng(SngVal_Result + SngVal_WidthSpace * 2.54 * 2)
+            End Select
+        Next
+        Return SngVal_Result
+    End Function
 
 #Region "印刷圓"
     ''' <summary>
@@ -543,6 +560,9 @@ Partial Public Class NSDDenpyouPrint
             ClsPub_NSDPBPS.PrintCircle(e, SngVal_pX, SngVal_pY, SngVal_pW, SngVal_pH, Color.Black, SngVal_LineWidth, Drawing2D.DashStyle.Solid)
 
         Catch ex As Exception
+            If ClsRef_RunInfo IsNot Nothing AndAlso ClsRef_RunInfo.Int_Mode = NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck Then
+                ClsRef_RunInfo.Bln_SettingCheckResultErr = True
+            End If
 
         End Try
     End Sub
