@@ -641,7 +641,8 @@ Partial Public Class NSDDenpyouPrint
     ''' <remarks></remarks>
     Public Sub Denpyou_PrintPreview(ByVal sender As Object, ByRef e As NSDClass.NSD_PrinterInfo.NSDPrintPreviewEventArgs)
 
-        ' Any exception ends the preview without a message, and e is left as far as it got.
+        ' Any exception ends the preview without a message, and e is left as far as it got;
+        ' in a setting check e.SettingCheckErr is set.
         Try
             Dim ClsProcDKind As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
             Dim RunInfo As NSDPrinterInfo.RunInfoEntry
@@ -756,7 +757,9 @@ Partial Public Class NSDDenpyouPrint
             End Select
 
         Catch ex As System.Exception
-
+            If e Is Nothing = False AndAlso e.PreviewShowDataStyle = NSDClass.NSD_PrintPreview_ShowDataStyle.Data_SampleCheck Then
+                e.SettingCheckErr = True
+            End If
         End Try
 
     End Sub
