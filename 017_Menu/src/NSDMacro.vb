@@ -307,7 +307,8 @@ Partial Public Class NSDClass
                                                     ' substitution for every remaining bracket.
                                                     If (Not String.IsNullOrEmpty(StrArr_MacroSplit(0))) AndAlso _
                                                         (IsNumeric(StrArr_MacroSplit(0))) AndAlso _
-                                                        (CInt(StrArr_MacroSplit(0)) < StrVal_SourceData.Length) Then
+                                                        (CInt(StrArr_MacroSplit(0)) > 0) AndAlso _
+                                                        (CInt(StrArr_MacroSplit(0)) <= StrVal_SourceData.Length) Then
                                                         Select Case IntTmp_ValueStyle
                                                             Case NSDValueStyle.Style_Number
                                                                 ' Column numbers are 1-based: "[列:数値:2]" reads
@@ -343,11 +344,11 @@ Partial Public Class NSDClass
                                                     Next IntTmp_K
                                                     ' Fixed positions are always read from
                                                     ' StrVal_SourceData(0). The slice is taken only when
-                                                    ' start+length is at most Length-1 of that text,
+                                                    ' start+length is at most the Length of that text,
                                                     ' start is 0 or more and length is positive.
                                                     If StrVal_SourceData(0) Is Nothing Then
                                                         'NOP
-                                                    ElseIf ((StrVal_SourceData(0).Length - 1) < (IntTmp_StartPoint + IntTmp_Length)) Then
+                                                    ElseIf (StrVal_SourceData(0).Length < (IntTmp_StartPoint + IntTmp_Length)) Then
                                                         'NOP
                                                     ElseIf (IntTmp_StartPoint < 0) OrElse (IntTmp_Length <= 0) Then
                                                         'NOP
@@ -616,8 +617,7 @@ Calc_Exit:
                             If String.Compare(StrTmp_Data.ToUpper, IntTmp_I, StrTmp_SubData, 0, StrTmp_SubData.Length) = 0 Then
                                 IntTmp_SelectCount -= 1
                             End If
-                        End If
-                        If IntTmp_SelectCount = 0 Then
+                        ElseIf IntTmp_SelectCount = 0 Then
                             'Select Case文間の処理以外なので処理する。
                             StrTmp_SubData = ":CASE "
                             If String.Compare(StrTmp_Data.ToUpper, IntTmp_I, StrTmp_SubData, 0, StrTmp_SubData.Length) = 0 Then
@@ -629,13 +629,12 @@ Calc_Exit:
                             End If
                             StrTmp_SubData = ":END SELECT"
                             If String.Compare(StrTmp_Data.ToUpper, IntTmp_I, StrTmp_SubData, 0, StrTmp_SubData.Length) = 0 Then
-                                ' Without a nested Select, only the colon before END SELECT is
-                                ' kept. After a nested Select, the whole ":END SELECT" is kept so
-                                ' that nested block stays closed.
+                                ' Only the colon before END SELECT is kept. A nested Select keeps
+                                ' its own ":END SELECT" inside the body, so it stays closed.
                                 If IntTmp_SelectCaseCount = 0 Then
                                     GetSelectContents_Sub = StrTmp_Data.Substring(0, IntTmp_I + 1)
                                 Else
-                                    GetSelectContents_Sub = StrTmp_Data.Substring(0, IntTmp_I + StrTmp_SubData.Length)
+                                    GetSelectContents_Sub = StrTmp_Data.Substring(0, IntTmp_I + 1)
                                 End If
                                 Exit While
                             End If
