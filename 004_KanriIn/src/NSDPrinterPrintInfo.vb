@@ -586,8 +586,8 @@ Public Class NSDPrinterPrintInfo
             Dim Int_UBound1 As Integer
             Dim Int_UBound2 As Integer
 
-            ' The result is assigned only here, so the function returns False on every path,
-            ' including success.
+            ' The result starts as False and becomes True only when the conversion completes, so
+            ' an exception dropped by the Catch returns False.
             SetEntry2DimTo1Dim = False
 
             Try
@@ -631,6 +631,8 @@ Public Class NSDPrinterPrintInfo
                     Next
 
                 End If
+
+                SetEntry2DimTo1Dim = True
 
             Catch ex As Exception
 
@@ -990,7 +992,7 @@ Public Class NSDPrinterPrintInfo
 
 
                 '-- ファイル名
-                .Str_FileName = CStr(Me.Str_FileName.Clone)
+                .Str_FileName = Me.Str_FileName
                 '-- 実行設定ファイル情報
                 .Cls_RunInfo = Me.Cls_RunInfo
 
