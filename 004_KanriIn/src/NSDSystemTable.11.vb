@@ -253,6 +253,7 @@ Start:
 
                         Case 11 '更新日
                             Item = New Object() {100, NSDSystemTableWrite.NSD_GoodsHyakaten1Info_TextIndex.Txt_DataInputLastDay, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case Else
                             Exit While
 
                     End Select
