@@ -186,6 +186,8 @@ Partial Public Class NSDSystemTable
 
             Next
 
+            Init_WriteTableInfo = True
+
         Catch ex As Exception
 
         End Try
