@@ -479,7 +479,7 @@ Partial Public Class NSDSystemTable
         <System.Xml.Serialization.XmlIgnore()> _
         Default Public Property Used(IntVal_No As NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO) As Boolean
             Get
-                Dim StrPw_Ret As String = Nothing
+                Dim StrPw_Ret As String = CStr(False)
                 Select Case IntVal_No
                     Case 0 To 70
                         StrPw_Ret = CStr(BlnCls_Used(IntVal_No))
@@ -613,9 +613,10 @@ Partial Public Class NSDSystemTable
                         End If
                     Next IntPw_Loop
                 End If
+                BlnPw_Ret = True
             Catch ex As Exception
             End Try
-            ' The result is always False whatever happens, so it carries no success information.
+            ' The result is True only when the resizing completed without an error.
             Return BlnPw_Ret
         End Function
 
