@@ -61,12 +61,16 @@ Partial Public Class NSDSystemTable
                             ' Run_DummyItem or Run_CountNo; otherwise Run_Normal is used. A
                             ' numeric value is assigned as it is.
                             If IsNumeric(Obj_Data(ii_PG)) = False Then
-                                Select Case Obj_Data(ii_PG)
-                                    Case NSD_OutItemRunStyle.Run_Normal, NSD_OutItemRunStyle.Run_DummyItem, NSD_OutItemRunStyle.Run_CountNo
-                                        RunNo = Obj_Data(ii_PG)
-                                    Case Else
-                                        RunNo = NSD_OutItemRunStyle.Run_Normal
-                                End Select
+                                Try
+                                    Select Case Obj_Data(ii_PG)
+                                        Case NSD_OutItemRunStyle.Run_Normal, NSD_OutItemRunStyle.Run_DummyItem, NSD_OutItemRunStyle.Run_CountNo
+                                            RunNo = Obj_Data(ii_PG)
+                                        Case Else
+                                            RunNo = NSD_OutItemRunStyle.Run_Normal
+                                    End Select
+                                Catch ex As Exception
+                                    RunNo = NSD_OutItemRunStyle.Run_Normal
+                                End Try
                             Else
                                 RunNo = Obj_Data(ii_PG)
                             End If
