@@ -61,13 +61,13 @@ Partial Public Class NSDSystemTable
         <XmlElement(ElementName:="N012", Order:=12)> _
          Public Str_Tax As String = Nothing
 
-        <XmlElement(ElementName:="N015", Order:=15)> _
+        <XmlElement(ElementName:="N018", Order:=18)> _
          Public Str_Otodokesaki As String = Nothing
 
-        <XmlElement(ElementName:="N015", Order:=15)> _
+        <XmlElement(ElementName:="N019", Order:=19)> _
         Public Str_Irainushi As String = Nothing
 
-        <XmlElement(ElementName:="N015", Order:=15)> _
+        <XmlElement(ElementName:="N020", Order:=20)> _
         Public Str_Triatukai As String = Nothing
 
         <XmlElement(ElementName:="N013", Order:=13)> _
