@@ -540,7 +540,7 @@ Partial Public Class NSDSystemTable
         '' 構造体の作成
         With GetTankaDataInfo
           ''-----------------------------------------------------------------------------------------------------------------------------------
-          Select Case IntVal_GoodsStyle
+          Select Case IntVal_GetGoodsStyleNo
             ''-----------------------------------------------------------------------------------------------------------------------------------
             Case NSD_GOODS_KIND.KIND_HYAKKATEN_1
               .Bln_GenkaTanka_Used = True
