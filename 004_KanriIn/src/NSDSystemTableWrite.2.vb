@@ -322,10 +322,9 @@ Partial Public Class NSDSystemTableWrite
 
                             If IntVal_InitTableNo = -1 Then
                                 If IsFile(WK_FileMei) = True Then
-                                    ' In this branch the settings count as loaded as soon as the
-                                    ' file exists.
-                                    Read_TableInputInfo(WK_FileMei, Cls_TableInputInfo(intIdx_id).List(intIdx_MeisaiID))
-                                    Resut_InputInfo_exit = True
+                                    ' In this branch the settings count as loaded only when
+                                    ' Read_TableInputInfo returns True.
+                                    If Read_TableInputInfo(WK_FileMei, Cls_TableInputInfo(intIdx_id).List(intIdx_MeisaiID)) = True Then Resut_InputInfo_exit = True
                                 End If
                             End If
                             If Resut_InputInfo_exit = False Then
