@@ -381,8 +381,8 @@ Partial Public Class NSDSystemTableWrite
     ''' <remarks></remarks>
     Public Function Init_DM_MoveInfo(Optional ByVal StrVal_Folder As String = Nothing, Optional ByVal IntVal_Saiken_Style As NSD_DENPYOU_SAIKEN_STYLE = NSD_DENPYOU_SAIKEN_STYLE.STYLE_UNKNOWN, Optional ByVal IntVal_DataStyleNo As Integer = -1) As Boolean
 
-        ' Nothing below sets the result to True, so the caller receives False on every path,
-        ' including a run that completes.
+        ' The result is set to True only when the run completes; an exception caught below leaves
+        ' it False.
         Init_DM_MoveInfo = False
         ' With inclusive upper bounds, 14 means 15 large styles, indexes 0 to 14, for both
         ' blnExist_Ari and the first dimension of the grid.
@@ -476,6 +476,7 @@ Partial Public Class NSDSystemTableWrite
 
             Next
 
+            Init_DM_MoveInfo = True
         Catch ex As Exception
 
         End Try
