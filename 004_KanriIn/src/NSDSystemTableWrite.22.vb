@@ -141,7 +141,11 @@ Partial Public Class NSDSystemTableWrite
                     If IntVal_DataStyleNo = -1 Then
                         If IsFile(StrLoc_InfoFileName) = True Then
                             '読み込み
-                            Read_DenpyouMoveInfo(StrLoc_InfoFileName, LocCls_Info)
+                            If Read_DenpyouMoveInfo(StrLoc_InfoFileName, LocCls_Info) = False _
+                            OrElse LocCls_Info Is Nothing OrElse LocCls_Info.List Is Nothing Then
+                                LocCls_Info = New NSDControlMove.NSD_CM_MoveInfo_List
+                                LocCls_Info.List = New NSDControlMove.NSD_CM_MoveInfo(IntLoc_MoveArrCount) {}
+                            Else
 
                             '古い物
                             Dim LocCls_DefInfo As New NSDControlMove.NSD_CM_MoveInfo_List
@@ -174,6 +178,7 @@ Partial Public Class NSDSystemTableWrite
                             Next
                             LocCls_Info = LocCls_DefInfo
                             BlnLoc_Read = True
+                            End If
                         End If
                     End If
 
@@ -412,14 +417,14 @@ Partial Public Class NSDSystemTableWrite
                                                     If IntLoc_Offset = 0 _
                                                     AndAlso Cls_TableFieldInfo.Bln_CtrlDataInput = True _
                                                     AndAlso Cls_TableFieldInfo.Bln_InputPgVisible = True Then
-                                                        ' With exactly two rows, Case 1 matches first, so
-                                                        ' the last-row value (MeisaiFieldCount - 1) applies
-                                                        ' only from three rows upward. Example: detail max 5
+                                                        ' With exactly two rows, Case 1 matches first and
+                                                        ' itself gives row 2 the last-row value
+                                                        ' (MeisaiFieldCount - 1). Example: detail max 5
                                                         ' gives up 6, down 5, and down 4 on the last row.
                                                         Select Case IntLoc_Count_Seikyuu
                                                             Case 1
                                                                 .IntCls_BeforeUpCount = IntLoc_MeisaiFieldCount + 1
-                                                                .IntCls_AfterDownCount = IntLoc_MeisaiFieldCount
+                                                                .IntCls_AfterDownCount = If(IntLoc_MeisaiGyouCount = 2, IntLoc_MeisaiFieldCount - 1, IntLoc_MeisaiFieldCount)
 
                                                                 LocCls_Info.List(IntLoc_FieldNo).IntCls_AfterDownCount = IntLoc_MeisaiFieldCount
                                                             Case IntLoc_MeisaiGyouCount - 1
@@ -483,6 +488,8 @@ Partial Public Class NSDSystemTableWrite
                 End If
 
             Next
+
+            RtnBln = True
 
 
         Catch ex As Exception
