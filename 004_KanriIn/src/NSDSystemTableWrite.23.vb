@@ -567,7 +567,7 @@ Partial Public Class NSDSystemTableWrite
         ''' </summary>
         <XmlElement(ElementName:="List", Order:=0)>
         Public List As NSDTableItemInputInfo()
-        <XmlElement(ElementName:="CIndex", Order:=0)>
+        <XmlElement(ElementName:="CIndex", Order:=1)>
         Public CtrlIndexNo As NSDTableItemIndexInfo()
     End Class
 
