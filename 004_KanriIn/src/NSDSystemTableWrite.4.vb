@@ -31,7 +31,7 @@ Partial Public Class NSDSystemTableWrite
     ' 機能説明  : 
     ' 備考      : 
     '************************************************************************************************
-    Private Function GetFieldName_CustomerCommonInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo, Optional ByVal ByVal_WritePg As Boolean = False) As String
+    Private Function GetFieldName_CustomerCommonInfo(ByVal IntVal_FieldNo As Integer, ByRef ClsRef_Info As NSD_PG_TableFieldInfo, ByVal ByVal_WritePg As Boolean) As String
         ' Stays Nothing for any field number that no Case matches (for example 40 or a negative
         ' number), and that Nothing is both stored in Str_InsideName and returned.
         Dim StrLoc_InsideName As String = Nothing
