@@ -416,7 +416,7 @@ Partial Public Class NSDSystemTableWrite : Implements IDisposable
                     Case 8
                         str_InsideName = "Int_NyukinTotalMoney"
                         .Str_Name = "入金合計額"
-                        .Txt_IMEMode = System.Windows.Forms.ImeMode.[On]
+                        .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = NSDTextBox.INPUT_STRING.Money
 
                     Case 9
