@@ -215,8 +215,8 @@ Partial Public Class NSDSystemTableWrite
 
             ' Dimension 0 of the grid is indexed by the large slip kind and dimension 1 by the
             ' slip style.
-            If Cls_DenpyouMeisaiMoveInfoList.GetLength(0) < IntVal_Kind OrElse _
-                    Cls_DenpyouMeisaiMoveInfoList.GetLength(1) < IntVal_Style Then
+            If Cls_DenpyouMeisaiMoveInfoList.GetLength(0) <= IntVal_Kind OrElse _
+                    Cls_DenpyouMeisaiMoveInfoList.GetLength(1) <= IntVal_Style Then
 
                 Return Nothing
 
