@@ -51,7 +51,7 @@ Partial Public Class NSDUriageDenpyou
 
 
         ''' <summary>
-        ''' Returns True on every path, including when the folder step throws.
+        ''' Returns True unless the folder step throws, in which case it returns False.
         ''' </summary>
         Public Function Init_DenpyouStyleNo(ByVal IntVal_StyleNo As Integer) As Boolean
             Dim BlnRet As Boolean = True
@@ -62,14 +62,16 @@ Partial Public Class NSDUriageDenpyou
                     ' BlnCls_InitDenpyouStyleNo. Later calls change IntCls_StyleNo only. Style 3
                     ' turns the folder into InformationFolder & separator &
                     ' StrPub_DenpyouStyleFolderName & "3".
-                    Me.Cls_Item.Cls_PrinterInfo.InformationFolder &= System.IO.Path.DirectorySeparatorChar & StrPub_DenpyouStyleFolderName & IntVal_StyleNo.ToString
+                    Dim StrFolder As String = Me.Cls_Item.Cls_PrinterInfo.InformationFolder & System.IO.Path.DirectorySeparatorChar & StrPub_DenpyouStyleFolderName & IntVal_StyleNo.ToString
                     Using ClsTmp As New NSDFile
-                        ClsTmp.CreateFolder(Me.Cls_Item.Cls_PrinterInfo.InformationFolder)
+                        ClsTmp.CreateFolder(StrFolder)
                     End Using
+                    Me.Cls_Item.Cls_PrinterInfo.InformationFolder = StrFolder
                     ' Set only after CreateFolder returns, so an exception leaves it False.
                     Cls_Item.BlnCls_InitDenpyouStyleNo = True
                 End If
             Catch ex As Exception
+                BlnRet = False
             End Try
             Return BlnRet
         End Function
