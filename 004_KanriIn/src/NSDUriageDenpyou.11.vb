@@ -195,10 +195,10 @@ Partial Public Class NSDUriageDenpyou
                 End If
 
             Catch ex As Exception
-
+                BlnRtn_Result = False
             End Try
 
-            ' This always returns True, even when folder creation threw.
+            ' This returns False when folder creation threw.
             Return BlnRtn_Result
         End Function
 
