@@ -524,6 +524,10 @@ Partial Public Class NSDUriageDenpyou
                 ' new print data in ClsRef_PPI, and the rest stay unchanged.
                 Exit Sub
             Finally
+                If ClsDataValue IsNot Nothing AndAlso ClsDataValue.Cls_PrintInfo IsNot Nothing Then
+                    ClsDataValue.Cls_PrintInfo.Dispose()
+                    ClsDataValue.Cls_PrintInfo = Nothing
+                End If
                 ClsDataValue = Nothing
             End Try
         End Sub
