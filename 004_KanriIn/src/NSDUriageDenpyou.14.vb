@@ -853,7 +853,11 @@ Partial Public Class NSDUriageDenpyou
                 ' set, and later ones are not set.
                 Exit Sub
             Finally
-                ' Drops the holder on every path, including the early exit.
+                ' Disposes any current info and drops the holder on every path, including the early exit.
+                If Not IsNothing(ClsObj_METHOD_VALUE_INFO) AndAlso ClsObj_METHOD_VALUE_INFO.Cls_PrintInfo IsNot Nothing Then
+                    ClsObj_METHOD_VALUE_INFO.Cls_PrintInfo.Dispose()
+                    ClsObj_METHOD_VALUE_INFO.Cls_PrintInfo = Nothing
+                End If
                 ClsObj_METHOD_VALUE_INFO = Nothing
             End Try
         End Sub
