@@ -1043,7 +1043,7 @@ Partial Public Class NSDUriageDenpyou
 
                                 Int_HorizontalSettingStyle = NSDClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
                                 Int_Print_FixCount_Align = NSDClass.NSD_HorizontalAlignment.Left
-                                Int_Print_FixCount = 2
+                                Int_Print_FixCount = 7
 
                                 Cls_Font = New NSDClass.NSD_FontInfo.NSDFontInfo
                                 Cls_Font.FontName = "ＭＳ ゴシック"
@@ -1132,8 +1132,8 @@ Partial Public Class NSDUriageDenpyou
                                 Sng_Print_X = 69.2
                                 Sng_Print_Y = 7.3
                                 Int_HorizontalSettingStyle = NSDClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
-                                Int_Print_FixCount_Align = NSDClass.NSD_HorizontalAlignment.Left
-                                Int_Print_FixCount = 2
+                                Int_Print_FixCount_Align = NSDClass.NSD_HorizontalAlignment.Right
+                                Int_Print_FixCount = 6
                                 Cls_Font = New NSDClass.NSD_FontInfo.NSDFontInfo
                                 Cls_Font.FontName = "ＭＳ ゴシック"
                                 Cls_Font.FontSize = 16
@@ -3612,7 +3612,7 @@ Partial Public Class NSDUriageDenpyou
                                 Sng_Print_X = 105
                                 Sng_Print_Y = 9.8
 
-                                Int_HorizontalSettingStyle = NSDClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                                Int_HorizontalSettingStyle = NSDClass.NSD_Print_Horizontal_Setting_Style.Style_Width
 
                                 Sng_Print_Width_Count = 9
 
