@@ -110,6 +110,10 @@ Partial Public Class NSDUriageDenpyou
             Catch ex As Exception
                 'エラーは出さない
             Finally
+                If Not ClsWork_Data Is Nothing AndAlso Not ClsWork_Data.Cls_PrintInfo Is Nothing Then
+                    ClsWork_Data.Cls_PrintInfo.Dispose()
+                    ClsWork_Data.Cls_PrintInfo = Nothing
+                End If
                 ClsWork_Data = Nothing
             End Try
         End Sub
