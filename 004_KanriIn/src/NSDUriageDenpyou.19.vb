@@ -528,19 +528,21 @@ Partial Public Class NSDUriageDenpyou
             Dim bLoc_Ret As Boolean = True
             Try
                 ' The index is stored on every call, but the folder is extended only on the first
-                ' call for this Cls_Item. A later call with another index changes the layout
+                ' successful call for this Cls_Item. A later call with another index changes the layout
                 ' number in Init_Item but keeps the first folder.
                 IntCls_StyleNo = IntVal_StyleNo
                 If Me.Cls_Item.BlnCls_InitDenpyouStyleNo = False Then
                     '初期化処理
-                    Me.Cls_Item.Cls_PrinterInfo.InformationFolder &= Path.DirectorySeparatorChar & Mdl_Common.StrPub_DenpyouStyleFolderName & IntVal_StyleNo.ToString()
+                    Dim StrLoc_Folder As String = Me.Cls_Item.Cls_PrinterInfo.InformationFolder & Path.DirectorySeparatorChar & Mdl_Common.StrPub_DenpyouStyleFolderName & IntVal_StyleNo.ToString()
                     Using Cls_FileInfo As New NSDFile
-                        Cls_FileInfo.CreateFolder(Me.Cls_Item.Cls_PrinterInfo.InformationFolder)
+                        Cls_FileInfo.CreateFolder(StrLoc_Folder)
                     End Using
+                    Me.Cls_Item.Cls_PrinterInfo.InformationFolder = StrLoc_Folder
                     ' The flag keeps the path from being extended a second time.
                     Me.Cls_Item.BlnCls_InitDenpyouStyleNo = True
                 End If
             Catch ex As Exception
+                bLoc_Ret = False
             End Try
             Return bLoc_Ret
         End Function
