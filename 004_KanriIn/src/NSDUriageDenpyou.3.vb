@@ -323,6 +323,7 @@ Partial Public Class NSDUriageDenpyou
                             Case 7
                                 Sng_Print_X = 58.0!
                                 Sng_Print_Y = 5.35!
+                                Sng_Print_Row_Count = 2.0!
                                 Str_SampleData = Me.Cls_Item.Cls_NSDString.NSDJoin("*-1-*,*-2-*", vbCrLf)
                                 Sng_Print_Width_Count = 5
 
@@ -343,6 +344,7 @@ Partial Public Class NSDUriageDenpyou
                             Case 7
                                 Sng_Print_X = 64.0!
                                 Sng_Print_Y = 5.35!
+                                Sng_Print_Row_Count = 2.0!
                                 Str_SampleData = Me.Cls_Item.Cls_NSDString.NSDJoin("01,02", vbCrLf)
                                 Sng_Print_Width_Count = 2
 
