@@ -579,10 +579,10 @@ Partial Public Class NSDUriageDenpyou
                         Case NSD_UriageDenpyou_Data_PrintState_Index.Footer_TeiseiNouhinGoukeiSuu
                             .Cls_PrintInfo.BlnCls_CutKanma = True
                             GetDataValue = .Cls_HeaderData.Str_TeiseiTotalSuu
-                            ' Here layouts 22 and 26 use one decimal place.
+                            ' Here layouts 22 and 26 use two decimal places.
                             Select Case .Cls_PPI.Int_LayoutNo
                                 Case 22, 26
-                                    GetDataValue = SetDecimal(GetDataValue, 1, .Cls_CalcInfo.Int_CheckSuuDecimalPointZeroStyle)
+                                    GetDataValue = SetDecimal(GetDataValue, 2, .Cls_CalcInfo.Int_CheckSuuDecimalPointZeroStyle)
                                     .Cls_PrintInfo.BlnCls_CutDesimalMark = True
 
                                 Case 28
