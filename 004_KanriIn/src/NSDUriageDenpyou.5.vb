@@ -80,25 +80,27 @@ Partial Public Class NSDUriageDenpyou
                 ' The style subfolder is added to InformationFolder only on the first call. A
                 ' later call changes IntCls_StyleNo but keeps the folder of the first style.
                 If Cls_Item.BlnCls_InitDenpyouStyleNo = False Then
+                    Dim StrFolder As String
                     With Cls_Item.Cls_PrinterInfo
                         ' If InformationFolder is X and the style is 3, the result is X, then the
                         ' separator, then StrPub_DenpyouStyleFolderName followed by "3".
-                        .InformationFolder &= System.IO.Path.DirectorySeparatorChar & Mdl_Common.StrPub_DenpyouStyleFolderName & IntVal_StyleNo.ToString
+                        StrFolder = .InformationFolder & System.IO.Path.DirectorySeparatorChar & Mdl_Common.StrPub_DenpyouStyleFolderName & IntVal_StyleNo.ToString
                     End With
 
                     Using NSDFile As New NSDFile
-                        NSDFile.CreateFolder(Cls_Item.Cls_PrinterInfo.InformationFolder)
+                        NSDFile.CreateFolder(StrFolder)
                     End Using
+                    Cls_Item.Cls_PrinterInfo.InformationFolder = StrFolder
 
                     ' The flag is set only after CreateFolder returns, so an exception leaves it
                     ' False.
                     Cls_Item.BlnCls_InitDenpyouStyleNo = True
                 End If
             Catch ex As Exception
+                BlnRtn = False
             End Try
 
-            ' BlnRtn is never set to False, so this always returns True, even when the folder step
-            ' throws.
+            ' BlnRtn is set to False when the folder step throws.
             Return BlnRtn
         End Function
 
