@@ -260,7 +260,11 @@ Partial Public Class NSDUriageDenpyou
             Catch ex As Exception
 
             Finally
-                ' This only drops the reference; nothing held by InfoCls is disposed here.
+                ' Disposes the print info still held for the current item, then drops the reference.
+                If InfoCls IsNot Nothing AndAlso InfoCls.Cls_PrintInfo IsNot Nothing Then
+                    InfoCls.Cls_PrintInfo.Dispose()
+                    InfoCls.Cls_PrintInfo = Nothing
+                End If
                 If InfoCls IsNot Nothing Then InfoCls = Nothing
 
             End Try
