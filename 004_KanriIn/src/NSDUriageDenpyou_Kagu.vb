@@ -600,6 +600,7 @@ Partial Public Class NSDUriageDenpyou
                 End If
 
             Catch ex As Exception
+                Init_DenpyouStyleNo = False
             Finally
 
             End Try
