@@ -154,8 +154,7 @@ Partial Public Class NSDClass
                                                                 ' data file number used for the read.
                                                                 Enm_FileNo = (CType(Cls_DataFile.UseTableName(FieldAttributeInfo.Int_LinkTableNo), NSDDataFile.NSD_DataFileInfoName)).FileNo
 
-                                                                ' When the read fails, Text and Tag keep whatever
-                                                                ' they held before.
+                                                                ' When the read fails, Text and Tag are cleared.
                                                                 If Cls_DataFile.Read_DataFile(Obj_ReadCnt, Int_ReadCnt, Enm_FileNo, Int64_Val, Nothing) = True Then
 
                                                                     '見つかった場合画面へ表示
@@ -215,6 +214,11 @@ Partial Public Class NSDClass
                                                                     End If
 
 
+                                                                Else
+
+                                                                    '見つからない場合表示クリア
+                                                                    .SetTextBox.Tag = Nothing
+                                                                    .SetTextBox.Text = Nothing
                                                                 End If
 
                                                             End If
@@ -296,8 +300,7 @@ Partial Public Class NSDClass
                                             Dim Fld_Info As Reflection.FieldInfo
 
                                             ' Fld_Info can be Nothing when the record type lacks
-                                            ' the field; only the date and text path checks for
-                                            ' this.
+                                            ' the field; such a field is skipped.
                                             Fld_Info = ClsRef_TableInfo.GetType.GetField(WorkMdlName)
 
                                             Dim Obj_Value As Object = Nothing
@@ -321,6 +324,8 @@ Partial Public Class NSDClass
                                                                 Obj_Value = CType(.SetComboBox.SelectedIndex, Object)
                                                             End If
 
+                                                        Else
+                                                            Continue For
                                                         End If
 
                                                     ElseIf Fld_Info IsNot Nothing Then
@@ -354,6 +359,7 @@ Partial Public Class NSDClass
                                             ' The value is converted to the field's type before it
                                             ' is written. Array fields are never overwritten, even
                                             ' though the conversion still runs.
+                                            If Fld_Info Is Nothing Then Continue For
                                             Obj_Value = ChangeValueType(Fld_Info, Obj_Value, False)
                                             If Fld_Info.FieldType.IsArray = True Then Continue For
                                             Fld_Info.SetValue(ClsRef_TableInfo, Obj_Value)
