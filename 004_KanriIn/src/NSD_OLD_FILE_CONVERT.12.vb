@@ -570,6 +570,7 @@ GetOldDataHeader_Err:
             IntRef_Point = IntTmp
 
         Catch ex As Exception
+            IntRef_Point += 19 * Int16Size + 64 + 30 + 4 * Int32Size
 
         Finally
         End Try
@@ -707,10 +708,10 @@ GetOldDataHeader_Err:
                 BlnFileReadRetryCheck = False
                 Try
                     ReDim ByteTmp((IntRwSize) - 1)
-                    ' Opening with ReadWrite access and ReadWrite sharing lets this coexist with
-                    ' other handles. A file that cannot be opened for ReadWrite takes the same
+                    ' Opening with Read access and ReadWrite sharing lets this coexist with
+                    ' other handles. A file that cannot be opened takes the same
                     ' retry path as a locked one.
-                    Using FileStrm = New FileStream(StrVal_Name, FileMode.Open, FileAccess.ReadWrite, FileShare.ReadWrite, 8, FileOptions.RandomAccess)
+                    Using FileStrm = New FileStream(StrVal_Name, FileMode.Open, FileAccess.Read, FileShare.ReadWrite, 8, FileOptions.RandomAccess)
                         ' Record 1 starts at offset 0 and record 3 at 512.
                         LngSeekPos = IntRwSize * (IntVal_RecodeNo - 1)
                         FileStrm.Seek(LngSeekPos, SeekOrigin.Begin)
