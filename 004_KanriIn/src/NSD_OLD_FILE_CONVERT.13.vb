@@ -251,11 +251,13 @@ Partial Public Class NSD_OLD_FILE_CONVERT
         '                :
         '******************************************************
         Public Function DataConvert() As Boolean
-            ' Stays False unless Convert_Customer returns without throwing.
+            ' Stays False unless Convert_Customer returns True.
             DataConvert = False
 
             Try
-                Call Convert_Customer()
+                If Convert_Customer() = False Then
+                    Exit Try
+                End If
 
                 DataConvert = True
             Catch ex As Exception
@@ -352,7 +354,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                             '得意先ファイル２(TOKUI2.NSD)を取得
                             Me.Cls_OldFileConvert.GetOldRowData(FS2, IntLpc, IntLib_DataLength2, ByteLib_Data2)
                             '■データセット
-                            Call GetOld_Customer2(ByteLib_Data1, ClsLib_OldData2)
+                            Call GetOld_Customer2(ByteLib_Data2, ClsLib_OldData2)
 
                         End If
                         Call GetNew_Customer(ClsLib_OldData1, ClsLib_OldData2, _
@@ -618,6 +620,9 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                     End If
                     If ClsRef_TurnaroundInfo Is Nothing = True Then
                         ClsRef_TurnaroundInfo = New NSDSystemTable.NSDTbl_CustomerTurnaroundInfo
+                    End If
+                    If ClsVal_Old2 Is Nothing = True Then
+                        ClsVal_Old2 = New NSD_OLD_CUSTOMER_DATA2
                     End If
 
                     '-------------------------------
