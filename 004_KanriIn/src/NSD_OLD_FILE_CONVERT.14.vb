@@ -78,9 +78,9 @@ Partial Public Class NSD_OLD_FILE_CONVERT
 
                 '旧ファイルのファイルレイアウト情報を読み込む
                 If Cls_OldFileConvert.Read_DataLayoutFile(StrVal_FileName) = False Then
-                    ' IntRef_Err is set by this method only here and on the GetOldData failure
-                    ' below. A SetHeaderInfo failure leaves it as SetHeaderInfo sets it. A
-                    ' SetDataInfo failure or a caught exception leaves it as it was.
+                    ' IntRef_Err is set by this method here, on the GetOldData failure below and
+                    ' on a caught exception. A SetHeaderInfo failure leaves it as SetHeaderInfo
+                    ' sets it. A SetDataInfo failure leaves it as it was.
                     IntRef_Err = NSD_ERR_NO.ERR_NOT_Read
                     Exit Try
                 End If
@@ -135,6 +135,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 bln_Ret = True
 
             Catch ex As Exception
+                IntRef_Err = NSD_ERR_NO.ERR_NOT_Read
 
             Finally
                 ' Cls_Old_Data is only ever passed to GetOldData. It is still Nothing when the
