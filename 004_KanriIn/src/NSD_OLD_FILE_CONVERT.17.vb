@@ -760,6 +760,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 IntRef_Point = Int_Point
 
             Catch ex As Exception
+                Throw
 
 
             Finally
@@ -802,6 +803,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 IntRef_Point = Int_Point
 
             Catch ex As Exception
+                Throw
 
 
             Finally
