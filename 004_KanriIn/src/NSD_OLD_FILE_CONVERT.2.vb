@@ -40,8 +40,8 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                                    ByVal ClsVal_OLD As NSD_OLD_DATA, ByRef IntRef_Err As NSD_ERR_NO) As Boolean
 
         ' Every Exit Function below therefore returns False, and True is set only at the very end.
-        ' An exception is caught below and also ends in False; IntRef_Err then keeps the value the
-        ' caller passed in.
+        ' An exception is caught below and also ends in False, with IntRef_Err set to
+        ' ERR_NOT_Read.
         SetHeaderInfo = False
 
         Try
@@ -688,7 +688,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
 
                                         Int_OneLine(0) = Cst_Prn_D_Gyousai   ' 業者入力
                                     Case 3
-                                        Exit For
+                                        Continue For
 
                                     Case 9
                                         Int_HinmeiTeiseiNo = 8
@@ -944,6 +944,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
             End Select
 
         Catch ex As Exception
+            IntRef_Err = NSD_ERR_NO.ERR_NOT_Read
         End Try
 
     End Function
