@@ -503,7 +503,7 @@ SKIP004:
                 Dim BlnLoc_AddDataOK As Boolean = False
                 Dim Str_DataCheckData As String = Nothing
                 Dim BlnLoc_Calc As Boolean = True
-                Dim BlnLoc_DataCheck As Boolean = True
+                Dim BlnLoc_DataCheck As Boolean = False
                 For declVar_Ct2 As Integer = 0 To ints.Length - 1
                     If ints(declVar_Ct2) <> -1 Then
 
@@ -549,7 +549,8 @@ SKIP004:
                             ClsLoc_dci.Bln_AutoCalc = BlnLoc_Calc
                         End If
                     End If
-                    ' Any item with an auto-calc index has its conditions turned off.
+                    ' Any item with an auto-calc index, or with no calc item among its old items,
+                    ' has its conditions turned off.
                     If ClsLoc_dci.Int_AutoCalcItemIndex IsNot Nothing OrElse BlnLoc_DataCheck = False Then
                         ClsLoc_dci.Bln_SetConditions = False
                     End If
