@@ -146,15 +146,17 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                     ' FileShare.ReadWrite allows opening while another process still has the file
                     ' open for writing.
                     Using fs As IO.FileStream = New IO.FileStream(StrVal_FilePath, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite, 8, IO.FileOptions.RandomAccess)
-                        ' If the file grew after its size was taken, fs.Length is larger than the
-                        ' buffer and Read throws, so the attempt is counted as a retry; each retry
-                        ' reuses the earlier size.
+                        ' If the file grew after its size was taken, the buffer is enlarged to
+                        ' fs.Length before reading.
+                        If fs.Length > Me.ByteCls_DataLayout.Length Then
+                            Me.ByteCls_DataLayout = New Byte(CInt(fs.Length) - 1) {}
+                        End If
                         Dim ReadSize As Integer = fs.Read(Me.ByteCls_DataLayout, 0, CInt(fs.Length))
 
                         If ReadSize = Me.ByteCls_DataLayout.Length Then
                             blnFileReadReturn = True
                         Else
-                            blnRetryCheck = False
+                            Throw New IO.EndOfStreamException()
                         End If
 
                         fs.Close()
@@ -163,8 +165,8 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 Catch ex As Exception
                     intRetryCount = intRetryCount + 1
                     ' With a retry count of 3, attempts one and two fail and sleep, and the third
-                    ' failure ends the loop. Only exceptions cause a retry; a short read ends the
-                    ' loop at once.
+                    ' failure ends the loop. A short read is raised as an exception and is
+                    ' retried the same way.
                     If intRetryCount < IntPub_FileReadWriteRetryCount Then
                         blnRetryCheck = True
                         System.Threading.Thread.Sleep(IntPub_FileReadWriteRetryTime)
