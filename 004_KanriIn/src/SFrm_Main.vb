@@ -39,7 +39,7 @@ Public Class SFrm_Main
     ''' This registers the typed folder as the data folder. It converts older data into a new
     ''' folder, asks for voucher numbering for new data, writes the ini and version record, and
     ''' creates the initial data. It returns True only when every step completes; any exception is
-    ''' swallowed and leaves False.
+    ''' reported to the user and leaves False.
     ''' </summary>
     Private Function CreateDataFolder() As Boolean
 
@@ -377,9 +377,9 @@ Public Class SFrm_Main
 
             End If
 
-            ' A failure while creating the initial data is swallowed here. The success message and
-            ' the rest of registration still follow. Finally always re-enables the input and hides
-            ' the progress panel.
+            ' A failure while creating the initial data is passed on to the outer handler, so the
+            ' success message and the rest of registration are skipped. Finally always re-enables
+            ' the input and hides the progress panel.
             Try
 
                 If ClsPub_Table Is Nothing Then
@@ -413,7 +413,7 @@ Public Class SFrm_Main
                 End Using
 
             Catch ex As Exception
-
+                Throw
             Finally
                 Call ControlEnabled(True)
                 Me.P_Init.Enabled = False
@@ -449,7 +449,10 @@ Public Class SFrm_Main
             CreateDataFolder = True
 
         Catch ex As Exception
-
+            Call NSDMsgBox("データ用フォルダの登録に失敗しました。" & vbCrLf & ex.Message, _
+                            MessageBoxButtons.OK, Nothing, _
+                            MessageBoxIcon.Error, _
+                            MessageBoxDefaultButton.Button1, Me)
         Finally
             Call ControlMenuEnabled(True)
             BlnCls_DataCreate = False
