@@ -595,7 +595,7 @@ Public Class Dialog_PatternSelect
                                 End Using
                                 '==================================================================================================
 
-                                If .Bln_GenkaTanka = False Then
+                                If .Bln_GenkaTanka = False AndAlso GoodsBuf Is Nothing = False Then
                                     ' These values overwrite fields of the record object that is
                                     ' later written, so such records show the goods' cost prices
                                     ' on the sheet.
@@ -713,6 +713,7 @@ Public Class Dialog_PatternSelect
                             With OUTPG
                                 If .GetOutPatternInfo(CType(Cmb_Pattern.SelectedItem, NSDClass.NSD_OutPatternInfo.NSD_OutPattern_ListItem), ClsLc_Item) = False Then
                                     Call NSDMsgBox("出力パターン情報が読み込めません。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
+                                    Exit Try
                                 End If
                             End With
                             '出力指定された名称を取得
@@ -874,6 +875,7 @@ Public Class Dialog_PatternSelect
                                 ' for Close and ExcelEnd.
                                 BlnLc_ProcessEnd = True
                             Catch exEx As Exception
+                                Call NSDMsgBox("Excelへの出力に失敗しました。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
                             Finally
                                 '出力作業は正常終了では無くても、処理途中を残す
                                 ClsLc_Excel.Close(ObjLc_Book, ObjLc_Sheet, BlnLc_ProcessEnd, False)
@@ -1056,7 +1058,7 @@ Public Class Dialog_PatternSelect
                                                         ObjLc_Con.Columns.Count, _
                                                         IntVal_Row)).Interior.Color = 11447982
                 'タイトル出力行の指定
-                ObjRef_Sheet.PageSetup.PrintTitleRows = ObjRef_Sheet.Rows(1).Address
+                ObjRef_Sheet.PageSetup.PrintTitleRows = ObjRef_Sheet.Rows(IntVal_Row).Address
 
             End With
 
