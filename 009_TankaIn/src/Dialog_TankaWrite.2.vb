@@ -20,8 +20,10 @@ Partial Public Class Dialog_TankaWrite
                 Try
                     ClsLocal_BmpGrap = Graphics.FromImage(ClsLocal_Bmp)
                     For I = 0 To SngCls_FontRate.Length - 1
-                        Dim ClsLocal_SizeF As SizeF = ClsLocal_BmpGrap.MeasureString("Aあ", New Font(Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CType(I, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE))))
-                        SngCls_FontRate(I) = ClsLocal_SizeF.Width
+                        Using ClsLocal_Font As New Font(Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CType(I, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE)))
+                            Dim ClsLocal_SizeF As SizeF = ClsLocal_BmpGrap.MeasureString("Aあ", ClsLocal_Font)
+                            SngCls_FontRate(I) = ClsLocal_SizeF.Width
+                        End Using
                     Next
                 Catch ex As Exception
                 Finally
