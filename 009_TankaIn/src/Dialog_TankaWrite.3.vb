@@ -430,7 +430,7 @@ Partial Public Class Dialog_TankaWrite
 
             ' A stored ID of zero marks a new record. ClearReadID leaves every slot at zero, so
             ' after a clear the next write always inserts. If the array was never allocated, the
-            ' exception is swallowed and the write returns False.
+            ' exception is reported and the write returns False.
             If Int64Cls_ReadDataID(0) = 0 Then
                 '新規データの場合
                 With ClsWk_Original_Data_Info
@@ -442,7 +442,7 @@ Partial Public Class Dialog_TankaWrite
                         Case CYRIBEXSystemTable.NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Goods
                             ' A goods record takes its data kind from the selected combo item. If
                             ' nothing is selected, DirectCast yields Nothing and reading Int_Style
-                            ' throws, which the outer Catch turns into a silent False.
+                            ' throws, which the outer Catch reports before returning False.
                             Dim SelectName As SFrm_Tanka.NSD_PG_SELECT_STD_INFO
                             SelectName = DirectCast(Me.Cmb_SelectStd.SelectedItem, SFrm_Tanka.NSD_PG_SELECT_STD_INFO)
                             IntWk_DataKbn = SelectName.Int_Style
@@ -576,7 +576,12 @@ Partial Public Class Dialog_TankaWrite
 
             ClsPub_DataFile.NOTSET_ERR_SUCCESS = False
         Catch ex As Exception
-
+            CYRIBEXMsgBox("登録に失敗しました。" & vbCrLf & ex.Message, _
+                      MessageBoxButtons.OK, _
+                      Nothing, _
+                      MessageBoxIcon.Error, _
+                      MessageBoxDefaultButton.Button1, _
+                      Me)
         End Try
 
         Return BlnRtn
