@@ -303,10 +303,14 @@ Partial Public Class Dialog_TankaWrite
                             .Cls_DKind.Cls_TextBox(.Int_TxtBoxIndex).SetObject = TextInfo
                             .Cls_DKind.Cls_CtrlList.Add(.Cls_DKind.Cls_TextBox(.Int_TxtBoxIndex))
                             TextInfo.Cls_CtrlList = .Cls_DKind.Cls_CtrlList
-                            ' Advance only after the box is registered, so the next text box item
-                            ' takes the next slot.
-                            .Int_TxtBoxIndex += 1
+                        Else
+                            ' A text box item without a control adds a Nothing placeholder, so
+                            ' that position N in Cls_CtrlList still matches item index N.
+                            .Cls_DKind.Cls_CtrlList.Add(Nothing)
                         End If
+                        ' Advance for every text box item, so the next text box item
+                        ' takes the next slot.
+                        .Int_TxtBoxIndex += 1
                     Case NSDControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
                         '作業クラスにコントロールを設定
                         Dim ItemInfo As NSDControlMove.NSD_CM_ItemInfo = New NSDControlMove.NSD_CM_ItemInfo(.Cls_DKind.Cls_CheckBox(.Int_CheckBoxIndex).SetCheckBox, .Int_CStyle, .Int_MIndex, True, False, .Ctrl_TabPage)
