@@ -114,6 +114,7 @@ Partial Public Class Dialog_TankaWrite
 
                         If BlnSearch = True Then
                             If DataReadAndDisp(Int64_SreachResult) = False Then
+                                Call CYRIBEXMsgBox("データの読込に失敗しました。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, Me)
                             End If
                         Else
                             '画面クリア
@@ -366,6 +367,7 @@ Partial Public Class Dialog_TankaWrite
     Private Sub TextBox_LostFocus_Sub(ByVal sender As Object, Optional ByVal BlnVal_ColorChange As Boolean = True)
         Try
             Dim CtrlBuf As CYRIBEXTextBox = DirectCast(sender, CYRIBEXTextBox)
+            Dim BlnMarkerSet As Boolean = False
             Try
                 '連動の処理を行っていない場合
                 If CtrlBuf.SetCheckObject Is Nothing Then
@@ -374,6 +376,7 @@ Partial Public Class Dialog_TankaWrite
                     'ログ書込の処理を無視する為にフラグとしても
                     '使用します。
                     CtrlBuf.SetCheckObject = CstIntCls_ConditionsCheck
+                    BlnMarkerSet = True
 
                     '入力前データの取得
                     Dim DestTextBox As System.Windows.Forms.TextBox = DirectCast(sender, CYRIBEXTextBox).SetTextBox
@@ -530,7 +533,7 @@ Partial Public Class Dialog_TankaWrite
                 ' Runs even when the linked update fails, so the in-progress marker never stays
                 ' set and blocks later focus-loss handling for this control. A marker equal to
                 ' CstIntCls_ConditionsNotRun is left in place.
-                If Not (CtrlBuf.SetCheckObject = CstIntCls_ConditionsNotRun) Then
+                If BlnMarkerSet AndAlso Not (CtrlBuf.SetCheckObject = CstIntCls_ConditionsNotRun) Then
                     'チェック中のフラグを初期化
                     CtrlBuf.SetCheckObject = Nothing
                 End If
