@@ -280,6 +280,12 @@ Partial Public Class SFrm_Tanka
             ChangeDispFontSize()
             Cls_KeyInfo.ReSetKeyPanel(P_KeyInfo)
         Catch ex As Exception
+            If Not BlnCls_CallDenpyouInput Then
+                My.Forms.SplashScreen1.SetVisible(False)
+            End If
+            Mdl_Msg.NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, Me)
+            BlnCls_WriteProgramIni_NotSave = True
+            Close()
         Finally
             Me.ResumeLayout()
         End Try
@@ -314,8 +320,10 @@ Partial Public Class SFrm_Tanka
                     For i As Integer = 0 To SngCls_FontRate.Length - 1
                         ' Measures one Latin and one Japanese character together, so each rate
                         ' covers both character widths.
-                        Dim TextSize As SizeF = G.MeasureString("Aあ", New Font(Me.Font.FontFamily, Mdl_Common.GetTextFontSize(Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CType(i, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE))))
-                        SngCls_FontRate(i) = TextSize.Width
+                        Using MeasureFont As New Font(Me.Font.FontFamily, Mdl_Common.GetTextFontSize(Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CType(i, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE)))
+                            Dim TextSize As SizeF = G.MeasureString("Aあ", MeasureFont)
+                            SngCls_FontRate(i) = TextSize.Width
+                        End Using
                     Next
                 Catch ex As Exception
                 Finally
