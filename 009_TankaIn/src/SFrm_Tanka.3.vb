@@ -694,6 +694,7 @@ Partial Public Class SFrm_Tanka
         Dim IntLoop_ColumsLoop As Integer
 
         Try
+            Call Set_ColumsOneWidth()
             '横幅
             For IntLoop_Loop = 0 To 2 '会社、窓口、担当
 
@@ -706,7 +707,11 @@ Partial Public Class SFrm_Tanka
                         ' as "50,80,...".
                         If IntLoop_ColumsLoop <> 0 Then StrLoop_Write = StrLoop_Write & ","
 
-                        StrLoop_Write = StrLoop_Write & .Columns(IntLoop_ColumsLoop).Width.ToString
+                        If IntCls_ColumsWidth Is Nothing = False Then
+                            StrLoop_Write = StrLoop_Write & IntCls_ColumsWidth(IntLoop_Loop, IntLoop_ColumsLoop).ToString
+                        Else
+                            StrLoop_Write = StrLoop_Write & .Columns(IntLoop_ColumsLoop).Width.ToString
+                        End If
 
                     Next
                 End With
