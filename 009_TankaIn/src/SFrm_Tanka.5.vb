@@ -121,8 +121,8 @@ Partial Public Class SFrm_Tanka
                     Next Int_Ptr
 
                     ' Rows go into the list view only after the whole batch is read and sorted.
-                    ' Any exception while reading or building keys ends in the empty Catch below,
-                    ' and no rows are added at all.
+                    ' Any exception while reading or building keys ends in the Catch below, which
+                    ' disables output, and no rows are added at all.
                     Using ClsNSDArrayListDataSort As NSDArrayListDataSort = New NSDArrayListDataSort
                         ClsNSDArrayListDataSort.List = Work_SearchList
                         ClsNSDArrayListDataSort.ShellSort_ItemStringSort()
@@ -134,7 +134,7 @@ Partial Public Class SFrm_Tanka
                     Next
 
                 Catch ex As Exception
-
+                    Btn_OutPut_Enabled(False)
                 Finally
                     ' This runs on success and failure alike, so the work list never outlives this
                     ' call.
@@ -654,9 +654,8 @@ Partial Public Class SFrm_Tanka
     Private Sub InitControl_CheckBox_SetStdInfo(ByRef ClsRef_CheckBox As NSDCheckBox)
         Try
             With ClsRef_CheckBox
-                .SetCheckBox.Checked = False
-
                 If .SetCheckBox Is Nothing = False Then
+                    .SetCheckBox.Checked = False
                     .SetCheckBox.ForeColor = Color.Black
                 End If
 
