@@ -903,7 +903,7 @@ Partial Public Class SFrm_Tanka
                 End If
 
             Catch ex As Exception
-
+                NSDMsgBox("検索処理に失敗しました。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, Me)
             Finally
 
             End Try
