@@ -11,8 +11,8 @@ Partial Public Class SFrm_Tanka
     Private Function GetSearchOneDataNo(ByVal StrVal_Data As String) As Boolean
 
         Dim EnmLoc_UseKind As NSDDataFile.NSD_DATA_USE_KIND
-        ' Stays False when nothing matches or when any step throws, because the catch below is
-        ' empty.
+        ' Stays False when nothing matches. An exception from any step is passed to the
+        ' caller.
         GetSearchOneDataNo = False
 
         Dim InfoSearchData As NSDDataFile.NSD_SEARCH_DATA_NAME_INFO
@@ -81,8 +81,8 @@ Partial Public Class SFrm_Tanka
                                                                             NSDDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False)
 
                 If BlnLoc_Ret = True Then
-                    ' A non-null but empty array would throw on index 0 and end in the catch,
-                    ' returning False.
+                    ' A non-null but empty array would throw on index 0, and the exception is
+                    ' passed to the caller.
                     If InfoLoc_DataKey Is Nothing = False Then
                         Cls_SearchKey = Nothing
                         Cls_SearchKey = InfoLoc_DataKey(0)
@@ -96,7 +96,7 @@ Partial Public Class SFrm_Tanka
             Next
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function
@@ -109,8 +109,8 @@ Partial Public Class SFrm_Tanka
     Private Function GetLastNo() As Single
         Dim EnmLoc_UseKind As NSDDataFile.NSD_DATA_USE_KIND
 
-        ' Returns 0 when no record is found. If an exception occurs, it returns the largest value
-        ' found so far.
+        ' Returns 0 when no record is found. If an exception occurs, it is passed to the
+        ' caller.
         GetLastNo = 0.0F
         Dim Int_SerarchFieldCount As Integer
         Dim Int_Loop1, Int_Loop2 As Integer
@@ -121,8 +121,8 @@ Partial Public Class SFrm_Tanka
             Int_SerarchFieldCount = 0
             Int_Loop1 = 0
 
-            ' This inner catch swallows everything, so the outer catch never receives an
-            ' exception.
+            ' This inner catch passes every exception on to the outer catch, which passes it
+            ' to the caller.
             Try
                 InfoSearchData = Cls_FileInfo.SearchInfo(Int_Loop1)
                 Int_SerarchFieldCount = Cls_FileInfo.SearchInfo(Int_Loop1).FieldNames.Length
@@ -238,11 +238,11 @@ Partial Public Class SFrm_Tanka
                 Next
 
             Catch ex As Exception
-
+                Throw
             End Try
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Function
