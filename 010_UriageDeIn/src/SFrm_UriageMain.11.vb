@@ -998,9 +998,9 @@ Partial Public Class SFrm_UriageMain
 						GyouNoList(MoveCtrlIndex) += 1
 						GyouNo = GyouNoList(MoveCtrlIndex)
 						' The move index is the header box count plus earlier rows plus the column
-						' slot. For example, 45 header boxes, MaxTextBoxCount 39 (40 columns),
-						' slot 3 on its third appearance gives 3 + 45 + 2 × 40 = 128.
-						MoveCtrlIndex += Str1DataCtrlCount + (GyouNoList(MoveCtrlIndex) - 1) * (MaxTextBoxCount + 1)
+						' slot. For example, 45 header boxes, 30 text boxes per row,
+						' slot 3 on its third appearance gives 3 + 45 + 2 × 30 = 108.
+						MoveCtrlIndex += Str1DataCtrlCount + (GyouNoList(MoveCtrlIndex) - 1) * MeisaiItemMaxCount
 
 				End Select
 				' Control kinds other than text box and check box leave the style and index as
