@@ -450,8 +450,7 @@ Partial Public Class SFrm_UriageMain
                     If B_Label Is Nothing = False Then ClsRef_DKind.Cls_TextBox(IntCls_NowTextIndex).AddLabelCtrl(B_Label, False)
                     InitControl_OneTextBoxItem(ClsRef_DKind, IntCls_NowTextIndex, i1, HeaderTableInfo, StartRowIndexChecked)
                     ' Boxes are appended in creation order, header fields first and then detail
-                    ' rows in row order. The count taken after the header loop relies on this
-                    ' order.
+                    ' rows in row order.
                     ClsRef_DKind.Cls_TextBoxList.Add(ClsRef_DKind.Cls_TextBox(IntCls_NowTextIndex))
                     InitControl_TextBox_SetStdInfo(ClsRef_DKind.Cls_TextBox(IntCls_NowTextIndex))
 
@@ -475,10 +474,9 @@ Partial Public Class SFrm_UriageMain
             Dim Int_MeisaiGyou As Integer = 0
 
             Dim Int_TextBox_Kosuu As Integer
-            ' The count is taken after the header loop and before the detail loop. It therefore
-            ' covers the header boxes plus anything already in the list, since an existing list is
-            ' kept and added to. The move-list index for detail rows starts from this count.
-            Int_TextBox_Kosuu = ClsRef_DKind.Cls_TextBoxList.Count
+            ' The move-list index for detail rows starts from the header text box count, the same
+            ' base the detail loop uses for the Cls_TextBox array.
+            Int_TextBox_Kosuu = Int_HeaderFieldCount
 
             ' The detail index arrays are sized before the loop, because each row writes
             ' Int_MeisaiTextIndexList(row, column) and IntCls_MeisaiTaxMoneyIndex1_1(row).
@@ -764,12 +762,12 @@ Partial Public Class SFrm_UriageMain
 
                         ' The n-th time a detail column appears in the move list, it is bound to
                         ' row n-1. The index is the column's control index plus the header box
-                        ' count plus (n - 1) × (Int_MeisaiAllFieldCount2 + 1). For example, with
+                        ' count plus (n - 1) × Int_MeisaiFieldCount. For example, with
                         ' 30 header boxes, column index 5, the third occurrence and
-                        ' Int_MeisaiAllFieldCount2 = 19: 5 + 30 + 2 × 20 = 75. The detail loop
+                        ' Int_MeisaiFieldCount = 20: 5 + 30 + 2 × 20 = 75. The detail loop
                         ' above uses Int_HeaderFieldCount and Int_MeisaiFieldCount for the same
                         ' index, so keep the two formulas in step if either changes.
-                        Int_MeisaiCtrlIndex = Int_MeisaiCtrlIndex + (Int_TextBox_Kosuu + (IntCls_MKosuu(Int_MeisaiCtrlIndex) - 1) * (Int_MeisaiAllFieldCount2 + 1))
+                        Int_MeisaiCtrlIndex = Int_MeisaiCtrlIndex + (Int_TextBox_Kosuu + (IntCls_MKosuu(Int_MeisaiCtrlIndex) - 1) * Int_MeisaiFieldCount)
 
                 End Select
 
