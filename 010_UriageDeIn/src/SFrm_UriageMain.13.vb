@@ -619,10 +619,10 @@ Partial Public Class SFrm_UriageMain
                         Index = MeisaiIndex.Items(SIndex_1)
                         TableMGyouCnString(Index) += 1
                         MeisaiLineNo = TableMGyouCnString(Index)
-                        ' Detail index = slot + MeisaiTopIndex + (line - 1) × (AllMFMaxCount + 1).
-                        ' For example, slot 4 on its third line with base 20 and 19 fields per
-                        ' line is 4 + 20 + 38 = 62.
-                        Index += (MeisaiTopIndex + (TableMGyouCnString(Index) - 1) * (AllMFMaxCount + 1))
+                        ' Detail index = slot + MeisaiTopIndex + (line - 1) × MFMaxCount.
+                        ' For example, slot 4 on its third line with base 20 and 15 text boxes per
+                        ' line is 4 + 20 + 30 = 54.
+                        Index += (MeisaiTopIndex + (TableMGyouCnString(Index) - 1) * MFMaxCount)
                 End Select
                 ' Only the index for the current control kind is set; the other keeps the previous
                 ' entry's value, and any other kind changes neither.
