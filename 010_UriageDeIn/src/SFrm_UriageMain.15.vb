@@ -281,8 +281,8 @@ Partial Public Class SFrm_UriageMain
                         ClsRef_DKind.IntCls_TaxDispIndex = Indx
                     Case 20     '備考１
                         F_CtrlIndex = 21
-                        MoneyFlg = True
-                        MoneyFormat = "#,0"
+                        MoneyFlg = False
+                        MoneyFormat = Nothing
                     Case 21     '支払日（社名）
                         F_CtrlIndex = 6
 
@@ -442,6 +442,7 @@ Partial Public Class SFrm_UriageMain
                 ClsRef_DKind.Cls_TextBox(Indx).TableInfo = TextInfo
                 ClsRef_DKind.Int_MeisaiTextIndexList(MeisaiGyouCnt, SyouhinGyouCnt) = Indx
 
+                Ctrl_Label = Nothing
                 Dim M_CtrlIndex As Integer = -1
 
                 ' Table field order and screen control order differ here. Field 14 uses control 6,
@@ -751,10 +752,10 @@ Partial Public Class SFrm_UriageMain
 
                         ' Detail rows are counted by occurrence. The Nth move entry for the same
                         ' detail field goes to detail row N, and each earlier row adds
-                        ' MeisaiMaxIndex + 1 to the slot. For example, with 30 header boxes,
-                        ' MeisaiMaxIndex 27 and field slot 2, the third occurrence gives 2 + 30 +
+                        ' MeisaiDataMaxIndex to the slot. For example, with 30 header boxes,
+                        ' 28 text boxes per row and field slot 2, the third occurrence gives 2 + 30 +
                         ' 2 * 28 = 88.
-                        TextBoxIndx = TextBoxIndx + (FirstGyouControlCount + ((TableIndxList(TextBoxIndx) - 1) * (MeisaiMaxIndex + 1)))
+                        TextBoxIndx = TextBoxIndx + (FirstGyouControlCount + ((TableIndxList(TextBoxIndx) - 1) * MeisaiDataMaxIndex))
 
                 End Select
                 Select Case TableCtrl_List.Int_ControlKind
