@@ -963,15 +963,14 @@ Partial Public Class SFrm_UriageMain
                         TableFieldList(CtrlIndex) += 1
                         CurrentLine = TableFieldList(CtrlIndex)
                         ' Turns a detail field's control index into its textbox slot. The slot
-                        ' is the header count (MaxDisplayGyouCount) plus one block of
-                        ' MeisaiMaxIndexNo + 1 for each earlier row. Example: control index 12
-                        ' on its third appearance, with MaxDisplayGyouCount 40 and
-                        ' MeisaiMaxIndexNo 29, gives 12 + 40 + 2 * 30 = 112. The right side
+                        ' is the header textbox count (TextBoxMaxCount) plus one block of
+                        ' TextBoxMaxCnt for each earlier row. Example: control index 12
+                        ' on its third appearance, with TextBoxMaxCount 40 and
+                        ' TextBoxMaxCnt 30, gives 12 + 40 + 2 * 30 = 112. The right side
                         ' reads TableFieldList(CtrlIndex) before CtrlIndex is reassigned. This
-                        ' matches the slot the detail loop gave the textbox only while
-                        ' MaxDisplayGyouCount equals TextBoxMaxCount and MeisaiMaxIndexNo + 1
-                        ' equals TextBoxMaxCnt, so the two formulas have to change together.
-                        CtrlIndex += MaxDisplayGyouCount + (TableFieldList(CtrlIndex) - 1) * (MeisaiMaxIndexNo + 1)
+                        ' matches the slot the detail loop gave the textbox, so the two
+                        ' formulas have to change together.
+                        CtrlIndex += TextBoxMaxCount + (TableFieldList(CtrlIndex) - 1) * TextBoxMaxCnt
                 End Select
                 Select Case Cls_TableFieldInfo.Int_ControlKind
                     Case NSDSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
