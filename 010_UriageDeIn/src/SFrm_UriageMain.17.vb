@@ -91,7 +91,7 @@ Partial Public Class SFrm_UriageMain
             ' Queued for Set_AddChangeGetTextBox, which links the boxes in one pass. The slot for
             ' IntVal_Index must already hold an ArrayList. Otherwise this throws and the skip flag
             ' below is never set.
-            ClsRef_AddChangeGetTextBoxList(IntVal_Index).Add(ClsVal_TableCtrlIndexInfo.Items(IntVal_Index))
+            ClsRef_AddChangeGetTextBoxList(IntVal_Index).Add(IntVal_Index)
             ' Tells InitControl_OneTextBoxItem not to paint the drop-down image over this button.
             ' For the same field, this must run before that method.
             BlnRef_ButtonImageSkip = True
