@@ -398,11 +398,10 @@ Partial Class SFrm_UriageMain
                                                     End If
                                                 End If
                                         End Select
-                                        ' This Select compares the whole flag value for equality,
-                                        ' unlike the bitwise test above. The ID case runs only
-                                        ' when Int_Specially_InputStyle is exactly
-                                        ' Style_SetIDValue.
-                                        Select Case UtFl.Int_Specially_InputStyle
+                                        ' This Select masks the flag value to the combo and ID
+                                        ' bits, so the ID case runs whenever the ID bit is set,
+                                        ' even when other style bits are set too.
+                                        Select Case UtFl.Int_Specially_InputStyle And (NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue Or NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue)
                                             Case NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                                                 Dim IntVal_ComboBoxIndex As Integer = UtFl.Str_ComboBoxContents
                                                 If objValue Is Nothing Then
@@ -471,7 +470,7 @@ Partial Class SFrm_UriageMain
                                                         End If
                                                     End If
                                             End Select
-                                            Select Case UtFl.Int_Specially_InputStyle
+                                            Select Case UtFl.Int_Specially_InputStyle And (NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue Or NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue)
                                                 Case NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                                                     Dim IntVal_ComboBoxIndex As Integer = UtFl.Str_ComboBoxContents
                                                     If objValue Is Nothing Then
