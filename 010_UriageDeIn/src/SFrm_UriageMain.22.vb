@@ -317,7 +317,7 @@ JUMP_NEXT:
                                                                                 Obj_Res = ConvertDecial(Obj_Res) / ConvertDecial(Obj_Item)
                                                                         End Select
                                                                     Catch ex As Exception
-
+                                                                        Obj_Res = Nothing           '仮結果を空に
                                                                     End Try
                                                                 End If
                                                             Next
@@ -382,11 +382,11 @@ JUMP_ItemChange:
                                                                                 End If
                                                                             End If
                                                                     End Select
-                                                                ElseIf Not String.IsNullOrEmpty(.SetTextBox.Text) AndAlso Obj_Res Is Nothing Then    '仮結果が空で、自データがあれば初期化
+                                                                ElseIf Not String.IsNullOrEmpty(.SetTextBox.Text) AndAlso NSDIsNullOrEmpty(Obj_Res) Then    '仮結果が空で、自データがあれば初期化
                                                                     .SetTextBox.Text = Nothing
                                                                 End If
                                                             Else
-                                                                If Obj_Res = 24 Then
+                                                                If IsNumeric(Obj_Res) AndAlso Obj_Res = 24 Then
                                                                     Dim BlnDez As Boolean = Nothing
                                                                 End If
 
