@@ -916,6 +916,7 @@ Partial Public Class SFrm_UriageMain
                     ' +18 only turns the other side off and reaches no case.
                     Case 15, 17
                         '単価が変更になった時の計算
+                        Dim Bln_SuuryouBlank As Boolean = False
                         Sng_Suuryou = 0
                         If CalcStyle = NSDSystemTable.NSDTbl_CustomerKashiInfo.NSD_CALC_STYLE.STYLE_UNIT Then
                             Int_CntrolIndex = Int_StartControlIndex + 7
@@ -924,10 +925,12 @@ Partial Public Class SFrm_UriageMain
                                 If NSDIsNullOrEmpty(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text.Trim()) Then
                                     Int_CntrolIndex = Int_StartControlIndex + 10
                                     ' In UNIT style the quantity is the first of +7, +9 and +10
-                                    ' that is not blank. CSng throws on text that is not a number,
-                                    ' such as an empty +10. The empty Catch then ends the handler
-                                    ' with the amounts unchanged.
-                                    Sng_Suuryou = CSng(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text)
+                                    ' that is not blank. When all three are blank, the amounts
+                                    ' on the enabled sides are blanked.
+                                    Bln_SuuryouBlank = NSDIsNullOrEmpty(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text.Trim())
+                                    If Bln_SuuryouBlank = False Then
+                                        Sng_Suuryou = CSng(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text)
+                                    End If
                                 Else
                                     Sng_Suuryou = CSng(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text)
                                 End If
@@ -937,14 +940,17 @@ Partial Public Class SFrm_UriageMain
                         Else
                             ' In BARA style only +10 counts as the quantity.
                             Int_CntrolIndex = Int_StartControlIndex + 10
-                            Sng_Suuryou = CSng(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text)
+                            Bln_SuuryouBlank = NSDIsNullOrEmpty(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text.Trim())
+                            If Bln_SuuryouBlank = False Then
+                                Sng_Suuryou = CSng(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text)
+                            End If
                         End If
 
                         ' Example: +15 changed to 150 with a quantity of 4 gives +16 = 600. The
                         ' sender is +15, so the sales flag is off and +18 is left as it is.
                         If Bln_NoTaxBlankFlg = True Then
                             Int_CntrolIndex = Int_StartControlIndex + 15
-                            If String.IsNullOrEmpty(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text) Then
+                            If Bln_SuuryouBlank OrElse String.IsNullOrEmpty(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text) Then
                                 Int_CntrolIndex = Int_StartControlIndex + 16
                                 DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text = ""
                             Else
@@ -962,7 +968,7 @@ Partial Public Class SFrm_UriageMain
 
                         If Bln_SalesBlankFlg = True Then
                             Int_CntrolIndex = Int_StartControlIndex + 17
-                            If String.IsNullOrEmpty(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text) Then
+                            If Bln_SuuryouBlank OrElse String.IsNullOrEmpty(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text) Then
                                 Int_CntrolIndex = Int_StartControlIndex + 18
                                 DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text = ""
                             Else
