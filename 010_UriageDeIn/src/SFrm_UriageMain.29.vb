@@ -415,7 +415,7 @@ Partial Public Class SFrm_UriageMain
                                         Next
                                         '最終行
                                         For ic As Integer = .StartTextIndex(.MaxCount - 1) To .EndTextIndex(.MaxCount - 1)
-                                            If .GyouNoText(.MaxCount - 1).Equals(Cls_NowDenpyouKind.Cls_TextBox(ic).SetTextBox) = False Then
+                                            If .GyouNoText(.MaxCount - 1).SetTextBox.Equals(Cls_NowDenpyouKind.Cls_TextBox(ic).SetTextBox) = False Then
                                                 Me.InitCtrol_TextBoxValue(Cls_NowDenpyouKind.Cls_TextBox(ic))
                                             End If
                                         Next
@@ -551,7 +551,7 @@ Partial Public Class SFrm_UriageMain
                                         For ic As Integer = .StartTextIndex(FindInt) To .EndTextIndex(FindInt)
                                             ' Clears the inserted line except its line number box,
                                             ' so the numbering stays in place.
-                                            If .GyouNoText(FindInt).Equals(Cls_NowDenpyouKind.Cls_TextBox(ic).SetTextBox) = False Then
+                                            If .GyouNoText(FindInt).SetTextBox.Equals(Cls_NowDenpyouKind.Cls_TextBox(ic).SetTextBox) = False Then
                                                 Cls_NowDenpyouKind.Cls_TextBox(ic).SetTextBox.Text = Nothing
                                                 Me.InitCtrol_TextBoxValue(Cls_NowDenpyouKind.Cls_TextBox(ic))
                                             End If
