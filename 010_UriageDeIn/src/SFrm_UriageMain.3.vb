@@ -293,7 +293,9 @@ Partial Public Class SFrm_UriageMain
                     For IntLe_No = 0 To SngCls_FontRate.Length - 1
                         ' Six levels (0 to 5) are measured for the configured display size, using
                         ' a sample that mixes a Latin and a Japanese glyph.
-                        SizeT = GrsClsT.MeasureString("Aあ", New Font(Me.Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, IntLe_No)))
+                        Using FontT As New Font(Me.Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, IntLe_No))
+                            SizeT = GrsClsT.MeasureString("Aあ", FontT)
+                        End Using
                         SngCls_FontRate(IntLe_No) = SizeT.Width
                     Next
                 Catch ex As Exception
