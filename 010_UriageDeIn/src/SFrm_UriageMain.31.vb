@@ -533,10 +533,10 @@ Partial Public Class SFrm_UriageMain
             If Dec_HeaderTotal(0, 0) = 0 Then
 
             Else
-                ' The rate is applied in Single precision and the product is converted back to
-                ' Decimal before rounding. Example: a total of 1,234 at rate 8 gives 98.72, which
+                ' The rate is converted to Decimal and applied to the total before rounding.
+                ' Example: a total of 1,234 at rate 8 gives 98.72, which
                 ' becomes 98 when cut and 99 when rounded or rounded up.
-                Dec_HeaderTotal(0, 0) = CSng(Dec_HeaderTotal(0, 0)) * (ClsLocal_TaxInfo.Sng_Ritu1 / 100)
+                Dec_HeaderTotal(0, 0) = Dec_HeaderTotal(0, 0) * (CDec(ClsLocal_TaxInfo.Sng_Ritu1) / 100)
             End If
 
             Dec_HeaderTotal(0, 0) = GetTaxHasuuCheckValue(IntLocal_HasuuStyle, Dec_HeaderTotal(0, 0))
@@ -546,7 +546,7 @@ Partial Public Class SFrm_UriageMain
 
             If Dec_HeaderTotal(0, 1) = 0 Then
             Else
-                Dec_HeaderTotal(0, 1) = CSng(Dec_HeaderTotal(0, 1)) * (ClsLocal_TaxInfo.Sng_Ritu2 / 100)
+                Dec_HeaderTotal(0, 1) = Dec_HeaderTotal(0, 1) * (CDec(ClsLocal_TaxInfo.Sng_Ritu2) / 100)
             End If
 
             Dec_HeaderTotal(0, 1) = GetTaxHasuuCheckValue(IntLocal_HasuuStyle, Dec_HeaderTotal(0, 1))
@@ -556,7 +556,7 @@ Partial Public Class SFrm_UriageMain
 
             If Dec_HeaderTotal(0, 2) = 0 Then
             Else
-                Dec_HeaderTotal(0, 2) = CSng(Dec_HeaderTotal(0, 2)) * (ClsLocal_TaxInfo.Sng_Ritu3 / 100)
+                Dec_HeaderTotal(0, 2) = Dec_HeaderTotal(0, 2) * (CDec(ClsLocal_TaxInfo.Sng_Ritu3) / 100)
             End If
 
             Dec_HeaderTotal(0, 2) = GetTaxHasuuCheckValue(IntLocal_HasuuStyle, Dec_HeaderTotal(0, 2))
@@ -566,7 +566,7 @@ Partial Public Class SFrm_UriageMain
 
             If Dec_HeaderTotal(1, 0) = 0 Then
             Else
-                Dec_HeaderTotal(1, 0) = CSng(Dec_HeaderTotal(1, 0)) * (ClsLocal_TaxInfo.Sng_Ritu1 / 100)
+                Dec_HeaderTotal(1, 0) = Dec_HeaderTotal(1, 0) * (CDec(ClsLocal_TaxInfo.Sng_Ritu1) / 100)
             End If
 
             Dec_HeaderTotal(1, 0) = GetTaxHasuuCheckValue(IntLocal_HasuuStyle, Dec_HeaderTotal(1, 0))
@@ -576,7 +576,7 @@ Partial Public Class SFrm_UriageMain
 
             If Dec_HeaderTotal(1, 1) = 0 Then
             Else
-                Dec_HeaderTotal(1, 1) = CSng(Dec_HeaderTotal(1, 1)) * (ClsLocal_TaxInfo.Sng_Ritu2 / 100)
+                Dec_HeaderTotal(1, 1) = Dec_HeaderTotal(1, 1) * (CDec(ClsLocal_TaxInfo.Sng_Ritu2) / 100)
             End If
 
             Dec_HeaderTotal(1, 1) = GetTaxHasuuCheckValue(IntLocal_HasuuStyle, Dec_HeaderTotal(1, 1))
@@ -586,7 +586,7 @@ Partial Public Class SFrm_UriageMain
 
             If Dec_HeaderTotal(1, 2) = 0 Then
             Else
-                Dec_HeaderTotal(1, 2) = CSng(Dec_HeaderTotal(1, 2)) * (ClsLocal_TaxInfo.Sng_Ritu3 / 100)
+                Dec_HeaderTotal(1, 2) = Dec_HeaderTotal(1, 2) * (CDec(ClsLocal_TaxInfo.Sng_Ritu3) / 100)
             End If
 
             Dec_HeaderTotal(1, 2) = GetTaxHasuuCheckValue(IntLocal_HasuuStyle, Dec_HeaderTotal(1, 2))
@@ -700,11 +700,11 @@ Partial Public Class SFrm_UriageMain
 
                 Case CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_4Down5Up
                     ' １円未満四捨五入
-                    GetTaxHasuuCheckValue = Fix(DecVal_Value + 0.5)
+                    GetTaxHasuuCheckValue = Math.Round(DecVal_Value, MidpointRounding.AwayFromZero)
                 Case CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_Up
                     ' １円未満切り上げ
                     If Fix(DecVal_Value) <> DecVal_Value Then
-                        GetTaxHasuuCheckValue = Fix(DecVal_Value) + 1
+                        GetTaxHasuuCheckValue = Fix(DecVal_Value) + Math.Sign(DecVal_Value)
                     Else
                         GetTaxHasuuCheckValue = DecVal_Value
                     End If
