@@ -151,7 +151,8 @@ Partial Public Class SFrm_UriageMain
             End With
 
         Catch ex As Exception
-            ' Any exception ends the print without a message, and Finally still releases CLS_DPI.
+            ' Any exception ends the print with a message, and Finally still releases CLS_DPI.
+            NSDMsgBox("印刷に失敗しました。" & vbCrLf & ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
             Exit Sub
         Finally
             CLS_DPI = Nothing
@@ -175,7 +176,8 @@ Partial Public Class SFrm_UriageMain
             WriteData()
 
         Catch ex As Exception
-            ' A failed write ends without a message to the user.
+            ' A failed write ends with a message to the user.
+            NSDMsgBox("書き込みに失敗しました。" & vbCrLf & ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
             Exit Sub
         End Try
     End Sub
