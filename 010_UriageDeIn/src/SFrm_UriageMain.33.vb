@@ -16,7 +16,7 @@ Partial Public Class SFrm_UriageMain
 
         ' Steps run in this order: check for input, check required header items, mark filled rows,
         ' close gaps between rows, check required detail items, recount rows, then collect and
-        ' write. Any exception is caught without a message.
+        ' write. Any exception is caught and reported as a failed save.
         Try
 
             '################################################################
@@ -81,7 +81,7 @@ Partial Public Class SFrm_UriageMain
                     '入力されているチェックボックスが存在するかを調べる
                     Dim IntLoop_CB As Integer
                     For IntLoop_CB = 0 To ClsDenpyoInfo.Cls_CheckBox.Length - 1
-                        BlnInputData = Is_ChangeInputData(ClsDenpyoInfo.Cls_CheckBox(IntLoop_CB))
+                        BlnInputData = BlnInputData OrElse Is_ChangeInputData(ClsDenpyoInfo.Cls_CheckBox(IntLoop_CB))
                         If BlnInputData = True Then Exit For
                     Next
                 End If
@@ -539,7 +539,7 @@ Partial Public Class SFrm_UriageMain
                 If ClsPub_PgInfo.Cls_SystemInfo.Bln_ChangeWriteNewPrintData = True Then
                     ' The field is set by name through reflection. Every header class must keep a
                     ' field with this exact name, or GetField returns Nothing and the outer Catch
-                    ' ends the save without a message.
+                    ' ends the save with a failure message.
                     ClsHeaderDataNoID.GetType.GetField("Str_DenpyouPrint").SetValue(ClsHeaderDataNoID, "0")
                 End If
 
@@ -750,6 +750,7 @@ Partial Public Class SFrm_UriageMain
                 End If
 
             Catch ex As Exception
+                Call NSDMsgBox("登録に失敗しました。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
 
             Finally
 
