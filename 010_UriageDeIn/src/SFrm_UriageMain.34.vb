@@ -142,11 +142,13 @@ Partial Public Class SFrm_UriageMain
 
             Dim EnmLocal_Style As CYRIBEX_SaikenTable.CYRIBEX_SAIKEN_EDIT_STYLE = CYRIBEX_SaikenTable.CYRIBEX_SAIKEN_EDIT_STYLE.EDIT_OK
             ' Cls_Saiken must be set before this is called. If the check throws, the style step is
-            ' skipped, and the lock flag, message and write button keep their previous state.
+            ' skipped, the lock flag is set and the write button is disabled; the message keeps its previous state.
             EnmLocal_Style = Cls_Saiken.CheckEditData(IntVal_CustomerID, StrVal_CheckDay)
             SetEditStyle(EnmLocal_Style)
 
         Catch ex As Exception
+            BlnCls_EditLock = True
+            SetEnabled_WriteButton(False)
         End Try
     End Sub
 
