@@ -352,7 +352,8 @@ Partial Public Class SFrm_UriageMain
 
                                 ' Style_OtherSet means the group defers to the current slip kind,
                                 ' so the kind's own Int_HasuuStyle is taken instead.
-                                If Cls_CalcInfo.Int_HasuuStyle = NSDSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_OtherSet Then
+                                If Not Cls_NowDenpyouKind Is Nothing AndAlso _
+                                   Cls_CalcInfo.Int_HasuuStyle = NSDSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_OtherSet Then
                                     Cls_CalcInfo.Int_HasuuStyle = Cls_NowDenpyouKind.Int_HasuuStyle
                                 End If
 
