@@ -8,7 +8,7 @@ Partial Public Class SFrm_UriageMain
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function GetLastNo() As Single
-        ' Stays 0 when no record is found for any use kind or when the first read fails.
+        ' Stays 0 when no record is found for any use kind.
         GetLastNo = 0
 
         Try
@@ -25,8 +25,7 @@ Partial Public Class SFrm_UriageMain
             Int_ListTargetNo = 0    '参照先データファイルのインデックス
             Int_Cnt = 0             '参照先データファイルのレコード位置
             ' Any exception inside this Try ends the whole loop. A failure while reading one use
-            ' kind therefore skips the remaining kinds, and the function returns the largest value
-            ' found so far, or 0.
+            ' kind is passed on to the caller, so no partial maximum is returned.
             Try
                 Sarch_Info = Cls_FileInfo.SearchInfo(Int_ListTargetNo)
                 nFieldCount = Cls_FileInfo.SearchInfo(Int_ListTargetNo).FieldNames.Length
@@ -129,10 +128,10 @@ Partial Public Class SFrm_UriageMain
                     End If
                 Next
             Catch ex As Exception
-
+                Throw
             End Try
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 
