@@ -92,9 +92,10 @@ Partial Public Class SFrm_UriageMain
             Do
                 blnLoopError = False
                 Dim Serializer As System.Xml.Serialization.XmlSerializer = New System.Xml.Serialization.XmlSerializer(GetType(myInfoData.Info))
+                Try
                 Using fs As New System.IO.FileStream(strPath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                    ' An open or deserialize failure is outside the inner Try. It goes straight to
-                    ' the outer Catch without retry, and the function returns False.
+                    ' An open or deserialize failure is outside the inner Try. It is retried like
+                    ' a positioning error, and after the last attempt the current bounds are kept.
                     Dim myInfoObj As myInfoData.Info = DirectCast(Serializer.Deserialize(fs), myInfoData.Info)
                     Try
                         Dim blnMoveDisp As Boolean = True
@@ -205,6 +206,13 @@ Partial Public Class SFrm_UriageMain
                         myInfoObj = Nothing
                     End Try
                 End Using
+                Catch ex As Exception
+                    IntWk_LoopCount += 1
+                    If IntWk_LoopCount < Mdl_SystemFileCommon.IntPub_FileReadWriteRetryCount Then
+                        blnLoopError = True
+                        Threading.Thread.Sleep(Mdl_SystemFileCommon.IntPub_FileReadWriteRetryTime)
+                    End If
+                End Try
                 Serializer = Nothing
             Loop While blnLoopError = True
 
