@@ -103,7 +103,7 @@ Partial Public Class SFrm_UriageMain
 
         End If
 
-        Return True
+        Return MyBase.PreProcessMessage(msg)
 
     End Function
 
