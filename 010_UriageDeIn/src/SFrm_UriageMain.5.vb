@@ -110,7 +110,17 @@ Partial Public Class SFrm_UriageMain
             ' Runs after every path that did not revert the spinner.
             SetLbl_EditKind()                                                       '2008.06.03
         Catch ex As Exception
-
+            Mdl_Msg.CYRIBEXMsgBox("データの表示に失敗しました。" & vbCrLf & ex.Message,
+                                  MessageBoxButtons.OK,
+                                  Nothing,
+                                  MessageBoxIcon.Error,
+                                  MessageBoxDefaultButton.Button1,
+                                  Me
+                                  )
+            If IntCls_DispDataNo <> -1 Then
+                Me.NUD_DispData.Value = IntCls_DispDataNo
+            End If
+            SetLbl_EditKind()
         Finally
 
         End Try
