@@ -318,7 +318,7 @@ Partial Public Class SFrm_UriageMain
 
                                         ' Rows that are Nothing are skipped and keep goods
                                         ' link number 0.
-                                        For LocIndex As Integer = 0 To Typ_TableData.Cls_MeisaiData.Length - 1
+                                        For LocIndex As Integer = 0 To If(Typ_TableData.Cls_MeisaiData Is Nothing, 0, Typ_TableData.Cls_MeisaiData.Length) - 1
 
                                             If Typ_TableData.Cls_MeisaiData(LocIndex) IsNot Nothing Then
 
@@ -353,7 +353,7 @@ Partial Public Class SFrm_UriageMain
                                         '請求日の読込
                                         LocDateSeikyu = Typ_TableData.Cls_HeaerData(0).Date_SeikyuDay
 
-                                        For LocIndex As Integer = 0 To Typ_TableData.Cls_MeisaiData.Length - 1
+                                        For LocIndex As Integer = 0 To If(Typ_TableData.Cls_MeisaiData Is Nothing, 0, Typ_TableData.Cls_MeisaiData.Length) - 1
 
                                             If Typ_TableData.Cls_MeisaiData(LocIndex) IsNot Nothing Then
 
@@ -384,7 +384,7 @@ Partial Public Class SFrm_UriageMain
                                         '請求日の読込
                                         LocDateSeikyu = Typ_TableData.Cls_HeaerData(0).Date_SeikyuDay
 
-                                        For LocIndex As Integer = 0 To Typ_TableData.Cls_MeisaiData.Length - 1
+                                        For LocIndex As Integer = 0 To If(Typ_TableData.Cls_MeisaiData Is Nothing, 0, Typ_TableData.Cls_MeisaiData.Length) - 1
 
                                             If Typ_TableData.Cls_MeisaiData(LocIndex) IsNot Nothing Then
 
@@ -537,7 +537,7 @@ Partial Public Class SFrm_UriageMain
                                         '請求日の読込
                                         LocDateSeikyu = Typ_TableData.Cls_HeaerData(0).Date_SeikyuDay
 
-                                        For LocIndex As Integer = 0 To Typ_TableData.Cls_MeisaiData.Length - 1
+                                        For LocIndex As Integer = 0 To If(Typ_TableData.Cls_MeisaiData Is Nothing, 0, Typ_TableData.Cls_MeisaiData.Length) - 1
 
                                             If Typ_TableData.Cls_MeisaiData(LocIndex) IsNot Nothing Then
 
@@ -568,7 +568,7 @@ Partial Public Class SFrm_UriageMain
                                         '請求日の読込
                                         LocDateSeikyu = Typ_TableData.Cls_HeaerData(0).Date_SeikyuDay
 
-                                        For LocIndex As Integer = 0 To Typ_TableData.Cls_MeisaiData.Length - 1
+                                        For LocIndex As Integer = 0 To If(Typ_TableData.Cls_MeisaiData Is Nothing, 0, Typ_TableData.Cls_MeisaiData.Length) - 1
 
                                             If Typ_TableData.Cls_MeisaiData(LocIndex) IsNot Nothing Then
 
@@ -599,7 +599,7 @@ Partial Public Class SFrm_UriageMain
                                         '請求日の読込
                                         LocDateSeikyu = Typ_TableData.Cls_HeaerData(0).Date_SeikyuDay
 
-                                        For LocIndex As Integer = 0 To Typ_TableData.Cls_MeisaiData.Length - 1
+                                        For LocIndex As Integer = 0 To If(Typ_TableData.Cls_MeisaiData Is Nothing, 0, Typ_TableData.Cls_MeisaiData.Length) - 1
 
                                             If Typ_TableData.Cls_MeisaiData(LocIndex) IsNot Nothing Then
 
@@ -630,7 +630,7 @@ Partial Public Class SFrm_UriageMain
                                         '請求日の読込
                                         LocDateSeikyu = Typ_TableData.Cls_HeaerData(0).Date_SeikyuDay
 
-                                        For LocIndex As Integer = 0 To Typ_TableData.Cls_MeisaiData.Length - 1
+                                        For LocIndex As Integer = 0 To If(Typ_TableData.Cls_MeisaiData Is Nothing, 0, Typ_TableData.Cls_MeisaiData.Length) - 1
 
                                             If Typ_TableData.Cls_MeisaiData(LocIndex) IsNot Nothing Then
 
@@ -661,7 +661,7 @@ Partial Public Class SFrm_UriageMain
                                         '請求日の読込
                                         LocDateSeikyu = Typ_TableData.Cls_HeaerData(0).Date_SeikyuDay
 
-                                        For LocIndex As Integer = 0 To Typ_TableData.Cls_MeisaiData.Length - 1
+                                        For LocIndex As Integer = 0 To If(Typ_TableData.Cls_MeisaiData Is Nothing, 0, Typ_TableData.Cls_MeisaiData.Length) - 1
 
                                             If Typ_TableData.Cls_MeisaiData(LocIndex) IsNot Nothing Then
 
@@ -993,6 +993,13 @@ Partial Public Class SFrm_UriageMain
                 End If
 
             Catch ex As Exception
+
+                Call Mdl_Msg.NSDMsgBox("データが読み込めません。", _
+                                       MessageBoxButtons.OK, _
+                                       Nothing, _
+                                       MessageBoxIcon.Hand, _
+                                       MessageBoxDefaultButton.Button1, _
+                                       Me)
 
             Finally
 
