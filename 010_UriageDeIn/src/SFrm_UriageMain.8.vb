@@ -414,7 +414,7 @@ Partial Public Class SFrm_UriageMain
                             BlnKanmaSet = True
 
                             '数量の場合は小数点を表示
-                            StrSetKanmaChangeFormat = "#,0.#"
+                            StrSetKanmaChangeFormat = "#,0.##"
                             '_______________見出し
                             SetObjCtrol(GrpOb2, Lbl_Hyakaten01_TeiseiNouhinSuu)
 
@@ -597,9 +597,10 @@ Partial Public Class SFrm_UriageMain
             '共通ススメのコントロールの各細目情報
             j = 0
             Blntme = 0
+            SetObjCtrol(GrpOb, GB_Meisai_Hyakaten01)
             ' This is the number of boxes already in the list before any row box is added. It
-            ' counts the header boxes plus anything the list held before this call. It is only
-            ' used as the base for row positions in the move list.
+            ' counts the header boxes plus anything the list held before this call. Row positions
+            ' in the move list are based on the slot layout instead.
             IntMeisaiStartStdIndex2 = ClsRef_DKind.Cls_TextBoxList.Count
 
 
@@ -979,7 +980,7 @@ Partial Public Class SFrm_UriageMain
                     End With
 
                     ' Cases 0, 1 and 17 to 24 of the row loop set no group. Those fields get
-                    ' whatever group GrpOb last held, which may come from the header loop.
+                    ' whatever group GrpOb last held, which is the row group before the first row.
                     If GrpOb Is Nothing = False Then
                         ClsRef_DKind.Cls_TextBox(Blntmp2).AddLabelCtrl(GrpOb, False)
 
@@ -1071,7 +1072,7 @@ Partial Public Class SFrm_UriageMain
                         BlnMeisaiCount(IndexNo) += 1
                         IntMaxColIndex = BlnMeisaiCount(IndexNo)
                         '細目の位置を割り出す
-                        IndexNo += IntMeisaiStartStdIndex2 + ((BlnMeisaiCount(IndexNo) - 1) * (BlnMaxTextBoxCount2 + 1))
+                        IndexNo += BlnSetTextBoxCount + ((BlnMeisaiCount(IndexNo) - 1) * BlnSetTextBoxCount2)
 
 
                 End Select
