@@ -531,9 +531,9 @@ Partial Public Class SFrm_UriageMain
             IntCountX = 0
             IntMeisaiRow = 0
 
-            ' The boxes in the list at this point are taken as the base offset for detail entries
-            ' in the move info below. This equals IntHeaderTextCount only when the list was empty
-            ' on entry and every header text box was added.
+            ' The number of boxes in the list at this point is kept in IntCount. This equals
+            ' IntHeaderTextCount only when the list was empty on entry and every header text box
+            ' was added.
             IntCount = ClsRef_DKind.Cls_TextBoxList.Count
 
             ' Called with the row count and the last detail field number before the loop writes
@@ -887,13 +887,12 @@ Partial Public Class SFrm_UriageMain
                             ' name each detail column once per row, with rows in order.
                             ISpot_CtrlIndex_Main(IntCtrlIndex) += 1
                             IntSkipNo = ISpot_CtrlIndex_Main(IntCtrlIndex)
-                            ' Converts a column slot into a detail box index: the header boxes
-                            ' already in the list, plus one row width for each earlier appearance.
-                            ' Example: IntCount 30, IntMeisaiAllCount 23, slot 5 seen for the
-                            ' third time gives 5 + 30 + 2 * 24 = 83. This agrees with the index
-                            ' built in the detail loop only while IntCount equals
-                            ' IntHeaderTextCount and every detail field is a text box.
-                            IntCtrlIndex += (IntCount + ((ISpot_CtrlIndex_Main(IntCtrlIndex) - 1) * (IntMeisaiAllCount + 1)))
+                            ' Converts a column slot into a detail box index: all header text
+                            ' boxes, plus one row of detail text boxes for each earlier appearance.
+                            ' Example: IntHeaderTextCount 30, IntMeisaiTextCount 20, slot 5 seen
+                            ' for the third time gives 5 + 30 + 2 * 20 = 75. This agrees with the
+                            ' index built in the detail loop.
+                            IntCtrlIndex += (IntHeaderTextCount + ((ISpot_CtrlIndex_Main(IntCtrlIndex) - 1) * IntMeisaiTextCount))
                     End Select
 
                     ' The same settings object is reused on every pass. Only one of the text and
