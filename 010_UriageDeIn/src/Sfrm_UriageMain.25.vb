@@ -142,10 +142,10 @@ Partial Public Class SFrm_UriageMain
                         Else
                             If sender.Equals(CType(Cls_NowDenpyouKind.Cls_TextBoxList(Int_Index), CYRIBEXTextBox)) = True Then
                                 If Not Rec_GoodsInfo Is Nothing Then        '該当データが見つかった場合
-                                    ' Both writes are gated on Str_Tanka1 alone. The +6 field is
-                                    ' written only when Str_Tanka1 is non-empty, whatever
-                                    ' Str_GenkaTanka1 holds.
-                                    If Not String.IsNullOrEmpty(Rec_GoodsInfo.Str_Tanka1) Then        '単価が設定されている場合
+                                    ' Each write is gated on its own price. The +6 field is
+                                    ' written only when Str_GenkaTanka1 is non-empty, and +8
+                                    ' only when Str_Tanka1 is non-empty.
+                                    If Not String.IsNullOrEmpty(Rec_GoodsInfo.Str_GenkaTanka1) Then        '単価が設定されている場合
                                         Int_Index = Int_StartIndex + 6
                                         CType(Cls_NowDenpyouKind.Cls_TextBoxList(Int_Index), CYRIBEXTextBox).SetTextBox.Text = Rec_GoodsInfo.Str_GenkaTanka1
                                         CType(Cls_NowDenpyouKind.Cls_TextBoxList(Int_Index), CYRIBEXTextBox).SetText_LostFocus()
