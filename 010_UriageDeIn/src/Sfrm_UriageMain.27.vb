@@ -22,12 +22,14 @@ Partial Public Class SFrm_UriageMain
 			Dim Text_Info As CYRIBEXTextBox = DirectCast(sender, CYRIBEXTextBox)
 
 			With Text_Info
+				Dim WW_SetCheckOwner As Boolean = False
 				Try
 					If .SetCheckObject Is Nothing AndAlso .SkipLostFocus = False Then
 						' Marks the box as busy so nested LostFocus calls skip the body. The
 						' Finally block clears the mark, unless it was changed to
 						' CstIntCls_ConditionsNotRun in the meantime.
 						.SetCheckObject = CstIntCls_ConditionsCheck
+						WW_SetCheckOwner = True
 
 						Dim WW_CheckSetTextBox As Boolean
 						Dim Tbl As System.Windows.Forms.TextBox = .SetTextBox
@@ -600,7 +602,7 @@ Partial Public Class SFrm_UriageMain
 
 				Catch ex As Exception
 				Finally
-					If Not (.SetCheckObject = CstIntCls_ConditionsNotRun) Then
+					If WW_SetCheckOwner AndAlso Not (.SetCheckObject = CstIntCls_ConditionsNotRun) Then
 						.SetCheckObject = Nothing
 					End If
 				End Try
