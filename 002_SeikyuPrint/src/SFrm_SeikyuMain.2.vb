@@ -308,7 +308,9 @@ Label_NyuukinEnd:
                                             Uriage_Data = Nothing
                                             SaikenStyle = NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
                                             If NSDPrn.ReadDenpyouData(LngKey, SaikenStyle, Uriage_Data) = False Then
-                                                Exit For
+                                                .UriageDenpyouCount += 1
+                                                .UriageMeisaiCount = 0
+                                                Continue For
                                             End If
 
                                             '売上伝票ヘッダーをセットする
@@ -348,8 +350,7 @@ Label_NyuukinEnd:
                                             .UriageDenpyouCount += 1
                                             .UriageMeisaiCount = 0
                                         Next
-                                        ' A failed read or a normal finish marks all sales slips
-                                        ' as consumed.
+                                        ' A normal finish marks all sales slips as consumed.
                                         .UriageDenpyouCount = .Uriage_SearchKeyList.Length + 1
 ' The label comes after the consumed marker, so a page-full jump keeps the resume counters. The
 ' page total is set either way, but only while the sales list still had slips pending.
