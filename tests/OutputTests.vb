@@ -403,6 +403,32 @@ Public Class OutputTests
         End Using
     End Sub
 
+    ' 請求書(外税・四捨五入): 返品で期間の売上が -1,236 円なら消費税 10% の -123.6 円は -124 円で保存される
+    <Fact>
+    Public Sub ExternalTaxOnReturnsRoundsHalfAwayFromZero()
+        NewData()
+        Dim C4 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
+        C4.Str_No = "004" : C4.Str_Name = "第四商事" : C4.Str_RName = "第四商事" : C4.Str_SimeDay1 = "20" : C4.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        C4.Int_TaxKbn = NSDSystemTable.NSDTbl_CustomerCommonInfo.NSD_TAX_KBN.KBN_SEIKYU_TAX
+        C4.Int_TaxHasuu = NSDSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_4Down5Up
+        C4.Int_SeikyuMoneyKbn = NSDSystemTable.NSDTbl_CustomerCommonInfo.NSD_SEIKYUMONEY_KBN.KBN_BAIKA
+        Dim Customer = WriteRecord(C4, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        SalesSlip(Customer, "5", "1", -1236, -1)
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Assert.Empty(IssueInvoices(Frm, "RB_PrintStyle01", "RB_SeikyuZero02", "004", "004"))
+            Dim Info = ClsPub_DataFile.GetFileInfo(ClsPub_Table.TableName.Tbl_Saiken)
+            Dim Tax As Long? = Nothing
+            For No As Long = 1 To 10
+                Dim Obj As Object = Nothing
+                If ClsPub_DataFile.Read_DataFile(Obj, 0, Info.FileNo, No, Nothing) = False OrElse Obj Is Nothing Then Continue For
+                Dim S = CType(Obj, NSDSystemTable.CYRIBEXTbl_Saiken)
+                If S.Str_Seikyu_LinkNo = Customer.ToString Then Tax = S.Int_UriageTax
+            Next
+            Assert.Equal(-124L, Tax)
+            CloseForm(Frm)
+        End Using
+    End Sub
+
     ' ピッキングリスト: 売上伝票台帳・全範囲で集めた一覧が伝票の商品と数量を持つ
     <Fact>
     Public Sub PickingListMatchesTheSlips()
