@@ -588,6 +588,44 @@ Public Class OutputTests
         End Using
     End Sub
 
+    ' 請求書レイアウトのプリンター設定ボタン: 横向きを指定して OK で、プリンター設定にその設定を書き込む
+    <Fact>
+    Public Sub InvoiceLayoutPrinterButtonSavesTheSetting()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SeikyuPrint.SFrm_SeikyuMain)()
+            Dim StrInfo As String = Field(Of Object)(Frm, "Cls_PrinterInfo").PrinterInfoFilePath
+            Using Driver As New DialogDriver
+                Driver.OnForm = Sub(F)
+                                    If F Is Frm OrElse F.Tag IsNot Nothing OrElse F.GetType.Namespace <> "SeikyuPrint" Then Exit Sub
+                                    F.Tag = "answered"
+                                    Select Case F.GetType.Name
+                                        Case "Dialog_SelectSeikyuDenpyouKind"
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         CType(F.Controls.Find("LV_Denpyou", True)(0), ListView).Items(0).Selected = True
+                                                                         ClickOn(F, "OK_Button")
+                                                                         ClickOn(F, "Cancel_Button")
+                                                                     End Sub))
+                                        Case "Dialog_SeikyuPrnLayout"
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         ClickOn(F, "Btn_Printer")
+                                                                         ClickOn(F, "Cancel_Button")
+                                                                     End Sub))
+                                        Case "Dialog_SetSeikyuPrinter"
+                                            F.BeginInvoke(New Action(Sub()
+                                                                         CType(F.Controls.Find("Chk_Landscape", True)(0), CheckBox).Checked = True
+                                                                         RadioOf(F, "RB_Landscape02").Checked = True
+                                                                         ClickOn(F, "OK_Button")
+                                                                     End Sub))
+                                    End Select
+                                End Sub
+                Field(Of ToolStripMenuItem)(Frm, "_TSMI_PrintLayout").PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Contains("Paper_Horizontal", File.ReadAllText(StrInfo))
+            CloseForm(Frm)
+        End Using
+    End Sub
+
     ' 請求書のプレビュー: レイアウト設定のイメージボタンで、請求書の印刷ページ(サンプル値)がプレビューに描かれる
     <Fact>
     Public Sub InvoiceLayoutShowsInPrintPreview()
