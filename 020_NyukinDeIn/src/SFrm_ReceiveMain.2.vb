@@ -291,8 +291,10 @@ Partial Public Class SFrm_ReceiveMain
                         For i = 0 To SngCls_FontRate.Length - 1
                             ' Measuring "Aあ" takes both a Latin and a Japanese glyph into account
                             ' for each size.
-                            Dim sizef As SizeF = .MeasureString("Aあ", New Font(Me.Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CType(i, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE))))
-                            SngCls_FontRate(i) = sizef.Width
+                            Using MeasureFont As New Font(Me.Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CType(i, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE)))
+                                Dim sizef As SizeF = .MeasureString("Aあ", MeasureFont)
+                                SngCls_FontRate(i) = sizef.Width
+                            End Using
                         Next
 
                     End With
