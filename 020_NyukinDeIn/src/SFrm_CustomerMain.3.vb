@@ -678,8 +678,10 @@ Partial Public Class SFrm_CustomerMain
 
                         ' The width of the same two-character sample is measured at each font size
                         ' index, so the ratios compare sizes and not the text itself.
-                        LsngLocal_FontSize = LobjLocal_Graphics.MeasureString("Aあ", New Font(Me.Font.FontFamily,
-                                                                          GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, LintLoopA))).Width
+                        Using MeasureFont As New Font(Me.Font.FontFamily,
+                                                                          GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, LintLoopA))
+                            LsngLocal_FontSize = LobjLocal_Graphics.MeasureString("Aあ", MeasureFont).Width
+                        End Using
 
                         SngCls_FontRate(LintLoopA) = LsngLocal_FontSize
                     Next
