@@ -452,8 +452,10 @@ Partial Public Class SFrm_NyukinMain
 
                     For IntVal_Cnt1 = 0 To SngCls_FontRate.Length - 1
                         ' 文字列の測定
-                        Dim SizVal_Rect As SizeF = GrpVal_Gp.MeasureString("Aあ", _
-                                                                           New Font(Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CType(IntVal_Cnt1, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE))))
+                        Dim SizVal_Rect As SizeF
+                        Using MeasureFont As New Font(Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CType(IntVal_Cnt1, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE)))
+                            SizVal_Rect = GrpVal_Gp.MeasureString("Aあ", MeasureFont)
+                        End Using
                         ' If measuring fails partway, the entries not yet reached stay 0. If entry
                         ' 0 is 0, the division below yields Infinity or NaN instead of raising an
                         ' exception.
