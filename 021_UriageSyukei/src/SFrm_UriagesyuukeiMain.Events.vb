@@ -202,8 +202,10 @@ Partial Public Class SFrm_UriagesyuukeiMain
                 Try
                     Gra = Graphics.FromImage(Bmp)
                     For i As Integer = 0 To SngCls_FontRate.Length - 1
-                        Dim Str_Size As SizeF = Gra.MeasureString("Aあ", New Font(Me.Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, i)))
-                        SngCls_FontRate(i) = Str_Size.Width
+                        Using MeasureFont As New Font(Me.Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, i))
+                            Dim Str_Size As SizeF = Gra.MeasureString("Aあ", MeasureFont)
+                            SngCls_FontRate(i) = Str_Size.Width
+                        End Using
                     Next
                 Catch ex As Exception
 
