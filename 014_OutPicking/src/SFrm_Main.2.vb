@@ -259,8 +259,10 @@ PG_END:
                     For i As Integer = 0 To SngCls_FontRate.Length - 1
                         ' The sample text mixes a Latin character and a full-width character, and
                         ' only its measured width is kept.
-                        Dim Str_Size As SizeF = Gra.MeasureString("Aあ", New Font(Me.Font.FontFamily, Mdl_Common.GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, i)))
-                        SngCls_FontRate(i) = Str_Size.Width
+                        Using MeasureFont As New Font(Me.Font.FontFamily, Mdl_Common.GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, i))
+                            Dim Str_Size As SizeF = Gra.MeasureString("Aあ", MeasureFont)
+                            SngCls_FontRate(i) = Str_Size.Width
+                        End Using
                     Next
                 Catch ex As Exception
 
