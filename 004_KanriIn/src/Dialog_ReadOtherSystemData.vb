@@ -663,10 +663,10 @@ Public Class Dialog_ReadOtherSystemData
                                                         End With
                                                     Next
                                                 End With
-                                                Dim ObjWorkKeyValue As Object = ClsPub_DataFile.SetDataClassSearchKeyData(Cls_FileInfo, ClsSearchKeyFields)
+                                                Dim ObjWorkKeyValue As Object = ClsPub_DataFile.SetDataClassSearchKeyData(NfileinfoHeader, ClsSearchKeyFields)
 
                                                 Dim ClsArgumentInfo As NSDDataFile.NSD_SEARCH_ARGUMENT_INFO = New NSDDataFile.NSD_SEARCH_ARGUMENT_INFO
-                                                ClsArgumentInfo = ClsPub_DataFile.GetArgumentInfo(Cls_FileInfo, _
+                                                ClsArgumentInfo = ClsPub_DataFile.GetArgumentInfo(NfileinfoHeader, _
                                                                                             LngSearchNo, _
                                                                                             0, _
                                                                                             ObjWorkKeyValue, _
