@@ -312,14 +312,14 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                     If Me.Cls_File.IsFile(StrLib_FileName) = False Then
                         Exit Try
                     End If
-                    ' Write access is requested with ReadWrite sharing, so other processes may
-                    ' hold the file open. A read-only file makes this open throw, which is caught
-                    ' below, and the method returns False.
-                    FS1 = New System.IO.FileStream(StrLib_FileName, IO.FileMode.Open, IO.FileAccess.ReadWrite, System.IO.FileShare.ReadWrite, 8, System.IO.FileOptions.RandomAccess)
+                    ' Read access is requested with ReadWrite sharing, so other processes may
+                    ' hold the file open; a file marked read-only opens as well. A failed open is
+                    ' caught below, and the method returns False.
+                    FS1 = New System.IO.FileStream(StrLib_FileName, IO.FileMode.Open, IO.FileAccess.Read, System.IO.FileShare.ReadWrite, 8, System.IO.FileOptions.RandomAccess)
 
                     ' TOKUI2.NSD is optional. When it is absent FS2 stays Nothing.
                     If Me.Cls_File.IsFile(StrLib_FileName2) = True Then
-                        FS2 = New IO.FileStream(StrLib_FileName2, IO.FileMode.Open, IO.FileAccess.ReadWrite, System.IO.FileShare.ReadWrite, 8, System.IO.FileOptions.RandomAccess)
+                        FS2 = New IO.FileStream(StrLib_FileName2, IO.FileMode.Open, IO.FileAccess.Read, System.IO.FileShare.ReadWrite, 8, System.IO.FileOptions.RandomAccess)
                         '
                     End If
 
