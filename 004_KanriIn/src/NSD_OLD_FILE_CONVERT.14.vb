@@ -401,7 +401,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 bln_Ret = True
 
             Catch ex As Exception
-
+                IntRef_Err = NSD_ERR_NO.ERR_NOT_Read
             Finally
                 ' Cls_Old_Data can only be set through GetOldData, so it is Nothing when the
                 ' layout read failed.
@@ -411,8 +411,8 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 End If
             End Try
 
-            ' Exceptions are never passed on. IntRef_Err is set here only for the read and layout
-            ' failures.
+            ' Exceptions are never passed on. IntRef_Err is set here for the read and layout
+            ' failures and for a caught exception.
             Return bln_Ret
 
         End Function
@@ -667,7 +667,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 bln_Ret = True
 
             Catch ex As Exception
-
+                IntRef_Err = NSD_ERR_NO.ERR_NOT_Read
             Finally
                 ' Nothing when GetOldData was never reached or did not set it.
                 If Cls_Old_Data Is Nothing = False Then
@@ -897,7 +897,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 bln_Ret = True
 
             Catch ex As Exception
-
+                IntRef_Err = NSD_ERR_NO.ERR_NOT_Read
             Finally
                 ' Nothing when GetOldData was never reached or did not set it.
                 If Cls_Old_Data Is Nothing = False Then
@@ -1129,7 +1129,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 bln_Ret = True
 
             Catch ex As Exception
-
+                IntRef_Err = NSD_ERR_NO.ERR_NOT_Read
             Finally
                 ' Nothing when GetOldData was never reached or did not set it.
                 If Cls_Old_Data Is Nothing = False Then

@@ -7,9 +7,9 @@ Partial Public Class NSD_OLD_FILE_CONVERT : Implements IDisposable
 
         ''' <summary>
         ''' This returns True only if the file is read, the layout is loaded, the header and data
-        ''' are set, and the write call returns without throwing. IntRef_Err is assigned here only
-        ''' on read or layout failure. SetHeaderInfo also receives it, but a SetDataInfo failure or
-        ''' an exception leaves it unchanged.
+        ''' are set, and the write call returns without throwing. IntRef_Err is assigned here on
+        ''' read or layout failure and on an exception. SetHeaderInfo also receives it, but a
+        ''' SetDataInfo failure leaves it unchanged.
         ''' </summary>
         Public Function ConvertFile(ByVal StrVal_FileName As String,
                                     ByVal StrVal_AfterFileName As String,
@@ -69,7 +69,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT : Implements IDisposable
 
                 blnRtn = True
             Catch ex As Exception
-
+                IntRef_Err = NSD_ERR_NO.ERR_NOT_Read
             Finally
                 ' This runs on success, on early exit and after an exception. Cls_OldData is
                 ' released on every path.
@@ -260,7 +260,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT : Implements IDisposable
 
                 blnRtn = True
             Catch ex As Exception
-
+                IntRef_Err = NSD_ERR_NO.ERR_NOT_Read
             Finally
                 ' This releases the old data on every path, including an early exit.
                 If Cls_OldData IsNot Nothing Then
@@ -461,7 +461,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT : Implements IDisposable
 
                 blnRtn = True
             Catch ex As Exception
-
+                IntRef_Err = NSD_ERR_NO.ERR_NOT_Read
             Finally
                 ' Cls_OldData stays Nothing if no Select branch loads it, so the null check is
                 ' needed.
@@ -717,7 +717,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT : Implements IDisposable
 
                 blnRtn = True
             Catch ex As Exception
-
+                IntRef_Err = NSD_ERR_NO.ERR_NOT_Read
             Finally
                 ' This releases the old data on every path, including an early exit.
                 If Cls_OldData IsNot Nothing Then
