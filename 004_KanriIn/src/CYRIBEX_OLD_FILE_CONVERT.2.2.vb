@@ -8,13 +8,13 @@ Partial Public Class NSD_OLD_FILE_CONVERT
         ''' <summary>
         ''' This supplies the DataLayout byte buffer and the Int16Size and Int32Size step widths
         ''' used by every reader below. It must be set before any reader runs. Otherwise the first
-        ''' access inside With fails, the exception is swallowed, and the caller's offset does not
+        ''' access inside With fails, the exception is passed on, and the caller's offset does not
         ''' move.
         ''' </summary>
         Private Cls_OldFileConvert As NSD_OLD_FILE_CONVERT
         ''' <summary>
         ''' This is used only to trim the strings of ledger condition records. If it is Nothing,
-        ''' GetOldDataLayOutType2_1 stops at its first string field.
+        ''' GetOldDataLayOutType2_1 fails at its first string field.
         ''' </summary>
         Private Cls_String As CYRIBEXClass.NSD_StringInfo
 
@@ -45,8 +45,8 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                     ClsRef_Old = New NSD_OLD_DATA_LAYOUT_TYPE
                 End If
                 ' The reads advance a local copy of the offset, which is written back only after
-                ' the last field. On an exception the caller's offset is left unchanged, while
-                ' fields already read stay set on ClsRef_Old.
+                ' the last field. An exception is passed on to the caller with its offset left
+                ' unchanged, while fields already read stay set on ClsRef_Old.
                 IntCls_Point = IntRef_Point
                 Ws_Point = 0
 
@@ -139,7 +139,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 IntRef_Point = IntCls_Point
                 '----------------------------------------------------------------------------------
             Catch ex As Exception
-
+                Throw
             End Try
         End Sub
 
@@ -185,7 +185,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 IntRef_Point = IntCls_Point
                 '----------------------------------------------------------------------------------
             Catch ex As Exception
-
+                Throw
             End Try
         End Sub
 
@@ -243,7 +243,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 IntRef_Point = IntCls_Point
                 '----------------------------------------------------------------------------------
             Catch ex As Exception
-
+                Throw
             End Try
         End Sub
 #End Region
