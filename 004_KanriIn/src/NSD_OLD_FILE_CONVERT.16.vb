@@ -11,8 +11,8 @@ Partial Public Class NSD_OLD_FILE_CONVERT
         ''' <param name="IntRef_Err">(Out)エラーNo</param>
         Private Function SetHeaderInfo(ByRef ClsRef_Info As NSD_Denpyo_ReadData_Info, ByVal ClsVal_OLD As NSD_DataLayout_Turnaround.NSD_OLD_DATA, ByRef IntRef_Err As NSD_ERR_NO) As Boolean
             ' The result stays False unless every check passes, because each Exit Try skips the
-            ' final assignment. IntRef_Err is set only by the range checks; an exception also
-            ' returns False but leaves IntRef_Err as the caller passed it.
+            ' final assignment. IntRef_Err is set by the range checks; an exception also
+            ' returns False, with IntRef_Err set to ERR_NOT_Read.
             SetHeaderInfo = False
 
 
@@ -373,6 +373,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
 
 
             Catch ex As Exception
+                IntRef_Err = NSD_ERR_NO.ERR_NOT_Read
             Finally
 
             End Try
