@@ -761,6 +761,38 @@ Public Class KanriInTests
     End Sub
 
     <Fact>
+    Public Sub CsvImportTakesTheLastDayCodeOfAClosingDay()
+        EnsureRegistered()
+        Dim StrCsv As String = Path.Combine(NewFolder("LastDay"), "customer.csv")
+        File.WriteAllText(StrCsv, "名称,締日" & vbCrLf & "月末商事,99" & vbCrLf, Text.Encoding.Default)
+        Dim ReadCsv = GetType(Dialog_ReadOtherSystemData).GetMethod("Read_CSVFile", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Dim FileInfo = ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo))
+        Dim LngBefore As Long = ClsPub_DataFile.GetDataCount(FileInfo, NSDDataFile.NSD_DATA_USE_KIND.USE_UNKNOWN)
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_ReadOtherSystemData
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Cmb_TableName.SelectedIndex = LedgerIndex(Dlg)
+                Dlg.Txt_File.Text = StrCsv
+                ReadCsv.Invoke(Dlg, Nothing)
+                ' The closing-day column goes to 締日1, picked in its combo as the user does.
+                Dlg.DGV_Data.CurrentCell = Dlg.DGV_Data.Rows(0).Cells(1)
+                Dlg.DGV_Data.BeginEdit(True)
+                Dim Combo = DirectCast(Dlg.DGV_Data.EditingControl, ComboBox)
+                Combo.SelectedIndex = Combo.Items.Cast(Of NSD_DenpyoDataInfo.ItemInfo)().ToList().FindIndex(Function(c) c.SampleData = "Str_SimeDay1")
+                Dlg.DGV_Data.EndEdit()
+                Dlg.OK_Button.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Contains(Driver.Messages, Function(m) m.Contains("取込データ件数：1"))
+        End Using
+        ' "99" means the last day and is kept as 31.
+        Dim ObjC As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo
+        Assert.True(ClsPub_DataFile.Read_DataFile(ObjC, 0, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), LngBefore + 1))
+        Assert.Equal("31", CType(ObjC, NSDSystemTable.NSDTbl_CustomerCommonInfo).Str_SimeDay1)
+    End Sub
+
+    <Fact>
     Public Sub FirstSlipsTakeTheStartNumbersGivenAtRegistration()
         EnsureRegistered()
         ' A new data folder: sales slips from 3001, payment slips from 75. A dated number style
