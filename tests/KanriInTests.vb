@@ -481,6 +481,33 @@ Public Class KanriInTests
     End Sub
 
     <Fact>
+    Public Sub OldSlipLayoutKeepsTheStrikeThroughOfTheLaterRows()
+        EnsureRegistered()
+        Dim StrOld As String = Path.Combine(NewFolder("OldLine"), "MITS.DAT")
+        WriteOldLayoutFile(StrOld, 1, 65, 16, 7)
+        ' The header's "strike through when all corrected" flags start at byte 145, one Int16 each;
+        ' old flag 6 becomes the new flag of row 3 in 百貨店形式１.
+        Dim Bytes As Byte() = File.ReadAllBytes(StrOld)
+        Bytes(145 + 6 * 2) = 1
+        File.WriteAllBytes(StrOld, Bytes)
+        Dim StrAfter As String = Path.Combine(NewFolder("OldLineAfter"), "D_ReadDataInfo")
+        Using Driver As New KanriDriver
+            Using Dlg As New Dialog_DataConv
+                Dlg.Show()
+                Application.DoEvents()
+                Dlg.Txt_File.Text = StrOld
+                Dlg.Txt_After.Text = StrAfter
+                Dlg.Cmb_Kind.SelectedIndex = 0
+                Dlg.OK_Button.PerformClick()
+            End Using
+            Assert.Contains("旧データを変換しました。", Driver.Messages)
+        End Using
+        Dim Info As New NSD_Denpyo_ReadData_Info
+        Call New NSD_DenpyoDataInfo().ReadInfo_DenpyouReadData(StrAfter, Info, False, True)
+        Assert.True(Info.Cls_GroupItemInfo.Cls_PrintStrikethroughInfo.Bln_Line_Teisei_Zero(3))
+    End Sub
+
+    <Fact>
     Public Sub EmptyOrWrongEntriesGetTheirMessages()
         EnsureRegistered()
         Using Driver As New KanriDriver
