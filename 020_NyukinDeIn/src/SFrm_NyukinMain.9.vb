@@ -84,7 +84,7 @@ Partial Public Class SFrm_NyukinMain
                                         ' The last row has no row below it, so its Tags are
                                         ' emptied to leave a blank line at the bottom.
                                         For intTCnt As Integer = .StartTextIndex(.MaxCount - 1) To .EndTextIndex(.MaxCount - 1)
-                                            If Not (.GyouNoText(.MaxCount - 1).Equals(Cls_NowDenpyouKind.Cls_TextBox(intTCnt).SetTextBox)) Then
+                                            If Not (.GyouNoText(.MaxCount - 1).SetTextBox.Equals(Cls_NowDenpyouKind.Cls_TextBox(intTCnt).SetTextBox)) Then
                                                 Cls_NowDenpyouKind.Cls_TextBox(intTCnt).SetTextBox.Text = Nothing
                                             End If
                                             Cls_NowDenpyouKind.Cls_TextBox(intTCnt).SetTextBox.Tag = Nothing
@@ -196,7 +196,7 @@ Partial Public Class SFrm_NyukinMain
                                         ' The freed row keeps its line number. Its other boxes are
                                         ' emptied and reset to their initial values.
                                         For intTCnt As Integer = .StartTextIndex(IntVal_HitIndex) To .EndTextIndex(IntVal_HitIndex)
-                                            If Not (.GyouNoText(IntVal_HitIndex).Equals(Cls_NowDenpyouKind.Cls_TextBox(intTCnt).SetTextBox)) Then
+                                            If Not (.GyouNoText(IntVal_HitIndex).SetTextBox.Equals(Cls_NowDenpyouKind.Cls_TextBox(intTCnt).SetTextBox)) Then
                                                 Cls_NowDenpyouKind.Cls_TextBox(intTCnt).SetTextBox.Text = Nothing
                                                 InitCtrol_TextBoxValue(Cls_NowDenpyouKind.Cls_TextBox(intTCnt))
                                             End If
