@@ -29,12 +29,14 @@ Partial Public Class SFrm_NyukinMain
     Private Sub TextBox_LostFocus_Sub(ByVal sender As Object)
         Try
             With CType(sender, SyneLin.NSDTextBox)
+                Dim WW_SetCheckOwner As Boolean = False
                 Try
                     ' SetCheckObject doubles as a re-entry guard. The body runs only while it is
                     ' Nothing, so a LostFocus raised by the lookups, dialog or focus changes below
-                    ' is ignored until the Finally block clears it.
+                    ' is ignored until the Finally block of the call that set it clears it.
                     If .SetCheckObject Is Nothing Then
                         .SetCheckObject = CstIntCls_ConditionsCheck
+                        WW_SetCheckOwner = True
 
                         Dim ObjTextBox As TextBox = CType(sender, SyneLin.NSDTextBox).SetTextBox
 
@@ -291,9 +293,9 @@ Partial Public Class SFrm_NyukinMain
 
                 Catch ex As Exception
                 Finally
-                    ' The guard is cleared only when it does not hold CstIntCls_ConditionsNotRun,
+                    ' The guard is cleared only by the call that set it and only when it does not hold CstIntCls_ConditionsNotRun,
                     ' so that value keeps this handler suppressed for the control after this call.
-                    If Not .SetCheckObject = CstIntCls_ConditionsNotRun Then
+                    If WW_SetCheckOwner AndAlso Not .SetCheckObject = CstIntCls_ConditionsNotRun Then
                         .SetCheckObject = Nothing
                     End If
                 End Try
