@@ -603,7 +603,7 @@ Partial Public Class SFrm_NyukinMain
                 .LostFocusDataChange = True
                 ' The list for this field must already exist, because it is created only for
                 ' text box fields during the build loops.
-                ClsRef_AddChangeGetTextBoxList(IntVal_Index).Add(ClsVal_TableCtrlIndexInfo.Items(IntVal_Index))
+                ClsRef_AddChangeGetTextBoxList(IntVal_Index).Add(IntVal_Index)
 
 
                 ' Reported back through ByRef so that the caller leaves the button image
