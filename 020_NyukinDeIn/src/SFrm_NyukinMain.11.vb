@@ -635,8 +635,9 @@ Partial Public Class SFrm_NyukinMain
                     retry = False
                     'デシリアライザ
                     Dim XmlSer As New XmlSerializer(GetType(myInfoData.Info))
-                    ' Only errors while applying the settings are retried. A failure opening or
-                    ' deserializing the file goes to the outer handler and returns False.
+                    ' A failure opening or deserializing the file is retried like an error while
+                    ' applying the settings; after the last attempt the current bounds are kept.
+                    Try
                     Using fs As New FileStream(formInfoFileName, FileMode.Open, FileAccess.Read)
                         Dim infoData As myInfoData.Info
                         infoData = CType(XmlSer.Deserialize(fs), myInfoData.Info)
@@ -726,6 +727,13 @@ Partial Public Class SFrm_NyukinMain
                             infoData = Nothing
                         End Try
                     End Using
+                    Catch
+                        retryCount += 1
+                        If retryCount < IntPub_FileReadWriteRetryCount Then
+                            retry = True
+                            Thread.Sleep(IntPub_FileReadWriteRetryTime)  '少し待ってリトライ
+                        End If
+                    End Try
                     XmlSer = Nothing
                 Loop While retry
             End If
