@@ -528,13 +528,11 @@ Partial Public Class SFrm_NyukinMain
                             ArrIntTmp_GyouNo(IntTmp_CtrlIndex) += 1
                             IntTmp_GyouNo = ArrIntTmp_GyouNo(IntTmp_CtrlIndex)
                             ' The nth time a detail field appears in the move list is taken as
-                            ' row n, so the index is slot + (HeaderMaxIndex + 1) + (n - 1) *
-                            ' (MeisaiMaxIndex + 1). With slot 4, HeaderMaxIndex 10,
-                            ' MeisaiMaxIndex 7 and the third occurrence this gives 4 + 11 + 16
-                            ' = 31. This agrees with the slot built in the row loop only while
-                            ' every header and detail field is a text box, so that the counts
-                            ' equal MaxIndex + 1.
-                            IntTmp_CtrlIndex = IntTmp_CtrlIndex + (IntTmp_HeaderMaxIndex + 1) + ((ArrIntTmp_GyouNo(IntTmp_CtrlIndex) - 1) * (IntTmp_MeisaiMaxIndex + 1))
+                            ' row n, so the index is slot + HeaderMaxCount + (n - 1) *
+                            ' MeisaiMaxCount. With slot 4, HeaderMaxCount 11,
+                            ' MeisaiMaxCount 8 and the third occurrence this gives 4 + 11 + 16
+                            ' = 31. This agrees with the slot built in the row loop.
+                            IntTmp_CtrlIndex = IntTmp_CtrlIndex + IntTmp_HeaderMaxCount + ((ArrIntTmp_GyouNo(IntTmp_CtrlIndex) - 1) * IntTmp_MeisaiMaxCount)
                     End Select
 
                     ' Only text box and check box fields set a control style here. Any other
