@@ -294,6 +294,7 @@ Partial Public Class SFrm_NyukinMain
             ReDim ClsRef_DKind.Int_MeisaiTextIndexList(IntCls_MaxMeisaiCount, IntTmp_MeisaiMaxIndex)
 
             ClsRef_DKind.Cls_MeisaiInfo = New NSD_DenpyoDataInfo.NSD_DenpyouMeisaiCtrlInfo(IntCls_MaxMeisaiCount)
+            SetObjCtrol(ObjTmp_GroupBox, Me.GB_Meisai)
 
             Do
                 ' IntLoop_Count2 runs from HeaderMaxIndex + 1 over (MeisaiMaxIndex + 1) fields
