@@ -127,10 +127,11 @@ Partial Public Class SFrm_UriageMain
                 Cls_CalcInfo = ClsPub_Table.MyCustomerGroupInfo.Cls_NoGroupItem(w_DenpyouKindIndex).Cls_CalcPrintInfo.Clone()
             End If
             '得意先個別は端数処理を選択されていない場合、伝票ごとの設定を利用する
-            If Cls_CalcInfo.Int_HasuuStyle = NSDSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_OtherSet Then
+            If Cls_NowDenpyouKind IsNot Nothing AndAlso _
+               Cls_CalcInfo.Int_HasuuStyle = NSDSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_OtherSet Then
                 ' Style_OtherSet means the customer or group leaves rounding to the slip kind, so
-                ' the rule is copied from Cls_NowDenpyouKind. If Cls_NowDenpyouKind is Nothing,
-                ' the outer Catch swallows the error and none of the customer fields are filled.
+                ' the rule is copied from Cls_NowDenpyouKind. With no current slip kind the
+                ' group's setting is kept.
                 Cls_CalcInfo.Int_HasuuStyle = Cls_NowDenpyouKind.Int_HasuuStyle
             End If
             'End 2019.08.07 
