@@ -386,11 +386,11 @@ Partial Public Class NSDUriageDenpyou
         ''' </summary>
         Public Function Set_Item(ByVal IntVal_Index As Integer, ByRef ClsRef_Item As CYRIBEXPrinterPrintInfo.NSDPPI_ItemInfo) As Boolean
 
-            ' Only the Case Else branch sets this to False. Every index with its own Case returns
-            ' True.
+            ' Only the Case Else branch and the Catch below set this to False. Every index with
+            ' its own Case returns True.
             Set_Item = True
-            ' An exception inside this block is caught and dropped. The result then stays True,
-            ' and ClsRef_Item may be new, unchanged or only partly filled.
+            ' An exception inside this block is caught and makes the result False, and
+            ' ClsRef_Item may be new, unchanged or only partly filled.
             Try
                 Dim Bln_Print As Boolean = True                    '印刷するか
 
@@ -918,6 +918,7 @@ Partial Public Class NSDUriageDenpyou
                         Sng_Print_X = 106
                         Sng_Print_Y = 12
                         Str_SampleData = "賞 9999"
+                        Int_HorizontalSettingStyle = CYRIBEXClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
                         Int_Print_FixCount = 10
                         Int_MaxPrintDataCount = IntLoopMeisaiCount
                         Sng_Print_AddY = 2
@@ -1280,7 +1281,7 @@ Partial Public Class NSDUriageDenpyou
                 End With
 
             Catch Exp As Exception
-
+                Set_Item = False
             End Try
 
         End Function
