@@ -235,7 +235,7 @@ Partial Public Class NSDUriageDenpyou
         End Sub
 
         ''' <summary>
-        ''' Always returns True, because nothing sets it False and exceptions are discarded.
+        ''' Returns True, or False when an exception is caught.
         ''' </summary>
         Public Function Init_DenpyouStyleNo(ByVal IntVal_StyleNo As Integer) As Boolean
             Init_DenpyouStyleNo = True
@@ -265,6 +265,7 @@ Partial Public Class NSDUriageDenpyou
                     Cls_Item.BlnCls_InitDenpyouStyleNo = True
                 End If
             Catch ex As Exception
+                Init_DenpyouStyleNo = False
             End Try
         End Function
 
