@@ -367,7 +367,7 @@ Partial Public Class NSDUriageDenpyou
         ''' -----------------------------------------------------------------------------
         Public Function Init_DenpyouStyleNo(ByVal IntVal_StyleNo As Integer) As Boolean
 
-            ' The result is True on every path, including when an exception is swallowed.
+            ' The result is True unless an exception is caught, which makes it False.
             Init_DenpyouStyleNo = True
 
             Try
@@ -386,6 +386,7 @@ Partial Public Class NSDUriageDenpyou
                     Cls_Item.BlnCls_InitDenpyouStyleNo = True
                 End If
             Catch ex As Exception
+                Init_DenpyouStyleNo = False
             End Try
 
         End Function
