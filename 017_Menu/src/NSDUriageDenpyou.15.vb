@@ -414,7 +414,7 @@ Partial Public Class NSDUriageDenpyou
         ''' <summary>伝票スタイルNoの初期化</summary>
         ''' <param name="IntVal_StyleNo">スタイルNo</param>
         Public Function Init_DenpyouStyleNo(ByVal IntVal_StyleNo As Integer) As Boolean
-            ' This function always returns True, including when folder creation throws.
+            ' This function returns True, or False when folder creation throws.
             Dim Bln_Ret As Boolean = True
             Try
                 ' The style number is stored even when the folder was already set up, because
@@ -436,7 +436,7 @@ Partial Public Class NSDUriageDenpyou
                     Cls_Item.BlnCls_InitDenpyouStyleNo = True
                 End If
             Catch ex As Exception
-
+                Bln_Ret = False
             End Try
             Return Bln_Ret
         End Function
