@@ -74,7 +74,7 @@ Partial Public Class NSDUriageDenpyou
 
         '表示許可
         Public Function Init_DenpyouStyleNo(ByVal IntVal_StyleNo As Integer) As Boolean
-            ' The result is always True, even when the folder step throws.
+            ' The result is True, or False when the folder step throws.
             Init_DenpyouStyleNo = True
             Try
                 'スタイル設定
@@ -94,7 +94,7 @@ Partial Public Class NSDUriageDenpyou
                     Cls_Item.BlnCls_InitDenpyouStyleNo = True
                 End If
             Catch ex As Exception
-
+                Init_DenpyouStyleNo = False
             End Try
         End Function
 
