@@ -512,7 +512,7 @@ Partial Public Class NSDUriageDenpyou
                     Cls_Item.BlnCls_InitDenpyouStyleNo = True
                 End If
             Catch ex As Exception
-
+                Init_DenpyouStyleNo = False
             End Try
         End Function
 
