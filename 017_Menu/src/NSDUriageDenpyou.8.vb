@@ -523,7 +523,7 @@ Partial Public Class NSDUriageDenpyou
         '***************************************************************************
         Public Function Init_DenpyouStyleNo(ByVal IntVal_StyleNo As Integer) As Boolean
 
-            ' Returns True on every path.
+            ' Returns True, or False when an exception is caught.
             Init_DenpyouStyleNo = True
 
             Try
@@ -548,6 +548,7 @@ Partial Public Class NSDUriageDenpyou
                 Cls_Item.BlnCls_InitDenpyouStyleNo = True                '初期化済みステータスへ移行
 
             Catch ex As Exception
+                Init_DenpyouStyleNo = False
             End Try
 
         End Function
