@@ -404,10 +404,10 @@ Partial Public Class NSDUriageDenpyou
         ''' 印刷用フォルダの再定義を行う（スタイル名を含むフォルダ名にする為の再定義）
         ''' </summary>
         ''' <param name="IntVal_StyleNo">スタイルNo</param>
-        ''' <returns>常に True を戻します。</returns>
+        ''' <returns>True を戻します。例外時は False を戻します。</returns>
         Public Function Init_DenpyouStyleNo(ByVal IntVal_StyleNo As Integer) As Boolean
-            ' This is set before the Try, so the function returns True even when an exception is
-            ' swallowed.
+            ' This is set before the Try, and the Catch below sets it False when an exception is
+            ' caught.
             Init_DenpyouStyleNo = True
 
             Try
@@ -441,7 +441,7 @@ Partial Public Class NSDUriageDenpyou
                 End If
 
             Catch ex As Exception
-
+                Init_DenpyouStyleNo = False
             End Try
 
         End Function
