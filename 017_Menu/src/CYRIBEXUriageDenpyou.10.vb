@@ -506,10 +506,10 @@ Partial Public Class NSDUriageDenpyou
                     Cls_Item.BlnCls_InitDenpyouStyleNo = True
                 End If
             Catch ex As Exception
-
+                BlnRtn_Result = False
             End Try
 
-            ' This is True on every path, including when the folder step throws.
+            ' This is False when the folder step throws, else True.
             Return BlnRtn_Result
         End Function
 
