@@ -53,8 +53,8 @@ Partial Public Class NSDUriageDenpyou
         ''' <returns>True:初期化OK False:初期化NG</returns>
         ''' <remarks></remarks>
         Public Function Init_DenpyouStyleNo(ByVal IntVal_StyleNo As Integer) As Boolean
-            ' This is set before the Try and not changed below, so the result is True even when
-            ' the folder step throws.
+            ' This is set before the Try, and the Catch below sets it False when the folder step
+            ' throws.
             Init_DenpyouStyleNo = True
 
             Try
@@ -77,7 +77,7 @@ Partial Public Class NSDUriageDenpyou
                 End If
 
             Catch ex As Exception
-
+                Init_DenpyouStyleNo = False
             End Try
         End Function
 
