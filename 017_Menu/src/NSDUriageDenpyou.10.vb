@@ -799,7 +799,11 @@ Partial Public Class NSDUriageDenpyou
 
             Catch ex As Exception
             Finally
-                ' Only drops the local reference. The header, detail and layout objects still
+                If OneCls_Data IsNot Nothing AndAlso OneCls_Data.Cls_PrintInfo IsNot Nothing Then
+                    OneCls_Data.Cls_PrintInfo.Dispose()
+                    OneCls_Data.Cls_PrintInfo = Nothing
+                End If
+                ' Then drops the local reference. The header, detail and layout objects still
                 ' belong to the caller.
                 OneCls_Data = Nothing       '項目ごと印字情報クラスの参照を解除
 
