@@ -822,6 +822,10 @@ Partial Public Class NSDUriageDenpyou
 
             Catch ex As Exception
             Finally
+                If ClsLoc_Value IsNot Nothing AndAlso ClsLoc_Value.Cls_PrintInfo IsNot Nothing Then
+                    ClsLoc_Value.Cls_PrintInfo.Dispose()
+                    ClsLoc_Value.Cls_PrintInfo = Nothing
+                End If
                 ClsLoc_Value = Nothing
             End Try
         End Sub
