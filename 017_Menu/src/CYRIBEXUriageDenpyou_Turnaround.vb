@@ -144,6 +144,10 @@ Partial Public Class NSDUriageDenpyou
             Catch ex As Exception
 
             Finally
+                If ClsLocal_NowDataValueInfo IsNot Nothing AndAlso ClsLocal_NowDataValueInfo.Cls_PrintInfo IsNot Nothing Then
+                    ClsLocal_NowDataValueInfo.Cls_PrintInfo.Dispose()
+                    ClsLocal_NowDataValueInfo.Cls_PrintInfo = Nothing
+                End If
                 ClsLocal_NowDataValueInfo = Nothing
 
             End Try
