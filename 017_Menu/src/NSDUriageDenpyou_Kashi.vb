@@ -201,6 +201,10 @@ Partial Public Class NSDUriageDenpyou
             Catch ex As Exception
 
             Finally
+                If ClsLoc_Data IsNot Nothing AndAlso ClsLoc_Data.Cls_PrintInfo IsNot Nothing Then
+                    ClsLoc_Data.Cls_PrintInfo.Dispose()
+                    ClsLoc_Data.Cls_PrintInfo = Nothing
+                End If
                 ClsLoc_Data = Nothing
             End Try
 
