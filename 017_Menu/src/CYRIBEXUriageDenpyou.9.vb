@@ -696,7 +696,11 @@ Partial Public Class NSDUriageDenpyou
                 End While           'Add 2011/05/25
             Catch ex As Exception
             Finally
-                ' Only the local holder is released here. The header, detail and layout objects
+                If ClsLocalData IsNot Nothing AndAlso ClsLocalData.Cls_PrintInfo IsNot Nothing Then
+                    ClsLocalData.Cls_PrintInfo.Dispose()
+                    ClsLocalData.Cls_PrintInfo = Nothing
+                End If
+                ' Then the local holder is released. The header, detail and layout objects
                 ' belong to the caller.
                 ClsLocalData = Nothing
             End Try
