@@ -688,7 +688,11 @@ Partial Public Class NSDUriageDenpyou
             Catch ex As Exception
 
             Finally
-                ' Only the local holder is cleared. The layout object is the caller's ByRef
+                If ClsVal_DataValue IsNot Nothing AndAlso ClsVal_DataValue.Cls_PrintInfo IsNot Nothing Then
+                    ClsVal_DataValue.Cls_PrintInfo.Dispose()
+                    ClsVal_DataValue.Cls_PrintInfo = Nothing
+                End If
+                ' Then the local holder is cleared. The layout object is the caller's ByRef
                 ' instance, so changes made to its entries remain.
                 ClsVal_DataValue = Nothing
             End Try
