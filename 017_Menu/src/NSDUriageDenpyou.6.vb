@@ -122,6 +122,10 @@ Partial Public Class NSDUriageDenpyou
 
             Catch Ex As Exception
             Finally
+                If ClsP_Data IsNot Nothing AndAlso ClsP_Data.Cls_PrintInfo IsNot Nothing Then
+                    ClsP_Data.Cls_PrintInfo.Dispose()
+                    ClsP_Data.Cls_PrintInfo = Nothing
+                End If
                 ClsP_Data = Nothing
             End Try
         End Sub
