@@ -176,6 +176,10 @@ Partial Public Class NSDUriageDenpyou
                 Exit Sub
             Catch ex As Exception
             Finally
+                If ClsLoc_Info IsNot Nothing AndAlso ClsLoc_Info.Cls_PrintInfo IsNot Nothing Then
+                    ClsLoc_Info.Cls_PrintInfo.Dispose()
+                    ClsLoc_Info.Cls_PrintInfo = Nothing
+                End If
                 ClsLoc_Info = Nothing
             End Try
 
