@@ -49,6 +49,23 @@ Public Class CoreSlipTests
         Assert.Equal(CDec(StdHead.Str_TaxBaikaKin1), CDec(StdHead.Str_TotalBaika) * CDec(Rate) / 100D)
     End Sub
 
+    ' 家具伝票: 標準伝票への移し替えで、訂正売価合計は訂正売価合計から(訂正原価合計ではなく)
+    <Fact>
+    Public Sub FurnitureSlipKeepsCorrectedSellingTotal()
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        Dim Head As New NSDSystemTable.NSDTbl_Uriage_Header_Kagu_Info
+        Head.Str_TotalTeiseiGenka = "700"
+        Head.Str_TotalTeiseiBaika = "1200"
+
+        Dim Slip As New NSDUriageDenpyou
+        Dim StdHead As NSDSystemTable.CYRIBEXTbl_UriageCommonHeader = Nothing
+        Dim StdLines() As NSDSystemTable.NSDTbl_Uriage_Meisai_Common_Info = Nothing
+        Assert.True(Slip.ChangeStdDenpyou(Head, New Object() {}, StdHead, StdLines))
+
+        Assert.Equal("700", StdHead.Str_TeiseiTotalGenka)
+        Assert.Equal("1200", StdHead.Str_TeiseiTotalBaika)
+    End Sub
+
     ' 売上伝票(百貨店1)を明細2行付きでデータフォルダーに書き、読み戻す(売上入力の登録・表示と同じ呼び方)
     <Fact>
     Public Sub SalesSlipWithLinesIsWrittenAndReadBack()
