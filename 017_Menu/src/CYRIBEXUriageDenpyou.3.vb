@@ -288,6 +288,7 @@ Partial Public Class NSDUriageDenpyou
                             Case 7
                                 sngX = 58.0F
                                 sngY = 5.35F
+                                sngRowCount = 2.0F
                                 strSampleData = Cls_Item.Cls_NSDString.NSDJoin("*-1-*,*-2-*", vbCrLf)
                                 sngWidthCount = 5.0F
                             Case Else
@@ -301,6 +302,7 @@ Partial Public Class NSDUriageDenpyou
                             Case 7
                                 sngX = 64.0F
                                 sngY = 5.35F
+                                sngRowCount = 2.0F
                                 strSampleData = Cls_Item.Cls_NSDString.NSDJoin("01,02", vbCrLf)
                                 sngWidthCount = 2.0F
                             Case Else
