@@ -528,7 +528,7 @@ Partial Public Class NSDUriageDenpyou
                             RtString = .Cls_HeaderData.Str_TeiseiTotalSuu
                             Select Case (.Cls_PPI.Int_LayoutNo)
                                 Case 22, 26
-                                    RtString = Cls_UriageDenpyou.SetDecimal(RtString, 1, _
+                                    RtString = Cls_UriageDenpyou.SetDecimal(RtString, 2, _
                                                                             .Cls_CalcInfo.Int_CheckSuuDecimalPointZeroStyle)
                                     .Cls_PrintInfo.BlnCls_CutDesimalMark = True
                                 Case 28
