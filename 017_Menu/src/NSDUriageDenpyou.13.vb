@@ -887,7 +887,7 @@ Partial Public Class NSDUriageDenpyou
                                 StrSampleData = "0123456"
                                 Print_HorizontalSettingStyle = NSDClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
                                 Alignment_FixCount = NSDClass.NSD_HorizontalAlignment.Left
-                                IntPrint_FixCount = 2
+                                IntPrint_FixCount = 7
                                 Font = New NSDClass.NSD_FontInfo.NSDFontInfo
                                 Font.FontName = "ＭＳ ゴシック"
                                 Font.FontSize = 16
@@ -961,8 +961,8 @@ Partial Public Class NSDUriageDenpyou
                                 SngPrint_Y = 7.3
                                 StrSampleData = "012345"
                                 Print_HorizontalSettingStyle = NSDClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
-                                Alignment_FixCount = NSDClass.NSD_HorizontalAlignment.Left
-                                IntPrint_FixCount = 2
+                                Alignment_FixCount = NSDClass.NSD_HorizontalAlignment.Right
+                                IntPrint_FixCount = 6
                                 Font = New NSDClass.NSD_FontInfo.NSDFontInfo
                                 Font.FontName = "ＭＳ ゴシック"
                                 Font.FontSize = 16
@@ -2933,7 +2933,7 @@ Partial Public Class NSDUriageDenpyou
                                 SngPrint_Y = 9.8
 
                                 StrSampleData = "123456789"
-                                Print_HorizontalSettingStyle = NSDClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
+                                Print_HorizontalSettingStyle = NSDClass.NSD_Print_Horizontal_Setting_Style.Style_Width
                                 SngPrint_Width_Count = 9
                             Case 7
                                 SngPrint_X = 105
