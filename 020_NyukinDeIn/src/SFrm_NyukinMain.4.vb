@@ -468,6 +468,11 @@ Partial Public Class SFrm_NyukinMain
             SetLbl_EditKind()
 
         Catch ex As Exception
+            NSDMsgBox("データの表示に失敗しました。" & ControlChars.CrLf & ex.Message, MessageBoxButtons.OK, , MessageBoxIcon.Error, , Me)
+            If IntCls_DispDataNo <> -1 Then
+                NUD_DispData.Value = IntCls_DispDataNo
+            End If
+            SetLbl_EditKind()
         Finally
         End Try
     End Sub
@@ -693,7 +698,7 @@ Partial Public Class SFrm_NyukinMain
             End If 'レコードを取得 終了　成功したとき
 
         Catch ex As Exception
-
+            NSDMsgBox("データが読み込めません。", MessageBoxButtons.OK, , MessageBoxIcon.Error, , Me)
         Finally
             ' Always reset, including after an error, so later combo changes and new-data checks
             ' are not skipped.
