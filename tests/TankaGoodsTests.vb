@@ -566,6 +566,24 @@ Public Class TankaGoodsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ColumnWidthsAreKeptPerView()
+        NewDataFolder()
+        Using Frm = OpenTanka()
+            Frm.Cmb_SelectStd.SelectedIndex = 0   '取引先グループ
+            Application.DoEvents()
+            Frm.LV_Data.Columns(1).Width = 111
+            Frm.Cmb_SelectStd.SelectedIndex = 1   '取引先
+            Application.DoEvents()
+            Frm.LV_Data.Columns(1).Width = 222
+            Frm.Close()
+            Application.DoEvents()
+        End Using
+        Dim StrWidths() As String = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_CGTanka_ColumnsWidth
+        Assert.Equal("111", StrWidths(0).Split(","c)(1))
+        Assert.Equal("222", StrWidths(1).Split(","c)(1))
+    End Sub
+
 End Class
 
 ''' <summary>Answers each message box by its text (DialogDriver answers all alike) and hands other shown forms to OnForm.</summary>
