@@ -11,9 +11,9 @@ Public Class Cls_Main_Init
     End Sub
 
     ''' <summary>
-    ''' Returns True only when the data folders are set and the management file opens. The client
-    ''' path is passed to SetDataFolder, and the server path is used to look for the company and
-    ''' group files.
+    ''' Returns True only when the data folders are set, the tables are registered and the
+    ''' management file opens. The client path is passed to SetDataFolder, and the server path is
+    ''' used to look for the company and group files.
     ''' </summary>
     Friend Function InitDataFileInfo(ByVal StrVal_ServerDataPath As String, ByVal StrVal_ClientDataPath As String,
                                      Optional ByVal IntVal_PgStyle As NSD_Program_Style = NSD_Program_Style.PG_DataWrite) As Boolean
@@ -211,7 +211,9 @@ Public Class Cls_Main_Init
             End If
 
             'ファイル情報の設定
-            SetFileInfo(IntVal_PgStyle, IntLc_UsedHeaderCount)
+            If SetFileInfo(IntVal_PgStyle, IntLc_UsedHeaderCount) = False AndAlso Not (ClsPub_Table Is Nothing) Then
+                Exit Function
+            End If
 
             '使わない得意先・商品のテーブルは使えなくする
             For Wk_FileNo As Integer = 0 To BlnLc_Customer_UsedStyle.Length - 1
@@ -250,8 +252,9 @@ Public Class Cls_Main_Init
 
 #Region " サブルーチン "
     ''' <summary>
-    ''' Returns False at once when ClsPub_Table is Nothing, and InitDataFileInfo does not check the
-    ''' result. On success, every known table is registered with ClsPub_DataFile.
+    ''' Returns False at once when ClsPub_Table is Nothing, and InitDataFileInfo then goes on. Any
+    ''' other False ends InitDataFileInfo with False. On success, every known table is registered
+    ''' with ClsPub_DataFile.
     ''' </summary>
     Private Function SetFileInfo(ByVal IntVal_PgStyle As NSD_Program_Style, ByVal IntVal_UsedHeaderCount As Integer) As Boolean
         SetFileInfo = False
