@@ -1627,6 +1627,7 @@ Public Class Cls_Main_Init
                 For Wk_ExclusiveStyle As NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO = 0 To 70
                     'クリア
                     StrLc_DenpyouUsedTableNo = Nothing
+                    IntLc_UriageHeaderKind = NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Unknown
 
                     Select Case Wk_ExclusiveStyle
 
