@@ -189,10 +189,10 @@ Module Mdl_CYRIBEXSystemCommonInformation
     Public Sub System_Initialize(StrPara_SystemName As String, BlnVal_SystemVersionIni As Boolean)
         Try
             ' Set first so that a SystemName in Version.xml can override it. The version read
-            ' always passes True, so a file without a major number yields 1.0.0.
+            ' gets the caller's flag, so with True a file without a major number yields 1.0.0.
             StrPub_SystemName = StrPara_SystemName
             'バージョン取得
-            GetCYRIBEXSystemVersion(True)
+            GetCYRIBEXSystemVersion(BlnVal_SystemVersionIni)
         Catch ex As Exception
         End Try
     End Sub
