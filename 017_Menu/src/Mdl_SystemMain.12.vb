@@ -103,7 +103,7 @@ Partial Module Mdl_SystemMain
                         .Str_PaperName = CType(DenpyouExclusiveName(Count), String)        '専用用紙名前
                         .Str_PrinterInformationFolder = NSDUriage.PrinterInformationFolder
                         ' After the loop this holds the last paper's folder, which the file read
-                        ' further down uses; it stays Nothing when print info already existed.
+                        ' further down uses; when print info already existed, it is taken from the last paper.
                         StrLocal_PrinterFolder = .Str_PrinterInformationFolder
 
 
@@ -163,6 +163,8 @@ Partial Module Mdl_SystemMain
 
                 Next
 
+            ElseIf ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                StrLocal_PrinterFolder = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
             End If
             ' Assigned even when print info already existed, so later calls hand back the slot
             ' built on the first call.
