@@ -80,7 +80,7 @@ Partial Module Mdl_SystemMain
                         .Str_PaperName = "百貨店 [仕入伝票] " & LocarrayList(intLoc_LP)
                         .Str_PrinterInformationFolder = ClsLoc_Uriage.PrinterInformationFolder
                         ' After the loop this holds the last variant's folder, and the read-data
-                        ' load below uses it. If this block was skipped, it stays Nothing.
+                        ' load below uses it. If this block was skipped, it is taken from the last variant.
                         StrLoc_InfoFolder = .Str_PrinterInformationFolder
                         Dim ClsLoc_PrintInfo As New NSDPrinterInfo
                         Using ClsLoc_StdInfo As New NSDClass.NSD_PrinterInfo.NSD_PrinterLayoutStdInfo
@@ -199,6 +199,8 @@ Partial Module Mdl_SystemMain
                 Next
 
 
+            ElseIf ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                StrLoc_InfoFolder = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
             End If
             ' This runs whether or not the block above ran, so the kind always points at the
             ' page's current run info.
