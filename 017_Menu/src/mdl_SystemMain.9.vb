@@ -128,6 +128,8 @@ Partial Module Mdl_SystemMain
                             End If
                         End With
                     Next
+                ElseIf .Cls_PrintInfo.Length > 0 Then
+                    StrLoc_PrinterInfoFileName = .Cls_PrintInfo(.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
                 End If
 
                 ClsRef_DKind.Cls_RunInfo = ClsPub_Denpyou_PRunInfo(IntLoc_PrintDenpyouNo)
