@@ -101,7 +101,7 @@ Partial Module Mdl_SystemMain
                         .Str_PrinterInformationFolder = NsdUriage.PrinterInformationFolder
 
                         ' Keeps the folder of the last variant, which the file read at rp = 1
-                        ' uses. When print setup is skipped it stays Nothing.
+                        ' uses. When print setup is skipped it is taken from the last variant.
                         StrLocal_Path = .Str_PrinterInformationFolder
 
                         Dim ClsLocal_PrinterInfo As New NSDPrinterInfo
@@ -168,6 +168,8 @@ Partial Module Mdl_SystemMain
                 Next
 
 
+            ElseIf ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                StrLocal_Path = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
             End If
 
             ' Assigned on every call, also when print setup was skipped.
