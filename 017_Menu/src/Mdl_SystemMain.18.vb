@@ -392,9 +392,9 @@ Partial Module Mdl_SystemMain
                             .Str_PaperName = ArrayNameList(AryIndex)
                             .Str_PrinterInformationFolder = ClsUri.PrinterInformationFolder
                             ' Overwritten on every pass, so after the loop it holds the folder of
-                            ' the last paper. It stays Nothing when Cls_PrintInfo already existed
-                            ' and this block was skipped. That value is what the import below
-                            ' reads from.
+                            ' the last paper. When Cls_PrintInfo already existed and this block
+                            ' was skipped, it is taken from the last paper. That value is what the
+                            ' import below reads from.
                             Str_InitFolder = .Str_PrinterInformationFolder
                             Dim ClsPrinter As New NSDPrinterInfo
 
@@ -457,6 +457,8 @@ Partial Module Mdl_SystemMain
                     Next
 
                 End With
+            ElseIf ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                Str_InitFolder = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
             End If
 
             ' Assigned even when the print block above was skipped, so an existing kind picks up
