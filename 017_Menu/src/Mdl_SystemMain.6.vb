@@ -131,6 +131,8 @@ Partial Module Mdl_SystemMain
                     End With
                 Next
 
+            ElseIf ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                StrLc_PI = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
             End If
             ' Runs on every call, so the run info is linked again even when the print info already
             ' existed.
