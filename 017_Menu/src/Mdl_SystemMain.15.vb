@@ -144,6 +144,8 @@ Partial Module Mdl_SystemMain
 
                     End With
                 Next
+            ElseIf ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                Str_PrinterInformationParent = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
             End If
             ' This is assigned even when print settings already existed, so the kind always points
             ' at the shared slot.
