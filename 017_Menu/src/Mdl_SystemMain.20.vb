@@ -503,7 +503,7 @@ Partial Module Mdl_SystemMain
                         .Str_PrinterInformationFolder = _UriItem.PrinterInformationFolder
                         ' This keeps the folder of the last variant. After the loop it becomes the
                         ' CSV file name for the working format. When the print setup is skipped on
-                        ' a later call, it stays Nothing.
+                        ' a later call, it is taken from the last variant.
                         PrinterFileName = .Str_PrinterInformationFolder
                         PItem = New NSDPrinterInfo
 
@@ -574,6 +574,8 @@ Partial Module Mdl_SystemMain
                 Next
 
 
+            ElseIf ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                PrinterFileName = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
             End If
 
             ' This is assigned on every call from the module-level entry for this kind, including
