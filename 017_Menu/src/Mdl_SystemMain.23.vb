@@ -210,6 +210,8 @@ Partial Module Mdl_SystemMain
                         End Select
                     End With
                 Next
+            ElseIf ClsRef_DKind.Cls_PrintInfo.Length > 0 Then
+                StrLoc_PrinterInfoFolder = ClsRef_DKind.Cls_PrintInfo(ClsRef_DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
             End If
 
             ' This runs even when the setup block was skipped, so the kind info shares the same
