@@ -49,6 +49,7 @@ Partial Module Mdl_SystemMain
                 ' False.
                 DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 IsDataCheck = False
+                Str_SampleStr = Nothing
                 ' Header positions run from 0 up to and including Int_Uriage_Denpyou_ColCount.
                 ' Every later position belongs to the line-item table.
                 If (0 <= Int_LoopCnt) AndAlso (Int_LoopCnt <= Int_Uriage_Denpyou_ColCount) Then
