@@ -73,11 +73,12 @@ Partial Module Mdl_SystemMain
                 '項目データ毎の初期化(DI = DataInfoの略)
 
                 DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
-                ' Only DispStyle and DefaultCheck return to their defaults for each item.
-                ' NameData, DefalutData and IdNo carry over, so a Case that leaves one unset keeps
-                ' the previous item's value, and an index with no matching Case takes all three
-                ' from the item before it.
+                ' DispStyle, DefalutData and DefaultCheck return to their defaults for each item.
+                ' NameData and IdNo carry over, so a Case that leaves one unset keeps the previous
+                ' item's value, and an index with no matching Case takes both from the item before
+                ' it.
                 DefaultCheck = False
+                DefalutData = Nothing
 
                 '項目名と初期値の設定
 
