@@ -60,9 +60,9 @@ Partial Module Mdl_SystemMain
             Dim CtrlIndex() As Object = New Object(4) {}
             '初期化
             tmpSampleData = Nothing
-            ' Caption, sample and FieldID are set once here and are not cleared for each item. A
-            ' case that leaves one of them unset carries over the previous item's value, so any
-            ' new case should assign every value it needs.
+            ' Caption and FieldID are set once here and are not cleared for each item. A case that
+            ' leaves one of them unset carries over the previous item's value, so any new case
+            ' should assign every value it needs. The sample is cleared for each item below.
             tmpComment = Nothing
             tmpDataCheck = False
             ' Never changed in this routine, so all items share the text box counter slot.
@@ -80,9 +80,11 @@ Partial Module Mdl_SystemMain
             For G As Integer = 0 To MaxCount - 1 Step 1
                 '初期化
                 tmpDispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
-                ' Only the display style and the data-check flag are reset for each item.
-                ' DataCheck is never set True in this routine, so every item is stored with False.
+                ' The display style, the sample data and the data-check flag are reset for each
+                ' item. DataCheck is never set True in this routine, so every item is stored with
+                ' False.
                 tmpDataCheck = False
+                tmpSampleData = Nothing
                 'ヘッダーごとに取得するカラムを変える
                 Select Case G
                     ' The range is inclusive, so HeaderMaxCount + 1 items fall into the header
@@ -108,7 +110,7 @@ Partial Module Mdl_SystemMain
                         ' item's position comes from G alone, and the enum value that G maps to
                         ' decides which case runs. An index with no matching member converts
                         ' without error and runs no case. That item is then written with the
-                        ' caption, sample and FieldID left from the item before.
+                        ' caption and FieldID left from the item before, and no sample.
                         Select Case CType(NowTableNo, CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex)
                             '各項目ごとのサンプル値と最大バイト数を設定
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kagu_Info_TextIndex.Txt_JisyaDenpyouNo ' 0
