@@ -20,15 +20,17 @@ Partial Module Mdl_SystemMain
                 StrW_FileName = StrVal_PgInfoFileName
             End If
             ' The folder is the part of the file name before the last separator. With no separator
-            ' the whole name is kept and used as the folder.
+            ' there is no folder part, and no folder is created.
             Dim StrW_Folder As String = StrW_FileName
             Dim IntW_Index As Integer = StrW_Folder.LastIndexOf(System.IO.Path.DirectorySeparatorChar)
             If (IntW_Index <> -1) Then
                 StrW_Folder = StrW_Folder.Substring(0, IntW_Index)
+            Else
+                StrW_Folder = String.Empty
             End If
             ' The folder is created even when BlnVal_ClientOnly is True, although the program file
             ' is then not written.
-            If (System.IO.Directory.Exists(StrW_Folder) = False) Then
+            If (String.IsNullOrEmpty(StrW_Folder) = False) AndAlso (System.IO.Directory.Exists(StrW_Folder) = False) Then
                 System.IO.Directory.CreateDirectory(StrW_Folder)
             End If
 
