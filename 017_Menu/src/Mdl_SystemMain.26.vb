@@ -213,10 +213,12 @@ Partial Module Mdl_SystemMain
 
             ' The array grows only when the style number is past its end, and Preserve keeps the
             ' existing entries. Only the requested slot gets a new object: growing from length 2
-            ' for style 4 leaves slots 2 and 3 as Nothing. If the array is already long enough,
-            ' the slot is left as it is, even when it is Nothing.
+            ' for style 4 leaves slots 2 and 3 as Nothing until their own style number comes. If
+            ' the array is already long enough, the slot is filled only when it is Nothing.
             If ClsPub_Denpyou_PRunInfo Is Nothing OrElse (ClsPub_Denpyou_PRunInfo.Length - 1) < IntVal_DStyleNo Then
                 ReDim Preserve ClsPub_Denpyou_PRunInfo(IntVal_DStyleNo)
+            End If
+            If ClsPub_Denpyou_PRunInfo(IntVal_DStyleNo) Is Nothing Then
                 ClsPub_Denpyou_PRunInfo(IntVal_DStyleNo) = New CYRIBEXPrinterInfo.RunInfo
             End If
 
