@@ -93,6 +93,19 @@ Public Class CorePrintTests
         Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview, Pages)
     End Sub
 
+    ' 家具(3)の後に百貨店(1)の印刷情報を作る: 先に伸びた配列の空き番号にも印刷実行情報ができる
+    <Fact>
+    Public Sub KindSetUpAfterAHigherStyleGetsItsRunInfo()
+        NewDataFolder()
+        ClsPub_Denpyou_PRunInfo = Nothing
+        Dim StrImages(40) As String
+        Init_Kagu(New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, StrImages)
+        Dim DKind As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
+        Init_Hyakaten01(DKind, StrImages)
+        Assert.NotNull(DKind.Cls_RunInfo)
+        Assert.NotEmpty(DKind.Cls_RunInfo.Cls_RunInfo)
+    End Sub
+
     ' 請求書1ページ(家具): 002 の PrintPage_Seikyusyo と同じ部品で、罫線・サンプルの各欄・印字
     <Fact>
     Public Sub InvoicePagePrintsToThePdfPrinterAndShowsInPreview()
