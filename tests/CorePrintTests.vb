@@ -106,6 +106,26 @@ Public Class CorePrintTests
         Assert.NotEmpty(DKind.Cls_RunInfo.Cls_RunInfo)
     End Sub
 
+    ' 家具の印刷情報を2度作る: 2度目も用紙フォルダーに保存された読込設定を読む
+    <Fact>
+    Public Sub RepeatedKindSetUpReadsTheSavedReadSettings()
+        NewDataFolder()
+        ' The slip writer, as 010 makes it before it sets up the slip kinds.
+        ClsPub_SystemTableWrite = New NSDSystemTableWrite
+        ClsPub_SystemTableWrite.Init_InputInfo(Nothing, -1, -1)
+        ClsPub_SystemTableWrite.Init_DM_MoveInfo(Nothing, NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_UNKNOWN, -1)
+        Dim DKind As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
+        Dim StrImages(40) As String
+        Init_Kagu(DKind, StrImages)
+        Dim StrFolder As String = DKind.Cls_PrintInfo(DKind.Cls_PrintInfo.Length - 1).Str_PrinterInformationFolder
+        IO.Directory.CreateDirectory(StrFolder)
+        DKind.Cls_Read_FileInfo.StrCls_ReadFile = "kagu.csv"
+        Call New NSD_DenpyoDataInfo().WriteInfo_DenpyouReadData(StrFolder, DKind.Cls_Read_FileInfo)
+        DKind.Cls_Read_FileInfo = Nothing
+        Init_Kagu(DKind, StrImages)
+        Assert.Equal("kagu.csv", DKind.Cls_Read_FileInfo.StrCls_ReadFile)
+    End Sub
+
     ' 請求書1ページ(家具): 002 の PrintPage_Seikyusyo と同じ部品で、罫線・サンプルの各欄・印字
     <Fact>
     Public Sub InvoicePagePrintsToThePdfPrinterAndShowsInPreview()
