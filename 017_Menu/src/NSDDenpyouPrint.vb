@@ -757,7 +757,7 @@ Partial Public Class NSDDenpyouPrint
                                         Case 0
                                             StrPrintData = .Str_GenkaTanka
                                         Case 1
-                                            StrPrintData = .Str_BaikaKin
+                                            StrPrintData = .Str_BaikaTanka
                                     End Select
                                 Case NSD_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_Kin
                                     ' Cost and retail amounts each prefer their corrected value
