@@ -534,10 +534,10 @@ Partial Public Class NSDDenpyouPrint
                                     Case NSDClass.NSD_VerticalAlignment.Justification
                                         ClsPub_NSDPBPS.TextVState = NSDPrintOut.NSDTextPositionStyle.Position_V_TOP
                                         SngLoc_Space = .Sng_Print_Row_Count
+                                    Case Else
+                                        ClsPub_NSDPBPS.TextVState = NSDPrintOut.NSDTextPositionStyle.Position_V_BOTTOM
                                 End Select
 
-
-                                ClsPub_NSDPBPS.TextVState = NSDPrintOut.NSDTextPositionStyle.Position_V_BOTTOM
 
                             Else
                                 ' Reset every time, because TextVState carries over from the
