@@ -547,8 +547,8 @@ Partial Public Class NSDDenpyouPrint
             End If
 
             ' If the run entry has no control info, Cls_DKind is Nothing and this line throws. The
-            ' empty Catch below then ends the method without opening a preview or running the
-            ' check.
+            ' Catch below then ends the method without opening a preview or running the check,
+            ' and a setting check reports an error through e.SettingCheckErr.
             Dim Cls_PrintInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo.NSD_PrintInfo = Cls_DKind.Cls_PrintInfo(e.PrintDataNo)
 
             '印刷物情報(伝票のレイアウト)をアプリケーション側で使えるように渡す
@@ -612,7 +612,9 @@ Partial Public Class NSDDenpyouPrint
                     End Using
             End Select
         Catch ex As Exception
-
+            If e Is Nothing = False AndAlso e.PreviewShowDataStyle = CYRIBEXClass.NSD_PrintPreview_ShowDataStyle.Data_SampleCheck Then
+                e.SettingCheckErr = True
+            End If
         End Try
     End Sub
 
