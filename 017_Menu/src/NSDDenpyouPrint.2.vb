@@ -287,9 +287,8 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
     Public Function GetSettingPrinter(ByRef ClsRef_DKind As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, _
                                        ByVal IntVal_PrintPattern As Integer) As String
 
-        ' CStr(False) is the text "False". That text is returned when the lookup throws, not an
-        ' empty string or Nothing.
-        Dim RtnStr As String = CStr(False)
+        ' An empty string is returned when the lookup throws.
+        Dim RtnStr As String = String.Empty
 
         Try
 
