@@ -375,6 +375,7 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
             End Using
 
         Catch ex As Exception
+            Throw
         Finally
         End Try
 
