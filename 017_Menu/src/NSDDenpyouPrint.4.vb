@@ -13,8 +13,8 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
                      Optional ByVal SngVal_WidthSpace As Single = 0.0, Optional ByVal BlnVal_FontSizeAuto As Boolean = True, Optional ByVal ClsVal_Color As Color = Nothing,
                      Optional ByRef ClsRef_RunInfo As NSDPrinterInfo.RunInfoEntry = Nothing, Optional ByVal IntVal_StrikethroughLineStyle As NSD_Strikethrough_LineStyle = NSD_Strikethrough_LineStyle.Style_Nothing, Optional ByVal SngVal_RowCount As Single = 0.0, Optional ByVal SngVal_Paragraph As Single = 0.0)
 
-        ' Any exception ends the call silently. Nothing more is drawn, and in check mode
-        ' Bln_SettingCheckResultErr keeps its previous value.
+        ' Any exception ends the call. Nothing more is drawn, and in check mode
+        ' Bln_SettingCheckResultErr is set.
         Try
             ' An unset colour arrives as the default Color, which is replaced with black.
             If ClsVal_Color = Nothing Then ClsVal_Color = Color.Black
@@ -126,7 +126,7 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
                                             ' returns them, and every remaining character, inner
                                             ' spaces included, becomes one mark. "  ABC" becomes "
                                             ' ===", so the marks cover only the text.
-                                            For strCnt As Integer = 0 To SplitData.Length - 1
+                                            For strCnt As Integer = PtCnt To PtCnt
                                                 'スペース
                                                 If Not String.IsNullOrEmpty(tmpString) Then tmpString &= vbCrLf
                                                 Dim StartSpace As String = ClsNSD_StringInfo.GetStartSpaceString(SplitData(strCnt))
@@ -138,7 +138,7 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
                                                     tmpString &= New String(CChar(TmpLineString), NoSpaceStr.Length)
                                                 End If
                                             Next
-                                            ClsPub_NSDPBPS.PrintDrawText(e, tmpString, SngVal_PointX, SngVal_PointY, SngVal_Width, SngVal_Height, ClsVal_Color, BlnVal_FontSizeAuto)
+                                            ClsPub_NSDPBPS.PrintDrawText(e, tmpString, SngVal_PointX, SngVal_PointY, SngVal_Width, CellHeight, ClsVal_Color, BlnVal_FontSizeAuto)
                                     End Select
                                 Next
 
@@ -262,6 +262,7 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
                             For SplitCnt As Integer = 0 To SplitDataCnt - 1
 
                                 SngVal_PointX = ItemX
+                                FirstLine = False
                                 ' Each later line drops by the measured height of the line before
                                 ' it, not by the cell height.
                                 If SplitCnt >= 1 Then
@@ -289,10 +290,9 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
                                     ' skipped.
                                     If TmpStr = " " OrElse TmpStr = "　" Then
                                         ' FirstLine is set at the first non-space character and is
-                                        ' never reset for later lines. Only the blank run before
-                                        ' the item's first visible character goes without a
-                                        ' strike-through mark; leading spaces of the second and
-                                        ' later lines do get one.
+                                        ' reset at the start of each line, so the blank run before
+                                        ' each line's first visible character goes without a
+                                        ' strike-through mark.
                                         If FirstLine = False Then LineLoop = False
                                     Else
                                         FirstLine = True
@@ -367,12 +367,12 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
 
                                     ClsPub_NSDPBPS.GetPrintDrawTextSize(e, tmpSplitData.TrimStart(TrimStr), PrintTrimItemWidth(Cnt), PrintTrimItemHeigth(Cnt), Drawing.Text.TextRenderingHint.ClearTypeGridFit, 0.0F, 0.0F, NSDPrintOut.NSDTextHeightStyle.Style_GetHeight)
 
-                                    ' With letter spacing, every character counts as one step
-                                    ' here, Length × SngVal_WidthSpace × 2.54 mm.
+                                    ' With letter spacing, each character counts the steps the
+                                    ' drawing above advances for it: one, or two for full-width.
                                     If SngVal_WidthSpace <> 0.0F Then
                                         '1文字の大きさ(mm)に空白を加える
-                                        PrintItemWidth(Cnt) = CType(tmpSplitData.Length * (SngVal_WidthSpace * 2.54), Single)
-                                        PrintTrimItemWidth(Cnt) = CType(tmpSplitData.TrimStart(TrimStr).Length * (SngVal_WidthSpace * 2.54), Single)
+                                        PrintItemWidth(Cnt) = GetFixedPitchWidth(tmpSplitData, SngVal_WidthSpace)
+                                        PrintTrimItemWidth(Cnt) = GetFixedPitchWidth(tmpSplitData.TrimStart(TrimStr), SngVal_WidthSpace)
                                     End If
                                 Next
 
@@ -446,10 +446,25 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
             End Select
 
         Catch ex As Exception
-
+            If ClsRef_RunInfo IsNot Nothing AndAlso ClsRef_RunInfo.Int_Mode = NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck Then
+                ClsRef_RunInfo.Bln_SettingCheckResultErr = True
+            End If
         End Try
 
     End Sub
+
+    Private Function GetFixedPitchWidth(ByVal StrVal As String, ByVal SngVal_WidthSpace As Single) As Single
+        Dim SngVal_Result As Single = 0.0
+        For Each ChrVal As Char In StrVal
+            Select Case Mdl_LowLevelFunction.GetStringStyle(ChrVal.ToString())
+                Case Mdl_LowLevelFunction.NSD_STRING_STYLE.STRING_STYLE_NOMAL, Mdl_LowLevelFunction.NSD_STRING_STYLE.STRING_STYLE_SYMBOL
+                    SngVal_Result = CType(SngVal_Result + (SngVal_WidthSpace * 2.54), Single)
+                Case Else
+                    SngVal_Result = CType(SngVal_Result + (SngVal_WidthSpace * 2.54 * 2), Single)
+            End Select
+        Next
+        Return SngVal_Result
+    End Function
 
     ''' <summary>
     ''' 指定の大きさで円を印字する
@@ -502,7 +517,9 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
             End Select
 
         Catch ex As Exception
-
+            If ClsRef_RunInfo IsNot Nothing AndAlso ClsRef_RunInfo.Int_Mode = NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck Then
+                ClsRef_RunInfo.Bln_SettingCheckResultErr = True
+            End If
         End Try
 
     End Sub
