@@ -1228,7 +1228,7 @@ Imports System.Xml.Serialization
                 End If
 
                 ''ファイル名(XML書式)
-                .Str_FileName = Str_FileName.Clone
+                .Str_FileName = Str_FileName
 
                 ''初期化済フラグ
                 .Cls_RunInfo = Cls_RunInfo
