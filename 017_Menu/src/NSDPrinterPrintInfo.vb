@@ -892,6 +892,8 @@ Imports System.Xml.Serialization
                         Next
                 End Select
 
+                SetEntry2DimTo1Dim = True
+
             Catch ex As Exception
             End Try
         End Function
