@@ -203,6 +203,47 @@ Public Class CorePrintTests
         End Using
     End Sub
 
+    ' 請求書(ターンアラウンド)の明細: 売価で請求する得意先なら単価の欄は売単価、金額の欄は売価金額
+    <Fact>
+    Public Sub TurnaroundInvoiceLinePrintsTheSellingUnitPrice()
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        ClsPub_DenpyouPrint = New NSDDenpyouPrint
+        Dim Layout As NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing
+        Using Turnaround As New NSD_SeikyuPrint.NSDSeikyu_Turnaround
+            Turnaround.Init_SeikyuLayOut(Layout)
+        End Using
+        Layout.Int_StyleNo = 9
+        Dim Customer As New NSDSystemTable.NSDTbl_CustomerCommonInfo
+        Customer.Int_SeikyuMoneyKbn = NSDSystemTable.NSDTbl_CustomerCommonInfo.NSD_SEIKYUMONEY_KBN.KBN_BAIKA
+        ClsPub_DenpyouPrint.CustomerCommonInfo = Customer
+        Dim Meisai As New NSDSystemTable.NSDTbl_Uriage_Meisai_Turnaround_Info
+        Meisai.Str_Suu = "3"
+        Meisai.Str_BaikaTanka = "1200"
+        Meisai.Str_BaikaKin = "3600"
+        Dim Data As New NSDDataFile.NSD_DENPYOU_DATA_STYLE_INFO
+        Data.Cls_MeisaiData = New Object() {Meisai}
+        Dim Total As Long = 0
+        Dim HasMeisai As Boolean = False
+        Assert.True(ClsPub_DenpyouPrint.Set_Print_Seikyuusyo_Uriage(Layout, New NSDDenpyouPrint.NSD_URIAGE_DENPYOU_INFO, Data, 0, Total, False, HasMeisai))
+        Assert.Equal("1200", Layout.Meisai_EntryItems(NSD_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_Tanka, 1).Str_PrintData(0))
+        Assert.Equal("3600", Layout.Meisai_EntryItems(NSD_SeikyuPrint.NSDSeikyu_Turnaround.NSD_Meisai_Index.Index_Kin, 1).Str_PrintData(0))
+        Assert.Equal(3600L, Total)
+    End Sub
+
+    ' 請求書レイアウトの複写(002 のレイアウト編集が控えを取る): 初期値から作ったファイル名の無いレイアウトも複写できる
+    <Fact>
+    Public Sub InvoiceLayoutWithoutFileNameIsCopied()
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        Dim Layout As NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing
+        Using Kagu As New NSD_SeikyuPrint.NSDSeikyu_Kagu
+            Kagu.Init_SeikyuLayOut(Layout)
+        End Using
+        Layout.Str_Name = "家具"
+        Dim Copied As NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Layout.Copy
+        Assert.Equal("家具", Copied.Str_Name)
+        Assert.Null(Copied.Str_FileName)
+    End Sub
+
     <Fact>
     Public Sub EachBarcodeKindIsDrawn()
         Dim Values As New Dictionary(Of CYRIBEXBarcodeInfo.CYRIBEX_BARCODE_KIND, String) From {
