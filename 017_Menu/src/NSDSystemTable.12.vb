@@ -485,9 +485,9 @@ Partial Public Class NSDSystemTable
                     '----------------------------------------
                     Select Case iCnt
                         Case 0
-                            o = {"車両№", StrPub_Field_Name_No, 100, "", sType}
+                            o = {"車両№", StrPub_Field_Name_No, 100, "", "", sType}
                         Case 1
-                            ' From this row on, each row has six elements: caption, field,
+                            ' Like row 0, each row has six elements: caption, field,
                             ' width, two strings and the style.
                             o = {"車両番号", "Str_SyaryouBangou", 100, "", "", sType}
                         Case 2
