@@ -203,7 +203,7 @@ Partial Public Class NSDSystemTable : Implements IDisposable
     Public WriteGoodsYubinInfoInfoName As New NSDWrite_GoodsYubinInfoInfo()
 
     Public SearchOtodokeInfoName As New NSDSearch_OtodokeInfo()
-    Public OutOtodokeInfoName As New NSDOut_PBInfo()
+    Public OutOtodokeInfoName As New NSDOut_OtodokeInfo()
     Public WriteOtodokeInfoName As New NSDWrite_OtodokeInfo()
 
     ''' <summary>
