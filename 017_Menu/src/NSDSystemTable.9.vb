@@ -411,6 +411,7 @@ Partial Public Class NSDSystemTable
                             ar =
                                 New Object() {100, NSDSystemTableWrite.NSD_GoodsHyakaten1Info_TextIndex.Txt_DataInputLastDay,
                                 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                        Case Else
                             Exit Do
                     End Select
                     ReDim Preserve Items(J)
