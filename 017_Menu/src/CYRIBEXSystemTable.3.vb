@@ -468,7 +468,7 @@ Partial Public Class NSDSystemTable
         <System.Xml.Serialization.XmlIgnore()>
         Default Public Property ExclusiveDenpyouStyle(IntVal_No As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO) As Boolean
             Get
-                Dim StrLc_Used As String = Nothing
+                Dim StrLc_Used As String = CStr(False)
                 Select Case IntVal_No
                     ' The 0 to 70 range matches the 71 slots created in New_Sub and ReSizeBuffer.
                     ' An index outside it never touches the array.
@@ -628,6 +628,7 @@ Partial Public Class NSDSystemTable
                         End If
                     Next
                 End If
+                ReSizeBuffer = True
 
             Catch ex As Exception
 
