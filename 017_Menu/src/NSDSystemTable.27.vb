@@ -441,16 +441,20 @@ Partial Public Class NSDSystemTable
                             ' it equals one of the three listed styles, and otherwise becomes
                             ' Run_Normal.
                             If Not IsNumeric(Obj_Data(Cnt)) Then
-                                Select Case Obj_Data(Cnt)
-                                    Case NSD_OutItemRunStyle.Run_Normal, _
-                                         NSD_OutItemRunStyle.Run_DummyItem, _
-                                         NSD_OutItemRunStyle.Run_CountNo
-                                        RunNo = Obj_Data(Cnt)
+                                Try
+                                    Select Case Obj_Data(Cnt)
+                                        Case NSD_OutItemRunStyle.Run_Normal, _
+                                             NSD_OutItemRunStyle.Run_DummyItem, _
+                                             NSD_OutItemRunStyle.Run_CountNo
+                                            RunNo = Obj_Data(Cnt)
 
-                                    Case Else
-                                        RunNo = NSD_OutItemRunStyle.Run_Normal
+                                        Case Else
+                                            RunNo = NSD_OutItemRunStyle.Run_Normal
 
-                                End Select
+                                    End Select
+                                Catch ex As Exception
+                                    RunNo = NSD_OutItemRunStyle.Run_Normal
+                                End Try
 
                             Else
                                 RunNo = Obj_Data(Cnt)
