@@ -429,13 +429,13 @@ Partial Public Class NSDSystemTable
         <XmlElement(ElementName:="N012", order:=12)> _
         Public Str_Tax As String = Nothing
 
-        <XmlElement(ElementName:="N015", order:=15)> _
+        <XmlElement(ElementName:="N018", order:=18)> _
         Public Str_Otodokesaki As String = Nothing
 
-        <XmlElement(ElementName:="N015", order:=15)> _
+        <XmlElement(ElementName:="N019", order:=19)> _
         Public Str_Irainushi As String = Nothing
 
-        <XmlElement(ElementName:="N015", order:=15)> _
+        <XmlElement(ElementName:="N020", order:=20)> _
         Public Str_Triatukai As String = Nothing
 
 
