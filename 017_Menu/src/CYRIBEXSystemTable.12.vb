@@ -195,10 +195,10 @@ Partial Public Class NSDSystemTable
                 Goods_Info = New CYRIBEX_TankaInfo_DataInfo
 
                 With Goods_Info
-                    ' This switches on the kind passed in, not on Goods_Style. A kind that passes
-                    ' the zero check but has no Case here gets the constructor defaults of
-                    ' CYRIBEX_TankaInfo_DataInfo.
-                    Select Case IntVal_GoodsStyle
+                    ' This switches on Goods_Style, so KIND_SPORT2 gets the KIND_SPORT1 row. A kind
+                    ' that passes the zero check but has no Case here gets the constructor defaults
+                    ' of CYRIBEX_TankaInfo_DataInfo.
+                    Select Case Goods_Style
                         Case CYRIBEX_GOODS_KIND.KIND_HYAKKATEN_1
                             ' CBool turns 0 into False and any other value into True, so
                             ' SportInfo.TaxKbn_Used = -1 becomes Bln_TaxKbn_Used = True.
