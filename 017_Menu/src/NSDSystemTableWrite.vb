@@ -481,13 +481,12 @@ Partial Public Class NSDSystemTableWrite
                                         End If
 
                                         Dim B_UseInfo As Boolean = False
-                                        ' In this branch the read result is not checked. An
-                                        ' existing file is always taken as loaded, so defaults
-                                        ' are built only when the file is missing or on a
-                                        ' single-table reinitialisation.
+                                        ' An existing file counts as loaded only when
+                                        ' Read_TableInputInfo returns True; otherwise, as when
+                                        ' the file is missing or on a single-table
+                                        ' reinitialisation, defaults are built.
                                         If IntVal_InitTableNo = -1 AndAlso IsFile(StrLoc_File) = True Then
-                                            Read_TableInputInfo(StrLoc_File, Cls_TableInputInfo(I_Cnt).List(I_FCnt))
-                                            B_UseInfo = True
+                                            If Read_TableInputInfo(StrLoc_File, Cls_TableInputInfo(I_Cnt).List(I_FCnt)) = True Then B_UseInfo = True
                                         End If
 
                                         If B_UseInfo = False Then
