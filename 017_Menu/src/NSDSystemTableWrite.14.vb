@@ -300,9 +300,10 @@ Partial Public Class NSDSystemTableWrite
     ''' <summary>
     ''' 伝票明細項目各テキストボックスの表示位置や大きさを記録したファイルの初期化を行います。
     ''' </summary>
-    ''' <returns>常にFalse</returns>
+    ''' <returns>True:正常終了、False:異常終了</returns>
     Public Function Init_DM_MoveInfo(Optional ByVal StrVal_Folder As String = Nothing, Optional ByVal IntVal_Saiken_Style As NSD_DENPYOU_SAIKEN_STYLE = NSD_DENPYOU_SAIKEN_STYLE.STYLE_UNKNOWN, Optional ByVal IntVal_DataStyleNo As Integer = -1) As Boolean
-        ' The return value is always False; success cannot be told from it.
+        ' The result is set to True only when the run completes; an exception caught below
+        ' leaves it False.
         Init_DM_MoveInfo = False
         Try
 
@@ -415,6 +416,7 @@ Partial Public Class NSDSystemTableWrite
                     Next intSaikenStyle
                 End If
             Next intProject
+            Init_DM_MoveInfo = True
 
         Catch ex As Exception
 
