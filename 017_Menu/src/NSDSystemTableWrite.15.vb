@@ -111,8 +111,7 @@ Partial Public Class NSDSystemTableWrite
                         ' The saved file is read only on a full rebuild. A single data style
                         ' is always regenerated from the field definitions.
                         If IntVal_DataStyleNo = -1 Then
-                            If IsFile(strLoc_FileName) Then
-                                Read_DenpyouMoveInfo(strLoc_FileName, ClsLoc_MoveInfo)
+                            If IsFile(strLoc_FileName) AndAlso Read_DenpyouMoveInfo(strLoc_FileName, ClsLoc_MoveInfo) Then
 
                                 Dim ClsLoc_MoveInfoTmp As NSDControlMove.NSD_CM_MoveInfo_List = New NSDControlMove.NSD_CM_MoveInfo_List
                                 ' The size comes from the saved file, not from itemCount, so a
@@ -365,14 +364,14 @@ Partial Public Class NSDSystemTableWrite
                                                             Select Case meisaiCt
                                                                 Case 1
                                                                     .IntCls_BeforeUpCount = intLoc_MeisaiFieldCount + 1
-                                                                    .IntCls_AfterDownCount = intLoc_MeisaiFieldCount
+                                                                    .IntCls_AfterDownCount = If(meisaiCount = 2, intLoc_MeisaiFieldCount - 1, intLoc_MeisaiFieldCount)
                                                                     ' Row 1 gets its down count here, because row 1 has
                                                                     ' no iteration of this loop. With a single row the
                                                                     ' loop does not run, so no vertical counts are set.
                                                                     ClsLoc_MoveInfo.List(itemCount_Meisai).IntCls_AfterDownCount = intLoc_MeisaiFieldCount
                                                                 ' Select Case takes the first match. With exactly
-                                                                ' two rows, row 2 falls under Case 1 and gets meisai
-                                                                ' count instead of meisai count - 1.
+                                                                ' two rows, row 2 falls under Case 1, which gives it
+                                                                ' the last-row meisai count - 1 itself.
                                                                 Case (meisaiCount - 1)
                                                                     .IntCls_BeforeUpCount = intLoc_MeisaiFieldCount + 1
                                                                     .IntCls_AfterDownCount = intLoc_MeisaiFieldCount - 1
@@ -425,6 +424,7 @@ Partial Public Class NSDSystemTableWrite
                     End If
 
                 Next
+                Init_DenpyouMeisaiMoveInfo = True
             End If
 
         Catch ex As Exception
