@@ -135,7 +135,7 @@ Partial Public Class NSDSystemTableWrite
         <System.Xml.Serialization.XmlElement("List", Order:=0)> _
         Public List As CYRIBEXSystemTableWrite.NSDTableItemInputInfo()
 
-        <System.Xml.Serialization.XmlElement("CIndex", Order:=0)> _
+        <System.Xml.Serialization.XmlElement("CIndex", Order:=1)> _
         Public CtrlIndexNo As CYRIBEXSystemTableWrite.NSDTableItemIndexInfo()
     End Class
 
