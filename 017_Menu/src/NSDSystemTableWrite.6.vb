@@ -373,7 +373,7 @@ Partial Public Class NSDSystemTableWrite
                     Case 8
                         StrVal_FieldName = "Int_NyukinTotalMoney"
                         .Str_Name = "入金合計額"
-                        .Txt_IMEMode = ImeMode.[On]
+                        .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = NSDTextBox.INPUT_STRING.Money
                     Case 9
                         ' This field is flagged as not entered and not visible on the input
