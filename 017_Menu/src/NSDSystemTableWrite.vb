@@ -167,7 +167,7 @@ Partial Public Class NSDSystemTableWrite
 
             ' The list is indexed first by slip large kind, then by receivable style. Each
             ' cell holds an ArrayList of move lists indexed by style number.
-            If Cls_DenpyouMeisaiMoveInfoList IsNot Nothing AndAlso Cls_DenpyouMeisaiMoveInfoList.GetLength(0) >= IntVal_Kind AndAlso Cls_DenpyouMeisaiMoveInfoList.GetLength(1) >= IntVal_Style Then
+            If Cls_DenpyouMeisaiMoveInfoList IsNot Nothing AndAlso Cls_DenpyouMeisaiMoveInfoList.GetLength(0) > IntVal_Kind AndAlso Cls_DenpyouMeisaiMoveInfoList.GetLength(1) > IntVal_Style Then
                 ' Returns Nothing when the cell is empty or the style number is beyond the
                 ' ArrayList count.
                 If Cls_DenpyouMeisaiMoveInfoList(IntVal_Kind, IntVal_Style) IsNot Nothing AndAlso Cls_DenpyouMeisaiMoveInfoList(IntVal_Kind, IntVal_Style).Count - 1 >= IntVal_StyleNo Then
