@@ -51,6 +51,26 @@ Public Class CoreTableTests
     End Sub
 
     <Fact>
+    Public Sub UnreadableSlipInputSettingsAreBuiltAgainFromDefaults()
+        NewDataFolder()
+        Dim IntTable As Integer = NSDSystemTable.TableNo.Tbl_UriageDenpyou
+
+        Dim ClsWrite As New NSDSystemTableWrite
+        ClsWrite.Init_InputInfo(Nothing, -1, -1)
+        Dim StrFile As String = ClsWrite.TableInfo(IntTable, 0).FileName
+        Assert.True(IO.File.Exists(StrFile))
+
+        ' A save cut short leaves the slip's settings file empty: the next start builds the
+        ' defaults again and writes them back.
+        IO.File.WriteAllText(StrFile, "")
+        Dim ClsNext As New NSDSystemTableWrite
+        ClsNext.Init_InputInfo(Nothing, -1, -1)
+        Assert.NotNull(ClsNext.TableInfo(IntTable, 0))
+        Assert.Equal(ClsWrite.TableInfo(IntTable, 0).Items.Length, ClsNext.TableInfo(IntTable, 0).Items.Length)
+        Assert.True(New IO.FileInfo(StrFile).Length > 0)
+    End Sub
+
+    <Fact>
     Public Sub SavedCompanyAndGroupSettingsSurviveTheNextStart()
         Dim StrFolder As String = NewDataFolder()
         Dim IntStyle As NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO = CType(1, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO)
