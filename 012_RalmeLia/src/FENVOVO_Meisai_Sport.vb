@@ -265,10 +265,9 @@ Public Class NSDD_Meisai_Sport
 
         Try
             If BlnCls_BorderLine Then
-                ' The border follows e.ClipRectangle rather than the client area. After Refresh
-                ' the whole control is invalidated, so the clip equals the client area and the
-                ' border sits on the control edge.
-                ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Cls_BorderColor, ButtonBorderStyle.Solid)
+                ' The border follows the client area rather than e.ClipRectangle, so it sits on
+                ' the control edge even when only part of the control is repainted.
+                ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Cls_BorderColor, ButtonBorderStyle.Solid)
             End If
         Catch ex As Exception
         End Try
