@@ -280,10 +280,9 @@ Public Class NSDD_Meisai_Gyousai
             If BlnCls_BorderLine = True Then
 
                 Dim Rectangle_All As Rectangle
-                ' The border follows the clip rectangle, not the full client area. A partial
-                ' repaint outlines only the invalidated part, which is why the Move, Enter and
-                ' Leave handlers call Refresh to repaint the whole control.
-                Rectangle_All = e.ClipRectangle
+                ' The border follows the full client area, not the clip rectangle. The Move, Enter
+                ' and Leave handlers call Refresh to repaint the whole control.
+                Rectangle_All = Me.ClientRectangle
 
                 Dim oStyle As ButtonBorderStyle = ButtonBorderStyle.Solid
 
