@@ -264,16 +264,16 @@ Public Class NSDD_Meisai_Hyakaten02
         End Set
     End Property
     ''' <summary>
-    ''' The border goes round e.ClipRectangle, the area being repainted. ControlPaint.DrawBorder
-    ''' with Solid draws it one pixel wide just inside that rectangle. Only a full repaint makes
-    ''' that rectangle the whole control, which is why the other handlers call Refresh.
+    ''' The border goes round ClientRectangle, the whole control. ControlPaint.DrawBorder
+    ''' with Solid draws it one pixel wide just inside that rectangle. The other handlers call
+    ''' Refresh so the border is shown or cleared at once.
     ''' </summary>
     Private Sub CYRIBEXInputLine_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Try
             If Me.BlnCls_BorderLine = True Then
                 Dim border As New Rectangle
                 Dim bdsty As Windows.Forms.ButtonBorderStyle
-                border = e.ClipRectangle
+                border = Me.ClientRectangle
                 bdsty = ButtonBorderStyle.Solid
                 ControlPaint.DrawBorder(e.Graphics, border, Cls_BorderColor, bdsty)
             End If
