@@ -284,13 +284,13 @@ Public Class NSDD_Meisai_Kashi
     End Property
 
     ''' <summary>
-    ''' e.ClipRectangle is only the area being repainted. The border lands on the control's edges
-    ''' only when the whole control is invalidated, as Refresh does in the handlers below.
+    ''' The border is drawn around the control's client area, so it lands on the control's edges
+    ''' even when only part of the control is repainted.
     ''' </summary>
     Private Sub CYRIBEXInputLine_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Try
             If BlnCls_BorderLine = True Then
-                ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Cls_BorderColor, ButtonBorderStyle.Solid)
+                ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Cls_BorderColor, ButtonBorderStyle.Solid)
             End If
         Catch ex As Exception
 
