@@ -381,10 +381,9 @@ Public Class NSDD_Meisai_Turnaround
         Try
             ' Framework Border
             If BlnCls_BorderLine = True Then
-                ' e.ClipRectangle is the invalidated area, not the whole control. Move, Enter and
-                ' Leave call Refresh, which repaints the full client area, so the border then
-                ' encloses the whole row.
-                ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, _
+                ' ClientRectangle is the whole control, so the border encloses the whole row even
+                ' when only part of it is invalidated.
+                ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, _
                                         Cls_BorderColor, ButtonBorderStyle.Solid)
             End If
 
