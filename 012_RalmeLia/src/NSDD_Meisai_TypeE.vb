@@ -228,10 +228,9 @@ Public Class NSDD_Meisai_TypeE
         ' raising out of the paint handler.
         Try
             If BlnCls_BorderLine = True Then
-                ' The border follows e.ClipRectangle, the area being repainted, not the control
-                ' bounds. It frames the whole row only when the whole control is invalidated, as
-                ' Refresh does in Move, Enter and Leave.
-                System.Windows.Forms.ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Cls_BorderColor, Windows.Forms.ButtonBorderStyle.Solid)
+                ' The border follows the client area of the control, so a partial repaint redraws
+                ' only the part of the frame that falls inside the repainted area.
+                System.Windows.Forms.ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Cls_BorderColor, Windows.Forms.ButtonBorderStyle.Solid)
             End If
         Catch ex As System.Exception
         End Try
