@@ -383,9 +383,9 @@ Public Class Dialog_PickingOutData
             '全画面？
             If Me.WindowState = FormWindowState.Maximized Then StrLocal_Full = "True"
 
-            ' When the form is maximized, Width and Height are the maximized bounds, so those
-            ' bounds are what get stored. The format must match the parsing in Load.
-            ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_Pikking_FormSize(0) = Me.Width.ToString & "," & Me.Height.ToString & "," & StrLocal_Full
+            ' When the form is maximized or minimized, the restore bounds are what get stored.
+            ' The format must match the parsing in Load.
+            ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_Pikking_FormSize(0) = If(Me.WindowState = FormWindowState.Normal, Me.Width, Me.RestoreBounds.Width).ToString & "," & If(Me.WindowState = FormWindowState.Normal, Me.Height, Me.RestoreBounds.Height).ToString & "," & StrLocal_Full
 
         Catch ex As Exception
         Finally
@@ -423,7 +423,7 @@ Public Class Dialog_PickingOutData
                 For IntLocal_Col = 0 To StrCls_TitleData.Length - 1
 
                     '列の実体定義
-                    Using ClsLocal_Clmn As New System.Windows.Forms.DataGridViewColumn
+                    Dim ClsLocal_Clmn As New System.Windows.Forms.DataGridViewTextBoxColumn
                         With ClsLocal_Clmn
                             ' This width is temporary; the auto-size pass below replaces it.
                             .Width = 150
@@ -431,7 +431,6 @@ Public Class Dialog_PickingOutData
                         End With
 
                         .Columns.Add(ClsLocal_Clmn)
-                    End Using
 
                 Next IntLocal_Col
 
