@@ -170,9 +170,9 @@ Partial Public Class SFrm_Main
 
                     Dim ClsDenba As NSD_DENPYOU_DATA_STYLE_INFO = Nothing
 
-                    ' A slip that cannot be read ends only the rest of the current key array. The
-                    ' next array in ClsVal_KeysList is still read.
-                    If C_DenData.ReadDenpyouData(Int64_DenpyouRecordNo, Style_SakuinSelectStyle, ClsDenba) = False Then Exit For
+                    ' A slip that cannot be read is skipped. The next slip in the current key
+                    ' array is still read.
+                    If C_DenData.ReadDenpyouData(Int64_DenpyouRecordNo, Style_SakuinSelectStyle, ClsDenba) = False Then Continue For
 
 
                     Select Case Style_WriteDataStyle
@@ -283,8 +283,8 @@ Partial Public Class SFrm_Main
                                         Case Else
                                             If Not String.IsNullOrEmpty(MeisaiData.Str_CaseSuu) Then
                                                 Str_Suu = MeisaiData.Str_CaseSuu
-                                            ElseIf Not String.IsNullOrEmpty(MeisaiData.Str_BaraSuu) Then
-                                                Str_Suu = MeisaiData.Str_BaraSuu
+                                            ElseIf Not String.IsNullOrEmpty(MeisaiData.Str_BallSuu) Then
+                                                Str_Suu = MeisaiData.Str_BallSuu
                                             Else
                                                 Str_Suu = MeisaiData.Str_BaraSuu
                                             End If
