@@ -70,7 +70,10 @@ Partial Public Class SFrm_Main
                         ' UBound is the last row index, so this is the row count: a 10 x 5 array
                         ' gives 10. It is passed as the count, not as a last row.
                         IntLocal_EndLine = UBound(StrVal_OutData, 1) + 1
-                        Call OutPasteDataToExcel(ClsLocal_NSDExcel, ObjLocal_Sheets, IntLocal_StartLine, IntLocal_EndLine, StrVal_OutData)
+                        If OutPasteDataToExcel(ClsLocal_NSDExcel, ObjLocal_Sheets, IntLocal_StartLine, IntLocal_EndLine, StrVal_OutData) = False Then
+                            NSDMsgBox("データの設定に失敗しました。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, Me)
+                            Exit Try
+                        End If
 
 
                         '固定枠の設定
