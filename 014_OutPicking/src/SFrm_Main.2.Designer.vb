@@ -813,7 +813,7 @@ Partial Class SFrm_Main
         '
         Me.Txt_End_05.Location = New System.Drawing.Point(74, 116)
         Me.Txt_End_05.Name = "Txt_End_05"
-        Me.Txt_End_05.Size = New System.Drawing.Size(390, 19)
+        Me.Txt_End_05.Size = New System.Drawing.Size(342, 19)
         Me.Txt_End_05.TabIndex = 9
         '
         'Txt_End_04
