@@ -93,7 +93,7 @@ Partial Public Class SFrm_Main
                         If TypeOf ClsPub_Table.ClsPub_OutInfoClassList(IntClsWork_LabelLine) Is ArrayList Then
                             ' The item count is taken only for ArrayList entries. For other types
                             ' it stays 0, so the inner loop does not run.
-                            IntWorkCount = CType(ClsPub_Table.ClsPub_OutInfoClassList(IntClsWork_LabelLine), ArrayList).Count - 1
+                            IntWorkCount = CType(ClsPub_Table.ClsPub_OutInfoClassList(IntClsWork_LabelLine), ArrayList).Count
                         End If
 
                         'フォーム出力
