@@ -93,6 +93,10 @@ Partial Public Class SFrm_Main
                                         ' field. Its Month_Calender goes into Tag so the non-date
                                         ' branches can dispose it if this field later changes
                                         ' type.
+                                        If Not .SetDialogForm Is Nothing Then
+                                            If Not .SetDialogForm.Tag Is Nothing Then DirectCast(.SetDialogForm.Tag, SyneLin.NSDCalendar.NSDMonthCalendar).Dispose()
+                                            .SetDialogForm.Dispose()
+                                        End If
                                         .SetDialogForm = New SyneLin.Dialog_Calender()
                                         '2022.11.10_スピン機能の追加
                                         .SetDialogForm.Tag = DirectCast(.SetDialogForm, SyneLin.Dialog_Calender).Month_Calender
@@ -257,7 +261,7 @@ Partial Public Class SFrm_Main
                             .SetTextBox.Width = .SetTextBox.Parent.Width - _
                                                 (.SetTextBox.Left + Me.IntCls_OneTexthorizontalSpace)
                         End With
-                        ' Rows past the field count are only repositioned, and their captions stay
+                        ' Rows past the field count are repositioned and disabled, and their captions stay
                         ' hidden from the reset. DataStyle(i) and SubDispNames(i − 1) must have an
                         ' entry for every row shown.
                         If (Me.Cls_SearchInfo.FieldNames.Length - 1) >= i Then
@@ -308,6 +312,10 @@ Partial Public Class SFrm_Main
                                         .SetTextBox.Width = Me.SngCls_DayWidth + Me.IntCls_OneTexthorizontalSpace
                                         intLeft = .SetTextBox.Left + .SetTextBox.Width
                                         .SetButton = Me.Cls_CtrlInfo.Cls_Button_Help(i + j)
+                                        If Not .SetDialogForm Is Nothing Then
+                                            If Not .SetDialogForm.Tag Is Nothing Then DirectCast(.SetDialogForm.Tag, SyneLin.NSDCalendar.NSDMonthCalendar).Dispose()
+                                            .SetDialogForm.Dispose()
+                                        End If
                                         .SetDialogForm = New SyneLin.Dialog_Calender()
                                         '2022.11.10_スピン機能の追加
                                         .SetDialogForm.Tag = DirectCast(.SetDialogForm, SyneLin.Dialog_Calender).Month_Calender
@@ -417,6 +425,8 @@ Partial Public Class SFrm_Main
                                         .LostFocusDataChange = False
                                     End With
                             End Select
+                        Else
+                            Me.Cls_CtrlInfo.Cls_TextBox(i + j).SetTextBox.Enabled = False
                         End If
 
                     Next
