@@ -146,6 +146,7 @@ Partial Public Class SFrm_Main
                                                                                 IntLocal_SearchInfoNo, ClsLocal_AfterHelpDataInfo, IntLocal_GetCount,
                                                                                 NSDDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False)
                         Catch ex As Exception
+                            Throw
                         Finally
                             'データ取得イベント除去
                             RemoveHandler ClsPub_DataFile.Event_SearchGetOneData, AddressOf SearchGetLinkOneDataEventHandler
@@ -154,9 +155,9 @@ Partial Public Class SFrm_Main
 
                         If BlnLocal_Check AndAlso ClsLocal_AfterHelpDataInfo IsNot Nothing Then
                             ' The record number of the first record found becomes the text of the
-                            ' first start key, not a field value. If the lookup failed or threw,
+                            ' first start key, not a field value. If the lookup failed,
                             ' StrLocal_OneKey stays Nothing and that key holds only the use kind
-                            ' prefix.
+                            ' prefix. If it threw, the search ends with an error message.
                             StrLocal_OneKey = ClsLocal_AfterHelpDataInfo(0).Int64_RecodeNo
                         End If
 
@@ -314,7 +315,7 @@ Partial Public Class SFrm_Main
                                                                             NSDDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False)
 
                     Catch ex As Exception
-
+                        Throw
                     Finally
                         'データ取得イベント除去
                         RemoveHandler ClsPub_DataFile.Event_SearchGetOneData, AddressOf SearchGetOneDataEventHandler
@@ -406,6 +407,7 @@ Partial Public Class SFrm_Main
                 End If
 
             Catch ex As Exception
+                Call NSDMsgBox("データの検索中にエラーが発生しました。" & vbCrLf & ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
             Finally
                 ' The list is emptied as soon as OutData_SearchData returns, so output must finish
                 ' with it before returning; any reference kept to this list would later see no
