@@ -615,10 +615,11 @@ Partial Public Class SFrm_GoodsMain
                         ' Cls_CtrlList.
                         .Cls_DKind.Cls_CtrlList.Add(Nothing) '
                 End Select
-                .Int_MIndex += 1
             End With
         Catch ex As Exception
 
+        Finally
+            ClsRef_DCSI.Int_MIndex += 1
         End Try
     End Sub
 #End Region
