@@ -137,14 +137,14 @@ Partial Public Class SFrm_GoodsMain
 
             With CType(sender, CYRIBEXTextBox)
 
-                Try
+                ' Re-entry guard. ChangeCtrlConditions calls back into this routine for linked
+                ' text boxes, so a control whose check is already running is not processed
+                ' again.
+                If Not .SetCheckObject Is Nothing Then
+                    Exit Sub
+                End If
 
-                    ' Re-entry guard. ChangeCtrlConditions calls back into this routine for linked
-                    ' text boxes, so a control whose check is already running is not processed
-                    ' again.
-                    If Not .SetCheckObject Is Nothing Then
-                        Exit Sub
-                    End If
+                Try
 
                     .SetCheckObject = CstIntCls_ConditionsCheck
 
