@@ -408,7 +408,7 @@ Partial Public Class SFrm_GoodsMain
                                 ' Only a larger value replaces the running maximum, so the result
                                 ' is the highest of the three use kinds, or 0 if none returned a
                                 ' record. A value that fails to convert throws, which ends the
-                                ' loop and returns the maximum found before it.
+                                ' loop and passes the exception to the caller.
                                 If Flt_SiteDenNo < Convert.ToSingle(strVal) Then
                                     Flt_SiteDenNo = Convert.ToSingle(strVal)
                                 End If
@@ -417,8 +417,10 @@ Partial Public Class SFrm_GoodsMain
                     End If
                 Next
             Catch ex As Exception
+                Throw
             End Try
         Catch ex As Exception
+            Throw
         End Try
 
         Return Flt_SiteDenNo
