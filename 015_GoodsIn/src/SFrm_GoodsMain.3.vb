@@ -533,8 +533,10 @@ Partial Public Class SFrm_GoodsMain
                 Try
                     GraLw_Gra = Graphics.FromImage(BitLw_Bit)
                     For IntLw_Ans = 0 To SngCls_FontRate.Length - 1
-                        Dim SizLw_Si As SizeF = GraLw_Gra.MeasureString("Aあ", New System.Drawing.Font(Me.Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CType(IntLw_Ans, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE))))
-                        SngCls_FontRate(IntLw_Ans) = SizLw_Si.Width
+                        Using FntLw_Font As New System.Drawing.Font(Me.Font.FontFamily, GetTextFontSize(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_DispSize.Int_DispSize, CType(IntLw_Ans, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE)))
+                            Dim SizLw_Si As SizeF = GraLw_Gra.MeasureString("Aあ", FntLw_Font)
+                            SngCls_FontRate(IntLw_Ans) = SizLw_Si.Width
+                        End Using
                     Next
                 Catch ex As Exception
                 Finally
