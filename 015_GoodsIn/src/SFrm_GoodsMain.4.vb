@@ -404,18 +404,22 @@ Partial Public Class SFrm_GoodsMain
 
             '検索用キーテキストボックスを解放
             If Cls_SearchTextBox IsNot Nothing Then
-                ' Every element and its SetTextBox must be set. A Nothing left by a setup that
-                ' stopped partway throws here, and the rest of the release is skipped.
+                ' Elements or SetTextBox values left as Nothing by a setup that stopped partway
+                ' are skipped.
                 For And_I = 0 To Cls_SearchTextBox.Length - 1
-                    '   イベント解放
-                    RemoveHandler Cls_SearchTextBox(And_I).SetTextBox.KeyDown, AddressOf Txt_SearchTextBox_KeyDown
-                    RemoveHandler Cls_SearchTextBox(And_I).SetTextBox.PreviewKeyDown, AddressOf Txt_SearchTextBox_PreviewKeyDown
+                    If Cls_SearchTextBox(And_I) IsNot Nothing Then
+                        '   イベント解放
+                        If Cls_SearchTextBox(And_I).SetTextBox IsNot Nothing Then
+                            RemoveHandler Cls_SearchTextBox(And_I).SetTextBox.KeyDown, AddressOf Txt_SearchTextBox_KeyDown
+                            RemoveHandler Cls_SearchTextBox(And_I).SetTextBox.PreviewKeyDown, AddressOf Txt_SearchTextBox_PreviewKeyDown
+                        End If
 
-                    RemoveHandler Cls_SearchTextBox(And_I).Event_TextGotFocus, AddressOf Me.TextBox_GotFocus
-                    RemoveHandler Cls_SearchTextBox(And_I).Event_TextLostFocus, AddressOf Me.TextBox_LostFocus
+                        RemoveHandler Cls_SearchTextBox(And_I).Event_TextGotFocus, AddressOf Me.TextBox_GotFocus
+                        RemoveHandler Cls_SearchTextBox(And_I).Event_TextLostFocus, AddressOf Me.TextBox_LostFocus
 
-                    Cls_SearchTextBox(And_I).Dispose()
-                    Cls_SearchTextBox(And_I) = Nothing
+                        Cls_SearchTextBox(And_I).Dispose()
+                        Cls_SearchTextBox(And_I) = Nothing
+                    End If
                 Next
                 Cls_SearchTextBox = Nothing
 
