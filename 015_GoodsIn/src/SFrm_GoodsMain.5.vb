@@ -27,7 +27,7 @@ Partial Public Class SFrm_GoodsMain
     Private Sub WriteData()
 
         ' Order: sync code numbers, find changed tables, check required fields, confirm, build
-        ' buffers, write. Any exception ends the save without a message.
+        ' buffers, write. Any exception ends the save with a failure message.
         Try
 
             If Cls_MainCtrlInfo Is Nothing Then
@@ -272,7 +272,8 @@ Partial Public Class SFrm_GoodsMain
             Call SetLbl_WriteMaxDataCount()
 
         Catch ex As Exception
-
+            Mdl_Common.ClsPub_DataFile.NOTSET_ERR_SUCCESS = False
+            Mdl_Msg.CYRIBEXMsgBox("登録に失敗しました。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
     End Sub
 #End Region
