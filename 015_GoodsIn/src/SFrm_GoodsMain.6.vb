@@ -640,7 +640,7 @@ Partial Public Class SFrm_GoodsMain
             If BlnLp_ClearOk = True Then
             Else
 
-                ' On the copy path only, the first box in each table whose Text is not Nothing
+                ' On the copy path only, the first box in each table whose Text is not empty
                 ' loses its check value. Is_WriteOkData then judges that box by non-empty text
                 ' alone, so the copied record can count as entered.
                 If Cls_MainCtrlInfo IsNot Nothing Then
@@ -649,7 +649,7 @@ Partial Public Class SFrm_GoodsMain
                             If Cls_MainCtrlInfo.Cls_OneTableInfo(IntLp_TableCount).Cls_TextBox IsNot Nothing Then
                                 For IntLp_TextBoxCount = 0 To Cls_MainCtrlInfo.Cls_OneTableInfo(IntLp_TableCount).Cls_TextBox.Length - 1
                                     With Cls_MainCtrlInfo.Cls_OneTableInfo(IntLp_TableCount).Cls_TextBox(IntLp_TextBoxCount)
-                                        If .SetTextBox.Text IsNot Nothing Then
+                                        If String.IsNullOrEmpty(.SetTextBox.Text) = False Then
                                             '文字が１つ以上あり、初期値以外だったら
                                             'クリア終わっていない。
                                             .SetInputCheckObject = Nothing
