@@ -219,7 +219,11 @@ Partial Public Class SFrm_GoodsMain
 FuncEnd:
 
         Catch ex As Exception
-
+            Call Mdl_Msg.CYRIBEXMsgBox("データが読み込めません。", _
+                                    MessageBoxButtons.OK, , _
+                                    MessageBoxIcon.Error, _
+                                    MessageBoxDefaultButton.Button1, _
+                                    Me)
         End Try
 
     End Sub
