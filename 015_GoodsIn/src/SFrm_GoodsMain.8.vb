@@ -133,6 +133,8 @@ Partial Public Class SFrm_GoodsMain
                 End If
                 If Cls_MainCtrlInfo.Cls_LinkItemTextIndexNo(Int_Pg_TableCount) Is Nothing Then
                     Cls_MainCtrlInfo.Cls_LinkItemTextIndexNo(Int_Pg_TableCount) = New ArrayList()
+                Else
+                    Cls_MainCtrlInfo.Cls_LinkItemTextIndexNo(Int_Pg_TableCount).Clear()
                 End If
 
                 Dim Int_Djyouno As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
