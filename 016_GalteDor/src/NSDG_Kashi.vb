@@ -39,10 +39,10 @@ Public Class NSDG_Kashi
         Index_LinkDataParentID
         Index_DataInputLastDay
         ''' <summary>
-        ''' MaxIndex is an alias of Index_LinkDataParentID (11), so Index_DataInputLastDay (12) lies
-        ''' outside the scan in both directions.
+        ''' MaxIndex is an alias of Index_DataInputLastDay (12), so every member lies
+        ''' within the scan in both directions.
         ''' </summary>
-        MaxIndex = Index_LinkDataParentID
+        MaxIndex = Index_DataInputLastDay
     End Enum
 
 
@@ -104,14 +104,14 @@ Public Class NSDG_Kashi
             Dim IntVal_Start As Integer = 0
             Dim IntVal_End As Integer = SyneLinIndex.MaxIndex
             Dim IntVal_Ineli As Integer = 1
-            ' A direction value outside the two members keeps the forward range 0 to 11.
+            ' A direction value outside the two members keeps the forward range 0 to 12.
             Select Case IntVal_Direction
                 Case CYRIBEXDirectionIndex.First_Last
                     '     Settings in the initial value 
                 Case CYRIBEXDirectionIndex.Last_First
                     IntVal_Start = SyneLinIndex.MaxIndex
                     IntVal_End = 0
-                    ' Counting down from 11 to 0 needs Step -1; with Step 1 the loop would not
+                    ' Counting down from 12 to 0 needs Step -1; with Step 1 the loop would not
                     ' run.
                     IntVal_Ineli = -1
             End Select
