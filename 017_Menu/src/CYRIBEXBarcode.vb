@@ -98,8 +98,8 @@ Public Class CYRIBEXBarcode : Implements System.IDisposable
         Try
             ' Both helpers act only while BitmapInClass is True, so a bitmap handed in through
             ' SetPicBoxBitmap(ByRef) is left to its owner to dispose.
-            Me.PicBmp_Dispose()
             Me.PicImage_Dispose()
+            Me.PicBmp_Dispose()
             ' Only the reference is dropped; the PictureBox itself is not disposed here.
             Me.Cls_PicBox = Nothing
         Catch ex As Exception
@@ -125,6 +125,7 @@ Public Class CYRIBEXBarcode : Implements System.IDisposable
             'PictureBoxは外でつくりbitmap(或いはgraphics)は中でつくられたのか
             If (Me.Cls_PicBox Is Nothing = False) AndAlso _
                (Me.Cls_PicBox.Image Is Nothing = False) AndAlso _
+               (Me.Cls_PicBox.Image Is Me.Cls_PicBmp) AndAlso _
                (Me.BlnCls_PicBmpInCls = True) Then
                 ' Setting Image to Nothing after Dispose keeps the PictureBox from holding a
                 ' disposed image.
@@ -466,7 +467,9 @@ Public Class CYRIBEXBarcode : Implements System.IDisposable
                         Case CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                             ' This rescales from the device DPI to DPIx. A width of 96 at DpiX 96
                             ' with DPIx 300 becomes 300.
-                            MarginSymbolSize.Width = MarginSymbolSize.Width * (Me.DPIx / Ref_Gr.DpiX)
+                            If Me.DPIx > 0 Then
+                                MarginSymbolSize.Width = MarginSymbolSize.Width * (Me.DPIx / Ref_Gr.DpiX)
+                            End If
                         Case CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                     End Select
                     ' The test is strict, so a width equal to SngVal_MaxWidth counts as too wide.
@@ -545,7 +548,9 @@ Public Class CYRIBEXBarcode : Implements System.IDisposable
                         Case CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                             MarginSymbolSize.Height = CType(MarginSymbolSize.Height * ((25.4 * Me.mmPixel) / Ref_Gr.DpiY), Single)
                         Case CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
-                            MarginSymbolSize.Height = MarginSymbolSize.Height * (Me.DPIy / Ref_Gr.DpiY)
+                            If Me.DPIy > 0 Then
+                                MarginSymbolSize.Height = MarginSymbolSize.Height * (Me.DPIy / Ref_Gr.DpiY)
+                            End If
                         Case CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                     End Select
                     If (MarginSymbolSize.Height < IntVal_CheckSymbolHeight) Then
