@@ -321,9 +321,9 @@ Public Class CYRIBEXCode25
             Dim int_cd As Integer = 0
             Dim int_i As Integer = 0
             Select Case IntVal_Style
-                ' These styles drop non-digits and divide the whole number, not a digit sum. 19 or
-                ' more digits can overflow Int64; the exception is caught and Nothing is returned,
-                ' so no check digit is added. Example: 1234 mod 7 = 2 (7DSR gives 5).
+                ' These styles drop non-digits and divide the whole number, not a digit sum. The
+                ' remainder is taken digit by digit, so codes of any length are handled.
+                ' Example: 1234 mod 7 = 2 (7DSR gives 5).
                 Case CYRIBEX_CODE25_CHECKDEGIT_STYLE.STYLE_7DR, CYRIBEX_CODE25_CHECKDEGIT_STYLE.STYLE_7DSR
                     Dim strCheck As String = Nothing
                     Dim strBuf As String = Nothing
@@ -335,7 +335,9 @@ Public Class CYRIBEXCode25
                         End If
                     Next int_i
                     '7で割る
-                    int_cd = Convert.ToInt64(strCheck) Mod 7
+                    For int_i = 0 To Len(strCheck) - 1
+                        int_cd = (int_cd * 10 + Convert.ToInt32(strCheck.Substring(int_i, 1))) Mod 7
+                    Next int_i
                     Select Case IntVal_Style
                         Case CYRIBEX_CODE25_CHECKDEGIT_STYLE.STYLE_7DSR
                             If (int_cd <> 0) Then
@@ -353,7 +355,9 @@ Public Class CYRIBEXCode25
                             strCheck += strBuf
                         End If
                     Next int_i
-                    int_cd = Convert.ToInt64(strCheck) Mod 9
+                    For int_i = 0 To Len(strCheck) - 1
+                        int_cd = (int_cd * 10 + Convert.ToInt32(strCheck.Substring(int_i, 1))) Mod 9
+                    Next int_i
                     Select Case IntVal_Style
                         Case CYRIBEX_CODE25_CHECKDEGIT_STYLE.STYLE_9DSR
                             If (int_cd <> 0) Then
@@ -523,6 +527,7 @@ Public Class CYRIBEXCode25
                 Exit Try
             End If
             Dim gr As Graphics = Nothing
+            Dim f_old As GraphicsUnit = GraphicsUnit.Pixel
             Try
                 Cls_BarCode.SetGraphics(gr, Ref_Bmp, Ref_e)
                 If (gr Is Nothing) Then
@@ -530,6 +535,7 @@ Public Class CYRIBEXCode25
                 End If
 
                 ' All widths below are whole pixels, so the unit must be Pixel while measuring.
+                f_old = gr.PageUnit
                 gr.PageUnit = GraphicsUnit.Pixel '描画単位をタイル変換単位に変換(この印字操作中のみ)
                 'スタートとなる座標を取得
                 Dim int_print_x_befor As Integer = 0 'X座標開始点
@@ -681,12 +687,9 @@ Public Class CYRIBEXCode25
 
                     Select Case BarcodeStdInfo.Select_mmPixel
                         Case CYRIBEXBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
-                            ' The text was measured at the Graphics DPI and is scaled to the
-                            ' selected resolution so it matches the bar height. Example: mmPixel 8
-                            ' against a 96 dpi Graphics multiplies by 203.2 / 96.
-                            sc_size.Height = sc_size.Height * (25.4 * BarcodeStdInfo.mmPixel / gr.DpiY)
+                            ' The text is drawn at the Graphics DPI, so its measured height is
+                            ' used as is, the same as in BPrint.
                         Case CYRIBEXBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
-                            sc_size.Height = sc_size.Height * (BarcodeStdInfo.DPIy / gr.DpiY)
                         Case CYRIBEXBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
 
                     End Select
@@ -705,6 +708,10 @@ Public Class CYRIBEXCode25
 #End Region
 
             Catch ex As Exception
+            Finally
+                If (gr IsNot Nothing) Then
+                    gr.PageUnit = f_old
+                End If
             End Try
         Catch ex As Exception
         End Try
@@ -1033,12 +1040,13 @@ Public Class CYRIBEXCode25
                     '仮想ビットマップの場合は更新する
                     Cls_BarCode.RefreshPicBox()
                 Catch ex As Exception
+                    Return False
                 Finally
                     gr.PageUnit = f_old
                 End Try
 
-                ' Also reached when the drawing block threw, because that exception is swallowed.
-                ' True means the code was valid and a Graphics was obtained.
+                ' Reached only when the drawing block finished without an exception.
+                ' True means the barcode was drawn.
                 bln_ret = True
             Catch ex As Exception
             End Try
