@@ -422,12 +422,14 @@ Public Class CYRIBEXCode39
 
         'Graphicsの設定
         Dim Cls_g As Graphics = Nothing
+        Dim Old_GraphicsUnit As GraphicsUnit = GraphicsUnit.Pixel
         Try
           Cls_BarCode.SetGraphics(Cls_g, Ref_Bmp, Ref_e)
           '印刷できか
           If Cls_g Is Nothing Then
             Exit Try
           End If
+          Old_GraphicsUnit = Cls_g.PageUnit
           'ピクセル単位
           Cls_g.PageUnit = GraphicsUnit.Pixel
 
@@ -570,6 +572,10 @@ Public Class CYRIBEXCode39
 
         Catch ex As Exception
           '
+        Finally
+          If Cls_g IsNot Nothing Then
+            Cls_g.PageUnit = Old_GraphicsUnit
+          End If
         End Try
       End If
     Catch ex As Exception
@@ -993,6 +999,7 @@ Public Class CYRIBEXCode39
 
             '文字間隔がある場合(名称用)
             IntVal_OneBarCodeWidth += Cls_DATAINFO.Int_IntercharacterGap
+            IntVal_BarCodeWidth += IntVal_NarrowLineWidth
           Next
 
           '余白の調整(バーコード分だけの幅)
