@@ -771,6 +771,7 @@ Public Class CYRIBEXCode93
             Dim strCHKDegit As String = Me.GetCheckDegit(strCoded)
 
             Dim gr As Drawing.Graphics = Nothing
+            Dim gu_Org_U As Drawing.GraphicsUnit = Drawing.GraphicsUnit.Pixel
 
             Try
 
@@ -783,7 +784,8 @@ Public Class CYRIBEXCode93
                 End If
 
                 ' PageUnit is switched to Pixel so that every integer size below is in device
-                ' pixels.
+                ' pixels. The original unit is put back in the Finally block.
+                gu_Org_U = gr.PageUnit
                 gr.PageUnit = Drawing.GraphicsUnit.Pixel
 
                 ' Pixels per millimetre, taken from the vertical DPI. At 300 dpi this is 11.81.
@@ -913,6 +915,10 @@ Public Class CYRIBEXCode93
                 rectRtv = New System.Drawing.RectangleF(0, 0, intWidth, intBarhightValue)
 
             Catch ex As Exception
+            Finally
+                If (gr IsNot Nothing) Then
+                    gr.PageUnit = gu_Org_U
+                End If
             End Try
 
         Catch ex As Exception
@@ -1046,8 +1052,8 @@ Public Class CYRIBEXCode93
                     If (Me.DATAINFO.Bln_QuietZone = True) Then
                         'based DPI
                         intQuiteZoneValue = (intMinimumW * 10)
-                        ' The 6.35 mm minimum here is converted with the Graphics DpiX.
-                        Dim intQuietZone As Integer = CType(Fix((6.35 * (gr.DpiX / 25.4)) + 0.9), Integer)
+                        ' The 6.35 mm minimum here is converted with UsedDPIx, as in GetBarcodeRectF.
+                        Dim intQuietZone As Integer = CType(Fix((6.35 * (BarcodeStdInfo.UsedDPIx / 25.4)) + 0.9), Integer)
                         If (intQuiteZoneValue < intQuietZone) Then
                             intQuiteZoneValue = intQuietZone
                         End If
@@ -1291,6 +1297,9 @@ Public Class CYRIBEXCode93
 
                     Me.Cls_BarCode.RefreshPicBox()
 
+                    ' Reached only when drawing completed. An exception above leaves False.
+                    blnRtv = True
+
                 Catch ex As Exception
                 Finally
 
@@ -1299,11 +1308,6 @@ Public Class CYRIBEXCode93
                     '------------------------------------------------------------------
                     gr.PageUnit = gu_Org_U
                 End Try
-
-                ' This runs even when drawing threw, because the inner Catch swallows the
-                ' exception. False comes only from empty source data, SetGraphics giving no
-                ' Graphics, or an exception before the inner Try.
-                blnRtv = True
 
             Catch ex As Exception
             Finally
