@@ -407,6 +407,7 @@ Public Class CYRIBEXCodeITF
 				End If
 
 				Dim Gra As Graphics = Nothing
+				Dim GraUnit As GraphicsUnit? = Nothing
 				Try
 					Cls_BarCode.SetGraphics(Gra, Ref_Bmp, Ref_e)
 					If Gra Is Nothing = True Then
@@ -414,6 +415,7 @@ Public Class CYRIBEXCodeITF
 					End If
 
 					' Every width and height below is a whole number of device pixels.
+					GraUnit = Gra.PageUnit
 					Gra.PageUnit = GraphicsUnit.Pixel
 
 					Dim IntTmp_Xs, IntTmp_Xe As Integer
@@ -650,11 +652,11 @@ Public Class CYRIBEXCodeITF
 											  IntTmp_FullSizeWidth + (IntTmp_TopBandWidth * 2), IntTmp_BarWidth1)
 						End Using
 						'----- 印字Sizeの取得（クワイエットゾーンを含んだ場合）-----
-						IntTmp_FullSizeWidth = IntTmp_FullSizeWidth + IntTmp_TopBandWidth
-						' The reported height covers one bearer thickness plus the bar and
-						' text height. The reported width adds one side band to the bars and
+						IntTmp_FullSizeWidth = IntTmp_FullSizeWidth + (IntTmp_TopBandWidth * 2)
+						' The reported height covers both bearer thicknesses plus the bar and
+						' text height. The reported width adds both side bands to the bars and
 						' quiet zones.
-						IntTmp_BarWidth1 = IntTmp_BarWidth1 + IntTmp_BarCodeH
+						IntTmp_BarWidth1 = (IntTmp_BarWidth1 * 2) + IntTmp_BarCodeH
 					Else
 						IntTmp_BarWidth1 = IntTmp_BarCodeH
 					End If
@@ -664,6 +666,8 @@ Public Class CYRIBEXCodeITF
 					GetBarcodeRectF = New RectangleF(0.0F, 0.0F, IntTmp_FullSizeWidth, IntTmp_BarWidth1)
 
 				Catch ex As Exception
+				Finally
+					If GraUnit.HasValue Then Gra.PageUnit = GraUnit.Value
 				End Try
 
 			End If
@@ -1144,9 +1148,9 @@ Public Class CYRIBEXCodeITF
 					Dim StrTmp_Bit As String = Nothing
 					Dim IntTmp_MinusTotal As Integer = 0
 
-					' Here the quiet zone is counted only when Bln_QuietZone is set, not for
-					' bearer bars alone.
-					If Cls_DATAINFO.Bln_QuietZone = True Then
+					' Here the quiet zone is counted when Bln_QuietZone is set or bearer bars
+					' are drawn.
+					If Cls_DATAINFO.Bln_QuietZone = True OrElse Cls_DATAINFO.Bln_BearerbarPrint = True Then
 						IntTmp_QuietZoneWidth = (IntTmp_Narrow * 10)
 					End If
 
@@ -1183,7 +1187,9 @@ Public Class CYRIBEXCodeITF
 						Next
 
 						'文字ごとの隙間
-						IntTmp_MinusTotal = IntTmp_MinusTotal + Cls_DATAINFO.Int_IntercharacterGap
+						If IntTmp_Cnt Mod 2 = 1 OrElse IntTmp_Cnt = IntTmp_SourceLength Then
+							IntTmp_MinusTotal = IntTmp_MinusTotal + Cls_DATAINFO.Int_IntercharacterGap
+						End If
 
 					Next
 
