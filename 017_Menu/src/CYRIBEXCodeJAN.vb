@@ -338,6 +338,7 @@ Public Class CYRIBEXCodeJAN
         End Get
         Set(ByVal Value As CYRIBEXBarcode)
             ' The instance assigned here is disposed by this object's Dispose.
+            If Not Cls_BarCode Is Nothing AndAlso Not Cls_BarCode Is Value Then Cls_BarCode.Dispose()
             Cls_BarCode = Value
         End Set
     End Property
@@ -580,12 +581,15 @@ Public Class CYRIBEXCodeJAN
             '-----------------------------------------------------
 
             Dim ClsL_RefGr As Graphics = Nothing
+            Dim StateL_Gr As System.Drawing.Drawing2D.GraphicsState = Nothing
 
             Try
                 'グラフィックオブジェクトを取得
                 Cls_BarCode.SetGraphics(ClsL_RefGr, Ref_Bmp, Ref_e)
 
                 If ClsL_RefGr Is Nothing Then Exit Try
+
+                StateL_Gr = ClsL_RefGr.Save()
 
                 'ピクセル単位に変更
                 ClsL_RefGr.PageUnit = GraphicsUnit.Pixel
@@ -611,8 +615,8 @@ Public Class CYRIBEXCodeJAN
 
                     Case CYRIBEXBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
 
-                        SngL_mmPixelY = BarcodeStdInfo.mmPixel
-                        SngL_mmPixelX = BarcodeStdInfo.mmPixel
+                        SngL_mmPixelX = BarcodeStdInfo.DPIx / 25.4
+                        SngL_mmPixelY = BarcodeStdInfo.DPIy / 25.4
 
                     Case CYRIBEXBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
 
@@ -1001,6 +1005,10 @@ Public Class CYRIBEXCodeJAN
                 RectFRt_BarcodeRect = New RectangleF(0, 0, IntCls_SizeSet_Right - IntCls_SizeSet_LEFT, IntCls_SizeSet_Bottom - IntCls_SizeSet_Top)
 
             Catch ex As Exception
+
+            Finally
+
+                If Not ClsL_RefGr Is Nothing AndAlso Not StateL_Gr Is Nothing Then ClsL_RefGr.Restore(StateL_Gr)
 
             End Try
 
@@ -1581,6 +1589,8 @@ Public Class CYRIBEXCodeJAN
 
                     Cls_BarCode.RefreshPicBox()
 
+                    BlnRt_Print = True
+
                 Catch ex As Exception
 
                 Finally
@@ -1590,10 +1600,6 @@ Public Class CYRIBEXCodeJAN
                     ClsL_RefGr.PageUnit = UnitL_Befor
 
                 End Try
-
-                ' Reached whenever a Graphics was obtained. Exceptions inside the drawing block
-                ' are caught there and do not change this result.
-                BlnRt_Print = True
 
             Catch ex As Exception
 
