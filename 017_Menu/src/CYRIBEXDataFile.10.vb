@@ -60,10 +60,10 @@ Partial Public Class NSDDataFile
 
                 ' The caller's arrays may be grown here with their values kept, and the grown
                 ' arrays are handed back through ByRef.
-                If Int32Ref_ChangeCount Is Nothing OrElse Int32Ref_ChangeCount.Length < ClassCount - 1 Then
+                If Int32Ref_ChangeCount Is Nothing OrElse Int32Ref_ChangeCount.Length < ClassCount Then
                     ReDim Preserve Int32Ref_ChangeCount(ClassCount - 1)
                 End If
-                If Int64Ref_WriteRecodeNo.Length < ClassCount - 1 Then
+                If Int64Ref_WriteRecodeNo.Length < ClassCount Then
                     ReDim Preserve Int64Ref_WriteRecodeNo(ClassCount - 1)
                 End If
 
@@ -400,6 +400,8 @@ NewCheckJump:
                             If AddOneSearchInfoData(ClsPrv_FileInfo(IntVal_FileNo(j)), ClsRef_Class(j), Int64Ref_WriteRecodeNo(ArrayNo)) = False Then
                                 GoTo ExitFunction
                             End If
+                        Else
+                            GoTo ExitFunction
                         End If
 
                     Next j
@@ -559,6 +561,8 @@ ExitFunction:
                         If ConnectionData(ClsPrv_FileInfo(IntVal_FileNo), KeyData, WorkClass, -1) = False OrElse AddOneSearchInfoData(ClsPrv_FileInfo(IntVal_FileNo), WorkClass, Int64Val_ReadWriteRecodeNo) = False Then
                             GoTo ExitFunction
                         End If
+                    Else
+                        GoTo ExitFunction
                     End If
 
                     BlnWOF = True
