@@ -125,6 +125,7 @@ Partial Public Class NSDDataFile
                                         ' can hold it. Int64FindTableNo keeps its initial value of
                                         ' 0.
                                         If (ClsSearchManagement.Int64_SearchManagementRecodeCount = Int64ReadTableNo) Then
+                                            Int64LeftTableNo = Int64RightTableNo + 1
                                             Exit Do
                                         End If
                                         If Int64LeftTableNo = Int64CenterTableNo Then
@@ -143,6 +144,7 @@ Partial Public Class NSDDataFile
                                             BlnConfirm = True
                                             Exit Do
                                         Else
+                                            Int64LeftTableNo = Int64RightTableNo + 1
                                             '後方に検索
                                             For Int64WriteNo = Int64ReadTableNo + 1 To ClsSearchManagement.Int64_SearchManagementRecodeCount
                                                 If ReadSearchKeyRecodeManagement(ClsVal_FileInfo, ClsVal_FileInfo.SearchInfo(IntVal_SearchInfoNo).DataInfo, IntVal_SearchInfoNo, Int64WriteNo, ClsSearchRecode, ClsSearchKeyBlockStart, ClsSearchKeyBlockEnd, True) = False Then
@@ -275,7 +277,7 @@ Partial Public Class NSDDataFile
             End Try
 
         Catch ex As Exception
-
+            SetErrorNo(CYRIBEX_DATAFILE_ERROR_NO.ERR_DELETE_ONE_SEARCH_KEY)
         End Try
 
         Return BlnRet
@@ -296,17 +298,15 @@ Partial Public Class NSDDataFile
             ClsReadRecodeInfo = Nothing
             Int64ReadRecodeNo = Int64Val_DeleteRecodeNo
             Do
-                ' Record number 0 ends the chain. A chain walk that reaches it counts as success,
-                ' and a call with 0 returns True without touching the file. The chain must reach a
-                ' block whose next number is 0, or this loop does not end.
+                ' Record number 0 ends the loop: after the one block given is freed, or at once
+                ' for a call with 0, which returns True without touching the file.
                 If Int64ReadRecodeNo = 0 Then
                     BlnRet = True
                     Exit Do
                 End If
                 ByteData = Nothing
                 If ReadWrite_Data(CYRIBEX_FILE_READ_WRITE.FILE_READ, ClsVal_FileInfo.FileNo, Int64ReadRecodeNo, ByteData, True, IntPrv_DataBlockInfo_Size) = False Then
-                    ' If a read or write fails, the loop exits with BlnRet still False. Blocks
-                    ' earlier in the chain stay marked deleted.
+                    ' If a read or write fails, the loop exits with BlnRet still False.
                     Exit Do
                 End If
                 ClsReadRecodeInfo = Nothing
@@ -328,8 +328,8 @@ Partial Public Class NSDDataFile
                 End If
                 DeleteManagement_AddData(ClsVal_FileInfo, Int64Val_DeleteRecodeNo)
 
-                '次のレコードコード取得
-                Int64ReadRecodeNo = ClsReadRecodeInfo.Cls_DataRecodeInfo.Int64_AfterRecodeNo
+                ' Only this block is freed: the callers pass every block of a chain in turn.
+                Int64ReadRecodeNo = 0
             Loop
 
         Catch ex As Exception
@@ -538,6 +538,8 @@ Partial Public Class NSDDataFile
                                             IntSerializerReTryCount += 1
                                             If IntSerializerReTryCount < IntPrv_StructureToPtrRetryCount Then
                                                 BlnSerializerReTry = True
+                                            Else
+                                                Throw
                                             End If
                                         End Try
                                         PrvCls_XmlSerializer = Nothing
@@ -689,6 +691,8 @@ Partial Public Class NSDDataFile
                                         IntSerializerReTryCount += 1
                                         If IntSerializerReTryCount < IntPrv_StructureToPtrRetryCount Then
                                             BlnSerializerReTry = True
+                                        Else
+                                            Throw
                                         End If
                                     End Try
                                     PrvCls_XmlSerializer = Nothing
