@@ -508,7 +508,7 @@ Partial Public Class NSDDataFile
                                            , ClsLoc_ManagementInfo_Server)
 
                     Catch ex As Exception
-
+                        Throw
                     Finally
 
                         ' The unlock runs in Finally, so it also happens on a GoTo out of the loop
@@ -516,6 +516,7 @@ Partial Public Class NSDDataFile
                         If BlnLoc_LockOK = True Then
                             ''排他制御解除
                             UnLock_Management(ClsPrv_FileInfo(FileNos(File_Loop)).FileNo)
+                            BlnLoc_LockOK = False
                         End If
 
                     End Try
