@@ -526,7 +526,7 @@ Partial Public Class NSDDataFile
                                           ByRef ClsRef_SearchKey As CYRIBEX_DATA_SearchKeyInfo, _
                                           Optional ByVal BlnVal_SetObject As Boolean = True) As Boolean
 
-        ' A True result here means only that no exception was raised. A failed file read or an
+        ' A True result here means that the file read succeeded and no exception was raised. An
         ' empty piece array still gives True and leaves ClsRef_SearchKey as it was passed in.
         ReadSearchKeyTable = False
         SetErrorNo(CYRIBEX_DATAFILE_ERROR_NO.ERR_SUCCESS)
@@ -562,14 +562,16 @@ Partial Public Class NSDDataFile
                 End If
                 ' The record number is stored after the check object has been built. If
                 ' ClsRef_SearchKey is Nothing at this point, the exception is caught below and the
-                ' method returns False without an error number.
+                ' method returns False with an error number.
                 ClsRef_SearchKey.Int64_SearchKeyRecodeNo = IntVal_RecodeNo
+            Else
+                Exit Try
             End If
 
             ReadSearchKeyTable = True
 
         Catch ex As Exception
-
+            SetErrorNo(CYRIBEX_DATAFILE_ERROR_NO.ERR_READ_SEARCH_KEY_TABLE)
         End Try
 
     End Function
