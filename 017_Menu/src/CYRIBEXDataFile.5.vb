@@ -245,6 +245,7 @@ Partial Public Class NSDDataFile
                                                                                 Select Case (IntVal_GetStyle_Work(IntVal_CheckNo) And &HFFFF)
                                                                                     Case CYRIBEX_SEARCH_GET_STYLE.GET_LT
                                                                                         LongVal_SearchSKeyRecodeNo = LongVal_FirstRecodeNo
+                                                                                        ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_FirstRecodeNo, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True)
                                                                                         LongVal_SearchEKeyRecodeNo = ClsVal_SearchRecodeInfo.Int64_EndRecodeNo
                                                                                     Case CYRIBEX_SEARCH_GET_STYLE.GET_LT_EQUAL
                                                                                         If LongVal_LastRecode = LongVal_SearchKeyRecodeNo_Wrk Then
@@ -448,6 +449,7 @@ Partial Public Class NSDDataFile
                                                                         Select Case (IntVal_GetStyle_Work(IntVal_CheckNo) And &HFFFF)
                                                                             Case CYRIBEX_SEARCH_GET_STYLE.GET_GT
                                                                                 LongVal_SearchSKeyRecodeNo = LongVal_FirstRecodeNo
+                                                                                ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_FirstRecodeNo, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True)
                                                                                 LongVal_SearchEKeyRecodeNo = ClsVal_SearchRecodeInfo.Int64_StartRecodeNo
                                                                             Case CYRIBEX_SEARCH_GET_STYLE.GET_GT_EQUAL
                                                                                 If LongVal_CheckRecode = LongVal_SearchKeyRecodeNo_Wrk Then 'レコード番号が最大の場合は、処理しない
