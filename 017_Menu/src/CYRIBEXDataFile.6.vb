@@ -395,6 +395,9 @@ Partial Public Class NSDDataFile
                                         ArrWk_SearchKeyInfo(0) = ClsWk_SearchKeyInfoTmp
                                     End If
                             End Select
+                            If ArrWk_SearchKeyInfo Is Nothing Then
+                                ArrWk_SearchKeyInfo = New CYRIBEX_DATA_SearchKeyInfo() {}
+                            End If
                             ReDim ObjRef_SearchKeyInfo(ArrWk_SearchKeyInfo.Length - 1)
 
                             '検索キー情報配列のコピー
