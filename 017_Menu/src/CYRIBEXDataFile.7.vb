@@ -441,6 +441,12 @@ Partial Public Class NSDDataFile
                                                     ClsLoc_SearchRecodeInfo.Int64_EndRecodeNo -= 1
                                             End Select
 
+                                            ' Start and end are swapped so the descending inner For
+                                            ' runs from the clipped end down to the record's start.
+                                            Int64Loc_ReadTemp = ClsLoc_SearchRecodeInfo.Int64_StartRecodeNo
+                                            ClsLoc_SearchRecodeInfo.Int64_StartRecodeNo = ClsLoc_SearchRecodeInfo.Int64_EndRecodeNo
+                                            ClsLoc_SearchRecodeInfo.Int64_EndRecodeNo = Int64Loc_ReadTemp
+
                                     End Select
 
                                     'Œ^ƒoƒbƒtƒ@‚Ì“Ç‚İ‚İ‚Ì”½“]
