@@ -160,9 +160,11 @@ Partial Public Class NSDDataFile
                 NumL_FileNo = CYRIBEX_FILE_NO.File_ClientManagement
             End Select
 
-            ClsPrv_FileStream(NumL_FileNo).Close()
-            ClsPrv_FileStream(NumL_FileNo).Dispose()
-            ClsPrv_FileStream(NumL_FileNo) = Nothing
+            If ClsPrv_FileStream(NumL_FileNo) IsNot Nothing Then
+              ClsPrv_FileStream(NumL_FileNo).Close()
+              ClsPrv_FileStream(NumL_FileNo).Dispose()
+              ClsPrv_FileStream(NumL_FileNo) = Nothing
+            End If
           Next LocalCounter
       End Select
     End Try
