@@ -95,13 +95,13 @@ Partial Public Class NSDDataFile
 
             'データファイルの情報を読込み（ＣＨＥＣＫ）
             If (Int32Ref_ChangeCount Is Nothing) OrElse _
-               (Int32Ref_ChangeCount.Length < (IntLocal_WorkDataCount - 1)) Then
+               (Int32Ref_ChangeCount.Length < IntLocal_WorkDataCount) Then
 
                 ' ReDim Preserve keeps the existing counts and fills added slots with 0.
                 ReDim Preserve Int32Ref_ChangeCount(IntLocal_WorkDataCount - 1)
             End If
 
-            If (Int64Ref_WriteRecodeNo.Length < (IntLocal_WorkDataCount - 1)) Then
+            If (Int64Ref_WriteRecodeNo.Length < IntLocal_WorkDataCount) Then
                 ' Added slots hold record number 0, which fails the check in the loop below.
                 ReDim Preserve Int64Ref_WriteRecodeNo(IntLocal_WorkDataCount - 1)
             End If
@@ -412,6 +412,8 @@ Partial Public Class NSDDataFile
 
             longLocal_WorkFileRecodeNo = Nothing
 
+            Dim arylistLocal_ReadRecodeNo As New ArrayList
+
             'データファイルの情報を読込み（ＣＨＥＣＫ）
             longLocal_ReadFileRecodeNo = Nothing
             ' Sized from the record numbers, so the counts handed back have that same length.
@@ -427,6 +429,7 @@ Partial Public Class NSDDataFile
                     'レコードＯＰＥＮ
                     Read_DataFile(ClsLocal_WorkDataClass(IntLocal_Loop1), longLocal_ReadFileRecodeNo(IntLocal_Loop1), ClsPrv_FileInfo(ClsRef_DenpyouDataInfo.Int_HeaderFileNo(IntLocal_Loop1)).FileNo, _
                                   ClsRef_DenpyouDataInfo.Int64_HeaderRecodeNo(IntLocal_Loop1), longLocal_WorkFileRecodeNo)
+                    arylistLocal_ReadRecodeNo.Add(longLocal_WorkFileRecodeNo)
 
                     '更新件数の確認
                     If (ClsRef_DenpyouDataInfo.Int32_HeaderChangeCount(IntLocal_Loop1) <> longLocal_ReadFileRecodeNo(IntLocal_Loop1)) Then
@@ -675,7 +678,8 @@ Partial Public Class NSDDataFile
                 ' in the slip.
                 ClsLocal_FieldInfo2 = ClsRef_DenpyouDataInfo.Cls_HeaerData(0).GetType.GetField(ClsRef_DenpyouDataInfo.Str_DenpyouNoField)
 
-                If (ClsLocal_FieldInfo2 Is Nothing = False) Then
+                If (ClsLocal_FieldInfo2 Is Nothing = False) AndAlso _
+                   (ClsRef_DenpyouDataInfo.Int_DenpyouNoStyle <> CYRIBEX_DENPYOU_NO_STYLE.STYLE_AUTO_NO_FREE) Then
 
                     Dim objLocal_SetValue As Object
 
@@ -706,14 +710,20 @@ Partial Public Class NSDDataFile
                                                              IntVal_DataTypeNo)
 
                 'レコード番号（既存）の設定
-                If (longLocal_WorkFileRecodeNo Is Nothing = False) Then
+                If (arylistLocal_ReadRecodeNo.Count > IntLocal_Loop1) AndAlso _
+                   (Not arylistLocal_ReadRecodeNo(IntLocal_Loop1) Is Nothing) Then
+
+                    longLocal_WorkFileRecodeNo = DirectCast(arylistLocal_ReadRecodeNo(IntLocal_Loop1), Long())
 
                     '読込んだデータから書き込みデータに設定
                     For IntLocal_SearchLoop1 = 0 To ClsLocal_WriteWkData.Length - 1
 
-                        ' Reached only on update. For a new slip longLocal_WorkFileRecodeNo is
-                        ' still Nothing, so the IDs from Write_CleateWriteData are kept.
-                        ClsLocal_WriteWkData(IntLocal_SearchLoop1).Cls_DataRecodeInfo.Int64_ID = longLocal_WorkFileRecodeNo(IntLocal_Loop1)
+                        ' Reached only on update. For a new slip the list is empty, so the IDs
+                        ' from Write_CleateWriteData are kept.
+                        If (longLocal_WorkFileRecodeNo.Length - 1) >= IntLocal_SearchLoop1 Then
+
+                            ClsLocal_WriteWkData(IntLocal_SearchLoop1).Cls_DataRecodeInfo.Int64_ID = longLocal_WorkFileRecodeNo(IntLocal_SearchLoop1)
+                        End If
                     Next
                 End If
 
