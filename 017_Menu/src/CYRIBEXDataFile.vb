@@ -376,7 +376,7 @@ Partial Public Class NSDDataFile
                     Dim StrLoc_OneVersion As String = Application.ProductVersion
                     Dim intLoc_Index As Integer = StrLoc_OneVersion.IndexOf(".")
                     If Not (intLoc_Index = -1) Then
-                        StrLoc_OneVersion = StrLoc_OneVersion.Substring(0, intLoc_Index - 1)
+                        StrLoc_OneVersion = StrLoc_OneVersion.Substring(0, intLoc_Index)
                     End If
 
                     StrLoc_ClientFolderName &= StrPrv_DirectorySeparatorChar & StrLoc_OneVersion
