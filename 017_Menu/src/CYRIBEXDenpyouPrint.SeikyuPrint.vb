@@ -34,10 +34,11 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
             ' with this position, so the enum values must equal the column order of
             ' Meisai_EntryItems for that layout.
             For nLoopCol As Integer = 0 To UBound(Item_Info, 1)
-                ' Bln_Chk starts True and each Case Else sets it False. So for a matched layout
+                ' Bln_Chk starts True only for the detail and total set styles, and each Case Else
+                ' sets it False. So for a matched layout
                 ' and set style, only the named columns are written, and every other column keeps
                 ' whatever is already stored at Int_SettingIndex.
-                Dim Bln_Chk As Boolean = True
+                Dim Bln_Chk As Boolean = (ClsVal_Info.Int_SetStyle = NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Meisai OrElse ClsVal_Info.Int_SetStyle = NSD_NYUKIN_DENPYOU_INFO.NSD_SettingStyle.Style_Total)
                 Dim Str_SetData As String = Nothing
 
                 ' Int_StyleNo only chooses which layout's index enum maps nLoopCol to a field. The
@@ -309,6 +310,8 @@ Partial Public Class NSDDenpyouPrint '請求書 納品書
                                         Bln_Chk = False
                                 End Select
                         End Select
+                    Case Else
+                        Bln_Chk = False
                 End Select
 
                 ' Index 1 of the second dimension and Int_SettingIndex are both used without a
