@@ -429,8 +429,8 @@ EndProc:
                 ' at that index, with style 0. If that index is out of range, the exception is
                 ' swallowed and the main table and style are kept.
                 If CurStyleNo <> 0 AndAlso IntVal_MainTableNo = -1 Then
-                    Mdl_Common.ClsPub_DataFile.GetFileInfo(CurTable)
-                    Dim ConnectTable() As Integer = Mdl_Common.ClsPub_DataFile.GetConnectedTableList(FileInfo.FileNo)
+                    Dim MainFileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Mdl_Common.ClsPub_DataFile.GetFileInfo(CurTable)
+                    Dim ConnectTable() As Integer = Mdl_Common.ClsPub_DataFile.GetConnectedTableList(MainFileInfo.FileNo)
                     Try
                         CurTable = ConnectTable(CurStyleNo)
                         CurStyleNo = 0
@@ -536,7 +536,7 @@ EndProc:
                             Case CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_ZIPCODE
                                 'データがある場合のみ
                                 If Not String.IsNullOrEmpty(LinkAnyData) Then
-                                    Dim LocalPasteData As String = Nothing
+                                    Dim LocalPasteData As String = String.Empty
                                     Dim NumData As String = Nothing
                                     For j As Integer = 0 To LinkAnyData.Length - 1
                                         NumData = LinkAnyData.Substring(j, 1)
