@@ -222,11 +222,11 @@ Partial Public Class NSDPrintOut : Implements IDisposable
                                 End If
                             Case NSDTextPositionStyle.Position_V_BOTTOM
                                 If RecF.Height > AutoFontStrHeight1 Then
-                                    ' Y is assigned, not offset, from the box height, then shifted
-                                    ' by the ascent difference between the original and the fitted
-                                    ' font. For example, box 50, text 20 and ascents 15 and 12
-                                    ' give Y = 50 - 20 - 3 = 27.
-                                    RecF.Y = CSng(RecF.Height - AutoFontStrHeight1 - (FontHeightJikkou1 - FontHeightJikkou2))
+                                    ' Y is offset by the box height less the text height, then
+                                    ' shifted by the ascent difference between the original and
+                                    ' the fitted font. For example, box 50, text 20 and ascents 15
+                                    ' and 12 move Y down by 50 - 20 - 3 = 27.
+                                    RecF.Y += CSng(RecF.Height - AutoFontStrHeight1 - (FontHeightJikkou1 - FontHeightJikkou2))
                                 End If
                             Case NSDTextPositionStyle.Position_V_TOP
 
@@ -243,9 +243,9 @@ Partial Public Class NSDPrintOut : Implements IDisposable
                                 End If
                             Case NSDTextPositionStyle.Position_V_BOTTOM
                                 If RecF.Width > AutoFontStrWidth1 Then
-                                    ' X is assigned from the box width. For example, width 100 and
-                                    ' text 60 give X = 40.
-                                    RecF.X = CSng(RecF.Width - AutoFontStrWidth1)
+                                    ' X is offset from the box width. For example, width 100 and
+                                    ' text 60 move X right by 40.
+                                    RecF.X += CSng(RecF.Width - AutoFontStrWidth1)
                                 End If
                             Case NSDTextPositionStyle.Position_V_TOP
 
@@ -299,8 +299,10 @@ Partial Public Class NSDPrintOut : Implements IDisposable
 
                                     ' The text path acts as a mask for the picture, which is drawn
                                     ' at its own pixel size.
-                                    Using TextureBrush1 As Bitmap = New Bitmap(Image.FromFile(StrVal_FileName1))
-                                        Using Reg As New Region(GP)
+                                    Using SrcImage1 As Image = Image.FromFile(StrVal_FileName1)
+                                    Using TextureBrush1 As Bitmap = New Bitmap(SrcImage1)
+                                        Using Reg As New Region(GP), OldClip As Region = Clg.Clip
+                                            Try
                                             ' The clip is set while the rotation is still active,
                                             ' so the text outline is clipped as rotated. The next
                                             ' line only turns the picture back upright.
@@ -311,7 +313,11 @@ Partial Public Class NSDPrintOut : Implements IDisposable
                                             ' Graphics origin.
                                             Clg.RotateTransform(SngVal_Angle * -1)
                                             Clg.DrawImage(TextureBrush1, New Rectangle(0, 0, TextureBrush1.Width, TextureBrush1.Height))
+                                            Finally
+                                                Clg.Clip = OldClip
+                                            End Try
                                         End Using
+                                    End Using
                                     End Using
 
                                 End If
@@ -351,11 +357,13 @@ Partial Public Class NSDPrintOut : Implements IDisposable
                                 Else
 
                                     ' TextureBrush tiles the picture along the outline pen.
-                                    Using TextureBrush2 As New TextureBrush(Image.FromFile(StrVal_FileName2))
+                                    Using SrcImage2 As Image = Image.FromFile(StrVal_FileName2)
+                                    Using TextureBrush2 As New TextureBrush(SrcImage2)
                                         Using Pen As New Pen(TextureBrush2, PenLineWith)
                                             '枠線の描画
                                             Clg.DrawPath(Pen, GP)
                                         End Using
+                                    End Using
                                     End Using
 
                                 End If
@@ -391,8 +399,10 @@ Partial Public Class NSDPrintOut : Implements IDisposable
 
                             Else
 
-                                Using Brush As New TextureBrush(Image.FromFile(StrVal_FileName1))
+                                Using SrcImage1 As Image = Image.FromFile(StrVal_FileName1)
+                                Using Brush As New TextureBrush(SrcImage1)
                                     Clg.DrawString(StrVal_Text, Font1, Brush, RecF, Format1) '文字の描画
+                                End Using
                                 End Using
 
                             End If
@@ -793,7 +803,8 @@ Partial Public Class NSDPrintOut : Implements IDisposable
 
                         ' A missing or unreadable file throws here, outside the inner Try, so the
                         ' call returns False.
-                        Using TextureBrush1 As Bitmap = New Bitmap(Image.FromFile(StrVal_FileName1))
+                        Using SrcImage1 As Image = Image.FromFile(StrVal_FileName1)
+                        Using TextureBrush1 As Bitmap = New Bitmap(SrcImage1)
 
                             ' Failures while drawing, including a Nothing Cls_PicBmp, are
                             ' swallowed and the call still returns True.
@@ -841,6 +852,7 @@ Partial Public Class NSDPrintOut : Implements IDisposable
                                 '無処理（変な位置に書かれるのを防ぐため）
                             End Try
 
+                        End Using
                         End Using
 
                     End Using
