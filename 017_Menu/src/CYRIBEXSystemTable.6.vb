@@ -439,10 +439,10 @@ Partial Public Class NSDSystemTable
                                                                                NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 
                         Case 3
-                            CYRIBEXOutItemNameInit = New Object() {"ケース内容", "Str_Content1", -1, -1, "", _
+                            CYRIBEXOutItemNameInit = New Object() {"ボール内容", "Str_Content1", -1, -1, "", _
                                                                                NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 4
-                            CYRIBEXOutItemNameInit = New Object() {"ボール内容", "Str_Content2", -1, -1, "", _
+                            CYRIBEXOutItemNameInit = New Object() {"ケース内容", "Str_Content2", -1, -1, "", _
                                                                                NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 
                         Case 5
