@@ -228,6 +228,7 @@ Partial Public Class NSDSystemTableWrite
                     .Str_Name = "消費税端数処理"
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                     .Txt_InputString = INPUT_STRING.Number
+                    .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
                     .Str_InitValue = "0"
                     .Str_ComboBoxContents = _
                                     "0:切り捨て:0|" & _
