@@ -7,12 +7,13 @@ Partial Public Class NSDUriageDenpyou
 
         ''' <summary>
         ''' Builds the layout entry for one field, where IntVal_Index runs from 0 to 52. It returns
-        ''' False only for an index outside that range, but ClsRef_Item is still filled then, with
-        ''' the default values declared below. The index numbers here must match the loop limit and
+        ''' False for an index outside that range, and ClsRef_Item is still filled then, with the
+        ''' default values declared below. It also returns False when building the entry fails.
+        ''' The index numbers here must match the loop limit and
         ''' EntryItems(29) in SetReadDataToPrintData.
         ''' </summary>
         Public Function Set_Item(ByVal IntVal_Index As Integer, ByRef ClsRef_Item As CYRIBEXPrinterPrintInfo.NSDPPI_ItemInfo) As Boolean
-            ' True is the default result. Only the Case Else branch changes it.
+            ' True is the default result. Only the Case Else branch and the Catch change it.
             Set_Item = True
             Try
                 Dim BlnVal_Print As Boolean = True
@@ -571,7 +572,7 @@ Partial Public Class NSDUriageDenpyou
                 End With
 
             Catch ex As Exception
-
+                Set_Item = False
             End Try
         End Function
 
