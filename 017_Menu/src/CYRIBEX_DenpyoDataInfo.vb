@@ -136,11 +136,13 @@ Partial Public Class NSD_DenpyoDataInfo
                         System.Threading.Thread.Sleep(IntPub_FileReadWriteRetryTime)
                     Else
                         'リトライしない
+                        Throw
                     End If
                 End Try
                 serializer = Nothing
             Loop While blnRetry
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
