@@ -62,10 +62,11 @@ Partial Public Class NSD_SeikyuPrint
         '   備考      :  なし
         '---------------------------------------------------------------------
         Public Overridable Sub Dispose() Implements System.IDisposable.Dispose
-            ' Only the string object is disposed. The print and date objects are only released.
+            ' The string and print objects are disposed. The date object is only released.
             Try
                 '印刷クラス開放
                 If Not (Cls_SPrint Is Nothing) Then
+                    CType(Cls_SPrint, IDisposable).Dispose()
                     Cls_SPrint = Nothing
                 End If
                 '日付クラス開放
