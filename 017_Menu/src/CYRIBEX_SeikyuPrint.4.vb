@@ -173,11 +173,12 @@ Partial Public Class NSD_SeikyuPrint
         End Sub
 
         ''' <summary>
-        ''' Only Cls_CYRIBEXString is disposed. The other two references are just released.
+        ''' Cls_SPrint and Cls_CYRIBEXString are disposed. Cls_OneDate is just released.
         ''' </summary>
         Public Overridable Sub Dispose() Implements IDisposable.Dispose
             Try
                 If Cls_SPrint Is Nothing = False Then
+                    Cls_SPrint.Dispose()
                     Cls_SPrint = Nothing
                 End If
                 If Cls_OneDate Is Nothing = False Then
