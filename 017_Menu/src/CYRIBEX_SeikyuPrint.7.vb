@@ -241,9 +241,10 @@ Partial Public Class NSD_SeikyuPrint
         Public Overridable Overloads Sub Dispose() Implements IDisposable.Dispose
             Try
 
-                ' Only the string helper gets Dispose called; the print and date objects are just
+                ' The print and string helpers get Dispose called; the date object is just
                 ' released.
                 If Cls_SPrint Is Nothing = False Then
+                    CType(Cls_SPrint, IDisposable).Dispose()
                     Cls_SPrint = Nothing
                 End If
 
