@@ -576,7 +576,7 @@ Public Class FileFolder
 		''' </summary>
 		Private Structure SHFILEINFO
 			Public hIcon As IntPtr           ' icon
-			Public iIcon As IntPtr           ' index of icon
+			Public iIcon As Integer          ' index of icon
 			Public dwAttributes As Integer   ' SFGAO_ flags(属性取得)
 			<MarshalAs(UnmanagedType.ByValTStr, SizeConst:=MAX_PATH)> Public szDisplayName As String '拡張子が表示された本当の名前   
 			<MarshalAs(UnmanagedType.ByValTStr, SizeConst:=80)> Public szTypeName As String
@@ -846,7 +846,7 @@ Public Class FileFolder
 								'失敗・プログラムから使われているファイルの場合アイコンが取得できないことがある（再度取得を試みる・※root権限なら可能） 
 								Dim shfinfo2 As New SHFILEINFO
 								Dim flags1 As Integer = SHGFI_SMALLICON Or SHGFI_ICON
-								Dim Rtn As IntPtr = SHGetFileInfo(lpItemIDList, 0, shfinfo2, Marshal.SizeOf(shfinfo2), flags1)
+								Dim Rtn As IntPtr = SHGetFileInfoIntPath(lpItemIDList, 0, shfinfo2, Marshal.SizeOf(shfinfo2), flags1 Or SHGFI_PIDL)
 								If Rtn.Equals(IntPtr.Zero) = False Then
 									If shfinfo2.hIcon <> IntPtr.Zero Then
 										myIcon = System.Drawing.Icon.FromHandle(shfinfo2.hIcon)
@@ -902,7 +902,7 @@ Public Class FileFolder
 								' The retry asks for the small icon, so a large-icon request
 								' can return a small one.
 								Dim flags1 As Integer = SHGFI_SMALLICON Or SHGFI_ICON
-								Dim Rtn As IntPtr = SHGetFileInfo(lpItemIDList, 0, shfinfo1, Marshal.SizeOf(shfinfo1), flags1)
+								Dim Rtn As IntPtr = SHGetFileInfoIntPath(lpItemIDList, 0, shfinfo1, Marshal.SizeOf(shfinfo1), flags1 Or SHGFI_PIDL)
 								If Rtn.Equals(IntPtr.Zero) = False Then
 									If shfinfo1.hIcon <> IntPtr.Zero Then
 										myIcon = System.Drawing.Icon.FromHandle(shfinfo1.hIcon)
@@ -1108,7 +1108,7 @@ Public Class FileFolder
 		Friend Function Name() As String
 			Name = ""
 			Try
-				If ObjCls_Shell Is Nothing = False Then Name = ObjCls_Shell.ToString()
+				If ObjCls_Link Is Nothing = False Then Name = System.IO.Path.GetFileNameWithoutExtension(Str_File)
 			Catch exp As Exception
 			End Try
 		End Function
