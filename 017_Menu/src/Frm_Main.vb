@@ -177,11 +177,18 @@ Public Class Frm_Main
                             If submenu_File.IsFile(strFilePath) = True Then
                                 Dim submenuimage As Image = Image.FromFile(strFilePath)
                                 Using submenubmp As New Bitmap(submenuimage)
-                                    Using submenuico As Icon = Icon.FromHandle(submenubmp.GetHicon())
+                                    Dim hSubmenuIcon As IntPtr = submenubmp.GetHicon()
+                                    Using submenuico As Icon = Icon.FromHandle(hSubmenuIcon)
                                         ' A clone is kept because the Using blocks dispose the
                                         ' bitmap and the icon built from its handle.
                                         Me.Icon = DirectCast(submenuico.Clone(), Icon)
                                     End Using
+                                    ' The handle is released where user32 exists; elsewhere the
+                                    ' call fails and is passed over.
+                                    Try
+                                        Call DestroyIcon(hSubmenuIcon)
+                                    Catch ex As Exception
+                                    End Try
                                 End Using
                                 submenuimage.Dispose()
                                 submenuimage = Nothing
@@ -239,12 +246,13 @@ Public Class Frm_Main
                             Dim intScX As Integer = 0
                             Dim intScY As Integer = 0
                             Dim intScAllW As Integer = 0
-                            Dim intScAllH As Integer = 0
+                            Dim intScAllH As Integer = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height
 
                             ' intScX and intScY start at 0, so only screens left of or above the
                             ' origin lower them. Widths of all screens are summed as if they sat
-                            ' side by side. Heights are summed only for screens whose Top differs
-                            ' from the primary screen's Top, so screens in one row add no height.
+                            ' side by side. The height starts at the primary screen's height, and only
+                            ' screens whose Top differs from the primary screen's Top add theirs, so
+                            ' screens in one row add no height.
                             For ii As Integer = 0 To System.Windows.Forms.Screen.AllScreens.Length - 1
                                 If intScX > System.Windows.Forms.Screen.AllScreens(ii).Bounds.Left Then
                                     intScX = System.Windows.Forms.Screen.AllScreens(ii).Bounds.Left
@@ -429,9 +437,9 @@ Public Class Frm_Main
                             Dim blnA As Boolean = Me.Cls_MenuInfo.Item(ii).Enabled
 
                             Select Case Me.Cls_MenuInfo.Item(ii).RunStyle
-                                ' For file and sub-menu items, whether the file exists replaces
-                                ' the item's Enabled value. A missing or empty FileName disables
-                                ' the button.
+                                ' For file and sub-menu items, whether the file exists is checked
+                                ' together with the item's Enabled value. A missing or empty
+                                ' FileName disables the button.
                                 Case CYRIBEXMenu.CYRIBEX_MENU_RUN_STYLE.STYLE_RUN_File, CYRIBEXMenu.CYRIBEX_MENU_RUN_STYLE.STYLE_NEXT_MENU
                                     Dim strExePath As String = System.Windows.Forms.Application.StartupPath
                                     If String.IsNullOrEmpty(Me.Cls_MenuInfo.Item(ii).FileName) = True Then
@@ -454,7 +462,7 @@ Public Class Frm_Main
 
                             End Select
 
-                            If Me.Cls_MenuInfo.Item(ii).RunStyle = CYRIBEXMenu.CYRIBEX_MENU_RUN_STYLE.STYLE_Name_Only Then
+                            If Me.Cls_MenuInfo.Item(ii).RunStyle = CYRIBEXMenu.CYRIBEX_MENU_RUN_STYLE.STYLE_RUN_File OrElse Me.Cls_MenuInfo.Item(ii).RunStyle = CYRIBEXMenu.CYRIBEX_MENU_RUN_STYLE.STYLE_NEXT_MENU Then
                                 If blnA = True Then
                                     blnA = Me.Cls_MenuInfo.Item(ii).Enabled
                                 End If
@@ -668,7 +676,12 @@ Public Class Frm_Main
                                         psiStartInfo.WindowStyle = Diagnostics.ProcessWindowStyle.Maximized
                                 End Select
 
-                                System.Diagnostics.Process.Start(psiStartInfo)
+                                Try
+                                    System.Diagnostics.Process.Start(psiStartInfo)
+                                Catch ex As Exception
+                                    Call Mdl_Msg.CYRIBEXMsgBox(ex.Message, MessageBoxButtons.OK, Me.Cls_MenuInfo.WindowTitle, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Nothing)
+                                    Return
+                                End Try
 
                                 If utiItemInfo.MenuClose = True Then
                                     ' The flag is cleared before Close, so FormClosing closes
@@ -736,6 +749,9 @@ Public Class Frm_Main
 
     ''' <summary>国際化対応　終了メッセージを出すかどうか</summary>
     Private BlnCls_EndMessge As Boolean = True
+
+    ''' <summary>アイコンハンドルを解放する</summary>
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 
 #End Region
 
