@@ -42,7 +42,7 @@ Module Mdl_MenuMain
 
             If Not String.IsNullOrEmpty(StrWk_FileName) AndAlso File.Exists(StrWk_FileName) Then
                 Dim Xml As New XmlSerializer(GetType(CYRIBEXMenu.CYRIBEXMenuInfo))
-                ' Read and parse errors are swallowed. If the caller passed Nothing, a fresh empty
+                ' Read and parse errors make the function return False. If the caller passed Nothing, a fresh empty
                 ' instance has already been assigned, so a failed parse still leaves a non-null
                 ' object.
                 Try
@@ -58,13 +58,14 @@ Module Mdl_MenuMain
                         fs.Close()
                     End Using
                 Catch ex As Exception
+                    Return False
                 End Try
                 Xml = Nothing
                 Read_MenuInfo = True
             Else
                 MsgBox(StrWk_FileName)
             End If
-            ' True is returned whenever no exception escapes, including after a missing file has
+            ' True is returned when the file was read, and also after a missing file has
             ' only had its path shown.
             Read_MenuInfo = True
         Catch ex As Exception
@@ -84,17 +85,21 @@ Module Mdl_MenuMain
             End If
             Dim Xml As New XmlSerializer(GetType(CYRIBEXMenu.CYRIBEXMenuInfo))
             Try
-                ' FileMode.Create truncates an existing menu file before the new content is
-                ' written.
-                Using fs As New FileStream(StrVal_FileName, FileMode.Create)
-                    Xml.Serialize(fs, ClsVal_MenuInfo)
-                    fs.Close()
+                ' The menu is serialized in memory first; FileMode.Create then truncates an
+                ' existing menu file before the new content is written.
+                Using ms As New MemoryStream
+                    Xml.Serialize(ms, ClsVal_MenuInfo)
+                    Using fs As New FileStream(StrVal_FileName, FileMode.Create)
+                        ms.WriteTo(fs)
+                        fs.Close()
+                    End Using
                 End Using
             Catch ex As Exception
+                Return False
             End Try
             Xml = Nothing
-            ' The inner Try swallows serialization errors, so False comes back only when the path
-            ' or directory step throws.
+            ' Serialization or write errors return False from the inner Try; the outer Try
+            ' covers the path and directory steps.
             Write_MenuInfo = True
         Catch ex As Exception
         End Try
