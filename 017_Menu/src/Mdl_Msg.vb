@@ -120,7 +120,7 @@ Module Mdl_Msg
                 Next
 
                 If BlnWk_SpcFlg = False Then
-                    Dim IntWk_Dd As Integer = GetMyAppTitle.Length -
+                    Dim IntWk_Dd As Integer = StrWk_Title.Length -
                         StrWk_Array(StrWk_Array.Length - 1).Length
                     If IconNo <> MessageBoxIcon.None Then IntWk_Dd = IntWk_Dd - 5
                     If IntWk_Dd > 0 Then
@@ -180,10 +180,11 @@ Module Mdl_Msg
                     StrWk_Title = Title
                 End If
 
-                ' AddressOf binds to the overload without Val_Ctrl, because that is the one whose
-                ' parameters match SetMsgAppTitle's delegate. Prompt and Title are converted to
-                ' String first.
-                CYRIBEXMsgBox = Val_Ctrl.Invoke(New SetMsgBox_Invoke(AddressOf CYRIBEXMsgBox), StrWk_Prompt, Buttons, StrWk_Title, IconNo, DefaultButton, W_onwer)
+                ' The lambda calls the overload without Val_Ctrl on the UI thread and keeps its
+                ' result. Prompt and Title are converted to String first.
+                Dim DrWk_Result As DialogResult = DialogResult.None
+                Val_Ctrl.Invoke(New MethodInvoker(Sub() DrWk_Result = CYRIBEXMsgBox(StrWk_Prompt, Buttons, StrWk_Title, IconNo, DefaultButton, W_onwer)))
+                CYRIBEXMsgBox = DrWk_Result
             Else
                 CYRIBEXMsgBox = CYRIBEXMsgBox(Prompt, Buttons, Title, IconNo, DefaultButton, W_onwer)
             End If
