@@ -51,6 +51,7 @@ Partial Module Mdl_SystemMain
                 DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 ' Nothing in this method sets it to True, so DataCheck is False for every item.
                 DataCheckStyle = False
+                ' Cleared per item so that a field without sample text does not keep the previous one.
                 SamleDataWk = Nothing
 
 #Region "ヘッダーのアイテムを読み込む"
