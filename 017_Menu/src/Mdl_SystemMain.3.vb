@@ -160,11 +160,13 @@ Partial Module Mdl_SystemMain
                 StrFileName = StrFileName & Cls_File.AddLastDirectorySeparatorChar(GetSystemInfoFolder(CYRIBEX_SystemInfoFolder_No.Info_Denpyou))
                 StrFileName = StrFileName & GetDenpyouNoInfoName(IntVal_SaikenStyle)
                 Using Cls_XML As New CYRIBEXFile.CYRIBEXXmlFile
-                    Cls_XML.WriteXmlFile(StrFileName, GetType(CYRIBEXDenpyouNo_Info), ClsVal_DenpyouNoInfo)
+                    If (Cls_XML.WriteXmlFile(StrFileName, GetType(CYRIBEXDenpyouNo_Info), ClsVal_DenpyouNoInfo) = False) Then
+                        Throw New IOException("Slip number file could not be written: " & StrFileName)
+                    End If
                 End Using
             End Using
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
