@@ -393,11 +393,31 @@ Partial Module Mdl_SystemMain
             End Using
 
             ' Re-sizing here, after the files are read, fixes both arrays at 39 entries even if a
-            ' file held a different count. Extra entries are dropped. Missing ones come back as 0
-            ' and False, not the defaults set above: a file with 30 entries leaves indices 30 to
-            ' 38 at 0/False.
+            ' file held a different count. Extra entries are dropped. Missing ones get the same
+            ' defaults as above: a file with 30 entries gets the defaults at indices 30 to 38.
+            Dim IntLocal_IntCount As Integer = 0
+            Dim IntLocal_BlnCount As Integer = 0
+            If ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo IsNot Nothing Then IntLocal_IntCount = ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo.Length
+            If ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo IsNot Nothing Then IntLocal_BlnCount = ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo.Length
             ReDim Preserve ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(38)
             ReDim Preserve ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(38)
+            For IntLoop_TableNo As Integer = 2 To 38
+                If IntLoop_TableNo >= IntLocal_IntCount Then
+                    Select Case IntLoop_TableNo
+                        Case 31
+                            ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntLoop_TableNo) = 3
+                        Case 32
+                            ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntLoop_TableNo) = 10
+                        Case 34
+                            ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntLoop_TableNo) = 0
+                        Case Else
+                            ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntLoop_TableNo) = 5
+                    End Select
+                End If
+                If IntLoop_TableNo >= IntLocal_BlnCount Then
+                    ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(IntLoop_TableNo) = (IntLoop_TableNo <> 32 AndAlso IntLoop_TableNo <> 34)
+                End If
+            Next
 
             ' Any exception returns False and leaves whatever was already assigned. Callers cannot
             ' tell which step failed.
@@ -452,15 +472,20 @@ Partial Module Mdl_SystemMain
                         .Str_Help_FormSize(IntLoop_NextCT) = ",,"
                     Next
 
-                    ' Unlike the help arrays, these arrays are filled from index 0. Every time the
-                    ' fill runs, their saved column widths and form sizes are replaced.
+                    ' The summary arrays are filled only past their saved length. The arrays after
+                    ' them are filled from index 0, so every time the fill runs, their saved column
+                    ' widths and form sizes are replaced.
+                    Dim IntLocal_SyuukeiNo As Integer = 0
+                    If .Str_UriageSyuukei_ColumnsWidth IsNot Nothing Then IntLocal_SyuukeiNo = .Str_UriageSyuukei_ColumnsWidth.Length
                     ReDim Preserve .Str_UriageSyuukei_ColumnsWidth(3)
-                    For IntLoop_ColumnsNo As Integer = 0 To .Str_UriageSyuukei_ColumnsWidth.Length - 1
+                    For IntLoop_ColumnsNo As Integer = IntLocal_SyuukeiNo To .Str_UriageSyuukei_ColumnsWidth.Length - 1
                         .Str_UriageSyuukei_ColumnsWidth(IntLoop_ColumnsNo) = ";"
                     Next
 
+                    IntLocal_SyuukeiNo = 0
+                    If .Str_UriageSyuukei_FormSize IsNot Nothing Then IntLocal_SyuukeiNo = .Str_UriageSyuukei_FormSize.Length
                     ReDim Preserve .Str_UriageSyuukei_FormSize(3)
-                    For IntLoop_ColumnsNo As Integer = 0 To .Str_UriageSyuukei_FormSize.Length - 1
+                    For IntLoop_ColumnsNo As Integer = IntLocal_SyuukeiNo To .Str_UriageSyuukei_FormSize.Length - 1
                         .Str_UriageSyuukei_FormSize(IntLoop_ColumnsNo) = ",,"
                     Next
 
