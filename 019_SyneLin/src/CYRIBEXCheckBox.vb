@@ -305,10 +305,17 @@ Public Class CYRIBEXCheckBox
                 Me.LostFocusColor = value.BackColor
             End If
             ''イベントを発生させる
+            If Cls_CheckBox IsNot Nothing Then
+                RemoveHandler Cls_CheckBox.GotFocus, AddressOf CheckBox_GotFocus
+                RemoveHandler Cls_CheckBox.Validated, AddressOf CheckBox_Validated
+                RemoveHandler Cls_CheckBox.LostFocus, AddressOf CheckBox_LostFocus
+                RemoveHandler Cls_CheckBox.PreviewKeyDown, AddressOf CheckBox_PreviewKeyDown
+                RemoveHandler Cls_CheckBox.Paint, AddressOf CheckBox_Paint
+                RemoveHandler Cls_CheckBox.CheckedChanged, AddressOf CheckBox_CheckedChanged
+            End If
             Cls_CheckBox = value
-            ' Each assignment adds handlers again. Assigning the same box twice makes every event
-            ' fire twice. Handlers on a previously assigned box stay attached, because Dispose
-            ' only detaches from the current one.
+            ' Handlers on a previously assigned box are detached above before the new ones are
+            ' added, so each event fires once.
             AddHandler Cls_CheckBox.GotFocus, AddressOf CheckBox_GotFocus
             AddHandler Cls_CheckBox.Validated, AddressOf CheckBox_Validated
             AddHandler Cls_CheckBox.LostFocus, AddressOf CheckBox_LostFocus
@@ -466,7 +473,7 @@ Public Class CYRIBEXCheckBox
             StrCls_CustomMsg = value
 
             ''表示メッセージ
-            If Not String.IsNullOrEmpty(Me.CustomMsg) Then
+            If Not String.IsNullOrEmpty(Me.CustomMsg) AndAlso Cls_CheckBox IsNot Nothing AndAlso Cls_ToolTip IsNot Nothing Then
                 ' The tooltip is bound to whatever Cls_CheckBox holds at this moment, so assign
                 ' SetCheckBox first. An empty or Nothing message leaves any earlier tooltip text
                 ' in place.
