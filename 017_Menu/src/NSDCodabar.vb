@@ -247,10 +247,9 @@ Public Class NSDCodabar
                             Int_CodeTotal &= Str_OneStr
                         End If
                     Next
-                    ' Only the digits are kept and read as one Int64, so "a123a" gives 123 Mod 7 =
-                    ' 4 and the check character "4". More than 18 digits can exceed Int64; the
-                    ' catch then makes the method return Nothing.
-                    Int_Result = Convert.ToInt64(Int_CodeTotal) Mod 7
+                    ' Only the digits are kept and reduced one digit at a time, so "a123a" gives
+                    ' 123 Mod 7 = 4 and the check character "4".
+                    Int_Result = GetDigitsMod(Int_CodeTotal, 7)
                     Select Case IntVal_Style
                         Case NSD_NW7_CHECKDEGIT_STYLE.STYLE_7DSR
                             If Int_Result Then
@@ -283,7 +282,7 @@ Public Class NSDCodabar
                     Next
                     ' The digits are read the same way as for 7DR: 123 Mod 9 = 6, and 9DSR turns
                     ' it into 9 - 6 = 3.
-                    Int_Result = Convert.ToInt64(Int_CodeTotal) Mod 9
+                    Int_Result = GetDigitsMod(Int_CodeTotal, 9)
                     Select Case IntVal_Style
                         Case NSD_NW7_CHECKDEGIT_STYLE.STYLE_9DSR
                             If Int_Result Then
@@ -405,6 +404,18 @@ Public Class NSDCodabar
         Return ReturnValue
     End Function
     ''' <summary>
+    ''' Returns the remainder of a digit string divided by IntVal_Mod, one digit at a time.
+    ''' </summary>
+    Private Function GetDigitsMod(ByVal StrVal_Digits As String, ByVal IntVal_Mod As Int32) As Int32
+        Dim Int_Mod As Int32 = 0
+        If StrVal_Digits IsNot Nothing Then
+            For Each Chr_One As Char In StrVal_Digits
+                Int_Mod = (Int_Mod * 10 + Convert.ToInt32(Chr_One.ToString)) Mod IntVal_Mod
+            Next
+        End If
+        Return Int_Mod
+    End Function
+    ''' <summary>
     ''' 標準モード処理
     ''' </summary>
     ''' <param name="StrVal_Code">印字するコードを設定します。</param>
@@ -424,6 +435,19 @@ Public Class NSDCodabar
             If String.IsNullOrEmpty(Str_Code) = False Then
                 Dim Int_Idx As Int32 = 0
                 Dim Str_OneCode As String = Nothing
+                Select Case Cls_DATAINFO.Int_BarcodeContentsStyle
+                    Case NSD_NW7_BARCODE_CONTENTS_STYLE.Type_Numeric
+                        '//数値のみでコード化する
+                        Dim Stz_Result As String = Nothing
+                        Dim Stz_OneCode As String = Nothing
+                        For Int_Idx = 0 To Str_Code.Length - 1
+                            Stz_OneCode = Str_Code.Substring(Int_Idx, 1)
+                            If IsNumeric(Stz_OneCode) = True Then
+                                Stz_Result &= Stz_OneCode
+                            End If
+                        Next
+                        Str_Code = Stz_Result.Clone
+                End Select
                 Dim Stz_StartCode As String = GetStartStopCode(Cls_DATAINFO.Int_StartStopCodeNo)
                 ' The start/stop framing and check insertion fix the character count, and so the
                 ' measured width.
@@ -436,6 +460,8 @@ Public Class NSDCodabar
                 Try
                     Cls_BarCode.SetGraphics(Cls_Graphics, Ref_Bmp, Ref_e)
                     If Cls_Graphics Is Nothing Then Exit Try
+                    Dim OldUnit As GraphicsUnit = Cls_Graphics.PageUnit
+                    Try
                     Cls_Graphics.PageUnit = GraphicsUnit.Pixel
                     Dim Int_Left As Int32 = 0
                     Dim Int_Right As Int32 = 0
@@ -552,6 +578,9 @@ Public Class NSDCodabar
                             Int_Top, _
                             Int_Width, _
                             Int_Height)
+                    Finally
+                        Cls_Graphics.PageUnit = OldUnit
+                    End Try
                 Catch ex As Exception
 
                 End Try
@@ -1011,6 +1040,7 @@ Public Class NSDCodabar
                             Int_MarginWidth += Cls_DATAINFO.Int_OneBarLineHoseiX
                         Next
                         Int_MarginWidth += Cls_DATAINFO.Int_IntercharacterGap
+                        If Int_Width_Idx < StrVal_Code.Length - 1 Then Int_TotalBarUnit += Int_UnitOne
 
                     Next
                     ''調整値の加算により全体の幅が広がりすぎているのを調整する
@@ -1037,11 +1067,15 @@ Public Class NSDCodabar
         Try
             If String.IsNullOrEmpty(StrVal_Code) = False Then
                 ' The check character goes in front of the last character, which is the stop
-                ' character when one is set. With NotCode it lands before the last data character.
+                ' character when one is set. With NotCode it is appended at the end.
                 ' Example: "a123a" with MOD16 becomes "a123-a".
-                ReturnValue = StrVal_Code.Substring(0, StrVal_Code.Length - 1) _
-                            & GetCheckDegit(StrVal_Code, Cls_DATAINFO.Int_CheckDegit) _
-                            & StrVal_Code.Substring(StrVal_Code.Length - 1)
+                If String.IsNullOrEmpty(GetStartStopCode(Cls_DATAINFO.Int_StartStopCodeNo)) Then
+                    ReturnValue = StrVal_Code & GetCheckDegit(StrVal_Code, Cls_DATAINFO.Int_CheckDegit)
+                Else
+                    ReturnValue = StrVal_Code.Substring(0, StrVal_Code.Length - 1) _
+                                & GetCheckDegit(StrVal_Code, Cls_DATAINFO.Int_CheckDegit) _
+                                & StrVal_Code.Substring(StrVal_Code.Length - 1)
+                End If
             End If
         Catch ex As Exception
 
