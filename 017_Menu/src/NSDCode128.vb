@@ -1210,6 +1210,7 @@ Public Class NSDCode128
                                 ' The start symbol comes from the first segment's set: 103 for A,
                                 ' 104 for B, 105 for C.
                                 PrintBarCode(cls_Gr, br_Backcolor, Int_Codeseq, lay_X, lay_Y, Int_MinmumLineWidth, Int_Height)
+                                lay_X = lay_X + Me.DATAINFO.Int_BetweenCharctersWidth
                             End If
 
                             ' バーコードの数値を印字する
@@ -1269,10 +1270,9 @@ Public Class NSDCode128
                                 End If
                                 ' バーコードを印字する
                                 PrintBarCode(cls_Gr, br_Backcolor, strcode, lay_X, lay_Y, Int_MinmumLineWidth, Int_Height)
+                                lay_X = lay_X + Me.DATAINFO.Int_BetweenCharctersWidth
 
                             Next
-
-                            lay_X = lay_X + Me.DATAINFO.Int_BetweenCharctersWidth
                         Next
 
                         ' The check symbol follows all data and precedes the stop pattern.
@@ -1280,6 +1280,7 @@ Public Class NSDCode128
                         ' call's conversion.
                         strcode = GetCheckDegit()
                         PrintBarCode(cls_Gr, br_Backcolor, strcode, lay_X, lay_Y, Int_MinmumLineWidth, Int_Height)
+                        lay_X = lay_X + Me.DATAINFO.Int_BetweenCharctersWidth
 
                         ' Code128の終了コード
                         PrintBarCode(cls_Gr, br_Backcolor, Me.StrCls_CODE128_BitCode_STOP, lay_X, lay_Y, Int_MinmumLineWidth, Int_Height)
@@ -1300,12 +1301,11 @@ Public Class NSDCode128
                     End If
 
                     Me.Cls_BarCode.RefreshPicBox()
+                    bln_Result = True
                 Catch ex As Exception
                 Finally
                     cls_Gr.PageUnit = Graphics_Unit
                 End Try
-
-                bln_Result = True
 
             Catch ex As Exception
             End Try
@@ -1804,7 +1804,8 @@ Public Class NSDCode128
                             End Select
                             ' Bytes 128 to 255 become extended characters: FNC4 symbols are
                             ' inserted and the byte is stored minus 128 in the current A or B
-                            ' segment. In automatic mode, bytes equal to a special-character value
+                            ' segment, or in a B segment when A cannot hold it. In automatic
+                            ' mode, bytes equal to a special-character value
                             ' are found in table A or B first, so they are taken as control
                             ' symbols, not extended ones.
                             Select Case ByteVal_Code(lngcnt1)
@@ -1823,6 +1824,9 @@ Public Class NSDCode128
                                         End If
                                     End If
                                     Nsd_ChangeCodeType = Nsd_BeforeCodeType
+                                    If Nsd_ChangeCodeType = NSD_CODE128_CODE_TYPE.CODE_A AndAlso Me.Cls_CODE_A.IndexOf(System.Convert.ToInt32(ByteVal_Code(lngcnt1) - &H80)) = -1 Then
+                                        Nsd_ChangeCodeType = NSD_CODE128_CODE_TYPE.CODE_B
+                                    End If
                             End Select
                     End Select
                 Else
@@ -1931,10 +1935,16 @@ Public Class NSDCode128
                     ' encoded as symbol value 42; Byte_Data at that slot stays 0. The extra
                     ' increment consumes the second digit. In automatic mode the digit test above
                     ' has already checked that it exists.
-                    Cls_CodeData.Str_Data(Int_LenByteCount + Int_FNC4_ShortLong + Int_LenCodeNumber) = Chr(ByteVal_Code(lngcnt1)) _
-                        & Chr(ByteVal_Code(lngcnt1 + 1))
+                    ' A Code A, Code B or FNC1 byte is kept alone in Byte_Data with an empty Str_Data.
+                    Select Case ByteVal_Code(lngcnt1)
+                        Case Me.Cls_SPECIAL_CHARACTER.CODE_CODE_A, Me.Cls_SPECIAL_CHARACTER.CODE_CODE_B, Me.Cls_SPECIAL_CHARACTER.CODE_FNC1
+                            Cls_CodeData.Byte_Data(Int_LenByteCount + Int_FNC4_ShortLong + Int_LenCodeNumber) = ByteVal_Code(lngcnt1)
+                        Case Else
+                            Cls_CodeData.Str_Data(Int_LenByteCount + Int_FNC4_ShortLong + Int_LenCodeNumber) = Chr(ByteVal_Code(lngcnt1)) _
+                                & Chr(ByteVal_Code(lngcnt1 + 1))
 
-                    lngcnt1 += 1
+                            lngcnt1 += 1
+                    End Select
                 Else
                     Cls_CodeData.Byte_Data(Int_LenByteCount + Int_FNC4_ShortLong + Int_LenCodeNumber) = CByte(ByteVal_Code(lngcnt1) - Byte_CodeDataStu)
                 End If
