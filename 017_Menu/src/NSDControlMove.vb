@@ -168,6 +168,7 @@ Public Class NSDControlMove
 
                 ' Attaching comes last because SetEvents reads the entry back by index.
                 SetEvents(IntLoc_ItemsCount, True)
+                BlnLoc_Ret = True
 
             Catch ex As Exception
 
@@ -217,6 +218,7 @@ Public Class NSDControlMove
                 Me.Cls_CtrlList.Add(CtrlRef_Ctrl)
 
                 SetEvents(IntLoc_ItemsCount, True)
+                BlnLoc_Ret = True
 
             Catch ex As Exception
 
@@ -287,10 +289,12 @@ Public Class NSDControlMove
                     End Select
                 Next
 
-                ' Entries are appended to any existing skip list. Entries added by AddControl
+                ' Any existing skip list is cleared and rebuilt. Entries added by AddControl
                 ' later are not placed into it, so call this after every AddControl.
                 If Me.Cls_CtrlSkipList Is Nothing Then
                     Me.Cls_CtrlSkipList = New ArrayList
+                Else
+                    Me.Cls_CtrlSkipList.Clear()
                 End If
 
                 ' The list ends up in position order 0 to n-1, which is what the Ctrl+Home/End
@@ -357,7 +361,7 @@ Public Class NSDControlMove
 
                                         If i <> LinesCount - 1 Then CurrentLinesCount = CurrentLinesCount + vbCrLf.Length
 
-                                        If CurrentLinesCount >= TextBoxMl.SelectionStart Then
+                                        If CurrentLinesCount > TextBoxMl.SelectionStart OrElse i = LinesCount - 1 Then
                                             If i = 0 Then
                                                 If CurrentLinesCount = TextBoxMl.SelectionStart Then
                                                     If i = LinesCount - 1 Then
