@@ -48,11 +48,11 @@ Partial Public Class NSDDataFile
             ' With STATE_SERVER only the server file is processed, so the client work object stays
             ' as newly constructed. The record number comes from the FileNo of this file's info
             ' entry.
-            ReadWrite_Management(NSD_FILE_READ_WRITE.FILE_READ,
+            If ReadWrite_Management(NSD_FILE_READ_WRITE.FILE_READ,
                                     CType(ClsPrv_FileInfo(IntVal_FileNo).FileNo, NSD_FILE_MANAGEMENT_RECODE_INFO),
                                      NSD_FILE_STATE.STATE_SERVER,
                                      ClsWork_Management_Server,
-                                     ClsWork_Management_Client)
+                                     ClsWork_Management_Client) = False Then Exit Try
             ' Any other kind leaves ClsRef_Management as it was and still returns True.
             Select Case IntVal_Kind
                 Case NSD_FILE_MANAGEMENT_KIND.KIND_SERVER
@@ -98,11 +98,11 @@ Partial Public Class NSDDataFile
             End If
 
             '管理ファイルの書き込み
-            ReadWrite_Management(NSD_FILE_READ_WRITE.FILE_WRITE,
+            If ReadWrite_Management(NSD_FILE_READ_WRITE.FILE_WRITE,
                                     CType(ClsPrv_FileInfo(IntVal_FileNo).FileNo, NSD_FILE_MANAGEMENT_RECODE_INFO),
                                 NSD_FILE_STATE.STATE_SERVER,
                                 ClsVal_Management,
-                                ClsVal_Management)
+                                ClsVal_Management) = False Then Exit Try
 
             '返値設定
             Write_OneManagement = True
