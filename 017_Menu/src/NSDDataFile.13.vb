@@ -127,8 +127,8 @@ Partial Public Class NSDDataFile
 
             'Add Mod 2011-07-08 明細ID
             If ClsList_MeisaiId Is Nothing Then
-                ' IDs are added only for detail lines that already had a record number, in the
-                ' order they were read. New lines add nothing.
+                ' One entry is added per detail line, in order. Lines that already had a record
+                ' number add their ID, new lines add Nothing.
                 ClsList_MeisaiId = New ArrayList
             End If
 
@@ -160,6 +160,8 @@ Partial Public Class NSDDataFile
                         GoTo ReturnValue
                     End If
 
+                Else
+                    ClsList_MeisaiId.Add(Nothing)
                 End If
 
             Next
@@ -226,6 +228,8 @@ Partial Public Class NSDDataFile
                                             ClsRef_DenpyouDataInfo.Int64_HeaderRecodeNo(IntCount)) = False Then
                         GoTo ReturnValue
                     End If
+                Else
+                    GoTo ReturnValue
                 End If
 
             Next
@@ -283,6 +287,8 @@ Partial Public Class NSDDataFile
                                             ClsRef_DenpyouDataInfo.Int64_MeisaiRecodeNo(IntCount)) = False Then
                         GoTo ReturnValue
                     End If
+                Else
+                    GoTo ReturnValue
                 End If
 
             Next
