@@ -19,8 +19,8 @@ Partial Public Class NSDDataFile
 
         Try
 
-            ' The first header file's number selects both the management lock and the data file
-            ' closed in Finally.
+            ' The first header file's number selects the management lock. Every header data file
+            ' is closed in Finally.
             IntMngNo = CType(ClsRef_DenpyouDataInfo.Int_HeaderFileNo(0), Integer)
 
             ''データファイルを開く
@@ -131,6 +131,7 @@ Partial Public Class NSDDataFile
                     ' The change counts are replaced only when every header was written. Any jump
                     ' to LNEXT leaves the previous counts.
                     ClsRef_DenpyouDataInfo.Int32_HeaderChangeCount = Int32_NowWriteChangeCount
+                    BlnRtn = True
 
                 End If
 
@@ -148,7 +149,13 @@ LNEXT:
                 Call Me.UnLock_Management(ClsPrv_FileInfo(IntMngNo).FileNo)
             End If
 
-            Call Me.CloseFile_DataFile(CType(IntMngNo, NSD_FILE_NO))
+            If ClsRef_DenpyouDataInfo.Int_HeaderFileNo IsNot Nothing Then
+                For LngCnt3 As Integer = 0 To ClsRef_DenpyouDataInfo.Int_HeaderFileNo.Length - 1
+                    Call Me.CloseFile_DataFile(CType(ClsRef_DenpyouDataInfo.Int_HeaderFileNo(LngCnt3), NSD_FILE_NO))
+                Next
+            Else
+                Call Me.CloseFile_DataFile(CType(IntMngNo, NSD_FILE_NO))
+            End If
             Call Me.CloseFile_Management()
 
         End Try
