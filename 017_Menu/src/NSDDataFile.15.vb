@@ -534,14 +534,16 @@ Partial Public Class NSDDataFile : Implements IDisposable
 
             ' Counters are read once here and written back once at the end, so every change in
             ' between goes through Cls_ManagementInfo.
-            ReadWrite_Management _
+            If ReadWrite_Management _
                 ( _
                     NSD_FILE_READ_WRITE.FILE_READ, _
                     ClsVal_FileInfo.FileNo, _
                     NSD_FILE_STATE.STATE_SERVER, _
                     Cls_ManagementInfo, _
                     Cls_ManagementInfo2 _
-                )
+                ) = False Then
+                GoTo LoopExit
+            End If
 
             Int64Local_RecodeList = Nothing
 
@@ -623,6 +625,7 @@ Partial Public Class NSDDataFile : Implements IDisposable
                 If IntLocal_CheckNo = 0 Then
                     With ClsRef_WriteData(IntLocal_CheckNo).Cls_DataRecodeInfo
                         .Int64_BeforeRecodeNo = 0
+                        .Int64_AfterRecodeNo = 0
 
                         If Int64Local_DeleteNo.Length - 1 > IntLocal_CheckNo Then
                             .Int64_AfterRecodeNo = Int64Local_DeleteNo(IntLocal_CheckNo + 1)
@@ -661,11 +664,13 @@ Partial Public Class NSDDataFile : Implements IDisposable
 
                 ReDim ByteLocal_Data(ClsVal_FileInfo.OneDataBlockSize - 1)
 
-                ConvertWriteDataInfoFile _
+                If ConvertWriteDataInfoFile _
                     ( _
                         ClsRef_WriteData(IntLocal_CheckNo), _
                         ByteLocal_Data _
-                    )
+                    ) = False Then
+                    GoTo LoopExit
+                End If
 
                 If ReadWrite_Data _
                         ( _
