@@ -78,6 +78,7 @@ Partial Public Class NSDDataFile
                         IntLp_Cnt = 0
                     Catch ex As Exception
                         IntLp_Cnt -= 1
+                        If IntLp_Cnt <= 0 Then Throw
                     Finally
                         If GCH_BuffHandle <> IntPtr.Zero Then
                             Marshal.FreeHGlobal(GCH_BuffHandle)
@@ -426,7 +427,7 @@ Partial Public Class NSDDataFile
                 Dim IntLp As Integer
                 For IntLp = 0 To Int64_RecodeList.Length - 1
                     If Delete_OneDataBlock(ClsVal_FileInfo, Int64_RecodeList(IntLp)) = False Then
-                        Exit For
+                        Exit Try
                     End If
                     ClsManagementInfo.Int64_DeActiveNativeDataCount += 1
                 Next IntLp
@@ -443,7 +444,7 @@ Partial Public Class NSDDataFile
                 Case NSD_DATA_USE_KIND.USE_DELETE
                     ClsManagementInfo.Int64_DataDeleteCount -= 1
             End Select
-            ' Counters are written back even when a block delete stopped early, and before the
+            ' Counters are written back only after every block is deleted, and before the
             ' search keys go. If a key delete then fails, the call returns False with the counters
             ' already saved.
             ReadWrite_Management(NSD_FILE_READ_WRITE.FILE_WRITE, CType(ClsVal_FileInfo.FileNo, NSD_FILE_MANAGEMENT_RECODE_INFO), NSD_FILE_STATE.STATE_SERVER, ClsManagementInfo, ClsSubManagementInfo)
