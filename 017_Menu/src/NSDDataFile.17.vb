@@ -585,7 +585,7 @@ Partial Public Class NSDDataFile
                                     IntLc_FindStyle = -1
                                 Case NSD_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.DESC
                                     IntLc_FindLow = IntLc_Middle - 1
-                                    IntLc_FindCheckNum = IntLc_DataCount
+                                    IntLc_FindCheckNum = IntLc_DataCount - 1
                                     IntLc_FindStyle = 1
                             End Select
 
@@ -671,7 +671,7 @@ Partial Public Class NSDDataFile
                                     IntLc_FindStyle = -1
                                 Case NSD_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.DESC
                                     IntLc_FindLow = IntLc_Middle - 1
-                                    IntLc_FindCheckNum = IntLc_DataCount
+                                    IntLc_FindCheckNum = IntLc_DataCount - 1
                                     IntLc_FindStyle = 1
                             End Select
 
@@ -700,9 +700,9 @@ Partial Public Class NSDDataFile
                                 ' above compare their CStr text.
                                 Select Case ClsRef_SearchArgument.Int32_SortType(IntLc_ItemNo)
                                     Case NSD_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.ASC
-                                        BlnLc_FindCheck = (ClsVal_SearchKey.Item(IntLc_ItemNo) > ObjLc_DataInfoSearch)
-                                    Case NSD_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.DESC
                                         BlnLc_FindCheck = (ClsVal_SearchKey.Item(IntLc_ItemNo) < ObjLc_DataInfoSearch)
+                                    Case NSD_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.DESC
+                                        BlnLc_FindCheck = (ClsVal_SearchKey.Item(IntLc_ItemNo) > ObjLc_DataInfoSearch)
                                 End Select
 
                                 ' ------------------------------------------------------------------------------------------------------------
