@@ -148,12 +148,12 @@ Partial Public Class NSDDataFile
                     Int64Ref_RecodeNo(i) = CLng(ClsVal_FileInfo.SearchDataList(ClsRef_SearchArgument.Int32_SearchDataListIndex).GetValueList.Item(k))
                     '---------------------------------------------------------------------------------
                     i += 1
-                    ' Int32_GetCount -1 means no limit. When the limit is reached, k + 1 is saved
-                    ' so a later call with start -1 carries on from there. Example: GetCount 10,
+                    ' Int32_GetCount -1 means no limit. When the limit is reached, k + Int32_Add is
+                    ' saved so a later call with start -1 carries on from there. Example: GetCount 10,
                     ' start 0, matches at 0 to 9 gives Int64_SearchID 10.
                     If Int32_GetCount <> -1 AndAlso Int32_GetCount = i Then
                         '取得数が指定されている場合
-                        ClsRef_SearchArgument.Int64_SearchID = k + 1
+                        ClsRef_SearchArgument.Int64_SearchID = k + Int32_Add
                         Exit For
                     End If
                 Else
@@ -301,9 +301,10 @@ Partial Public Class NSDDataFile
                 ' -1 here is treated as no SearchName matched the key name. Names compare
                 ' case-sensitively under Option Compare Binary.
                 If ClsRef_SearchArgument.Int32_SearchDataListIndex <> -1 Then
-                    ' An empty index sets BlnRef_DataNothing but still returns False.
+                    ' An empty index sets BlnRef_DataNothing and returns True.
                     If ClsVal_FileInfo.SearchDataList(ClsRef_SearchArgument.Int32_SearchDataListIndex).Count = 0 Then
                         BlnRef_DataNothing = True
+                        CheckSearchArgument = True
                     ElseIf ClsVal_FileInfo IsNot Nothing AndAlso ClsVal_FileInfo.SearchInfo IsNot Nothing Then
                         CheckSearchArgument = True
                     End If
