@@ -42,10 +42,10 @@ Partial Public Class NSDDataFile
                     Int64_Ret = Int64_Data(0)
                     Int_RetryCount = 0
                 Catch ex As Exception
-                    ' A failed copy here only uses up a try and never reaches the outer Catch.
-                    ' When the tries run out, the method returns 0 and this failure sets no
-                    ' error number.
+                    ' A failed copy here uses up a try. When the tries run out, the failure
+                    ' is passed on to the outer Catch, which sets the error number.
                     Int_RetryCount -= 1
+                    If Int_RetryCount <= 0 Then Throw
                 Finally
                     If IntPtr_Buffer <> IntPtr.Zero Then
                         Marshal.FreeHGlobal(IntPtr_Buffer)
@@ -92,6 +92,7 @@ Partial Public Class NSDDataFile
                     Int_RetryCount = 0
                 Catch ex As Exception
                     Int_RetryCount -= 1
+                    If Int_RetryCount <= 0 Then Throw
                 Finally
                     If IntPtr_Buffer <> IntPtr.Zero Then
                         Marshal.FreeHGlobal(IntPtr_Buffer)
