@@ -73,6 +73,8 @@ Partial Public Class NSDDataFile
 
             End If
 
+            BlnFunctionValue = True
+
         Catch exp As Exception
             'エラー終了
             Call SetErrorNo(NSD_DATAFILE_ERROR_NO.ERR_GET_SEARCH_KEY_DATA_VALUE)
@@ -119,6 +121,7 @@ Partial Public Class NSDDataFile
             Dim IntSearchInfoNo As Integer ':検索キー情報No
             Dim ClsSearchInfo As NSD_SEARCH_ARGUMENT_INFO = New NSD_SEARCH_ARGUMENT_INFO
             Dim UseNo As Integer = 0
+            Dim BlnKeyError As Boolean = False
 
             With ClsVal_FileInfo
                 ClsSearchInfo.FileInfo = ClsVal_FileInfo
@@ -325,6 +328,7 @@ Partial Public Class NSDDataFile
                     Catch exp As Exception
                         'エラー終了
                         Call SetErrorNo(NSD_DATAFILE_ERROR_NO.ERR_ADD_FILE_ONE_SEARCH_INFO_DATA1)
+                        BlnKeyError = True
                     Finally
                         ' This Finally closes the seven files of the current key even when the
                         ' body leaves through Exit Function. Each key number is therefore opened
@@ -336,6 +340,9 @@ Partial Public Class NSDDataFile
                 Next
 
             End With
+            If (BlnKeyError = True) Then
+                Call SetErrorNo(NSD_DATAFILE_ERROR_NO.ERR_ADD_FILE_ONE_SEARCH_INFO_DATA1)
+            End If
             'データあり終了
             BlnFunctionValue = True
 
@@ -567,7 +574,7 @@ Partial Public Class NSDDataFile
                             If (Not String.IsNullOrEmpty(ClsPrv_FileStreamName(IntFileNo))) Then
                                 If (NeedReopen = True) Then
                                     If (OpenSearchFile(CType(IntFileNo, NSD_FILE_NO), ClsPrv_FileStreamName(IntFileNo), IntVal_No) = False) Then
-                                        Exit While
+                                        Exit Function
                                     End If
                                     ' A reopened file has its recorded name cleared, so a second
                                     ' restore call does not reopen it again. A stream still open
