@@ -220,10 +220,9 @@ Partial Public Class NSDDataFile
             Dim Bln_Ret As Boolean = False
 
             Try
-                ' The search entry is appended before the display entry, so a False return does
-                ' not mean nothing was added. When the display info is Nothing, or a Clone below
-                ' throws, the search entry stays and the two arrays no longer line up by index.
-                If (AddSearchKeyInfo(ClsVal_SettingIngo) = True) Then
+                ' The search entry is appended before the display entry. A Nothing display info
+                ' is refused before either is appended, so the two arrays keep lining up by index.
+                If (Not ClsVal_DispNameInfo Is Nothing AndAlso AddSearchKeyInfo(ClsVal_SettingIngo) = True) Then
                     If (Not ClsVal_DispNameInfo Is Nothing) Then
                         Dim Int_SearchInfoCount As Integer = 0
                         ' The new index equals the old length, because ReDim Preserve to that
@@ -235,22 +234,20 @@ Partial Public Class NSDDataFile
                         ClsPrv_SearchDispNameInfo(Int_SearchInfoCount) = New NSD_SEARCH_DATA_DISPLAY_NAME_INFO()
 
                         With ClsPrv_SearchDispNameInfo(Int_SearchInfoCount)
-                            ' Every array member other than Width must be non-Nothing, because
-                            ' Clone on Nothing throws. The exception is swallowed and a
-                            ' half-filled entry is left at the new index. Width is kept as the
-                            ' caller's own array, while the others are copied.
-                            .DispNames = DirectCast(ClsVal_DispNameInfo.DispNames.Clone(), String())
-                            .FieldNames = DirectCast(ClsVal_DispNameInfo.FieldNames.Clone(), String())
+                            ' An array member left Nothing stays Nothing in the copy. Width is
+                            ' kept as the caller's own array, while the others are copied.
+                            .DispNames = CloneOrNothing(ClsVal_DispNameInfo.DispNames)
+                            .FieldNames = CloneOrNothing(ClsVal_DispNameInfo.FieldNames)
                             .Width = ClsVal_DispNameInfo.Width
-                            .MainDispNames = DirectCast(ClsVal_DispNameInfo.MainDispNames.Clone(), String())
-                            .SubDispNames = DirectCast(ClsVal_DispNameInfo.SubDispNames.Clone(), String())
-                            .DispListStyle = DirectCast(ClsVal_DispNameInfo.DispListStyle.Clone(), Integer())
-                            .HelpReturnValueField = DirectCast(ClsVal_DispNameInfo.HelpReturnValueField.Clone(), String())
-                            .HelpListTableNo = DirectCast(ClsVal_DispNameInfo.HelpListTableNo.Clone(), Integer())
-                            .HelpValueField = DirectCast(ClsVal_DispNameInfo.HelpValueField.Clone(), String())
-                            .InsideSearchStyle = DirectCast(ClsVal_DispNameInfo.InsideSearchStyle.Clone(), String())
-                            .DispDataStyle = DirectCast(ClsVal_DispNameInfo.DispDataStyle.Clone(), Integer())
-                            .SettingLength = DirectCast(ClsVal_DispNameInfo.SettingLength.Clone(), String())
+                            .MainDispNames = CloneOrNothing(ClsVal_DispNameInfo.MainDispNames)
+                            .SubDispNames = CloneOrNothing(ClsVal_DispNameInfo.SubDispNames)
+                            .DispListStyle = CloneOrNothing(ClsVal_DispNameInfo.DispListStyle)
+                            .HelpReturnValueField = CloneOrNothing(ClsVal_DispNameInfo.HelpReturnValueField)
+                            .HelpListTableNo = CloneOrNothing(ClsVal_DispNameInfo.HelpListTableNo)
+                            .HelpValueField = CloneOrNothing(ClsVal_DispNameInfo.HelpValueField)
+                            .InsideSearchStyle = CloneOrNothing(ClsVal_DispNameInfo.InsideSearchStyle)
+                            .DispDataStyle = CloneOrNothing(ClsVal_DispNameInfo.DispDataStyle)
+                            .SettingLength = CloneOrNothing(ClsVal_DispNameInfo.SettingLength)
                         End With
                         Bln_Ret = True
                     End If
@@ -260,6 +257,10 @@ Partial Public Class NSDDataFile
             End Try
 
             Return Bln_Ret
+        End Function
+        Private Shared Function CloneOrNothing(Of T)(ByVal ArrVal() As T) As T()
+            If (ArrVal Is Nothing) Then Return Nothing
+            Return DirectCast(ArrVal.Clone(), T())
         End Function
         ''' <summary>
         ''' This overload sets no file names other than the management file, and the class style
