@@ -248,6 +248,7 @@ Partial Public Class NSDDataFile
                     ' The search name is turned into an index here, once, when the entry is added.
                     .SearchDataNameNo = ClsVal_DataFileInfo.GetSearchInfoIndex(StrVal_SearchName)
                 End With
+                AddUniqueInfo = True
             Catch ex As Exception
             End Try
         End Function
@@ -343,6 +344,7 @@ Partial Public Class NSDDataFile
                 ReDim Preserve ClsPrv_Item(Item_C)
                 ClsPrv_Item(Item_C) = New NSD_READ_DATA_ITEM
                 ClsPrv_Item(Item_C) = ClsVal_Item
+                AddItemInfo = True
             Catch ex As Exception
             End Try
         End Function
