@@ -913,6 +913,7 @@ Public Class NSDDate
                 ' 和暦B shortens the era names to one letter, so 平成19/07/23 becomes H19/07/23. An
                 ' era name not listed here stays as written.
                 If StrVal_FormatString.StartsWith("和暦B") Then
+                    GetDay_DateFormat = GetDay_DateFormat.Replace("令和", "R")
                     GetDay_DateFormat = GetDay_DateFormat.Replace("平成", "H")
                     GetDay_DateFormat = GetDay_DateFormat.Replace("昭和", "S")
                     GetDay_DateFormat = GetDay_DateFormat.Replace("大正", "T")
