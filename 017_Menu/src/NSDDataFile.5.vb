@@ -259,8 +259,8 @@ Partial Public Class NSDDataFile
             Loop
 
             ' The binary search can end without a position, for instance after a failed read. The
-            ' scan then keeps the last record whose key is less than or equal to the search key. A
-            ' failed read during the scan leaves whatever was found so far.
+            ' scan then keeps the slot after the last record whose key is less than or equal to the
+            ' search key. A failed read during the scan leaves whatever was found so far.
             If (GetSearchKeyInsertPointer = 0) Then
                 For TableNo As Int64 = ClsVal_RecodeInfo.Int64_StartRecodeNo To ClsVal_RecodeInfo.Int64_EndRecodeNo
                     ''検索キーテーブルの読込
@@ -273,15 +273,15 @@ Partial Public Class NSDDataFile
                     StyleCheckNo = GetStyleCheckNo(Nothing, RetStyle)
                     Select Case RetStyle(StyleCheckNo)
                         Case NSD_COMPEA_RET_STYLE.STYLE_LT, NSD_COMPEA_RET_STYLE.STYLE_EQUAL
-                            GetSearchKeyInsertPointer = TableNo
+                            GetSearchKeyInsertPointer = TableNo + 1
                     End Select
                 Next
 
                 '追加データが存在しない場合
                 If (GetSearchKeyInsertPointer = 0) Then
-                    ' If no record is less than or equal to the search key, the position is End +
-                    ' 1.
-                    GetSearchKeyInsertPointer = ClsVal_RecodeInfo.Int64_EndRecodeNo + 1
+                    ' If no record is less than or equal to the search key, the position is
+                    ' Start.
+                    GetSearchKeyInsertPointer = ClsVal_RecodeInfo.Int64_StartRecodeNo
                 End If
             End If
 
@@ -360,7 +360,7 @@ Partial Public Class NSDDataFile
                                                      MaxKeyPointer, _
                                                      OneReadTableNumber, _
                                                      BlockData, True) = False) Then
-                        Exit Do
+                        Exit Try
                     End If
                     StartOffset = 0
                     For I = 0 To OneReadTableNumber - 1
@@ -378,7 +378,7 @@ Partial Public Class NSDDataFile
                                                      MaxKeyPointer + 1, _
                                                      OneReadTableNumber, _
                                                      BlockData, True) = False) Then
-                        Exit Do
+                        Exit Try
                     End If
 
                     MoveTableNumer = MoveTableNumer - OneReadTableNumber
