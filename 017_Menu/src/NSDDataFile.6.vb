@@ -635,7 +635,8 @@ BreakPoint:
                 Case Else
             End Select
 
-            If BlnFileClose Then
+            If BlnFileClose AndAlso IntLockObjectID > 0 AndAlso _
+               ClsPrv_FileStream(IntLockObjectID) IsNot Nothing Then
                 ClsPrv_FileStream(IntLockObjectID).Close()
                 ClsPrv_FileStream(IntLockObjectID).Dispose()
                 ClsPrv_FileStream(IntLockObjectID) = Nothing
@@ -711,7 +712,8 @@ BreakPoint:
                 Case Else
             End Select
 
-            If BlnFileClose Then
+            If BlnFileClose AndAlso IntLockObjectID > 0 AndAlso _
+               ClsPrv_FileStream(IntLockObjectID) IsNot Nothing Then
                 ClsPrv_FileStream(IntLockObjectID).Close()
                 ClsPrv_FileStream(IntLockObjectID).Dispose()
                 ClsPrv_FileStream(IntLockObjectID) = Nothing
@@ -794,7 +796,8 @@ BreakPoint:
                 Case Else
             End Select
 
-            If BlnFileClose Then
+            If BlnFileClose AndAlso IntLockObjectID > 0 AndAlso _
+               ClsPrv_FileStream(IntLockObjectID) IsNot Nothing Then
                 ClsPrv_FileStream(IntLockObjectID).Close()
                 ClsPrv_FileStream(IntLockObjectID).Dispose()
                 ClsPrv_FileStream(IntLockObjectID) = Nothing
