@@ -642,8 +642,8 @@ Partial Public Class NSDDataFile
                                   ByteLoc_Fun_Data, _
                                   True, _
                                   IntLoc_Fun_ReadSearckInfoSize) = False Then
-                    'データの読込み失敗/データがなくなった為抜ける
-                    Exit Do
+                    'データの読込み失敗の為抜ける
+                    Exit Try
                 End If
 
                 ClsLoc_SearchRecodeInfoKey = Nothing
@@ -755,6 +755,10 @@ Partial Public Class NSDDataFile
                                 ClsPrv_FileStream(IntVal_FileNo) = Nothing
                             End If
 
+                        ElseIf (ClsPrv_FileStream(IntVal_FileNo) Is Nothing = False) Then
+                            ClsPrv_FileStream(IntVal_FileNo).Close()
+                            ClsPrv_FileStream(IntVal_FileNo).Dispose()
+                            ClsPrv_FileStream(IntVal_FileNo) = Nothing
                         End If
 
                     End If
