@@ -97,11 +97,11 @@ Partial Public Class NSDDataFile
                     Else
                         If Not String.IsNullOrEmpty(StrArr_LengthList(IntVal_I)) AndAlso IsNumeric(StrArr_LengthList(IntVal_I)) Then
                             ' PadLeft sets a total width, e.g. value 7 with length "3" gives
-                            ' "007"; longer values are not cut. A Nothing field value or a
-                            ' negative length throws here, the catch records the error, and the
-                            ' key built so far is returned.
-                            ObjVal_RetValue = ObjVal_RetValue & GetOneFieldValue(ClsVal_Obj, StrArr_FieldList(IntVal_I), _
-                                              NSD_DATAFILE_DATEFIELD_GET_VALUE_STYLE.STYLE_AUTO).ToString.PadLeft(CInt(StrArr_LengthList(IntVal_I)), "0"c)
+                            ' "007"; longer values are not cut. A Nothing field value is padded
+                            ' as empty text. A negative length throws here, the catch records the
+                            ' error, and the key built so far is returned.
+                            ObjVal_RetValue = ObjVal_RetValue & Convert.ToString(GetOneFieldValue(ClsVal_Obj, StrArr_FieldList(IntVal_I), _
+                                              NSD_DATAFILE_DATEFIELD_GET_VALUE_STYLE.STYLE_AUTO)).PadLeft(CInt(StrArr_LengthList(IntVal_I)), "0"c)
                         Else
                             ObjVal_Value = GetOneFieldValue(ClsVal_Obj, StrArr_FieldList(IntVal_I), _
                                                                 NSD_DATAFILE_DATEFIELD_GET_VALUE_STYLE.STYLE_AUTO)
