@@ -87,6 +87,7 @@ Public Class NSDLabel : Implements IDisposable
                     ' includes the label placed inside it by AddBackPictureBox.
                     ClsPrv_BackPictureBox.Dispose()
                     ClsPrv_BackPictureBox = Nothing
+                    BlnCls_AddButtonPicture = False
                 End If
             End If
 
@@ -368,9 +369,9 @@ Public Class NSDLabel : Implements IDisposable
                         ' the padding is added.
                         If (Not String.IsNullOrEmpty(ClsPrv_Label.Text)) Then
                             StrTmp_Spl = CStr(ClsPrv_Label.Text.Clone())
-                            ' Each piece split at a carriage return is measured alone, and the
+                            ' Each piece split at a line break is measured alone, and the
                             ' widest one sets the width.
-                            GrpStr_Spl = ClsPrv_Label.Text.Split(Chr(13))
+                            GrpStr_Spl = ClsPrv_Label.Text.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Split(Chr(10))
                             IntTmp_Width = 0
                             IntTmp_Height = 0
                             Dim StrTmp_Text As String = Nothing
@@ -535,12 +536,12 @@ Public Class NSDLabel : Implements IDisposable
         Dim ClsTmp_Form As Form = Nothing
 
         Try
-            ' The flag is set before the form check, so a call made while the label is not yet on
-            ' a form is not repeated by later calls.
+            ' The flag is set only once the label is on a form, so a call made before that can be
+            ' repeated by later calls.
             If (Not BlnCls_AddButtonPicture) Then
-                BlnCls_AddButtonPicture = True
                 ClsTmp_Form = ClsPrv_Label.FindForm()
                 If (ClsTmp_Form IsNot Nothing) Then
+                    BlnCls_AddButtonPicture = True
                     If (ClsPrv_BackPictureBox Is Nothing) Then
                         ClsPrv_BackPictureBox = New PictureBox
                         ' A zero width or height keeps the default size of a new PictureBox.
