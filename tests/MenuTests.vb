@@ -125,6 +125,18 @@ Public Class MenuTests
     End Sub
 
     <Fact>
+    Public Sub ItemMarkedDisabledStaysDisabledThoughItsFileExists()
+        Dim Item As New CYRIBEXMenu.CYRIBEXMenuItem With {
+            .Name = "off", .RunStyle = CYRIBEXMenu.CYRIBEX_MENU_RUN_STYLE.STYLE_RUN_File,
+            .FileName = FromStartup("Menu.exe"), .Enabled = False}
+        Dim Info = ReadShippedMenu("Menu.Menu")
+        Info.Item = {Item}
+        Using Frm = OpenMenu(Info)
+            Assert.False(ButtonOf(Frm, "off").Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NextMenuReplacesTheGrid()
         Dim Info = ReadShippedMenu("Menu.Menu")
         Dim Item = Info.Item.First(Function(i) i.RunStyle = CYRIBEXMenu.CYRIBEX_MENU_RUN_STYLE.STYLE_NEXT_MENU)
