@@ -171,7 +171,7 @@ Public Class CYRIBEXGroupBox
                 'テキストのバックグラウンドサイズを取得
                 Dim MessureBoundsF = e.Graphics.MeasureString(Text, Me.Font)
                 '背景テキスト領域の作成
-                Dim rect = e.ClipRectangle
+                Dim rect = Me.ClientRectangle
 
                 ' Lowering the top edge by half the text height makes the frame line pass through
                 ' the middle of the caption. For example, a text height of 18 gives Y + 9 and
@@ -199,9 +199,9 @@ Public Class CYRIBEXGroupBox
                 If String.IsNullOrEmpty(Text) = False Then
 
                     '余白補正
-                    Dim rect2 As RectangleF = e.ClipRectangle
-                    Dim BackRect As RectangleF = e.ClipRectangle
-                    ' The caption is indented 6 pixels from the left edge of the clip rectangle.
+                    Dim rect2 As RectangleF = Me.ClientRectangle
+                    Dim BackRect As RectangleF = Me.ClientRectangle
+                    ' The caption is indented 6 pixels from the left edge of the client area.
                     rect2.X = rect2.X + 6.0F               '6ピクセル一律?
                     'フォントの描画がグローブボックスの境の位置にくる
                     rect2.Width = MessureBoundsF.Width
@@ -213,7 +213,7 @@ Public Class CYRIBEXGroupBox
                             BackRect.X = rect2.X
                             BackRect.Y = rect.Y
                             BackRect.Width = MessureBoundsF.Width
-                            ' On a full repaint with a text height of 18, this gives Y = 9 and
+                            ' With a text height of 18, this gives Y = 9 and
                             ' Height = 9. That covers the lower half of the caption, which hides
                             ' the frame line behind the text.
                             BackRect.Height = MessureBoundsF.Height - BackRect.Y
