@@ -490,7 +490,7 @@ Public Class NSDLabel : Implements IDisposable
                         ' A held mouse button takes precedence over hover when choosing the state
                         ' to draw.
                         If (BlnPrv_Label_MouseDown) Then
-                            ButtonRenderer.DrawButton(e.Graphics, e.ClipRectangle, VisualStyles.PushButtonState.Pressed)
+                            ButtonRenderer.DrawButton(e.Graphics, CType(sender, Control).ClientRectangle, VisualStyles.PushButtonState.Pressed)
                             Exit Sub
                         Else
                             Dim BlnTmp_OverPictureBoxCoordinates As Boolean = False
@@ -505,14 +505,14 @@ Public Class NSDLabel : Implements IDisposable
                             End If
                             ClsTmp_PictureBox = Nothing
                             If (BlnTmp_OverPictureBoxCoordinates) Then
-                                ButtonRenderer.DrawButton(e.Graphics, e.ClipRectangle, VisualStyles.PushButtonState.Hot)
+                                ButtonRenderer.DrawButton(e.Graphics, CType(sender, Control).ClientRectangle, VisualStyles.PushButtonState.Hot)
                                 Exit Sub
                             End If
-                            ButtonRenderer.DrawButton(e.Graphics, e.ClipRectangle, VisualStyles.PushButtonState.Normal)
+                            ButtonRenderer.DrawButton(e.Graphics, CType(sender, Control).ClientRectangle, VisualStyles.PushButtonState.Normal)
                         End If
                     ' A disabled label is always drawn disabled, whatever the mouse is doing.
                     Case Else
-                        ButtonRenderer.DrawButton(e.Graphics, e.ClipRectangle, VisualStyles.PushButtonState.Disabled)
+                        ButtonRenderer.DrawButton(e.Graphics, CType(sender, Control).ClientRectangle, VisualStyles.PushButtonState.Disabled)
                         Exit Sub
                 End Select
             End If
