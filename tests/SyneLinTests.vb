@@ -141,4 +141,18 @@ Public Class SyneLinTests
             box.Dispose()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CheckBoxSetTwiceRaisesCheckedChangedOnce()
+        Using chk As New CheckBox
+            Dim box As New NSDCheckBox
+            box.SetCheckBox = chk
+            box.SetCheckBox = chk
+            Dim count As Integer = 0
+            AddHandler box.Event_CheckBoxCheckedChanged, Sub(s, e) count += 1
+            chk.Checked = True
+            Assert.Equal(1, count)
+            box.Dispose()
+        End Using
+    End Sub
 End Class
