@@ -233,11 +233,16 @@ Partial Public Class SFrm_Main
                 AddHandler Cls_ServerTimer.Elapsed, AddressOf CtrlTimer_Tick
             End If
 
-' An exception in any step above is caught and ignored without a message, and layout is still
-' resumed in Finally.
+' An exception in any step above is reported in a message and the form is closed, and layout is
+' still resumed in Finally.
 PG_END:
         Catch ex As Exception
-
+            BlnCls_Restart = True
+            'プログラムパラメータの保存を行わない
+            BlnCls_WriteProgramIni_NotSave = True
+            SplashScreen1.SetVisible(False)
+            NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
+            Me.Close()
         Finally
             Me.ResumeLayout()
         End Try
