@@ -348,10 +348,10 @@ Public Class Dialog_UriagesyuukeiOutData
                 End If
 
                 ' Written as "width,height,True|False", for example "624,368,False", in the format
-                ' that Load reads back.
-                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_UriageSyuukei_FormSize(IntCls_OutFileNo) = Me.Width.ToString _
+                ' that Load reads back. When maximized or minimized, the restore bounds are stored.
+                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_UriageSyuukei_FormSize(IntCls_OutFileNo) = If(Me.WindowState = FormWindowState.Normal, Me.Width, Me.RestoreBounds.Width).ToString _
                                                        & "," _
-                                                       & Me.Height.ToString _
+                                                       & If(Me.WindowState = FormWindowState.Normal, Me.Height, Me.RestoreBounds.Height).ToString _
                                                        & "," _
                                                        & WkStrMaximized
             Catch ex As Exception
