@@ -689,8 +689,8 @@ LinkSearchEnd:
             End If
 
             ' Stored as "width,height,True|False", for example "800,600,False". When the window is
-            ' maximized, the saved width and height are those of the maximized window.
-            ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_Help_FormSize(IntCls_TableNo) = Me.Width.ToString & "," & Me.Height.ToString & "," & StrLoop_Maximum
+            ' maximized or minimized, the saved width and height are its restore bounds.
+            ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_Help_FormSize(IntCls_TableNo) = If(Me.WindowState = FormWindowState.Normal, Me.Width, Me.RestoreBounds.Width).ToString & "," & If(Me.WindowState = FormWindowState.Normal, Me.Height, Me.RestoreBounds.Height).ToString & "," & StrLoop_Maximum
 
         Catch ex As Exception
 
