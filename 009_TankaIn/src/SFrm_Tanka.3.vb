@@ -733,9 +733,9 @@ Partial Public Class SFrm_Tanka
             If Me.WindowState = FormWindowState.Maximized Then
                 StrLoop_Max = "True"
             End If
-            ' The format is width,height,maximized. For example, "1024,768,False". When maximized,
-            ' the saved size is the maximized size.
-            ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_CGTanka_FormSize(0) = Me.Width.ToString & "," & Me.Height.ToString & "," & StrLoop_Max
+            ' The format is width,height,maximized. For example, "1024,768,False". When maximized
+            ' or minimized, the saved size is the restore size.
+            ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_CGTanka_FormSize(0) = If(Me.WindowState = FormWindowState.Normal, Me.Width, Me.RestoreBounds.Width).ToString & "," & If(Me.WindowState = FormWindowState.Normal, Me.Height, Me.RestoreBounds.Height).ToString & "," & StrLoop_Max
 
         Catch ex As Exception
 
