@@ -186,8 +186,13 @@ Partial Public Class SFrm_UriagesyuukeiMain
                                     ' 3 records, rows 2 to 4 are filled, IntLocal_StartLine
                                     ' becomes 4, and OutKeisen is given 1 + 1 = 2.
                                     IntLocal_j = IntLocal_StartLine
-                                    Call OutPasteDataToExcel(ClsLocal_Excel, ObjLocal_Sheet, _
-                                                            IntLocal_StartLine, IntLocal_Line, ObjLocal_RangeData)
+                                    If Not OutPasteDataToExcel(ClsLocal_Excel, ObjLocal_Sheet, _
+                                                            IntLocal_StartLine, IntLocal_Line, ObjLocal_RangeData) Then
+                                        Call NSDMsgBox("データの設定に失敗しました。", MessageBoxButtons.OK _
+                                                        , , MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1 _
+                                                        , Me)
+                                        Exit Try
+                                    End If
 
                                     '中止された場合は処理しない
                                     If IsStop() = True Then
