@@ -840,7 +840,10 @@ Public Class Dialog_PatternSelect
                                 ' written.
                                 If IntLc_OutIndex <> 0 Then
                                     'データを出力
-                                    Call OutPasteDataToExcel(ClsLc_Excel, ObjLc_Sheet, IntLc_StartLine, IntLc_OutIndex, OutPagePasteInfo)
+                                    If OutPasteDataToExcel(ClsLc_Excel, ObjLc_Sheet, IntLc_StartLine, IntLc_OutIndex, OutPagePasteInfo) = False Then
+                                        Call NSDMsgBox("Excelへの出力に失敗しました。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
+                                        Exit Try
+                                    End If
                                 End If
 
                                 '体裁の装飾
