@@ -84,8 +84,8 @@ Partial Public Class SFrm_GoodsMain
         End Try
     End Sub
     ''' <summary>
-    ''' Every step runs inside one Try with an empty Catch, so a failure leaves the form partly set
-    ''' up with no message. ResumeLayout in Finally runs on every exit path, including Exit Sub.
+    ''' Every step runs inside one Try; a failure is reported in a message and the form is closed.
+    ''' ResumeLayout in Finally runs on every exit path, including Exit Sub.
     ''' </summary>
     Private Sub SFrm_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '
@@ -477,6 +477,11 @@ Partial Public Class SFrm_GoodsMain
             End If
 
         Catch ex As Exception
+            Me.BlnCls_Restart = True
+            Me.BlnCls_WriteProgramIni_NotSave = True
+            If Me.BlnCls_CallDenpyouInput = False Then SplashScreen1.SetVisible(False)
+            Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
+            Me.Close()
         Finally
             Me.ResumeLayout()
         End Try
