@@ -184,7 +184,11 @@ Partial Public Class SFrm_UriagesyuukeiMain
             End If
 
         Catch ex As Exception
-
+            BlnCls_Restart = True
+            BlnCls_WriteProgramIni_NotSave = True
+            SplashScreen1.SetVisible(False)
+            NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
+            Me.Close()
         Finally
             Me.ResumeLayout()
         End Try
