@@ -317,9 +317,14 @@ Partial Public Class SFrm_SeikyuMain
 
 
         Catch ex As Exception
+            BlnCls_Restart = True
+            BlnCls_WriteProgramIni_NotSave = True
+            SplashScreen1.SetVisible(False)
+            Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
+            Me.Close()
         Finally
             ' This pairs with SuspendLayout. It runs on every path, including Exit Try, and after
-            ' exceptions, which the empty Catch swallows.
+            ' exceptions, which the Catch reports before closing the form.
             Me.ResumeLayout()
         End Try
     End Sub
