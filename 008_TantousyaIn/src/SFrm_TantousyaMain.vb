@@ -239,6 +239,11 @@ Partial Public Class SFrm_TantousyaMain
             BlnCls_Start = True
 
         Catch ex As Exception
+            BlnCls_Restart = True
+            BlnCls_WriteProgramIni_NotSave = True
+            If BlnCls_CallDenpyouIn = False Then SplashScreen1.SetVisible(False)
+            Call CYRIBEXMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
+            Me.Close()
         Finally
             Me.ResumeLayout()
         End Try
