@@ -247,6 +247,11 @@ Partial Public Class SFrm_UriageMain
             BlnCls_Start = True
 
         Catch ex As Exception
+            BlnCls_Restart = True
+            BlnCls_WriteProgramIni_NotSave = True
+            SplashScreen1.SetVisible(False)
+            Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
+            Me.Close()
         Finally
             Me.ResumeLayout()
         End Try
