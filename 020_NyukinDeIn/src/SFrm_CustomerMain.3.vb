@@ -613,6 +613,11 @@ Partial Public Class SFrm_CustomerMain
 
             End With
         Catch ex As Exception
+            BlnCls_Restart = True
+            BlnCls_WriteProgramIni_NotSave = True
+            If BlnCls_CallDenpyouInput = False Then SplashScreen1.SetVisible(False)
+            Call CYRIBEXMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
+            Me.Close()
         Finally
             Me.ResumeLayout()
         End Try
