@@ -268,6 +268,11 @@ Partial Public Class SFrm_ReceiveMain
             Call Cls_KeyInfo.ReSetKeyPanel(P_KeyInfo)
 
         Catch ex As Exception
+            BlnCls_Restart = True
+            BlnCls_WriteProgramIni_NotSave = True
+            If BlnCls_CallOtherInput = False Then SplashScreen1.SetVisible(False)
+            Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
+            Me.Close()
         Finally
             ' This runs on every path, including the early Exit Sub returns, so SuspendLayout is
             ' always paired.
