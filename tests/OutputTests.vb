@@ -467,6 +467,59 @@ Public Class OutputTests
         End Using
     End Sub
 
+    ' ピッキングリスト: 貸出伝票の明細でケース数が空ならボール数を数える（ケース数 -> ボール数 -> バラ総数）
+    <Fact>
+    Public Sub PickingListTakesTheBallCountWhenTheCaseCountIsEmpty()
+        Dim Data = NewData()
+        Dim G3 = WriteRecord(New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "G3", .Str_RName = "棚", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo).ToString
+        Dim Head As New NSDSystemTable.NSDTbl_Uriage_Header_Kashi_Info
+        Head.Str_JisyaDenpyouNo = "4"
+        Head.Str_CustomerLinkNo = Data.Customer1.ToString
+        Head.Date_Day01 = SeikyuDay.AddDays(-5)
+        Head.Date_SeikyuDay = SeikyuDay
+        Dim Line As New NSDSystemTable.NSDTbl_Uriage_Meisai_Kashi_Info
+        Line.Str_GyouNo = "1"
+        Line.Str_Goods_LinkNo = G3
+        Line.Str_BallSuu = "7"
+        WriteSlip(Head, New Object() {Line}, NSDSystemTable.TableNo.Tbl_UriageDenpyou, NSDSystemTable.TableNo.Tbl_UriageMeisai,
+                  NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi)
+        Using Frm = OpenForm(Of OutPicking.SFrm_Main)()
+            Dim Table = CType(Frm.Controls.Find("Cmb_Table", True)(0), ComboBox)
+            For I As Integer = 0 To Table.Items.Count - 1
+                If CType(Table.Items(I), NSDDataFile.NSD_DataFileInfoName).TableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou Then
+                    Table.SelectedIndex = I
+                End If
+            Next
+            RadioOf(Frm, "RB_SelectOut01").Checked = True
+            CType(Frm.Controls.Find("Cmb_OutStyle", True)(0), ComboBox).SelectedIndex = 0   '画面
+            ' 貸出伝票の数量単位「ケース数 -> ボール数 -> バラ総数」
+            With CType(Frm.Controls.Find("Cmb_Suu", True)(0), ComboBox)
+                .Items.Clear()
+                .Items.Add(New OutPicking.SFrm_Main.NSD_PG_SuuStyleInfo With {.Int_OutStyle = OutPicking.SFrm_Main.NSD_PG_OutSuuStyle.Style_3, .Str_Name = "ケース数 -> ボール数 -> バラ総数"})
+                .SelectedIndex = 0
+            End With
+            Dim Shown As List(Of String) = Nothing
+            Using Driver As New DialogDriver
+                Driver.OnForm = Sub(F)
+                                    If TypeOf F Is OutPicking.Dialog_PickingOutData AndAlso Shown Is Nothing Then
+                                        Dim Rows = GridRows(CType(F.Controls.Find("DGV_Data", True)(0), DataGridView))
+                                        If Rows.Count > 0 Then
+                                            Shown = Rows
+                                            F.Close()
+                                        Else
+                                            F.GetType().GetMethod("Dialog_OutData_Activated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(F, New Object() {F, EventArgs.Empty})
+                                        End If
+                                    End If
+                                End Sub
+                CallPrivate(Frm, "Btn_Out_Click_Sub")
+                Assert.Empty(Driver.Messages)
+            End Using
+            Assert.NotNull(Shown)
+            Assert.Contains(Shown, Function(r) r.Contains("G3") AndAlso r.Contains("7"))
+            CloseForm(Frm)
+        End Using
+    End Sub
+
     ' ピッキングリスト: 売上伝票台帳・全範囲の一覧を Excel に出力する（試用状態では出力しない）
     <Fact>
     Public Sub PickingListExportToExcel()
