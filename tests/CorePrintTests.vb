@@ -126,6 +126,16 @@ Public Class CorePrintTests
         Assert.Equal("kagu.csv", DKind.Cls_Read_FileInfo.StrCls_ReadFile)
     End Sub
 
+    ' A slip read setting that cannot be written (its folder is gone) is reported to the caller,
+    ' as the old-file conversion in 004 expects, instead of passing as saved.
+    <Fact>
+    Public Sub ReadSettingsThatCannotBeWrittenAreReported()
+        Dim StrMissing As String = IO.Path.Combine(IO.Path.GetTempPath(), "noslip_" & Guid.NewGuid().ToString("N"))
+        Dim ClsRead As New NSD_Denpyo_ReadData_Info
+        Assert.ThrowsAny(Of Exception)(Sub() Call New NSD_DenpyoDataInfo().WriteInfo_DenpyouReadData(StrMissing, ClsRead))
+        Assert.False(IO.Directory.Exists(StrMissing))
+    End Sub
+
     ' 請求書1ページ(家具): 002 の PrintPage_Seikyusyo と同じ部品で、罫線・サンプルの各欄・印字
     <Fact>
     Public Sub InvoicePagePrintsToThePdfPrinterAndShowsInPreview()
