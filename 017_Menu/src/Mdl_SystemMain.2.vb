@@ -183,9 +183,11 @@ Partial Module Mdl_SystemMain
     ' 概要:伝票スタイル情報書込
     Public Sub WriteDenpyouStyleInfo(ByVal ClsVal_DenpyouStyleInfo As ClsSystemMain.NSDDenpyouStyleInfo)
         Try
-            ' Unlike the read, the folder is not checked for empty here. A Nothing folder raises
-            ' on EndsWith, the error is caught, and nothing is written.
+            ' As with the read, nothing is written when the printer info folder is not set.
             Dim StrW_PrinterInfoPath As String = ClsPub_PgInfo.Str_SystemPrinterInfoFolder
+            If (String.IsNullOrEmpty(StrW_PrinterInfoPath) = True) Then
+                Exit Sub
+            End If
             If (StrW_PrinterInfoPath.EndsWith(System.IO.Path.DirectorySeparatorChar) = False) Then
                 StrW_PrinterInfoPath &= System.IO.Path.DirectorySeparatorChar
             End If
