@@ -206,12 +206,14 @@ Partial Module Mdl_SystemMain
     End Sub
 
     ''' <summary>
-    ''' Unlike the read, there is no check for an empty folder. If the folder is Nothing, the
-    ''' EndsWith call throws and the outer Catch ends the method without writing.
+    ''' As with the read, nothing is written when the printer info folder is not set.
     ''' </summary>
     Public Sub WriteDenpyouStyleInfo(ClsVal_DenpyouStyleInfo As ClsSystemMain.NSDDenpyouStyleInfo)
         Try
             Dim StrDenpyouStyleIniFileName As String = ClsPub_PgInfo.Str_SystemPrinterInfoFolder
+            If String.IsNullOrEmpty(StrDenpyouStyleIniFileName) = True Then
+                Exit Sub
+            End If
             If StrDenpyouStyleIniFileName.EndsWith(Path.DirectorySeparatorChar) = False Then
                 StrDenpyouStyleIniFileName = StrDenpyouStyleIniFileName & Path.DirectorySeparatorChar
             End If
