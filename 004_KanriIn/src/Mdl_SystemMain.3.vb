@@ -249,11 +249,13 @@ Partial Module Mdl_SystemMain
                 strFile &= clsFile.AddLastDirectorySeparatorChar(GetSystemInfoFolder(Mdl_SystemMain.CYRIBEX_SystemInfoFolder_No.Info_Denpyou))
                 strFile &= GetDenpyouNoInfoName(IntVal_SaikenStyle)
                 Using clsXml As New CYRIBEXFile.CYRIBEXXmlFile
-                    clsXml.WriteXmlFile(strFile, GetType(CYRIBEXSystemTable.CYRIBEXDenpyouNo_Info), ClsVal_DenpyouNoInfo)
+                    If clsXml.WriteXmlFile(strFile, GetType(CYRIBEXSystemTable.CYRIBEXDenpyouNo_Info), ClsVal_DenpyouNoInfo) = False Then
+                        Throw New IOException("Slip number file could not be written: " & strFile)
+                    End If
                 End Using
             End Using
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
