@@ -246,6 +246,9 @@ Partial Module Mdl_SystemMain
                 Next
             End With
 
+            ' The defaults are kept, so that entries missing from an older settings file get them.
+            Dim IntDefault_MasterCountNo() As Integer = CType(ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo.Clone(), Integer())
+            Dim BlnDefault_MasterCountNo() As Boolean = CType(ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo.Clone(), Boolean())
             ' During a reset start the files are not read, so the defaults above stay in effect.
             If BlnPub_ResetStarting = False Then
                 ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, ClsRef_PgInfo)
@@ -265,9 +268,19 @@ Partial Module Mdl_SystemMain
             'マスタ件数の設定
             With ClsRef_PgInfo.Cls_SystemInfo
                 ' Forces the arrays back to exactly 39 entries after reading. A shorter array from
-                ' an older file is padded with False and 0, and a longer one is cut off.
+                ' an older file is padded with the defaults above, and a longer one is cut off.
+                Dim IntReadCount As Integer = 0
+                If .Int_MasterTable_MasterCountNo IsNot Nothing Then IntReadCount = .Int_MasterTable_MasterCountNo.Length
+                Dim IntReadBlnCount As Integer = 0
+                If .Bln_MasterTable_MasterCountNo IsNot Nothing Then IntReadBlnCount = .Bln_MasterTable_MasterCountNo.Length
                 ReDim Preserve .Int_MasterTable_MasterCountNo(38)
                 ReDim Preserve .Bln_MasterTable_MasterCountNo(38)
+                For IntLoopCounter As Integer = IntReadCount To 38
+                    .Int_MasterTable_MasterCountNo(IntLoopCounter) = IntDefault_MasterCountNo(IntLoopCounter)
+                Next
+                For IntLoopCounter As Integer = IntReadBlnCount To 38
+                    .Bln_MasterTable_MasterCountNo(IntLoopCounter) = BlnDefault_MasterCountNo(IntLoopCounter)
+                Next
             End With
             SetDefaultPgInfo = True
         Catch ex As System.Exception
