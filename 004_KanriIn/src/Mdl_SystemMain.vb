@@ -327,14 +327,19 @@ Partial Module Mdl_SystemMain
                     For IntLoopCounter1 = IntSetIndex To .Str_Help_FormSize.Length - 1
                         .Str_Help_FormSize(IntLoopCounter1) = ",,"
                     Next
-                    ' Unlike the help arrays, these arrays are refilled from index 0, so their
-                    ' stored values are overwritten whenever the help arrays needed extending.
+                    ' The summary arrays are filled only past their stored length. The arrays after
+                    ' them are refilled from index 0, so their stored values are overwritten whenever
+                    ' the help arrays needed extending.
+                    Dim IntSyuukeiIndex As Integer = 0
+                    If .Str_UriageSyuukei_ColumnsWidth IsNot Nothing Then IntSyuukeiIndex = .Str_UriageSyuukei_ColumnsWidth.Length
                     ReDim Preserve .Str_UriageSyuukei_ColumnsWidth(3)
-                    For IntLoopCounter1 = 0 To .Str_UriageSyuukei_ColumnsWidth.Length - 1
+                    For IntLoopCounter1 = IntSyuukeiIndex To .Str_UriageSyuukei_ColumnsWidth.Length - 1
                         .Str_UriageSyuukei_ColumnsWidth(IntLoopCounter1) = ";"
                     Next
+                    IntSyuukeiIndex = 0
+                    If .Str_UriageSyuukei_FormSize IsNot Nothing Then IntSyuukeiIndex = .Str_UriageSyuukei_FormSize.Length
                     ReDim Preserve .Str_UriageSyuukei_FormSize(3)
-                    For IntLoopCounter1 = 0 To .Str_UriageSyuukei_FormSize.Length - 1
+                    For IntLoopCounter1 = IntSyuukeiIndex To .Str_UriageSyuukei_FormSize.Length - 1
                         .Str_UriageSyuukei_FormSize(IntLoopCounter1) = ",,"
                     Next
 
