@@ -114,6 +114,27 @@ Public Class CoreDataTests
         Assert.Equal(Keys.F9, ClsRead.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_END)
     End Sub
 
+    ' A settings file from an older version holds 30 master-count entries: the newer ones get the defaults.
+    <Fact>
+    Public Sub OlderSettingsWithFewerMasterEntriesGetTheDefaults()
+        Dim StrFolder As String = NewDataFolder()
+        Dim ClsOld As New ClsSystemMain.NSDPgInfo
+        ClsPub_PgInfo = ClsOld
+        SetDefaultPgInfo(ClsOld)
+        ClsOld.Str_SystemDataFolder = StrFolder
+        ReDim Preserve ClsOld.Cls_SystemInfo.Int_MasterTable_MasterCountNo(29)
+        ReDim Preserve ClsOld.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(29)
+        WriteProgramIni(ClsOld, StrPub_ProgramIniFileName, StrPub_SystemIniFileName)
+
+        Dim ClsRead As New ClsSystemMain.NSDPgInfo
+        ClsPub_PgInfo = ClsRead
+        Assert.True(SetDefaultPgInfo(ClsRead))
+        Assert.Equal(StrFolder, ClsRead.Str_SystemDataFolder)
+        Assert.Equal(3, ClsRead.Cls_SystemInfo.Int_MasterTable_MasterCountNo(31))
+        Assert.Equal(5, ClsRead.Cls_SystemInfo.Int_MasterTable_MasterCountNo(35))
+        Assert.True(ClsRead.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(35))
+    End Sub
+
     <Fact>
     Public Sub CompanyAndCustomerGroupFilesAreCreatedWhenAbsent()
         Dim StrFolder As String = NewDataFolder()
