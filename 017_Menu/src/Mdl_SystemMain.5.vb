@@ -56,11 +56,12 @@ Partial Module Mdl_SystemMain
             For Int_Count = 0 To Int_MaxCount_OneSet_All - 1
                 'リセット
                 Enum_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
-                ' This flag and the display style above are the only values reset for each item.
-                ' Name, sample data and item index keep the previous item's values whenever a case
-                ' does not set them, and also when the table index matches no case. For example,
-                ' 伝票種類 sets no sample data, so it keeps the one set for 得意先名.
+                ' This flag, the display style above and the sample data are reset for each item.
+                ' Name and item index keep the previous item's values whenever a case does not set
+                ' them, and also when the table index matches no case. An item that sets no sample
+                ' data, such as 伝票種類, is stored with none.
                 Flg_CheckData = False
+                Str_SampleData = Nothing
 
                 'ヘッダー・フッター・明細 表示番号を制作
                 Select Case Int_Count
