@@ -77,13 +77,13 @@ Partial Module Mdl_SystemMain
                 '　表示形式を初期化
                 '　　表示する・データ必須
                 DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
-                ' Only DispStyle and DefaultDataChanged are reset for each item. DefaultDispTxt,
-                ' DefaultDataCheck and List_ID keep the last value assigned. A case that sets no
-                ' sample data therefore stores whatever sample was assigned last. An index that
-                ' matches no case repeats the previous item's name, sample and List_ID.
-                ' DefaultDataChanged is never set True in this method, so every item gets
+                ' DispStyle, DefaultDataChanged and the sample data DefaultDataCheck are reset for
+                ' each item. DefaultDispTxt and List_ID keep the last value assigned, so an index
+                ' that matches no case repeats the previous item's name and List_ID, with no
+                ' sample. DefaultDataChanged is never set True in this method, so every item gets
                 ' DataCheck False.
                 DefaultDataChanged = False
+                DefaultDataCheck = Nothing
 
                 '　項目の種類を取得[Header/Meisai]
                 If 0 <= i AndAlso i <= HeaderMaxCol Then
@@ -141,8 +141,7 @@ Partial Module Mdl_SystemMain
 
                                 List_ID = 2
 
-                            ' No sample data is set here, so this item takes whatever
-                            ' DefaultDataCheck was assigned last.
+                            ' No sample data is set here, so this item is stored with none.
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten02_Info_TextIndex.Txt_DenpyouSubKind
                                 '　伝票種類
 
@@ -502,8 +501,8 @@ Partial Module Mdl_SystemMain
                                 List_ID = 7
 
                             ' These tax items set no sample and leave HeaderMeisaiName alone.
-                            ' Unlike the totals above, they are stored as header items, and they
-                            ' carry the last sample value assigned.
+                            ' Unlike the totals above, they are stored as header items, with no
+                            ' sample.
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Hyakaten02_Info_TextIndex.Txt_TaxGenkaKin1
                                 '　原価金額内税額1
 
