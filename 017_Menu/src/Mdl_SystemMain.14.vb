@@ -45,9 +45,9 @@ Partial Module Mdl_SystemMain
             ' before it is stored.
             Dim W_InfoDispIndex As Integer = -1
             Dim W_GroupIndex As Integer = -1
-            ' Name, sample and position are not cleared between items; only the display style and
-            ' data check are reset at the top of the loop. A case that leaves one of these unset
-            ' stores whatever the previous item left there, so each new case should set all three.
+            ' Name and position are not cleared between items; the display style, data check and
+            ' sample are reset at the top of the loop. A case that leaves name or position unset
+            ' stores whatever the previous item left there, so each new case should set both.
             Dim W_ItemSampleData As String = vbNullString
             Dim W_ItemName As String = vbNullString
             Dim W_DataCheck As Boolean = False
@@ -69,6 +69,7 @@ Partial Module Mdl_SystemMain
                 ' override it.
                 w_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 W_DataCheck = False
+                W_ItemSampleData = vbNullString
                 Select Case W_TotalIndex
                     ' Select Case ranges are inclusive, so W_HEAD_TBL_MAX_INDEX itself is still a
                     ' header index. The first line item is W_HEAD_TBL_MAX_INDEX + 1.
@@ -89,8 +90,8 @@ Partial Module Mdl_SystemMain
                 Select Case W_HeaderItem
                     Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header, CYRIBEX_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                         ' The rebased index is matched against the header field enum. An index
-                        ' with no matching member runs no case and keeps the previous item's name,
-                        ' sample and position.
+                        ' with no matching member runs no case and keeps the previous item's name
+                        ' and position, with no sample.
                         Select Case CType(W_ItemIndex, CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex)
                             ' HeaderStyleCtrlIndex (W_InfoDispIndex) is the on-screen position,
                             ' not the table field order. Across header and footer items, positions
@@ -311,9 +312,7 @@ Partial Module Mdl_SystemMain
                                 w_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
                                 W_InfoDispIndex = 7
 
-                            ' The three tax amounts are hidden in full and have no sample. Because
-                            ' the sample is not cleared, each of these items carries the last
-                            ' sample set before it.
+                            ' The three tax amounts are hidden in full and have no sample.
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Header_Kashi_Info_TextIndex.Txt_TaxGenkaKin1
                                 W_ItemName = "原価又は訂正原価金額の外税額1"
                                 w_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
@@ -523,8 +522,7 @@ Partial Module Mdl_SystemMain
                                 W_ItemSampleData = "999999999"
                                 W_InfoDispIndex = 17
 
-                            ' The line remark has no sample. Because the sample is not cleared, it
-                            ' shows the sample left by the previous line item.
+                            ' The line remark has no sample.
                             Case CYRIBEXSystemTableWrite.CYRIBEX_Uriage_Meisai_Kashi_Info_TextIndex.Txt_Bikou
                                 W_ItemName = "明細備考"
                                 W_InfoDispIndex = 19
