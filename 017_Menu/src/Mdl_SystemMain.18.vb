@@ -55,12 +55,13 @@ Partial Module Mdl_SystemMain
                 NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
 
             While LC < Count  '//全ての項目を定義
-                ' Only DispStyle and DataCheck are reset for each item. Name, SampleData and
-                ' ItemIndex keep the previous item's values. So a case that sets no SampleData, as
-                ' most hidden items do, stores the sample of the item before it, and a FromID with
-                ' no matching case repeats the previous item's name and index.
+                ' DispStyle, DataCheck and SampleData are reset for each item. Name and ItemIndex
+                ' keep the previous item's values. So a case that sets no SampleData, as most
+                ' hidden items do, stores none, and a FromID with no matching case repeats the
+                ' previous item's name and index.
                 DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 DataCheck = False
+                SampleData = Nothing
 
                 '/////////////////////////////////////////////////////////////////////////////////////////////////
                 '// 下記の項目はあらゆる状況に適応できるコードではない。特定のフォーマットの時のみ
