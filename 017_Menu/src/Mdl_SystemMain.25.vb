@@ -75,10 +75,11 @@ Partial Module Mdl_SystemMain
 
                 '初期化
                 Cst_DispStyle = CYRIBEX_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
-                ' Only the display style and the check flag are reset for each field. Header text,
-                ' sample data and formula number stay from the previous field unless the matching
-                ' case sets them, as with the fields that have no sample width.
+                ' The display style, the check flag and the sample data are reset for each field.
+                ' Header text and formula number stay from the previous field unless the matching
+                ' case sets them; the fields that have no sample width are stored with none.
                 Bln_DispDirFlag = False
+                StrVal_ItemLength = Nothing
 
                 Select Case IntVal_Counter
 
