@@ -44,9 +44,9 @@ Partial Public Class CYRIBEXDenpyouPrint
             ' i walks the rows of the two-dimensional array. Arrays are reference types, so writes
             ' through arrCls_MeisaiItem land in the caller's Meisai_EntryItems.
             For i As Integer = 0 To UBound(arrCls_MeisaiItem)
-                ' Set to False only by the branches for rows this mode does not fill, so those
-                ' rows are not touched.
-                Dim bln_EnableSettingProc As Boolean : bln_EnableSettingProc = True
+                ' True only for the detail and total set styles, and set to False by the branches
+                ' for rows this mode or layout does not fill, so those rows are not touched.
+                Dim bln_EnableSettingProc As Boolean : bln_EnableSettingProc = (ClsVal_Info.Int_SetStyle = CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Meisai OrElse ClsVal_Info.Int_SetStyle = CYRIBEX_NYUKIN_DENPYOU_INFO.CYRIBEX_SettingStyle.Style_Total)
                 ' Reset to Nothing for every row, so a value from the previous row never carries
                 ' over.
                 Dim strV_SettingData As String : strV_SettingData = Nothing
@@ -322,6 +322,8 @@ Partial Public Class CYRIBEXDenpyouPrint
                                 End Select
                             Case Else
                         End Select
+                    Case Else
+                        bln_EnableSettingProc = False
                 End Select
 
                 If bln_EnableSettingProc = True Then
