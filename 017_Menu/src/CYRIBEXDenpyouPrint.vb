@@ -665,7 +665,7 @@ Partial Public Class NSDDenpyouPrint
          ByRef ClsRef_DKind As Menu.NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, ByRef BlnRef_NextPrint As Boolean, ByRef BlnRef_UseSampleData As Boolean, _
          ByVal IntVal_DenpyouExclusiveNo As Integer _
     )
-        ' Any exception here is swallowed, leaving the out flags as set so far.
+        ' Any exception here is swallowed, and printing stops after this page.
         Try
             ' The run entry is looked up by DenpyouKind, so DenpyouKind must be set before
             ' printing starts.
@@ -792,6 +792,8 @@ Partial Public Class NSDDenpyouPrint
             End Select
 
         Catch ex As Exception
+            BlnRef_NextPrint = False
+            BlnCls_PrintStop = True
 
         End Try
     End Sub
