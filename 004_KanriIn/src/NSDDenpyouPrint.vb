@@ -990,6 +990,9 @@ Partial Public Class NSDDenpyouPrint
             End Select
 
         Catch ex As System.Exception
+            ' An error stops printing after this page.
+            BlnRef_NextPrint = False
+            BlnCls_PrintStop = True
 
         End Try
 
