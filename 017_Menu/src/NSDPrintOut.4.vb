@@ -166,7 +166,7 @@ Partial Public Class NSDPrintOut
                 ' surface, not from SngVal_X and SngVal_Y. The rectangle shows whichever part of
                 ' the tiling lies under it. A file that is not a readable image makes
                 ' Image.FromFile throw, which ends in False.
-                Using objTextureBrush As TextureBrush = New TextureBrush(Image.FromFile(StrVal_ImageFile))     ' テクスチャブラシオブジェクト作成
+                Using SrcImage As Image = Image.FromFile(StrVal_ImageFile), objTextureBrush As TextureBrush = New TextureBrush(SrcImage)     ' テクスチャブラシオブジェクト作成
                     Grh.ResetTransform()                                  ' トランスフォーム初期化
 
                     Grh.FillRectangle(objTextureBrush, SngVal_X, SngVal_Y, SngVal_Width, SngVal_Height)     ' 作図
@@ -613,7 +613,7 @@ Partial Public Class NSDPrintOut
             If (Grh IsNot Nothing) AndAlso (System.IO.File.Exists(StrVal_ImageFile)) Then
                 ' The image tiles from the origin of the surface, not from the circle's corner. An
                 ' unreadable image file makes Image.FromFile throw, which ends in False.
-                Using objTextureBrush As TextureBrush = New TextureBrush(Image.FromFile(StrVal_ImageFile))     ' テクスチャブラシオブジェクト作成
+                Using SrcImage As Image = Image.FromFile(StrVal_ImageFile), objTextureBrush As TextureBrush = New TextureBrush(SrcImage)     ' テクスチャブラシオブジェクト作成
                     Grh.ResetTransform()                                  ' トランスフォーム初期化
 
                     Grh.FillEllipse(objTextureBrush, SngVal_X, SngVal_Y, SngVal_CircleWidth, SngVal_CircleHeight)     ' 作図
