@@ -268,7 +268,7 @@ Partial Public Class NSDPrintOut
             If Cls_Gr Is Nothing = False AndAlso Val_Pointf Is Nothing = False AndAlso File.Exists(StrVal_ImageFile) = True Then
 
                 '塗りつぶし用のブラシ 
-                Using Cls_TextureBrush As New TextureBrush(Image.FromFile(StrVal_ImageFile))
+                Using SrcImage As Image = Image.FromFile(StrVal_ImageFile), Cls_TextureBrush As New TextureBrush(SrcImage)
                     Cls_Gr.ResetTransform()
 
                     '図形を塗りつぶす
