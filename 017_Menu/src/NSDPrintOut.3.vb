@@ -472,7 +472,7 @@ Partial Public Class NSDPrintOut
                                     SngVal_WidthEllipse, SngVal_HeightEllipse, 180, 90)
                 ' The texture brush keeps its default tiling and the transform has been reset, so
                 ' the image tiles from the Graphics origin, not from the corner of the box.
-                Using Br_Image As New TextureBrush(Image.FromFile(StrVal_ImageFile))
+                Using SrcImage As Image = Image.FromFile(StrVal_ImageFile), Br_Image As New TextureBrush(SrcImage)
                     Gra_Temp.ResetTransform()
                     ' The background style is not consulted here. The image always fills the
                     ' shape.
