@@ -15,8 +15,9 @@ Partial Public Class NSDUriageDenpyou
         '----------------------------------------------------------------------------------
         Public Function Set_Item(ByVal IntVal_Index As Integer, _
                                  ByRef ClsRef_Item As NSDPrinterPrintInfo.NSDPPI_ItemInfo) As Boolean
-            ' Only an index with no matching case makes this False. Even then, ClsRef_Item is
-            ' still created and filled with the defaults below.
+            ' An index with no matching case makes this False, and so does a failure while the
+            ' entry is filled. For an unknown index, ClsRef_Item is still created and filled with
+            ' the defaults below.
             Dim bln As Boolean = True
             Try
                 'アイテム
@@ -589,6 +590,7 @@ Partial Public Class NSDUriageDenpyou
 
                 End With
             Catch ex As Exception
+                bln = False
             End Try
 
             Return bln
