@@ -498,6 +498,7 @@ Partial Class NSD_SeikyuPrint
         Public Overridable Sub Dispose() Implements IDisposable.Dispose
             Try
                 If Me.Cls_SPrint Is Nothing = False Then
+                    Me.Cls_SPrint.Dispose()
                     Me.Cls_SPrint = Nothing
                 End If
 
