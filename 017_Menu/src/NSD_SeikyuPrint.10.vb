@@ -514,12 +514,13 @@ Partial Public Class NSD_SeikyuPrint
             End Try
         End Sub
         ''' <summary>
-        ''' Only Cls_NSDString is disposed; the other two references are just released. Because
+        ''' Cls_SPrint and Cls_NSDString are disposed; Cls_OneDate is just released. Because
         ''' every field is set to Nothing, a second call does nothing.
         ''' </summary>
         Public Overridable Sub Dispose() Implements System.IDisposable.Dispose
             Try
                 If Cls_SPrint Is Nothing = False Then
+                    Cls_SPrint.Dispose()
                     Cls_SPrint = Nothing
                 End If
                 If Cls_OneDate Is Nothing = False Then
