@@ -140,11 +140,12 @@ Partial Public Class NSD_SeikyuPrint
             End Try
         End Sub
         ''' <summary>
-        ''' Only the string helper is disposed; the other two fields are just released.
+        ''' The print and string helpers are disposed; the date field is just released.
         ''' </summary>
         Public Overridable Overloads Sub Dispose() Implements IDisposable.Dispose
             Try
                 If Cls_SPrint Is Nothing = False Then
+                    Cls_SPrint.Dispose()
                     Cls_SPrint = Nothing
                 End If
                 If Cls_OneDate Is Nothing = False Then
