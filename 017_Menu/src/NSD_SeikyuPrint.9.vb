@@ -53,10 +53,10 @@ Partial Public Class NSD_SeikyuPrint
 
             Try
 
-                If Cls_SPrint IsNot Nothing Then Cls_SPrint = Nothing
+                If Cls_SPrint IsNot Nothing Then Cls_SPrint.Dispose() : Cls_SPrint = Nothing
                 If Cls_OneDate IsNot Nothing Then Cls_OneDate = Nothing
 
-                ' Only Cls_NSDString is disposed; the other two fields are just set to Nothing.
+                ' Cls_SPrint and Cls_NSDString are disposed; Cls_OneDate is just set to Nothing.
                 If Cls_NSDString IsNot Nothing Then
                     Cls_NSDString.Dispose()
                     Cls_NSDString = Nothing
