@@ -37,6 +37,7 @@ Partial Public Class NSD_SeikyuPrint
 
                 If Me.Cls_SPrint IsNot Nothing Then
 
+                    Me.Cls_SPrint.Dispose()
                     Me.Cls_SPrint = Nothing
 
                 End If
@@ -49,7 +50,7 @@ Partial Public Class NSD_SeikyuPrint
 
                 If Me.Cls_NSDString IsNot Nothing Then
 
-                    ' Only Cls_NSDString is disposed. Cls_SPrint and Cls_OneDate are just set to
+                    ' Cls_SPrint and Cls_NSDString are disposed. Cls_OneDate is just set to
                     ' Nothing.
                     Me.Cls_NSDString.Dispose()
                     Me.Cls_NSDString = Nothing
