@@ -646,12 +646,13 @@ Partial Public Class NSD_SeikyuPrint
             End Try
         End Sub
         ''' <summary>
-        ''' Only Cls_NSDString is disposed. Cls_SPrint and Cls_OneDate are just released, and any
+        ''' Cls_SPrint and Cls_NSDString are disposed. Cls_OneDate is just released, and any
         ''' exception during cleanup is swallowed.
         ''' </summary>
         Public Overridable Sub Dispose() Implements IDisposable.Dispose
             Try
                 If Cls_SPrint IsNot Nothing Then
+                    Cls_SPrint.Dispose()
                     Cls_SPrint = Nothing
                 End If
                 If Cls_OneDate IsNot Nothing Then
