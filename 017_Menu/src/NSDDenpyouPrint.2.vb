@@ -411,6 +411,7 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
             End Using
 
         Catch ex As Exception
+            Throw
         Finally
         End Try
 
