@@ -318,7 +318,7 @@ Partial Public Class NSDDenpyouPrint
             End Using
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     Public Sub SetPDocument(ByRef ClsRef_PSetting As NSDPrinterInfo.SettingInfo, ByRef ClsRef_PDocument As System.Drawing.Printing.PrintDocument)
