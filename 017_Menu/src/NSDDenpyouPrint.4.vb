@@ -207,6 +207,11 @@ Partial Public Class NSDDenpyouPrint : Implements IDisposable
 
                                     End Select
                                 Next
+
+                                ' Back to the item origin, because the rule strike-through below
+                                ' measures every row from SngVal_PointX/Y.
+                                SngVal_PointX = ItemX
+                                SngVal_PointY = ItemY
                             Else
 
                                 ' Without row layout or indent, the whole text goes out in one
