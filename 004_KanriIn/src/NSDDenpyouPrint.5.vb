@@ -245,6 +245,11 @@ Partial Public Class NSDDenpyouPrint
                             End Select
                         Next
 
+                        ' Restored so that the strike lines below start from the field origin
+                        ' rather than from the last line drawn.
+                        SngVal_pX = SngVal_pXBackup
+                        SngVal_pY = SngVal_pYBackup
+
                     Else
                         ' Neither extra rows nor an indent are requested, so the whole text is
                         ' drawn in one call inside the full field.
