@@ -179,6 +179,21 @@ Public Class CorePrintTests
         Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview, Modes)
     End Sub
 
+    ' 請求書1件の印刷が失敗する(無いプリンター): 呼出し元(002 の PrintOneCustomer)が失敗を知り、発行済みとして保存しない
+    <Fact>
+    Public Sub InvoicePrintFailureReachesTheCaller()
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        ClsPub_DenpyouPrint = New NSDDenpyouPrint
+        Dim Layout As NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing
+        Using Kagu As New NSD_SeikyuPrint.NSDSeikyu_Kagu
+            Kagu.Init_SeikyuLayOut(Layout)
+        End Using
+        Layout.Cls_RunInfo = New NSDPrinterInfo.RunInfoEntry
+        Dim Setting As New NSDPrinterInfo.SettingInfo With {.Str_PrinterName = "NoSuchPrinter"}
+        Dim PrintPage As Printing.PrintPageEventHandler = Sub(sender As Object, e As Printing.PrintPageEventArgs) e.HasMorePages = False
+        Assert.ThrowsAny(Of Exception)(Sub() ClsPub_DenpyouPrint.OneSeikyu_Print(Setting, Layout, PrintPage))
+    End Sub
+
     ' 請求書(統一伝票C様式)の明細: 右寄せの数量 "5" が、印刷と同じ mm 単位のページで数量の欄の右端に描かれる
     <Fact>
     Public Sub InvoiceLineQuantityIsRightAlignedInItsBox()
