@@ -303,6 +303,31 @@ Public Class CorePrintTests
         Next
     End Sub
 
+    ' 明細バーコード (NW7) without start/stop characters: the MOD16 check character of "1234" is "6"
+    ' and goes after the data, so the bars are those of "12346" drawn without a check character.
+    <Fact>
+    Public Sub CodabarCheckCharacterWithoutStartStopFollowsTheData()
+        Dim Drawn As New List(Of String)
+        For Each Pair In {Tuple.Create("1234", NSDCodabar.NSD_NW7_CHECKDEGIT_STYLE.STYLE_MODULUS16),
+                          Tuple.Create("12346", NSDCodabar.NSD_NW7_CHECKDEGIT_STYLE.STYLE_NOTHING)}
+            Using Barcode As New NSDCodabar, Bmp As New Bitmap(600, 100)
+                Using G As Graphics = Graphics.FromImage(Bmp)
+                    G.Clear(Color.White)
+                End Using
+                Barcode.DATAINFO.Int_StartStopCodeNo = NSDCodabar.NSD_NW7_START_STOP_CODE.NotCode
+                Barcode.DATAINFO.Int_CheckDegit = Pair.Item2
+                Assert.True(Barcode.Print(5, 5, Pair.Item1, Bmp))
+                Dim Row As New System.Text.StringBuilder
+                For X As Integer = 0 To Bmp.Width - 1
+                    Row.Append(If(Bmp.GetPixel(X, 30).GetBrightness < 0.5, "1"c, "0"c))
+                Next
+                Drawn.Add(Row.ToString)
+            End Using
+        Next
+        Assert.Contains("1", Drawn(0))
+        Assert.Equal(Drawn(1), Drawn(0))
+    End Sub
+
     <Fact>
     Public Sub FontDialogReturnsTheChosenFont()
         Dim Chosen As New NSDClass.NSD_FontInfo.NSDFontInfo
