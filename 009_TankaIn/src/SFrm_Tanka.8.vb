@@ -33,13 +33,15 @@ Partial Public Class SFrm_Tanka
             Cls_KeyInfo.SetKeyEnabled(sender, True, False)
 
             With CType(sender, NSDTextBox)
+                Dim WW_SetCheckOwner As Boolean = False
                 Try
                     ' SetCheckObject works as a re-entry guard. The body runs only while it is
-                    ' Nothing, and the Finally below resets it. A nested call on the same box
-                    ' during this pass, such as one coming back through ChangeCtrlConditions,
-                    ' therefore does nothing.
+                    ' Nothing, and the Finally below of the call that set it resets it. A nested call
+                    ' on the same box during this pass, such as one coming back through
+                    ' ChangeCtrlConditions, therefore does nothing.
                     If .SetCheckObject Is Nothing Then
                         .SetCheckObject = CstIntCls_ConditionsCheck
+                        WW_SetCheckOwner = True
                         Clss_RetTextBox = DirectCast(sender, NSDTextBox).SetTextBox
 
                         StrInputCheckOB = Nothing
@@ -130,10 +132,10 @@ Partial Public Class SFrm_Tanka
                     End If
                 Catch ex As Exception
                 Finally
-                    ' The guard is cleared on every exit, including after an exception, except
-                    ' when it holds CstIntCls_ConditionsNotRun. That marker stays in place so the
-                    ' box keeps skipping this handler.
-                    If Not .SetCheckObject = CstIntCls_ConditionsNotRun Then .SetCheckObject = Nothing
+                    ' The call that set the guard clears it on every exit, including after an
+                    ' exception, except when it holds CstIntCls_ConditionsNotRun. That marker stays
+                    ' in place so the box keeps skipping this handler.
+                    If WW_SetCheckOwner AndAlso Not .SetCheckObject = CstIntCls_ConditionsNotRun Then .SetCheckObject = Nothing
                 End Try
             End With
         Catch ex As Exception
