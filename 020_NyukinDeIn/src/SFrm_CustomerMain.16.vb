@@ -531,6 +531,7 @@ Partial Public Class SFrm_CustomerMain
     Private Sub TextBox_LostFocus_Sub(ByVal sender As Object)
         Try
             Dim Con_CYRIBEXTextBox As CYRIBEXTextBox = CType(sender, SyneLin.CYRIBEXTextBox)
+            Dim WW_SetCheckOwner As Boolean = False
 
             Try
                 'チェックオブジェクトを取得する　⇒取得できない時はチェックをしない
@@ -538,6 +539,7 @@ Partial Public Class SFrm_CustomerMain
 
                     'チェックオブジェクトをセット
                     Con_CYRIBEXTextBox.SetCheckObject = CstIntCls_ConditionsCheck
+                    WW_SetCheckOwner = True
 
                     Dim TextBox As TextBox = CType(sender, SyneLin.CYRIBEXTextBox).SetTextBox
                     Dim IntBeforeNextValue As String = Nothing
@@ -613,9 +615,10 @@ Partial Public Class SFrm_CustomerMain
             Catch ex As Exception
 
             Finally
-                ' The busy flag is cleared here so the next LostFocus runs the check again. A box
-                ' marked with CstIntCls_ConditionsNotRun keeps its mark and stays excluded.
-                If Not Con_CYRIBEXTextBox.SetCheckObject = CstIntCls_ConditionsNotRun Then
+                ' The call that set the busy flag clears it here so the next LostFocus runs the
+                ' check again. A box marked with CstIntCls_ConditionsNotRun keeps its mark and stays
+                ' excluded.
+                If WW_SetCheckOwner AndAlso Not Con_CYRIBEXTextBox.SetCheckObject = CstIntCls_ConditionsNotRun Then
                     Con_CYRIBEXTextBox.SetCheckObject = Nothing
                 End If
             End Try
