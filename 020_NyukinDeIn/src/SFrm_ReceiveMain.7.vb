@@ -42,6 +42,7 @@ Partial Public Class SFrm_ReceiveMain
 	Private Sub TextBox_LostFocus_Sub(ByVal sender As Object)
 		Try
 			With CType(sender, NSDTextBox)
+				Dim WW_SetCheckOwner As Boolean = False
 				Try
 					' Re-entrancy guard. A non-Nothing marker means this box is already being
 					' processed, for example when ChangeCtrlConditions or SearchLinkData changes
@@ -49,6 +50,7 @@ Partial Public Class SFrm_ReceiveMain
 					' nested calls return at once.
 					If .SetCheckObject IsNot Nothing Then Exit Try
 					.SetCheckObject = CstIntCls_ConditionsCheck
+					WW_SetCheckOwner = True
 
 					Dim TextBox As TextBox = CType(sender, NSDTextBox).SetTextBox
 
@@ -86,10 +88,10 @@ Partial Public Class SFrm_ReceiveMain
 					End If
 				Catch ex As Exception
 				Finally
-					' The marker is cleared even after an exception, so the box is not left
-					' blocked. A box marked CstIntCls_ConditionsNotRun keeps that marker and stays
-					' suppressed.
-					If Not .SetCheckObject = CstIntCls_ConditionsNotRun Then
+					' The call that set the marker clears it, even after an exception, so the box is
+					' not left blocked. A box marked CstIntCls_ConditionsNotRun keeps that marker and
+					' stays suppressed.
+					If WW_SetCheckOwner AndAlso Not .SetCheckObject = CstIntCls_ConditionsNotRun Then
 						.SetCheckObject = Nothing
 					End If
 				End Try
