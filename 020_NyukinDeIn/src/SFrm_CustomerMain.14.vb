@@ -260,13 +260,14 @@ Partial Public Class SFrm_CustomerMain
                         ' Int_MIndex when the style has no control.
                         .Cls_DKind.Cls_CtrlList.Add(Nothing)
                 End Select
-                ' Int_MIndex advances for every style, including unknown ones. For example, the
-                ' sequence text box, other, check box gives Int_MIndex 0, 1, 2. Int_TxtBoxIndex
-                ' and Int_CheckBoxIndex each go from 0 to 1, and Cls_CtrlList holds [text box,
-                ' Nothing, check box].
-                .Int_MIndex += 1
             End With
         Catch ex As Exception
+        Finally
+            ' Int_MIndex advances for every style, including unknown ones. For example, the
+            ' sequence text box, other, check box gives Int_MIndex 0, 1, 2. Int_TxtBoxIndex
+            ' and Int_CheckBoxIndex each go from 0 to 1, and Cls_CtrlList holds [text box,
+            ' Nothing, check box].
+            ClsRef_DCSI.Int_MIndex += 1
         End Try
     End Sub
 #End Region
