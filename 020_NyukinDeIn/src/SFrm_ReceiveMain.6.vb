@@ -84,11 +84,12 @@ Partial Public Class SFrm_ReceiveMain
                         ' stay equal to Int_MIndex.
                         .Cls_DKind.Cls_CtrlList.Add(Nothing)
                 End Select
-                ' Int_MIndex advances for every item. The text box and check box indexes advance
-                ' only for their own style. Callers see all three through ByRef.
-                .Int_MIndex += 1
             End With
         Catch ex As Exception
+        Finally
+            ' Int_MIndex advances for every item. The text box and check box indexes advance
+            ' only for their own style. Callers see all three through ByRef.
+            ClsRef_DCSI.Int_MIndex += 1
         End Try
     End Sub
 
