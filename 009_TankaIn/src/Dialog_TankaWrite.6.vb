@@ -334,11 +334,12 @@ Partial Public Class Dialog_TankaWrite
                         ' Cls_CtrlList still matches item index N.
                         .Cls_DKind.Cls_CtrlList.Add(Nothing)
                 End Select
-                ' Int_MIndex advances for every item whatever its style, while the text box and
-                ' check box counters advance only for their own style.
-                .Int_MIndex += 1
             End With
         Catch ex As Exception
+        Finally
+            ' Int_MIndex advances for every item whatever its style, while the text box and
+            ' check box counters advance only for their own style.
+            ClsRef_DCSI.Int_MIndex += 1
         End Try
     End Sub
 
