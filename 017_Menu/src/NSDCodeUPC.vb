@@ -692,6 +692,7 @@ ChangeCheckEnd:
                 End Select
 
                 Dim g As Graphics = Nothing
+                Dim PageUnit As System.Drawing.GraphicsUnit = System.Drawing.GraphicsUnit.Pixel
                 Try
 
                     ' A Graphics is needed only for DPI and text measurement; nothing is drawn.
@@ -699,7 +700,8 @@ ChangeCheckEnd:
                     If g Is Nothing Then
                         GoTo ExitPoint
                     End If
-                    ' The page unit is set to Pixel here and is not put back afterwards.
+                    ' The page unit is set to Pixel here and put back in the Finally below.
+                    PageUnit = g.PageUnit
                     g.PageUnit = System.Drawing.GraphicsUnit.Pixel         ' 使用単位ピクセル
 
 
@@ -1032,6 +1034,8 @@ ChangeCheckEnd:
 
                 Catch ex As Exception
 
+                Finally
+                    If g IsNot Nothing Then g.PageUnit = PageUnit
                 End Try
             End If
 
