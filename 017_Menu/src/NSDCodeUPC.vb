@@ -1625,14 +1625,15 @@ ChangeCheckEnd:
 
                         Call Cls_BarCode.RefreshPicBox()
 
+                        ' Reached only when drawing completed. An exception above leaves False.
+                        boolRet = True
+
                     Catch ex As Exception
 
                     Finally
                         ' The caller's page unit comes back even when drawing throws.
                         g.PageUnit = PageUnit
                     End Try
-
-                    boolRet = True
 
                 Catch ex As Exception
 
