@@ -949,13 +949,14 @@ Public Class NSDCodabar
                     End If
 
                     Cls_BarCode.RefreshPicBox()
+                    ' Reached only when drawing completed. An exception above leaves False.
+                    ReturnValue = True
                 Catch ex As Exception
 
                 Finally
                     Cls_Graphics.PageUnit = OldUnit
                 End Try
 
-                ReturnValue = True
             Catch ex As Exception
 
             End Try
