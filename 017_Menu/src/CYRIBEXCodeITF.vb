@@ -1083,12 +1083,13 @@ Public Class CYRIBEXCodeITF
 						End If
 
 						Cls_BarCode.RefreshPicBox()
+						' Reached only when drawing completed. An exception above leaves False.
+						BlnRtn = True
 
 					Catch ex As Exception
 					Finally
 						Gra.PageUnit = GraUnit
 					End Try
-					BlnRtn = True
 
 				Catch ex As Exception
 
