@@ -897,15 +897,14 @@ Public Class CYRIBEXCode39
 
             'バーコードをセットする
             Cls_BarCode.RefreshPicBox()
+            ' Reached only when drawing completed. An exception above leaves False.
+            Rtn_Flg = True
           Catch ex As Exception
             '
           Finally
             Cls_g.PageUnit = Old_GraphicsUnit
           End Try
 
-          ' Errors inside the drawing block are caught there. True means a Graphics was obtained
-          ' and the page unit restored, not that every step finished.
-          Rtn_Flg = True
         Catch ex As Exception
           '
         End Try
