@@ -20,7 +20,7 @@ Partial Public Class SFrm_CustomerMain
     ''' <returns>Last No</returns>
     ''' <remarks>初期表示時のLast Noを取得する</remarks>
     Private Function GetLastNo() As Single
-        ' Returned unchanged when nothing is found or an error is swallowed.
+        ' Returned unchanged when nothing is found. An exception is passed to the caller.
         Dim Ret As Single = 0
 
         Try
@@ -49,7 +49,7 @@ Partial Public Class SFrm_CustomerMain
             TempOrFlgCount = 0
             LoopCnt2 = 0
             ' This Try wraps the whole loop, so an exception in one kind skips the kinds after it.
-            ' The maximum found so far is still returned.
+            ' It is passed to the caller, so no partial maximum is returned.
             Try
                 TepNameInfo = Cls_FileInfo.SearchInfo(LoopCnt2)
 
@@ -127,8 +127,7 @@ Partial Public Class SFrm_CustomerMain
                                     End If
                                 End If
                                 ' Keeps the largest value found across the three use kinds. The
-                                ' result is 0 when no kind has a matching record or when the first
-                                ' step fails.
+                                ' result is 0 when no kind has a matching record.
                                 If Ret < Convert.ToSingle(strDate) Then
                                     Ret = Convert.ToSingle(strDate)
                                 End If
@@ -138,9 +137,11 @@ Partial Public Class SFrm_CustomerMain
                 Next LoopCnt1
 
             Catch ex As Exception
+                Throw
             End Try
 
         Catch ex As Exception
+            Throw
         End Try
 
         Return Ret
