@@ -190,6 +190,7 @@ Partial Public Class SFrm_ReceiveMain
   ''' <summary>関数「MaxDataNo取得」</summary>
   Private Function GetLastNo() As Single
     ' The result starts at 0, so 0 is returned when no record is found or every read fails.
+    ' An exception is passed to the caller.
     Dim SngLocVal_No As Single = 0
 
     '検証条件：削除を除かない。
@@ -223,8 +224,8 @@ Partial Public Class SFrm_ReceiveMain
       IntLocVal_KeyCount = 0
       IntLocVal_SearchInfoNo = 0
 
-      ' This inner Try sits inside the outer one. A failure partway through keeps the largest
-      ' number found up to that point, and that number is still returned.
+      ' This inner Try sits inside the outer one. A failure partway through is passed to the
+      ' caller, so no partial maximum is returned.
       Try
         ClsLocVal_SearchInfo = Cls_FileInfo.SearchInfo(IntLocVal_SearchInfoNo)
         IntLocVal_KeyCount = Cls_FileInfo.SearchInfo(IntLocVal_SearchInfoNo).FieldNames.Length
@@ -317,11 +318,11 @@ Partial Public Class SFrm_ReceiveMain
           End If
         Next
       Catch ex As Exception
-
+        Throw
       End Try
 
     Catch ex As Exception
-
+      Throw
     End Try
 
     Return SngLocVal_No
