@@ -377,7 +377,7 @@ Partial Public Class Dialog_TankaWrite
 
     ''' <summary>
     ''' Returns the largest master number found across the three use kinds, or 0 when none has an
-    ''' entry. If an exception is raised, the largest value found before it is returned.
+    ''' entry. If an exception is raised, it is passed to the caller.
     ''' </summary>
     Private Function GetLastNo() As Single
 
@@ -500,11 +500,11 @@ Partial Public Class Dialog_TankaWrite
                 Next
 
             Catch ex As Exception
-
+                Throw
             End Try
 
         Catch ex As Exception
-
+            Throw
         Finally
 
         End Try
