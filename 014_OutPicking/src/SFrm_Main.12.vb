@@ -56,7 +56,7 @@ Partial Public Class SFrm_Main
                 End If
             End If
         Catch ex As Exception
-
+            Mdl_Msg.NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
     End Sub
 
