@@ -693,7 +693,7 @@ Partial Public Class SFrm_ReceiveMain
       End If
 
     Catch ex As Exception
-
+      CYRIBEXMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
     End Try
   End Sub
 
