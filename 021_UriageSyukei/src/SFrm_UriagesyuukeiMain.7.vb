@@ -153,7 +153,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
             Application.Restart()
             Exit Sub
         Catch ex As Exception
-
+            NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
     End Sub
     ''' <summary>
