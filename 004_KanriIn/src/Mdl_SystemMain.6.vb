@@ -87,10 +87,11 @@ Partial Module Mdl_SystemMain
       DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
       Do While IntLoc_Tmp_Disp_No < IntLoc_DispCount
 
-        ' Display style and data check are reset for each item, so a hidden field or the number
-        ' check does not carry over to the next one.
+        ' Display style, data check and sample are reset for each item, so a hidden field, the
+        ' number check or a sample does not carry over to the next one.
         DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
         BlnLoc_DataCheck = False
+        StrLoc_Sample = Nothing
 
         Select Case IntLoc_Tmp_Disp_No
           ' The upper bound is inclusive, so position Header_Max is still a header field.
