@@ -66,11 +66,12 @@ Partial Module Mdl_SystemMain
 
             Do While IntLoc_LoopCount < IntLoc_LoopMax
 
-                ' Only the display style and the master check flag are reset for each item. Name,
-                ' sample data and TextBoxCount keep the previous item's value when a case does not
+                ' The display style, the master check flag and the sample data are reset for each
+                ' item. Name and TextBoxCount keep the previous item's value when a case does not
                 ' set them, and so does any DispArea with no case.
                 IntLoc_DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 BlnLoc_MstDisp = False
+                StrLoc_SampleData = Nothing
 
                 Select Case IntLoc_LoopCount
                     ' The range includes IntLoc_CtrlCount itself, so the header covers CtrlCount +
