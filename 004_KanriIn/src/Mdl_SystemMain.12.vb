@@ -60,13 +60,13 @@ Partial Module Mdl_SystemMain
             '* アイテムID、アイテム名、サンプルデータ、書式、書式の位置（添え字）更新機能付き
             '***********************************************************************************
             While intIndex < intMaxItemCount
-                ' Only the display style and the data check flag are reset for each item.
-                ' mcharName, strSampleData and intHeaderStyleCtrlIndex keep the previous item's
-                ' value whenever a case does not assign them. For example, an item with no sample
-                ' data line stores the sample of the item before it. An intCnt that matches no
-                ' case stores all three unchanged.
+                ' The display style, the data check flag and strSampleData are reset for each
+                ' item. mcharName and intHeaderStyleCtrlIndex keep the previous item's value
+                ' whenever a case does not assign them. An item with no sample data line stores
+                ' none. An intCnt that matches no case stores both unchanged, with no sample.
                 mobjDispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 mblnDataCheck = False
+                strSampleData = Nothing
 
                 ' Header items cover intIndex 0 through intTable1Max inclusive, and everything
                 ' after them is a line item.
