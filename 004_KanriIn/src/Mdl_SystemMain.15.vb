@@ -439,10 +439,11 @@ Partial Module Mdl_SystemMain
                 tmpDispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
 
                 Do While tmpID < SetDispCount
-                    ' Only display style and data check are reset for each ID. Name, sample and
+                    ' Display style, data check and sample are reset for each ID. Name and
                     ' CtrlTypeIndex carry over from the previous ID when a case leaves them unset.
                     tmpDispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
                     tmpDataChk = False
+                    tmpSample = Nothing
 
                     Select Case tmpID
                         ' Select Case ranges are inclusive, so ID tmpTable_TokuiSakiCount is still
