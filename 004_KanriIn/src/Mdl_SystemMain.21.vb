@@ -62,8 +62,8 @@ Partial Module Mdl_SystemMain
             ' Pre-incremented inside the loop, so the first item lands at index 0.
             IntLocal_ItemIndex = 0 - 1
             IntLocal_InputItemIndex = 0 - 1
-            ' Name, sample data and input index are not cleared on each pass. A case that sets no
-            ' sample keeps the previous item's value. If no case matches, all three carry over.
+            ' Name and input index are not cleared on each pass; if no case matches, both carry
+            ' over. The sample data is cleared on each pass, so a case that sets none stores none.
             StrLocal_SampleData = Nothing
             StrLocal_Name = Nothing
             BlnLocal_DataCheck = False
@@ -76,9 +76,10 @@ Partial Module Mdl_SystemMain
 
             While (IntLocal_Loop < IntLocal_InputMax)
 
-                ' Only display style and data check are reset on each pass.
+                ' Display style, data check and sample data are reset on each pass.
                 EnmLocal_DispStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_DISP_STYLE.Style_Disp
                 BlnLocal_DataCheck = False
+                StrLocal_SampleData = Nothing
 
 
                 Select Case IntLocal_Loop
