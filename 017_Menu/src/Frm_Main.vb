@@ -185,10 +185,9 @@ Public Class Frm_Main
                                     End Using
                                     ' The handle is released where user32 exists; elsewhere the
                                     ' call fails and is passed over.
-                                    Try
-                                        Call DestroyIcon(hSubmenuIcon)
-                                    Catch ex As Exception
-                                    End Try
+                                    Using IconRelease As New FileFolder.FileFolderIcon
+                                        IconRelease.NSDDestroyIcon(hSubmenuIcon)
+                                    End Using
                                 End Using
                                 submenuimage.Dispose()
                                 submenuimage = Nothing
@@ -749,9 +748,6 @@ Public Class Frm_Main
 
     ''' <summary>国際化対応　終了メッセージを出すかどうか</summary>
     Private BlnCls_EndMessge As Boolean = True
-
-    ''' <summary>アイコンハンドルを解放する</summary>
-    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 
 #End Region
 
