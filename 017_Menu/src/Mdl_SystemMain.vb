@@ -378,6 +378,9 @@ Partial Module Mdl_SystemMain
                 End If
             Next
 
+            ' The defaults are kept, so that entries missing from an older settings file get them.
+            Dim IntLocal_DefaultCountNo() As Integer = CType(ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo.Clone(), Integer())
+            Dim BlnLocal_DefaultCountNo() As Boolean = CType(ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo.Clone(), Boolean())
             ' On a reset start no file is read, so the defaults above stay in place.
             If Mdl_NSDSystemCommonInformation.BlnPub_ResetStarting = False Then
                 ReadProgramIni(StrPub_ProgramIniFileName, StrPub_SystemIniFileName, ClsRef_PgInfo)
@@ -401,22 +404,11 @@ Partial Module Mdl_SystemMain
             If ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo IsNot Nothing Then IntLocal_BlnCount = ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo.Length
             ReDim Preserve ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(38)
             ReDim Preserve ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(38)
-            For IntLoop_TableNo As Integer = 2 To 38
-                If IntLoop_TableNo >= IntLocal_IntCount Then
-                    Select Case IntLoop_TableNo
-                        Case 31
-                            ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntLoop_TableNo) = 3
-                        Case 32
-                            ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntLoop_TableNo) = 10
-                        Case 34
-                            ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntLoop_TableNo) = 0
-                        Case Else
-                            ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntLoop_TableNo) = 5
-                    End Select
-                End If
-                If IntLoop_TableNo >= IntLocal_BlnCount Then
-                    ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(IntLoop_TableNo) = (IntLoop_TableNo <> 32 AndAlso IntLoop_TableNo <> 34)
-                End If
+            For IntLoop_TableNo As Integer = IntLocal_IntCount To 38
+                ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntLoop_TableNo) = IntLocal_DefaultCountNo(IntLoop_TableNo)
+            Next
+            For IntLoop_TableNo As Integer = IntLocal_BlnCount To 38
+                ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(IntLoop_TableNo) = BlnLocal_DefaultCountNo(IntLoop_TableNo)
             Next
 
             ' Any exception returns False and leaves whatever was already assigned. Callers cannot
