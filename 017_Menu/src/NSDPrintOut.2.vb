@@ -49,7 +49,7 @@ Partial Public Class NSDPrintOut
      ByVal StrcVal_DestinationRect As Rectangle, ByVal StrcVal_SourceRect As Rectangle, ByRef Ref_Bmp As Bitmap, _
      Optional ByVal SngVal_Rotate As Single = 0) As Boolean
 
-        ' Draws the whole image scaled into the destination rectangle, optionally rotated.
+        ' Draws the source area of the image scaled into the destination rectangle, optionally rotated.
         ' Zero or negative sizes fall back: the source takes the clip bounds and the
         ' destination takes the source size. Returns False when SetGraphics gives no Graphics
         ' or when drawing throws.
@@ -110,7 +110,7 @@ Partial Public Class NSDPrintOut
                     Graphics_Print.RotateTransform(SngVal_Rotate)                   '回転指定の時、角度を指定
                 End If
                 'Bmp作成
-                Graphics_Print.DrawImage(ClsRef_Image, StrcLoc_DestinationRect)
+                Graphics_Print.DrawImage(ClsRef_Image, StrcLoc_DestinationRect, StrcLoc_SourceRect, GraphicsUnit.Pixel)
                 ' The rotation stays on the Graphics after return. The line and curve methods
                 ' here reset it before they draw.
                 Booln_ReturnVal = True
@@ -425,7 +425,7 @@ Partial Public Class NSDPrintOut
                                         Else
                                             Dim destRect As New Rectangle(0, 0, LngLoc_Width, LngLoc_Height)
                                             Graphics_Print.DrawImage(LoadBmp, destRect, _
-                                                                     0, 0, LngLoc_Width, LngLoc_Height, _
+                                                                     0, 0, LoadBmp.Width, LoadBmp.Height, _
                                                                      GraphicsUnit.Pixel, Val_Ia)
                                         End If
                                     Case Else
@@ -435,7 +435,7 @@ Partial Public Class NSDPrintOut
                                             '画像を描画
                                             Graphics_Print.DrawImage(LoadBmp, _
                                                                      New Rectangle(0, 0, LngLoc_Width, LngLoc_Height), _
-                                                                     0, 0, LngLoc_Width, LngLoc_Height, _
+                                                                     0, 0, LoadBmp.Width, LoadBmp.Height, _
                                                                      GraphicsUnit.Pixel, ImageAttr)
                                         End Using
                                 End Select
@@ -463,7 +463,7 @@ Partial Public Class NSDPrintOut
                                         Else
                                             Dim destRect As New Rectangle(0, 0, LngLoc_Width, LngLoc_Height)
                                             Graphics_Print.DrawImage(LoadBmp, destRect, _
-                                                                     0, 0, LngLoc_Width, LngLoc_Height, _
+                                                                     0, 0, LoadBmp.Width, LoadBmp.Height, _
                                                                      GraphicsUnit.Pixel, Val_Ia)
                                         End If
                                     Case Else
@@ -473,7 +473,7 @@ Partial Public Class NSDPrintOut
                                             '画像を描画
                                             Graphics_Print.DrawImage(LoadBmp, _
                                                                      New Rectangle(0, 0, LngLoc_Width, LngLoc_Height), _
-                                                                     0, 0, LngLoc_Width, LngLoc_Height, _
+                                                                     0, 0, LoadBmp.Width, LoadBmp.Height, _
                                                                      GraphicsUnit.Pixel, ImageAttr)
                                         End Using
                                 End Select
@@ -516,11 +516,22 @@ Partial Public Class NSDPrintOut
         Try
             ' This saves the control's Image, which is whatever was assigned to the PictureBox
             ' and not necessarily Cls_PicBmp. Image.Save with no format argument does not take
-            ' the format from the file name extension, so a .jpg name alone does not produce
-            ' JPEG.
+            ' the format from the file name extension, so the format is chosen here from the
+            ' extension for bmp, jpg, gif and tif names.
             If (Cls_PicBox IsNot Nothing) AndAlso (Cls_PicBox.Image IsNot Nothing) Then
                 'PictureBoxにイメージがある時のみ行う
-                Cls_PicBox.Image.Save(StrVal_FileName)
+                Select Case System.IO.Path.GetExtension(StrVal_FileName).ToLowerInvariant()
+                    Case ".bmp"
+                        Cls_PicBox.Image.Save(StrVal_FileName, ImageFormat.Bmp)
+                    Case ".jpg", ".jpeg"
+                        Cls_PicBox.Image.Save(StrVal_FileName, ImageFormat.Jpeg)
+                    Case ".gif"
+                        Cls_PicBox.Image.Save(StrVal_FileName, ImageFormat.Gif)
+                    Case ".tif", ".tiff"
+                        Cls_PicBox.Image.Save(StrVal_FileName, ImageFormat.Tiff)
+                    Case Else
+                        Cls_PicBox.Image.Save(StrVal_FileName)
+                End Select
                 BlnRtn = True                                                   'PictureBoxのイメージ保存成功
             End If
 
