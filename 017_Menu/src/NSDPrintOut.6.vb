@@ -39,6 +39,8 @@ Partial Public Class NSDPrintOut
             Bln_FirstOKCheck = True
             SizeF_FontKbn = New SizeF
             Do
+                ' Null or empty text exits at once and returns SngVal_StartPoint.
+                If String.IsNullOrEmpty(StrVal_Text) Then Exit Do
                 Using F As New Font(StrVal_FontName, CType(Int_Result, Single) / 10)
                     SizeF_FontKbn = MeasurePageString(Ref_Gr, StrVal_Text, F)
                     If SizeF_FontKbn.Width < SngVal_MaxWidth Then
