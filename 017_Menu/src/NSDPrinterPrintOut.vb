@@ -25,8 +25,8 @@ Public Class NSDPrinterPrintOut
     Public Function SetPreviewBackImageFile(ByRef e As System.Drawing.Printing.PrintPageEventArgs, ByVal StrVal_ImageFileName As String, Optional SngVal_ActuallyWidth As Single = 0, Optional SngVal_ActuallyHeight As Single = 0, Optional IntVal_ActuallyUnit As Drawing.GraphicsUnit = GraphicsUnit.Inch, Optional ByVal SngVal_Rotate As Single = 0, Optional ByVal SngVal_Image_X As Single = 0, Optional ByVal SngVal_Image_Y As Single = 0) As Boolean
         ' Any exception is swallowed, so False means nothing was drawn.
         SetPreviewBackImageFile = False
+        Dim Original_bm As Bitmap = Nothing
         Try
-            Dim Original_bm As Bitmap = Nothing
             Using NsdFile As New NSDFile
                 NsdFile.ReadImageFile(StrVal_ImageFileName, Original_bm)
             End Using
@@ -65,12 +65,12 @@ Public Class NSDPrinterPrintOut
                 ' The size is converted to printer pixels, then divided by DPI and multiplied by
                 ' 100 to get hundredths of an inch. E.g. 2 inches at 600 DPI gives 1200 pixels,
                 ' which is 200.
-                bm_aft.Height = ChangePixel(IntVal_ActuallyUnit, CInt(e.Graphics.DpiY), True, SngVal_ActuallyHeight) / e.Graphics.DpiX * 100
+                bm_aft.Height = ChangePixel(IntVal_ActuallyUnit, CInt(e.Graphics.DpiY), True, SngVal_ActuallyHeight) / e.Graphics.DpiY * 100
             End If
             If SngVal_ActuallyWidth = 0 Then
                 bm_aft.Width = bm_baf.Width * sngRate
             Else
-                bm_aft.Width = ChangePixel(IntVal_ActuallyUnit, CInt(e.Graphics.DpiX), True, SngVal_ActuallyWidth) / e.Graphics.DpiY * 100
+                bm_aft.Width = ChangePixel(IntVal_ActuallyUnit, CInt(e.Graphics.DpiX), True, SngVal_ActuallyWidth) / e.Graphics.DpiX * 100
             End If
             bm_aft.X = SngVal_Image_X
             bm_aft.Y = SngVal_Image_Y
@@ -81,6 +81,8 @@ Public Class NSDPrinterPrintOut
             Return True
         Catch ex As Exception
 
+        Finally
+            If Original_bm IsNot Nothing Then Original_bm.Dispose()
         End Try
     End Function
     ''' <summary>
