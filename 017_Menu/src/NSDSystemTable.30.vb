@@ -588,14 +588,14 @@ Partial Public Class NSDSystemTable
         ''' </summary>
         Public Enum CYRIBEX_GoodsTaxKbn
             ''' <summary>
-            ''' Tax-excluded kinds use the values 11 to 13, and tax-included kinds use 21.
+            ''' Tax-excluded kinds use the values 11 to 13, and tax-included kinds use 21 to 23.
             ''' </summary>
             Tax_Excluded_1 = 11             '消費税外
             Tax_Excluded_2 = 12
             Tax_Excluded_3 = 13
             Tax_Included_1 = 21             '消費税込
-            Tax_Included_2 = 21             '消費税込
-            Tax_Included_3 = 21             '消費税込
+            Tax_Included_2 = 22             '消費税込
+            Tax_Included_3 = 23             '消費税込
 
 
         End Enum
