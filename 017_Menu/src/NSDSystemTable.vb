@@ -157,8 +157,9 @@ Partial Public Class NSDSystemTable
 				End If
 			Next
 		Catch ex As System.Exception
+			ErrReco = True
 		End Try
-		' ErrReco starts as False and is returned as it stands.
+		' ErrReco starts as False and becomes True when an exception is caught.
 		Return ErrReco
 	End Function
 	''' <summary>
