@@ -409,7 +409,7 @@ Partial Public Class NSDSystemTableWrite
                                 ' The style number is cast straight to
                                 ' EXCLUSIVE_DENPYOU_LARGE_KIND_NO, so the two enums must keep the
                                 ' same numbering.
-                                Call Init_DenpyouMeisaiMoveInfo(CType(intProject, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO), CType(intSaikenStyle, NSD_DENPYOU_SAIKEN_STYLE), Tbl_Denpyou, Tbl_Meisai, StrVal_Folder, -1)
+                                Call Init_DenpyouMeisaiMoveInfo(CType(intProject, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO), CType(intSaikenStyle, NSD_DENPYOU_SAIKEN_STYLE), Tbl_Denpyou, Tbl_Meisai, StrVal_Folder, IntVal_DataStyleNo)
 
                             End If
                         End If
