@@ -172,6 +172,10 @@ Partial Public Class NSD_DenpyoDataInfo
                                         '(StartNo + 1)
                                         '13-18-13_15-07-02-2014_21
                                         IntStartNo = StrDataName.Length - Int_ReadFileInfo_Date_Check_StartNo
+                                        If IntStartNo < 0 Then
+                                            '足りない
+                                            Continue For
+                                        End If
                                 End Select
 
                                 ' The date must lie wholly inside the name from the computed
