@@ -539,6 +539,8 @@ Partial Public Class NSD_DenpyoDataInfo
                 ' order for minus and division.
                 Cls_ItemTextList.Add(itemInfo)
 
+                blnLoc_Result = True
+
             Catch ex As Exception
 
             End Try
