@@ -545,7 +545,7 @@ Partial Public Class NSD_SeikyuPrint 'インプリメント(Implements IDisposab
                         If ClsVal_File.IsFile(StrVal_OLDFileName) = True Then
                             '旧ファイルが存在のチェックあり
                             Dim ClsVal_TmpLayoutInfo As New NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo
-                            If Read_SeikyuLayout(StrVal_OLDFileName, ClsVal_TmpLayoutInfo, True) = False Then
+                            If Read_SeikyuLayout(StrVal_OLDFileName, ClsVal_TmpLayoutInfo, True) = True Then
                                 'デフォルト設定を旧ファイルの値に置き換え
                                 With ClsRef_LayOutInfo
                                     For Int_LP1 As Integer = 0 To UBound(ClsVal_TmpLayoutInfo.MyCompany_EntryItems)
