@@ -227,6 +227,10 @@ Public Class PrintPreview
                 Cls_PD.PrinterSettings.PrinterName = StrCls_PrinterName
             End If
 
+            If Cls_PaperSize Is Nothing = False Then
+                Cls_PD.DefaultPageSettings.PaperSize = Cls_PaperSize
+            End If
+
         Catch ex As Exception
         End Try
     End Sub
