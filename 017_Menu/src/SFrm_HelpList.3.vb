@@ -281,7 +281,7 @@ Partial Public Class SFrm_HelpList
 
     Private Sub Dialog_HelpList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Exceptions are swallowed by the bare Catch, but the Finally still resumes layout and
+        ' Exceptions are reported to the user in the Catch, and the Finally still resumes layout and
         ' clears BlnCls_SetStartCtrlValue.
         Me.SuspendLayout()
         Try
@@ -526,7 +526,8 @@ Partial Public Class SFrm_HelpList
             'サーバー重量送り用タイマー初期処理
             Init_SeverTimer()
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.ResumeLayout()
             '初期処理中フララグ
