@@ -145,7 +145,7 @@ LinkSearchEnd:
                         ' Five "+1" entries are appended so rows beyond the configured styles read
                         ' as "1" instead of running off the array. "0" picks the narrow text box
                         ' with a value label beside it. For example, "0+1" becomes 0,1,1,1,1,1,1.
-                        Dim StrLoop_KeyList() As String = (Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo).SearchHelpDispInfo.InsideSearchStyle(IntCls_SearchInfoNo) & "+1+1+1+1+1").Split("+"c)
+                        Dim StrLoop_KeyList() As String = (Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo).SearchHelpDispInfo.InsideSearchStyle(0) & "+1+1+1+1+1").Split("+"c)
 
                         Dim StrLoop_ArraySubDispNames() As String = Nothing         'サブ表示名(日付以外)
                         Dim IntLoop_ComboMaxWidth As Integer = 0                    'コンボボックスの最大幅
@@ -423,8 +423,8 @@ LinkSearchEnd:
                                         Cls_HelpList(IntLoop_CtrlNo).Top = Cls_CtrlInfo.Cls_TextBox(IntLoop_CtrlNo).SetTextBox.Top
                                         Cls_HelpList(IntLoop_CtrlNo).Left = Cls_CtrlInfo.Cls_TextBox(IntLoop_CtrlNo).SetTextBox.Left + Cls_CtrlInfo.Cls_TextBox(IntLoop_CtrlNo).SetTextBox.Width
 
-                                        Cls_HelpList(IntLoop_CtrlNo).Enabled = True
-                                        Cls_HelpList(IntLoop_CtrlNo).Visible = True
+                                        Cls_HelpList(IntLoop_CtrlNo).Enabled = BlnLoop_UseKindVisible
+                                        Cls_HelpList(IntLoop_CtrlNo).Visible = BlnLoop_UseKindVisible
 
                                         Me.Clear_HelpListTag(Cls_HelpList(IntLoop_CtrlNo))
 
@@ -530,7 +530,9 @@ LinkSearchEnd:
 
                             ' The flag is read for the resolved auto-number table, which may
                             ' differ from this form's table.
-                            Chk_AutoNoCount.Checked = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Bln_Help_AutoStringCheck(IntCls_AutoNoCountTableNo)
+                            If IntCls_AutoNoCountTableNo = -1 OrElse ClsPub_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(IntCls_AutoNoCountTableNo) Then
+                                Chk_AutoNoCount.Checked = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Bln_Help_AutoStringCheck(IntCls_AutoNoCountTableNo)
+                            End If
 
                         End If
                     End If
@@ -597,10 +599,16 @@ LinkSearchEnd:
                     ' are Nothing and keep the default width.
                     ReDim Preserve StrLoop_WidthBuf(Int_Columns - 1)
 
+                    Dim IntLoop_ListColNo As Integer = 0
                     For IntLoop_LvColumnsNo As Integer = 0 To StrLoop_WidthBuf.Length - 1
-                        ' Non-numeric and empty entries keep the defined width.
-                        If IsNumeric(StrLoop_WidthBuf(IntLoop_LvColumnsNo)) Then
-                            IntVal_Width(IntLoop_LvColumnsNo) = CInt(ConvertSing(StrLoop_WidthBuf(IntLoop_LvColumnsNo)))
+                        ' Saved widths follow the list's column order, so only columns shown in
+                        ' the list take the next saved entry.
+                        If (Cls_FileInfo.SearchHelpDispInfo(IntVal_SearchNo).DispListStyle(IntLoop_LvColumnsNo) And 1) <> 0 Then
+                            ' Non-numeric and empty entries keep the defined width.
+                            If IsNumeric(StrLoop_WidthBuf(IntLoop_ListColNo)) Then
+                                IntVal_Width(IntLoop_LvColumnsNo) = CInt(ConvertSing(StrLoop_WidthBuf(IntLoop_ListColNo)))
+                            End If
+                            IntLoop_ListColNo += 1
                         End If
                     Next IntLoop_LvColumnsNo
                 End If
