@@ -283,6 +283,8 @@ Partial Public Class SFrm_HelpList
                     Blnflg_SearchNone = True
                 End If
             Catch ex As Exception
+                SetWaiteAnime(False)
+                NSDMsgBox("検索処理でエラーが発生しました。" & vbCrLf & ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
             End Try
         Catch ex As Exception
         Finally
