@@ -218,7 +218,7 @@ Partial Public Class SFrm_HelpList
                                                 Dim ii_3 As Integer
                                                 For ii_3 = 0 To FieldAry_2.Length - 1
                                                     'フィールドデータ収集
-                                                    ObjVal_SourceFieldData = GetFieldValue(ObjInt_Data_2, FieldAry_2)
+                                                    ObjVal_SourceFieldData = GetFieldValue(ObjInt_Data_2, New String() {FieldAry_2(ii_3)})
                                                     If ObjVal_SourceFieldData Is Nothing = False Then
                                                         ' Non-empty linked values are joined with one space,
                                                         ' for example "Sales" and "East" give "Sales East".
