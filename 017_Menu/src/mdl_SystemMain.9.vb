@@ -251,6 +251,7 @@ Partial Module Mdl_SystemMain
 
             Call Init_SetAutoCalcInfo_Kagu(ClsRef_Read_FileInfo.Cls_Csv_Info, CYRIBEX_AutoCalc_SettingInfo.Set_CalcInfo_Setting)
         Catch ex As Exception
+            Throw
 
         Finally
 
