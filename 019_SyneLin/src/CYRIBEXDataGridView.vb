@@ -162,7 +162,7 @@ Public Class CYRIBEXDataGridView
                                         End Using
                                         rectangle.Y += 2
 
-                                        TextRenderer.DrawText(e.Graphics, CStr(e.Value), e.CellStyle.Font, rectangle, e.CellStyle.ForeColor, ColSpanWk.Int_TextFormatFlags)
+                                        TextRenderer.DrawText(e.Graphics, If(TypeOf e.Value Is DBNull, "", CStr(e.Value)), e.CellStyle.Font, rectangle, e.CellStyle.ForeColor, ColSpanWk.Int_TextFormatFlags)
                                     End If
                                 End If
                             End If
