@@ -173,11 +173,12 @@ Partial Public Class CYRIBEXListView
                 Dim ListVIXLoc As ListViewItem = CType(x, ListViewItem)
                 Dim ListVIYLoc As ListViewItem = CType(y, ListViewItem)
                 ' A per-column mode is written back into Mode and kept after the call. A column
-                ' past the end of ColumnModes therefore reuses the last mode taken from the array,
-                ' or String if none was taken.
+                ' past the end of ColumnModes uses String.
                 If Not IntCls_ColumnModes Is Nothing Then
                     If (IntCls_ColumnModes.Length > IntCls_Column) Then
                         IntCls_Mode = IntCls_ColumnModes(IntCls_Column)
+                    Else
+                        IntCls_Mode = ComparerMode.String
                     End If
                 End If
                 Select Case (IntCls_Mode)
@@ -453,8 +454,19 @@ Partial Public Class CYRIBEXListView
                 If (TypeOf Me.ListViewItemSorter Is CYRIBEXListViewItemComparer) Then
                     ' Column has to be set before Sort so the toggled order is used for this
                     ' click.
-                    CType(Me.ListViewItemSorter, CYRIBEXListViewItemComparer).Column = e.Column
-                    Me.Sort()
+                    Dim ClsLoc_Comparer As CYRIBEXListViewItemComparer = CType(Me.ListViewItemSorter, CYRIBEXListViewItemComparer)
+                    Dim IntLoc_OldColumn As Integer = ClsLoc_Comparer.Column
+                    Dim IntLoc_OldOrder As SortOrder = ClsLoc_Comparer.Order
+                    Dim IntLoc_OldMode As CYRIBEXListViewItemComparer.ComparerMode = ClsLoc_Comparer.Mode
+                    ClsLoc_Comparer.Column = e.Column
+                    Try
+                        Me.Sort()
+                    Catch exSort As Exception
+                        ClsLoc_Comparer.Column = IntLoc_OldColumn
+                        ClsLoc_Comparer.Order = IntLoc_OldOrder
+                        ClsLoc_Comparer.Mode = IntLoc_OldMode
+                        Throw
+                    End Try
                     'クリックされたヘッダーの番号を記録
                     IntCls_ColumnClickNoBk = IntCls_ColumnClickNo
                     ' The old column's arrow is cleared only when a different column is clicked. A
