@@ -29,8 +29,10 @@ Public Class CYRIBEXCalendar
                                 ' Both points are screen coordinates from Cursor.Position, not
                                 ' e.Location.
                                 If IsInDoubleClickArea(Cls_LastClickPosition, Windows.Forms.Cursor.Position) Then
-                                    RaiseEvent Event_DoubleClick(Me, e)
                                     BlnCls_LastClickRaisedDoubleClick = True
+                                    Cls_LastClickPosition = Windows.Forms.Cursor.Position
+                                    IntCls64_LastClickTime = Now.Ticks
+                                    RaiseEvent Event_DoubleClick(Me, e)
                                     ' Skips the flag reset so the second click of the pair is
                                     ' still recorded.
                                     GoTo SAVE_LASTCLICK_INFO
