@@ -189,9 +189,10 @@ Public Class WaitAnime
                 Case CYRIBEX_TIMER_STYLE.STYLE_Timers
 
                     If Cls_ServerTimer Is Nothing Then
-                        ' Elapsed of this timer runs on a thread-pool thread, because no
-                        ' SynchronizingObject is set. CtrlTimer_Tick then runs off the UI thread.
+                        ' Elapsed of this timer is marshalled through SynchronizingObject, so
+                        ' CtrlTimer_Tick runs on the UI thread once the control has a handle.
                         Cls_ServerTimer = New Timers.Timer()
+                        Cls_ServerTimer.SynchronizingObject = Me
                         Cls_ServerTimer.Enabled = False
                         AddHandler Cls_ServerTimer.Elapsed, AddressOf Me.CtrlTimer_Tick
                     End If
@@ -420,7 +421,8 @@ Public Class WaitAnime
             SetTimerEnabled(False)
 
             ' Four pens of the same colour and width. PaintCircle picks the pen with the brush
-            ' index, so there must be at least as many pens as brushes.
+            ' index, wrapped to the number of pens.
+            Pen_Dispose()
             ReDim Cls_PaintPen(3)
             Cls_PaintPen(0) = New Pen(value, IntVal_Width)
             Cls_PaintPen(1) = New Pen(value, IntVal_Width)
@@ -469,6 +471,16 @@ Public Class WaitAnime
         Set(ByVal Color As Color)
 
             ' Only element 0 is replaced. Cls_PaintBrush must already hold at least one entry.
+            If Not BlnCls_SetBrushInClass Then
+                Dim Br_Own(Cls_PaintBrush.Length - 1) As SolidBrush
+                For i As Integer = 0 To Cls_PaintBrush.Length - 1
+                    If Cls_PaintBrush(i) IsNot Nothing Then
+                        Br_Own(i) = New SolidBrush(Cls_PaintBrush(i).Color)
+                    End If
+                Next
+                Cls_PaintBrush = Br_Own
+                BlnCls_SetBrushInClass = True
+            End If
             If Cls_PaintBrush(0) IsNot Nothing Then
                 Cls_PaintBrush(0).Dispose()
                 Cls_PaintBrush(0) = Nothing
@@ -927,10 +939,11 @@ Public Class WaitAnime
 
     'Circleの描画
     Private Sub PaintCircle(ByVal IntVal_Stype As PAINT_ELLIPSE_STYLE)
+        Dim Gh_Buffer As Graphics = Nothing
         Try
             '複数の形で描画を行う場合から前画の再描画処理
 
-            Dim Gh_Buffer As Graphics = Graphics.FromImage(PicBitmap)
+            Gh_Buffer = Graphics.FromImage(PicBitmap)
             Dim IntVal_FillAngle As Integer      '塗りつぶしをする領域の角度。
             Dim IntVal_X As Single
             Dim IntVal_Y As Single
@@ -960,7 +973,7 @@ Public Class WaitAnime
 
 
             ' The previous ellipse is painted over in the background colour. The outline styles
-            ' use a 1-pixel pen for this.
+            ' use a pen as wide as the outline pens for this.
             If BlnCls_BeforePaint Then
                 Select Case IntVal_Stype
                     Case PAINT_ELLIPSE_STYLE.OutInFill, PAINT_ELLIPSE_STYLE.InOutFill
@@ -968,7 +981,7 @@ Public Class WaitAnime
                         Gh_Buffer.FillEllipse(Br_Buf, SngCls_Before_X, SngCls_Before_Y, SngCls_Before_Width, SngCls_Before_Height)
                         Br_Buf.Dispose()
                     Case PAINT_ELLIPSE_STYLE.OutInDraw, PAINT_ELLIPSE_STYLE.InOutDraw
-                        Pn_buf = New Pen(PicBox.BackColor)
+                        Pn_buf = New Pen(PicBox.BackColor, Cls_PaintPen(0).Width)
                         Gh_Buffer.DrawEllipse(Pn_buf, SngCls_Before_X, SngCls_Before_Y, SngCls_Before_Width, SngCls_Before_Height)
                         Pn_buf.Dispose()
                 End Select
@@ -1003,8 +1016,8 @@ Public Class WaitAnime
                 Case PAINT_ELLIPSE_STYLE.OutInFill, PAINT_ELLIPSE_STYLE.InOutFill
                     Gh_Buffer.FillEllipse(Cls_PaintBrush(IntCls_BrushesCount), IntVal_X, IntVal_Y, IntVal_Width, IntVal_Height)
                 Case PAINT_ELLIPSE_STYLE.OutInDraw, PAINT_ELLIPSE_STYLE.InOutDraw
-                    ' The pen is indexed with the brush counter (see the note on PenColor).
-                    Gh_Buffer.DrawEllipse(Cls_PaintPen(IntCls_BrushesCount), IntVal_X, IntVal_Y, IntVal_Width, IntVal_Height)
+                    ' The pen is indexed with the brush counter, wrapped to the pen count.
+                    Gh_Buffer.DrawEllipse(Cls_PaintPen(IntCls_BrushesCount Mod Cls_PaintPen.Length), IntVal_X, IntVal_Y, IntVal_Width, IntVal_Height)
             End Select
 
             ' Stored so the next tick can erase exactly this ellipse.
@@ -1018,6 +1031,10 @@ Public Class WaitAnime
 
         Catch ex As Exception
 
+        Finally
+            If Gh_Buffer IsNot Nothing Then
+                Gh_Buffer.Dispose()
+            End If
         End Try
     End Sub
 
