@@ -30,6 +30,15 @@ Public Class Dialog_Calender
         Set(ByVal value As SyneLin.NSDCalendar.NSDMonthCalendar)
             ' Load adds whichever instance is held here to the form, so a replacement must be set
             ' before the dialog is shown.
+            If Not (value Is Me.Cls_MonthCalendar) Then
+                If Not (Me.Cls_MonthCalendar Is Nothing) Then
+                    RemoveHandler Me.Cls_MonthCalendar.Event_DoubleClick, AddressOf Me.MonthCalendar_DoubleClick
+                    Me.Cls_MonthCalendar.Dispose()
+                End If
+                If Not (value Is Nothing) Then
+                    AddHandler value.Event_DoubleClick, AddressOf Me.MonthCalendar_DoubleClick
+                End If
+            End If
             Me.Cls_MonthCalendar = value
         End Set
     End Property
