@@ -130,8 +130,8 @@ Public Class Dialog_KaguEigyousyoList
     ''' データセット処理
     ''' </summary>
     Private Sub SetData()
-        ' With an empty list nothing is written: existing arrays keep their old entries, and a
-        ' Nothing KaguInfo stays Nothing.
+        ' With an empty list the existing arrays are emptied, and a Nothing KaguInfo stays
+        ' Nothing.
         Try
             'システムテーブル
             With Lv_List
@@ -161,6 +161,10 @@ Public Class Dialog_KaguEigyousyoList
                         Me.Cls_KaguInfo.Cls_KaguTableInfo.Str_EigyousyoNames(IntCnt) = .Items.Item(IntCnt).SubItems(1).Text
                     Next
 
+                ElseIf Not Me.Cls_KaguInfo Is Nothing AndAlso _
+                       Not Me.Cls_KaguInfo.Cls_KaguTableInfo Is Nothing Then
+                    ReDim Me.Cls_KaguInfo.Cls_KaguTableInfo.Str_EigyousyoCodes(-1)
+                    ReDim Me.Cls_KaguInfo.Cls_KaguTableInfo.Str_EigyousyoNames(-1)
                 End If
             End With
 
