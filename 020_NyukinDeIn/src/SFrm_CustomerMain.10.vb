@@ -33,7 +33,8 @@ Partial Public Class SFrm_CustomerMain
         ' Sets up the department-store type 02 tab for the table at IntVal_Index. It fills the two
         ' tax-calculation combos, then binds each text-box and check-box column of data pattern 0
         ' to its control on NsdC_Hyakaten_Type2, and builds the move and maintenance lists. An
-        ' exception stops setup part-way with no message, and Finally still disposes BufferInfo.
+        ' exception stops setup part-way and is shown in a message, and Finally still disposes
+        ' BufferInfo.
         Dim BufferInfo As NSD_ControlToBuffer_Info = Nothing
         Try
             '基本変数 --------------------------
@@ -636,7 +637,7 @@ Partial Public Class SFrm_CustomerMain
             DKindInfo.Cls_CtrlMoveInfo.SetSkipList()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' BufferInfo is disposed here whether setup finished or an exception cut it short. It
             ' is created anew on every call, so nothing carries over between tabs.
@@ -653,8 +654,8 @@ Partial Public Class SFrm_CustomerMain
     Private Sub Init_CustomerKaguInfoControl(ByVal IntVal_Index As NSD_PG_CtrlTableInfo)
         ' Sets up the furniture tab for the table at IntVal_Index, binding the columns of data
         ' pattern 0 to NsdC_Kagu1. It also links the sales office code and name boxes to the
-        ' office lookup dialog. An exception stops setup part-way with no message, and Finally
-        ' still disposes BufferInfo.
+        ' office lookup dialog. An exception stops setup part-way and is shown in a message, and
+        ' Finally still disposes BufferInfo.
         Dim BufferInfo As NSD_ControlToBuffer_Info = Nothing
         Try
 
@@ -1138,7 +1139,7 @@ Partial Public Class SFrm_CustomerMain
             DKindInfo.Cls_CtrlMoveInfo.SetSkipList()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             If BufferInfo IsNot Nothing Then
                 BufferInfo.Dispose()
