@@ -362,7 +362,7 @@ Partial Public Class SFrm_CustomerMain
             ' Runs once, after every item has been registered in the loop above.
             ClsOneCtrlInfo.Cls_CtrlMoveInfo.SetSkipList()
         Catch ex As Exception
-
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         Finally
             ' ClsNCInfo is disposed on success and on failure. It may still be Nothing if an
             ' exception came before it was created.
@@ -678,7 +678,7 @@ Partial Public Class SFrm_CustomerMain
             ' Runs once, after every item has been registered in the loop above.
             ClsOneCtrlInfo.Cls_CtrlMoveInfo.SetSkipList()
         Catch ex As Exception
-
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         Finally
             If ClsNCInfo Is Nothing = False Then
                 ClsNCInfo.Dispose()
