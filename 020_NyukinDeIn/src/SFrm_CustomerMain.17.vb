@@ -634,7 +634,9 @@ Partial Public Class SFrm_CustomerMain
 
                 Exit Try
             Catch ex As Exception
-
+                CYRIBEXMsgBox("検索データの取得に失敗しました。" & ex.Message, MessageBoxButtons.OK, Nothing, _
+                          Windows.Forms.MessageBoxIcon.Error, _
+                          Windows.Forms.MessageBoxDefaultButton.Button1, Me)
             End Try
 
         Catch ex As Exception
