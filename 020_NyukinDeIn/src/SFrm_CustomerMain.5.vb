@@ -310,7 +310,8 @@ Partial Public Class SFrm_CustomerMain
             ' or failed.
             SetLbl_WriteMaxDataCount()
         Catch ex As Exception
-
+            Mdl_Common.ClsPub_DataFile.NOTSET_ERR_SUCCESS = False
+            Mdl_Msg.NSDMsgBox("登録に失敗しました。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
     End Sub
 
