@@ -781,6 +781,8 @@ Partial Public Class SFrm_CustomerMain
 #End Region
 
         Catch ex As Exception
+            System.Diagnostics.Trace.WriteLine(ex.ToString())
+            System.Windows.Forms.MessageBox.Show(Me, ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         Finally
             ' Runs even when setup fails part way, so the buffer info is always released.
