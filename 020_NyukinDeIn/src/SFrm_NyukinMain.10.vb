@@ -407,7 +407,7 @@ Partial Public Class SFrm_NyukinMain
                     ' moves up into row 1 and the last row is cleared.
                     For IntLocal_Loop = 0 To IntLocal_MeisaiCount - 1                           '入力されている明細数分
 
-                        If IntLocal_MeisaiIndexFlg(IntLocal_Loop) = False Then
+                        Do While IntLocal_MeisaiIndexFlg(IntLocal_Loop) = False
                             '明細なし→以降のデータが存在する場合詰める処理
                             IntLocal_DelFromIndex = IntLocal_Meisai_FieldTextBoxCount + (IntLocal_Meisai_FieldTextBoxCount2 * IntLocal_Loop)
                             ' The copy stops one row width before the end so that the source index
@@ -417,7 +417,7 @@ Partial Public Class SFrm_NyukinMain
                             For IntLocal_Loop1 = IntLocal_DelFromIndex To IntLocal_DelToIndex
                                 .Cls_TextBox(IntLocal_Loop1).SetTextBox.Text = .Cls_TextBox(IntLocal_Loop1 + IntLocal_Meisai_FieldTextBoxCount2).SetTextBox.Text
                             Next
-                            For IntLocal_Loop1 = IntLocal_Loop + 1 To IntLocal_MeisaiCount - 2      '存在フラグを前へ移動
+                            For IntLocal_Loop1 = IntLocal_Loop To IntLocal_MeisaiIndexFlg.Length - 2      '存在フラグを前へ移動
                                 IntLocal_MeisaiIndexFlg(IntLocal_Loop1) = IntLocal_MeisaiIndexFlg(IntLocal_Loop1 + 1)
                             Next
                             IntLocal_MeisaiIndexFlg(IntLocal_MeisaiIndexFlg.Length - 1) = False
@@ -426,7 +426,7 @@ Partial Public Class SFrm_NyukinMain
                             '表示結果から求められる最終入力明細行を１件分削除
                             ClearAllDenpyouCtrl(Cls_NowDenpyouKind, IntLocal_MeisaiIndexFlg.Length - 1)
                             SetFixData(Cls_NowDenpyouKind, IntLocal_MeisaiIndexFlg.Length - 1)      '固定情報表示
-                        End If
+                        Loop
                     Next
                     '明細行の必須チェック
                     For IntLocal_Loop = 0 To IntLocal_MeisaiCount - 1                           '入力されている明細数分
@@ -598,7 +598,7 @@ Partial Public Class SFrm_NyukinMain
                         End Select
                     End If
                 Catch ex As Exception
-
+                    NSDMsgBox("登録に失敗しました。" & vbCrLf & ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
                 Finally
 
                 End Try
