@@ -242,7 +242,7 @@ Partial Public Class SFrm_NyukinMain
             'キー操作でFocus移動時のBackColor変更
             DirectCast(sender, NumericUpDown).BackColor = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_InputTextBackColor
             ' On focus the spinner switches to the input font size.
-            DirectCast(sender, NumericUpDown).Font = New Font(DirectCast(sender, NumericUpDown).Font.FontFamily, Mdl_Common.GetTextFontSize)
+            ReplaceFont(DirectCast(sender, NumericUpDown), New Font(DirectCast(sender, NumericUpDown).Font.FontFamily, Mdl_Common.GetTextFontSize))
             GB_Search.BorderColor = Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_TitleForColor
             GB_Search.Refresh()
         Catch ex As Exception
@@ -262,13 +262,23 @@ Partial Public Class SFrm_NyukinMain
             Dim fontsize As Single = Mdl_Common.GetTextFontSize(, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL)
             ' A Font size of 0 would throw, so the font is kept when no size is returned.
             If fontsize <> 0 Then
-                DirectCast(sender, NumericUpDown).Font = New Font(DirectCast(sender, NumericUpDown).Font.FontFamily, Mdl_Common.GetTextFontSize(, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL))
+                ReplaceFont(DirectCast(sender, NumericUpDown), New Font(DirectCast(sender, NumericUpDown).Font.FontFamily, Mdl_Common.GetTextFontSize(, NSDTextBox.NSD_TEXT_INPUT_TEXT_SIZE.SIZE_NORMAL)))
             End If
             GB_Search.BorderColor = System.Drawing.Color.White
             GB_Search.Refresh()
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    ''' <summary>コントロールのフォントを差し替え、不要になった旧フォントを解放します。</summary>
+    Private Sub ReplaceFont(ByVal ctrl As Control, ByVal newFont As Font)
+        Dim oldFont As Font = ctrl.Font
+        ctrl.Font = newFont
+        ' A font inherited from the parent or the default font is shared and is kept.
+        If oldFont IsNot Control.DefaultFont AndAlso (ctrl.Parent Is Nothing OrElse oldFont IsNot ctrl.Parent.Font) Then
+            oldFont.Dispose()
+        End If
     End Sub
 
     ''' <summary>先頭表示ボタン クリックイベント</summary>
@@ -297,7 +307,7 @@ Partial Public Class SFrm_NyukinMain
             If NUD_DispData.Value <> 1 Then
                 NUD_DispData.Value = 1
             Else
-                Disp_SearchData(NSDClass.NSD_PG_SearchDataNoStyle.Data_First, 1)
+                Disp_SearchData(NSDClass.NSD_PG_SearchDataNoStyle.Data_First, 0)
             End If
 
         Catch ex As Exception
@@ -373,7 +383,7 @@ Partial Public Class SFrm_NyukinMain
                 If Not .Value = .Maximum Then
                     .Value = .Maximum
                 Else
-                    Disp_SearchData(NSDClass.NSD_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum))
+                    Disp_SearchData(NSDClass.NSD_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum) - 1)
                 End If
             End With
         Catch ex As Exception
