@@ -433,7 +433,7 @@ Partial Public Class SFrm_NyukinMain
 
             ' Field names and control indexes for both directions come from this table's layout
             ' for IntVal_DataNo.
-            enmLoc_TableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou
+            enmLoc_TableNo = NSDSystemTable.TableNo.Tbl_NyukinDenpyou
             intLoc_TableItemMaxIndexCnt = ClsPub_SystemTableWrite.GetTableFieldMaxCount(enmLoc_TableNo, IntVal_DataNo, _
                                                                                         NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, _
                                                                                         NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
@@ -607,7 +607,7 @@ Partial Public Class SFrm_NyukinMain
             End Select
             ClsLoc_StrcInfo = Nothing
         Catch ex As Exception
-
+            Throw
         Finally
             System.Threading.Thread.CurrentThread.CurrentCulture = BaseCultureInfo
         End Try
