@@ -51,7 +51,7 @@ Partial Public Class SFrm_NyukinMain
         ' Captured before the Try so that the Finally block can always restore it.
         Dim ClsSaveCulture As System.Globalization.CultureInfo = System.Globalization.CultureInfo.CurrentCulture
 
-        ' Any exception stops the copy at the field that raised it and is not passed to the
+        ' Any exception stops the copy at the field that raised it and is passed on to the
         ' caller. Fields copied before that point keep their new values.
         Try
             ' Runs under the invariant culture so that IsDate, CDate, Format, IsNumeric and the
@@ -428,12 +428,14 @@ Partial Public Class SFrm_NyukinMain
                                                     End If
                                                 End If
 
-                                            ' This case compares the whole style value, unlike the
-                                            ' bit tests above. The record number in Tag replaces
-                                            ' the typed text only when the style is exactly
-                                            ' Style_SetIDValue.
-                                            Case NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
-                                                objWork_Tag = ClsVal_DKind.Cls_TextBox(intBufCtrlCnt).SetTextBox.Tag
+                                            ' The ID flag is tested as a bit, like the tests above.
+                                            ' The record number in Tag replaces the typed text
+                                            ' whenever the style has Style_SetIDValue set.
+                                            Case Else
+                                                If (FieldInfo_Work.Int_Specially_InputStyle And _
+                                                    NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue) <> 0 Then
+                                                    objWork_Tag = ClsVal_DKind.Cls_TextBox(intBufCtrlCnt).SetTextBox.Tag
+                                                End If
                                         End Select
 
                                         objWork_FieldInfo = ClsRef_Header.GetType.GetField(strFieldName)
@@ -519,8 +521,11 @@ Partial Public Class SFrm_NyukinMain
                                                         End If
                                                     End If
 
-                                                Case NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
-                                                    objWork_Tag = ClsVal_DKind.Cls_TextBox(intBufCtrlCnt).SetTextBox.Tag
+                                                Case Else
+                                                    If (FieldInfo_Work.Int_Specially_InputStyle And _
+                                                        NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue) <> 0 Then
+                                                        objWork_Tag = ClsVal_DKind.Cls_TextBox(intBufCtrlCnt).SetTextBox.Tag
+                                                    End If
                                             End Select
 
                                             objWork_FieldInfo = ClsRef_Meisai(intCnt).GetType.GetField(strFieldName)
@@ -550,6 +555,7 @@ Partial Public Class SFrm_NyukinMain
             Exit Sub
 
         Catch ex As Exception
+            Throw
 
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = ClsSaveCulture
