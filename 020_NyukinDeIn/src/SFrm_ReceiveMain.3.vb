@@ -404,25 +404,26 @@ Partial Public Class SFrm_ReceiveMain
     ''' <returns></returns>
     ''' <remarks></remarks>
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
-        ' The keys listed here are taken before the focused control sees them. Returning True
+        ' The keys handled below are taken before the focused control sees them. Returning True
         ' consumes the key, so neither the control nor the form's KeyDown handles it again. Any
         ' other key falls through to the base class.
         Select Case keyData
-            '#Delete
-            Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Delete,
-                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList,
-                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Print,
-                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_NEWData,
+            Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_NEWData,
                 ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write,
-                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_LookFolder,
                 ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_BeforeData,
                 ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_AfterData,
-                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_INSERT,
                 ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_END,
                 ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_FirstData,
                 ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_LastData
                 Call SFrm_Main_KeyDown_Sub(keyData)
                 Return True
+            '#Delete
+            Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Delete,
+                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList,
+                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Print,
+                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_LookFolder,
+                ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_INSERT
+                '# 処理が無いキーはコントロールへ渡す
         End Select
 
         Return MyBase.ProcessCmdKey(msg, keyData)
@@ -735,7 +736,7 @@ Partial Public Class SFrm_ReceiveMain
                                             "さしすせそ" & ControlChars.CrLf &
                                             "たちつてと" & ControlChars.CrLf &
                                             "なにぬねの"
-                            Case 5
+                            Case 4
                                 .Str_Memo = Nothing
                         End Select
 
