@@ -322,7 +322,7 @@ Partial Public Class SFrm_ReceiveMain
             Else
 
                 ''検索処理実行（先頭のデータへ移動）
-                Disp_SearchData(NSD_PG_SearchDataNoStyle.Data_First, 1)
+                Disp_SearchData(NSD_PG_SearchDataNoStyle.Data_First, If(Me.Cls_SearchKeyList Is Nothing OrElse Me.Cls_SearchKeyList.Length = 0, 1, 0))
 
             End If
 
@@ -441,7 +441,7 @@ Partial Public Class SFrm_ReceiveMain
                 Else
 
                     '最終のデータへ移動を行ないます。
-                    Call Disp_SearchData(NSD_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum))
+                    Call Disp_SearchData(NSD_PG_SearchDataNoStyle.Data_Last, If(Me.Cls_SearchKeyList Is Nothing OrElse Me.Cls_SearchKeyList.Length = 0, CInt(.Maximum), CInt(.Maximum) - 1))
 
                 End If
 
