@@ -760,6 +760,8 @@ Partial Public Class SFrm_UriagesyuukeiMain
             Lbl_CustomerTotalStyle.ForeColor = Cls_LostFocus_LabelColor
 
             GB_SeikyuDay.ForeColor = Cls_LostFocus_LabelColor
+            GB_SeikyuDay.BorderColor = Color.White
+            GB_SeikyuDay.Update()
 
             'コンボボックスの色
             DirectCast(sender, ComboBox).BackColor = Cls_ComboboxLostFocusColor
