@@ -65,4 +65,23 @@ Public Class CoreHelpListTests
         End Using
     End Sub
 
+    ' 自動採番の権限なし: 前回の検索キーを復元しても、権限がないので外した「自動採番」は入らない
+    <Fact>
+    Public Sub AutoNumberStaysOffWithoutTheRight()
+        NewDataFolder()
+        Dim IntTable As Integer = CInt(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        ClsPub_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(IntTable) = False
+        ' 前回は2つ目の検索キーで、自動採番にチェックあり(既定)
+        ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Int_Help_SearchKeyNo(IntTable) = 1
+        Assert.True(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Bln_Help_AutoStringCheck(IntTable))
+        Using Frm As New SFrm_HelpList
+            Frm.FileInfo = ClsPub_DataFile.GetFileInfo(IntTable)
+            Frm.Show()
+            Application.DoEvents()
+            Assert.Equal(1, Frm.Cmb_SearchKeyName.SelectedIndex)
+            Assert.False(Frm.Chk_AutoNoCount.Enabled)
+            Assert.False(Frm.Chk_AutoNoCount.Checked)
+        End Using
+    End Sub
+
 End Class
