@@ -84,8 +84,7 @@ Public Class CYRIBEXGroupBox
     End Sub
 #Region "各プロパティを定義"
     ''' <summary>
-    ''' Each setter calls Update, which only paints regions that are already invalidated. A new
-    ''' value therefore appears at the next repaint.
+    ''' Each setter calls Invalidate, so a new value appears at the next repaint.
     ''' </summary>
     Public Property GBBackColor As System.Drawing.Color
         Get
@@ -93,7 +92,7 @@ Public Class CYRIBEXGroupBox
         End Get
         Set(value As System.Drawing.Color)
             Cls_BorderInBackColor = value
-            Me.Update()
+            Me.Invalidate()
         End Set
     End Property
     Public Property BorderColor As System.Drawing.Color
@@ -102,7 +101,7 @@ Public Class CYRIBEXGroupBox
         End Get
         Set(value As System.Drawing.Color)
             Cls_BorderColor = value
-            Me.Update()
+            Me.Invalidate()
         End Set
     End Property
 
@@ -112,7 +111,7 @@ Public Class CYRIBEXGroupBox
         End Get
         Set(value As System.Windows.Forms.ButtonBorderStyle)
             Cls_BorderStyle = value
-            Me.Update()
+            Me.Invalidate()
         End Set
     End Property
     Public Property BorderWidth As System.Int32
@@ -121,7 +120,7 @@ Public Class CYRIBEXGroupBox
         End Get
         Set(value As System.Int32)
             IntCls_BorderWidth = value
-            Me.Update()
+            Me.Invalidate()
         End Set
     End Property
     Public Property Border3DStyle As System.Windows.Forms.Border3DStyle
@@ -130,7 +129,7 @@ Public Class CYRIBEXGroupBox
         End Get
         Set(value As System.Windows.Forms.Border3DStyle)
             Cls_Border3DStyle = value
-            Me.Update()
+            Me.Invalidate()
         End Set
     End Property
     Public Property Border3D As Boolean
@@ -139,7 +138,7 @@ Public Class CYRIBEXGroupBox
         End Get
         Set(value As Boolean)
             BlnCls_Border3D = value
-            Me.Update()
+            Me.Invalidate()
         End Set
     End Property
     Public Property TextBackStyle As CYRIBEXGroupBox_TextBackStyle
@@ -148,7 +147,7 @@ Public Class CYRIBEXGroupBox
         End Get
         Set(value As CYRIBEXGroupBox_TextBackStyle)
             IntCls_TextBackStyle = value
-            Me.Update()
+            Me.Invalidate()
         End Set
     End Property
 #End Region
@@ -180,7 +179,9 @@ Public Class CYRIBEXGroupBox
                 rect.Height = CInt(rect.Height - MessureBoundsF.Height / 2)
 
                 'テキスト領域外部をフィル
-                e.Graphics.FillRectangle(New SolidBrush(Cls_BorderInBackColor), rect)
+                Using fillBrush = New SolidBrush(Cls_BorderInBackColor)
+                    e.Graphics.FillRectangle(fillBrush, rect)
+                End Using
 
                 If BlnCls_Border3D = True Then
                     ControlPaint.DrawBorder3D(e.Graphics, rect, Cls_Border3DStyle)
@@ -254,7 +255,9 @@ Public Class CYRIBEXGroupBox
                             BackRect.Y = IntCls_BorderWidth + 1
                             BackRect.Width = MessureBoundsF.Width - (IntCls_BorderWidth * 2)
                             BackRect.Height = MessureBoundsF.Height - IntCls_BorderWidth
-                            e.Graphics.FillRectangle(New SolidBrush(Cls_BorderInBackColor), rect2)
+                            Using captionBrush = New SolidBrush(Cls_BorderInBackColor)
+                                e.Graphics.FillRectangle(captionBrush, rect2)
+                            End Using
                             rect.X = CInt(rect2.X)
                             rect.Y = 0
                             rect.Width = CInt(MessureBoundsF.Width)
@@ -265,7 +268,9 @@ Public Class CYRIBEXGroupBox
                                 BackRect.Y = IntCls_BorderWidth + 2
                                 BackRect.Width = MessureBoundsF.Width - ((IntCls_BorderWidth + 1) * 2)
                                 BackRect.Height = MessureBoundsF.Height - IntCls_BorderWidth
-                                e.Graphics.FillRectangle(New SolidBrush(Cls_BorderInBackColor), rect2)
+                                Using innerBrush = New SolidBrush(Cls_BorderInBackColor)
+                                    e.Graphics.FillRectangle(innerBrush, BackRect)
+                                End Using
                             Else
                                 ControlPaint.DrawBorder(e.Graphics, rect, BorderColor, IntCls_BorderWidth, Cls_BorderStyle,
                                             BorderColor, IntCls_BorderWidth, Cls_BorderStyle,
@@ -281,9 +286,13 @@ Public Class CYRIBEXGroupBox
                     'フォントの描画色
                     If Me.Enabled Then
                         ' A disabled box draws its caption in GrayText instead of ForeColor.
-                        e.Graphics.DrawString(Text, Me.Font, New SolidBrush(ForeColor), rect2)
+                        Using textBrush = New SolidBrush(ForeColor)
+                            e.Graphics.DrawString(Text, Me.Font, textBrush, rect2)
+                        End Using
                     Else
-                        e.Graphics.DrawString(Text, Me.Font, New SolidBrush(System.Drawing.SystemColors.GrayText), rect2)
+                        Using grayBrush = New SolidBrush(System.Drawing.SystemColors.GrayText)
+                            e.Graphics.DrawString(Text, Me.Font, grayBrush, rect2)
+                        End Using
                     End If
 
                 End If
