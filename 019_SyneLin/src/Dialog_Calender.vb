@@ -17,6 +17,15 @@ Public Class Dialog_Calender
             Return (Cls_MonthCalendar)
         End Get
         Set(ByVal Value As CYRIBEXCalendar.CYRIBEXMonthCalendar)
+            If Not Value Is Cls_MonthCalendar Then
+                If Not Cls_MonthCalendar Is Nothing Then
+                    RemoveHandler Cls_MonthCalendar.Event_DoubleClick, AddressOf MonthCalendar_DoubleClick
+                    Cls_MonthCalendar.Dispose()
+                End If
+                If Not Value Is Nothing Then
+                    AddHandler Value.Event_DoubleClick, AddressOf MonthCalendar_DoubleClick
+                End If
+            End If
             Cls_MonthCalendar = Value
         End Set
     End Property
@@ -43,8 +52,7 @@ Public Class Dialog_Calender
 
     Private Sub Dialog_Calender_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Try
-            ' A calendar passed in through Month_Calender is not subscribed here, so double-click
-            ' confirms only if the caller wires it.
+            ' A calendar passed in through Month_Calender was subscribed by its setter.
             If Cls_MonthCalendar Is Nothing Then
                 Cls_MonthCalendar = New NSDCalendar.NSDMonthCalendar
                 AddHandler Cls_MonthCalendar.Event_DoubleClick, AddressOf MonthCalendar_DoubleClick
