@@ -884,11 +884,11 @@ Public Class WaitAnime
 
     'Sweepの描画
     Private Sub PaintSweep()
+        Dim Gh_Buffer As Graphics = Nothing
         Try
             'https://www.w3.org/wiki/CSS/Properties/color/keywords#CSS_color_names.2C_named_colors_.28144.29
             '複数の形で描画を行う場合から前画の再描画処理
 
-            Dim Gh_Buffer As Graphics = Nothing
             Dim IntVal_LastSweepAngle As Integer '描画する領域の開始角度
             Dim IntVal_SweepAngle As Integer     '描画する領域の角度
             Dim IntVal_LastFillAngle As Integer  '塗りつぶしをする領域の開始角度。
@@ -934,6 +934,10 @@ Public Class WaitAnime
 
         Catch ex As Exception
 
+        Finally
+            If Gh_Buffer IsNot Nothing Then
+                Gh_Buffer.Dispose()
+            End If
         End Try
     End Sub
 
