@@ -930,4 +930,20 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 取込(営業所リスト): 全行を削除して OK すると、得意先側のリストも空になる
+    <Fact>
+    Public Sub BranchListWithEveryRowDeletedComesBackEmpty()
+        Dim Info As New Dialog_KaguEigyousyoList.NSD_Customer_Kagu_EigyousyoInfo
+        Info.Cls_KaguTableInfo = New NSDSystemTable.NSDTbl_CustomerKaguInfo With {.Str_EigyousyoCodes = {"01"}, .Str_EigyousyoNames = {"本店"}}
+        Using Dlg As New Dialog_KaguEigyousyoList With {.KaguInfo = Info}, Driver As New DialogDriver With {.Answer = DialogResult.Yes}
+            Dlg.Show()
+            Dlg.Lv_List.Items(0).Selected = True
+            Dlg.Btn_Delete.PerformClick()
+            Assert.Equal(0, Dlg.Lv_List.Items.Count)
+            Dlg.OK_Button.PerformClick()
+            Assert.True(Dlg.DataChange)
+            Assert.Empty(Info.Cls_KaguTableInfo.Str_EigyousyoCodes)
+        End Using
+    End Sub
+
 End Class
