@@ -247,7 +247,7 @@ Partial Public Class NSDPrintOut
                     Graphics_Print.RotateTransform(SngVal_Rotate)                   '回転指定の時、角度を指定
                 End If
                 'Bmp作成
-                Graphics_Print.DrawImage(ClsRef_Image, StrcLoc_DestinationRect)
+                Graphics_Print.DrawImage(ClsRef_Image, StrcLoc_DestinationRect, StrcLoc_SourceRect, GraphicsUnit.Pixel)
                 Booln_ReturnVal = True
             End If
 
