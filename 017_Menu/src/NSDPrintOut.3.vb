@@ -302,7 +302,7 @@ Partial Public Class NSDPrintOut
                     Case NSDBackgroundStyle.Normal 'ノーマル
                         Pen_Temp = New Pen(Val_Color, SngL_LinePx)
                     Case NSDBackgroundStyle.Gradation 'グラデーション
-                        Dim RectF_TempA As New RectangleF(SngVal_X, SngVal_Y, SngVal_X + SngVal_Width, SngVal_Y + SngVal_Height)
+                        Dim RectF_TempA As New RectangleF(SngVal_X, SngVal_Y, SngVal_Width, SngVal_Height)
                         SetGradationBrush(NSDBorderKind.Origin, RectF_TempA)
                         Pen_Temp = New Pen(Cls_LinearGB(0), SngL_LinePx)
                     Case NSDBackgroundStyle.Gradation_SelectArea '選択した範囲内でグラデーション
