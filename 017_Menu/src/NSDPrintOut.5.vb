@@ -55,15 +55,15 @@ Partial Public Class NSDPrintOut
                         Case NSDBackgroundStyle.Normal      '標準表示
                             Cls_Pen = New Pen(Val_Color, SngLineWidth)
                         Case NSDBackgroundStyle.Gradation   'グラデーション
-                            Dim Rectf As RectangleF = New RectangleF(SngVal_X, SngVal_Y, SngVal_X + SngVal_ArcWidth, SngVal_Y + SngVal_ArcHeight)
+                            Dim Rectf As RectangleF = New RectangleF(SngVal_X, SngVal_Y, SngVal_ArcWidth, SngVal_ArcHeight)
                             Call SetGradationBrush(NSDBorderKind.Origin, Rectf)
 
-                            ' The pen takes the brush from the class array. Only the pen is
-                            ' disposed in Finally; the brush remains owned by the array.
+                            ' The pen takes the brush from the class array. Only the pen and the
+                            ' Graphics are disposed in Finally; the brush remains owned by the array.
                             Cls_Pen = New Pen(CType(Cls_LinearGB(NSDBorderKind.Origin), Brush), SngLineWidth)
                         Case NSDBackgroundStyle.Gradation_SelectArea    'グラデーション（範囲指定)
                             Dim Rectf As RectangleF = New RectangleF(SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(0, NSDBorderKind.Origin),
-                                                                     SngCls_GradationAreaX(1, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin))
+                                                                     SngCls_GradationAreaX(1, NSDBorderKind.Origin) - SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin) - SngCls_GradationAreaY(0, NSDBorderKind.Origin))
                             Call SetSelectAreaGradationBrush(NSDBorderKind.Origin, Rectf)
 
                             Cls_Pen = New Pen(CType(Cls_SelectLinearGB(NSDBorderKind.Origin), Brush), SngLineWidth)
@@ -88,6 +88,7 @@ Partial Public Class NSDPrintOut
                         Cls_Pen.Dispose()
                         Cls_Pen = Nothing
                     End If
+                    Cls_Gr.Dispose()
                 End Try
             End If
         Catch ex As Exception
@@ -143,7 +144,7 @@ Partial Public Class NSDPrintOut
                             Cls_Pen = New Pen(CType(Cls_LinearGB(NSDBorderKind.Origin), Brush), SngLineWidth)
                         Case NSDBackgroundStyle.Gradation_SelectArea    'グラデーション（範囲指定)
                             Dim Rectf As RectangleF = New RectangleF(SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(0, NSDBorderKind.Origin),
-                                                                     SngCls_GradationAreaX(1, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin))
+                                                                     SngCls_GradationAreaX(1, NSDBorderKind.Origin) - SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin) - SngCls_GradationAreaY(0, NSDBorderKind.Origin))
                             Call SetSelectAreaGradationBrush(NSDBorderKind.Origin, Rectf)
 
                             Cls_Pen = New Pen(CType(Cls_SelectLinearGB(NSDBorderKind.Origin), Brush), SngLineWidth)
@@ -165,6 +166,7 @@ Partial Public Class NSDPrintOut
                         Cls_Pen.Dispose()
                         Cls_Pen = Nothing
                     End If
+                    Cls_Gr.Dispose()
                 End Try
             End If
         Catch ex As Exception
@@ -221,7 +223,7 @@ Partial Public Class NSDPrintOut
 
                         Case NSDBackgroundStyle.Gradation_SelectArea    'グラデーション（範囲指定)
                             Dim Rectf As RectangleF = New RectangleF(SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(0, NSDBorderKind.Origin),
-                                                                   SngCls_GradationAreaX(1, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin))
+                                                                   SngCls_GradationAreaX(1, NSDBorderKind.Origin) - SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin) - SngCls_GradationAreaY(0, NSDBorderKind.Origin))
                             Call SetSelectAreaGradationBrush(NSDBorderKind.Origin, Rectf)
 
                             'その四角を元に、グラデーションを設定
@@ -236,6 +238,8 @@ Partial Public Class NSDPrintOut
             End If
 
         Catch ex As Exception
+        Finally
+            If Cls_Gr Is Nothing = False Then Cls_Gr.Dispose()
         End Try
         Return BlnRtnVal
     End Function
@@ -281,6 +285,8 @@ Partial Public Class NSDPrintOut
             End If
 
         Catch ex As Exception
+        Finally
+            If Cls_Gr Is Nothing = False Then Cls_Gr.Dispose()
         End Try
         Return BlnRtnVal
     End Function
@@ -333,7 +339,7 @@ Partial Public Class NSDPrintOut
 
                         Case NSDBackgroundStyle.Gradation   'グラデーション
                             '四角を指定
-                            Dim Rectf As RectangleF = New RectangleF(SngRef_X1, SngRef_Y1, SngRef_X2, SngRef_Y2)
+                            Dim Rectf As RectangleF = New RectangleF(SngRef_X1, SngRef_Y1, SngRef_X2 - SngRef_X1, SngRef_Y2 - SngRef_Y1)
                             Call SetGradationBrush(NSDBorderKind.Origin, Rectf)
 
                             'その四角を元に、グラデーションを設定
@@ -342,7 +348,7 @@ Partial Public Class NSDPrintOut
 
                         Case NSDBackgroundStyle.Gradation_SelectArea    'グラデーション（範囲指定)
                             Dim Rectf As RectangleF = New RectangleF(SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(0, NSDBorderKind.Origin),
-                                                                     SngCls_GradationAreaX(1, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin))
+                                                                     SngCls_GradationAreaX(1, NSDBorderKind.Origin) - SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin) - SngCls_GradationAreaY(0, NSDBorderKind.Origin))
                             Call SetSelectAreaGradationBrush(NSDBorderKind.Origin, Rectf)
 
                             'その四角を元に、グラデーションを設定
@@ -356,6 +362,8 @@ Partial Public Class NSDPrintOut
                 End Using
             End If
         Catch ex As Exception
+        Finally
+            If Cls_Gr Is Nothing = False Then Cls_Gr.Dispose()
         End Try
         Return BlnRtnVal
     End Function
@@ -403,6 +411,8 @@ Partial Public Class NSDPrintOut
             End If
 
         Catch ex As Exception
+        Finally
+            If Cls_Gr Is Nothing = False Then Cls_Gr.Dispose()
         End Try
         Return BlnRtnVal
     End Function
