@@ -706,6 +706,7 @@ Partial Public Class NSDUriageDenpyou
                     .Int_SampleDataStyle = IntLoc_SampleDataStyle
                 End With
             Catch ex As Exception
+                Set_Item = False
             End Try
         End Function
 
