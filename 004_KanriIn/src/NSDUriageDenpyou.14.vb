@@ -41,9 +41,9 @@ Partial Public Class NSDUriageDenpyou
         ''' </summary>
         Public Function Set_Item(ByVal IntVal_Index As Integer, ByRef ClsRef_Item As NSDPrinterPrintInfo.NSDPPI_ItemInfo) As Boolean
             ' Fills ClsRef_Item with the position, width and sample data of print item
-            ' IntVal_Index (0 to 41). The return value starts as True and is False only for an
+            ' IntVal_Index (0 to 41). The return value starts as True and is False for an
             ' unknown index. Even then the item is still filled with the defaults declared below.
-            ' An exception inside the Try leaves the return value as it was set so far.
+            ' An exception inside the Try also makes it False.
             Set_Item = True
 
             Dim Bln_Print As Boolean = True
@@ -726,6 +726,7 @@ Partial Public Class NSDUriageDenpyou
                     .Int_SampleDataStyle = IntVal_SamepleDataStyle
                 End With
             Catch ex As Exception
+                Set_Item = False
             End Try
         End Function
 
