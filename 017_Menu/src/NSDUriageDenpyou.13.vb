@@ -1805,6 +1805,7 @@ Partial Public Class NSDUriageDenpyou
                                 Print_HorizontalSettingStyle = NSDClass.NSD_Print_Horizontal_Setting_Style.Style_FixInputCount
                                 Alignment_FixCount = NSDClass.NSD_HorizontalAlignment.Right
                                 IntPrint_FixCount = 5
+                                SngPrint_Width_Space = 1
                                 SngPrint_AddY = 1.89
 
                             Case 6
