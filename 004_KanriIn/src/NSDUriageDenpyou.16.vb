@@ -2190,6 +2190,8 @@ Partial Public Class NSDUriageDenpyou
                                 Int_Print_FixCount_Align = NSDClass.NSD_HorizontalAlignment.Right
                                 Int_Print_FixCount = 5
 
+                                Sng_Print_Width_Space = 1
+
                                 Str_SampleData = "12345"
 
                             Case 6
