@@ -255,6 +255,18 @@ Public Class CorePrintTests
         Assert.Equal(3600L, Total)
     End Sub
 
+    ' ターンアラウンド伝票 スタイル5: 入り数の5桁の固定欄は1桁ずつ間隔をとり、ケースの欄の始まりで終わる
+    <Fact>
+    Public Sub TurnaroundStyle5PiecesPerCaseCellsReachTheCaseColumn()
+        NewDataFolder()
+        Using Slip As New NSDUriageDenpyou.NSDUriage_Turnaround
+            Dim Layout As NSDPrinterPrintInfo.NSD_P_LayoutInfo = Nothing
+            Slip.Init_Item(Layout, 5)
+            Dim Irisuu As NSDPrinterPrintInfo.NSDPPI_ItemInfo = Layout.EntryItems(25)
+            Assert.Equal(Layout.EntryItems(27).Sng_Print_X, Irisuu.Sng_Print_X + Irisuu.Int_Print_FixCount * Irisuu.Sng_Print_Width_Space)
+        End Using
+    End Sub
+
     ' 請求書レイアウトの複写(002 のレイアウト編集が控えを取る): 初期値から作ったファイル名の無いレイアウトも複写できる
     <Fact>
     Public Sub InvoiceLayoutWithoutFileNameIsCopied()
