@@ -827,6 +827,22 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 得意先台帳: 家具統一伝票も使う会社でも、登録は黙って終わらない(登録したか失敗したかを知らせる)
+    <Fact>
+    Public Sub CustomerSaveAlwaysAnswersWhenTheCompanyUsesFurnitureSlips()
+        Dim Data = NewData()
+        ClsPub_Table.MyCompanyInfo.ExclusiveDenpyouStyle(NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.D_Kagu) = True
+        Assert.True(Write_MyCompanyInfo(ClsPub_Table.MyCompanyInfo))
+        Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Frm.Tab_Customer.SelectedTab = Frm.TabOther
+            TypeInto(Frm.Txt_Memo, "家具売場")
+            TypeInto(Frm.Txt_KanaName, "")
+            Assert.Contains(SaveForm(Frm).LastOrDefault, {"登録しました。", "登録に失敗しました。"})
+        End Using
+    End Sub
+
     ' 得意先台帳: 入力テキストのサイズは選んだ項目にチェックが付く
     <Fact>
     Public Sub CustomerMasterChecksTheChosenTextSize()
