@@ -329,19 +329,14 @@ Partial Public Class NSDSystemTable
         ''' </summary>
         Public Enum NSD_GoodsTaxKbn
             ''' <summary>
-            ''' Non-taxable kinds use 11 to 13 and taxable kinds use 21. Tests should compare
-            ''' values, not names.
+            ''' Non-taxable kinds use 11 to 13 and taxable kinds use 21 to 23.
             ''' </summary>
             Tax_Excluded_1 = 11             '非課税 商品
             Tax_Excluded_2 = 12             '非課税 送料
             Tax_Excluded_3 = 13             '非課税 介護料
-            ''' <summary>
-            ''' Tax_Included_1, _2 and _3 all equal 21, so a stored 21 compares equal to each of
-            ''' them. Converting 21 back to a name yields only one of them.
-            ''' </summary>
             Tax_Included_1 = 21             '課税　込込
-            Tax_Included_2 = 21             '課税　込込
-            Tax_Included_3 = 21             '課税　込込
+            Tax_Included_2 = 22             '課税　込込
+            Tax_Included_3 = 23             '課税　込込
         End Enum
 
     End Class
