@@ -469,7 +469,7 @@ Partial Public Class NSDSystemTableWrite
                         If aryMajorTblNo(intIndex1) <= 38 _
                             AndAlso aryMeisaiTblNo(intIndex1) <= 38 Then
                             '移動情報の保持
-                            Init_DenpyouMeisaiMoveInfo(I, intIndex1, aryMajorTblNo(intIndex1), aryMeisaiTblNo(intIndex1), StrVal_Folder, -1)
+                            Init_DenpyouMeisaiMoveInfo(I, intIndex1, aryMajorTblNo(intIndex1), aryMeisaiTblNo(intIndex1), StrVal_Folder, IntVal_DataStyleNo)
                         End If
                     Next
                 End If
