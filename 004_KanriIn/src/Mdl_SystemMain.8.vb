@@ -801,6 +801,7 @@ Partial Module Mdl_SystemMain
 
 
         Catch ex As Exception
+            Throw
 
         Finally
             ClsLoc_LDenpyouData = Nothing
