@@ -468,6 +468,24 @@ Public Class TankaGoodsTests
         End Using
     End Sub
 
+    ' 内税③ (23) で保存された商品を呼び出すと、内税③として知らされ外税③になる (内税①とは読まれない)。
+    <Fact>
+    Public Sub AGoodsRecordOfTheThirdTaxIncludedKindOpensAsTheThirdTaxExcludedKind()
+        NewDataFolder()
+        Dim IntChange As Integer = 0, LngGoods As Long = 0
+        Dim ObjGoods As Object = New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "000100", .Str_RName = "りんご", .Str_Tanka1 = "120", .Str_TaxKind = "23", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
+        Assert.True(ClsPub_DataFile.Write_DataFile(ObjGoods, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo), LngGoods))
+        Using Driver As New DialogDriver With {.Answer = DialogResult.OK}
+            Using Frm = OpenGoods()
+                Frm.Btn_FirstData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("りんご", Frm.Txt_RName.Text)
+                Assert.Equal(2, Frm.Cmb_TaxKbn.SelectedIndex)
+            End Using
+            Assert.Contains(Driver.Messages, Function(StrMsg) StrMsg.Contains("内税③"))
+        End Using
+    End Sub
+
     ' 単価: 商品から取引先グループ2の単価を登録するとグループ2の単価になる。税区分は保存どおり税抜で出る。
     <Fact>
     Public Sub AGroupPriceEnteredFromAGoodsIsSavedUnderItsGroup()
