@@ -179,6 +179,27 @@ Public Class CorePrintTests
         Assert.Contains(NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_PrintPreview, Modes)
     End Sub
 
+    ' データフォルダー移行後(旧レイアウトは P_Layout_0_OLD): 規定レイアウトを作り直すとき、旧ファイルの自社欄の文字を引き継ぐ
+    <Fact>
+    Public Sub InvoiceLayoutRebuildKeepsTheOldFilesCompanyText()
+        ClsPub_PgInfo = New ClsSystemMain.NSDPgInfo
+        Dim StrFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "seikyuold_" & Guid.NewGuid().ToString("N"))
+        Using Print As New NSD_SeikyuPrint, Kagu As New NSD_SeikyuPrint.NSDSeikyu_Kagu
+            Dim StrSub As String = StrFolder
+            Dim StrFile As String = Print.GetSeikyuLayoutFileName(StrSub, Kagu, NSD_SeikyuPrint.NSD_Layout_Type.Layout_Seikyu)
+            IO.Directory.CreateDirectory(StrSub)
+            Dim OldLayout As NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo = Nothing
+            Kagu.Init_SeikyuLayOut(OldLayout)
+            OldLayout.MyCompany_EntryItems(0, 0).Str_FixData = "旧株式会社"
+            Assert.True(Print.Write_SeikyuLayout(StrFile & "_OLD", OldLayout))
+
+            Dim Layout As New NSDPrinterPrintInfo.NSD_Seikyu_LayoutInfo
+            Assert.True(Print.Init_LayoutReadOrSetting(StrFolder, Kagu, Layout))
+            Assert.Equal("旧株式会社", Layout.MyCompany_EntryItems(0, 0).Str_FixData)
+            Assert.True(IO.File.Exists(StrFile))
+        End Using
+    End Sub
+
     ' 請求書1件の印刷が失敗する(無いプリンター): 呼出し元(002 の PrintOneCustomer)が失敗を知り、発行済みとして保存しない
     <Fact>
     Public Sub InvoicePrintFailureReachesTheCaller()
