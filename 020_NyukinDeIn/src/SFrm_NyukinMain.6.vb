@@ -399,7 +399,7 @@ Partial Public Class SFrm_NyukinMain
                                                      denpydat, _
                                                      0)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 #End Region
