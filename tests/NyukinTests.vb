@@ -249,6 +249,23 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 明細の間に空き行が2行あっても、登録で行が詰められて両方の行が残る
+    <Fact>
+    Public Sub LineAfterTwoEmptyLinesMovesUpAndIsSaved()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_NyukinMain)(Data)
+            TypeInto(Line(Frm, 3, GalvoDex.NSDInputLine.NSDTextIndex.KBn), "002")
+            TypeInto(Line(Frm, 3, GalvoDex.NSDInputLine.NSDTextIndex.Kin), "2000")
+            FillSlip(Frm, "000001", "一", New String() {"001", "1000", "", ""})
+            Assert.Equal("登録しました。", Save(Frm).Last.Split(ControlChars.Lf)(0).Trim)
+            PressKey(Frm, FKey.Int_Key_NEWData)
+            Frm.Btn_FirstData.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("2,000", Line(Frm, 1, GalvoDex.NSDInputLine.NSDTextIndex.Kin).Text)
+            Assert.Equal("3,000", Frm.Txt_H_TotalMoney.Text)
+        End Using
+    End Sub
+
     ' 入金先の検索は得意先№で探し(レコード番号ではない、無い№は見つからない)、呼び出した伝票の検索欄にも№を出す
     <Fact>
     Public Sub PayerSearchFindsTheCustomerNumber()
