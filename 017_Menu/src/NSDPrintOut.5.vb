@@ -62,8 +62,8 @@ Partial Public Class NSDPrintOut
                             ' Graphics are disposed in Finally; the brush remains owned by the array.
                             Cls_Pen = New Pen(CType(Cls_LinearGB(NSDBorderKind.Origin), Brush), SngLineWidth)
                         Case NSDBackgroundStyle.Gradation_SelectArea    'グラデーション（範囲指定)
-                            Dim Rectf As RectangleF = New RectangleF(SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(0, NSDBorderKind.Origin),
-                                                                     SngCls_GradationAreaX(1, NSDBorderKind.Origin) - SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin) - SngCls_GradationAreaY(0, NSDBorderKind.Origin))
+                            Dim Rectf As RectangleF = RectangleF.FromLTRB(SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(0, NSDBorderKind.Origin),
+                                                                     SngCls_GradationAreaX(1, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin))
                             Call SetSelectAreaGradationBrush(NSDBorderKind.Origin, Rectf)
 
                             Cls_Pen = New Pen(CType(Cls_SelectLinearGB(NSDBorderKind.Origin), Brush), SngLineWidth)
@@ -143,8 +143,8 @@ Partial Public Class NSDPrintOut
 
                             Cls_Pen = New Pen(CType(Cls_LinearGB(NSDBorderKind.Origin), Brush), SngLineWidth)
                         Case NSDBackgroundStyle.Gradation_SelectArea    'グラデーション（範囲指定)
-                            Dim Rectf As RectangleF = New RectangleF(SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(0, NSDBorderKind.Origin),
-                                                                     SngCls_GradationAreaX(1, NSDBorderKind.Origin) - SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin) - SngCls_GradationAreaY(0, NSDBorderKind.Origin))
+                            Dim Rectf As RectangleF = RectangleF.FromLTRB(SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(0, NSDBorderKind.Origin),
+                                                                     SngCls_GradationAreaX(1, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin))
                             Call SetSelectAreaGradationBrush(NSDBorderKind.Origin, Rectf)
 
                             Cls_Pen = New Pen(CType(Cls_SelectLinearGB(NSDBorderKind.Origin), Brush), SngLineWidth)
@@ -222,8 +222,8 @@ Partial Public Class NSDPrintOut
                             Cls_Gr.FillPolygon(CType(Cls_LinearGB(NSDBorderKind.Origin), Brush), Val_Pointf)
 
                         Case NSDBackgroundStyle.Gradation_SelectArea    'グラデーション（範囲指定)
-                            Dim Rectf As RectangleF = New RectangleF(SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(0, NSDBorderKind.Origin),
-                                                                   SngCls_GradationAreaX(1, NSDBorderKind.Origin) - SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin) - SngCls_GradationAreaY(0, NSDBorderKind.Origin))
+                            Dim Rectf As RectangleF = RectangleF.FromLTRB(SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(0, NSDBorderKind.Origin),
+                                                                   SngCls_GradationAreaX(1, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin))
                             Call SetSelectAreaGradationBrush(NSDBorderKind.Origin, Rectf)
 
                             'その四角を元に、グラデーションを設定
@@ -339,7 +339,7 @@ Partial Public Class NSDPrintOut
 
                         Case NSDBackgroundStyle.Gradation   'グラデーション
                             '四角を指定
-                            Dim Rectf As RectangleF = New RectangleF(SngRef_X1, SngRef_Y1, SngRef_X2 - SngRef_X1, SngRef_Y2 - SngRef_Y1)
+                            Dim Rectf As RectangleF = RectangleF.FromLTRB(SngRef_X1, SngRef_Y1, SngRef_X2, SngRef_Y2)
                             Call SetGradationBrush(NSDBorderKind.Origin, Rectf)
 
                             'その四角を元に、グラデーションを設定
@@ -347,8 +347,8 @@ Partial Public Class NSDPrintOut
                             Cls_Gr.FillPolygon(CType(Cls_LinearGB(NSDBorderKind.Origin), Brush), Val_Pointf)
 
                         Case NSDBackgroundStyle.Gradation_SelectArea    'グラデーション（範囲指定)
-                            Dim Rectf As RectangleF = New RectangleF(SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(0, NSDBorderKind.Origin),
-                                                                     SngCls_GradationAreaX(1, NSDBorderKind.Origin) - SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin) - SngCls_GradationAreaY(0, NSDBorderKind.Origin))
+                            Dim Rectf As RectangleF = RectangleF.FromLTRB(SngCls_GradationAreaX(0, NSDBorderKind.Origin), SngCls_GradationAreaY(0, NSDBorderKind.Origin),
+                                                                     SngCls_GradationAreaX(1, NSDBorderKind.Origin), SngCls_GradationAreaY(1, NSDBorderKind.Origin))
                             Call SetSelectAreaGradationBrush(NSDBorderKind.Origin, Rectf)
 
                             'その四角を元に、グラデーションを設定
