@@ -527,7 +527,7 @@ Partial Public Class SFrm_HelpList
             Init_SeverTimer()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            NSDMsgBox(ex.Message, MessageBoxButtons.OK, Me.Text, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         Finally
             Me.ResumeLayout()
             '初期処理中フララグ

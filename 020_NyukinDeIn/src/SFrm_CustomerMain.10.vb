@@ -637,7 +637,7 @@ Partial Public Class SFrm_CustomerMain
             DKindInfo.Cls_CtrlMoveInfo.SetSkipList()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            NSDMsgBox(ex.Message, MessageBoxButtons.OK, Me.Text, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         Finally
             ' BufferInfo is disposed here whether setup finished or an exception cut it short. It
             ' is created anew on every call, so nothing carries over between tabs.
@@ -1139,7 +1139,7 @@ Partial Public Class SFrm_CustomerMain
             DKindInfo.Cls_CtrlMoveInfo.SetSkipList()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            NSDMsgBox(ex.Message, MessageBoxButtons.OK, Me.Text, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         Finally
             If BufferInfo IsNot Nothing Then
                 BufferInfo.Dispose()

@@ -782,7 +782,7 @@ Partial Public Class SFrm_CustomerMain
 
         Catch ex As Exception
             System.Diagnostics.Trace.WriteLine(ex.ToString())
-            System.Windows.Forms.MessageBox.Show(Me, ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            NSDMsgBox(ex.Message, System.Windows.Forms.MessageBoxButtons.OK, Me.Text, System.Windows.Forms.MessageBoxIcon.Error, System.Windows.Forms.MessageBoxDefaultButton.Button1, Me)
 
         Finally
             ' Runs even when setup fails part way, so the buffer info is always released.
