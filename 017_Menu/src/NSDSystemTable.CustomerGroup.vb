@@ -126,7 +126,7 @@ Partial Public Class NSDSystemTable
             Try
                 ' This gives 14 entries (indices 0 to 13), one per slip style, and matches header
                 ' kinds 0 to 13 in GetDenpyouStyleList.
-                ReDim Cls_NoGroupItem(13)
+                ReDim Cls_NoGroupItem(NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.MAXINDEX)
                 For N As Integer = 0 To Cls_NoGroupItem.Length - 1
                     Cls_NoGroupItem(N) = New NSDCustomerGroupItem_Info
                     With Cls_NoGroupItem(N)
@@ -264,33 +264,33 @@ Partial Public Class NSDSystemTable
                         ' still get an entry, but with no name set.
                         ItemWk.IntCls_HeaderStyle = CType(N, NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND)
                         Select Case N
-                            Case 0
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Unknown
                                 ItemWk.StrCls_Name = "未選択"
-                            Case 1
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
                                 ItemWk.StrCls_Name = "百貨店[仕入]"
-                            Case 2
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten02
                                 ItemWk.StrCls_Name = "百貨店[タイプⅡ型]"
-                            Case 3
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kagu
                                 ItemWk.StrCls_Name = "家具統一伝票"
-                            Case 4
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Kashi
                                 ItemWk.StrCls_Name = "菓子統一伝票"
-                            Case 5
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Gyousai
                                 ItemWk.StrCls_Name = "業際統一伝票"
-                            Case 6
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_C
                                 ItemWk.StrCls_Name = "統一伝票C様式"
-                            Case 7
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_E
                                 ItemWk.StrCls_Name = "統一伝票E様式"
-                            Case 8
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Sports
                                 ItemWk.StrCls_Name = "スポーツ用品統一伝票"
-                            Case 9
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Turnaround
                                 ItemWk.StrCls_Name = "ターンアラウンド用"
-                            Case 10
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Galdenex
                                 ItemWk.StrCls_Name = "ヤマト運輸"
-                            Case 11
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Sagawa
                                 ItemWk.StrCls_Name = "佐川急便"
-                            Case 12
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Seinou
                                 ItemWk.StrCls_Name = "西濃運輸"
-                            Case 13
+                            Case NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Yupack
                                 ItemWk.StrCls_Name = "日本郵便"
                         End Select
 
@@ -328,20 +328,20 @@ Partial Public Class NSDSystemTable
                         ' method writes for the style. Here 3 not-zero entries are indices 0 to 2,
                         ' and 14 zero entries are indices 0 to 13. Hyakaten02 and Kagu use 13, and
                         ' Turnaround uses 19.
-                        IntRef_NotZeroCount = 3
-                        IntRef_ZeroCount = 14
+                        IntRef_NotZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_Hyakaten1Info.Teisei_Not_Zero_Count
+                        IntRef_ZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_Hyakaten1Info.Teisei_Zero_Count
                     Case NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_Hyakaten02Info
-                        IntRef_NotZeroCount = 3
-                        IntRef_ZeroCount = 13
+                        IntRef_NotZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_Hyakaten02Info.Teisei_Not_Zero_Count
+                        IntRef_ZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_Hyakaten02Info.Teisei_Zero_Count
                     Case NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_KaguInfo
-                        IntRef_NotZeroCount = 3
-                        IntRef_ZeroCount = 13
+                        IntRef_NotZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_KaguInfo.Teisei_Not_Zero_Count
+                        IntRef_ZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_KaguInfo.Teisei_Zero_Count
                     Case NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_KashiInfo
-                        IntRef_NotZeroCount = 0
-                        IntRef_ZeroCount = 0
+                        IntRef_NotZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_KashiInfo.Teisei_Not_Zero_Count
+                        IntRef_ZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_KashiInfo.Teisei_Zero_Count
                     Case NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_GyousaiInfo
-                        IntRef_NotZeroCount = 0
-                        IntRef_ZeroCount = 0
+                        IntRef_NotZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_GyousaiInfo.Teisei_Not_Zero_Count
+                        IntRef_ZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_GyousaiInfo.Teisei_Zero_Count
                     Case NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_TypeCInfo
                         IntRef_NotZeroCount = 0
                         IntRef_ZeroCount = 0
@@ -349,11 +349,11 @@ Partial Public Class NSDSystemTable
                         IntRef_NotZeroCount = 0
                         IntRef_ZeroCount = 0
                     Case NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_SportsInfo
-                        IntRef_NotZeroCount = 0
-                        IntRef_ZeroCount = 0
+                        IntRef_NotZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_SportsInfo.Teisei_Not_Zero_Count
+                        IntRef_ZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_SportsInfo.Teisei_Zero_Count
                     Case NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_TurnaroundInfo
-                        IntRef_NotZeroCount = 3
-                        IntRef_ZeroCount = 19
+                        IntRef_NotZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_TurnaroundInfo.Teisei_Not_Zero_Count
+                        IntRef_ZeroCount = NSDCustomerGroup_Info.CYRIBEX_Strikethrough_TurnaroundInfo.Teisei_Zero_Count
                     Case NSDCustomerGroup_Info.NSD_Strikethrough_DenpyouStyle.Style_GaldenexInfo
                         IntRef_NotZeroCount = 0
                         IntRef_ZeroCount = 0
