@@ -425,9 +425,9 @@ Partial Public Class NSDSystemTable
             Try
                 ' Every per-style array is sized to 71 slots (0 to 70), the same bound the
                 ' indexers check.
-                ReDim BlnCls_Used(70)
-                ReDim StrCls_MyInfoName(70)
-                ReDim Cls_MyName(70)
+                ReDim BlnCls_Used(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index)
+                ReDim StrCls_MyInfoName(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index)
+                ReDim Cls_MyName(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index)
                 Dim NumWk As Integer
                 ' Each slot gets its own object, so MyNameInfo returns a usable instance for 0 to
                 ' 70 right after construction.
@@ -472,7 +472,7 @@ Partial Public Class NSDSystemTable
                 Select Case IntVal_No
                     ' The 0 to 70 range matches the 71 slots created in New_Sub and ReSizeBuffer.
                     ' An index outside it never touches the array.
-                    Case 0 To 70
+                    Case 0 To CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index
                         ' The Boolean passes through a String on the way back to the Boolean
                         ' return value.
                         StrLc_Used = BlnCls_Used(IntVal_No)
@@ -481,7 +481,7 @@ Partial Public Class NSDSystemTable
             End Get
             Set(ByVal value As Boolean)
                 Select Case IntVal_No
-                    Case 0 To 70
+                    Case 0 To CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index
                         BlnCls_Used(IntVal_No) = value
                 End Select
             End Set
@@ -496,13 +496,13 @@ Partial Public Class NSDSystemTable
             Get
                 MyName = Nothing
                 Select Case IntVal_No
-                    Case 0 To 70
+                    Case 0 To CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index
                         MyName = StrCls_MyInfoName(IntVal_No)
                 End Select
             End Get
             Set(ByVal value As String)
                 Select Case IntVal_No
-                    Case 0 To 70
+                    Case 0 To CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index
                         StrCls_MyInfoName(IntVal_No) = value
                 End Select
 
@@ -521,13 +521,13 @@ Partial Public Class NSDSystemTable
             Get
                 MyNameInfo = Nothing
                 Select Case IntVal_No
-                    Case 0 To 70
+                    Case 0 To CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index
                         MyNameInfo = Cls_MyName(IntVal_No)
                 End Select
             End Get
             Set(ByVal value As CYRIBEXMyInfo_MyName)
                 Select Case IntVal_No
-                    Case 0 To 70
+                    Case 0 To CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index
                         Cls_MyName(IntVal_No) = value
                 End Select
             End Set
@@ -610,16 +610,16 @@ Partial Public Class NSDSystemTable
                 ' to 71 slots (0 to 70), keeps the leading entries, drops any past index 70, and
                 ' gives new slots False or Nothing. For example, 60 saved names become 71, with
                 ' slots 60 to 70 holding Nothing.
-                If BlnCls_Used Is Nothing OrElse (Not BlnCls_Used.Length - 1 = 70) Then
-                    ReDim Preserve BlnCls_Used(70)
+                If BlnCls_Used Is Nothing OrElse (Not BlnCls_Used.Length - 1 = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index) Then
+                    ReDim Preserve BlnCls_Used(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index)
                 End If
-                If StrCls_MyInfoName Is Nothing OrElse (Not StrCls_MyInfoName.Length - 1 = 70) Then
-                    ReDim Preserve StrCls_MyInfoName(70)
+                If StrCls_MyInfoName Is Nothing OrElse (Not StrCls_MyInfoName.Length - 1 = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index) Then
+                    ReDim Preserve StrCls_MyInfoName(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index)
                 End If
                 ' Only this array gets objects put into its empty slots, and only when its length
                 ' was wrong. A correctly sized array that holds Nothing entries is left as it is.
-                If Cls_MyName Is Nothing OrElse (Not Cls_MyName.Length - 1 = 70) Then
-                    ReDim Preserve Cls_MyName(70)
+                If Cls_MyName Is Nothing OrElse (Not Cls_MyName.Length - 1 = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index) Then
+                    ReDim Preserve Cls_MyName(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index)
 
                     Dim NumWk As Integer
                     For NumWk = 0 To Cls_MyName.Length - 1
