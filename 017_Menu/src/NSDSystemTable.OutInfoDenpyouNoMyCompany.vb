@@ -468,16 +468,13 @@ Partial Public Class NSDSystemTable
         <System.Xml.Serialization.XmlIgnore()>
         Default Public Property ExclusiveDenpyouStyle(IntVal_No As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO) As Boolean
             Get
-                Dim StrLc_Used As String = CStr(False)
                 Select Case IntVal_No
                     ' The 0 to 70 range matches the 71 slots created in New_Sub and ReSizeBuffer.
                     ' An index outside it never touches the array.
                     Case 0 To CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_STYLE_NO.MAX_Index
-                        ' The Boolean passes through a String on the way back to the Boolean
-                        ' return value.
-                        StrLc_Used = BlnCls_Used(IntVal_No)
+                        Return BlnCls_Used(IntVal_No)
                 End Select
-                Return StrLc_Used
+                Return False
             End Get
             Set(ByVal value As Boolean)
                 Select Case IntVal_No
