@@ -190,7 +190,7 @@ Partial Public Class NSDSystemTable
             GetTankaDataInfo = Nothing
             Try
                 Goods_Style = GetGoodsStyleNo(IntVal_GoodsStyle)
-                If Goods_Style = 0 Then Exit Function
+                If Goods_Style = CYRIBEX_GOODS_KIND.KIND_UNKNOWN Then Exit Function
 
                 Goods_Info = New CYRIBEX_TankaInfo_DataInfo
 
