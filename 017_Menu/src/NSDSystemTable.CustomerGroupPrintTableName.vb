@@ -602,7 +602,7 @@ Partial Public Class NSDSystemTable
                 Dim Obj As Object() = Nothing
                 Dim I As Integer = 0
                 ' Every field gets the Style_All display style.
-                Dim J As Integer = CInt(NSDSearch_ItemName.NSDDispListStyle.Style_All)
+                Dim DispListStyle As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 While (True)
                     Obj = Nothing
                     Select Case I
@@ -611,29 +611,29 @@ Partial Public Class NSDSystemTable
                             ' empty strings, and display style. This array is what
                             ' NSDSearch_ItemName's constructor receives, so the order must be
                             ' kept.
-                            Obj = New Object() {"取引先№", Mdl_Common.StrPub_Field_Name_No, 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
+                            Obj = New Object() {"取引先№", Mdl_Common.StrPub_Field_Name_No, 100, "", "", DispListStyle}
                             Exit Select
                         Case NSD_SearchIndexNo.Index_RName
-                            Obj = New Object() {"略称", "Str_RName", 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
+                            Obj = New Object() {"略称", "Str_RName", 100, "", "", DispListStyle}
                             Exit Select
                         Case NSD_SearchIndexNo.Index_Furigana
-                            Obj = New Object() {"フリガナ", "Str_Furigana", 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
+                            Obj = New Object() {"フリガナ", "Str_Furigana", 100, "", "", DispListStyle}
                             Exit Select
                         Case NSD_SearchIndexNo.Index_Tel_1
-                            Obj = New Object() {"電話番号①", "Str_Tel_1", 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
+                            Obj = New Object() {"電話番号①", "Str_Tel_1", 100, "", "", DispListStyle}
                             Exit Select
                         Case NSD_SearchIndexNo.Index_Tel_3
-                            Obj = New Object() {"FAX番号", "Str_Tel_3", 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
+                            Obj = New Object() {"FAX番号", "Str_Tel_3", 100, "", "", DispListStyle}
                             Exit Select
 
                         Case NSD_SearchIndexNo.Index_GroupNo
-                            Obj = New Object() {"グループ№", "Int_GroupNo", 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
+                            Obj = New Object() {"グループ№", "Int_GroupNo", 100, "", "", DispListStyle}
                             Exit Select
                         Case NSD_SearchIndexNo.Index_DataTrikomiCode
-                            Obj = New Object() {"データ取込コード", "Str_DataTrikomiCode", 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
+                            Obj = New Object() {"データ取込コード", "Str_DataTrikomiCode", 100, "", "", DispListStyle}
                             Exit Select
                         Case NSD_SearchIndexNo.Index_DataInputLastDay
-                            Obj = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, 100, "", "", CType(J, NSDSearch_ItemName.NSDDispListStyle)}
+                            Obj = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, 100, "", "", DispListStyle}
                             Exit Select
 
                         ' The first index without a case ends the loop. With eight fields the loop
