@@ -108,8 +108,6 @@ Partial Public Class NSDSystemTable
             Try
                 Dim iii As Integer = 0
 
-                Dim itemInfo As New NSDOut_ItemNameInfo
-
                 Dim setObjA() As Object
                 Do
                     setObjA = Nothing
@@ -273,8 +271,6 @@ Partial Public Class NSDSystemTable
             Try
                 Dim iii As Integer = 0
 
-                Dim itemInfo As New NSDOut_ItemNameInfo
-
                 Dim setObjA() As Object
                 Do
                     setObjA = Nothing
@@ -418,8 +414,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim iii As Integer = 0
-
-                Dim itemInfo As New NSDOut_ItemNameInfo
 
                 Dim setObjA() As Object
                 Do

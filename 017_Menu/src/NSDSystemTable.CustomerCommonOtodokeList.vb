@@ -156,7 +156,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim i_Index As Integer = 0
-                Dim ItemNameInfo As New NSDOut_ItemNameInfo
 
                 Do
                     Dim ItemName() As Object = Nothing
@@ -393,7 +392,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim i_Index As Integer = 0
-                Dim ItemNameInfo As New NSDOut_ItemNameInfo
 
                 Do
                     Dim ItemName() As Object = Nothing

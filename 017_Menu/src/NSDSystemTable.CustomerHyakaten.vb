@@ -466,7 +466,6 @@ Partial Public Class NSDSystemTable
             ' A failure part way through is caught. Items then keeps the entries built so far, and
             ' the caller receives no error.
             Try
-                Dim in_cls As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo()
 
                 ' There are 24 entries, numbered 0 to 23, which is one fewer than the export
                 ' table. Cases 0 to 22 line up with the export columns of the same number. Case 23

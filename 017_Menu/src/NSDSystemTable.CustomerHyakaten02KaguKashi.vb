@@ -14,7 +14,6 @@ Partial Public Class NSDSystemTable
 
             Try
                 Dim i As Integer = 0
-                Dim items_Obj As New NSDOut_ItemNameInfo
 
                 Do
 
@@ -542,7 +541,6 @@ Partial Public Class NSDSystemTable
 
             Try
                 Dim i As Integer = 0
-                Dim items_Obj As New NSDOut_ItemNameInfo
                 Do
                     Dim RowItems As Object() = Nothing
 

@@ -29,7 +29,6 @@ Partial Public Class NSDSystemTable
             ' first entry failed.
             Try
                 Dim intloop1 As Integer
-                Dim OutInfo As New NSDOut_ItemNameInfo
                 Dim Info As Object() = Nothing
 
                 intloop1 = 0
@@ -273,7 +272,6 @@ Partial Public Class NSDSystemTable
         Sub New()
             Try
                 Dim intloop1 As Integer
-                Dim OutInfo As New NSDOut_ItemNameInfo
                 Dim Info As Object() = Nothing
 
                 intloop1 = 0
@@ -488,7 +486,6 @@ Partial Public Class NSDSystemTable
         Sub New()
             Try
                 Dim intloop1 As Integer
-                Dim OutInfo As New NSDOut_ItemNameInfo
                 Dim Info As Object() = Nothing
 
                 intloop1 = 0

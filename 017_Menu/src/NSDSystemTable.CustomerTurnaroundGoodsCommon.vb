@@ -264,7 +264,6 @@ Partial Public Class NSDSystemTable
 
                 ' The import constructor builds its list from ItemInfo alone and sets no ColNo,
                 ' DispName or ValueInfo.
-                Dim OutItemNameInfo As New NSDOut_ItemNameInfo()
                 Do
                     Dim ItemInfo() As Object = Nothing
 

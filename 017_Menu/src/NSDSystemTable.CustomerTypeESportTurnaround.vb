@@ -104,7 +104,6 @@ Partial Public Class NSDSystemTable
             Try
 
                 Dim sCt As Integer = 0
-                Dim NSDOut_ItemNameInfo As New NSDOut_ItemNameInfo()
                 Do
                     Dim Obj() As Object = Nothing
                     Select Case sCt
@@ -270,7 +269,6 @@ Partial Public Class NSDSystemTable
             Try
 
                 Dim sCt As Integer = 0
-                Dim NSDOut_ItemNameInfo As New NSDOut_ItemNameInfo()
                 Do
                     Dim Obj() As Object = Nothing
                     Select Case sCt

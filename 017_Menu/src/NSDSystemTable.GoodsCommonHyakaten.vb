@@ -17,7 +17,6 @@ Partial Public Class NSDSystemTable
             Try
 
                 Dim J As Integer = 0
-                Dim t As New NSDOut_ItemNameInfo
                 ' The loop only ends through Case Else, so a new row needs the next unused case
                 ' number; a gap in the numbering ends the table at that gap.
                 Do While True
@@ -357,7 +356,6 @@ Partial Public Class NSDSystemTable
 
                 Dim J As Integer = 0
 
-                Dim t As New NSDOut_ItemNameInfo
                 Do While True
                     Dim ar As Object() = Nothing
                     Select Case J

@@ -98,7 +98,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim CntCol As Integer = 0
-                Dim Dmy As New NSDSystemTable.NSDOut_ItemNameInfo
                 Do
                     Dim s() As Object = Nothing
                     Select Case CntCol
@@ -281,7 +280,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim CntCol As Integer = 0
-                Dim Dmy As New NSDSystemTable.NSDOut_ItemNameInfo
                 Do
                     Dim s() As Object = Nothing
                     Select Case CntCol
@@ -435,7 +433,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim CntCol As Integer = 0
-                Dim Dmy As New NSDSystemTable.NSDOut_ItemNameInfo
                 Do
                     Dim s() As Object = Nothing
                     Select Case CntCol

@@ -112,7 +112,6 @@ Partial Public Class NSDSystemTable
                 '-------------------------------------------------------------------
                 Dim intCnt As Integer = 0
 
-                Dim InfoItem As New NSDOut_ItemNameInfo()
                 Do
                     Dim ItemInfo() As Object = Nothing
                     Select Case intCnt

@@ -26,7 +26,6 @@ Partial Public Class NSDSystemTable
             ' only the rows before it, and the caller sees no error.
             Try
                 Dim i As Integer = 0
-                Dim NSDOut_ItemNameInfo As New NSDOut_ItemNameInfo
                 ' The loop ends at the first i that has no Case. Case numbers must therefore stay
                 ' consecutive from 0, or the rows after a gap are never reached.
                 Do
@@ -281,7 +280,6 @@ Partial Public Class NSDSystemTable
         Sub New()
             Try
                 Dim i As Integer = 0
-                Dim NSDOut_ItemNameInfo As New NSDOut_ItemNameInfo
                 Do
                     Dim CYRIBEXWrite_ItemNameInit() As Object
                     Select Case i
@@ -523,7 +521,6 @@ Partial Public Class NSDSystemTable
         Sub New()
             Try
                 Dim i As Integer = 0
-                Dim NSDOut_ItemNameInfo As New NSDOut_ItemNameInfo
                 Do
                     Dim CYRIBEXWrite_ItemNameInit() As Object
                     Select Case i

@@ -168,7 +168,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim i As Integer = 0
-                Dim tmpCYRIBEXOut_ItemNameInfo As New NSDOut_ItemNameInfo
                 'コントロール変更情報
                 Do While (True)
                     Dim obj() As Object = Nothing
@@ -353,7 +352,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim i As Integer = 0
-                Dim tmpCYRIBEXOut_ItemNameInfo As New NSDOut_ItemNameInfo
                 'コントロール変更情報
                 Do While (True)
                     Dim obj() As Object = Nothing

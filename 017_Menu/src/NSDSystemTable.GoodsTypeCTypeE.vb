@@ -182,7 +182,6 @@ Partial Public Class NSDSystemTable
                 '-------------------------------------------------------------------
                 Dim intCnt As Integer = 0
 
-                Dim InfoItem As New NSDOut_ItemNameInfo()
                 Do
                     Dim ItemInfo() As Object = Nothing
                     Select Case intCnt
@@ -411,7 +410,6 @@ Partial Public Class NSDSystemTable
                 '-------------------------------------------------------------------
                 Dim intCnt As Integer = 0
 
-                Dim InfoItem As New NSDOut_ItemNameInfo()
                 Do
                     Dim ItemInfo() As Object = Nothing
                     Select Case intCnt

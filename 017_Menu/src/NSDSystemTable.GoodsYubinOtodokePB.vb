@@ -99,7 +99,6 @@ Partial Public Class NSDSystemTable
 		Public Sub New()
 			Try
 				Dim Index As Integer = 0
-				Dim NameInfo As New NSDOut_ItemNameInfo
 
 				Do
 					'連達コントロール定義値(入力コントロール)
@@ -400,7 +399,6 @@ Partial Public Class NSDSystemTable
 		Public Sub New()
 			Try
 				Dim Index As Integer = 0
-				Dim NameInfo As New NSDOut_ItemNameInfo
 
 				Do
 					'連達コントロール定義値(入力コントロール)

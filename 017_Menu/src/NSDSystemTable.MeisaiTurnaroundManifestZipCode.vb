@@ -27,7 +27,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
             Try
                 Dim index As Integer = 0
                 Dim colNo As Integer = 0
-                Dim itemNameInfo As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo
                 Do
                     Dim outItems() As Object = Nothing
                     ' The explicit "= Nothing" matters: a local declared inside a Do loop without
@@ -209,7 +208,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
             ' failure, or stays Nothing if the first entry failed.
             Try
                 Dim index As Integer = 0
-                Dim itemNameInfo As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo
                 ' Entries 0 to 29 follow the same order as the output columns of
                 ' NSDOut_Uriage_Meisai_Turnaround_InfoInfo. That list has a 31st column, 更新日時,
                 ' which has no write entry here. Keep both lists in step when adding or reordering
@@ -466,7 +464,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
             Try
                 Dim index As Integer = 0
                 Dim colNo As Integer = 0
-                Dim itemNameInfo As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo
                 Dim outItems() As Object = Nothing
                 Dim valueInfo As NSDOut_ItemName_ValueInfo = Nothing
 
@@ -493,7 +490,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
             Try
                 Dim index As Integer = 0
                 Dim colNo As Integer = 0
-                Dim itemNameInfo As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo
                 Dim outItems() As Object = Nothing
                 Dim valueInfo As NSDOut_ItemName_ValueInfo = Nothing
 
@@ -521,7 +517,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
             Try
                 Dim index As Integer = 0
                 Dim colNo As Integer = 0
-                Dim itemNameInfo As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo
                 Dim outItems() As Object = Nothing
                 Dim valueInfo As NSDOut_ItemName_ValueInfo = Nothing
 
@@ -549,7 +544,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
             Try
                 Dim index As Integer = 0
                 Dim colNo As Integer = 0
-                Dim itemNameInfo As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo
                 Dim outItems() As Object = Nothing
                 Dim valueInfo As NSDOut_ItemName_ValueInfo = Nothing
 

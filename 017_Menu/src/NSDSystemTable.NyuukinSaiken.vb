@@ -97,7 +97,6 @@ Partial Public Class NSDSystemTable
             Try
                 i = 0
                 j = 0
-                Dim NSDItemNameInfo As New NSDOut_ItemNameInfo()
                 '**************************
                 'NSDOut_ItemName(0)
                 '**************************
@@ -304,7 +303,6 @@ Partial Public Class NSDSystemTable
             Dim i As Integer
             Try
                 i = 0
-                Dim NSDItemNameInfo As New NSDOut_ItemNameInfo()
                 Do
                     Dim Params As Object() = Nothing
                     Select Case i
@@ -402,7 +400,6 @@ Partial Public Class NSDSystemTable
             Try
                 i = 0
                 j = 0
-                Dim NSDItemNameInfo As New NSDOut_ItemNameInfo()
                 '**************************
                 'NSDOut_ItemName(0)
                 '**************************
@@ -481,7 +478,6 @@ Partial Public Class NSDSystemTable
             Dim i As Integer
             Try
                 i = 0
-                Dim NSDItemNameInfo As New NSDOut_ItemNameInfo()
                 Do
                     Dim Params As Object() = Nothing
                     Select Case i

@@ -139,7 +139,6 @@ Partial Public Class NSDSystemTable
                 Dim iCnt As Integer
 
                 iCnt = 0
-                Dim ItemInfoClass As New NSDOut_ItemNameInfo
                 Do
                     Dim o As Object() = Nothing
                     '----------------------------------------
@@ -399,7 +398,6 @@ Partial Public Class NSDSystemTable
                 Dim iCnt As Integer
 
                 iCnt = 0
-                Dim ItemInfoClass As New NSDOut_ItemNameInfo
                 Do
                     Dim o As Object() = Nothing
                     '----------------------------------------

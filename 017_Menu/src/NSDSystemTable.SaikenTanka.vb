@@ -168,8 +168,6 @@ Partial Public Class NSDSystemTable
             Try
                 Dim i As Integer = 0
 
-                Dim itemInfo As New NSDOut_ItemNameInfo
-
                 Do
                     Dim buf As Object() = Nothing
                     Select Case i

@@ -21,7 +21,6 @@ Partial Public Class NSDSystemTable
             ' failed.
             Try
                 Dim iRow As Integer = 0
-                Dim clsItemNameInfo As New NSDOut_ItemNameInfo
 
                 ' Rows come from counting iRow up from 0 until no Case matches. Cases must stay
                 ' consecutive: a skipped number ends the loop there and drops every row after it.
@@ -240,7 +239,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim iRow As Integer = 0
-                Dim clsItemNameInfo As New NSDOut_ItemNameInfo
 
                 Do
                     Dim Buf() As Object = Nothing
@@ -430,7 +428,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim iRow As Integer = 0
-                Dim clsItemNameInfo As New NSDOut_ItemNameInfo
 
                 Do
                     Dim Buf() As Object = Nothing
@@ -620,7 +617,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim iRow As Integer = 0
-                Dim clsItemNameInfo As New NSDOut_ItemNameInfo
 
                 Do
                     Dim Buf() As Object = Nothing

@@ -8,7 +8,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
             Try
                 Dim int_ItemNameCount As Integer = 0
 
-                Dim NSDOut_ItemNameInfoData As New NSDOut_ItemNameInfo
                 Do
                     Dim Items As Object()
 
@@ -216,7 +215,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
             Try
                 Dim int_ItemNameCount As Integer = 0
 
-                Dim NSDOut_ItemNameInfoData As New NSDOut_ItemNameInfo
                 Do
                     Dim Items As Object()
 
@@ -354,7 +352,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
                 Dim int_ItemNameCount As Integer = 0
                 Dim int_SearchOrder As Integer = 0
 
-                Dim NSDOut_ItemNameInfoData As New NSDOut_ItemNameInfo
                 Do
                     Dim Items As Object()
                     ' Declared with an explicit Nothing so each pass starts empty. A local

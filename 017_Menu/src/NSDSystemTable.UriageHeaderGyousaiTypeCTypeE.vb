@@ -14,7 +14,6 @@ Partial Public Class NSDSystemTable
             Try
                 Dim Cnt As Integer = 0
                 Dim ColNo As Integer = 0
-                Dim Info As New NSDOut_ItemNameInfo
                 ' One column is built per pass, chosen by Cnt. The Case numbers must run 0, 1, 2
                 ' and so on without a gap. The first number with no Case falls to Case Else and
                 ' stops the loop, so a gap drops every column after it. Inserting or removing a
@@ -193,7 +192,6 @@ Exit_Loop:
             Try
                 Dim Cnt As Integer = 0
                 Dim ColNo As Integer = 0
-                Dim Info As New NSDOut_ItemNameInfo
                 ' The Cases must stay consecutive here too. The first missing number ends the list
                 ' and drops everything after it.
                 Do
@@ -322,7 +320,6 @@ Exit_Loop:
             Try
                 Dim Cnt As Integer = 0
                 Dim ColNo As Integer = 0
-                Dim Info As New NSDOut_ItemNameInfo
                 ' The Cases must stay consecutive here too. The first missing number ends the
                 ' list.
                 Do

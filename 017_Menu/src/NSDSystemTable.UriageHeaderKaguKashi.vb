@@ -18,7 +18,6 @@ Partial Public Class NSDSystemTable
             Try
                 Dim wPos As Integer = 0
                 Dim wCol As Integer = 0
-                Dim wItemInfo As New NSDOut_ItemNameInfo
                 Do
                     Dim wItemName As Object() = Nothing
                     ' The explicit "= Nothing" resets this on every pass. A local declared inside
@@ -323,7 +322,6 @@ Partial Public Class NSDSystemTable
             Try
                 Dim wPos As Integer = 0
                 Dim wCol As Integer = 0
-                Dim wItemInfo As New NSDOut_ItemNameInfo
                 Do
                     Dim wItemName As Object() = Nothing
                     ' The explicit "= Nothing" matters here for the same reason: a loop-local

@@ -24,7 +24,6 @@ Partial Public Class NSDSystemTable
             Try
                 Dim Array_No As Integer = 0
                 Dim ColNo As Integer = 0
-                Dim Info As New NSDOut_ItemNameInfo
 
                 Do
                     Dim Item() As Object = Nothing
@@ -216,7 +215,6 @@ Partial Public Class NSDSystemTable
             Try
                 Dim Array_No As Integer = 0
                 Dim ColNo As Integer = 0
-                Dim Info As New NSDOut_ItemNameInfo
 
                 Do
                     Dim Item() As Object = Nothing
@@ -485,7 +483,6 @@ Partial Public Class NSDSystemTable
             Try
                 Dim Array_No As Integer = 0
                 Dim ColNo As Integer = 0
-                Dim Info As New NSDOut_ItemNameInfo
 
                 Do
                     Dim Item() As Object = Nothing

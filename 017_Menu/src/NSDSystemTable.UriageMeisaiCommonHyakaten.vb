@@ -15,7 +15,6 @@ Partial Public Class NSDSystemTable
             ' Any exception raised in this block is caught and discarded, leaving Items with only
             ' the entries added before it, or Nothing if none were added.
             Try
-                Dim Ins_All As New NSDOut_ItemNameInfo
 
                 '-------------------------
                 'Index = 0
@@ -203,7 +202,6 @@ Partial Public Class NSDSystemTable
                 ' Cnt_Ins.
                 Dim Cnt_Ins As Integer = 0
                 Dim Cnt_Col As Integer = 0
-                Dim Ins_All As New NSDOut_ItemNameInfo
                 ' Def_Ins is filled only for the product number entry; all other entries leave
                 ' ValueInfo unset.
                 Dim Def_Ins As NSDOut_ItemName_ValueInfo
@@ -533,7 +531,6 @@ Partial Public Class NSDSystemTable
             ' Any exception raised in this block is caught and discarded, leaving Items with only
             ' the entries added before it.
             Try
-                Dim Ins_All As New NSDOut_ItemNameInfo
                 ' Cnt_Ins is the slot for the next entry. After the last step it is 25, the number
                 ' of input boxes mapped.
                 Dim Cnt_Ins As Integer = 0

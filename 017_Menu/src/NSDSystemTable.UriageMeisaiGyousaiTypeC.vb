@@ -103,8 +103,6 @@ Partial Public Class NSDSystemTable
                 Dim OutIndex As Integer = 0
 
 
-                Dim ItemNameLst As New NSDOut_ItemNameInfo
-
                 Do
                     Dim Parm() = Nothing
                     ' This is reset to Nothing on each pass so a lookup built for one column never
@@ -250,7 +248,6 @@ Partial Public Class NSDSystemTable
             ''' </summary>
             Try
                 Dim NameIndex As Integer = 0
-                Dim ItemNameLst As New NSDOut_ItemNameInfo
                 Do
                     Dim Parm() = Nothing
                     ' The cases are enum members compared with the integer NameIndex. The loop
@@ -414,8 +411,6 @@ Partial Public Class NSDSystemTable
                 Dim NameIndex As Integer = 0
                 Dim OutIndex As Integer = 0
 
-
-                Dim ItemNameLst As New NSDOut_ItemNameInfo
 
                 Do
                     Dim Parm() = Nothing

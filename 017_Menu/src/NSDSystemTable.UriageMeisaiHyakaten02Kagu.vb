@@ -15,7 +15,6 @@ Partial Public Class NSDSystemTable
 			Try
 				Dim index As Integer = 0
 				Dim colNo As Integer = 0
-				Dim vOrItem As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo()
 				' The loop runs until Select reaches Case Else, so the Case numbers must run 0, 1,
 				' 2... with no gap. A missing number ends the list there and drops every later
 				' column.
@@ -127,7 +126,6 @@ Partial Public Class NSDSystemTable
 		Public Sub New()
 			Try
 				Dim index As Integer = 0
-				Dim vOrItem As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo()
 				Do While (True)
 					Dim ItemDef() As Object = Nothing
 					Select Case index
@@ -269,7 +267,6 @@ Partial Public Class NSDSystemTable
 			Try
 				Dim index As Integer = 0
 				Dim colNo As Integer = 0
-				Dim vOrItem As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo()
 				Do While (True)
 					Dim ItemDef() As Object = Nothing
 					Dim valueInfo As NSDOut_ItemName_ValueInfo = Nothing

@@ -21,7 +21,6 @@ Partial Public Class NSDSystemTable
             Try
 
                 Dim LoopNum As Integer = 0
-                Dim Iteminfo As New NSDOut_ItemNameInfo
 
                 Dim Wk As Object()
 
@@ -176,8 +175,6 @@ Partial Public Class NSDSystemTable
                 Dim LoopNum As Integer = 0
                 Dim ColNo As Integer = 0
 
-                Dim Iteminfo As New NSDOut_ItemNameInfo
-
                 Do
                     ' With the explicit initializer, valueinfo goes back to Nothing on every pass,
                     ' so only the column that sets it gets link data.
@@ -293,7 +290,6 @@ Partial Public Class NSDSystemTable
             Try
 
                 Dim LoopNum As Integer = 0
-                Dim Iteminfo As New NSDOut_ItemNameInfo
 
                 Dim Wk As Object()
 

@@ -139,7 +139,6 @@ Partial Public Class NSDSystemTable
                 Dim Cnt As Integer
                 Dim Index As Integer
                 Dim Obj_Data() As Object
-                Dim WK_ItemInfo As New NSDOut_ItemNameInfo
 
                 Index = 0
 
