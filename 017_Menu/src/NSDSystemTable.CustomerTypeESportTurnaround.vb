@@ -76,7 +76,7 @@ Partial Public Class NSDSystemTable
                     ' k is added, Items has k+1 entries, so this list ends with 16 entries
                     ' (indexes 0 to 15).
                     ReDim Preserve Items(sCt)
-                    Items(sCt) = New NSDOut_ItemName(CType(Obj, Object()))
+                    Items(sCt) = New NSDOut_ItemName(Obj)
                     ' A row built with an empty display name takes its OutName instead.
                     If String.IsNullOrEmpty(Items(sCt).DispName) = True Then Items(sCt).DispName = Items(sCt).OutName
                     ' iCt starts at the Integer default of 0 and advances in step with sCt, so
@@ -143,7 +143,7 @@ Partial Public Class NSDSystemTable
                             Exit Do
                     End Select
                     ReDim Preserve Items(sCt)
-                    Items(sCt) = New NSDWrite_ItemName(CType(Obj, Object()))
+                    Items(sCt) = New NSDWrite_ItemName(Obj)
                     sCt = sCt + 1
                 Loop
             Catch ex As Exception
@@ -186,7 +186,7 @@ Partial Public Class NSDSystemTable
                     ' Item is sized to sCt+1 on each pass and keeps earlier rows, so after the
                     ' loop it has exactly one entry per case.
                     ReDim Preserve Item(sCt)
-                    Item(sCt) = New NSDSearch_ItemName(CType(stData, Object()))
+                    Item(sCt) = New NSDSearch_ItemName(stData)
                     sCt += 1
                 Loop
             Catch ex As Exception
@@ -246,7 +246,7 @@ Partial Public Class NSDSystemTable
                             Exit Do
                     End Select
                     ReDim Preserve Items(sCt)
-                    Items(sCt) = New NSDOut_ItemName(CType(Obj, Object()))
+                    Items(sCt) = New NSDOut_ItemName(Obj)
                     If String.IsNullOrEmpty(Items(sCt).DispName) = True Then Items(sCt).DispName = Items(sCt).OutName
                     Items(sCt).ColNo = iCt
                     If (NSDOut_ItemName_ValueInfo Is Nothing) = False Then Items(sCt).ValueInfo = NSDOut_ItemName_ValueInfo
@@ -304,7 +304,7 @@ Partial Public Class NSDSystemTable
                             Exit Do
                     End Select
                     ReDim Preserve Items(sCt)
-                    Items(sCt) = New NSDWrite_ItemName(CType(Obj, Object()))
+                    Items(sCt) = New NSDWrite_ItemName(Obj)
                     sCt = sCt + 1
                 Loop
             Catch ex As Exception
@@ -354,7 +354,7 @@ Partial Public Class NSDSystemTable
                     ' The array grows by one per pass, so after the 更新日 row it holds five entries
                     ' and the loop exits on sCt = 5.
                     ReDim Preserve Item(sCt)
-                    Item(sCt) = New NSDSearch_ItemName(CType(stData, Object()))
+                    Item(sCt) = New NSDSearch_ItemName(stData)
                     sCt += 1
                 Loop
             Catch ex As Exception
