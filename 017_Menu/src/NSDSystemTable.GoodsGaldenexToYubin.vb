@@ -23,7 +23,7 @@ Partial Public Class NSDSystemTable
             Try
                 Dim CntCol As Integer = 0
                 Dim RealColNo As Integer = 0
-                Dim Dmy As New NSDSystemTable.NSDOut_ItemNameInfo
+                Dim ItemNameInfo As New NSDSystemTable.NSDOut_ItemNameInfo
                 Do
                     Dim s() As Object = Nothing
                     Dim UseInfo As NSDSystemTable.NSDOut_ItemName_ValueInfo = Nothing
@@ -42,7 +42,7 @@ Partial Public Class NSDSystemTable
                             s = New Object() {"使用種類", Mdl_Common.StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                             ' Only the use-kind column gets a value-info object. Every other
                             ' column keeps whatever the NSDOut_ItemName constructor gave it.
-                            UseInfo = Dmy.GetItemNameValueInfo_UseInfo
+                            UseInfo = ItemNameInfo.GetItemNameValueInfo_UseInfo
                         Case 5
                             s = New Object() {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 6
@@ -74,7 +74,7 @@ Partial Public Class NSDSystemTable
                     RealColNo += 1
                     CntCol += 1
                 Loop
-                Dmy = Nothing
+                ItemNameInfo = Nothing
             Catch ex As Exception
 
             End Try
@@ -207,7 +207,7 @@ Partial Public Class NSDSystemTable
             Try
                 Dim CntCol As Integer = 0
                 Dim RealColNo As Integer = 0
-                Dim Dmy As New NSDSystemTable.NSDOut_ItemNameInfo
+                Dim ItemNameInfo As New NSDSystemTable.NSDOut_ItemNameInfo
                 Do
                     Dim s() As Object = Nothing
                     Dim UseInfo As NSDSystemTable.NSDOut_ItemName_ValueInfo = Nothing
@@ -235,8 +235,8 @@ Partial Public Class NSDSystemTable
                         Case 10
                             s = New Object() {"使用種類", Mdl_Common.StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                             ' As in the other output tables, only the use-kind column takes a
-                            ' value-info object from Dmy.
-                            UseInfo = Dmy.GetItemNameValueInfo_UseInfo
+                            ' value-info object from ItemNameInfo.
+                            UseInfo = ItemNameInfo.GetItemNameValueInfo_UseInfo
                         Case 11
                             s = New Object() {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 12
@@ -261,7 +261,7 @@ Partial Public Class NSDSystemTable
                     RealColNo += 1
                     CntCol += 1
                 Loop
-                Dmy = Nothing
+                ItemNameInfo = Nothing
             Catch ex As Exception
 
             End Try
@@ -376,7 +376,7 @@ Partial Public Class NSDSystemTable
             Try
                 Dim CntCol As Integer = 0
                 Dim RealColNo As Integer = 0
-                Dim Dmy As New NSDSystemTable.NSDOut_ItemNameInfo
+                Dim ItemNameInfo As New NSDSystemTable.NSDOut_ItemNameInfo
                 Do
                     Dim s() As Object = Nothing
                     Dim UseInfo As NSDSystemTable.NSDOut_ItemName_ValueInfo = Nothing
@@ -391,7 +391,7 @@ Partial Public Class NSDSystemTable
                             s = New Object() {"使用種類", Mdl_Common.StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                             ' Only the use-kind column takes a value-info object. The other
                             ' columns keep what their constructor set.
-                            UseInfo = Dmy.GetItemNameValueInfo_UseInfo
+                            UseInfo = ItemNameInfo.GetItemNameValueInfo_UseInfo
                         Case 4
                             s = New Object() {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 5
@@ -413,7 +413,7 @@ Partial Public Class NSDSystemTable
                     RealColNo += 1
                     CntCol += 1
                 Loop
-                Dmy = Nothing
+                ItemNameInfo = Nothing
             Catch ex As Exception
 
             End Try
