@@ -183,23 +183,23 @@ Partial Public Class NSDSystemTable
                 Dim J As Integer = 0
                 ' All rows share this display style; a field that should be listed differently
                 ' needs its own value in its row.
-                Dim idn As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
+                Dim DispListStyle As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do While True
                     Dim ar As Object() = Nothing
                     Select Case J
                         Case 0
                             ar = New Object() {"商品№", StrPub_Field_Name_No, 100, "", _
-                                   "", idn}
+                                   "", DispListStyle}
                         Case 1
-                            ar = New Object() {"品名", "Str_HinName", 100, "", "", idn}
+                            ar = New Object() {"品名", "Str_HinName", 100, "", "", DispListStyle}
                         Case 2
-                            ar = New Object() {"A欄", "Str_A", 100, "", "", idn}
+                            ar = New Object() {"A欄", "Str_A", 100, "", "", DispListStyle}
                         Case 3
-                            ar = New Object() {"単位", "Str_Unit", 100, "", "", idn}
+                            ar = New Object() {"単位", "Str_Unit", 100, "", "", DispListStyle}
                         Case 4
-                            ar = New Object() {"明細D欄", "Str_MeisaiD", 100, "", "", idn}
+                            ar = New Object() {"明細D欄", "Str_MeisaiD", 100, "", "", DispListStyle}
                         Case 5
-                            ar = New Object() {"データ取込コード", "Str_DGetCode", 100, "", "", idn}
+                            ar = New Object() {"データ取込コード", "Str_DGetCode", 100, "", "", DispListStyle}
 
                         Case Else
                             Exit Do
@@ -245,13 +245,13 @@ Partial Public Class NSDSystemTable
                 ' Col rises together with J, so each entry's ColNo equals its array index, for
                 ' example the date column at case 11 gets ColNo 11.
                 Dim Col As Integer = 0
-                Dim t As New NSDOut_ItemNameInfo
+                Dim ItemNameInfo As New NSDOut_ItemNameInfo
                 Do While True
                     Dim ar As Object() = Nothing
                     ' The explicit Nothing matters: a Dim inside a loop body without an
                     ' initializer keeps the previous pass's value, and the value list set for one
                     ' column would then be attached to every later column.
-                    Dim f As NSDOut_ItemName_ValueInfo = Nothing
+                    Dim ValueInfo As NSDOut_ItemName_ValueInfo = Nothing
                     Select Case J
                         Case 0
                             ar =
@@ -295,7 +295,7 @@ Partial Public Class NSDSystemTable
                                 0, "", "@", True}
                             ' Only the use-kind column gets a value list; every other column keeps
                             ' whatever the NSDOut_ItemName constructor gave it.
-                            f = t.GetItemNameValueInfo_UseInfo()
+                            ValueInfo = ItemNameInfo.GetItemNameValueInfo_UseInfo()
                         Case 10
                             ar =
                                 New Object() {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal,
@@ -320,16 +320,16 @@ Partial Public Class NSDSystemTable
                         Items(J).DispName = Items(J).OutName
                     End If
                     Items(J).ColNo = Col
-                    If f IsNot Nothing Then
+                    If ValueInfo IsNot Nothing Then
                         ' Assigned after the constructor, so this replaces any value info the
                         ' constructor set.
-                        Items(J).ValueInfo = f
+                        Items(J).ValueInfo = ValueInfo
                     End If
                     Col += 1
                     J += 1
                 Loop
                 ' The value-list source is only needed while the rows are built.
-                t = Nothing
+                ItemNameInfo = Nothing
 
             Catch ex As Exception
 
@@ -437,21 +437,21 @@ Partial Public Class NSDSystemTable
 
                 Dim J As Integer = 0
                 ' Every row gets the same display style.
-                Dim Idn As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
+                Dim DispListStyle As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do While True
                     Dim ar As Object() = Nothing
                     Select Case J
                         Case 0
                             ar = New Object() {"商品№", StrPub_Field_Name_No, 100, "", _
-                                   "", Idn}
+                                   "", DispListStyle}
                         Case 1
-                            ar = New Object() {"品名", "Str_HinName", 100, "", "", Idn}
+                            ar = New Object() {"品名", "Str_HinName", 100, "", "", DispListStyle}
                         Case 2
-                            ar = New Object() {"商品コード", "Str_SCode", 100, "", "", Idn}
+                            ar = New Object() {"商品コード", "Str_SCode", 100, "", "", DispListStyle}
                         Case 3
-                            ar = New Object() {"単位", "Str_Unit", 100, "", "", Idn}
+                            ar = New Object() {"単位", "Str_Unit", 100, "", "", DispListStyle}
                         Case 4
-                            ar = New Object() {"データ取込コード", "Str_DGetCode", 100, "", "", Idn}
+                            ar = New Object() {"データ取込コード", "Str_DGetCode", 100, "", "", DispListStyle}
 
                         Case Else
                             Exit Do
@@ -498,12 +498,12 @@ Partial Public Class NSDSystemTable
 
                 Dim J As Integer = 0
                 Dim Col As Integer = 0
-                Dim t As New NSDOut_ItemNameInfo
+                Dim ItemNameInfo As New NSDOut_ItemNameInfo
                 Do While True
                     Dim ar As Object() = Nothing
                     ' Reset on every pass so that the use-kind value list is not carried over to
                     ' the columns after it.
-                    Dim f As NSDOut_ItemName_ValueInfo = Nothing
+                    Dim ValueInfo As NSDOut_ItemName_ValueInfo = Nothing
                     Select Case J
                         Case 0
                             ar =
@@ -546,7 +546,7 @@ Partial Public Class NSDSystemTable
                                 New Object() {"使用種類", StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal,
                                 0, "", "@", True}
                             ' Only the use-kind column is given a value list.
-                            f = t.GetItemNameValueInfo_UseInfo()
+                            ValueInfo = ItemNameInfo.GetItemNameValueInfo_UseInfo()
                         Case 10
                             ar =
                                 New Object() {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal,
@@ -571,13 +571,13 @@ Partial Public Class NSDSystemTable
                     ' Col and J advance together, so ColNo always equals the array index; moving a
                     ' row moves its column.
                     Items(J).ColNo = Col
-                    If f IsNot Nothing Then
-                        Items(J).ValueInfo = f
+                    If ValueInfo IsNot Nothing Then
+                        Items(J).ValueInfo = ValueInfo
                     End If
                     Col += 1
                     J += 1
                 Loop
-                t = Nothing
+                ItemNameInfo = Nothing
 
             Catch ex As Exception
 
