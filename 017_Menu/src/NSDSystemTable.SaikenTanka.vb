@@ -18,7 +18,7 @@ Partial Public Class NSDSystemTable
             Try
 
                 Dim i As Integer = 0
-                Dim ij As Integer = 0
+                Dim ColNo As Integer = 0
 
                 Dim itemInfo As New NSDOut_ItemNameInfo
 
@@ -140,14 +140,14 @@ Partial Public Class NSDSystemTable
                     ' When the display name is empty, the output name is used instead, so every
                     ' item ends up with a non-empty DispName as long as OutName is set.
                     If String.IsNullOrEmpty(Items(i).DispName) = True Then Items(i).DispName = Items(i).OutName
-                    ' ij is incremented alongside i and never skipped, so ColNo always equals the
+                    ' ColNo is incremented alongside i and never skipped, so ColNo always equals the
                     ' item's own index in Items.
-                    Items(i).ColNo = ij
+                    Items(i).ColNo = ColNo
                     ' Only cases that built a value mapping attach one. All other items keep
                     ' whatever ValueInfo the NSDOut_ItemName constructor left.
                     If buf_value IsNot Nothing Then Items(i).ValueInfo = buf_value
 
-                    ij += 1
+                    ColNo += 1
                     i += 1
                 Loop
                 itemInfo = Nothing
@@ -338,7 +338,7 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim i As Integer = 0
-                Dim ij As Integer = 0
+                Dim ColNo As Integer = 0
 
                 Dim itemInfo As New NSDOut_ItemNameInfo
 
@@ -459,10 +459,10 @@ Partial Public Class NSDSystemTable
                     Items(i) = New NSDOut_ItemName(buf)
 
                     If String.IsNullOrEmpty(Items(i).DispName) = True Then Items(i).DispName = Items(i).OutName
-                    Items(i).ColNo = ij
+                    Items(i).ColNo = ColNo
                     If buf_value IsNot Nothing Then Items(i).ValueInfo = buf_value
 
-                    ij += 1
+                    ColNo += 1
                     i += 1
                 Loop
                 itemInfo = Nothing
