@@ -17,7 +17,7 @@ Partial Public Class NSDSystemTable
         ''' </summary>
         Public Sub New()
             Try
-                Dim iii As Integer = 0
+                Dim RowIndex As Integer = 0
                 Dim colNo As Integer = 0
 
                 Dim itemInfo As New NSDOut_ItemNameInfo
@@ -31,7 +31,7 @@ Partial Public Class NSDSystemTable
                     ' Reset on every pass so ValueInfo is set only on the row whose Case assigned
                     ' it and never carries over to later rows.
                     vlinfo = Nothing
-                    Select Case iii
+                    Select Case RowIndex
                         Case 0 : setObjA = New Object() {"備考№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         ' This column joins all ten content fields in order. The ten single-field
                         ' rows that follow carry False in the last element where this row has
@@ -64,22 +64,22 @@ Partial Public Class NSDSystemTable
                     End Select
 
                     ' ReDim Preserve grows the array by one and keeps the earlier rows, so
-                    ' Items(iii) is always the new last slot when the row is stored.
-                    ReDim Preserve Items(iii)
+                    ' Items(RowIndex) is always the new last slot when the row is stored.
+                    ReDim Preserve Items(RowIndex)
 
-                    Items(iii) = New NSDOut_ItemName(setObjA)
+                    Items(RowIndex) = New NSDOut_ItemName(setObjA)
                     ' An empty display name falls back to the output name, so the label is left
                     ' empty only when OutName is empty too.
-                    If String.IsNullOrEmpty(Items(iii).DispName) Then Items(iii).DispName = Items(iii).OutName
-                    ' colNo and iii rise together, so ColNo equals the row's array index: 0 for
+                    If String.IsNullOrEmpty(Items(RowIndex).DispName) Then Items(RowIndex).DispName = Items(RowIndex).OutName
+                    ' colNo and RowIndex rise together, so ColNo equals the row's array index: 0 for
                     ' 備考№ and 16 for 更新日時.
-                    Items(iii).ColNo = colNo
+                    Items(RowIndex).ColNo = colNo
 
                     '値情報
-                    If vlinfo IsNot Nothing Then Items(iii).ValueInfo = vlinfo
+                    If vlinfo IsNot Nothing Then Items(RowIndex).ValueInfo = vlinfo
 
                     colNo += 1
-                    iii += 1
+                    RowIndex += 1
                 Loop
 
                 itemInfo = Nothing
@@ -106,12 +106,12 @@ Partial Public Class NSDSystemTable
         ''' </summary>
         Public Sub New()
             Try
-                Dim iii As Integer = 0
+                Dim RowIndex As Integer = 0
 
                 Dim setObjA() As Object
                 Do
                     setObjA = Nothing
-                    Select Case iii
+                    Select Case RowIndex
                         ' Rows in all three write tables differ only in the text index; the other
                         ' six elements are the same on every row.
                         Case 0 : setObjA = New Object() {100, NSDSystemTableWrite.NSD_Bikou_TextIndex.Txt_No, 0,
@@ -133,9 +133,9 @@ Partial Public Class NSDSystemTable
                         Case Else : Exit Do
                     End Select
 
-                    ReDim Preserve Items(iii)
-                    Items(iii) = New NSDWrite_ItemName(setObjA)
-                    iii += 1
+                    ReDim Preserve Items(RowIndex)
+                    Items(RowIndex) = New NSDWrite_ItemName(setObjA)
+                    RowIndex += 1
                 Loop
 
             Catch ex As Exception
@@ -158,13 +158,13 @@ Partial Public Class NSDSystemTable
         ''' </summary>
         Public Sub New()
             Try
-                Dim iii As Integer = 0
+                Dim RowIndex As Integer = 0
                 Dim disp As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Dim setObjA() As Object
 
                 Do
                     setObjA = Nothing
-                    Select Case iii
+                    Select Case RowIndex
                         Case 0 : setObjA = New Object() {"業種№", Mdl_Common.StrPub_Field_Name_No, 100, "", "", disp}
                         ' Code column joining the major and minor classification fields, in that
                         ' order.
@@ -178,12 +178,12 @@ Partial Public Class NSDSystemTable
                         Case Else : Exit Do
                     End Select
 
-                    ' ReDim Preserve grows Item by one and keeps the earlier entries, so Item(iii)
+                    ' ReDim Preserve grows Item by one and keeps the earlier entries, so Item(RowIndex)
                     ' is the new last slot.
-                    ReDim Preserve Item(iii)
-                    Item(iii) = New NSDSearch_ItemName(setObjA)
+                    ReDim Preserve Item(RowIndex)
+                    Item(RowIndex) = New NSDSearch_ItemName(setObjA)
 
-                    iii += 1
+                    RowIndex += 1
                 Loop
 
             Catch ex As Exception
@@ -206,7 +206,7 @@ Partial Public Class NSDSystemTable
         ''' </summary>
         Public Sub New()
             Try
-                Dim iii As Integer = 0
+                Dim RowIndex As Integer = 0
                 Dim colNo As Integer = 0
 
                 Dim itemInfo As New NSDOut_ItemNameInfo
@@ -217,7 +217,7 @@ Partial Public Class NSDSystemTable
                     setObjA = Nothing
                     ' Reset on every pass so only the 使用種類 row receives value info.
                     vlinfo = Nothing
-                    Select Case iii
+                    Select Case RowIndex
                         Case 0 : setObjA = New Object() {"業種№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 1 : setObjA = New Object() {"大分類", "Str_Classification01", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 2 : setObjA = New Object() {"大分類名", "Str_Classification_Name01", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
@@ -234,17 +234,17 @@ Partial Public Class NSDSystemTable
                         Case Else : Exit Do
                     End Select
 
-                    ReDim Preserve Items(iii)
+                    ReDim Preserve Items(RowIndex)
 
-                    Items(iii) = New NSDOut_ItemName(setObjA)
-                    If String.IsNullOrEmpty(Items(iii).DispName) Then Items(iii).DispName = Items(iii).OutName
-                    Items(iii).ColNo = colNo
+                    Items(RowIndex) = New NSDOut_ItemName(setObjA)
+                    If String.IsNullOrEmpty(Items(RowIndex).DispName) Then Items(RowIndex).DispName = Items(RowIndex).OutName
+                    Items(RowIndex).ColNo = colNo
 
                     '値情報
-                    If vlinfo IsNot Nothing Then Items(iii).ValueInfo = vlinfo
+                    If vlinfo IsNot Nothing Then Items(RowIndex).ValueInfo = vlinfo
 
                     colNo += 1
-                    iii += 1
+                    RowIndex += 1
                 Loop
 
                 itemInfo = Nothing
@@ -269,12 +269,12 @@ Partial Public Class NSDSystemTable
         ''' </summary>
         Public Sub New()
             Try
-                Dim iii As Integer = 0
+                Dim RowIndex As Integer = 0
 
                 Dim setObjA() As Object
                 Do
                     setObjA = Nothing
-                    Select Case iii
+                    Select Case RowIndex
                         Case 0 : setObjA = New Object() {100, NSDSystemTableWrite.NSD_Gyousyu_TextIndex.Txt_No, 0,
                             NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1 : setObjA = New Object() {100, NSDSystemTableWrite.NSD_Gyousyu_TextIndex.Txt_Classification01, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
@@ -288,9 +288,9 @@ Partial Public Class NSDSystemTable
                         Case Else : Exit Do
                     End Select
 
-                    ReDim Preserve Items(iii)
-                    Items(iii) = New NSDWrite_ItemName(setObjA)
-                    iii += 1
+                    ReDim Preserve Items(RowIndex)
+                    Items(RowIndex) = New NSDWrite_ItemName(setObjA)
+                    RowIndex += 1
                 Loop
 
             Catch ex As Exception
@@ -312,25 +312,25 @@ Partial Public Class NSDSystemTable
         ''' </summary>
         Public Sub New()
             Try
-                Dim iii As Integer = 0
+                Dim RowIndex As Integer = 0
                 Dim disp As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Dim setObjA() As Object
 
                 Do
                     setObjA = Nothing
-                    Select Case iii
+                    Select Case RowIndex
                         Case 0 : setObjA = New Object() {"区分№", Mdl_Common.StrPub_Field_Name_No, 100, "", "", disp}
                         Case 1 : setObjA = New Object() {"名前", "Str_Name", 100, "", "", disp}
                         Case 2 : setObjA = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, 100, "", "", disp}
                         Case Else : Exit Do
                     End Select
 
-                    ' ReDim Preserve grows Item by one and keeps the earlier entries, so Item(iii)
+                    ' ReDim Preserve grows Item by one and keeps the earlier entries, so Item(RowIndex)
                     ' is the new last slot.
-                    ReDim Preserve Item(iii)
-                    Item(iii) = New NSDSearch_ItemName(setObjA)
+                    ReDim Preserve Item(RowIndex)
+                    Item(RowIndex) = New NSDSearch_ItemName(setObjA)
 
-                    iii += 1
+                    RowIndex += 1
                 Loop
 
             Catch ex As Exception
@@ -353,7 +353,7 @@ Partial Public Class NSDSystemTable
         ''' </summary>
         Public Sub New()
             Try
-                Dim iii As Integer = 0
+                Dim RowIndex As Integer = 0
                 Dim colNo As Integer = 0
 
                 Dim itemInfo As New NSDOut_ItemNameInfo
@@ -364,7 +364,7 @@ Partial Public Class NSDSystemTable
                     setObjA = Nothing
                     ' Reset on every pass so only the 使用種類 row receives value info.
                     vlinfo = Nothing
-                    Select Case iii
+                    Select Case RowIndex
                         Case 0 : setObjA = New Object() {"区分№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 1 : setObjA = New Object() {"区分名", "Str_Name", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 2 : setObjA = New Object() {"集計区分", "Int_Kbn", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
@@ -378,17 +378,17 @@ Partial Public Class NSDSystemTable
                         Case Else : Exit Do
                     End Select
 
-                    ReDim Preserve Items(iii)
+                    ReDim Preserve Items(RowIndex)
 
-                    Items(iii) = New NSDOut_ItemName(setObjA)
-                    If String.IsNullOrEmpty(Items(iii).DispName) Then Items(iii).DispName = Items(iii).OutName
-                    Items(iii).ColNo = colNo
+                    Items(RowIndex) = New NSDOut_ItemName(setObjA)
+                    If String.IsNullOrEmpty(Items(RowIndex).DispName) Then Items(RowIndex).DispName = Items(RowIndex).OutName
+                    Items(RowIndex).ColNo = colNo
 
                     '値情報
-                    If vlinfo IsNot Nothing Then Items(iii).ValueInfo = vlinfo
+                    If vlinfo IsNot Nothing Then Items(RowIndex).ValueInfo = vlinfo
 
                     colNo += 1
-                    iii += 1
+                    RowIndex += 1
                 Loop
 
                 itemInfo = Nothing
@@ -413,12 +413,12 @@ Partial Public Class NSDSystemTable
         ''' </summary>
         Public Sub New()
             Try
-                Dim iii As Integer = 0
+                Dim RowIndex As Integer = 0
 
                 Dim setObjA() As Object
                 Do
                     setObjA = Nothing
-                    Select Case iii
+                    Select Case RowIndex
                         Case 0 : setObjA = New Object() {100, NSDSystemTableWrite.NSD_NyuukinStyle_TextIndex.Txt_No, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1 : setObjA = New Object() {100, NSDSystemTableWrite.NSD_NyuukinStyle_TextIndex.Txt_Name, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2 : setObjA = New Object() {100, NSDSystemTableWrite.NSD_NyuukinStyle_TextIndex.Txt_Kbn, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
@@ -428,9 +428,9 @@ Partial Public Class NSDSystemTable
                         Case Else : Exit Do
                     End Select
 
-                    ReDim Preserve Items(iii)
-                    Items(iii) = New NSDWrite_ItemName(setObjA)
-                    iii += 1
+                    ReDim Preserve Items(RowIndex)
+                    Items(RowIndex) = New NSDWrite_ItemName(setObjA)
+                    RowIndex += 1
                 Loop
 
             Catch ex As Exception
