@@ -507,12 +507,12 @@ LNEXT:
 
             ' The class is wrapped into one-element arrays and copied back only when the read
             ' succeeds.
-            ClsArry_Class(0) = CType(ClsRef_Class, Object)
+            ClsArry_Class(0) = ClsRef_Class
             IntFileNoArry(0) = IntVal_FileNo
             BlnRtn = Me.Read_DataFile(ClsArry_Class, Int32Ref_ChangeCount, IntFileNoArry, Int64Val_ReadRecodeNo, Int64Ref_ID)
 
             If BlnRtn = True Then
-                ClsRef_Class = CType(ClsArry_Class(0), Object)
+                ClsRef_Class = ClsArry_Class(0)
             End If
 
 

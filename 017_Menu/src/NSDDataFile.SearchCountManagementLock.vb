@@ -382,7 +382,7 @@ Partial Public Class NSDDataFile
                             BlnCheck = True
 
                         Case "BYTE"
-                            GetFieldTypeMaxValue = CType(CType(255, Byte), Byte)
+                            GetFieldTypeMaxValue = CType(255, Byte)
 
                         Case "SBYTE"
                             GetFieldTypeMaxValue = CSByte(127)

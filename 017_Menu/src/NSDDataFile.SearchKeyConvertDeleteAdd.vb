@@ -686,11 +686,11 @@ Partial Public Class NSDDataFile
                 BlnWrk_1DataFlag = False
 
                 ' The output has one entry per link, in chain order.
-                ReDim Int64Ref_DeleteRecodeNo(CType(Int64Wrk_DeleteRecodeNo.Length - 1, Integer))
+                ReDim Int64Ref_DeleteRecodeNo(Int64Wrk_DeleteRecodeNo.Length - 1)
 
                 ' Every collected link gets the delete mark in its record info, and its block is
                 ' rebuilt as the header followed by the saved data.
-                For IntWrk_DeleteRecodeNoCount As Integer = 0 To CType(Int64Wrk_DeleteRecodeNo.Length - 1, Integer)
+                For IntWrk_DeleteRecodeNoCount As Integer = 0 To Int64Wrk_DeleteRecodeNo.Length - 1
 
                     'サーチキーレコード№に削除データのマークを付ける為Block作成
                     ClsWrk_SearchDataInfo(IntWrk_DeleteRecodeNoCount).Cls_DataRecodeInfo.Int32_UseData = NSD_MASTERDATA_DELETE_STYLE.DELETE_DATA
