@@ -203,7 +203,7 @@ Partial Public Class NSDSystemTableWrite
         GetMaxMeisaiCount = 0
 
         Try
-            Select Case CType(IntVal_Saiken_Style, NSD_DENPYOU_SAIKEN_STYLE)
+            Select Case IntVal_Saiken_Style
                 Case Is = NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
                     Select Case IntVal_DenpyouKind
                         ' A Case with no statements does not fall through in Visual Basic, so each

@@ -443,7 +443,7 @@ Partial Public Class NSDSystemTableWrite
         ' number other than 0 or 1.
         Dim strDenpyouTypeNo As Integer = 0
         Try
-            Select Case CType(IntVal_DenpyouKind, NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO)
+            Select Case IntVal_DenpyouKind
                 Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
                     Select Case IntVal_StyleNo
                         Case 0
