@@ -256,7 +256,7 @@ Partial Public Class NSDSystemTableWrite
                                 Dim footerCount As Integer = 0
                                 For DataStyleCt As Integer = 0 To clsLoc_HeaderMeisaiMoveInfoList.Length - 1
 
-                                    Dim BlnLoc_CtrlDataInput As Integer = 0
+                                    Dim IntLoc_CtrlDataInputCount As Integer = 0
                                     Select Case DataStyleCt
                                         Case 3
                                             ' Footer fields go after all meisai rows.
@@ -359,7 +359,7 @@ Partial Public Class NSDSystemTableWrite
                                                         ' and is visible gets the row-to-row counts.
                                                         ' BeforeUpCount is one row's stride (meisai count +
                                                         ' 1).
-                                                        If BlnLoc_CtrlDataInput = 0 AndAlso _
+                                                        If IntLoc_CtrlDataInputCount = 0 AndAlso _
                                                             ClsLoc_FieldInfo.Bln_CtrlDataInput AndAlso ClsLoc_FieldInfo.Bln_InputPgVisible Then
                                                             Select Case meisaiCt
                                                                 Case 1
@@ -385,9 +385,9 @@ Partial Public Class NSDSystemTableWrite
                                                 ' Blocks further fields in this bucket from getting
                                                 ' vertical counts. The counter is reset at the start
                                                 ' of each bucket, and only bucket 2 uses it.
-                                                If BlnLoc_CtrlDataInput = 0 AndAlso _
+                                                If IntLoc_CtrlDataInputCount = 0 AndAlso _
                                                     ClsLoc_FieldInfo.Bln_CtrlDataInput AndAlso ClsLoc_FieldInfo.Bln_InputPgVisible Then
-                                                    BlnLoc_CtrlDataInput += 1
+                                                    IntLoc_CtrlDataInputCount += 1
                                                 End If
                                             Case 3
                                                 '伝票フッター
@@ -441,30 +441,30 @@ Partial Public Class NSDSystemTableWrite
                                            ByVal IntVal_StyleNo As Integer) As Integer
         ' Returns 0 for unlisted kinds, for the shipping kinds, and for Hyakaten with a style
         ' number other than 0 or 1.
-        Dim strDenpyouTypeNo As Integer = 0
+        Dim intDenpyouTypeNo As Integer = 0
         Try
             Select Case IntVal_DenpyouKind
                 Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
                     Select Case IntVal_StyleNo
                         Case 0
-                            strDenpyouTypeNo = 1
+                            intDenpyouTypeNo = 1
                         Case 1
-                            strDenpyouTypeNo = 2
+                            intDenpyouTypeNo = 2
                     End Select
                 Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu
-                    strDenpyouTypeNo = 3
+                    intDenpyouTypeNo = 3
                 Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi
-                    strDenpyouTypeNo = 4
+                    intDenpyouTypeNo = 4
                 Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai
-                    strDenpyouTypeNo = 5
+                    intDenpyouTypeNo = 5
                 Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
-                    strDenpyouTypeNo = 6
+                    intDenpyouTypeNo = 6
                 Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E
-                    strDenpyouTypeNo = 7
+                    intDenpyouTypeNo = 7
                 Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports
-                    strDenpyouTypeNo = 8
+                    intDenpyouTypeNo = 8
                 Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
-                    strDenpyouTypeNo = 9
+                    intDenpyouTypeNo = 9
                 Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Manifest
                 Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Galdenex
                 Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sagawa
@@ -475,7 +475,7 @@ Partial Public Class NSDSystemTableWrite
         Catch ex As Exception
 
         End Try
-        Return strDenpyouTypeNo
+        Return intDenpyouTypeNo
     End Function
 
     ''' <summary>
