@@ -56,7 +56,6 @@ Partial Public Class NSDDataFile
             NumCnt1 = 0
             Dim IntLoopCnt As Integer
             Dim BlnSortDes As CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE() = Nothing
-            Dim CmpSt As String
 
             Call ClsVal_SearchInfo.GetSortType(BlnSortDes)
 
