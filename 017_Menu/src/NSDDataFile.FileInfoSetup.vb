@@ -595,7 +595,7 @@ Partial Public Class NSDDataFile
     Public Function SetDataClassSearchKeyData(ByVal ClsVal_FileInfo As CYRIBEX_DataFileInfo, ByVal ClsVal_SearchKeyFieldInfoList As CYRIBEX_SEARCH_KEY_FIELDS_INFO) As Object
 
         ''■返り値初期化
-        Dim clsocs_Data As Object = Nothing
+        Dim ClsLoc_Data As Object = Nothing
 
         ''■初期処理
         SetErrorNo(CYRIBEX_DATAFILE_ERROR_NO.ERR_SUCCESS)
@@ -610,15 +610,15 @@ Partial Public Class NSDDataFile
                 ' When FileClass is an array, only its first element is cloned and used, because j
                 ' is always 0.
                 If IsArray(ClsVal_FileInfo.FileClass) Then
-                    clsocs_Data = ClsVal_FileInfo.FileClass(j).Clone
+                    ClsLoc_Data = ClsVal_FileInfo.FileClass(j).Clone
                 Else
-                    clsocs_Data = ClsVal_FileInfo.FileClass.Clone
+                    ClsLoc_Data = ClsVal_FileInfo.FileClass.Clone
                 End If
             Catch ex As Exception
             End Try
 
             ''クラス内容初期化
-            If clsocs_Data IsNot Nothing Then
+            If ClsLoc_Data IsNot Nothing Then
 
                 Dim BlnLoc_array = IsArray(ClsVal_FileInfo.FileClass)
                 For index = 0 To ClsVal_SearchKeyFieldInfoList.Item.Length - 1
@@ -638,7 +638,7 @@ Partial Public Class NSDDataFile
                         If ClsLoc_FieldInfo IsNot Nothing Then
 
                             Dim objValue As Object = GetValue_SettingFieldValue(ClsLoc_FieldInfo, ClsVal_SearchKeyFieldInfoList.Item(index).SearchData(i))
-                            ClsLoc_FieldInfo.SetValue(clsocs_Data, objValue)
+                            ClsLoc_FieldInfo.SetValue(ClsLoc_Data, objValue)
 
                             ' For a joined key, the whole value goes into the first field. The
                             ' other fields are cleared only when they are strings, and fields of
@@ -657,7 +657,7 @@ Partial Public Class NSDDataFile
                                     End If
                                     Dim FieldType As CYRIBEXStrcInfo.NSD_FieldType = ClsLoc_StcInfo.GetOneFieldType(ClsLoc_SubFieldInfo)
                                     If FieldType = CYRIBEXStrcInfo.NSD_FieldType.Type_String Then
-                                        ClsLoc_SubFieldInfo.SetValue(clsocs_Data, Nothing)
+                                        ClsLoc_SubFieldInfo.SetValue(ClsLoc_Data, Nothing)
                                     End If
                                 Next
 
@@ -673,7 +673,7 @@ Partial Public Class NSDDataFile
         End Try
 
         ''■後処理
-        Return clsocs_Data
+        Return ClsLoc_Data
 
     End Function
 

@@ -70,7 +70,7 @@ Partial Public Class NSDDataFile
 
             Dim i As Integer
             Dim ii As Integer
-            Dim iii As Integer
+            Dim WW_ItemNo As Integer
             Dim WW_Obj() As Object
 
             ' Pass 0 handles the display text and pass 1 the data text, using the same item types.
@@ -91,7 +91,7 @@ Partial Public Class NSDDataFile
                 '-----------------------------------------------------
                 WW_StrAryData = NSDSplitAndDivisionData(WW_StrSrcData, "</0>")
                 If WW_StrAryData IsNot Nothing Then
-                    iii = 0
+                    WW_ItemNo = 0
                     For ii = 0 To WW_StrAryData.Length - 1
                         ' Pieces from the splitter always end with </0>, and a piece counts as a
                         ' field only if it also begins with <0>. The text between the tags is
@@ -102,11 +102,11 @@ Partial Public Class NSDDataFile
                                WW_StrAryData(ii).Substring(WW_StrAryData(ii).Length - 4) = "</0>" Then
 
                                 ' オブジェクト追加
-                                ReDim Preserve WW_Obj(iii)
+                                ReDim Preserve WW_Obj(WW_ItemNo)
 
                                 ' データ部分を退避
                                 WW_Str = WW_StrAryData(ii).Substring(3, WW_StrAryData(ii).Length - 7)
-                                Select Case ClsVal_SearchInfo.ItemType(iii).Name.ToUpper
+                                Select Case ClsVal_SearchInfo.ItemType(WW_ItemNo).Name.ToUpper
                                     Case "DATE", "DATETIME"
                                         If Not String.IsNullOrEmpty(WW_Str) Then
                                             ' A value with six digits before the first date
@@ -141,12 +141,12 @@ Partial Public Class NSDDataFile
                                 ' ChangeType cannot convert is also left Nothing, because its
                                 ' exception is swallowed.
                                 If WW_Str Is Nothing Then
-                                    WW_Obj(iii) = Nothing
+                                    WW_Obj(WW_ItemNo) = Nothing
                                 Else
                                     ' 文字列が格納されている時
                                     If Not String.IsNullOrEmpty(WW_Str) Then
                                         Try
-                                            WW_Obj(iii) = Convert.ChangeType(WW_Str, ClsVal_SearchInfo.ItemType(iii))
+                                            WW_Obj(WW_ItemNo) = Convert.ChangeType(WW_Str, ClsVal_SearchInfo.ItemType(WW_ItemNo))
                                         Catch ex As Exception
                                         End Try
                                     End If
@@ -154,7 +154,7 @@ Partial Public Class NSDDataFile
 
                                 ' This counter advances only for tagged fields, which keeps it
                                 ' aligned with ItemType.
-                                iii = iii + 1
+                                WW_ItemNo = WW_ItemNo + 1
                             End If
                         End If
                     Next
