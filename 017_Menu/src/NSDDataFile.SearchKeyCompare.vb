@@ -68,12 +68,12 @@ Partial Public Class NSDDataFile
             '----< 2014/09/19 End >---------------'
 
             '----< 2015/06/12 キー項目と検索キーが一致しているかを判定する(完全一致検索用)'
-            Dim intIsMatching As Boolean = False
+            Dim blnIsMatching As Boolean = False
 
             ''----ひとつひとつ比較----'
             If IntVal_GetStyle Is Nothing OrElse IntVal_GetStyle.Length = 1 Then
                 For i As Integer = 0 To ClsVal_SearchInfo.ItemType.Length - 1
-                    intIsMatching = False
+                    blnIsMatching = False
                     ''----あくまで検索はターゲットファイル（自レコード）「<」比較対象レコード----' 
                     Select Case ClsVal_SearchInfo.ItemType(i).Name
                         Case "String", "Char"
@@ -115,7 +115,7 @@ Partial Public Class NSDDataFile
                             ' An equal key stays 0 and counts as matched, so the next key decides.
                             ' Only a non-zero result is flipped for descending order.
                             If intRe = 0 Then
-                                intIsMatching = True
+                                blnIsMatching = True
                             Else
                                 If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                     intRe *= -1
@@ -159,7 +159,7 @@ Partial Public Class NSDDataFile
                                 intRe = Date.Compare(date1, date2)
                                 '一致している場合
                                 If intRe = 0 Then
-                                    intIsMatching = True
+                                    blnIsMatching = True
                                 Else
                                     'DESC（降順）の場合は比較結果を反転（asc（昇順）の場合そのまま）
                                     If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
@@ -191,7 +191,7 @@ Partial Public Class NSDDataFile
                                 intRe = 1
                             End If
                             '----< 2014/01/08 SearchCompea改修 >-----'
-                            intIsMatching = (intRe = 0)
+                            blnIsMatching = (intRe = 0)
                             If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                 intRe *= -1
                             End If
@@ -199,7 +199,7 @@ Partial Public Class NSDDataFile
                     ''----< 2015/06/08 完全一致時の不具合修正 >-----'
                     IntRef_RetStyle(i) = CType(intRe, CYRIBEX_COMPEA_RET_STYLE)
                     '----< 2015/06/08 完全一致時の不具合修正 >-----'
-                    If Not intIsMatching Then
+                    If Not blnIsMatching Then
                         Exit For
                     End If
                 Next
@@ -215,7 +215,7 @@ Partial Public Class NSDDataFile
                 End If
 
                 For i As Integer = intKeyFrom To intKeyTo
-                    intIsMatching = False
+                    blnIsMatching = False
                     '----値判定----'
                     Select Case CType(IntVal_GetStyle(i), UShort)
                         ' Match styles are handed to SearchKeySpecialCompea with the whole key
@@ -226,14 +226,14 @@ Partial Public Class NSDDataFile
                         , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_NULL_LENGTH_NOT_CONSIDERED _
                         , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_NULL_LENGTH_ALWAYS_NO_CONSIDERED
                             '----< 2015/03/07 Start >------------------------------------------------------'
-                            intIsMatching = SearchKeySpecialCompea(ClsVal_SearchKey1, _
+                            blnIsMatching = SearchKeySpecialCompea(ClsVal_SearchKey1, _
                                                                     ClsVal_SearchKey2, _
                                                                     ClsVal_SearchInfo, _
                                                                     IntVal_GetStyle, _
                                                                     IntRef_RetStyle, _
                                                                     IntVal_CheckIndexNo _
                                                                     )
-                            If Not intIsMatching Then
+                            If Not blnIsMatching Then
                                 Exit For
                             End If
                             '----< 2015/03/07 End >------------------------------------------------------'
@@ -276,7 +276,7 @@ Partial Public Class NSDDataFile
                                                 , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_NULL_LENGTH_ALWAYS_NO_CONSIDERED
                                                     '----完全一致のみが答え----'
                                                     If intRe = 0 Then
-                                                        intIsMatching = True
+                                                        blnIsMatching = True
                                                     Else
                                                         If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                                             intRe *= -1
@@ -289,26 +289,26 @@ Partial Public Class NSDDataFile
                                                 Case CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_LARGE_EQUAL _
                                                      , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_LARGE_EQUAL_SAME_LENGTH
                                                     If intRe = 0 Then
-                                                        intIsMatching = True
+                                                        blnIsMatching = True
                                                     End If
                                                     If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                                         intRe *= -1
                                                     End If
                                                     If intRe < 0 Then
-                                                        intIsMatching = True
+                                                        blnIsMatching = True
                                                     End If
                                                 Case CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_LITTLE_EQUAL _
                                                     , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_LITTLE_EQUAL_SAME_LENGTH
                                                     If intRe = 0 Then
-                                                        intIsMatching = True
+                                                        blnIsMatching = True
                                                     End If
                                                     If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                                         intRe *= -1
                                                     End If
                                                     If intRe > 0 Then
-                                                        intIsMatching = True
+                                                        blnIsMatching = True
                                                     End If
-                                                ' These styles take no action here, so intIsMatching
+                                                ' These styles take no action here, so blnIsMatching
                                                 ' stays False and the loop stops.
                                                 Case CYRIBEX_SEARCH_GET_STYLE.GET_ALL_EQUAL _
                                                      , CYRIBEX_SEARCH_GET_STYLE.GET_ALL_LARGE _
@@ -321,7 +321,7 @@ Partial Public Class NSDDataFile
                                         ' Other styles (=, <, >, <=, >=) compare the whole value; an equal key goes on to the next key.
                                         Case Else
                                             intRe = String.Compare(ClsVal_SearchKey1.Obj_Data(i), ClsVal_SearchKey2.Obj_Data(i), ClsVal_SearchInfo.ComparisonType)
-                                            intIsMatching = (intRe = 0)
+                                            blnIsMatching = (intRe = 0)
                                             If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then intRe *= -1
                                     End Select
                                 Case Else
@@ -427,7 +427,7 @@ Partial Public Class NSDDataFile
                                     If RetSortType(i) = CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE.Desc Then
                                         intRe *= -1
                                     End If
-                                    ' On the last key intIsMatching stays False here, so the loop
+                                    ' On the last key blnIsMatching stays False here, so the loop
                                     ' ends and the overrides after it never apply when the final
                                     ' key is a non-string one.
                                     If i <> ClsVal_SearchInfo.ItemType.Length - 1 Then
@@ -439,19 +439,19 @@ Partial Public Class NSDDataFile
                                                  , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_NULL_LENGTH_NOT_CONSIDERED _
                                                  , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_NULL_LENGTH_ALWAYS_NO_CONSIDERED
                                                 If intRe = 0 Then
-                                                    intIsMatching = True
+                                                    blnIsMatching = True
                                                 End If
                                             ' Here the scan continues only while key1 is before
                                             ' key2 in sort order.
                                             Case CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_LARGE_EQUAL _
                                                  , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_LARGE_EQUAL_SAME_LENGTH
                                                 If intRe < 0 Then
-                                                    intIsMatching = True
+                                                    blnIsMatching = True
                                                 End If
                                             Case CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_LITTLE_EQUAL _
                                                  , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_LITTLE_EQUAL_SAME_LENGTH
                                                 If intRe > 0 Then
-                                                    intIsMatching = True
+                                                    blnIsMatching = True
                                                 End If
                                             Case CYRIBEX_SEARCH_GET_STYLE.GET_ALL_EQUAL _
                                                  , CYRIBEX_SEARCH_GET_STYLE.GET_ALL_LARGE _
@@ -461,11 +461,11 @@ Partial Public Class NSDDataFile
                                                 ' These styles continue while key1 is not before
                                                 ' key2 in sort order.
                                                 If intRe >= 0 Then
-                                                    intIsMatching = True
+                                                    blnIsMatching = True
                                                 End If
                                             Case Else
                                                 ' An equal key goes on to the next key, as a string key does.
-                                                intIsMatching = (intRe = 0)
+                                                blnIsMatching = (intRe = 0)
                                         End Select
                                     End If
                             End Select
@@ -473,7 +473,7 @@ Partial Public Class NSDDataFile
                     ' The signed per-key result, after any descending flip, is stored in that
                     ' key's slot.
                     IntRef_RetStyle(i) = CType(intRe, CYRIBEX_COMPEA_RET_STYLE)
-                    If Not intIsMatching Then
+                    If Not blnIsMatching Then
                         ' A key that differs decides the order, so the later keys take its result.
                         For k = i + 1 To If(IntVal_CheckIndexNo = -1 AndAlso intRe <> 0, IntRef_RetStyle.Length - 1, i)
                             IntRef_RetStyle(k) = IntRef_RetStyle(i)
@@ -484,7 +484,7 @@ Partial Public Class NSDDataFile
                 ' On a full match the result is overridden by the style of the first key, not the
                 ' key that decided: match styles give 0, GET_ALL_LARGE gives -1, GET_ALL_SMALL
                 ' gives 1, and any other style keeps the last per-key result.
-                If intIsMatching Then
+                If blnIsMatching Then
                     Select Case CType(IntVal_GetStyle(0), UShort)
                         Case CYRIBEX_SEARCH_GET_STYLE.GET_MATCH _
                              , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_SAME_LENGTH _
