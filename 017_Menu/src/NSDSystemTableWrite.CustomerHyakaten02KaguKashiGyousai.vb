@@ -403,7 +403,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
                         ' Table and field are given by number, so this link holds only while table
                         ' 3 keeps field 0 in place.
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = IntToString(0)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 7
@@ -413,7 +413,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 2
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = IntToString(0)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 7
@@ -423,7 +423,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 3
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = IntToString(0)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 7
@@ -433,7 +433,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 4
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = IntToString(0)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 7
@@ -541,7 +541,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
                         ' Table and field are given by number, so these links stay valid only
                         ' while table 28 keeps its field numbering.
-                        .Int_LinkTableNo = 28
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_OtodokeInfo
                         .Str_LinkFieldNo = IntToString(1)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 8
@@ -554,7 +554,7 @@ Partial Public Class NSDSystemTableWrite
                         ' The name input style is used here in place of Style_SetIDValue, so this
                         ' field keeps its own input behaviour while still being linked to field 2.
                         .Int_InputStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NAME
-                        .Int_LinkTableNo = 28
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_OtodokeInfo
                         .Str_LinkFieldNo = IntToString(2)
                         .Int_SkipGroupNo = 8
                     Case 4
@@ -565,7 +565,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
                         ' The address allows 2 lines and maps to field 5 of table 28.
                         .Int_InputStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_ADDRESS
-                        .Int_LinkTableNo = 28
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_OtodokeInfo
                         .Str_LinkFieldNo = IntToString(5).ToString()
                         .Int_SkipGroupNo = 8
                         .Int_MaxLineCount = 2

@@ -197,7 +197,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_InputString = INPUT_STRING.ALL
                         ' The three classification fields all link to field 0 of link table 36.
                         ' Only Int_GroupNo (1, 2 or 3) and the column name tell them apart.
-                        .Int_LinkTableNo = 36
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_Bunrui
                         .Str_LinkFieldNo = IntToString(0)
                         .Int_SkipGroupNo = 2
                     Case 24 '分類ID２
@@ -206,7 +206,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 2
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = INPUT_STRING.ALL
-                        .Int_LinkTableNo = 36
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_Bunrui
                         .Str_LinkFieldNo = IntToString(0)
                         .Int_SkipGroupNo = 2
                     Case 25 '分類ID３
@@ -215,7 +215,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 3
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = INPUT_STRING.ALL
-                        .Int_LinkTableNo = 36
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_Bunrui
                         .Str_LinkFieldNo = IntToString(0)
                         .Int_SkipGroupNo = 2
                     Case 26 'メモ

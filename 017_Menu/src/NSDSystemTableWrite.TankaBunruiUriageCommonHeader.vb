@@ -393,7 +393,7 @@ Partial Public Class NSDSystemTableWrite
                         ' Both customer fields, 3 and 4, link to the same table number and field
                         ' number. Changing one without the other makes them point at different
                         ' places.
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = IntToString(0)
                     End With
 
@@ -403,7 +403,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "得意先リンク№2"
                         .Txt_IMEMode = ImeMode.NoControl
                         .Txt_InputString = NSDTextBox.INPUT_STRING.Number
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = IntToString(0)
                     End With
 

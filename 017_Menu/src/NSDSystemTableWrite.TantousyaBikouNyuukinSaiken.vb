@@ -332,7 +332,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.[On]
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = IntToString(0)
                     Case 4
                         StrVal_FieldName = "Str_NyukinName"
@@ -341,7 +341,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.[On]
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
                         .Int_InputStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NAME
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = IntToString(1)
                     Case 5
                         ' Fields 5 and 6 form a second pair, in group 2 on link table 29. Only the
@@ -352,7 +352,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 2
                         .Txt_IMEMode = ImeMode.[On]
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
-                        .Int_LinkTableNo = 29
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_Tantousya
                         .Str_LinkFieldNo = IntToString(0)
                     Case 6
                         StrVal_FieldName = "Str_NyukinTantousyaName"
@@ -360,7 +360,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 2
                         .Txt_IMEMode = ImeMode.[On]
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
-                        .Int_LinkTableNo = 29
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_Tantousya
                         .Str_LinkFieldNo = IntToString(2)
                         .Txt_ReadOnly = True
                     Case 7
@@ -445,7 +445,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.NoControl
                         .Txt_InputString = NSDTextBox.INPUT_STRING.Number
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
-                        .Int_LinkTableNo = 31
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_NyuukinStyle
                         ' Link fields 0 and 1 of table 31 are split across fields 2 and 3, which
                         ' share group 1. The name side is read-only.
                         .Str_LinkFieldNo = IntToString(0)
@@ -457,7 +457,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 1
                         .Txt_IMEMode = ImeMode.NoControl
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
-                        .Int_LinkTableNo = 31
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_NyuukinStyle
                         .Str_LinkFieldNo = IntToString(1)
                         .Int_SkipGroupNo = 2
                         .Txt_ReadOnly = True
@@ -524,7 +524,7 @@ Partial Public Class NSDSystemTableWrite
                         .Str_Name = "請求先"
                         .Txt_IMEMode = ImeMode.[On]
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 
                         .Str_LinkFieldNo = IntToString(0)

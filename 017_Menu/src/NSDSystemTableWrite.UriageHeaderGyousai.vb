@@ -69,7 +69,7 @@ Partial Public Class NSDSystemTableWrite : Implements System.IDisposable
                         '明細表示用　使わない（設定不要）
 
                         '□２．インターフェース情報
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         ' Str_LinkFieldNo is a string, so the enum member is turned into its
                         ' integer and then into text. For example, a member value of 5 would be
                         ' stored as "5".
@@ -105,7 +105,7 @@ Partial Public Class NSDSystemTableWrite : Implements System.IDisposable
                         '明細表示用　使わない（設定不要）
 
                         '□２．インターフェース情報
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = CStr(Convert.ToInt32(KEI_TOKUISAKI.NM))
 
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
@@ -230,7 +230,7 @@ Partial Public Class NSDSystemTableWrite : Implements System.IDisposable
                         '明細表示用　使わない（設定不要）
 
                         '□２．インターフェース情報
-                        .Int_LinkTableNo = 28
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_OtodokeInfo
                         ' This uses IntToString, unlike the CStr(Convert.ToInt32(...)) form used
                         ' for table 3 above.
                         .Str_LinkFieldNo = IntToString(TOKUISAKI_OTODOKE.CD)
@@ -249,7 +249,7 @@ Partial Public Class NSDSystemTableWrite : Implements System.IDisposable
                         '明細表示用　使わない（設定不要）
 
                         '□２．インターフェース情報
-                        .Int_LinkTableNo = 28
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_OtodokeInfo
                         .Str_LinkFieldNo = IntToString(TOKUISAKI_OTODOKE.NM)
                         .Int_SkipGroupNo = 1
 
@@ -266,7 +266,7 @@ Partial Public Class NSDSystemTableWrite : Implements System.IDisposable
                         '明細表示用　使わない（設定不要）
 
                         '□２．インターフェース情報
-                        .Int_LinkTableNo = 28
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_OtodokeInfo
                         .Str_LinkFieldNo = IntToString(TOKUISAKI_OTODOKE.ADD3)
                         .Int_SkipGroupNo = 1
 

@@ -60,7 +60,7 @@ Partial Public Class NSDSystemTableWrite
                         ' Fields 1 and 2 share group 1, link table 3 and Style_SetIDValue. The
                         ' number is entered here against link field 0, while field 2 points at
                         ' link field 1 of the same table, is read-only and is not flagged to move.
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = Convert.ToInt32(0)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Bln_Move = True
@@ -70,7 +70,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 1    '1グループ
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_LinkTableNo = 3                '取引先テーブル
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo                '取引先テーブル
                         .Str_LinkFieldNo = Convert.ToInt32(1)                 '1:得意先名
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Txt_ReadOnly = True                                    'データ読み込み専用

@@ -56,7 +56,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
 
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = Convert.ToInt32(0)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 
@@ -70,7 +70,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
 
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = Convert.ToInt32(1)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 

@@ -59,7 +59,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 1
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-                        .Int_LinkTableNo = 3 '得意先テーブル番号
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo '得意先テーブル番号
                         ' The linked column is given as the string of a column index. The customer
                         ' number reads column "0" of table 3 and the customer name reads column
                         ' "1", both in group 1 with Style_SetIDValue.
@@ -73,7 +73,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 1
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_LinkTableNo = 3 '得意先テーブル番号
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo '得意先テーブル番号
                         .Str_LinkFieldNo = CStr(Convert.ToInt32(1)) '参照データーテーブル項目名
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         ' The customer name is display only. It shares the table 3 link and group

@@ -56,7 +56,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 1
                         .Txt_IMEMode = Windows.Forms.ImeMode.Off
                         .Txt_InputString = NSDTextBox.INPUT_STRING.Number
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = CStr(System.Convert.ToInt32(0))
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Bln_Move = True
@@ -67,7 +67,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 1
                         .Txt_IMEMode = Windows.Forms.ImeMode.On
                         .Txt_InputString = NSDTextBox.INPUT_STRING.All
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = CStr(System.Convert.ToInt32(1))
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         ' Besides the hidden tax fields 40 to 45, this is the only field in this
@@ -147,7 +147,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 2
                         .Txt_IMEMode = Windows.Forms.ImeMode.Off
                         .Txt_InputString = NSDTextBox.INPUT_STRING.Number
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = Mdl_Common.IntToString(0)
                         .Int_SkipGroupNo = 1
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
@@ -158,7 +158,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 3
                         .Txt_IMEMode = Windows.Forms.ImeMode.Off
                         .Txt_InputString = NSDTextBox.INPUT_STRING.Number
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = Mdl_Common.IntToString(0)
                         .Int_SkipGroupNo = 1
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
@@ -169,7 +169,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 4
                         .Txt_IMEMode = Windows.Forms.ImeMode.Off
                         .Txt_InputString = NSDTextBox.INPUT_STRING.Number
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = Mdl_Common.IntToString(0)
                         .Int_SkipGroupNo = 1
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
@@ -180,7 +180,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 5
                         .Txt_IMEMode = Windows.Forms.ImeMode.Off
                         .Txt_InputString = NSDTextBox.INPUT_STRING.Number
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = Mdl_Common.IntToString(0)
                         .Int_SkipGroupNo = 1
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue

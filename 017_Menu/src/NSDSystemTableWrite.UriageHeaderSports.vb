@@ -63,7 +63,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 1
                         .Txt_IMEMode = ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         ' With Option Strict Off, the Integer from Convert.ToInt32 is converted
                         ' implicitly to the type of Str_LinkFieldNo.
                         .Str_LinkFieldNo = Convert.ToInt32(Field_Kind.Str_JisyaDenpyouNo)
@@ -77,7 +77,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 1
                         .Txt_IMEMode = ImeMode.On
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         ' 得意先名 links on 得意先№, while 得意先№ links on 自社伝票№. This gives a chain of
                         ' three fields within link table 3.
                         .Str_LinkFieldNo = Convert.ToInt32(Field_Kind.Str_CustomerLinkNo)

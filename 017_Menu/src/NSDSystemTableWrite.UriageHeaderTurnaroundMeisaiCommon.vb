@@ -60,7 +60,7 @@ Partial Public Class NSDSystemTableWrite
                         ' Fields 1 and 2 share group 1 and both link to table 3 with
                         ' Style_SetIDValue. Field 1 takes CustorName through the link, and field 2
                         ' is read-only and takes CustorRyakuName.
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = Convert.ToInt32(StrNo.CustorName)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Bln_Move = True
@@ -71,7 +71,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 1
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                         .Txt_InputString = NSDTextBox.INPUT_STRING.ALL
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = Convert.ToInt32(StrNo.CustorRyakuName)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Txt_ReadOnly = True

@@ -48,7 +48,7 @@ Partial Public Class NSDSystemTableWrite
 						.Int_GroupNo = 1
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-						.Int_LinkTableNo = 3
+						.Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
 						.Str_LinkFieldNo = Convert.ToInt32(SysTbl_Jdn_Pos.TokuisakiNo)
 						.Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 						.Bln_Move = True
@@ -58,7 +58,7 @@ Partial Public Class NSDSystemTableWrite
 						.Int_GroupNo = 1
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.On
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-						.Int_LinkTableNo = 3
+						.Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
 						.Str_LinkFieldNo = Convert.ToInt32(SysTbl_Jdn_Pos.TokuisakiName)
 						.Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 						' The customer name is read-only here, although its IME mode is on like
@@ -285,7 +285,7 @@ Partial Public Class NSDSystemTableWrite
 						.Int_GroupNo = 1
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.Off
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-						.Int_LinkTableNo = 3
+						.Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
 						.Str_LinkFieldNo = Convert.ToInt32(SysTbl_Jdn_Pos.TokuisakiNo)
 						.Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 						.Bln_Move = True
@@ -295,7 +295,7 @@ Partial Public Class NSDSystemTableWrite
 						.Int_GroupNo = 1
 						.Txt_IMEMode = System.Windows.Forms.ImeMode.On
 						.Txt_InputString = CYRIBEXTextBox.INPUT_STRING.ALL
-						.Int_LinkTableNo = 3
+						.Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
 						.Str_LinkFieldNo = Convert.ToInt32(SysTbl_Jdn_Pos.TokuisakiName)
 						.Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 						.Txt_ReadOnly = True

@@ -66,7 +66,7 @@ Partial Public Class NSDSystemTableWrite
                         ' Product number is the only column with a link table, a link field and an
                         ' Int_GroupNo. It also uses the SetIDValue input style. These settings are
                         ' repeated unchanged in all three layouts.
-                        .Int_LinkTableNo = 14
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_GoodsCommonInfo
                         .Str_LinkFieldNo = Convert.ToInt32(0)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         ' Product number is skip group 1. Every other editable column is skip
@@ -294,7 +294,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 1
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-                        .Int_LinkTableNo = 14
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_GoodsCommonInfo
                         .Str_LinkFieldNo = Convert.ToInt32(0)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 1
@@ -494,7 +494,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 1
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-                        .Int_LinkTableNo = 14
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_GoodsCommonInfo
                         .Str_LinkFieldNo = Convert.ToInt32(0)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 1

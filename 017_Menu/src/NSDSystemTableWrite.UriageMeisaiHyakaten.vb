@@ -66,7 +66,7 @@ Partial Public Class NSDSystemTableWrite
 
                         ' The product number links to table 14, field 0, and is entered as an ID
                         ' value. It is the only field in skip group 1.
-                        .Int_LinkTableNo = 14
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_GoodsCommonInfo
                         ' Option Strict Off lets this integer be assigned to the Str_ property.
                         .Str_LinkFieldNo = Convert.ToInt32(0)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
@@ -373,7 +373,7 @@ Partial Public Class NSDSystemTableWrite
 
                         ' The same product link as the first layout: table 14, field 0, set as an
                         ' ID value, and alone in skip group 1.
-                        .Int_LinkTableNo = 14
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_GoodsCommonInfo
                         .Str_LinkFieldNo = Convert.ToInt32(0)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
 

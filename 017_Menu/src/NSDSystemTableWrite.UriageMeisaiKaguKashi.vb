@@ -51,7 +51,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
                         ' The link table number, link field and Style_SetIDValue are identical in
                         ' both layouts. If one changes, keep the other in step.
-                        .Int_LinkTableNo = 14
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_GoodsCommonInfo
                         .Str_LinkFieldNo = System.Convert.ToInt32(0)
                         .Int_Specially_InputStyle = Menu.NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 1
@@ -266,7 +266,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_GroupNo = 1
                         .Txt_IMEMode = System.Windows.Forms.ImeMode.Off
                         .Txt_InputString = CYRIBEXTextBox.INPUT_STRING.Number
-                        .Int_LinkTableNo = 14
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_GoodsCommonInfo
                         .Str_LinkFieldNo = System.Convert.ToInt32(0)
                         .Int_Specially_InputStyle = Menu.NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         .Int_SkipGroupNo = 1

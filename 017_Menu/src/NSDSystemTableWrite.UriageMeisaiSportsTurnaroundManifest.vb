@@ -49,7 +49,7 @@ Partial Public Class NSDSystemTableWrite
             .Txt_InputString = NSDTextBox.INPUT_STRING.Number
             ' The linked table is given by number and the linked column by
             ' Goods.Column_GOODS_LINKID, and entry uses Style_SetIDValue with that pair.
-            .Int_LinkTableNo = 14
+            .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_GoodsCommonInfo
             ' The enum value is stored as its number in text, so a member whose value is 3 becomes
             ' "3", not the member name.
             .Str_LinkFieldNo = CStr(Convert.ToInt32(Goods.Column_GOODS_LINKID))
@@ -316,7 +316,7 @@ Partial Public Class NSDSystemTableWrite
             .Int_GroupNo = 1
             .Txt_IMEMode = ImeMode.Off
             .Txt_InputString = NSDTextBox.INPUT_STRING.Number
-            .Int_LinkTableNo = 14
+            .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_GoodsCommonInfo
             .Str_LinkFieldNo = CStr(Convert.ToInt32(Goods.Column_GOODS_LINKID))
             .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
             .Int_SkipGroupNo = 1
