@@ -401,9 +401,9 @@ Partial Public Class NSDDataFile
                                 Case 4
                                     GetFieldTypeMaxValue = CType(4294967295, UInteger)
                                 Case 8
-                                    GetFieldTypeMaxValue = CType(18446744073709551615UL, ULong)
+                                    GetFieldTypeMaxValue = 18446744073709551615UL
                                 Case Is > 8
-                                    GetFieldTypeMaxValue = CType(18446744073709551615UL, ULong)
+                                    GetFieldTypeMaxValue = 18446744073709551615UL
                                 Case Else
                                     GetFieldTypeMaxValue = CType(4294967295, UInteger)
                             End Select
@@ -420,7 +420,7 @@ Partial Public Class NSDDataFile
                             End Select
 
                         Case "ULONG"
-                            GetFieldTypeMaxValue = CType(18446744073709551615UL, ULong)
+                            GetFieldTypeMaxValue = 18446744073709551615UL
 
                         Case "LONG", "INT64"
                             GetFieldTypeMaxValue = CLng(9223372036854775807)
@@ -432,14 +432,14 @@ Partial Public Class NSDDataFile
                             GetFieldTypeMaxValue = CDbl(1.7976931348623157E+308)
 
                         Case "CHAR"
-                            GetFieldTypeMaxValue = CChar(ChrW(65535))
+                            GetFieldTypeMaxValue = ChrW(65535)
 
                         Case "STRING"
                             ' String gives a one-character string holding U+FFFF.
                             GetFieldTypeMaxValue = ChrW(65535)
 
                         Case "BOOLEAN"
-                            GetFieldTypeMaxValue = CBool(True)
+                            GetFieldTypeMaxValue = True
 
                         Case "DATE", "DATETIME"
                             GetFieldTypeMaxValue = DateTime.MaxValue
@@ -447,7 +447,7 @@ Partial Public Class NSDDataFile
                         Case "DECIMAL"
                             ' All 96 bits set with scale 0 is Decimal.MaxValue,
                             ' 79228162514264337593543950335.
-                            GetFieldTypeMaxValue = CDec(New Decimal(-1, -1, -1, False, 0))
+                            GetFieldTypeMaxValue = New Decimal(-1, -1, -1, False, 0)
 
                         Case "INT16"
                             GetFieldTypeMaxValue = CShort(32767)
@@ -462,14 +462,14 @@ Partial Public Class NSDDataFile
                             GetFieldTypeMaxValue = CType(4294967295, UInt32)
 
                         Case "UINT64"
-                            GetFieldTypeMaxValue = CType(18446744073709551615UL, UInt64)
+                            GetFieldTypeMaxValue = 18446744073709551615UL
 
                         ' Both pointer types give 64-bit values whatever the process bitness.
                         Case "INTPTR"
                             GetFieldTypeMaxValue = CLng(9223372036854775807)
 
                         Case "UINTPTR"
-                            GetFieldTypeMaxValue = CType(18446744073709551615UL, ULong)
+                            GetFieldTypeMaxValue = 18446744073709551615UL
 
                     End Select
                 Loop While BlnCheck
