@@ -94,48 +94,48 @@ Partial Public Class NSDSystemTable
                     Dim ValueInfo As NSDOut_ItemName_ValueInfo = Nothing
                     Select Case (i)
                         Case 0
-                            obj = {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 1
-                            obj = {"品名", "Str_HinName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"品名", "Str_HinName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 2
-                            obj = {"品番", "Str_Hinban", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"品番", "Str_Hinban", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 3
-                            obj = {"規格", "Str_Kikaku", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"規格", "Str_Kikaku", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 4
-                            obj = {"サイズ①", "Str_Size1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"サイズ①", "Str_Size1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 5
-                            obj = {"サイズ②", "Str_Size2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"サイズ②", "Str_Size2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 6
-                            obj = {"サイズ③", "Str_Size3", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"サイズ③", "Str_Size3", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 7
-                            obj = {"サイズ④", "Str_Size4", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"サイズ④", "Str_Size4", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 8
-                            obj = {"単位", "Str_Tani", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"単位", "Str_Tani", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 9
-                            obj = {"空欄", "Str_Kuran", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"空欄", "Str_Kuran", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 10
-                            obj = {"明細備考", "Str_MeisaiBikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"明細備考", "Str_MeisaiBikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 11
-                            obj = {"備考", "Str_Bikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"備考", "Str_Bikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 12
-                            obj = {"データ取込コード", "Str_DGetCode", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"データ取込コード", "Str_DGetCode", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 13
-                            obj = {"メモ", StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"メモ", StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 14
-                            obj = {"使用種類", StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"使用種類", StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                             ' Only the 使用種類 row carries a value list. It is fetched from the
                             ' helper created before the loop.
                             ValueInfo = tmpCYRIBEXOut_ItemNameInfo.GetItemNameValueInfo_UseInfo
                         Case 15
-                            obj = {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 16
-                            obj = {"更新日", StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "yyyy/MM/dd", "yyyy/m/d", True}
+                            obj = {"更新日", StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
                         Case 17
                             ' Reads the same field as 更新日. It differs only in its two format
                             ' strings and in the final flag, which is False here and True on every
                             ' other row. Because both rows share one field, the edit table below
                             ' has 17 entries against 18 here.
-                            obj = {"更新日時", StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
+                            obj = {"更新日時", StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
                         Case Else
                             Exit Do
                     End Select
@@ -176,39 +176,39 @@ Partial Public Class NSDSystemTable
                             ' All rows share the same values except the text-box index. A new
                             ' column needs the next Case number and the matching TextIndex member,
                             ' placed so that the row order still follows the export table.
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_No, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_HinName, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_HinName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Hinban, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Hinban, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Kikaku, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Kikaku, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size1, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size1, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size2, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size2, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size3, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size3, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size4, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Size4, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Tani, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Tani, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Kuran, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Kuran, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 10
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_MeisaiBikou, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_MeisaiBikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 11
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Bikou, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Bikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 12
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_DGetCode, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_DGetCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 13
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Memo, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 14
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_UseKind, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 15
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_LinkDataParentID, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 16
-                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_DataInputLastDay, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else
                             Exit Do
                     End Select
@@ -294,36 +294,36 @@ Partial Public Class NSDSystemTable
                     Dim ValueInfo As NSDOut_ItemName_ValueInfo = Nothing
                     Select Case (i)
                         Case 0
-                            obj = {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 1
-                            obj = {"品名", "Str_HinName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"品名", "Str_HinName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 2
-                            obj = {"規格", "Str_Kikaku", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"規格", "Str_Kikaku", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 3
-                            obj = {"商品コード", "Str_SCode", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"商品コード", "Str_SCode", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 4
-                            obj = {"色", "Str_Color", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"色", "Str_Color", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 5
-                            obj = {"サイズ", "Str_Size", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"サイズ", "Str_Size", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 6
-                            obj = {"単位", "Str_Tani", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"単位", "Str_Tani", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 7
-                            obj = {"明細備考", "Str_MeisaiBikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"明細備考", "Str_MeisaiBikou", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 8
-                            obj = {"データ取込コード", "Str_DGetCode", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"データ取込コード", "Str_DGetCode", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 9
-                            obj = {"メモ", StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"メモ", StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 10
-                            obj = {"使用種類", StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"使用種類", StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                             ValueInfo = tmpCYRIBEXOut_ItemNameInfo.GetItemNameValueInfo_UseInfo
                         Case 11
-                            obj = {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "", "@", True}
+                            obj = {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 12
-                            obj = {"更新日", StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "yyyy/MM/dd", "yyyy/m/d", True}
+                            obj = {"更新日", StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
                         Case 13
                             ' Shares its field with 更新日, so the edit table has 13 entries against
                             ' the 14 built here.
-                            obj = {"更新日時", StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, CInt(0), "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
+                            obj = {"更新日時", StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
                         Case Else
                             Exit Do
                     End Select
@@ -357,31 +357,31 @@ Partial Public Class NSDSystemTable
                     Dim obj() As Object = Nothing
                     Select Case (i)
                         Case 0
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_No, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_No, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_HinName, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_HinName, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Kikaku, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Kikaku, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 3
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_SCode, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_SCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 4
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Color, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Color, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 5
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Size, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Size, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 6
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Tani, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Tani, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 7
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_MeisaiBikou, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_MeisaiBikou, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 8
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_DGetCode, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_DGetCode, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 9
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Memo, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Memo, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 10
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_UseKind, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_UseKind, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 11
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_LinkDataParentID, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_LinkDataParentID, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 12
-                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_DataInputLastDay, CInt(0), CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
+                            obj = {100, CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_DataInputLastDay, 0, CYRIBEXTextBox.CYRIBEX_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case Else
                             Exit Do
                     End Select
