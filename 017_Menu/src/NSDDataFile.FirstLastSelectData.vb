@@ -11,7 +11,6 @@ Partial Public Class NSDDataFile
 		Try
                Call OpenSearchFileAll(ClsVal_FileInfo, ClsVal_FileInfo.SearchInfo(IntVal_SearchInfoNo), IntVal_SearchInfoNo)
                Dim ClsSearchMGLocal As NSD_DATA_SearchManagementInfo = New NSD_DATA_SearchManagementInfo
-               Dim ClsSearchRecodeLocal As NSD_DATA_SearchManagementInfo = New NSD_DATA_SearchManagementInfo
                '検索管理からこの条件のレコード数を獲得
                Call ReadWrite_SearchManagement(NSD_FILE_READ_WRITE.FILE_READ, ClsVal_FileInfo.SearchManagementFileNo, CType((IntVal_SearchInfoNo + 1), NSD_FILE_MANAGEMENT_RECODE_INFO), ClsSearchMGLocal)
                ' The count comes from the management record at position IntVal_SearchInfoNo + 1,
@@ -152,7 +151,6 @@ Partial Public Class NSDDataFile
 		Try
                Call OpenSearchFileAll(ClsVal_FileInfo, ClsVal_FileInfo.SearchInfo(IntVal_SearchInfoNo), IntVal_SearchInfoNo)
                Dim ClsSearchMGLocal As NSD_DATA_SearchManagementInfo = New NSD_DATA_SearchManagementInfo
-               Dim ClsSearchRecodeLocal As NSD_DATA_SearchManagementInfo = New NSD_DATA_SearchManagementInfo
                '検索管理からこの条件のレコード数を獲得
                Call ReadWrite_SearchManagement(NSD_FILE_READ_WRITE.FILE_READ, ClsVal_FileInfo.SearchManagementFileNo, CType((IntVal_SearchInfoNo + 1), NSD_FILE_MANAGEMENT_RECODE_INFO), ClsSearchMGLocal)
                If (ClsSearchMGLocal.Int64_SearchManagementRecodeCount = 0) Then

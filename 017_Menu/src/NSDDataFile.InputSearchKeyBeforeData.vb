@@ -17,8 +17,6 @@ Partial Public Class NSDDataFile
                                     Optional ByVal IntVal_GetStyleLargeSmall As CYRIBEX_SEARCH_GET_STYLE_LARGE_SAMLL = CYRIBEX_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL) As Boolean
 
         Dim FuncRet_Boolean As Boolean = False
-        Dim IntWk_SearchFileNo As Integer = 0
-        Dim IntWk_SearchKeyFileNo As Integer = 0
         Dim ClsWk_SearchManagementInfo As CYRIBEX_DATA_SearchManagementInfo = Nothing
         Dim IntWk_SFileCnt As Long = 0
         Dim ClsWk_SRecodeInfo As CYRIBEX_DATA_SearchRecodeInfo = Nothing
@@ -31,7 +29,6 @@ Partial Public Class NSDDataFile
         Dim IntWk_RecodeNumberS As Long = 0
         Dim IntWk_EndRecodeNo As Long = 0
         Dim ArrKeyCompeaRet() As CYRIBEX_COMPEA_RET_STYLE = Nothing
-        Dim IntWk_Count As Integer = 0
         Dim ArrWk_SearchKeyInfo() As CYRIBEX_DATA_SearchKeyInfo = Nothing
         Dim ClsWk_SearchKeyInfoTmp As CYRIBEX_DATA_SearchKeyInfo = Nothing
         Dim BoWk_FollowStartKeyFlg As Boolean = False
@@ -56,7 +53,6 @@ Partial Public Class NSDDataFile
                         'ファイル番号取得
 
                         ClsWk_SearchManagementInfo = New CYRIBEX_DATA_SearchManagementInfo
-                        Dim ClsWk_SearchManagementInfo_Dmy As New CYRIBEX_DATA_SearchManagementInfo
                         ' The management record is read at IntVal_SearchInfoNo + 1, so info number
                         ' 0 reads record 1.
                         Call ReadWrite_SearchManagement(CYRIBEX_FILE_READ_WRITE.FILE_READ, _

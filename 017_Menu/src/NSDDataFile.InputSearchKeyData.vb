@@ -64,7 +64,6 @@ Partial Public Class NSDDataFile
 
                             Dim ClsL_SearchManagementInfo As New NSD_DATA_SearchManagementInfo
 
-                            Dim Clsl_SearchManagementRecodeInfo As New NSD_DATA_SearchManagementInfo
                             ' The management record read is IntVal_SearchInfoNo + 1. Its
                             ' Int64_SearchManagementRecodeCount is the forward bound for both scan
                             ' branches.
@@ -77,7 +76,6 @@ Partial Public Class NSDDataFile
 
                             Dim BlnL_SearchRecodeOk As Boolean = False
                             Dim BlnL_SearchEndOk As Boolean = False
-                            Dim Int64L_RecodeNoMemory As Long = 0
                             Dim BlnL_SameOk As Boolean = False
                             Dim Int64L_Memory As Long = 0
                             Int64_SearchStartRecodeNo = ClsL_SearchKeyInfo.Int64_SSearchRecodeNo

@@ -69,7 +69,6 @@ Partial Public Class NSDDataFile
 
                             Dim IntVal_CompeaRet() As CYRIBEX_COMPEA_RET_STYLE = Nothing
 
-                            Dim BlnVal_SearchRecodeEnd As Boolean = False
                             Dim BlnVal_Error As Boolean = False
 
                             Dim LongVal_SearchSKeyRecodeNo As Long = 0

@@ -719,9 +719,6 @@ Partial Public Class NSDDataFile
         'エラーNo初期化
         SetErrorNo(NSD_DATAFILE_ERROR_NO.ERR_SUCCESS)
         Try
-            '処理するレコードのサイズ
-            Dim IntLocal_RecodeSize As Integer = IntPrv_ManagementInfo_RecodeSize
-
             ' True writes the object's fields into ByteRef_Data. False fills ClsRef_Management
             ' from ByteRef_Data, which is left as passed.
             Select Case BlnVal_ManagementToByte

@@ -516,7 +516,6 @@ Partial Public Class NSDDataFile : Implements IDisposable
         SetErrorNo(NSD_DATAFILE_ERROR_NO.ERR_SUCCESS)
 
         Try
-            Dim Int64Local_WriteNo As Long
             Dim Cls_ManagementInfo As NSD_DATA_ManagementInfo
             Dim Cls_ManagementInfo2 As NSD_DATA_ManagementInfo
             Dim Int64Local_GetDeleteNo As Long

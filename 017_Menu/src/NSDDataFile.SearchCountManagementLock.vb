@@ -92,7 +92,6 @@ Partial Public Class NSDDataFile
                                 End If
 
                                 Dim ClsSearchManagementInfo As New NSD_DATA_SearchManagementInfo
-                                Dim ClsSearchManagementUpdateInfo As New NSD_DATA_SearchManagementInfo
                                 ' Search management records are numbered from 1, so search
                                 ' info 0 reads record 1.
                                 Call ReadWrite_SearchManagement(NSD_FILE_READ_WRITE.FILE_READ, ClsVal_FileInfo.SearchManagementFileNo, CType(IntVal_SearchInfoNo + 1, NSD_FILE_MANAGEMENT_RECODE_INFO), ClsSearchManagementInfo)

@@ -58,8 +58,6 @@ Partial Public Class NSDDataFile
                 Try
 
                     'ƒ[ƒJƒ‹•Ï”‚ÌéŒ¾
-                    'ƒtƒ@ƒCƒ‹ŠÇ—î•ñ(ŒŸõˆ—’li”Õ‚Ì–‹““îñj
-                    Dim ClsLoc_FileManagement As CYRIBEX_DATA_SearchManagementInfo = New CYRIBEX_DATA_SearchManagementInfo()
 
                     'ŒŸõˆ—ŠÇ—.
                     Dim ClsLoc_SearchManegement As New CYRIBEX_DATA_SearchManagementInfo
@@ -672,8 +670,6 @@ Partial Public Class NSDDataFile
 
                     Try
                         'ƒ[ƒJƒ‹•Ï”‚ÌéŒ¾
-                        'ƒtƒ@ƒCƒ‹ŠÇ—î•ñ(ŒŸõˆ—’li”Õ‚Ì–‹““îñj
-                        Dim ClsLoc_FileManagement As CYRIBEX_DATA_SearchManagementInfo = New CYRIBEX_DATA_SearchManagementInfo()
 
                         'ŒŸõˆ—ŠÇ—.
                         Dim ClsLoc_SearchManegement As New CYRIBEX_DATA_SearchManagementInfo
@@ -873,8 +869,6 @@ Partial Public Class NSDDataFile
 
                     Try
                         'ƒ[ƒJƒ‹•Ï”‚ÌéŒ¾
-                        'ƒtƒ@ƒCƒ‹ŠÇ—î•ñ(ŒŸõˆ—’li”Õ‚Ì–‹““îñj
-                        Dim ClsLoc_FileManagement As CYRIBEX_DATA_SearchManagementInfo = New CYRIBEX_DATA_SearchManagementInfo()
 
                         'ŒŸõˆ—ŠÇ—.
                         Dim ClsLoc_SearchManegement As New CYRIBEX_DATA_SearchManagementInfo

@@ -205,9 +205,6 @@ Partial Public Class NSDDataFile
     '処理
     '.....................................
     Try
-      '1.0.0.0.1 ファイルレコードサイズセット
-      Dim IntL_RecodeSize As Integer = IntPrv_SearchManagementInfo_RecodeSize
-
       Select Case BlnVal_ManagementToByte
         ' Case True turns the struct into bytes in ByteRef_Data. Case Else turns the bytes into
         ' the struct in ClsRef_SearchManagement.

@@ -54,7 +54,6 @@ Partial Public Class NSDDataFile
             System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
 
             NumCnt1 = 0
-            Dim IntLoopCnt As Integer
             Dim BlnSortDes As CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE() = Nothing
 
             Call ClsVal_SearchInfo.GetSortType(BlnSortDes)

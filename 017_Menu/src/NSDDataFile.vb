@@ -620,7 +620,6 @@ Partial Public Class NSDDataFile
         Try
             ' The second management object is never passed to the read, only created.
             Dim ClsLoc_SearchManagementInfo As New NSD_DATA_SearchManagementInfo
-            Dim ClsLoc_SearchManagementMngInfo As New NSD_DATA_SearchManagementInfo
 
             'ファイルを開く
             OpenSearchFileAll(ClsVal_FileInfo, ClsVal_SearchInfo, IntVal_SearchInfoNo)
