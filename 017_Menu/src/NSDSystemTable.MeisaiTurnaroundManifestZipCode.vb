@@ -462,10 +462,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
         ''' <remarks></remarks>
         Public Sub New()
             Try
-                Dim index As Integer = 0
-                Dim colNo As Integer = 0
-                Dim outItems() As Object = Nothing
-                Dim valueInfo As NSDOut_ItemName_ValueInfo = Nothing
 
             Catch ex As Exception 'ゴミ対策
             End Try
@@ -488,10 +484,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
         ''' <remarks></remarks>
         Public Sub New()
             Try
-                Dim index As Integer = 0
-                Dim colNo As Integer = 0
-                Dim outItems() As Object = Nothing
-                Dim valueInfo As NSDOut_ItemName_ValueInfo = Nothing
 
             Catch ex As Exception 'ゴミ対策
             End Try
@@ -515,10 +507,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
         ''' <remarks></remarks>
         Public Sub New()
             Try
-                Dim index As Integer = 0
-                Dim colNo As Integer = 0
-                Dim outItems() As Object = Nothing
-                Dim valueInfo As NSDOut_ItemName_ValueInfo = Nothing
 
             Catch ex As Exception 'ゴミ対策
             End Try
@@ -542,10 +530,6 @@ Partial Public Class NSDSystemTable : Implements IDisposable
         ''' <remarks></remarks>
         Public Sub New()
             Try
-                Dim index As Integer = 0
-                Dim colNo As Integer = 0
-                Dim outItems() As Object = Nothing
-                Dim valueInfo As NSDOut_ItemName_ValueInfo = Nothing
 
             Catch ex As Exception 'ゴミ対策
             End Try

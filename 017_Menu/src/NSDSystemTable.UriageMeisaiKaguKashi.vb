@@ -14,7 +14,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim Item_Index As Integer = 0
-                Dim OutItemNameInfo As New CYRIBEXSystemTable.NSDOut_ItemNameInfo
 
                 ' Numbering must stay continuous. The first missing case number reaches Case Else
                 ' and ends the list.
@@ -129,7 +128,6 @@ Partial Public Class NSDSystemTable
             Try
                 Dim Item_Index As Integer = 0
                 Dim ColNo As Integer = 0
-                Dim OutItemNameInfo As New CYRIBEXSystemTable.NSDOut_ItemNameInfo
                 ' Cases must stay numbered 0, 1, 2 and so on without gaps. The first missing
                 ' number hits Case Else and ends the list, which drops every later case.
                 While True
@@ -240,7 +238,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim Item_Index As Integer = 0
-                Dim OutItemNameInfo As New CYRIBEXSystemTable.NSDOut_ItemNameInfo
 
                 ' Numbering must stay continuous. The first missing case number reaches Case Else
                 ' and ends the list.
