@@ -26,7 +26,6 @@ Partial Public Class NSDDataFile
 
                 Dim BlnErrExit As Boolean    'エラー処理か？
                 Dim ClsSearchManagement As CYRIBEX_DATA_SearchManagementInfo    '
-                Dim ClsSearchManagementBlockEnd As CYRIBEX_DATA_SearchManagementInfo    '
                 Dim Int64ReadTableNo As Long    '読み取るテーブル番号
                 Dim Int64LeftTableNo As Long    '
                 Dim Int64RightTableNo As Long    '
@@ -45,7 +44,6 @@ Partial Public Class NSDDataFile
 
                 BlnErrExit = False
                 ClsSearchManagement = New CYRIBEX_DATA_SearchManagementInfo
-                ClsSearchManagementBlockEnd = New CYRIBEX_DATA_SearchManagementInfo
                 ' Search info n is kept in management record n + 1. For example, search info 0 is
                 ' read from record 1.
                 Call ReadWrite_SearchManagement(CYRIBEX_FILE_READ_WRITE.FILE_READ, ClsVal_FileInfo.SearchManagementFileNo, CType(IntVal_SearchInfoNo + 1, CYRIBEX_FILE_MANAGEMENT_RECODE_INFO), ClsSearchManagement)

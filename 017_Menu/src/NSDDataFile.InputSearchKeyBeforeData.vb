@@ -22,7 +22,6 @@ Partial Public Class NSDDataFile
         Dim ClsWk_SRecodeInfo As CYRIBEX_DATA_SearchRecodeInfo = Nothing
         Dim BoWk_SKStartOK As Boolean = False
         Dim BoWk_Error As Boolean = False
-        Dim BoWk_Flg_KeyOver As Boolean = False
         Dim BoWk_Data As Boolean = False
 
         Dim IntWk_RecodeNumber As Long = 0
@@ -32,7 +31,6 @@ Partial Public Class NSDDataFile
         Dim ArrWk_SearchKeyInfo() As CYRIBEX_DATA_SearchKeyInfo = Nothing
         Dim ClsWk_SearchKeyInfoTmp As CYRIBEX_DATA_SearchKeyInfo = Nothing
         Dim BoWk_FollowStartKeyFlg As Boolean = False
-        Dim ArrWk_ReturnSearchKeyInfo() As CYRIBEX_DATA_SearchKeyInfo = Nothing
 
         Dim IntWk_LoopStep As Integer = 1
         Dim IntWk_StyleNo As Integer = 0
@@ -64,7 +62,6 @@ Partial Public Class NSDDataFile
 
                         ClsWk_SRecodeInfo = New CYRIBEX_DATA_SearchRecodeInfo
                         BoWk_Data = False
-                        BoWk_Flg_KeyOver = False
 
                         IntWk_EndRecodeNo = 0
                         ' The walk starts at the SRecode record that holds the reference key.
@@ -73,7 +70,6 @@ Partial Public Class NSDDataFile
                         ArrKeyCompeaRet = Nothing
                         ClsWk_SearchKeyInfoTmp = Nothing
                         BoWk_FollowStartKeyFlg = False
-                        ArrWk_ReturnSearchKeyInfo = Nothing
 
                         IntWk_LoopStep = 1
                         IntWk_StyleNo = 0

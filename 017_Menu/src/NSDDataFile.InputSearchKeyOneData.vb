@@ -69,8 +69,6 @@ Partial Public Class NSDDataFile
 
                             Dim IntVal_CompeaRet() As CYRIBEX_COMPEA_RET_STYLE = Nothing
 
-                            Dim BlnVal_Error As Boolean = False
-
                             Dim LongVal_SearchSKeyRecodeNo As Long = 0
                             Dim LongVal_SearchEKeyRecodeNo As Long = 0
                             Dim IntVal_CheckNo As Integer = 0
@@ -137,7 +135,6 @@ Partial Public Class NSDDataFile
                                         ' next bisection step.
                                         Do
                                             If ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_FirstRecodeNo, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True) = False Then
-                                                BlnVal_Error = True
                                                 GoTo SearchEnd1
                                             End If
 
@@ -226,7 +223,6 @@ Partial Public Class NSDDataFile
                                                                         ' blocks.
                                                                         Dim LongVal_NoKey As Long = LongVal_FirstRecodeNo + 1
                                                                         If ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_NoKey, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True) = False Then
-                                                                            BlnVal_Error = True
                                                                             GoTo SearchEnd1
                                                                         End If
 
@@ -285,7 +281,6 @@ Partial Public Class NSDDataFile
                                                             LongVal_NowRecode = LongVal_FirstRecodeNo - 1
                                                             While LongVal_NowRecode >= 1
                                                                 If ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_NowRecode, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True) = False Then
-                                                                    BlnVal_Error = True
                                                                     GoTo SearchEnd1
                                                                 End If
                                                                 SearchKeyCompeaStartKey(ClsVal_SearchKeyInfo1, ClsVal_SearchArgument, IntVal_GetStyle_Work, IntVal_CompeaRet, -1)
@@ -300,7 +295,6 @@ Partial Public Class NSDDataFile
                                                             End While
                                                             If ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_SearchSKeyRecodeNo, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True) = False Then
                                                                 '該当無し、または読込みエラー
-                                                                BlnVal_Error = True
                                                                 GoTo SearchEnd1
                                                             Else
                                                                 GetInputSearchKeyData_Sub(ClsVal_SearchArgument, IntVal_GetStyle_Work, ClsVal_SearchRecodeInfo.Int64_StartRecodeNo, ClsVal_SearchRecodeInfo.Int64_EndRecodeNo, LongVal_SearchEKeyRecodeNo)
@@ -314,7 +308,6 @@ Partial Public Class NSDDataFile
                                                             LongVal_NowRecode = LongVal_FirstRecodeNo
                                                             While LongVal_NowRecode <= ClsVal_SearchManagementInfo.Int64_SearchManagementRecodeCount
                                                                 If ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_NowRecode, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True) = False Then
-                                                                    BlnVal_Error = True
                                                                     GoTo SearchEnd1
                                                                 End If
                                                                 SearchKeyCompeaStartKey(ClsVal_SearchDataKey, ClsVal_SearchArgument, IntVal_GetStyle_Work, IntVal_CompeaRet, -1)
@@ -330,7 +323,6 @@ Partial Public Class NSDDataFile
                                                             End While
                                                             If ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_SearchSKeyRecodeNo, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True) = False Then
                                                                 '該当無し、または読込みエラー
-                                                                BlnVal_Error = True
                                                                 GoTo SearchEnd1
                                                             Else
                                                                 '検索キーセットされている場合のみ、データレコードからテーブルへ読み込む
@@ -346,7 +338,6 @@ Partial Public Class NSDDataFile
                                                             LongVal_NowRecode = LongVal_FirstRecodeNo - 1
                                                             While LongVal_NowRecode >= 1
                                                                 If ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_NowRecode, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True) = False Then
-                                                                    BlnVal_Error = True
                                                                     GoTo SearchEnd1
                                                                 End If
                                                                 SearchKeyCompeaStartKey(ClsVal_SearchKeyInfo1, ClsVal_SearchArgument, IntVal_GetStyle_Work, IntVal_CompeaRet, -1)
@@ -369,7 +360,6 @@ Partial Public Class NSDDataFile
                                                             End While
                                                             If ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_SearchSKeyRecodeNo, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True) = False Then
                                                                 '該当無し、または読込みエラー
-                                                                BlnVal_Error = True
                                                                 GoTo SearchEnd1
                                                             Else
                                                                 '検索キーセットされている場合のみ、データレコードからテーブルへ読み込む
@@ -385,7 +375,6 @@ Partial Public Class NSDDataFile
                                                             LongVal_NowRecode = LongVal_FirstRecodeNo
                                                             While LongVal_NowRecode <= ClsVal_SearchManagementInfo.Int64_SearchManagementRecodeCount
                                                                 If ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_NowRecode, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True) = False Then
-                                                                    BlnVal_Error = True
                                                                     GoTo SearchEnd1
                                                                 End If
 
@@ -402,7 +391,6 @@ Partial Public Class NSDDataFile
                                                             End While
                                                             If ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_SearchSKeyRecodeNo, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True) = False Then
                                                                 '該当無し、または読込みエラー
-                                                                BlnVal_Error = True
                                                                 GoTo SearchEnd1
                                                             Else
                                                                 '検索キーセットされている場合のみ、データレコードからテーブルへ読み込む
@@ -431,7 +419,6 @@ Partial Public Class NSDDataFile
                                                                 LongVal_SearchSKeyRecodeNo = LongVal_FirstRecodeNo
                                                                 Dim LongVal_PrevKey As Long = LongVal_FirstRecodeNo - 1
                                                                 If ReadSearchKeyRecodeManagement(ClsVal_SearchArgument, LongVal_PrevKey, ClsVal_SearchRecodeInfo, ClsVal_SearchKeyInfo1, ClsVal_SearchDataKey, True) = False Then
-                                                                    BlnVal_Error = True
                                                                     GoTo SearchEnd1
                                                                 End If
                                                                 SearchKeyCompeaStartKey(ClsVal_SearchDataKey, ClsVal_SearchArgument, IntVal_GetStyle_Work, IntVal_CompeaRet, -1)
@@ -497,7 +484,6 @@ nextrecode:
                                             Exit For
                                         End If
                                         If ReadWrite_SearchRecodeData(CYRIBEX_FILE_READ_WRITE.FILE_READ, ClsVal_SearchArgument.FileInfo.SearchFileNoS, LongVal_RdCount_Wrk, ClsVal_SearchRecodeInfo, True) = False Then
-                                            BlnVal_Error = True
                                             GoTo SearchEnd1
                                         End If
 
@@ -521,7 +507,6 @@ nextrecode:
 
                                                 Dim ClsVal_SearchKeyTable As New CYRIBEX_DATA_SearchKeyInfo
                                                 If ReadSearchKeyTable(ClsVal_SearchArgument, LongVal_SRecodeWork, ClsVal_SearchKeyTable, True) = False Then
-                                                    BlnVal_Error = True
                                                     GoTo SearchEnd1
                                                 End If
                                                 Dim BlnR As Boolean = SearchKeySpecialCompea(ClsVal_SearchKeyTable, ClsVal_SearchArgument.SearchStartKey, ClsVal_SearchArgument.SearchInfo, IntVal_GetStyle, IntVal_CompeaRet, -1)

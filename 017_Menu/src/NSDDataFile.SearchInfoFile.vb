@@ -54,7 +54,6 @@ Partial Public Class NSDDataFile
         'Remarks
         '*******************************************************************
         Dim FileStreamNo As NSD_FILE_NO
-        Dim ClsLoc_Fun_SearchRecodeInfo As NSD_DATA_SearchRecodeInfo
         Dim IntLoc_SearchRecodeInfo_RecodeSize As Integer
         Dim Int64Loc_SeekPos As Long
 
@@ -83,7 +82,6 @@ Partial Public Class NSDDataFile
                         Exit Try
                     End If
 
-                    ClsLoc_Fun_SearchRecodeInfo = New NSD_DATA_SearchRecodeInfo
                     IntLoc_SearchRecodeInfo_RecodeSize = IntPrv_SearchRecodeInfo_RecodeSize
 
                     ' Record numbers start at 1. Example: with a record size of 64, record 3

@@ -30,7 +30,6 @@ Partial Public Class NSDDataFile
             ' of dates and numbers do not depend on the user's settings. Finally puts it back,
             ' even on failure.
             System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
-            Dim intForNo As Integer = 0         'ループカウンタ
             Dim v_intMaxKeyCount As Integer = 0
             '----< 2015/02/09 Start >---------------------------------------------------------'
             'キー項目数不整合を考慮
@@ -59,7 +58,6 @@ Partial Public Class NSDDataFile
             For k = 0 To IntRef_RetStyle.Length - 1
                 IntRef_RetStyle(k) = CYRIBEX_COMPEA_RET_STYLE.STYLE_LT
             Next
-            intForNo = 0
             '----< 2014/09/19 Start >-------------'
             Dim RetSortType() As CYRIBEX_SEARCH_DATA_INFO.NSD_SEARCH_SORT_TYPE = Nothing
             ' RetSortType is indexed by key number, so it must have an entry for every key that is
