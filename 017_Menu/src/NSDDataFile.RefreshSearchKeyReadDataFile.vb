@@ -484,9 +484,7 @@ LNEXT:
     ''' This overload always returns False.
     ''' </summary>
     Public Function Read_DataFile() As Boolean
-        Dim BlnRtn As Boolean = False
-
-        Return BlnRtn
+        Return False
     End Function
 
     ' ''' <summary>
