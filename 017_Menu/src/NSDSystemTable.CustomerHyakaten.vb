@@ -100,8 +100,8 @@ Partial Public Class NSDSystemTable
             ' holding only the entries built up to that point, and the caller receives no error.
             Try
                 Dim col As Integer = 0
-                ' in_cls is used only to supply the value info for the usage-type column.
-                Dim in_cls As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo()
+                ' ItemNameInfo is used only to supply the value info for the usage-type column.
+                Dim ItemNameInfo As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo()
 
                 ' The upper bound must equal the last Case number. A higher bound reaches Case
                 ' Else and stops there. A lower one leaves the trailing columns out with no error.
@@ -373,7 +373,7 @@ Partial Public Class NSDSystemTable
                             ' This value info is applied after the NSDOut_ItemName constructor
                             ' runs and replaces whatever ValueInfo it set. In this table only the
                             ' 使用種類 column gets it.
-                            item_value = in_cls.GetItemNameValueInfo_UseInfo()
+                            item_value = ItemNameInfo.GetItemNameValueInfo_UseInfo()
                         Case 22
                             _data = {"連動親データID", _
                                           "Int64_LinkDataParentID", _
@@ -443,7 +443,7 @@ Partial Public Class NSDSystemTable
                     col += 1
                 Next
 
-                in_cls = Nothing
+                ItemNameInfo = Nothing
 
             Catch ex As Exception
 
@@ -814,7 +814,7 @@ Partial Public Class NSDSystemTable
             ' the columns built before the failure.
             Try
                 Dim col As Integer = 0
-                Dim in_cls As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo()
+                Dim ItemNameInfo As NSDOut_ItemNameInfo = New NSDOut_ItemNameInfo()
 
                 ' The bound must equal the last Case number. 28 gives 29 columns, numbered 0 to
                 ' 28.
@@ -1125,7 +1125,7 @@ Partial Public Class NSDSystemTable
                          True}
                             ' The usage-type value info overrides the constructor's ValueInfo for
                             ' this column only.
-                            item_value = in_cls.GetItemNameValueInfo_UseInfo()
+                            item_value = ItemNameInfo.GetItemNameValueInfo_UseInfo()
                         Case 26
                             _data = {"連動親データID", _
                                           "Int64_LinkDataParentID", _
@@ -1189,7 +1189,7 @@ Partial Public Class NSDSystemTable
                     col += 1
                 Next
 
-                in_cls = Nothing
+                ItemNameInfo = Nothing
 
             Catch ex As Exception
 

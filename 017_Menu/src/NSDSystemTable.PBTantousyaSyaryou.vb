@@ -260,12 +260,12 @@ Partial Public Class NSDSystemTable
             Try
                 Dim iCnt As Integer
 
-                Dim sType As NSDSearch_ItemName.NSDDispListStyle
+                Dim DispListStyle As NSDSearch_ItemName.NSDDispListStyle
                 Dim o As Object()
 
                 iCnt = 0
                 ' Every row in this list shares the same display style.
-                sType = NSDSearch_ItemName.NSDDispListStyle.Style_All
+                DispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do
                     o = Nothing
                     '----------------------------------------
@@ -274,19 +274,19 @@ Partial Public Class NSDSystemTable
                             ' The widths run 60, 110, 110, 100, 100, 60 and 100. This list
                             ' puts フリガナ before 名前, while the print table puts 名前 first,
                             ' because each table sets its own order.
-                            o = {"担当者№", StrPub_Field_Name_No, 60, "", "", sType}
+                            o = {"担当者№", StrPub_Field_Name_No, 60, "", "", DispListStyle}
                         Case 1
-                            o = {"所属", "Str_Syozoku", 110, "", "", sType}
+                            o = {"所属", "Str_Syozoku", 110, "", "", DispListStyle}
                         Case 2
-                            o = {"フリガナ", "Str_KanaName", 110, "", "", sType}
+                            o = {"フリガナ", "Str_KanaName", 110, "", "", DispListStyle}
                         Case 3
-                            o = {"名前", "Str_PersonalName", 100, "", "", sType}
+                            o = {"名前", "Str_PersonalName", 100, "", "", DispListStyle}
                         Case 4
-                            o = {"電話番号", "Str_Tel_1", 100, "", "", sType}
+                            o = {"電話番号", "Str_Tel_1", 100, "", "", DispListStyle}
                         Case 5
-                            o = {"分類", "Str_Bunrui1", 60, "", "", sType}
+                            o = {"分類", "Str_Bunrui1", 60, "", "", DispListStyle}
                         Case 6
-                            o = {"更新日", StrPub_Field_Name_DataInputLastDay, 100, "", "", sType}
+                            o = {"更新日", StrPub_Field_Name_DataInputLastDay, 100, "", "", DispListStyle}
                         Case Else
                             Exit Do
                     End Select
@@ -473,29 +473,29 @@ Partial Public Class NSDSystemTable
             Try
                 Dim iCnt As Integer
 
-                Dim sType As NSDSearch_ItemName.NSDDispListStyle
+                Dim DispListStyle As NSDSearch_ItemName.NSDDispListStyle
                 Dim o As Object()
 
                 iCnt = 0
-                sType = NSDSearch_ItemName.NSDDispListStyle.Style_All
+                DispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do
                     o = Nothing
                     '----------------------------------------
                     Select Case iCnt
                         Case 0
-                            o = {"車両№", StrPub_Field_Name_No, 100, "", "", sType}
+                            o = {"車両№", StrPub_Field_Name_No, 100, "", "", DispListStyle}
                         Case 1
                             ' Like row 0, each row has six elements: caption, field,
                             ' width, two strings and the style.
-                            o = {"車両番号", "Str_SyaryouBangou", 100, "", "", sType}
+                            o = {"車両番号", "Str_SyaryouBangou", 100, "", "", DispListStyle}
                         Case 2
-                            o = {"車種", "Str_Syasyu", 100, "", "", sType}
+                            o = {"車種", "Str_Syasyu", 100, "", "", DispListStyle}
                         Case 3
-                            o = {"車種№", "Str_SyasyuNo", 100, "", "", sType}
+                            o = {"車種№", "Str_SyasyuNo", 100, "", "", DispListStyle}
                         Case 4
-                            o = {"分類", "Str_Bunrui1", 100, "", "", sType}
+                            o = {"分類", "Str_Bunrui1", 100, "", "", DispListStyle}
                         Case 5
-                            o = {"更新日", StrPub_Field_Name_DataInputLastDay, 100, "", "", sType}
+                            o = {"更新日", StrPub_Field_Name_DataInputLastDay, 100, "", "", DispListStyle}
                         Case Else
                             Exit Do
                     End Select

@@ -19,8 +19,8 @@ Partial Public Class NSDSystemTable
                 ' Items(n). The ordering rule above depends on this.
                 Dim Index As Integer = 0
 
-                Dim Temp As New NSDOut_ItemNameInfo()
-                With Temp
+                Dim ItemNameInfo As New NSDOut_ItemNameInfo()
+                With ItemNameInfo
                     Do
                         Dim Value() As Object = Nothing
 
@@ -96,9 +96,9 @@ Partial Public Class NSDSystemTable
             Try
                 Dim ColCount As Integer = 0
                 Dim Index As Integer = 0
-                Dim Temp As New NSDOut_ItemNameInfo()
+                Dim ItemNameInfo As New NSDOut_ItemNameInfo()
 
-                With Temp
+                With ItemNameInfo
                     '列ごとに変更があるようなら既設のカウントに加える
 
                     Do
@@ -291,9 +291,9 @@ Partial Public Class NSDSystemTable
             Try
                 Dim ColCount As Integer = 0
                 Dim Index As Integer = 0
-                Dim Temp As New NSDOut_ItemNameInfo()
+                Dim ItemNameInfo As New NSDOut_ItemNameInfo()
 
-                With Temp
+                With ItemNameInfo
                     '列ごとに変更があるようなら既設のカウントに加える
 
                     Do

@@ -229,62 +229,62 @@ Partial Public Class NSDSystemTable
                 Dim Ct = 0
                 ' One style value is shared by every search item, so changing it here changes all
                 ' 24 entries.
-                Dim Dsp As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
+                Dim DispListStyle As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do
                     Dim Def As Object() = Nothing
                     Select Case Ct
                         Case 0
-                            Def = {"伝票ID", "Str_DAtamagaki_LinkNo", 100, "", "", Dsp}
+                            Def = {"伝票ID", "Str_DAtamagaki_LinkNo", 100, "", "", DispListStyle}
                         Case 1
-                            Def = {"行番号", "Str_GyouNo", 100, "", "", Dsp}
+                            Def = {"行番号", "Str_GyouNo", 100, "", "", DispListStyle}
                         Case 2
                             ' This is the same field as output case 2, but no link ValueInfo is
                             ' attached here, and the heading names it as the ID.
-                            Def = {"商品№のID", "Str_Goods_LinkNo", 100, "", "", Dsp}
+                            Def = {"商品№のID", "Str_Goods_LinkNo", 100, "", "", DispListStyle}
                         Case 3
-                            Def = {"品名", "Str_HinName", 100, "", "", Dsp}
+                            Def = {"品名", "Str_HinName", 100, "", "", DispListStyle}
                         Case 4
-                            Def = {"規格", "Str_Kikaku", 100, "", "", Dsp}
+                            Def = {"規格", "Str_Kikaku", 100, "", "", DispListStyle}
                         Case 5
-                            Def = {"商品コード", "Str_GoodsCode", 100, "", "", Dsp}
+                            Def = {"商品コード", "Str_GoodsCode", 100, "", "", DispListStyle}
                         Case 6
-                            Def = {"色", "Str_Color", 100, "", "", Dsp}
+                            Def = {"色", "Str_Color", 100, "", "", DispListStyle}
                         Case 7
-                            Def = {"入数", "Str_IriSuu", 100, "", "", Dsp}
+                            Def = {"入数", "Str_IriSuu", 100, "", "", DispListStyle}
                         Case 8
-                            Def = {"サイズ", "Str_Size", 100, "", "", Dsp}
+                            Def = {"サイズ", "Str_Size", 100, "", "", DispListStyle}
                         Case 9
-                            Def = {"ケース", "Str_CaseSuu", 100, "", "", Dsp}
+                            Def = {"ケース", "Str_CaseSuu", 100, "", "", DispListStyle}
                         Case 10
-                            Def = {"単位", "Str_Unit", 100, "", "", Dsp}
+                            Def = {"単位", "Str_Unit", 100, "", "", DispListStyle}
                         Case 11
-                            Def = {"訂正後数量", "Str_TeiseiSuu", 100, "", "", Dsp}
+                            Def = {"訂正後数量", "Str_TeiseiSuu", 100, "", "", DispListStyle}
                         Case 12
                             ' Str_Suu is a single quantity field. The output list instead splits
                             ' quantities into Str_Suu1 to Str_Suu4 with Str_TotalSuu.
-                            Def = {"数量", "Str_Suu", 100, "", "", Dsp} '数量
+                            Def = {"数量", "Str_Suu", 100, "", "", DispListStyle} '数量
                         Case 13
-                            Def = {"引合", "Str_Hikiai", 100, "", "", Dsp}
+                            Def = {"引合", "Str_Hikiai", 100, "", "", DispListStyle}
                         Case 14
-                            Def = {"区分", "Str_KBN", 100, "", "", Dsp}
+                            Def = {"区分", "Str_KBN", 100, "", "", DispListStyle}
                         Case 15
-                            Def = {"原単価", "Str_GenkaTanka", 100, "", "", Dsp}
+                            Def = {"原単価", "Str_GenkaTanka", 100, "", "", DispListStyle}
                         Case 16
-                            Def = {"原価金額", "Str_GenkaKin", 100, "", "", Dsp}
+                            Def = {"原価金額", "Str_GenkaKin", 100, "", "", DispListStyle}
                         Case 17
-                            Def = {"訂正原価金額", "Str_TeiseiGenkaKin", 100, "", "", Dsp}
+                            Def = {"訂正原価金額", "Str_TeiseiGenkaKin", 100, "", "", DispListStyle}
                         Case 18
-                            Def = {"売単価", "Str_BaikaTanka", 100, "", "", Dsp}
+                            Def = {"売単価", "Str_BaikaTanka", 100, "", "", DispListStyle}
                         Case 19
-                            Def = {"売価金額", "Str_BaikaKin", 100, "", "", Dsp}
+                            Def = {"売価金額", "Str_BaikaKin", 100, "", "", DispListStyle}
                         Case 20
-                            Def = {"訂正売価金額", "Str_TeiseiBaikaKin", 100, "", "", Dsp}
+                            Def = {"訂正売価金額", "Str_TeiseiBaikaKin", 100, "", "", DispListStyle}
                         Case 21
-                            Def = {"備考", "Str_Bikou", 100, "", "", Dsp}
+                            Def = {"備考", "Str_Bikou", 100, "", "", DispListStyle}
                         Case 22
-                            Def = {"メモ", StrPub_Field_Name_Memo, 100, "", "", Dsp} 'メモ
+                            Def = {"メモ", StrPub_Field_Name_Memo, 100, "", "", DispListStyle} 'メモ
                         Case 23
-                            Def = {"更新日", StrPub_Field_Name_DataInputLastDay, 100, "", "", Dsp} '更新日
+                            Def = {"更新日", StrPub_Field_Name_DataInputLastDay, 100, "", "", DispListStyle} '更新日
                         Case Else
                             Exit Do
                     End Select
