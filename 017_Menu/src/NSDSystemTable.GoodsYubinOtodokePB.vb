@@ -20,53 +20,53 @@ Partial Public Class NSDSystemTable
 					' Both variables are declared inside the loop with "= Nothing", so they reset
 					' on every pass. A plain Dim inside a loop keeps the previous pass's value,
 					' and the use-kind value would then stick to every later row.
-					Dim ValueInfo As Object() = Nothing
+					Dim ItemInfo As Object() = Nothing
 					Dim UseKindValue As NSDOut_ItemName_ValueInfo = Nothing
 					Select Case Index
 						Case 0
-							ValueInfo = New Object() {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"商品№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 1
-							ValueInfo = New Object() {"商品番号", "Str_HinBan", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"商品番号", "Str_HinBan", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 2
-							ValueInfo = New Object() {"商品名", "Str_HinName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"商品名", "Str_HinName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 3
-							ValueInfo = New Object() {"色", "Str_Color", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"色", "Str_Color", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 4
-							ValueInfo = New Object() {"サイズ", "Str_Size", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"サイズ", "Str_Size", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 5
-							ValueInfo = New Object() {"クール種類", "Str_Cool", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"クール種類", "Str_Cool", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 6
-							ValueInfo = New Object() {"こわれもの", "Str_Waremono", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"こわれもの", "Str_Waremono", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 7
-							ValueInfo = New Object() {"なまもの", "Str_Namamono", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"なまもの", "Str_Namamono", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 8
-							ValueInfo = New Object() {"ビン類", "Str_Bin", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"ビン類", "Str_Bin", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 9
-							ValueInfo = New Object() {"逆さま厳禁", "Str_Sakasama", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"逆さま厳禁", "Str_Sakasama", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 10
-							ValueInfo = New Object() {"下積み厳禁", "Str_Shitazumi", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"下積み厳禁", "Str_Shitazumi", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 11
-							ValueInfo = New Object() {"セキュリティ", "Str_Security", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"セキュリティ", "Str_Security", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 12
-							ValueInfo = New Object() {"メモ", Mdl_Common.StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"メモ", Mdl_Common.StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 13
-							ValueInfo = New Object() {"使用種類", Mdl_Common.StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"使用種類", Mdl_Common.StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 							UseKindValue = NameInfo.GetItemNameValueInfo_UseInfo
 						Case 14
-							ValueInfo = New Object() {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"連動親データID", "Int64_LinkDataParentID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 15
 							' 更新日 and 更新日時 both read the DataInputLastDay field. They differ only
 							' in the date-only and date-and-time formats and in the final flag.
-							ValueInfo = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
+							ItemInfo = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
 						Case 16
-							ValueInfo = New Object() {"更新日時", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
+							ItemInfo = New Object() {"更新日時", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
 						Case Else
 							Exit Do
 					End Select
 					' Items grows by one element per row, so after the loop its length equals the
 					' number of cases (17 here), and Items(i) is the row built by Case i.
 					ReDim Preserve Me.Items(Index)
-					Me.Items(Index) = New NSDOut_ItemName(ValueInfo)
+					Me.Items(Index) = New NSDOut_ItemName(ItemInfo)
 					' A row given an empty display name shows its output name instead.
 					If String.IsNullOrEmpty(Me.Items(Index).DispName) Then
 						Me.Items(Index).DispName = Me.Items(Index).OutName
@@ -102,13 +102,13 @@ Partial Public Class NSDSystemTable
 
 				Do
 					'連達コントロール定義値(入力コントロール)
-					Dim ValueInfo As Object() = Nothing
+					Dim ItemInfo As Object() = Nothing
 					' Rows follow the export column order, so for i from 0 to 15, Items(i) here
 					' and Items(i) of NSDOut_GoodsYubinInfoInfo name the same field. The second
 					' entry selects the box from NSD_GoodsYubinInfo_TextIndex.
 					Select Case Index
 						Case 0
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_No,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -116,7 +116,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 1
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_HinBan,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -124,7 +124,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 2
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_HinName,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -132,7 +132,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 3
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_Color,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -140,7 +140,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 4
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_Size,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -148,7 +148,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 5
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_Cool,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -156,7 +156,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 6
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_Waremono,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -164,7 +164,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 7
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_Namamono,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -172,7 +172,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 8
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_Bin,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -180,7 +180,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 9
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_Sakasama,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -188,7 +188,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 10
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_Shitazumi,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -196,7 +196,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 11
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_Security,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -204,7 +204,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 12
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_Memo,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -212,7 +212,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 13
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_UseKind,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -220,7 +220,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 14
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_LinkDataParentID,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -228,7 +228,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 15
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_GoodsYubinInfo_TextIndex.Txt_DataInputLastDay,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -241,7 +241,7 @@ Partial Public Class NSDSystemTable
 					' As in the export table, a gap in the case numbers ends the list early, and
 					' Items(i) is the row of Case i.
 					ReDim Preserve Me.Items(Index)
-					Me.Items(Index) = New NSDWrite_ItemName(ValueInfo)
+					Me.Items(Index) = New NSDWrite_ItemName(ItemInfo)
 
 					Index += 1
 				Loop
@@ -332,45 +332,45 @@ Partial Public Class NSDSystemTable
 				Dim NameInfo As New NSDOut_ItemNameInfo
 
 				Do
-					Dim ValueInfo As Object() = Nothing
+					Dim ItemInfo As Object() = Nothing
 					Dim UseKindValue As NSDOut_ItemName_ValueInfo = Nothing
 					Select Case Index
 						Case 0
 							' 取引先№ comes before お届先№, so ColNo 0 is the customer link and ColNo 1
 							' is the destination number.
-							ValueInfo = New Object() {"取引先№", "Int64_CustomerLinkID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"取引先№", "Int64_CustomerLinkID", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 1
-							ValueInfo = New Object() {"お届先№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"お届先№", Mdl_Common.StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 2
-							ValueInfo = New Object() {"名前", "Str_Name", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"名前", "Str_Name", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 3
-							ValueInfo = New Object() {"フリガナ", "Str_KanaName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"フリガナ", "Str_KanaName", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 4
-							ValueInfo = New Object() {"郵便番号", "Str_ZipCode", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"郵便番号", "Str_ZipCode", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 5
-							ValueInfo = New Object() {"住所", "Str_Address", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"住所", "Str_Address", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 6
-							ValueInfo = New Object() {"電話番号①", "Str_Tel_1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"電話番号①", "Str_Tel_1", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 7
-							ValueInfo = New Object() {"電話番号②", "Str_Tel_2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"電話番号②", "Str_Tel_2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 8
-							ValueInfo = New Object() {"E-Mailアドレス", "Str_EMail", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"E-Mailアドレス", "Str_EMail", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 9
-							ValueInfo = New Object() {"メモ", Mdl_Common.StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"メモ", Mdl_Common.StrPub_Field_Name_Memo, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 						Case 10
-							ValueInfo = New Object() {"使用種類", Mdl_Common.StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
+							ItemInfo = New Object() {"使用種類", Mdl_Common.StrPub_Field_Name_UseKind, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
 							UseKindValue = NameInfo.GetItemNameValueInfo_UseInfo
 						Case 11
 							' Both date columns read DataInputLastDay, with date-only and
 							' date-and-time formats.
-							ValueInfo = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
+							ItemInfo = New Object() {"更新日", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd", "yyyy/m/d", True}
 						Case 12
-							ValueInfo = New Object() {"更新日時", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
+							ItemInfo = New Object() {"更新日時", Mdl_Common.StrPub_Field_Name_DataInputLastDay, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "yyyy/MM/dd HH:mm:ss", "yyyy/m/d h:mm:ss", False}
 						Case Else
 							Exit Do
 					End Select
 					ReDim Preserve Me.Items(Index)
-					Me.Items(Index) = New NSDOut_ItemName(ValueInfo)
+					Me.Items(Index) = New NSDOut_ItemName(ItemInfo)
 					If String.IsNullOrEmpty(Me.Items(Index).DispName) Then
 						Me.Items(Index).DispName = Me.Items(Index).OutName
 					End If
@@ -402,12 +402,12 @@ Partial Public Class NSDSystemTable
 
 				Do
 					'連達コントロール定義値(入力コントロール)
-					Dim ValueInfo As Object() = Nothing
+					Dim ItemInfo As Object() = Nothing
 					' Rows follow the NSDOut_OtodokeInfo column order, so for i from 0 to 11,
 					' Items(i) in both tables name the same field.
 					Select Case Index
 						Case 0
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_OtodokeInfo_TextIndex.Txt_CustomerLinkID,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -415,7 +415,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 1
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_OtodokeInfo_TextIndex.Txt_No,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -423,7 +423,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 2
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_OtodokeInfo_TextIndex.Txt_Name,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -431,7 +431,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 3
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_OtodokeInfo_TextIndex.Txt_KanaName,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -439,7 +439,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 4
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_OtodokeInfo_TextIndex.Txt_ZipCode,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -447,7 +447,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 5
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_OtodokeInfo_TextIndex.Txt_Address,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -455,7 +455,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 6
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_OtodokeInfo_TextIndex.Txt_Tel_1,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -463,7 +463,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 7
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_OtodokeInfo_TextIndex.Txt_Tel_2,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -471,7 +471,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 8
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_OtodokeInfo_TextIndex.Txt_EMail,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -479,7 +479,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 9
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_OtodokeInfo_TextIndex.Txt_Memo,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -487,7 +487,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 10
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_OtodokeInfo_TextIndex.Txt_UseKind,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -495,7 +495,7 @@ Partial Public Class NSDSystemTable
 								-1,
 								-1}
 						Case 11
-							ValueInfo = New Object() {100,
+							ItemInfo = New Object() {100,
 								NSDSystemTableWrite.NSD_OtodokeInfo_TextIndex.Txt_DataInputLastDay,
 								0,
 								NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange,
@@ -507,7 +507,7 @@ Partial Public Class NSDSystemTable
 
 					End Select
 					ReDim Preserve Me.Items(Index)
-					Me.Items(Index) = New NSDWrite_ItemName(ValueInfo)
+					Me.Items(Index) = New NSDWrite_ItemName(ItemInfo)
 
 					Index += 1
 				Loop
