@@ -460,11 +460,11 @@ Public Class NSDDate
     End Function
 
     ''' <summary>基準日付の年月と指定日から日付を取得する</summary>
-    ''' <param name="StrVal_DateTime">基準日付</param>
+    ''' <param name="DateVal_DateTime">基準日付</param>
     ''' <param name="IntVal_Day">日</param>
     ''' <returns>日付型</returns>
     ''' <remarks></remarks>
-    Public Function GetDateTime(ByVal StrVal_DateTime As DateTime, ByVal IntVal_Day As Integer) As DateTime
+    Public Function GetDateTime(ByVal DateVal_DateTime As DateTime, ByVal IntVal_Day As Integer) As DateTime
 
         GetDateTime = Nothing
         'カレントカルチャの保管と一時変更
@@ -477,7 +477,7 @@ Public Class NSDDate
             ' DateSerial carries an out-of-range day into the next month. With base February 2007,
             ' day 31 gives 2007/03/03 and day 0 gives 2007/01/31. The time of the base date is
             ' dropped.
-            GetDateTime = DateSerial(StrVal_DateTime.Year, StrVal_DateTime.Month, IntVal_Day)
+            GetDateTime = DateSerial(DateVal_DateTime.Year, DateVal_DateTime.Month, IntVal_Day)
 
         Catch ex As Exception
 
@@ -493,7 +493,7 @@ Public Class NSDDate
     ''' month 14, which gives February 2008. A negative count goes back the same way. An IntVal_Day
     ''' beyond the month rolls on as in GetDateTime, and the time of day is dropped.
     ''' </summary>
-    Public Function GetDateTimeAddMonth(ByVal StrVal_DateTime As DateTime, ByVal IntVal_AddMonth As Integer, ByVal IntVal_Day As Integer) As DateTime
+    Public Function GetDateTimeAddMonth(ByVal DateVal_DateTime As DateTime, ByVal IntVal_AddMonth As Integer, ByVal IntVal_Day As Integer) As DateTime
 
         GetDateTimeAddMonth = Nothing
         'カレントカルチャの保管と一時変更
@@ -503,7 +503,7 @@ Public Class NSDDate
         Try
             'システムにより提供されるコンピュータの日付書式を使用するかわりに InvariantCulture を設定すると、実行時に常に同じ結果が保証されます。
             System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
-            GetDateTimeAddMonth = DateSerial(StrVal_DateTime.Year, StrVal_DateTime.Month + IntVal_AddMonth, IntVal_Day)
+            GetDateTimeAddMonth = DateSerial(DateVal_DateTime.Year, DateVal_DateTime.Month + IntVal_AddMonth, IntVal_Day)
 
         Catch ex As Exception
 
