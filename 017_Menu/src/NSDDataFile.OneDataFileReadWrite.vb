@@ -111,7 +111,7 @@ Partial Public Class NSDDataFile : Implements IDisposable
 
                     Case NSD_MASTER_READ_STYLE.NOT_OK
 
-                        If Cls_ReadData(IntLocal_GetIndex).Cls_DataRecodeInfo.Int32_UseData = 0 Then
+                        If Cls_ReadData(IntLocal_GetIndex).Cls_DataRecodeInfo.Int32_UseData = NSD_MASTERDATA_DELETE_STYLE.OK_DATA Then
                             GoTo ReadDataLoopExit
                         End If
 
