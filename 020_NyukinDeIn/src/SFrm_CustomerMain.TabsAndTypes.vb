@@ -294,10 +294,10 @@ Partial Public Class SFrm_CustomerMain
                     Dim Int_Kind As NSDSystemTable.TableNo
                     Dim Int_Index As Integer
                     Dim Int_Line As Integer
-                    Dim Int_Student As Long
+                    Dim Int64_RecodeNo As Long
                     Int_Kind = NSDSystemTable.TableNo.Tbl_ServerKanri
                     Int_Index = 0
-                    Int_Student = 0
+                    Int64_RecodeNo = 0
                     Int_Line = 0
 
                     With CType(sender, SFrm_HelpList)
@@ -309,7 +309,7 @@ Partial Public Class SFrm_CustomerMain
                         ' When set, a link source table replaces the caller's table.
                         If .LinkSourceTableNo <> -1 Then Cls_InpuCommon.MainTableNo = CType(.LinkSourceTableNo, NSDSystemTable.TableNo)
 
-                        Int_Student = .SearchKeyList(0).Int64_RecodeNo
+                        Int64_RecodeNo = .SearchKeyList(0).Int64_RecodeNo
                         Int_Line = CType(.Caller, NSDTextBox).IndexNo
                         Int_Index = CType(.Caller, NSDTextBox).StyleNo
                         ' A StyleNo of -1 is treated as style 0.
@@ -319,7 +319,7 @@ Partial Public Class SFrm_CustomerMain
 
                     End With
 
-                    Cls_InpuCommon.SetData_AnyCtrl(Int_Student, Int_Kind, Int_Index, Int_Line, -1)
+                    Cls_InpuCommon.SetData_AnyCtrl(Int64_RecodeNo, Int_Kind, Int_Index, Int_Line, -1)
 
 
                 Case SFrm_HelpList.NSD_HELPLIST_RESULT_STYLE.Style_Cancel
@@ -350,7 +350,7 @@ Partial Public Class SFrm_CustomerMain
 
             Dim Int_Kind As NSDSystemTable.TableNo
             Dim Tbl_Flg As NSDDataFile.NSD_DataFileInfo
-            Dim Val_Student As Long
+            Dim Int64_RecodeNo As Long
             Dim Int_Line As Integer
 
 
@@ -383,11 +383,11 @@ Partial Public Class SFrm_CustomerMain
                     Dim Ary_RetValue As Object = Nothing
                     Tbl_Flg = CType(ClsPub_DataFile.GetFileInfo(ClsPub_DataFile.UseTableName(Int_Kind).Name), NSDDataFile.NSD_DataFileInfo)
 
-                    Val_Student = .SearchKeyList(0).Int64_RecodeNo
+                    Int64_RecodeNo = .SearchKeyList(0).Int64_RecodeNo
                     Int_Line = 0
 
                     ' When the read fails, nothing is added and no message is shown.
-                    If ClsPub_DataFile.Read_DataFile(Ary_RetValue, Int_Line, Tbl_Flg.FileNo, Val_Student) = True Then
+                    If ClsPub_DataFile.Read_DataFile(Ary_RetValue, Int_Line, Tbl_Flg.FileNo, Int64_RecodeNo) = True Then
                         Dim lvCtrl As ListView
                         lvCtrl = Me.NsdC_Otodoke1.Ctrl_ListView(VelveNex.NSDC_Otodoke.SyneLinIndex.ListView_OtodokeList)
 
@@ -396,7 +396,7 @@ Partial Public Class SFrm_CustomerMain
                         If lvCtrl.Items.Count > 0 Then
                             For row_cnt = 0 To lvCtrl.Items.Count - 1
                                 Dim item As ListViewItem = lvCtrl.Items(row_cnt)
-                                If item.Tag = Val_Student Then
+                                If item.Tag = Int64_RecodeNo Then
                                     'すでに登録されている人物
                                     NSDMsgBox("既に同一の取引先を設定しています。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, CType(Me, IWin32Window))
                                     ' On a duplicate, the list and its modified flag are left
@@ -414,7 +414,7 @@ Partial Public Class SFrm_CustomerMain
                         Dim List_Item As ListViewItem = lvCtrl.Items.Add(Cust_Info.Str_No)
                         List_Item.SubItems.Add(Cust_Info.Str_RName)
                         ' The duplicate check depends on Tag holding the record number.
-                        List_Item.Tag = Val_Student
+                        List_Item.Tag = Int64_RecodeNo
                         '追記に更新
                         Me.NsdC_Otodoke1.Ctrl_ListView(VelveNex.NSDC_Otodoke.SyneLinIndex.ListView_OtodokeList).Tag = True
                         Me.SetEnabled_WriteButton(True)
@@ -682,7 +682,7 @@ Partial Public Class SFrm_CustomerMain
 
                             'ボーダー部分を描画
                             Dim Ret_Keisan As System.Drawing.Rectangle
-                            Dim HoseiKajyou2 As System.Drawing.SolidBrush = Nothing
+                            Dim BrushWk_TitleForColor As System.Drawing.SolidBrush = Nothing
 
                             Try
                                 Ret_Keisan = New System.Drawing.Rectangle( _
@@ -691,16 +691,16 @@ Partial Public Class SFrm_CustomerMain
                                     e.Bounds.Size.Width, _
                                     Int_MinusHeight _
                                     )
-                                HoseiKajyou2 = New SolidBrush( _
+                                BrushWk_TitleForColor = New SolidBrush( _
                                     Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_TitleForColor)
-                                e.Graphics.FillRectangle(HoseiKajyou2, Ret_Keisan)
+                                e.Graphics.FillRectangle(BrushWk_TitleForColor, Ret_Keisan)
                                 Ret_Keisan = Nothing
                             Catch ex As Exception
 
                             Finally
-                                If HoseiKajyou2 Is Nothing = False Then
-                                    HoseiKajyou2.Dispose()
-                                    HoseiKajyou2 = Nothing
+                                If BrushWk_TitleForColor Is Nothing = False Then
+                                    BrushWk_TitleForColor.Dispose()
+                                    BrushWk_TitleForColor = Nothing
                                 End If
                             End Try
                         End If
