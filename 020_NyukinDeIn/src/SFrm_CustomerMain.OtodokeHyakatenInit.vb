@@ -53,13 +53,13 @@ Partial Public Class SFrm_CustomerMain
             Dim LableDummyControl As Object
             Dim TableFieldInfo As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo
 
-            Dim GetPja_Index As Integer  '取得フィールドのテキストボックス配列インデックス値
+            Dim Int_TextBoxGetIndex As Integer  '取得フィールドのテキストボックス配列インデックス値
 
             Dim TextBoxMaxLength As Integer
             Dim TextBoxInputKind As Integer
 
             Dim CheckBoxMaxCount As Integer
-            Dim CheckBoxGetPja_Index As Integer
+            Dim Int_CheckBoxGetIndex As Integer
 
             Dim TextBoxInputControl As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE
             Dim BlnReadyOnly As Boolean
@@ -118,11 +118,11 @@ Partial Public Class SFrm_CustomerMain
                 BlnReadyOnly = False
                 If ChangeGetTextBox(TableItemFieldIndex) Is Nothing Then ChangeGetTextBox(TableItemFieldIndex) = New ArrayList
 
-                GetPja_Index = OneItemIndexInfo.Items(TableItemFieldIndex)
+                Int_TextBoxGetIndex = OneItemIndexInfo.Items(TableItemFieldIndex)
 
-                If CtrlInfo.Cls_TextBox(GetPja_Index) Is Nothing Then CtrlInfo.Cls_TextBox(GetPja_Index) = New CYRIBEXTextBox
+                If CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) Is Nothing Then CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) = New CYRIBEXTextBox
 
-                InitControl_OneTextBox(CtrlInfo, GetPja_Index, TableItemFieldIndex, TableNo)
+                InitControl_OneTextBox(CtrlInfo, Int_TextBoxGetIndex, TableItemFieldIndex, TableNo)
                 IsMouseSetInfo = True  '46311追対応 追加時にコントロールインデックスがシステムテーブルの順序に依存しないため 追加時のコントロールの作成 20180301
                 Select Case TableItemFieldIndex
                     Case CYRIBEX_CustomerOtodokeListInfo_TextIndex.Txt_No
@@ -163,7 +163,7 @@ Partial Public Class SFrm_CustomerMain
 
                 End Select
 
-                With CtrlInfo.Cls_TextBox(GetPja_Index)
+                With CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex)
 
                     ' InpDataStyleNo is the slot in Ctrl_Txt and Ctrl_Label, so the numbers set in
                     ' the Select must match the control order of CyribexC_Kagu1.
@@ -172,16 +172,16 @@ Partial Public Class SFrm_CustomerMain
                 End With
 
                 If DummyControl Is Nothing = False Then
-                    CtrlInfo.Cls_TextBox(GetPja_Index).AddLabelCtrl(DummyControl, False)
+                    CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex).AddLabelCtrl(DummyControl, False)
                 End If
 
-                InitControl_TextBox_SetStdInfo(CtrlInfo.Cls_TextBox(GetPja_Index)) '標準情報設定追加 20150915
+                InitControl_TextBox_SetStdInfo(CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex)) '標準情報設定追加 20150915
 
                 ''取得項目情報設定
-                ItemInfoClass.InitControl_OneTextBoxItem(GetPja_Index, TableItemFieldIndex, IsMouseSetInfo, BlnReadyOnly, TextBoxInputKind)
+                ItemInfoClass.InitControl_OneTextBoxItem(Int_TextBoxGetIndex, TableItemFieldIndex, IsMouseSetInfo, BlnReadyOnly, TextBoxInputKind)
 
                 '入力テキストボックスのキーイベント設定
-                InitControl_Button_SetStdInfo(CtrlInfo.Cls_TextBox(GetPja_Index))
+                InitControl_Button_SetStdInfo(CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex))
 
                 TableItemFieldIndex += 1
             Loop '-----
@@ -199,39 +199,39 @@ Partial Public Class SFrm_CustomerMain
                     If OneItemInputInfo.Items(TableItemFieldIndex).Int_ControlKind <> NSD_INPUT_CONTROL_KIND.Kind_CheckBox Then _
                          TableItemFieldIndex += 1 : Continue Do
 
-                    CheckBoxGetPja_Index = OneItemIndexInfo.Items(TableItemFieldIndex)
+                    Int_CheckBoxGetIndex = OneItemIndexInfo.Items(TableItemFieldIndex)
 
                     ' Unlike text boxes, check boxes are always recreated, so the CustomMsg suffix
                     ' below is appended to a fresh object and only once.
-                    CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index) = New CYRIBEXCheckBox
-                    InitControl_OneCheckBox(CtrlInfo, CheckBoxGetPja_Index, TableItemFieldIndex)
+                    CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex) = New CYRIBEXCheckBox
+                    InitControl_OneCheckBox(CtrlInfo, Int_CheckBoxGetIndex, TableItemFieldIndex)
 
                     '項目作成後の後処理
                     With TableItemFieldIndex
                     End With
 
                     ' A check box with an empty caption gets a border width of 2.
-                    If String.IsNullOrEmpty(CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index).SetCheckBox.Text) Then
-                        CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index).BorderWidth = 2
+                    If String.IsNullOrEmpty(CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex).SetCheckBox.Text) Then
+                        CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex).BorderWidth = 2
                     End If
 
                     If DummyControl Is Nothing = False Then
-                        CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index).AddLabelCtrl(DummyControl)
+                        CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex).AddLabelCtrl(DummyControl)
                     End If
 
                     If LableDummyControl Is Nothing = False Then
-                        CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index).AddLabelCtrl(LableDummyControl)
+                        CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex).AddLabelCtrl(LableDummyControl)
                     End If
 
-                    With CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index)
+                    With CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex)
                         If Not Mdl_Common.NSDIsNullOrEmpty(.CustomMsg) Then .CustomMsg &= "の場合はチェックを付けます。"
                     End With
 
                     ' The check box is enabled only when the system table field is not marked
                     ' read-only.
-                    CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index).SetCheckBox.Enabled = (OneItemInputInfo.Items(TableItemFieldIndex).Txt_ReadOnly = False)
+                    CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex).SetCheckBox.Enabled = (OneItemInputInfo.Items(TableItemFieldIndex).Txt_ReadOnly = False)
 
-                    InitControl_CheckBox_SetStdInfo(CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index)) '標準情報設定追加 20150915
+                    InitControl_CheckBox_SetStdInfo(CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex)) '標準情報設定追加 20150915
 
                     TableItemFieldIndex += 1
                 Loop
@@ -328,13 +328,13 @@ Partial Public Class SFrm_CustomerMain
             Dim LableDummyControl As Object
             Dim TableFieldInfo As CYRIBEXSystemTableWrite.NSD_PG_TableFieldInfo
 
-            Dim GetPja_Index As Integer  '取得フィールドのテキストボックス配列インデックス値
+            Dim Int_TextBoxGetIndex As Integer  '取得フィールドのテキストボックス配列インデックス値
 
             Dim TextBoxMaxLength As Integer
             Dim TextBoxInputKind As Integer
 
             Dim CheckBoxMaxCount As Integer
-            Dim CheckBoxGetPja_Index As Integer
+            Dim Int_CheckBoxGetIndex As Integer
 
             Dim TextBoxInputControl As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE
             Dim TextBoxReadyOnly As Boolean
@@ -427,11 +427,11 @@ Partial Public Class SFrm_CustomerMain
                 TextBoxReadyOnly = False
                 If ChangeGetTextBox(TableItemFieldIndex) Is Nothing Then ChangeGetTextBox(TableItemFieldIndex) = New ArrayList
 
-                GetPja_Index = OneItemIndexInfo.Items(TableItemFieldIndex)
+                Int_TextBoxGetIndex = OneItemIndexInfo.Items(TableItemFieldIndex)
 
-                If CtrlInfo.Cls_TextBox(GetPja_Index) Is Nothing Then CtrlInfo.Cls_TextBox(GetPja_Index) = New CYRIBEXTextBox
+                If CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) Is Nothing Then CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) = New CYRIBEXTextBox
 
-                InitControl_OneTextBox(CtrlInfo, GetPja_Index, TableItemFieldIndex, TableNo)
+                InitControl_OneTextBox(CtrlInfo, Int_TextBoxGetIndex, TableItemFieldIndex, TableNo)
                 IsMouseSetInfo = True  '46311追対応 追加時にコントロールインデックスがシステムテーブルの順序に依存しないため 追加時のコントロールの作成 20180301
                 Dim BlnCmbSet As Boolean = False 'チェックコンボボックス用 追加
                 Select Case TableItemFieldIndex
@@ -499,7 +499,7 @@ Partial Public Class SFrm_CustomerMain
                         InpDataStyleNo = 19  'DB差異とコードは分けて保持2018-5-22
                         ' This field's value goes through Ctrl_Cmb(19), so the combo must already
                         ' be filled by the block at the top of this method before this loop runs.
-                        CtrlInfo.Cls_TextBox(GetPja_Index).SetComboBox = NsdC_Hyakaten_01.Ctrl_Cmb(19)
+                        CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex).SetComboBox = NsdC_Hyakaten_01.Ctrl_Cmb(19)
                         BlnCmbSet = True '追加
                     Case CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_Memo
                         InpDataStyleNo = 20
@@ -521,7 +521,7 @@ Partial Public Class SFrm_CustomerMain
 
                 End Select
 
-                With CtrlInfo.Cls_TextBox(GetPja_Index)
+                With CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex)
                     ' InpDataStyleNo is the slot in Ctrl_Txt and Ctrl_Label, so the numbers set in
                     ' the Select must match the control order of CyribexC_Hyakaten_01. For
                     ' example, Txt_Memo uses slot 20.
@@ -537,20 +537,20 @@ Partial Public Class SFrm_CustomerMain
                 If BlnCmbSet = True Then '追加
                     ' Cls_LastInputTextBoxCheck must already hold at least two elements, or this
                     ' assignment throws and the rest of the setup is skipped.
-                    Cls_LastInputTextBoxCheck(1) = CtrlInfo.Cls_TextBox(GetPja_Index).SetTextBox  '52170
+                    Cls_LastInputTextBoxCheck(1) = CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex).SetTextBox  '52170
                 End If
 
                 If DummyControl Is Nothing = False Then
-                    CtrlInfo.Cls_TextBox(GetPja_Index).AddLabelCtrl(DummyControl, False)
+                    CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex).AddLabelCtrl(DummyControl, False)
                 End If
 
-                InitControl_TextBox_SetStdInfo(CtrlInfo.Cls_TextBox(GetPja_Index)) '標準情報追加 20150914
+                InitControl_TextBox_SetStdInfo(CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex)) '標準情報追加 20150914
 
                 ''取得項目情報設定
-                ItemInfoClass.InitControl_OneTextBoxItem(GetPja_Index, TableItemFieldIndex, IsMouseSetInfo, TextBoxReadyOnly, TextBoxInputKind)
+                ItemInfoClass.InitControl_OneTextBoxItem(Int_TextBoxGetIndex, TableItemFieldIndex, IsMouseSetInfo, TextBoxReadyOnly, TextBoxInputKind)
 
                 '入力テキストボックスのキーイベント設定
-                InitControl_Button_SetStdInfo(CtrlInfo.Cls_TextBox(GetPja_Index))
+                InitControl_Button_SetStdInfo(CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex))
 
                 TableItemFieldIndex += 1
 
@@ -567,34 +567,34 @@ Partial Public Class SFrm_CustomerMain
                     If OneItemInputInfo.Items(TableItemFieldIndex).Int_ControlKind <> NSD_INPUT_CONTROL_KIND.Kind_CheckBox Then _
                          TableItemFieldIndex += 1 : Continue Do
 
-                    CheckBoxGetPja_Index = OneItemIndexInfo.Items(TableItemFieldIndex)
+                    Int_CheckBoxGetIndex = OneItemIndexInfo.Items(TableItemFieldIndex)
 
-                    CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index) = New CYRIBEXCheckBox
-                    InitControl_OneCheckBox(CtrlInfo, CheckBoxGetPja_Index, TableItemFieldIndex)
+                    CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex) = New CYRIBEXCheckBox
+                    InitControl_OneCheckBox(CtrlInfo, Int_CheckBoxGetIndex, TableItemFieldIndex)
 
                     '項目作成後の後処理
                     With TableItemFieldIndex
                     End With
 
-                    If String.IsNullOrEmpty(CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index).SetCheckBox.Text) Then
-                        CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index).BorderWidth = 2
+                    If String.IsNullOrEmpty(CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex).SetCheckBox.Text) Then
+                        CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex).BorderWidth = 2
                     End If
 
                     If DummyControl Is Nothing = False Then
-                        CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index).AddLabelCtrl(DummyControl)
+                        CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex).AddLabelCtrl(DummyControl)
                     End If
 
                     If LableDummyControl Is Nothing = False Then
-                        CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index).AddLabelCtrl(LableDummyControl)
+                        CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex).AddLabelCtrl(LableDummyControl)
                     End If
 
-                    With CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index)
+                    With CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex)
                         If Not Mdl_Common.NSDIsNullOrEmpty(.CustomMsg) Then .CustomMsg &= "の場合はチェックを付けます。"
                     End With
 
-                    CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index).SetCheckBox.Enabled = (OneItemInputInfo.Items(TableItemFieldIndex).Txt_ReadOnly = False)
+                    CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex).SetCheckBox.Enabled = (OneItemInputInfo.Items(TableItemFieldIndex).Txt_ReadOnly = False)
 
-                    InitControl_CheckBox_SetStdInfo(CtrlInfo.Cls_CheckBox(CheckBoxGetPja_Index)) '標準情報設定追加 20150915
+                    InitControl_CheckBox_SetStdInfo(CtrlInfo.Cls_CheckBox(Int_CheckBoxGetIndex)) '標準情報設定追加 20150915
 
                     TableItemFieldIndex += 1
                 Loop
