@@ -7,7 +7,6 @@ Partial Public Class SFrm_CustomerMain
     Inherits System.Windows.Forms.Form
 
 
-    '52158
     '移動してしまうコントロールで 任意のインデックスのBlnCls_CtrlSetEventInfoがTrueならば IsMouseSetInfoがTrueでもLeaveイベント、GotFocusイベントでのコントロール制御を行うチェック追加
 
     Private Sub Event_CustomerGroupListResult(ByVal sender As Object, ByVal e As Integer)
@@ -33,12 +32,11 @@ Partial Public Class SFrm_CustomerMain
         End Try
     End Sub
 
-    ''39808 作成
     Private Sub Init_CustomerOtodokeListControl(ByVal IntVal_Index As CYRIBEX_PG_CtrlTableInfo)
-        Dim ItemInfoClass As CYRIBEXClass.NSD_ControlToBuffer_Info = Nothing '追加時46072　20180209
+        Dim ItemInfoClass As CYRIBEXClass.NSD_ControlToBuffer_Info = Nothing '追加時 20180209
         Try
             '使用変数
-            Dim IsMouseSetInfo As Boolean '46311追対応 追加時のコントロールの作成 20180301
+            Dim IsMouseSetInfo As Boolean '追加時のコントロールの作成 20180301
             Dim ChangeGetTextBox() As ArrayList '変換後取得項目用
             Dim CtrlInfo As NSD_OneTableCtrlInfo
             Dim MainCtrlSetInfo As CYRIBEX_PG_MaintenanceCtrlSettingInfo
@@ -85,7 +83,7 @@ Partial Public Class SFrm_CustomerMain
             ' returns for a text box field must be below it. A count of 0 yields an empty array.
             ReDim CtrlInfo.Cls_TextBox(FieldTextBoxMaxCount - 1)
 
-            ItemInfoClass = New CYRIBEXClass.NSD_ControlToBuffer_Info  '追加時46072　20180209
+            ItemInfoClass = New CYRIBEXClass.NSD_ControlToBuffer_Info  '追加時 20180209
             With ItemInfoClass
                 .SetTableNo = TableNo
                 .DataStyleNo = DataStyleNo
@@ -103,7 +101,7 @@ Partial Public Class SFrm_CustomerMain
             LableDummyControl = Nothing
             ' IsMouseSetInfo starts as True and is set to True again for each field, so every
             ' field begins from the same value.
-            IsMouseSetInfo = True '46311追対応 追加時にコントロールインデックスがシステムテーブルの順序に依存しないため 追加時のコントロールの作成 20180301
+            IsMouseSetInfo = True '追加時にコントロールインデックスがシステムテーブルの順序に依存しないため 追加時のコントロールの作成 20180301
             Do
 
                 ' MaxCount is an inclusive upper bound. Fields that are not text boxes are skipped
@@ -123,7 +121,7 @@ Partial Public Class SFrm_CustomerMain
                 If CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) Is Nothing Then CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) = New CYRIBEXTextBox
 
                 InitControl_OneTextBox(CtrlInfo, Int_TextBoxGetIndex, TableItemFieldIndex, TableNo)
-                IsMouseSetInfo = True  '46311追対応 追加時にコントロールインデックスがシステムテーブルの順序に依存しないため 追加時のコントロールの作成 20180301
+                IsMouseSetInfo = True  '追加時にコントロールインデックスがシステムテーブルの順序に依存しないため 追加時のコントロールの作成 20180301
                 Select Case TableItemFieldIndex
                     Case CYRIBEX_CustomerOtodokeListInfo_TextIndex.Txt_No
                         InpDataStyleNo = 0
@@ -310,10 +308,10 @@ Partial Public Class SFrm_CustomerMain
     End Sub
 
     Private Sub Init_CustomerHyakaten1InfoControl(ByVal IntVal_Index As CYRIBEX_PG_CtrlTableInfo)
-        Dim ItemInfoClass As CYRIBEXClass.NSD_ControlToBuffer_Info = Nothing '追加時46072　20180209
+        Dim ItemInfoClass As CYRIBEXClass.NSD_ControlToBuffer_Info = Nothing '追加時 20180209
         Try
             '使用変数
-            Dim IsMouseSetInfo As Boolean '46311追対応 追加時のコントロールの作成 20180301
+            Dim IsMouseSetInfo As Boolean '追加時のコントロールの作成 20180301
             Dim ChangeGetTextBox() As ArrayList '変換後取得項目用
             Dim CtrlInfo As NSD_OneTableCtrlInfo
             Dim MainCtrlSetInfo As CYRIBEX_PG_MaintenanceCtrlSettingInfo
@@ -392,14 +390,14 @@ Partial Public Class SFrm_CustomerMain
             ' returns for a text box field must be below it. A count of 0 yields an empty array.
             ReDim CtrlInfo.Cls_TextBox(FieldTextBoxMaxCount - 1)
 
-            ItemInfoClass = New CYRIBEXClass.NSD_ControlToBuffer_Info  '追加時46072　20180209
+            ItemInfoClass = New CYRIBEXClass.NSD_ControlToBuffer_Info  '追加時 20180209
             With ItemInfoClass
                 .SetTableNo = TableNo
                 .DataStyleNo = DataStyleNo
                 .CtrlInfo = CtrlInfo  '保持コントロール情報
                 .SystemTableWrite = Cls_SystemTableWrite
                 .DataFile = Mdl_Common.ClsPub_DataFile
-                .DropDownComboButtonImage = Cls_DropDownComboButtonImage  'DropDownComboButtonImage 追加対応 50771
+                .DropDownComboButtonImage = Cls_DropDownComboButtonImage  'DropDownComboButtonImage 追加対応
                 .SpeciallyIndexInfo = Nothing
             End With
 
@@ -408,7 +406,7 @@ Partial Public Class SFrm_CustomerMain
 
             DummyControl = Nothing
             LableDummyControl = Nothing
-            IsMouseSetInfo = True '46311追対応 追加時にコントロールインデックスがシステムテーブルの順序に依存しないため 追加時のコントロールの作成 20180301
+            IsMouseSetInfo = True '追加時にコントロールインデックスがシステムテーブルの順序に依存しないため 追加時のコントロールの作成 20180301
             Do
 
                 If TableItemFieldIndex > MaxCount Then Exit Do
@@ -432,7 +430,7 @@ Partial Public Class SFrm_CustomerMain
                 If CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) Is Nothing Then CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) = New CYRIBEXTextBox
 
                 InitControl_OneTextBox(CtrlInfo, Int_TextBoxGetIndex, TableItemFieldIndex, TableNo)
-                IsMouseSetInfo = True  '46311追対応 追加時にコントロールインデックスがシステムテーブルの順序に依存しないため 追加時のコントロールの作成 20180301
+                IsMouseSetInfo = True  '追加時にコントロールインデックスがシステムテーブルの順序に依存しないため 追加時のコントロールの作成 20180301
                 Dim BlnCmbSet As Boolean = False 'チェックコンボボックス用 追加
                 Select Case TableItemFieldIndex
                     Case CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_No
@@ -479,9 +477,9 @@ Partial Public Class SFrm_CustomerMain
                         InpDataStyleNo = 11
                         TextBoxInputKind = 2
                     Case CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_UribaName
-                        InpDataStyleNo = 12 '16572-9 20180227
+                        InpDataStyleNo = 12
                     Case CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_NaisenNo
-                        InpDataStyleNo = 13 '16572-5 20180123
+                        InpDataStyleNo = 13
                     Case CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_Tantousya
                         InpDataStyleNo = 14 '担当者コード
                     Case CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_ColumnB
@@ -537,7 +535,7 @@ Partial Public Class SFrm_CustomerMain
                 If BlnCmbSet = True Then '追加
                     ' Cls_LastInputTextBoxCheck must already hold at least two elements, or this
                     ' assignment throws and the rest of the setup is skipped.
-                    Cls_LastInputTextBoxCheck(1) = CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex).SetTextBox  '52170
+                    Cls_LastInputTextBoxCheck(1) = CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex).SetTextBox
                 End If
 
                 If DummyControl Is Nothing = False Then
@@ -661,7 +659,7 @@ Partial Public Class SFrm_CustomerMain
 
             ' Placed after every field is registered by the loop above and before SetSkipList.
             ' Keep that order when moving it.
-            MainCtrlSetInfo.Cls_DKind.Cls_CtrlMoveInfo.ChangeIndex(19, 1) '52170
+            MainCtrlSetInfo.Cls_DKind.Cls_CtrlMoveInfo.ChangeIndex(19, 1)
 
             '項目移動制御設定
             CtrlInfo.Cls_CtrlMoveInfo.SetSkipList()

@@ -150,7 +150,7 @@ Partial Public Class SFrm_CustomerMain
                             ' added here, and the Type II entry is added by the shared Add after
                             ' the Select.
                             Case NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten 'D_Hyakaten
-                                '2020/03/30依頼No2020012300138　標準顧客スタイル追加
+                                '2020/03/30 標準顧客スタイル追加
                                 Infty_HelpList_Kind = New NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo("百貨店[仕入]", NSD_DATA_USE_KIND.USE_OK)
                                 Cmb_StdCustomerStyle.Items.Add(Infty_HelpList_Kind)
                                 Infty_HelpList_Kind = Nothing
