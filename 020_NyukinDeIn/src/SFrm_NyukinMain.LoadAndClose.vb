@@ -318,11 +318,11 @@ Partial Public Class SFrm_NyukinMain
             ElseIf BlnVal_Set = BlnLocal_SetTrue Then
 
                 ' マスタフォームのアサイン
-                ReDim Cls_OtherForm(38)
+                ReDim Cls_OtherForm(NSDSystemTable.TableNo.MaxIndex)
 
-                ' The 38 here must match the ReDim. The slots for ServerKanri, ClientKanri,
+                ' The bound here must match the ReDim. The slots for ServerKanri, ClientKanri,
                 ' UriageDenpyou and NyukinDenpyou stay Nothing, so readers must check for Nothing.
-                For Lc1 As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_ServerKanri To 38
+                For Lc1 As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_ServerKanri To NSDSystemTable.TableNo.MaxIndex
 
                     Select Case Lc1
                         Case NSDSystemTable.TableNo.Tbl_ServerKanri, _
@@ -395,9 +395,9 @@ Partial Public Class SFrm_NyukinMain
             ElseIf BlnVal_Set = BlnLocal_SetTrue Then
 
                 ' マスタフォームのアサイン
-                ReDim Cls_HelpList(38)
+                ReDim Cls_HelpList(NSDSystemTable.TableNo.MaxIndex)
 
-                For Lc1 As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_ServerKanri To 38
+                For Lc1 As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_ServerKanri To NSDSystemTable.TableNo.MaxIndex
                     Select Case Lc1
                         Case NSDSystemTable.TableNo.Tbl_ServerKanri, _
                                     NSDSystemTable.TableNo.Tbl_ClientKanri
