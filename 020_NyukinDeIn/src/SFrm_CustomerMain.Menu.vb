@@ -707,8 +707,8 @@ Partial Public Class SFrm_CustomerMain
 
                 ' Indexed by table number (0 to 38). The upper bound must match the last table
                 ' number in the loop below.
-                ReDim Cls_OtherForm(38)
-                For tableNoLoopCnt = NSDSystemTable.TableNo.Tbl_ServerKanri To CType(38, NSDSystemTable.TableNo)
+                ReDim Cls_OtherForm(NSDSystemTable.TableNo.MaxIndex)
+                For tableNoLoopCnt = NSDSystemTable.TableNo.Tbl_ServerKanri To NSDSystemTable.TableNo.MaxIndex
                     Select Case tableNoLoopCnt
                         Case NSDSystemTable.TableNo.Tbl_ServerKanri
                         Case NSDSystemTable.TableNo.Tbl_ClientKanri

@@ -244,9 +244,9 @@ Partial Public Class SFrm_CustomerMain
                 ' Index 38 gives 39 slots, and the loop below also ends at 38, so both bounds must
                 ' change together. Slots that are skipped stay Nothing, which is why the release
                 ' loop checks each one.
-                ReDim Cls_HelpList(38)
+                ReDim Cls_HelpList(NSDSystemTable.TableNo.MaxIndex)
 
-                For Int_Ctrl = NSDSystemTable.TableNo.Tbl_ServerKanri To 38
+                For Int_Ctrl = NSDSystemTable.TableNo.Tbl_ServerKanri To NSDSystemTable.TableNo.MaxIndex
                     Select Case Int_Ctrl
                         ' The server and client management tables get no dialog, so their slots
                         ' stay Nothing.
