@@ -76,13 +76,13 @@ Partial Public Class SFrm_ReceiveMain
                 Exit Sub
             Else
                 If BlnVal_Set = IN_SET Then
-                    Cls_OtherForm = New NSD_PG_CtrlInfo.NSD_PG_OtherFormInfo(38) {}
+                    Cls_OtherForm = New NSD_PG_CtrlInfo.NSD_PG_OtherFormInfo(NSDSystemTable.TableNo.MaxIndex) {}
                 End If
 
             End If
             ' The table number is used directly as the array index, so the loop end of 38 must
             ' match the 39 slots allocated above.
-            For Tbl_Cnt = NSDSystemTable.TableNo.Tbl_ServerKanri To 38 Step 1
+            For Tbl_Cnt = NSDSystemTable.TableNo.Tbl_ServerKanri To NSDSystemTable.TableNo.MaxIndex Step 1
 
                 Select Case Tbl_Cnt
                     ' Server, client and sales-slip tables get no entry form, so their slots stay
@@ -141,11 +141,11 @@ Partial Public Class SFrm_ReceiveMain
                 Exit Sub
             Else
                 If BlnVal_Set = IN_SET Then
-                    Cls_HelpList = New SFrm_HelpList(38) {}
+                    Cls_HelpList = New SFrm_HelpList(NSDSystemTable.TableNo.MaxIndex) {}
                 End If
 
             End If
-            For Tbl_Cnt = NSDSystemTable.TableNo.Tbl_ServerKanri To 38 Step 1
+            For Tbl_Cnt = NSDSystemTable.TableNo.Tbl_ServerKanri To NSDSystemTable.TableNo.MaxIndex Step 1
 
                 Select Case Tbl_Cnt
                     ' Unlike the entry forms, the sales-slip table does get a lookup list; only
