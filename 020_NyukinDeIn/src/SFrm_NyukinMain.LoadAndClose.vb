@@ -339,7 +339,7 @@ Partial Public Class SFrm_NyukinMain
                             With Cls_OtherForm(Lc1)
                                 .Int_Form_TableNo = Lc1
 
-                                Select Case CType(Lc1, NSDSystemTable.TableNo)
+                                Select Case Lc1
                                     Case NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                                         .Cls_Form = New SFrm_CustomerMain
 

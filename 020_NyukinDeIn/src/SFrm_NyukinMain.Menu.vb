@@ -178,7 +178,7 @@ Partial Public Class SFrm_NyukinMain
 
                                     '検索値をセットする
                                     ReDim .SearchData(0)
-                                    .SearchData(0) = CType(W_SearchData(I), String)
+                                    .SearchData(0) = W_SearchData(I)
                                 End With
                             Next
                         End With

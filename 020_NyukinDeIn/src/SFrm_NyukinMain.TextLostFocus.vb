@@ -326,9 +326,9 @@ Partial Public Class SFrm_NyukinMain
                 If IsArray(ClsVal_Saiken) Then
                     '-複数返却された場合
                     '-最終債権の情報を表示として使用
-                    Cls_Saiken = CType(ClsVal_Saiken(0), Object)
+                    Cls_Saiken = ClsVal_Saiken(0)
                 Else
-                    Cls_Saiken = CType(ClsVal_Saiken, Object)
+                    Cls_Saiken = ClsVal_Saiken
                 End If
                 With Cls_Saiken
                     StrNowZandaka = Cls_NSDDate.DateFormat(.Date_Seikyu_EndDay, "yyyy/MM/dd")
