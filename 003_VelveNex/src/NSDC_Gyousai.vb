@@ -188,7 +188,7 @@ Public Class NSDC_Gyousai
             ' Example: with rows 0 and 1 disabled and row 2 enabled, First_Last returns
             ' Index_OtodokeCode (2); Last_First starts at 14 and counts down.
             For i As Integer = Low To High Step STP
-                Dim Obj_Text As TextBox = CType(Ctrl_Txt(CType(i, SyneLinIndex)), TextBox)
+                Dim Obj_Text As TextBox = Ctrl_Txt(CType(i, SyneLinIndex))
                 If Obj_Text.Enabled = True Then
                     Ret_Index = CType(i, SyneLinIndex)
                     Exit For
