@@ -165,7 +165,7 @@ Public Class NSDC_Hyakaten01
             ' Example: with rows 0 to 4 disabled and row 5 enabled, First_Last returns Index_TCode
             ' (5); Last_First starts at 23 and counts down.
             For i As Integer = Low To High Step STP
-                Dim Obj_Text As TextBox = CType(Ctrl_Txt(CType(i, SyneLinIndex)), TextBox)
+                Dim Obj_Text As TextBox = Ctrl_Txt(CType(i, SyneLinIndex))
                 If Obj_Text.Enabled = True Then
                     Ret_Index = CType(i, SyneLinIndex)
                     Exit For
