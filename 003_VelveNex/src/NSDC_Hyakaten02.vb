@@ -198,7 +198,7 @@ Public Class NSDC_Hyakaten02
             ' Example: with rows 0 to 9 disabled and row 10 enabled, First_Last returns
             ' Index_TCode (10); Last_First starts at 27 and counts down.
             For i As Integer = Low To High Step STP
-                Dim Obj_Text As TextBox = CType(Ctrl_Txt(CType(i, SyneLinIndex)), TextBox)
+                Dim Obj_Text As TextBox = Ctrl_Txt(CType(i, SyneLinIndex))
                 If Obj_Text.Enabled = True Then
                     Ret_Index = CType(i, SyneLinIndex)
                     Exit For
