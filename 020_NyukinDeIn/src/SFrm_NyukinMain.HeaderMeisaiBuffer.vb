@@ -17,15 +17,10 @@ Partial Public Class SFrm_NyukinMain
                                                     ByVal ClsVal_DKind As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, _
                                                     ByVal IntVal_DataNo As Integer)
         Dim strWork As String
-        Dim Str_Name As String
         Dim intCnt As Integer
         Dim intCnt2 As Integer
         Dim intBufCtrlCnt As Integer
-        Dim ClsWork_Time As NSDDate
-        Dim Int_CtrlCount As Integer
 
-        Dim strFName As String
-        Dim intCnt3 As Integer
         Dim lngWork As Long
         Dim objWork_Field As Object
         Dim objWork_FieldInfo As System.Reflection.FieldInfo
@@ -35,9 +30,6 @@ Partial Public Class SFrm_NyukinMain
         Dim strUseField As String
         Dim objWork_Data As Object
 
-        Dim DetailRowCount As Integer
-        Dim MeisaiLineCnt As Integer
-        Dim HeaderLineCnt As Integer
         Dim MeisaiFieldMaxCnt As Integer
         Dim HeaderFieldMaxCnt As Integer
         Dim HeaderTable As NSDSystemTable.TableNo
@@ -130,7 +122,6 @@ Partial Public Class SFrm_NyukinMain
                        )
             UNyukinCtrlIndex = ClsPub_SystemTableWrite.TableCtrlIndex(NyukinTable, IntVal_DataNo)
 
-            MeisaiLineCnt = 0
             Dim ClsWorkStrc As New NSDStrcInfo
             ' BufferToCtrl fills the controls from the records; CtrlToBuffer writes the controls
             ' back into the same records.

@@ -398,7 +398,6 @@ Partial Public Class SFrm_NyukinMain
                         NSDMsgBox("明細行を入力してください。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1, Me)
                         Exit Sub
                     End If
-                    Dim IntLocal_DelIndex As Integer                                        '削除明細行
                     Dim IntLocal_DelFromIndex As Integer                                    '削除開始ボックスインデックス
                     Dim IntLocal_DelToIndex As Integer                                      '削除終了ボックスインデックス
                     ' Closes gaps between detail rows so the filled rows end up at rows 0 to
@@ -471,7 +470,6 @@ Partial Public Class SFrm_NyukinMain
                     End If
 
                     Dim ObjLocal_HeaderWriteData As Object = Nothing                            '書き込み用データ（ヘッダー）
-                    Dim ObjLocal_MeisaiWriteData_Temp As Object = Nothing                      '書き込み用データ（明細）
                     Dim ObjLocal_MeisaiWriteData() As Object = Nothing                         '書き込み用データ（明細）
                     SetControlToBuff_NyukinDenpyou(ClsPub_NyukinDenpyou_Header_FileData, ClsPub_NyukinDenpyou_Meisai_FileData)
                     ObjLocal_HeaderWriteData = ClsPub_NyukinDenpyou_Header_FileData         'ヘッダー入力情報

@@ -493,7 +493,6 @@ Partial Public Class SFrm_NyukinMain
     Private Sub SetSearchKeyName()
 
         Dim IntVal_MaxFieldCount As Integer
-        Dim IntVal_ItemCount8 As Integer
         Dim Lc1 As Integer
 
         Try
@@ -507,8 +506,6 @@ Partial Public Class SFrm_NyukinMain
                 If .SearchInfo Is Nothing Then
                     Exit Sub
                 End If
-
-                IntVal_ItemCount8 = 0
 
                 For Lc1 = 0 To .SearchInfo.Length - 1
 

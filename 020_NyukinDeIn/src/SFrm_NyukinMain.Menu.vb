@@ -619,10 +619,8 @@ Partial Public Class SFrm_NyukinMain
         Dim retValue As Boolean = False
 
         Try
-            Dim rtn As Boolean
             Dim formInfoFileName As String
 
-            rtn = False
             formInfoFileName = GetMyClassInfoFileName(Me.Name)
 
             '定義ファイルの読み込みと設定   

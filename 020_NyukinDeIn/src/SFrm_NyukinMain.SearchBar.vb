@@ -508,11 +508,6 @@ Partial Public Class SFrm_NyukinMain
             If Int64Val_ReadNo = -1 Then
                 Dim SearchInfo As NSDDataFile.NSD_SEARCH_DATA_NAME_INFO = Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo)
 
-                Dim Enm_SearchResult As NSDDataFile.NSD_SEARCH_GET_DATA_RESULT = NSDDataFile.NSD_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
-
-                Dim BlnLC_MsgOff As Boolean = False
-                Dim BlnLC_NewSearchF As Boolean = False
-
                 'レコード番号の取得 開始
                 If Cls_SearchKeyList Is Nothing OrElse Cls_SearchKeyList.Length = 0 Then
 
@@ -657,7 +652,6 @@ Partial Public Class SFrm_NyukinMain
                     IntCls32_HeaderChangeCount = Mdl_LowLevelFunction.CloneInt32s(Cls_ReadDenpyouInfo.Int32_HeaderChangeCount)
                     IntCls32_MeisaiChangeCount = Mdl_LowLevelFunction.CloneInt32s(Cls_ReadDenpyouInfo.Int32_MeisaiChangeCount)
 
-                    Dim msCode As String = Nothing
                     ' A link number of 0 means the slip has no linked receivable.
                     Dim LcLng_RecodeNo As Long = ConvertInt64(Cls_ReadDenpyouInfo.Cls_HeaerData(0).Str_Nyukin_LinkNo)
 

@@ -23,8 +23,6 @@ Partial Public Class SFrm_NyukinMain
             Dim TableNo_Meisai As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_NyukinMeisai
             Dim TableNo_Footer As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_Unknown
 
-            Dim IntCls_TargetTableNoIndex As NSDSystemTable.TableNo = Me.IntCls_MainTableNo
-
             '初期化時は文字色を黒にする。
             InitCtrol_SetForeColorBlack(Me.GB_Denpyou)
             InitCtrol_SetForeColorBlack(Me.GB_Customer)
@@ -39,8 +37,6 @@ Partial Public Class SFrm_NyukinMain
 
             ' There is one list per detail field 0 to 7, shared by all rows.
             Dim ClsTmp_MeisaiAddChangeGetTextBoxList(7) As ArrayList
-
-            Dim ClsTmp_FooterAddChangeGetTextBoxList(0) As ArrayList
 
             Dim IntTmp_HeaderMaxCount As Integer = 0
 
@@ -122,8 +118,6 @@ Partial Public Class SFrm_NyukinMain
                 ' so field and slot numbers can differ.
                 Dim IntTmp_SetIndex As Integer = ClsTmp_TableCtrlIndexInfo_Header.Items(IntLoop_Count2)
 
-                Dim IntTmp_FieldIndex As Integer = 0
-                Dim InputStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 Dim BlnTmp_Skip As Boolean = False
 
                 ClsRef_DKind.Cls_TextBox(IntTmp_SetIndex) = New NSDTextBox
@@ -328,8 +322,6 @@ Partial Public Class SFrm_NyukinMain
                 ' the box lands in slot 3 + 11 + 16 = 30.
                 IntTmp_SetIndex += IntTmp_HeaderMaxCount + (IntTmp_MeisaiMaxCount * IntLoop_Count4)
 
-                Dim IntTmp_FieldIndex As Integer = 0
-                Dim InputStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 Dim BlnTmp_Skip As Boolean = False
 
                 ClsRef_DKind.Cls_TextBox(IntTmp_SetIndex) = New NSDTextBox
