@@ -36,7 +36,6 @@ Partial Public Class SFrm_CustomerMain
         Dim IntCnt As Integer
         Dim IntNowIndex As Integer
         Dim IntSearchMaxLength As Integer
-        Dim IntLoopCnt As Integer
 
         Try
 
@@ -56,9 +55,6 @@ Partial Public Class SFrm_CustomerMain
 
                 '領域解放
                 Me.Cls_InpuCommon.Dispose_HelpComboBoxList(Me.Cls_HelpComboBoxList)
-
-                '初期化
-                IntLoopCnt = 0
 
                 'ヘルプ一覧セット
                 For IntCnt = 0 To .SearchInfo.Length - 1

@@ -36,7 +36,6 @@ Partial Public Class SFrm_CustomerMain
             Dim TempArgumentInfo As NSDDataFile.NSD_SEARCH_ARGUMENT_INFO = Nothing
             Dim CdlSearchKeyInfo() As NSDDataFile.NSD_DATA_SearchKeyInfo = Nothing
             Dim TempArgumentValue_Start As Integer = 0
-            Dim TempArgumentValue_End As Integer = 0
             Dim TempPramArray() As Object = Nothing
             Dim TempStr_SearchKey() As String = Nothing
             Dim SearchKeyloopCnt1 As Integer = 0
@@ -54,7 +53,6 @@ Partial Public Class SFrm_CustomerMain
                 TepNameInfo = Cls_FileInfo.SearchInfo(LoopCnt2)
 
                 TempArgumentValue_Start = 0
-                TempArgumentValue_End = 0
                 TempOrFlgCount = Cls_FileInfo.SearchInfo(LoopCnt2).FieldNames.Length
                 ' One get style per search field. All fields use GET_LT.
                 ReDim TempGetStyle(TempOrFlgCount - 1)

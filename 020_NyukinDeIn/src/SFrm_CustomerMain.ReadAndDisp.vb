@@ -123,21 +123,14 @@ Partial Public Class SFrm_CustomerMain
             If Cls_FileInfo Is Nothing = True Then Exit Try
 
             Dim BlnLc_CallResult As Boolean
-            Dim BlnLc_DispResult As Boolean
-            Dim BlnLc_Out As Boolean
             ' IntCls_SearchInfoNo must be a valid index into Cls_FileInfo.SearchInfo, because it
             ' is read before any branch is taken.
             Dim ClsLc_SearchInfo As NSDDataFile.NSD_SEARCH_DATA_NAME_INFO = Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo)
             Dim Int64Lc_Rec As Int64
-            Dim EnmLc_ReadRtn As NSDDataFile.NSD_SEARCH_GET_DATA_RESULT
-
-            EnmLc_ReadRtn = NSDDataFile.NSD_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
 
             '初期不要
             Int64Lc_Rec = 0
-            BlnLc_DispResult = False
             BlnLc_CallResult = False
-            BlnLc_Out = False
 
             '検索キーの有無
             If Cls_SearchKeyList Is Nothing = True _

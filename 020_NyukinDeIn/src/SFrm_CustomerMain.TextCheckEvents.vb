@@ -644,7 +644,6 @@ Partial Public Class SFrm_CustomerMain
                     AndAlso Not Cls_MainCtrlInfo.Cls_OneTableInfo(0).Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_TextIndex_NoInput).SetTextBox Is Nothing _
                     Then
 
-                Dim IntNoMode As Integer = 0
                 Dim StrCls_Text As String = Cls_MainCtrlInfo.Cls_OneTableInfo(0).Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_TextIndex_NoInput).SetTextBox.Text
 
                 If Not String.IsNullOrEmpty(StrCls_Text) Then StrCls_Text = StrCls_Text.Trim

@@ -27,7 +27,6 @@ Partial Public Class SFrm_CustomerMain
             Dim Cls_TableFieldWriteInfo As NSDTableItemInputInfo
 
             Dim IntVal_CheckBoxMaxCount As Integer
-            Dim IntVal_LoopCnt As Integer
             Dim IntVal_TextBoxLMaxCount As Integer
             Dim Cls_TextIndex As NSD_CustomerCommonInfo_TextIndex
             Dim Int_Maxcount As Integer
@@ -42,12 +41,9 @@ Partial Public Class SFrm_CustomerMain
             Dim Int_L_Count As Integer
 
             Dim Infty_HelpList_Kind As NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo
-            Dim Int_InputKind As NSDTextBox.NSD_TEXT_INPUT_STYLE
 
             Dim Bln_OtherStringFlashFlg As Boolean
             Dim Lbl_Help As System.Windows.Forms.Label
-
-            Dim Int_OtherLength As Integer
 
             Dim Int_MaxTextLIndex_Normal As Integer
             Dim Cls_Help_Label As NSDLabel
@@ -225,7 +221,6 @@ Partial Public Class SFrm_CustomerMain
 
             ' The pass starts at Txt_No, so field indexes before it are never bound.
             Cls_TextIndex = NSDSystemTableWrite.NSD_CustomerCommonInfo_TextIndex.Txt_No
-            IntVal_LoopCnt = 0
 
             Ctrl_GBox = Nothing : Lbl_Help2 = Nothing
 
@@ -244,8 +239,7 @@ Partial Public Class SFrm_CustomerMain
                 End If
                 ' Per-field settings are reset here so a value set for one field, such as 3 for
                 ' the address, never carries into the next one.
-                Int_MaxTextLIndex_Normal = 0 : Int_OtherLength = 0 : Bln_OtherStringFlashFlg = False
-                Int_InputKind = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
+                Int_MaxTextLIndex_Normal = 0 : Bln_OtherStringFlashFlg = False
                 Lbl_Help = Nothing
                 ' Holds the field indexes linked to this field. Set_AddChangeGetTextBox uses them
                 ' after both passes.
