@@ -597,16 +597,10 @@ Partial Public Class SFrm_ReceiveMain
             '選択されている情報を取得
             Dim Stc_SearchInfo As NSD_SEARCH_DATA_NAME_INFO = Me.Cls_FileInfo.SearchInfo(Me.IntCls_SearchInfoNo)
 
-            'レスポンス
-            Dim StrRes As NSD_SEARCH_GET_DATA_RESULT = NSD_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
             '取得データのデータID
             Dim IntLng_ReadID As Int64 = 0
-            '削除データ
-            Dim Bln_IsSkipDeleteData As Boolean = False
             '一致データ有無フラグ
             Dim BlnRes_GetData As Boolean = False
-            '対象データ未取得
-            Dim Bln_IsSkipEmptyData As Boolean = False
 
             ' With no key list the key is looked up in the data file for each move. Cls_SearchKey
             ' is cleared first so a failed lookup cannot leave the previous record's key in place.

@@ -619,8 +619,6 @@ Partial Public Class SFrm_ReceiveMain
             Dim Str_BusyoName As String = Nothing
             Dim Str_OfficeName As String = Nothing
             Dim Str_Hurigana As String = Nothing
-            Dim Str_JapaneaseNumber_10 As String = Nothing
-            Dim Str_KanaSoro_10 As String = Nothing
             Dim Debug_Err As Boolean = False
 
             Dim JapaneaseNumberStr_10() As String =
@@ -755,7 +753,6 @@ Partial Public Class SFrm_ReceiveMain
 
                     ' The debug flag is switched on only while record 697 is written.
                     If (i = 697) Then
-                        Dim i2 As Integer = 0
                         BlnPub_DebugOn = True
                         BlnPub_DebugOn2 = False
                     Else

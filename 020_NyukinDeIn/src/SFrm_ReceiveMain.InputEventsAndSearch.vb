@@ -107,7 +107,6 @@ Partial Public Class SFrm_ReceiveMain
 			If Cls_CtrlInfo.Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_TextIndex_NoInput) Is Nothing = True Then Exit Sub
 			If Cls_CtrlInfo.Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_TextIndex_NoInput).SetTextBox Is Nothing = True Then Exit Sub
 
-			Dim PgUpCount As Integer = 0
 			Dim NewNoInputText As String
 
 			NewNoInputText = Cls_CtrlInfo.Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_TextIndex_NoInput).SetTextBox.Text
