@@ -431,8 +431,8 @@ Partial Public Class SFrm_NyukinMain
                                                         '-メインのファイル番号
                                                         ReDim .Int_HeaderFileNo(0)
                                                         ReDim .Int_MeisaiFileNo(0)
-                                                        .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(32)
-                                                        .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(33)
+                                                        .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_NyukinDenpyou)
+                                                        .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_NyukinMeisai)
                                                         'ヘッダーのレコードNo
                                                         ReDim .Int64_HeaderRecodeNo(0)
                                                         'ヘッダーのID
