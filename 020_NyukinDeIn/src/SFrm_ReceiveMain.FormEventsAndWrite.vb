@@ -762,13 +762,13 @@ Partial Public Class SFrm_ReceiveMain
                     IntCls64_ReadDataID = 0
                     Dim TestCount As Integer = 0
                     If (ClsPub_DataFile.Write_DataFile(Cls_TantouWriteData, Int32Cls_ChangeCount,
-                                                       ClsPub_Table.IntPub_TableFileNo(29),
+                                                       ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_Tantousya),
                                                        IntCls64_ReadDataID) = True) Then
                     Else
                         TestCount = 0
                     End If
                     If (ClsPub_DataFile.Write_DataFile(Cls_TantouWriteData, Int32Cls_ChangeCount,
-                                                       ClsPub_Table.IntPub_TableFileNo(29),
+                                                       ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_Tantousya),
                                                        IntCls64_ReadDataID) = True) Then
 
                     Else
