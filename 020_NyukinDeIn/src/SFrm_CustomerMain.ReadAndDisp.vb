@@ -405,7 +405,7 @@ Partial Public Class SFrm_CustomerMain
 
             ''得意先ファイル情報
             Dim ClsLc_FileInfo As NSDDataFile.NSD_DataFileInfo
-            ClsLc_FileInfo = ClsPub_DataFile.GetFileInfo(3)
+            ClsLc_FileInfo = ClsPub_DataFile.GetFileInfo(CInt(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo))
 
             Dim ObjLc_Work As Object = Nothing
             ' ID 0 skips the read, so an ID of zero always returns False.
