@@ -137,7 +137,7 @@ Partial Public Class SFrm_ReceiveMain
                                     ClsLocal_ReadSetInfo = New NSDDataFile.NSD_READ_AND_SETTING_CONTROL_INFO
                                     With ClsLocal_ReadSetInfo
                                         .Int64_ReadRecodeNo = 0
-                                        .Int_ReadTableNo = 3
+                                        .Int_ReadTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                                         ' Str_FieldName, Ctrl_DataSetCtrl and Str_SettingFormat
                                         ' are matched by position and all hold two entries. Field
                                         ' 0 goes to Txt_CName and field 1 to Lbl_CName_Help.
