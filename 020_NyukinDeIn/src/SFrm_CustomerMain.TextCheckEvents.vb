@@ -322,7 +322,7 @@ Partial Public Class SFrm_CustomerMain
 
 
             '変更項目があるかを検索する。
-            Dim IntChangeTableNo As Integer
+            Dim IntChangeTextIndex As Integer
             Dim IntLoopCnt As Integer
             Dim Lbl_Label As Label
 
@@ -341,16 +341,16 @@ Partial Public Class SFrm_CustomerMain
                 Lbl_Label = Nothing
                 Select Case IntLoopCnt
                     Case 0
-                        IntChangeTableNo = 3
+                        IntChangeTextIndex = 3
                         Lbl_Label = Lbl_Kashi_1Code
                     Case 1
-                        IntChangeTableNo = 4
+                        IntChangeTextIndex = 4
                         Lbl_Label = Lbl_Kashi_3Code
                     Case 2
-                        IntChangeTableNo = 5
+                        IntChangeTextIndex = 5
                         Lbl_Label = Lbl_Kashi_OtodokeCode
                     Case 3
-                        IntChangeTableNo = 6
+                        IntChangeTextIndex = 6
                         Lbl_Label = Lbl_Kashi_ChainCode
                     Case Else
                         '実行対象外
@@ -361,8 +361,8 @@ Partial Public Class SFrm_CustomerMain
 
                     'Enterキーを押されて、かつ変更NO欄が入力されていない時はエンターキーが押された時の処理を行う
                     Dim NoTextBox As TextBox
-                    If Not Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTableNo).SetTextBox Is Nothing Then
-                        NoTextBox = Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTableNo).SetTextBox
+                    If Not Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTextIndex).SetTextBox Is Nothing Then
+                        NoTextBox = Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTextIndex).SetTextBox
                     Else
                         'テキストボックス存在せず→次の処理へ
                         Continue For
@@ -382,7 +382,7 @@ Partial Public Class SFrm_CustomerMain
                                 If Not String.IsNullOrEmpty(StrCls_NoInputTextBoxGotFocusText) Then Continue For
 
                                 '変更NOが既にユーザーによって入力されているときは、チェックを行わない処理を実行にする
-                                If Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTableNo).GotLostTextChange Then
+                                If Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTextIndex).GotLostTextChange Then
                                     Continue For
                                 End If
 
@@ -392,13 +392,13 @@ Partial Public Class SFrm_CustomerMain
 
                                 ' GotLostTextChange is set before the call so that
                                 ' TextBox_LostFocus_Sub performs its link lookup for this box.
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTableNo).GotLostTextChange = True
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTextIndex).GotLostTextChange = True
 
                                 'テキストボックスに変更があった場合に実行に移す
-                                TextBox_LostFocus_Sub(Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTableNo))
+                                TextBox_LostFocus_Sub(Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTextIndex))
 
                                 'ユーザー値を直で見れるように
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTableNo).SetInputCheckObject = Obj_Tag
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTextIndex).SetInputCheckObject = Obj_Tag
 
                                 '書込みボタンの制御
                                 SetEnabled_WriteButton(True)
