@@ -39,14 +39,13 @@ Partial Public Class SFrm_CustomerMain
                 ' Created only on the first call; the arrays below are never resized afterwards.
                 Cls_MainCtrlInfo = New NSD_AnyTableOneCtrlInfo
                 With Cls_MainCtrlInfo
-                    ' ReDim (10) gives 11 slots, 0 to 10, one for each table value 0 to 10 in the
-                    ' Select below. A new table value above 10 needs a larger bound here and in
-                    ' the four arrays that follow.
-                    ReDim .Cls_OneTableInfo(10)
-                    ReDim .Int_TableNo(10)
-                    ReDim .Bln_Used(10)
-                    ReDim .Int64_DataRecodeNo(10)
-                    ReDim .Cls_LinkItemTextIndexNo(10)
+                    ' ReDim (MaxIndex, 10) gives 11 slots, 0 to 10, one for each table value 0 to
+                    ' 10 in the Select below.
+                    ReDim .Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.MaxIndex))
+                    ReDim .Int_TableNo(CInt(NSD_PG_CtrlTableInfo.MaxIndex))
+                    ReDim .Bln_Used(CInt(NSD_PG_CtrlTableInfo.MaxIndex))
+                    ReDim .Int64_DataRecodeNo(CInt(NSD_PG_CtrlTableInfo.MaxIndex))
+                    ReDim .Cls_LinkItemTextIndexNo(CInt(NSD_PG_CtrlTableInfo.MaxIndex))
                 End With
 
             End If

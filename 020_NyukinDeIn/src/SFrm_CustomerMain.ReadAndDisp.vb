@@ -282,33 +282,33 @@ Partial Public Class SFrm_CustomerMain
                             ' the 1, 3, Otodoke and Chain labels in that order. A label is set to
                             ' the raw Tag only when IsGetCustomer finds no record for that ID. An
                             ' empty Tag leaves the label untouched.
-                            StrLc_Val = CStr(Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(TextBoxIndex).SetTextBox.Tag)
+                            StrLc_Val = CStr(Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(TextBoxIndex).SetTextBox.Tag)
                             If String.IsNullOrEmpty(StrLc_Val) = False Then
-                                TxtBox = Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(TextBoxIndex).SetTextBox
+                                TxtBox = Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(TextBoxIndex).SetTextBox
                                 If IsGetCustomer(StrLc_Val) = False Then
                                     Lbl_Kashi_1Code.Text = CStr(TxtBox.Tag)
                                 End If
                             End If
                             TextBoxIndex = 4
-                            StrLc_Val = CStr(Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(TextBoxIndex).SetTextBox.Tag)
+                            StrLc_Val = CStr(Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(TextBoxIndex).SetTextBox.Tag)
                             If String.IsNullOrEmpty(StrLc_Val) = False Then
-                                TxtBox = Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(TextBoxIndex).SetTextBox
+                                TxtBox = Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(TextBoxIndex).SetTextBox
                                 If IsGetCustomer(StrLc_Val) = False Then
                                     Lbl_Kashi_3Code.Text = CStr(TxtBox.Tag)
                                 End If
                             End If
                             TextBoxIndex = 5
-                            StrLc_Val = CStr(Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(TextBoxIndex).SetTextBox.Tag)
+                            StrLc_Val = CStr(Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(TextBoxIndex).SetTextBox.Tag)
                             If String.IsNullOrEmpty(StrLc_Val) = False Then
-                                TxtBox = Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(TextBoxIndex).SetTextBox
+                                TxtBox = Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(TextBoxIndex).SetTextBox
                                 If IsGetCustomer(StrLc_Val) = False Then
                                     Lbl_Kashi_OtodokeCode.Text = CStr(TxtBox.Tag)
                                 End If
                             End If
                             TextBoxIndex = 6
-                            StrLc_Val = CStr(Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(TextBoxIndex).SetTextBox.Tag)
+                            StrLc_Val = CStr(Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(TextBoxIndex).SetTextBox.Tag)
                             If String.IsNullOrEmpty(StrLc_Val) = False Then
-                                TxtBox = Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(TextBoxIndex).SetTextBox
+                                TxtBox = Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(TextBoxIndex).SetTextBox
                                 If IsGetCustomer(StrLc_Val) = False Then
                                     Lbl_Kashi_ChainCode.Text = CStr(TxtBox.Tag)
                                 End If

@@ -337,7 +337,7 @@ Partial Public Class SFrm_CustomerMain
             ' missing, or that fail, move on to the next slot.
             For IntLoopCnt = 0 To 3
 
-                If Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox Is Nothing Then Continue For
+                If Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox Is Nothing Then Continue For
                 Lbl_Label = Nothing
                 Select Case IntLoopCnt
                     Case 0
@@ -361,8 +361,8 @@ Partial Public Class SFrm_CustomerMain
 
                     'Enterキーを押されて、かつ変更NO欄が入力されていない時はエンターキーが押された時の処理を行う
                     Dim NoTextBox As TextBox
-                    If Not Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTextIndex).SetTextBox Is Nothing Then
-                        NoTextBox = Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTextIndex).SetTextBox
+                    If Not Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(IntChangeTextIndex).SetTextBox Is Nothing Then
+                        NoTextBox = Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(IntChangeTextIndex).SetTextBox
                     Else
                         'テキストボックス存在せず→次の処理へ
                         Continue For
@@ -382,7 +382,7 @@ Partial Public Class SFrm_CustomerMain
                                 If Not String.IsNullOrEmpty(StrCls_NoInputTextBoxGotFocusText) Then Continue For
 
                                 '変更NOが既にユーザーによって入力されているときは、チェックを行わない処理を実行にする
-                                If Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTextIndex).GotLostTextChange Then
+                                If Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(IntChangeTextIndex).GotLostTextChange Then
                                     Continue For
                                 End If
 
@@ -392,13 +392,13 @@ Partial Public Class SFrm_CustomerMain
 
                                 ' GotLostTextChange is set before the call so that
                                 ' TextBox_LostFocus_Sub performs its link lookup for this box.
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTextIndex).GotLostTextChange = True
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(IntChangeTextIndex).GotLostTextChange = True
 
                                 'テキストボックスに変更があった場合に実行に移す
-                                TextBox_LostFocus_Sub(Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTextIndex))
+                                TextBox_LostFocus_Sub(Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(IntChangeTextIndex))
 
                                 'ユーザー値を直で見れるように
-                                Cls_MainCtrlInfo.Cls_OneTableInfo(4).Cls_TextBox(IntChangeTextIndex).SetInputCheckObject = Obj_Tag
+                                Cls_MainCtrlInfo.Cls_OneTableInfo(CInt(NSD_PG_CtrlTableInfo.Table_CustomerKashiInfo)).Cls_TextBox(IntChangeTextIndex).SetInputCheckObject = Obj_Tag
 
                                 '書込みボタンの制御
                                 SetEnabled_WriteButton(True)
