@@ -497,36 +497,36 @@ Partial Public Class SFrm_CustomerMain
                                 ' For each text box, detaches this form's handlers and releases
                                 ' the setting object of its link info before the table info itself
                                 ' is disposed at the end.
-                                For IntLoopCnt_precautions As Integer = 0 To .Cls_TextBox.Length - 1
+                                For IntLoopCnt As Integer = 0 To .Cls_TextBox.Length - 1
 
-                                    If .Cls_TextBox(IntLoopCnt_precautions).SetTextBox Is Nothing = False Then
-
-                                        'オブジェクト解放
-                                        RemoveHandler .Cls_TextBox(IntLoopCnt_precautions).Event_TextGotFocus, AddressOf TextBox_GotFocus
-
-                                        RemoveHandler .Cls_TextBox(IntLoopCnt_precautions).SetTextBox.KeyDown, AddressOf TextBox_KeyDown
+                                    If .Cls_TextBox(IntLoopCnt).SetTextBox Is Nothing = False Then
 
                                         'オブジェクト解放
-                                        RemoveHandler .Cls_TextBox(IntLoopCnt_precautions).Event_TextPreviewKeyDown, AddressOf TextPreviewKeyDown
+                                        RemoveHandler .Cls_TextBox(IntLoopCnt).Event_TextGotFocus, AddressOf TextBox_GotFocus
+
+                                        RemoveHandler .Cls_TextBox(IntLoopCnt).SetTextBox.KeyDown, AddressOf TextBox_KeyDown
 
                                         'オブジェクト解放
-                                        RemoveHandler .Cls_TextBox(IntLoopCnt_precautions).Event_TextPreviewKeyDown, AddressOf TextBox_PreviewKeyDown
+                                        RemoveHandler .Cls_TextBox(IntLoopCnt).Event_TextPreviewKeyDown, AddressOf TextPreviewKeyDown
 
                                         'オブジェクト解放
-                                        RemoveHandler .Cls_TextBox(IntLoopCnt_precautions).Event_TextLostFocus, AddressOf TextBox_LostFocus
+                                        RemoveHandler .Cls_TextBox(IntLoopCnt).Event_TextPreviewKeyDown, AddressOf TextBox_PreviewKeyDown
+
+                                        'オブジェクト解放
+                                        RemoveHandler .Cls_TextBox(IntLoopCnt).Event_TextLostFocus, AddressOf TextBox_LostFocus
 
                                     End If
 
-                                    If .Cls_TextBox(IntLoopCnt_precautions).SetButton Is Nothing = False Then
+                                    If .Cls_TextBox(IntLoopCnt).SetButton Is Nothing = False Then
 
-                                        RemoveHandler .Cls_TextBox(IntLoopCnt_precautions).Event_ButtonGotFocus, AddressOf Button_GotFocus
-                                        RemoveHandler .Cls_TextBox(IntLoopCnt_precautions).Event_ButtonLostFocus, AddressOf Button_LostFocus
+                                        RemoveHandler .Cls_TextBox(IntLoopCnt).Event_ButtonGotFocus, AddressOf Button_GotFocus
+                                        RemoveHandler .Cls_TextBox(IntLoopCnt).Event_ButtonLostFocus, AddressOf Button_LostFocus
 
                                     End If
 
-                                    If .Cls_TextBox(IntLoopCnt_precautions).SetOtherFormObject Is Nothing = False Then
+                                    If .Cls_TextBox(IntLoopCnt).SetOtherFormObject Is Nothing = False Then
 
-                                        Dim StCls_OtherFrom As NSD_PG_OtherFormRunInfo = DirectCast(.Cls_TextBox(IntLoopCnt_precautions).SetOtherFormObject, NSD_PG_OtherFormRunInfo)
+                                        Dim StCls_OtherFrom As NSD_PG_OtherFormRunInfo = DirectCast(.Cls_TextBox(IntLoopCnt).SetOtherFormObject, NSD_PG_OtherFormRunInfo)
 
                                         If StCls_OtherFrom.Cls_Button Is Nothing = False Then
                                             RemoveHandler StCls_OtherFrom.Cls_Button.Click, AddressOf FromShow_Button_Click
@@ -536,10 +536,10 @@ Partial Public Class SFrm_CustomerMain
 
                                     'Cls_SettingObjectのオブジェクト解放処理
                                     If Me.Cls_MainCtrlInfo.Cls_OneTableInfo(IntCnt) Is Nothing = False Then
-                                        If Me.Cls_MainCtrlInfo.Cls_OneTableInfo(IntCnt).Cls_TextBox(IntLoopCnt_precautions).SetLinkInfoObject Is Nothing = False Then
+                                        If Me.Cls_MainCtrlInfo.Cls_OneTableInfo(IntCnt).Cls_TextBox(IntLoopCnt).SetLinkInfoObject Is Nothing = False Then
 
                                             Dim StCls_TextLinkInfo As NSD_PG_Text_LinkInfo
-                                            StCls_TextLinkInfo = DirectCast(Me.Cls_MainCtrlInfo.Cls_OneTableInfo(IntCnt).Cls_TextBox(IntLoopCnt_precautions).SetLinkInfoObject, NSD_PG_Text_LinkInfo)
+                                            StCls_TextLinkInfo = DirectCast(Me.Cls_MainCtrlInfo.Cls_OneTableInfo(IntCnt).Cls_TextBox(IntLoopCnt).SetLinkInfoObject, NSD_PG_Text_LinkInfo)
 
                                             If StCls_TextLinkInfo.Cls_SettingObject Is Nothing = False Then
                                                 DirectCast(StCls_TextLinkInfo.Cls_SettingObject, NSDDataFile.NSD_READ_AND_SETTING_CONTROL_INFO).Dispose()
