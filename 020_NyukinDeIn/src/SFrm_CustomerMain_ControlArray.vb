@@ -132,7 +132,7 @@ Partial Public Class SFrm_CustomerMain
                 Infty_HelpList_Kind = Nothing
                 ' Fifteen slots, 0 to 14, indexed by DenpyouLargeStyle, so each company style
                 ' value must lie in that range. An unset slot counts as not yet added.
-                ReDim Arry_C_Work(14)
+                ReDim Arry_C_Work(NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.MAX_Index)
                 For Int_L_Count = 0 To .Cls_MyName.Length - 1
 
                     ' Only entries with their Item flag set add a style. A large style shared by
