@@ -326,9 +326,9 @@ Partial Public Class SFrm_CustomerMain
             Dim IntLoopCnt As Integer
             Dim Lbl_Label As Label
 
-            ' The whole change-number block runs only when LargeDenpyouUsed(3) is set. The
+            ' The whole change-number block runs only when LargeDenpyouUsed(D_Kashi) is set. The
             ' Enter-to-write step above has already run by this point.
-            If Not ClsPub_Table.MyCompanyInfo.LargeDenpyouUsed(3) Then
+            If Not ClsPub_Table.MyCompanyInfo.LargeDenpyouUsed(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi) Then
                 '実行対象外
                 Exit Sub
             End If

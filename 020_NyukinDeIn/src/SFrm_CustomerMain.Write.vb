@@ -112,11 +112,11 @@ Partial Public Class SFrm_CustomerMain
                 End If
             Next
 
-            ' Branch-office assignments are compared only when LargeDenpyouUsed(2) is set. The
+            ' Branch-office assignments are compared only when LargeDenpyouUsed(D_Kagu) is set. The
             ' values read from the record are compared with the current selection in
             ' Cls_Now_ReadKaguTableInfo. Both Nothing means no change, and so do equal code and
             ' name lists in the same order.
-            If Mdl_Common.ClsPub_Table.MyCompanyInfo.LargeDenpyouUsed(2) = True Then
+            If Mdl_Common.ClsPub_Table.MyCompanyInfo.LargeDenpyouUsed(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu) = True Then
                 Dim blnChange_As As Boolean = False
                 If Cls_Now_ReadKaguTableData Is Nothing AndAlso Cls_Now_ReadKaguTableInfo.Cls_KaguTableInfo IsNot Nothing Then
                     blnChange_As = True
@@ -231,7 +231,7 @@ Partial Public Class SFrm_CustomerMain
                     Else
                         Cls_InpuCommon.SetCommonDataValueInfo(.Obj_ClsData(SetDataF_WriteN))
                     End If
-                    If Mdl_Common.ClsPub_Table.MyCompanyInfo.LargeDenpyouUsed(2) = True AndAlso TypeOf .Obj_ClsData(SetDataF_WriteN) Is NSDSystemTable.NSDTbl_CustomerKaguInfo Then
+                    If Mdl_Common.ClsPub_Table.MyCompanyInfo.LargeDenpyouUsed(CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu) = True AndAlso TypeOf .Obj_ClsData(SetDataF_WriteN) Is NSDSystemTable.NSDTbl_CustomerKaguInfo Then
                         Dim Cls_Customer_KaguData As NSDSystemTable.NSDTbl_CustomerKaguInfo = .Obj_ClsData(SetDataF_WriteN)
                         ' A missing or empty branch selection is stored as Nothing for both codes
                         ' and names. Otherwise both arrays are sized to the number of codes and
