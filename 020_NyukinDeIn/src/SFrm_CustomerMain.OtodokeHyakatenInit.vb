@@ -131,14 +131,14 @@ Partial Public Class SFrm_CustomerMain
                         ' AddHandler adds another subscription on each call, so running this setup
                         ' twice would make the add, delete and selection handlers fire twice per
                         ' event.
-                        AddHandler NsdC_Otodoke1.Ctrl_Button(3, InpDataStyleNo).Click, AddressOf Btn_OtodokeListAdd_Click
+                        AddHandler NsdC_Otodoke1.Ctrl_Button(VelveNex.NSDC_Otodoke.CYRIBEXButtonKind.Button_Add, InpDataStyleNo).Click, AddressOf Btn_OtodokeListAdd_Click
                         ' BlnCls_CtrlSetEventInfo must already hold at least three elements.
                         ' Otherwise the exception goes to the outer Catch, and the rest of this
                         ' setup is skipped.
                         BlnCls_CtrlSetEventInfo(0) = True
-                        AddHandler NsdC_Otodoke1.Ctrl_Button(4, InpDataStyleNo).Click, AddressOf Btn_OtodokeListDelete_Click
+                        AddHandler NsdC_Otodoke1.Ctrl_Button(VelveNex.NSDC_Otodoke.CYRIBEXButtonKind.Button_Delete, InpDataStyleNo).Click, AddressOf Btn_OtodokeListDelete_Click
                         BlnCls_CtrlSetEventInfo(1) = True
-                        AddHandler NsdC_Otodoke1.Ctrl_ListView(1).SelectedIndexChanged, AddressOf Lv_OtodokeList_SelectedIndexChanged
+                        AddHandler NsdC_Otodoke1.Ctrl_ListView(VelveNex.NSDC_Otodoke.SyneLinIndex.ListView_OtodokeList).SelectedIndexChanged, AddressOf Lv_OtodokeList_SelectedIndexChanged
                         BlnCls_CtrlSetEventInfo(2) = True
 
                     Case CYRIBEX_CustomerOtodokeListInfo_TextIndex.Txt_Memo
@@ -352,7 +352,7 @@ Partial Public Class SFrm_CustomerMain
                 ' Items are added in enum order from D_Hyakaten_Kaitori_5Line through 9, so the
                 ' item index equals the style number minus D_Hyakaten_Kaitori_5Line. For example,
                 ' the third item is D_Hyakaten_Kaitori_5Line + 2.
-                With NsdC_Hyakaten_01.Ctrl_Cmb(19)
+                With NsdC_Hyakaten_01.Ctrl_Cmb(VelveNex.NSDC_Hyakaten01.SyneLinIndex.Index_Denpyou_Style)
                     .Items.Clear()
 
                     '初期値登録
@@ -363,7 +363,7 @@ Partial Public Class SFrm_CustomerMain
                     Next
                 End With
 
-                InitControl_ComboBox(NsdC_Hyakaten_01.Ctrl_Cmb(19), Nothing, Tab_Customer)
+                InitControl_ComboBox(NsdC_Hyakaten_01.Ctrl_Cmb(VelveNex.NSDC_Hyakaten01.SyneLinIndex.Index_Denpyou_Style), Nothing, Tab_Customer)
             Catch ex As Exception
 
             Finally
@@ -497,7 +497,7 @@ Partial Public Class SFrm_CustomerMain
                         InpDataStyleNo = 19  'DB差異とコードは分けて保持2018-5-22
                         ' This field's value goes through Ctrl_Cmb(19), so the combo must already
                         ' be filled by the block at the top of this method before this loop runs.
-                        CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex).SetComboBox = NsdC_Hyakaten_01.Ctrl_Cmb(19)
+                        CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex).SetComboBox = NsdC_Hyakaten_01.Ctrl_Cmb(VelveNex.NSDC_Hyakaten01.SyneLinIndex.Index_Denpyou_Style)
                         BlnCmbSet = True '追加
                     Case CYRIBEX_CustomerHyakaten1Info_TextIndex.Txt_Memo
                         InpDataStyleNo = 20
