@@ -141,10 +141,10 @@ Partial Module Mdl_SystemMain
                                             ' × row size - 1, which is field 5 of detail row zz.
                                             ' With 40 header fields and 20 per row: zz = 0 gives
                                             ' 45, zz = 1 gives 65.
-                                            Dim DummyVal As Integer = 5
-                                            DummyVal += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
-                                            .Int_AutoCalcItemIndex(zz) = DummyVal
-                                            .Int_AutoCalcSubItemIndex(zz) = DummyVal
+                                            Dim OperandItemIndex As Integer = 5
+                                            OperandItemIndex += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
+                                            .Int_AutoCalcItemIndex(zz) = OperandItemIndex
+                                            .Int_AutoCalcSubItemIndex(zz) = OperandItemIndex
                                         Next
                                     Case 29
                                         '外税（特殊伝票消費税額）
@@ -166,12 +166,12 @@ Partial Module Mdl_SystemMain
                                             ' The item source is field 7 of each row, while the
                                             ' sub-item source below is field 5 of the same row.
                                             ' The two lists stay paired row by row.
-                                            Dim DummyVal As Integer = 7
-                                            DummyVal += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
-                                            .Int_AutoCalcItemIndex(zz) = DummyVal
-                                            DummyVal = 5
-                                            DummyVal += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
-                                            .Int_AutoCalcSubItemIndex(zz) = DummyVal
+                                            Dim OperandItemIndex As Integer = 7
+                                            OperandItemIndex += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
+                                            .Int_AutoCalcItemIndex(zz) = OperandItemIndex
+                                            OperandItemIndex = 5
+                                            OperandItemIndex += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
+                                            .Int_AutoCalcSubItemIndex(zz) = OperandItemIndex
                                         Next
                                     Case 30
                                         '明細非課禎売上計
@@ -190,10 +190,10 @@ Partial Module Mdl_SystemMain
                                             End If
                                             ' Sums field 11 of every detail row. Item and sub-item
                                             ' sources are the same.
-                                            Dim DummyVal As Integer = 11
-                                            DummyVal += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
-                                            .Int_AutoCalcItemIndex(zz) = DummyVal
-                                            .Int_AutoCalcSubItemIndex(zz) = DummyVal
+                                            Dim OperandItemIndex As Integer = 11
+                                            OperandItemIndex += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
+                                            .Int_AutoCalcItemIndex(zz) = OperandItemIndex
+                                            .Int_AutoCalcSubItemIndex(zz) = OperandItemIndex
                                         Next
 
                                     Case 32
@@ -214,12 +214,12 @@ Partial Module Mdl_SystemMain
                                             End If
                                             ' The item source is field 10 of each row and the
                                             ' sub-item source is field 11 of the same row.
-                                            Dim DummyVal As Integer = 10
-                                            DummyVal += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
-                                            .Int_AutoCalcItemIndex(zz) = DummyVal
-                                            DummyVal = 11
-                                            DummyVal += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
-                                            .Int_AutoCalcSubItemIndex(zz) = DummyVal
+                                            Dim OperandItemIndex As Integer = 10
+                                            OperandItemIndex += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
+                                            .Int_AutoCalcItemIndex(zz) = OperandItemIndex
+                                            OperandItemIndex = 11
+                                            OperandItemIndex += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
+                                            .Int_AutoCalcSubItemIndex(zz) = OperandItemIndex
                                         Next
 
                                     Case 33
@@ -239,10 +239,10 @@ Partial Module Mdl_SystemMain
                                             End If
                                             ' Sums field 14 of every detail row. Item and sub-item
                                             ' sources are the same.
-                                            Dim DummyVal As Integer = 14
-                                            DummyVal += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
-                                            .Int_AutoCalcItemIndex(zz) = DummyVal
-                                            .Int_AutoCalcSubItemIndex(zz) = DummyVal
+                                            Dim OperandItemIndex As Integer = 14
+                                            OperandItemIndex += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
+                                            .Int_AutoCalcItemIndex(zz) = OperandItemIndex
+                                            .Int_AutoCalcSubItemIndex(zz) = OperandItemIndex
                                         Next
                                     Case 35
                                         '共通売上計（伝票の消費税額）
@@ -263,13 +263,13 @@ Partial Module Mdl_SystemMain
                                             End If
                                             ' The item source is field 13 of each row and the
                                             ' sub-item source is field 14 of the same row.
-                                            Dim DummyVal As Integer = 13
-                                            DummyVal += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
-                                            .Int_AutoCalcItemIndex(zz) = DummyVal
-                                            DummyVal = 14
-                                            DummyVal += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
+                                            Dim OperandItemIndex As Integer = 13
+                                            OperandItemIndex += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
+                                            .Int_AutoCalcItemIndex(zz) = OperandItemIndex
+                                            OperandItemIndex = 14
+                                            OperandItemIndex += (Meisai1StartIndex + ((zz * MeisaiTableIndexMaxCount) - 1))
 
-                                            .Int_AutoCalcSubItemIndex(zz) = DummyVal
+                                            .Int_AutoCalcSubItemIndex(zz) = OperandItemIndex
                                         Next
 
                                     Case Else
@@ -302,16 +302,16 @@ Partial Module Mdl_SystemMain
                                         ' MeisaiIndex is this item's own row, so both operands
                                         ' come from the same row. Row 1 with the example sizes
                                         ' gives field 5 at 65 and field 9 at 69.
-                                        Dim DummeVal As Integer = 5
-                                        DummeVal += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
-                                        .Int_AutoCalcItemIndex(0) = DummeVal
+                                        Dim OperandItemIndex As Integer = 5
+                                        OperandItemIndex += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
+                                        .Int_AutoCalcItemIndex(0) = OperandItemIndex
 
 
                                         ' Field 11 of the row = field 5 × field 9 of that row.
                                         .Int_AutoCalcItemFormulaNo(0) = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Multiplication
-                                        DummeVal = 9
-                                        DummeVal += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
-                                        .Int_AutoCalcItemIndex(1) = DummeVal
+                                        OperandItemIndex = 9
+                                        OperandItemIndex += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
+                                        .Int_AutoCalcItemIndex(1) = OperandItemIndex
                                     Case 10
 
                                         Select Case IntVal_CalcSet
@@ -328,16 +328,16 @@ Partial Module Mdl_SystemMain
 
 
                                         ' Field 10 of the row = field 7 × field 9 of that row.
-                                        Dim DummeVal As Integer = 7
-                                        DummeVal += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
-                                        .Int_AutoCalcItemIndex(0) = DummeVal
+                                        Dim OperandItemIndex As Integer = 7
+                                        OperandItemIndex += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
+                                        .Int_AutoCalcItemIndex(0) = OperandItemIndex
 
 
                                         .Int_AutoCalcItemFormulaNo(0) = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Multiplication
-                                        DummeVal = 9
-                                        DummeVal += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
+                                        OperandItemIndex = 9
+                                        OperandItemIndex += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
 
-                                        .Int_AutoCalcItemIndex(1) = DummeVal
+                                        .Int_AutoCalcItemIndex(1) = OperandItemIndex
                                     Case 14
                                         Select Case IntVal_CalcSet
                                             Case NSD_AutoCalc_SettingInfo.Set_CalcInfo_Setting
@@ -352,16 +352,16 @@ Partial Module Mdl_SystemMain
 
 
                                         ' Field 14 of the row = field 5 × field 12 of that row.
-                                        Dim DummeVal As Integer = 5
-                                        DummeVal += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
-                                        .Int_AutoCalcItemIndex(0) = DummeVal
+                                        Dim OperandItemIndex As Integer = 5
+                                        OperandItemIndex += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
+                                        .Int_AutoCalcItemIndex(0) = OperandItemIndex
 
 
                                         .Int_AutoCalcItemFormulaNo(0) = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Multiplication
-                                        DummeVal = 12
-                                        DummeVal += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
+                                        OperandItemIndex = 12
+                                        OperandItemIndex += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
 
-                                        .Int_AutoCalcItemIndex(1) = DummeVal
+                                        .Int_AutoCalcItemIndex(1) = OperandItemIndex
                                     Case 13
                                         Select Case IntVal_CalcSet
                                             Case NSD_AutoCalc_SettingInfo.Set_CalcInfo_Setting
@@ -377,16 +377,16 @@ Partial Module Mdl_SystemMain
 
 
                                         ' Field 13 of the row = field 7 × field 12 of that row.
-                                        Dim DummeVal As Integer = 7
-                                        DummeVal += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
-                                        .Int_AutoCalcItemIndex(0) = DummeVal
+                                        Dim OperandItemIndex As Integer = 7
+                                        OperandItemIndex += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
+                                        .Int_AutoCalcItemIndex(0) = OperandItemIndex
 
 
                                         .Int_AutoCalcItemFormulaNo(0) = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_FormulaNo.Formula_Multiplication
-                                        DummeVal = 12
-                                        DummeVal += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
+                                        OperandItemIndex = 12
+                                        OperandItemIndex += (Meisai1StartIndex + ((MeisaiIndex * MeisaiTableIndexMaxCount) - 1))
 
-                                        .Int_AutoCalcItemIndex(1) = DummeVal
+                                        .Int_AutoCalcItemIndex(1) = OperandItemIndex
                                     Case Else
                                 End Select
 

@@ -36,11 +36,11 @@ Partial Module Mdl_SystemMain
             Dim Str_SampleStr As String = Nothing
             Dim Str_Name As String = Nothing
             Dim IsDataCheck As Boolean = False
-            Dim hoge_Ctrl_Style As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
+            Dim Enum_CtrlStyle As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_CTRL_STYLE.Style_TextBox
             ' Five slots hold one running counter per control style, indexed by the enum value.
             ' Control style values must therefore stay within 0 to 4.
             Dim CtrlStyle As Object() = New Object(4) {}
-            Dim hoge_Header_Style As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
+            Dim Enum_HeaderStyle As NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Nothing
             Dim DispStyle As NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_Disp
             While Int_LoopCnt < Int_ItemCount
                 ' DispStyle is reset on every pass, so only the fields that set
@@ -54,15 +54,15 @@ Partial Module Mdl_SystemMain
                 ' Every later position belongs to the line-item table.
                 If (0 <= Int_LoopCnt) AndAlso (Int_LoopCnt <= Int_Uriage_Denpyou_ColCount) Then
                     Int_FieldIndex = Int_LoopCnt
-                    hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
+                    Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header
                 Else
                     ' Rebases the position so the first line-item item gets field index 0. With a
                     ' header count of 31, position 32 becomes field 0 and position 59 becomes
                     ' field 27.
                     Int_FieldIndex = Int_LoopCnt - (Int_Uriage_Denpyou_ColCount + 1)
-                    hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
+                    Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
                 End If
-                Select Case hoge_Header_Style
+                Select Case Enum_HeaderStyle
 
                     Case NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Header, NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                         Select Case Int_FieldIndex
@@ -114,62 +114,62 @@ Partial Module Mdl_SystemMain
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_OkuriBikou
                                 Str_Name = "送り先・備考"
                                 Str_SampleStr = "* --- 送り先・備考 --- *"
-                                ' Changing hoge_Header_Style here affects only the stored
+                                ' Changing Enum_HeaderStyle here affects only the stored
                                 ' HeaderStyle. The outer Select Case has already chosen this
                                 ' branch, so footer fields are still matched against the header
                                 ' table's field index enum.
-                                hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_HeaderIndex = 12
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_UnsouHouhou
                                 Str_Name = "運送方法"
                                 Str_SampleStr = "*-運送方法-*"
-                                hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_HeaderIndex = 13
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_Field_d
                                 Str_Name = "d欄"
                                 Str_SampleStr = "* --d欄-- *"
-                                hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_HeaderIndex = 14
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_Syogakari
                                 Str_Name = "諸掛"
                                 Str_SampleStr = "999999"
-                                hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_HeaderIndex = 15
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_TotalSuu
                                 Str_Name = "個数"
                                 Str_SampleStr = "999999"
-                                hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_HeaderIndex = 16
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_Untin
                                 Str_Name = "運賃"
                                 Str_SampleStr = "9999999"
-                                hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_HeaderIndex = 17
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_UntinKbn
                                 Str_Name = "運賃区分"
                                 Str_SampleStr = "*-----*"
-                                hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_HeaderIndex = 18
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_TotalKin
                                 Str_Name = "品代合計"
                                 Str_SampleStr = "999999999"
-                                hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_HeaderIndex = 19
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_TotalTax
                                 Str_Name = "消費税等"
                                 Str_SampleStr = "99999999"
-                                hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_HeaderIndex = 20
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_Total
                                 Str_Name = "総合計"
                                 Str_SampleStr = "9999999999"
-                                hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 Int_HeaderIndex = 21
                             Case NSDSystemTableWrite.NSD_Uriage_Header_Sports_Info_TextIndex.Txt_SeikyuDay
                                 Str_Name = "請求日"
                                 Str_SampleStr = "9999/99/99"
                                 DispStyle = NSD_DenpyoDataInfo.CYRIBEX_D_DDI_ITEM_DISP_STYLE.Style_NotDispPerfect
-                                hoge_Header_Style = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
+                                Enum_HeaderStyle = NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Footer
                                 ' HeaderStyleCtrlIndex is the position in the layout, not the
                                 ' field index. 請求日 takes slot 6, between 年月日 (5) and お得意先 (7),
                                 ' although it is matched after 総合計. Header and footer slots 0 to
@@ -348,19 +348,19 @@ Partial Module Mdl_SystemMain
                     ' ID is the combined position across both tables and is unique for every item.
                     ' HeaderStyleCtrlIndex restarts from 0 in each section.
                     .ID = Int_LoopCnt
-                    .CtrlStyle = hoge_Ctrl_Style
+                    .CtrlStyle = Enum_CtrlStyle
                     ' CtrlStyle starts as five Nothing entries, and CInt(Nothing) gives 0, so each
                     ' control style numbers its items from 0. Every item here uses Style_TextBox,
                     ' so CtrlIndex runs 0, 1, 2 and so on, and equals the item's position.
-                    .CtrlIndex = CInt(CtrlStyle(hoge_Ctrl_Style))
-                    .HeaderStyle = hoge_Header_Style
+                    .CtrlIndex = CInt(CtrlStyle(Enum_CtrlStyle))
+                    .HeaderStyle = Enum_HeaderStyle
                     .HeaderStyleCtrlIndex = Int_HeaderIndex
                     .DispStyle = DispStyle
                     .DataCheck = IsDataCheck
                     ' Incremented after it is read, so each item gets the count of earlier items
                     ' with the same control style. Nothing + 1 gives 1 through late binding on the
                     ' Object element, which needs Option Strict to be off.
-                    CtrlStyle(hoge_Ctrl_Style) += 1
+                    CtrlStyle(Enum_CtrlStyle) += 1
                 End With
                 Int_LoopCnt += 1
             End While

@@ -327,19 +327,19 @@ Partial Module Mdl_SystemMain
 
             ''csvで記載されている項目数を設定
             'plick-plick処理　2015/2/18
-            Dim AnsyoSu As System.Collections.ArrayList
-            AnsyoSu = ClsLocal_DataInfo.GetDenpyouExclusiveName(EnumLocal_HeaderKind, False)
-            Dim AnLocal_Str_Edt_SheetPath_FileNameBase As String = Nothing
+            Dim ArrLocal_DenpyouNameList As System.Collections.ArrayList
+            ArrLocal_DenpyouNameList = ClsLocal_DataInfo.GetDenpyouExclusiveName(EnumLocal_HeaderKind, False)
+            Dim StrLocal_PaperName As String = Nothing
             ' The paper name for IntVal_DenpyouStyle becomes the file name base. A style past the
             ' end of the list leaves it Nothing.
-            If AnsyoSu.Count > IntVal_DenpyouStyle Then
+            If ArrLocal_DenpyouNameList.Count > IntVal_DenpyouStyle Then
                 ' Appending to Nothing yields just the name.
-                AnLocal_Str_Edt_SheetPath_FileNameBase &= AnsyoSu(IntVal_DenpyouStyle)
+                StrLocal_PaperName &= ArrLocal_DenpyouNameList(IntVal_DenpyouStyle)
             End If
             'plick-plick処理　2015/2/18
 
             ''初期のデータ読み込み
-            Call Init_CSVInfo(ClsRef_Read_FileInfo, IntLocal_DenpyouKind, IntLocal_DenpyouKoumokuSuu, AnLocal_Str_Edt_SheetPath_FileNameBase)
+            Call Init_CSVInfo(ClsRef_Read_FileInfo, IntLocal_DenpyouKind, IntLocal_DenpyouKoumokuSuu, StrLocal_PaperName)
 
             ''自動計算の設定
             Call Init_SetAutoCalcInfo_TypeC(ClsRef_Read_FileInfo.Cls_Csv_Info, NSD_AutoCalc_SettingInfo.Set_CalcInfo_Setting)

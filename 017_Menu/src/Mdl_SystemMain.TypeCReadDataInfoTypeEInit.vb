@@ -14,16 +14,16 @@ Partial Module Mdl_SystemMain
         ' visibility.
         Const ConIntMaxScrollCount As Integer = 1
         Try
-            Dim KES As NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND =
+            Dim HeaderKind As NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND =
                 NSD_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Type_C
             Dim KHTabNo As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou
             Dim KMTabNo As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageMeisai
             Dim HC As Integer
             Dim MC As Integer
-            HC = ClsPub_SystemTableWrite.GetTableFieldMaxCount(KHTabNo, KES,
+            HC = ClsPub_SystemTableWrite.GetTableFieldMaxCount(KHTabNo, HeaderKind,
                     NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All,
                     NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            MC = ClsPub_SystemTableWrite.GetTableFieldMaxCount(KMTabNo, KES,
+            MC = ClsPub_SystemTableWrite.GetTableFieldMaxCount(KMTabNo, HeaderKind,
                     NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All,
                     NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
@@ -327,7 +327,7 @@ Partial Module Mdl_SystemMain
             ' Int_Init is both the slot used in ClsPub_Denpyou_PRunInfo and the value passed to
             ' the table-count calls below. Both uses must refer to the same slip type.
             Const Int_Init As Integer = 7
-            Dim Kes As NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND =
+            Dim HeaderKind As NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND =
                 NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E
 
             ' Created only when missing, so later calls reuse the shared instance. It must exist
@@ -369,7 +369,7 @@ Partial Module Mdl_SystemMain
 
                 With Cls_DInfoSystem
 
-                    Dim ArrayNameList As ArrayList = .GetDenpyouExclusiveName(Kes, False)
+                    Dim ArrayNameList As ArrayList = .GetDenpyouExclusiveName(HeaderKind, False)
 
                     ' One print info and one run-info entry per paper name. An empty name list
                     ' gives empty arrays (0 To -1), and the loop body never runs.
@@ -482,7 +482,7 @@ Partial Module Mdl_SystemMain
                     NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount,
                     NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
-            Dim MMC As Integer = ClsPub_SystemTableWrite.GetMaxMeisaiCount(Kes, 0)
+            Dim MMC As Integer = ClsPub_SystemTableWrite.GetMaxMeisaiCount(HeaderKind, 0)
 
             ' Field count for the whole slip: the header, then the detail fields repeated for
             ' every detail line, then the extra table. With HC = 20, MC = 15, MMC = 6 and SC = 0
