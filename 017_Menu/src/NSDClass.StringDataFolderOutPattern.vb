@@ -491,24 +491,24 @@ Partial Public Class NSDClass
 
                 If String.IsNullOrEmpty(StrVal_Source) Then Exit Try
                 If String.IsNullOrEmpty(StrVal_CheckString) Then Exit Try
-                Dim BlnW_MysticSource As Boolean = False   '残基あるかのフラグ
-                Dim BlnW_MysticCheckString As Boolean = False  'チェック文字列にも残基があるかのフラグ
+                Dim BlnW_SourceHasToken As Boolean = False   '残基あるかのフラグ
+                Dim BlnW_CheckStringHasToken As Boolean = False  'チェック文字列にも残基があるかのフラグ
                 If String.IsNullOrEmpty(StrVal_ChangeSource) = False Then
                     If StrVal_ChangeString Is Nothing = False Then
                         ' When both strings contain the token, only the source branch below runs,
                         ' and the check string is compared with its token left in.
-                        BlnW_MysticSource = (StrVal_Source.IndexOf(StrVal_ChangeSource) <> -1) '残基チェック
-                        BlnW_MysticCheckString = (StrVal_CheckString.IndexOf(StrVal_ChangeSource) <> -1) '残基チェック
+                        BlnW_SourceHasToken = (StrVal_Source.IndexOf(StrVal_ChangeSource) <> -1) '残基チェック
+                        BlnW_CheckStringHasToken = (StrVal_CheckString.IndexOf(StrVal_ChangeSource) <> -1) '残基チェック
                     End If
                 End If
 
                 '置き換え後の文字列
-                If BlnW_MysticSource = False AndAlso BlnW_MysticCheckString = False Then
+                If BlnW_SourceHasToken = False AndAlso BlnW_CheckStringHasToken = False Then
                     '残基なしなので通常処理
                     NSDStartsWith = StrVal_Source.StartsWith(StrVal_CheckString)
                     ' StrRef_CheckString is written only on a match.
                     If NSDStartsWith Then StrRef_CheckString = CloneStringValue(StrVal_CheckString)
-                ElseIf BlnW_MysticSource Then
+                ElseIf BlnW_SourceHasToken Then
                     'Sourceに残基あり
                     For i As Integer = 0 To StrVal_ChangeString.Length - 1
                         ' Each candidate starts from a fresh copy, so replacements never build up
