@@ -161,13 +161,11 @@ Partial Public Class NSDPrintOut : Implements IDisposable
                                 Font1 = Nothing
                             End If
 
-                            Dim TmpFont As Font = Cls_Font
                             ' Passing False skips the Font_Dispose call that SetFont makes before
                             ' replacing Cls_Font, because this only builds the temporary Font1. If
                             ' CleateFont fails it returns Nothing, and the measuring below then
                             ' fails into the Catch, so nothing is drawn.
-                            Font1 = CleateFont(TmpFont.Name, FontSize, TmpFont.Bold, TmpFont.Italic, TmpFont.Strikeout, TmpFont.Underline, False)
-                            TmpFont = Nothing
+                            Font1 = CleateFont(Cls_Font.Name, FontSize, Cls_Font.Bold, Cls_Font.Italic, Cls_Font.Strikeout, Cls_Font.Underline, False)
                         End If
 
                     End If
