@@ -52,7 +52,7 @@ Partial Public Class NSDUriageDenpyou
             ' member gets this far. If the header is Nothing or lacks the member, an exception is
             ' raised and the Catch turns it into False. The kind decides both the concrete types
             ' the header and details are cast to and the settings that are looked up.
-            Select Case CType(ObjVal_SourceHeader, Object).Int_DenpyouKind
+            Select Case ObjVal_SourceHeader.Int_DenpyouKind
                 Case CYRIBEX_DenpyoDataInfo.NSD_URIAGE_DENPYOU_HEADER_KIND.D_Hyakaten01
                     ' The sales-slip kind is translated into the general slip kind because the
                     ' per-format settings below are looked up by the general kind.
