@@ -229,7 +229,7 @@ Partial Public Class NSDClass
 
                                                                     Dim Obj_Val As Object
 
-                                                                    Obj_Val = CType(Fld_Info.GetValue(ClsRef_TableInfo), Object)
+                                                                    Obj_Val = Fld_Info.GetValue(ClsRef_TableInfo)
                                                                     ' Date fields may be held as strings or as Date
                                                                     ' values. An empty string and the default Date
                                                                     ' (0001/01/01 00:00:00) both show as a blank box.
