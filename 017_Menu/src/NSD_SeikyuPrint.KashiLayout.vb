@@ -66,7 +66,7 @@ Partial Public Class NSD_SeikyuPrint
             Try
                 '印刷クラス開放
                 If Not (Cls_SPrint Is Nothing) Then
-                    CType(Cls_SPrint, IDisposable).Dispose()
+                    Cls_SPrint.Dispose()
                     Cls_SPrint = Nothing
                 End If
                 '日付クラス開放

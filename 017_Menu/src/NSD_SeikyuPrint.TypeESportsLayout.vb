@@ -244,7 +244,7 @@ Partial Public Class NSD_SeikyuPrint
                 ' The print and string helpers get Dispose called; the date object is just
                 ' released.
                 If Cls_SPrint Is Nothing = False Then
-                    CType(Cls_SPrint, IDisposable).Dispose()
+                    Cls_SPrint.Dispose()
                     Cls_SPrint = Nothing
                 End If
 
