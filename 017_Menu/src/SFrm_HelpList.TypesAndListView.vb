@@ -539,10 +539,10 @@ Partial Public Class SFrm_HelpList
             ' is focused.
             If BlnCls_Cmb_SearchString_SelectedIndexChanged = False Then
                 BlnCls_Cmb_SearchString_SelectedIndexChanged = True
-                Dim cmd As ComboBox = DirectCast(sender, ComboBox)
+                Dim Cmb_Sender As ComboBox = DirectCast(sender, ComboBox)
                 Dim IntVal_TagNo As Integer = -1
-                If cmd.Visible Then
-                    IntVal_TagNo = CType(cmd.Tag, Integer)
+                If Cmb_Sender.Visible Then
+                    IntVal_TagNo = CType(Cmb_Sender.Tag, Integer)
                 End If
                 If IntVal_TagNo <> -1 Then
                     If Cls_CtrlInfo.Cls_TextBox(IntVal_TagNo).SetTextBox.Visible Then
