@@ -166,10 +166,8 @@ Partial Module Mdl_SystemMain
 
 
             Catch ex As Exception
-                ' ----- ADD 2011/01/19 障害対応(No.191)
             End Try
         Catch ex As Exception
-            ' ----- ADD 2011/01/19 障害対応(No.191)
         Finally
 
         End Try
