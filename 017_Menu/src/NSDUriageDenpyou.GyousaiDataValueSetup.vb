@@ -290,7 +290,7 @@ Partial Public Class NSDUriageDenpyou
                             If .Bln_SampleDataSet Then
                                 DateLoc_Day = Now
                             End If
-                            If .Cls_PPI.EntryItems(.Int_ItemIndex).Bln_DayChange Then       '05.08.19_Bug_No031
+                            If .Cls_PPI.EntryItems(.Int_ItemIndex).Bln_DayChange Then
                                 If Not String.IsNullOrEmpty(.Cls_PPI.EntryItems(.Int_ItemIndex).Str_DayChangeFormat) Then
                                     StrLoc_RtnValue = .OneDate.GetDay_DateFormat(.Cls_PPI.EntryItems(.Int_ItemIndex).Str_DayChangeFormat, DateLoc_Day, True)
                                     Exit Select
@@ -316,7 +316,7 @@ Partial Public Class NSDUriageDenpyou
                             If .Bln_SampleDataSet Then
                                 DateLoc_Day = Now
                             End If
-                            If .Cls_PPI.EntryItems(.Int_ItemIndex).Bln_DayChange Then       '05.08.19_Bug_No031
+                            If .Cls_PPI.EntryItems(.Int_ItemIndex).Bln_DayChange Then
                                 If Not String.IsNullOrEmpty(.Cls_PPI.EntryItems(.Int_ItemIndex).Str_DayChangeFormat) Then
                                     StrLoc_RtnValue = .OneDate.GetDay_DateFormat(.Cls_PPI.EntryItems(.Int_ItemIndex).Str_DayChangeFormat, DateLoc_Day, True)
                                     Exit Select
@@ -330,7 +330,7 @@ Partial Public Class NSDUriageDenpyou
                             If .Bln_SampleDataSet Then
                                 DateLoc_Day = Now
                             End If
-                            If .Cls_PPI.EntryItems(.Int_ItemIndex).Bln_DayChange Then       '05.08.19_Bug_No031
+                            If .Cls_PPI.EntryItems(.Int_ItemIndex).Bln_DayChange Then
                                 If Not String.IsNullOrEmpty(.Cls_PPI.EntryItems(.Int_ItemIndex).Str_DayChangeFormat) Then
                                     StrLoc_RtnValue = .OneDate.GetDay_DateFormat(.Cls_PPI.EntryItems(.Int_ItemIndex).Str_DayChangeFormat, DateLoc_Day, True)
                                     Exit Select
@@ -435,13 +435,13 @@ Partial Public Class NSDUriageDenpyou
                         Case NSD_UriageDenpyou_Data_PrintState_Index.Other_JisyaDenpyouNo           '自社伝票No
                             StrLoc_RtnValue = Cls_UriageDenpyou.GetJisyaDenpyouNo(.Cls_HeaderData.Str_JisyaDenpyouNo)
 
-                        Case NSD_UriageDenpyou_Data_PrintState_Index.Other_SeikyuDay                '請求起算日 05.07.27_Bug_No011
+                        Case NSD_UriageDenpyou_Data_PrintState_Index.Other_SeikyuDay                '請求起算日
                             Dim DateLoc_Day As DateTime
                             DateLoc_Day = .Cls_HeaderData.Date_SeikyuDay
                             If .Bln_SampleDataSet Then
                                 DateLoc_Day = Now
                             End If
-                            If .Cls_PPI.EntryItems(.Int_ItemIndex).Bln_DayChange Then       '05.08.19_Bug_No031
+                            If .Cls_PPI.EntryItems(.Int_ItemIndex).Bln_DayChange Then
                                 If Not String.IsNullOrEmpty(.Cls_PPI.EntryItems(.Int_ItemIndex).Str_DayChangeFormat) Then
                                     StrLoc_RtnValue = .OneDate.GetDay_DateFormat(.Cls_PPI.EntryItems(.Int_ItemIndex).Str_DayChangeFormat, DateLoc_Day, True)
                                     Exit Select

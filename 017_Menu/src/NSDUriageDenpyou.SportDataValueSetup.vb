@@ -619,7 +619,6 @@ Partial Public Class NSDUriageDenpyou
 #Region "伝票ひな形ごとのクラス - Turnaround"
 
     ''' <summary>タンロクの伝票クラス</summary>
-    ''' <remarks>20130925 GUP012 id:IDSetGup012_002876</remarks>
     Partial Public Class NSDUriage_Turnaround : Implements System.IDisposable
 
         ''' <summary>クラス名</summary>
