@@ -463,7 +463,7 @@ Partial Public Class SFrm_HelpList
                     ' fields.
                     StrBuf = CsvCls.NSDSplit(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Str_Help_FormSize(Me.IntCls_TableNo) & ",,", ",")
 
-                    'V6　ChgNo058　ListViewカラム幅対応
+                    'V6　ListViewカラム幅対応
                     ReDim Preserve StrBuf(2)
 
                     Dim IntWidth As Integer = ConvertInt32(StrBuf(0))
