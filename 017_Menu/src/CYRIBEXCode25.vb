@@ -670,8 +670,8 @@ Public Class CYRIBEXCode25
                                 Dim code_1Px As Integer = int_all_width / strTwoDimension_SourceCode_Str.Length
                                 If (Cls_DATAINFO.Int_SourceCodePrint_WidthStyle = CYRIBEX_CODE25_PRINT_SOURCECODE_WIDTH_STYLE.BarcodeWidth_FontSizeAuto) Then
                                     '使用可能最大フォント
-                                    Dim fozn As Single = Cls_BarCode.GetFontSizeStdWidth(gr, Cls_DATAINFO.Cls_Font.Name, code_1Px, False, 15.0F, 7.7F, Nothing)
-                                    font_code25_zero_or_number_size_measure = New Font(Cls_DATAINFO.Cls_Font.Name, fozn)
+                                    Dim fnsize As Single = Cls_BarCode.GetFontSizeStdWidth(gr, Cls_DATAINFO.Cls_Font.Name, code_1Px, False, 15.0F, 7.7F, Nothing)
+                                    font_code25_zero_or_number_size_measure = New Font(Cls_DATAINFO.Cls_Font.Name, fnsize)
                                     sc_size = gr.MeasureString("0", font_code25_zero_or_number_size_measure)
                                 End If
                         End Select
@@ -935,15 +935,15 @@ Public Class CYRIBEXCode25
                                             ' A digit wider than its cell is pinned to the cell's
                                             ' left edge instead of reaching into the previous
                                             ' cell.
-                                            Dim hase_x As Integer = (code_1Px - sc_str_size.Width) \ 2
-                                            If (hase_x < 0) Then
-                                                hase_x = 0
+                                            Dim centering_x As Integer = (code_1Px - sc_str_size.Width) \ 2
+                                            If (centering_x < 0) Then
+                                                centering_x = 0
                                             End If
 
                                             ' Example: the digit at index 2 with 50 px cells
                                             ' starts at the quiet zone + 100 + its centring
                                             ' offset.
-                                            int_print_x = int_h_print_x + int_quite_zone_width + hase_x + (code_1Px * Int_Count)
+                                            int_print_x = int_h_print_x + int_quite_zone_width + centering_x + (code_1Px * Int_Count)
                                             gr.TranslateTransform(int_print_x, int_sc_print_y)
                                             gr.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
                                             Using sf As StringFormat = New StringFormat()
