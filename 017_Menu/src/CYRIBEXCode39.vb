@@ -930,7 +930,7 @@ Public Class CYRIBEXCode39
     ' The result stays 0 when no case matches or the calculation throws. The ALL_WIDTH fit can
     ' also reach 0 when the width is too small. A narrow width of 0 makes the wide width and every
     ' element 0 as well.
-    Dim Rtn_78 As Integer = 0
+    Dim Rtn_NarrowWidth As Integer = 0
     Try
       ' IntVal_DpiX arrives as a whole number because the Single DpiX is converted on the call.
       ' DRAW_SELECT takes mmPixel as pixels per millimetre, and DRAW_DPI_SELECT replaces the
@@ -948,7 +948,7 @@ Public Class CYRIBEXCode39
       Select Case Cls_DATAINFO.Int_Standard_Width
         Case CYRIBEXBarcode.CYRIBEX_STANDARD_WIDTH.NARROW_WIDTH
           '細幅
-          Rtn_78 = CInt(Fix(Cls_DATAINFO.Sng_NarrowLineWidth * Sng_Pixel_per_mm + 0.9))
+          Rtn_NarrowWidth = CInt(Fix(Cls_DATAINFO.Sng_NarrowLineWidth * Sng_Pixel_per_mm + 0.9))
 
         Case CYRIBEXBarcode.CYRIBEX_STANDARD_WIDTH.ALL_WIDTH
           'バーコード全体の幅(mm)
@@ -1005,13 +1005,13 @@ Public Class CYRIBEXCode39
           IntVal_AllWith -= IntVal_OneBarCodeWidth
 
           'バーコード全体の幅より少ない場化
-          Rtn_78 = CInt(Fix(IntVal_AllWith / ((IntVal_BarCodeWidth + (IntVal_QuietZoneWidth * 2)) / IntVal_NarrowLineWidth)))
+          Rtn_NarrowWidth = CInt(Fix(IntVal_AllWith / ((IntVal_BarCodeWidth + (IntVal_QuietZoneWidth * 2)) / IntVal_NarrowLineWidth)))
       End Select
 
     Catch ex As Exception
       '
     End Try
-    Return Rtn_78
+    Return Rtn_NarrowWidth
   End Function
 
   ''' <summary>
