@@ -1362,19 +1362,19 @@ Public Class CYRIBEXCode93
         Case Is = (CYRIBEXBarcode.CYRIBEX_STANDARD_WIDTH.ALL_WIDTH)
 
           Dim intAllWidth As Integer = CType(Fix(Me.Cls_DATAINFO.Sng_AllWidth * sngStdDpi_mm), Integer)
-          Dim iRLLowt As Integer = 1000
+          Dim iThousandths As Integer = 1000
           Dim intBaseLength As Integer = ((StrVal_Code.Length * 9) + 19)
           Dim intQZValue As Integer = 0
           If (Me.DATAINFO.Bln_QuietZone = True) Then
-            intQZValue = (iRLLowt * 10)
+            intQZValue = (iThousandths * 10)
           End If
 
-          ' Modules are counted in thousandths (iRLLowt = 1000), and the quiet zone adds 10
+          ' Modules are counted in thousandths (iThousandths = 1000), and the quiet zone adds 10
           ' modules on each side. Example: Sng_AllWidth 100 mm at 96 dpi is 377 px; 4 symbols give
           ' 55 modules plus 20 = 75; 377 / 75 = 5.03, giving 5 px.
-          Dim iTL As Integer = (intBaseLength * iRLLowt)
+          Dim iTL As Integer = (intBaseLength * iThousandths)
           iTL = (iTL + ((StrVal_Code.Length - 1) * (Me.Cls_DATAINFO.Int_BetweenCharctersWidth)))
-          intMinimumW = CType(Fix(intAllWidth / ((iTL + (intQZValue * 2)) / iRLLowt)), Integer)
+          intMinimumW = CType(Fix(intAllWidth / ((iTL + (intQZValue * 2)) / iThousandths)), Integer)
 
       End Select
 
