@@ -764,13 +764,13 @@ Public Class CYRIBEXCodeJAN
                 Dim IntL_Char_Hosei_X As Integer = 0
                 If IntL_BarCode_Chare_Width * 7 > SngCls_FontWidth Then IntL_Char_Hosei_X = CInt(Fix((IntL_BarCode_Chare_Width * 7 - SngCls_FontWidth) / 2))
 
-                Dim IntL_Long_God As Integer = 0
+                Dim IntL_BarHeight As Integer = 0
 
                 Using Hue_K As New SolidBrush(Color.Black)
 
                     Dim StrL_ShiftTEXT As String
                     Dim BytL_Second_char_R As Integer
-                    Dim IntL_Temp_Long_God As Integer
+                    Dim IntL_GuardBarHeight As Integer
                     Dim IntL_DrawPoint3 As Integer
                     Dim IntL_DrawPoint4 As Integer
 
@@ -791,15 +791,15 @@ Public Class CYRIBEXCodeJAN
                     '左ガードバー
                     StrL_code = StrCls_Standard_Guard_Pattern
 
-                    IntL_Long_God = CInt(Fix(Cls_SIZEINFO.Sng_Guard_Height * SngL_mmPixelY + 0.9))
+                    IntL_BarHeight = CInt(Fix(Cls_SIZEINFO.Sng_Guard_Height * SngL_mmPixelY + 0.9))
 
-                    PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                    PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                     StrL_ShiftTEXT = Nothing
                     BytL_Second_char_R = 0
 
                     '左側の数字
-                    IntL_Long_God = CInt(Fix(Cls_SIZEINFO.Sng_SymbolCharBar_Height * SngL_mmPixelY + 0.9))
+                    IntL_BarHeight = CInt(Fix(Cls_SIZEINFO.Sng_SymbolCharBar_Height * SngL_mmPixelY + 0.9))
 
                     For IntL_Loop = 0 To StrL_Left_Pattern.Length - 1
 
@@ -817,21 +817,21 @@ Public Class CYRIBEXCodeJAN
 
                         End Select
 
-                        PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                        PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                     Next IntL_Loop
 
                     '中央ガードバー
                     StrL_code = StrCls_Center_Guard_Pattern
 
-                    IntL_Long_God = CInt(Fix(Cls_SIZEINFO.Sng_Guard_Height * SngL_mmPixelY + 0.9))
+                    IntL_BarHeight = CInt(Fix(Cls_SIZEINFO.Sng_Guard_Height * SngL_mmPixelY + 0.9))
 
-                    PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                    PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                     '右側の数字
                     If Not String.IsNullOrEmpty(StrL_Right) Then
 
-                        IntL_Long_God = CInt(Fix(Cls_SIZEINFO.Sng_SymbolCharBar_Height * SngL_mmPixelY + 0.9))
+                        IntL_BarHeight = CInt(Fix(Cls_SIZEINFO.Sng_SymbolCharBar_Height * SngL_mmPixelY + 0.9))
 
                         For IntL_Loop = 0 To StrL_Left_Pattern.Length - 1
 
@@ -843,7 +843,7 @@ Public Class CYRIBEXCodeJAN
 
                             StrL_code = StrCls_CODE_JAN_RIGHT_NO(BytL_Second_char_R)
 
-                            PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                            PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                         Next IntL_Loop
 
@@ -852,11 +852,11 @@ Public Class CYRIBEXCodeJAN
                     '右ガードバー
                     StrL_code = StrCls_Standard_Guard_Pattern
 
-                    IntL_Long_God = CInt(Fix(Cls_SIZEINFO.Sng_Guard_Height * SngL_mmPixelY + 0.9))
+                    IntL_BarHeight = CInt(Fix(Cls_SIZEINFO.Sng_Guard_Height * SngL_mmPixelY + 0.9))
 
-                    PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                    PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
-                    IntL_Temp_Long_God = IntL_Long_God
+                    IntL_GuardBarHeight = IntL_BarHeight
 
                     IntL_DrawPoint3 = 0
                     IntL_DrawPoint4 = 0
@@ -871,9 +871,9 @@ Public Class CYRIBEXCodeJAN
                             'アドオンバーの上端
                             Dim IntL_Addon_Y As Integer = IntL_Y
 
-                            IntL_Long_God = CInt(Fix(Cls_SIZEINFO.Sng_AddonBar_Height * SngL_mmPixelY + 0.9))
+                            IntL_BarHeight = CInt(Fix(Cls_SIZEINFO.Sng_AddonBar_Height * SngL_mmPixelY + 0.9))
 
-                            IntL_Addon_Y += (IntL_Temp_Long_God - IntL_Long_God)
+                            IntL_Addon_Y += (IntL_GuardBarHeight - IntL_BarHeight)
 
                             'アドオン文字の上端
                             IntL_DrawPoint3 = IntL_Addon_Y
@@ -891,7 +891,7 @@ Public Class CYRIBEXCodeJAN
 
                             StrL_code = StrCls_Addon_Left_Guard_Pattern
 
-                            PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                            PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                             Dim IntL_Add_Char(6) As Integer
 
@@ -910,11 +910,11 @@ Public Class CYRIBEXCodeJAN
                                         Case 2, 3 : StrL_code = StrCls_CODE_JAN_LEFT_EVEN_NO(IntL_Add_Char(1))
                                     End Select
 
-                                    PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                                    PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                                     StrL_code = StrCls_Addon_Separation_Pattern
 
-                                    PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                                    PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                                     PrintString_SizeSet(ClsL_RefGr, Hue_K, IntL_Add_Char(2).ToString, IntL_X + IntL_Char_Hosei_X, IntL_DrawPoint3)
 
@@ -923,7 +923,7 @@ Public Class CYRIBEXCodeJAN
                                         Case 1, 3 : StrL_code = StrCls_CODE_JAN_LEFT_EVEN_NO(IntL_Add_Char(2))
                                     End Select
 
-                                    PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                                    PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                                     IntL_DrawPoint4 = IntL_X + IntL_BarCode_Chare_Width 'アドオン右端
 
@@ -950,13 +950,13 @@ Public Class CYRIBEXCodeJAN
                                             Case "1" : StrL_code = StrCls_CODE_JAN_LEFT_ODD_NO(IntL_Add_Char(IntL_Loop))
                                         End Select
 
-                                        PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                                        PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                                         If IntL_Loop <> 4 Then
 
                                             StrL_code = StrCls_Addon_Separation_Pattern
 
-                                            PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                                            PrintBarCode_SizeSet(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                                         End If
 
@@ -1305,13 +1305,13 @@ Public Class CYRIBEXCodeJAN
                     ' pixels gets no offset.
                     If IntL_BarCode_Chare_Width * 7 > SngCls_FontWidth Then IntL_Char_Hosei_X = CInt(Fix((IntL_BarCode_Chare_Width * 7 - SngCls_FontWidth) / 2))
 
-                    Dim IntL_Long_God As Integer = 0
+                    Dim IntL_BarHeight As Integer = 0
 
                     Using Hue_K As New SolidBrush(Color.Black)
 
                         Dim StrL_ShiftTEXT As String
                         Dim BytL_Second_char_R As Integer
-                        Dim IntL_Temp_Long_God As Integer
+                        Dim IntL_GuardBarHeight As Integer
                         Dim IntL_DrawPoint3 As Integer
                         Dim IntL_DrawPoint4 As Integer
 
@@ -1342,18 +1342,18 @@ Public Class CYRIBEXCodeJAN
                         ' Guard bars use the guard height, which is taller than the symbol
                         ' character bar height used for the digits, so the guards extend below the
                         ' digit bars.
-                        IntL_Long_God = CInt(Fix(Cls_SIZEINFO.Sng_Guard_Height * SngL_mmPixelY + 0.9))
+                        IntL_BarHeight = CInt(Fix(Cls_SIZEINFO.Sng_Guard_Height * SngL_mmPixelY + 0.9))
 
                         ' PrintBarCode advances IntL_X by reference, so each call continues where
                         ' the previous one ended. The order of the guard, digit and add-on calls
                         ' is the bar order.
-                        PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                        PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                         StrL_ShiftTEXT = Nothing
                         BytL_Second_char_R = 0
 
                         '左側の数字
-                        IntL_Long_God = CInt(Fix(Cls_SIZEINFO.Sng_SymbolCharBar_Height * SngL_mmPixelY + 0.9))
+                        IntL_BarHeight = CInt(Fix(Cls_SIZEINFO.Sng_SymbolCharBar_Height * SngL_mmPixelY + 0.9))
 
                         For IntL_Loop = 0 To StrL_Left_Pattern.Length - 1
 
@@ -1373,21 +1373,21 @@ Public Class CYRIBEXCodeJAN
 
                             End Select
 
-                            PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                            PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                         Next IntL_Loop
 
                         '中央ガードバー
                         StrL_code = StrCls_Center_Guard_Pattern
 
-                        IntL_Long_God = CInt(Fix(Cls_SIZEINFO.Sng_Guard_Height * SngL_mmPixelY + 0.9))
+                        IntL_BarHeight = CInt(Fix(Cls_SIZEINFO.Sng_Guard_Height * SngL_mmPixelY + 0.9))
 
-                        PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                        PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                         '右側の数字
                         If Not String.IsNullOrEmpty(StrL_Right) Then
 
-                            IntL_Long_God = CInt(Fix(Cls_SIZEINFO.Sng_SymbolCharBar_Height * SngL_mmPixelY + 0.9))
+                            IntL_BarHeight = CInt(Fix(Cls_SIZEINFO.Sng_SymbolCharBar_Height * SngL_mmPixelY + 0.9))
 
                             ' The right half has as many digits as the left pattern (4 for JAN8, 6
                             ' for JAN13), so the left pattern length also bounds this loop.
@@ -1401,7 +1401,7 @@ Public Class CYRIBEXCodeJAN
 
                                 StrL_code = StrCls_CODE_JAN_RIGHT_NO(BytL_Second_char_R)
 
-                                PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                                PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                             Next IntL_Loop
 
@@ -1410,11 +1410,11 @@ Public Class CYRIBEXCodeJAN
                         '右ガードバー
                         StrL_code = StrCls_Standard_Guard_Pattern
 
-                        IntL_Long_God = CInt(Fix(Cls_SIZEINFO.Sng_Guard_Height * SngL_mmPixelY + 0.9))
+                        IntL_BarHeight = CInt(Fix(Cls_SIZEINFO.Sng_Guard_Height * SngL_mmPixelY + 0.9))
 
-                        PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                        PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
-                        IntL_Temp_Long_God = IntL_Long_God
+                        IntL_GuardBarHeight = IntL_BarHeight
 
                         IntL_DrawPoint3 = 0
                         IntL_DrawPoint4 = 0
@@ -1429,12 +1429,12 @@ Public Class CYRIBEXCodeJAN
                                 'アドオンバーの上端
                                 Dim IntL_Addon_Y As Integer = IntL_Y
 
-                                IntL_Long_God = CInt(Fix(Cls_SIZEINFO.Sng_AddonBar_Height * SngL_mmPixelY + 0.9))
+                                IntL_BarHeight = CInt(Fix(Cls_SIZEINFO.Sng_AddonBar_Height * SngL_mmPixelY + 0.9))
 
                                 ' Add-on bars are shorter and are shifted down by the height
                                 ' difference, so their bottoms line up with the right guard bar
-                                ' whose height is kept in IntL_Temp_Long_God.
-                                IntL_Addon_Y += (IntL_Temp_Long_God - IntL_Long_God)
+                                ' whose height is kept in IntL_GuardBarHeight.
+                                IntL_Addon_Y += (IntL_GuardBarHeight - IntL_BarHeight)
 
                                 'アドオン文字の上端
                                 IntL_DrawPoint3 = IntL_Addon_Y
@@ -1460,7 +1460,7 @@ Public Class CYRIBEXCodeJAN
                                 ' The add-on left guard "1011" is 4 modules wide. Each add-on
                                 ' digit is 7 modules, and digits are joined by the 2-module "01"
                                 ' separator. So 2 digits take 20 modules and 5 digits take 47.
-                                PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                                PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                                 Dim IntL_Add_Char(6) As Integer
 
@@ -1485,11 +1485,11 @@ Public Class CYRIBEXCodeJAN
                                             Case 2, 3 : StrL_code = StrCls_CODE_JAN_LEFT_EVEN_NO(IntL_Add_Char(1))
                                         End Select
 
-                                        PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                                        PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                                         StrL_code = StrCls_Addon_Separation_Pattern
 
-                                        PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                                        PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                                         PrintString(ClsL_RefGr, Hue_K, IntL_Add_Char(2).ToString, IntL_X + IntL_Char_Hosei_X, IntL_DrawPoint3)
 
@@ -1498,7 +1498,7 @@ Public Class CYRIBEXCodeJAN
                                             Case 1, 3 : StrL_code = StrCls_CODE_JAN_LEFT_EVEN_NO(IntL_Add_Char(2))
                                         End Select
 
-                                        PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                                        PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                                         IntL_DrawPoint4 = IntL_X + IntL_BarCode_Chare_Width 'アドオン右端
 
@@ -1530,14 +1530,14 @@ Public Class CYRIBEXCodeJAN
                                                 Case "1" : StrL_code = StrCls_CODE_JAN_LEFT_ODD_NO(IntL_Add_Char(IntL_Loop))
                                             End Select
 
-                                            PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                                            PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                                             ' No separator follows the fifth digit.
                                             If IntL_Loop <> 4 Then
 
                                                 StrL_code = StrCls_Addon_Separation_Pattern
 
-                                                PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_Long_God)
+                                                PrintBarCode(ClsL_RefGr, Hue_K, StrL_code, IntL_X, IntL_Addon_Y, IntL_BarCode_Chare_Width, IntL_BarHeight)
 
                                             End If
 
