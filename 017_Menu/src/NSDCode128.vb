@@ -1191,8 +1191,8 @@ Public Class NSDCode128
                         lay_X = Int_Left_X + Int_QTX
                         Dim Int_Codeseq As String = Nothing
                         Dim Int_CodeNumber As Integer = 0
-                        Dim Nsd_ceode_typekim As NSD_CODE128_CODE_TYPE = NSD_CODE128_CODE_TYPE.CODE_UNKNOWN
-                        Dim bln_kiosk As Boolean = False
+                        Dim Nsd_NowCodeType As NSD_CODE128_CODE_TYPE = NSD_CODE128_CODE_TYPE.CODE_UNKNOWN
+                        Dim bln_AfterShift As Boolean = False
 
                         For lngcnt1 = 0 To Me.Cls_SourceCode.Count - 1
                             Dim Cls_Data As NSD_CODE128_DATA = CType(Me.Cls_SourceCode(lngcnt1), NSD_CODE128_DATA)
@@ -1216,21 +1216,21 @@ Public Class NSDCode128
                             ' バーコードの数値を印字する
                             For lngcnt2 = 0 To Cls_Data.Byte_Data.Length - 1
 
-                                Nsd_ceode_typekim = Cls_Data.Int_CodeType
+                                Nsd_NowCodeType = Cls_Data.Int_CodeType
                                 ' After a SHIFT byte, exactly the next byte is looked up in the
                                 ' other of A and B. bln_FNC2 is always True, so the inner test
                                 ' only repeats the outer one.
-                                If bln_kiosk = True Then
-                                    If bln_kiosk = bln_FNC2 Then
+                                If bln_AfterShift = True Then
+                                    If bln_AfterShift = bln_FNC2 Then
                                         Select Case Cls_Data.Int_CodeType
                                             Case NSD_CODE128_CODE_TYPE.CODE_A
-                                                Nsd_ceode_typekim = NSD_CODE128_CODE_TYPE.CODE_B
+                                                Nsd_NowCodeType = NSD_CODE128_CODE_TYPE.CODE_B
                                             Case NSD_CODE128_CODE_TYPE.CODE_B
-                                                Nsd_ceode_typekim = NSD_CODE128_CODE_TYPE.CODE_A
+                                                Nsd_NowCodeType = NSD_CODE128_CODE_TYPE.CODE_A
                                         End Select
                                     End If
                                 End If
-                                Select Case Nsd_ceode_typekim
+                                Select Case Nsd_NowCodeType
                                     Case NSD_CODE128_CODE_TYPE.CODE_A
                                         Int_CodeNumber = Me.Cls_CODE_A.IndexOf(System.Convert.ToInt32(Cls_Data.Byte_Data(lngcnt2)))
                                     Case NSD_CODE128_CODE_TYPE.CODE_B
@@ -1255,9 +1255,9 @@ Public Class NSDCode128
                                 ' Set after the lookup, so the SHIFT symbol itself is drawn from
                                 ' the current set.
                                 If Cls_Data.Byte_Data(lngcnt2) = Me.Cls_SPECIAL_CHARACTER.CODE_SHIFT Then
-                                    bln_kiosk = True
+                                    bln_AfterShift = True
                                 Else
-                                    bln_kiosk = False
+                                    bln_AfterShift = False
                                 End If
 
                                 strcode = Nothing
@@ -1441,13 +1441,13 @@ Public Class NSDCode128
         Dim Int_SCount As Integer = 0
         Dim Int_ItemCount As Integer = 0
         Dim Int_CodeNumber As Integer = 0
-        Dim Nsd_ceode_typekim As NSD_CODE128_CODE_TYPE = NSD_CODE128_CODE_TYPE.CODE_UNKNOWN
+        Dim Nsd_NowCodeType As NSD_CODE128_CODE_TYPE = NSD_CODE128_CODE_TYPE.CODE_UNKNOWN
         Try
             If Me.Cls_SourceCode IsNot Nothing Then
                 If Me.Cls_SourceCode.Count = 0 Then
                     Exit Try
                 End If
-                Dim bln_FNC2KIM As Boolean = False
+                Dim bln_AfterShift As Boolean = False
 
                 For lngcnt1 = 0 To Me.Cls_SourceCode.Count - 1
                     Dim Cls_Data As NSD_CODE128_DATA = CType(Me.Cls_SourceCode(lngcnt1), NSD_CODE128_DATA)
@@ -1471,19 +1471,19 @@ Public Class NSDCode128
                     For lngcnt2 = 0 To Cls_Data.Byte_Data.Length - 1
                         ' This walk must resolve symbol values exactly as BPrint does, including
                         ' the SHIFT handling, or the check symbol will not match the bars.
-                        Nsd_ceode_typekim = Cls_Data.Int_CodeType
-                        If bln_FNC2KIM = True Then
-                            If bln_FNC2KIM = bln_FNC2 Then
+                        Nsd_NowCodeType = Cls_Data.Int_CodeType
+                        If bln_AfterShift = True Then
+                            If bln_AfterShift = bln_FNC2 Then
                                 Select Case Cls_Data.Int_CodeType
                                     Case NSD_CODE128_CODE_TYPE.CODE_A
-                                        Nsd_ceode_typekim = NSD_CODE128_CODE_TYPE.CODE_B
+                                        Nsd_NowCodeType = NSD_CODE128_CODE_TYPE.CODE_B
                                     Case NSD_CODE128_CODE_TYPE.CODE_B
-                                        Nsd_ceode_typekim = NSD_CODE128_CODE_TYPE.CODE_A
+                                        Nsd_NowCodeType = NSD_CODE128_CODE_TYPE.CODE_A
                                 End Select
                             End If
                         End If
 
-                        Select Case Nsd_ceode_typekim
+                        Select Case Nsd_NowCodeType
                             Case NSD_CODE128_CODE_TYPE.CODE_A
                                 Int_CodeNumber = Me.Cls_CODE_A.IndexOf(System.Convert.ToInt32(Cls_Data.Byte_Data(lngcnt2)))
                             Case NSD_CODE128_CODE_TYPE.CODE_B
@@ -1513,9 +1513,9 @@ Public Class NSDCode128
                         End Select
 
                         If Cls_Data.Byte_Data(lngcnt2) = Me.Cls_SPECIAL_CHARACTER.CODE_SHIFT Then
-                            bln_FNC2KIM = True
+                            bln_AfterShift = True
                         Else
-                            bln_FNC2KIM = False
+                            bln_AfterShift = False
                         End If
 
                         ' Weighted sum: the start value counts once and the n-th symbol after it
@@ -1586,7 +1586,7 @@ Public Class NSDCode128
 
             Dim bln_NumberCheck As Boolean = False
             Dim lngcnt2 As Integer = 0
-            Dim bln_FNC1KIM As Boolean = True
+            Dim bln_AddFNC1 As Boolean = True
 
             ' 変換は
             ' コード128規格によりソースコードを変更する
@@ -1871,8 +1871,8 @@ Public Class NSDCode128
                 ' For GS1-128, FNC1 fills the first data slot of the first segment, once per
                 ' conversion. Its Str_Data slot stays empty, so in a C segment it is looked up
                 ' through table B as value 102.
-                If bln_FNC1KIM = True Then
-                    bln_FNC1KIM = False
+                If bln_AddFNC1 = True Then
+                    bln_AddFNC1 = False
                     Select Case Me.Cls_DATAINFO.Int_OutStyle
                         Case NSD_CODE128_OUT_STYLE.GS1_128
                             ReDim Preserve Cls_CodeData.Byte_Data(0)
