@@ -76,7 +76,7 @@ Partial Module Mdl_SystemMain
 
                 'ヘッダー情報を全てセットする
                 For I = 0 To ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList.Length - 1
-                    Dim TeamIndex As Integer
+                    Dim PartNo As Integer
                     Dim ItemIndex As Integer
                     Dim KmkIndex As Integer
 
@@ -87,17 +87,17 @@ Partial Module Mdl_SystemMain
                         ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(I) = New NSD_DenpyoDataInfo.NSD_DDI_DCI_Item
                     End If
 
-                    TeamIndex = 0
+                    PartNo = 0
                     ItemIndex = 0
                     KmkIndex = 0
 
                     'インデックスの設定
                     If MainTableFieldCount >= I Then
-                        TeamIndex = 0
+                        PartNo = 0
                         '科目/補助/消費税コード
                         ItemIndex = I
                     ElseIf EndSubIndex >= I Then
-                        TeamIndex = 1
+                        PartNo = 1
 
                         '科目/補助/消費税コード（明細)
                         ItemIndex = I - (StartSubIndex)
@@ -131,14 +131,14 @@ Partial Module Mdl_SystemMain
                             End If
                         End With
                     Else
-                        TeamIndex = 2
+                        PartNo = 2
 
                         '科目/補助/消費税コード（フッター）
                         ItemIndex = I - EndSubIndex
                     End If
 
                     With ClsRef_CSV_FileInfo.Cls_DataChangeInfo.Cls_ItemList(I)
-                        Select Case TeamIndex
+                        Select Case PartNo
                             Case 0 'ヘッダー 科目
                                 ' For the header, ItemIndex equals I, so Case 17 to 22 are
                                 ' absolute list positions 17 to 22.

@@ -16,7 +16,7 @@ Partial Module Mdl_SystemMain
         ' caller is not told.
         Try
 
-            Dim DkSyu As NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = _
+            Dim HeaderKind As NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = _
                 NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround
 
             Dim Row_Max As Integer = 9
@@ -50,7 +50,7 @@ Partial Module Mdl_SystemMain
             ' This is the number of detail lines for the turnaround kind. Each header sum below
             ' takes one operand per line.
             Dim MeisaiMaxCount As Integer = _
-                ClsPub_SystemTableWrite.GetMaxMeisaiCount(DkSyu, 0)
+                ClsPub_SystemTableWrite.GetMaxMeisaiCount(HeaderKind, 0)
 
             Dim MaxIndex As Integer = _
                 (HeaderItemMaxCount) + _
