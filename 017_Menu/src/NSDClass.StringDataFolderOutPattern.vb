@@ -107,23 +107,23 @@ Partial Public Class NSDClass
                 StrRef_AfterString = Nothing
 
                 Dim StrW_Lop As Integer
-                Dim StrW_LastNumberShichi As Integer = -1
+                Dim StrW_LastNumberIndex As Integer = -1
                 ' Only half-width 0 to 9 are looked for, and the highest index among them is the
                 ' last digit.
                 For StrW_Lop = 0 To 9
                     Dim StrW_LastIndexThisCheck As Integer = StrVal_Source.LastIndexOf(StrW_Lop.ToString())
-                    If StrW_LastNumberShichi < StrW_LastIndexThisCheck Then
-                        StrW_LastNumberShichi = StrW_LastIndexThisCheck
+                    If StrW_LastNumberIndex < StrW_LastIndexThisCheck Then
+                        StrW_LastNumberIndex = StrW_LastIndexThisCheck
                     End If
                 Next
-                If StrW_LastNumberShichi = -1 Then
+                If StrW_LastNumberIndex = -1 Then
                     Exit Try
                 End If
 
                 ' E.g. "ab12cd": the last digit is at index 3, giving before "ab1" and after "cd".
                 ' The digit itself is dropped from both parts.
-                StrRef_BeforeString = StrVal_Source.Substring(0, StrW_LastNumberShichi)
-                StrRef_AfterString = StrVal_Source.Substring(StrW_LastNumberShichi + 1)
+                StrRef_BeforeString = StrVal_Source.Substring(0, StrW_LastNumberIndex)
+                StrRef_AfterString = StrVal_Source.Substring(StrW_LastNumberIndex + 1)
                 GetLastNumericBeforeAndAfter = True
             Catch ex As Exception
             End Try

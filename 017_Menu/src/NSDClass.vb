@@ -1005,7 +1005,7 @@ Partial Public Class NSDClass
                 If String.IsNullOrEmpty(StrVal_Division) = True Then Exit Try
 
                 'スキップするところを特定する
-                Dim Selecter() As String = Nothing
+                Dim BlockStart() As String = Nothing
                 Dim BlockEnd() As String = Nothing
                 If StrVal_SkipSelect Is Nothing = False Then
 
@@ -1018,16 +1018,16 @@ Partial Public Class NSDClass
                         ' Each entry is "start,end" split on a comma, so neither marker can
                         ' contain a comma itself. Entries without exactly two non-empty parts are
                         ' ignored.
-                        Dim IntBlock() As String = StrVal_SkipSelect(i).Split(CType(",", Char))
+                        Dim BlockPair() As String = StrVal_SkipSelect(i).Split(CType(",", Char))
 
-                        If IntBlock.Length = 2 Then
+                        If BlockPair.Length = 2 Then
 
-                            If String.IsNullOrEmpty(IntBlock(0)) = False AndAlso String.IsNullOrEmpty(IntBlock(1)) = False Then
+                            If String.IsNullOrEmpty(BlockPair(0)) = False AndAlso String.IsNullOrEmpty(BlockPair(1)) = False Then
                                 'スキップする部分のスタート部
-                                ReDim Preserve Selecter(S_Index)
+                                ReDim Preserve BlockStart(S_Index)
                                 ReDim Preserve BlockEnd(S_Index)
-                                Selecter(S_Index) = CType(IntBlock(0).Clone(), String)
-                                BlockEnd(S_Index) = CType(IntBlock(1).Clone(), String)
+                                BlockStart(S_Index) = CType(BlockPair(0).Clone(), String)
+                                BlockEnd(S_Index) = CType(BlockPair(1).Clone(), String)
                                 S_Index += 1
                             End If
 
@@ -1060,7 +1060,7 @@ Partial Public Class NSDClass
                         ' divider found after it ends the piece without checking for another
                         ' block. Example with skip "(,)" and divider ",": "a(b,c)d,e" gives
                         ' "a(b,c)d" and "e".
-                        If Selecter Is Nothing = False AndAlso Hit_End = 0 Then
+                        If BlockStart Is Nothing = False AndAlso Hit_End = 0 Then
 
                             'あらかじめスキップ先は調査
                             Dim N_SearchInt As Integer = SearchInt
@@ -1069,9 +1069,9 @@ Partial Public Class NSDClass
                             ' that starts before the cut and ends after it moves both N_SearchInt
                             ' and Hit_End to its end marker, so later pairs compare against the
                             ' extended point and search from it.
-                            For C_Skip As Integer = 0 To Selecter.Length - 1
+                            For C_Skip As Integer = 0 To BlockStart.Length - 1
 
-                                Dim Start_Hit_Block As Integer = Rest.IndexOf(Selecter(C_Skip), Hit_End)
+                                Dim Start_Hit_Block As Integer = Rest.IndexOf(BlockStart(C_Skip), Hit_End)
 
                                 If Start_Hit_Block = -1 Then
                                     Continue For
