@@ -18,11 +18,11 @@ Partial Public Class NSDSystemTable
             ' Any exception ends construction silently. Item then holds only the rows added before
             ' the failure, or Nothing if no row was added.
             Try
-                Dim AmI As Integer = 0
+                Dim ItemIndex As Integer = 0
                 Dim DispListStyle As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do While (True)
                     Dim Params As Object() = Nothing
-                    Select Case AmI
+                    Select Case ItemIndex
                         Case 0 : Params = {"処分方法№", StrPub_Field_Name_No, 100, "", "", DispListStyle}
                         ' This is a concatenation of two columns, so one search field covers both
                         ' halves of the contents.
@@ -35,9 +35,9 @@ Partial Public Class NSDSystemTable
                     End Select
                     ' This grows the array by one and keeps the earlier rows, so after the loop it
                     ' holds exactly one entry per case, in case order.
-                    ReDim Preserve Item(AmI)
-                    Item(AmI) = New NSDSearch_ItemName(Params)
-                    AmI += 1
+                    ReDim Preserve Item(ItemIndex)
+                    Item(ItemIndex) = New NSDSearch_ItemName(Params)
+                    ItemIndex += 1
                 Loop
 
             Catch ex As Exception : End Try
@@ -54,7 +54,7 @@ Partial Public Class NSDSystemTable
 
         Public Sub New()
             Try
-                Dim AmI As Integer = 0
+                Dim ItemIndex As Integer = 0
                 Dim ColNo As Integer = 0
                 Dim OT As New NSDOut_ItemNameInfo()
                 Dim ValueInfo As NSDOut_ItemName_ValueInfo = Nothing
@@ -63,7 +63,7 @@ Partial Public Class NSDSystemTable
                     ' This is reset on each pass so that the value info set by the use-kind row is
                     ' not carried into the rows after it.
                     ValueInfo = Nothing
-                    Select Case AmI
+                    Select Case ItemIndex
                         '個別(MDB)項目
                         Case 0 : SP = {"処分方法№", StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 1 : SP = {"内容", "Str_Contents1+Str_Contents2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
@@ -85,19 +85,19 @@ Partial Public Class NSDSystemTable
                         Case Else
                             Exit Do
                     End Select
-                    ReDim Preserve Items(AmI)
-                    Items(AmI) = New NSDOut_ItemName(SP)
+                    ReDim Preserve Items(ItemIndex)
+                    Items(ItemIndex) = New NSDOut_ItemName(SP)
                     ' An entry with no display name takes its OutName, so every column gets header
                     ' text.
-                    If (String.IsNullOrEmpty(Items(AmI).DispName) = True) Then Items(AmI).DispName = Items(AmI).OutName
-                    ' ColNo is counted separately from AmI and rises only when a row is added.
+                    If (String.IsNullOrEmpty(Items(ItemIndex).DispName) = True) Then Items(ItemIndex).DispName = Items(ItemIndex).OutName
+                    ' ColNo is counted separately from ItemIndex and rises only when a row is added.
                     ' With nine rows, the columns run from 0 to 8.
-                    Items(AmI).ColNo = ColNo
+                    Items(ItemIndex).ColNo = ColNo
                     ' Only the use-kind row sets ValueInfo. Every other row keeps what
                     ' NSDOut_ItemName gave it.
-                    If (ValueInfo IsNot Nothing) Then Items(AmI).ValueInfo = ValueInfo
+                    If (ValueInfo IsNot Nothing) Then Items(ItemIndex).ValueInfo = ValueInfo
                     ColNo += 1
-                    AmI += 1
+                    ItemIndex += 1
                 Loop
 
                 OT = Nothing
@@ -116,11 +116,11 @@ Partial Public Class NSDSystemTable
         Public Items As NSDWrite_ItemName() '項目の書き込みロケーションセットコレクション
         Public Sub New()
             Try
-                Dim AmI As Integer = 0 '項目ループ用
+                Dim ItemIndex As Integer = 0 '項目ループ用
                 Dim OT As New NSDOut_ItemNameInfo()
                 Do While (True)
                     Dim SP As Object() = Nothing
-                    Select Case AmI
+                    Select Case ItemIndex
                         ' Only the second value differs from row to row. Every box gets the same
                         ' width, 0 and STYLE_NotChange settings.
                         Case 0 : SP = {100, NSDSystemTableWrite.NSD_DisposalMethod_TextIndex.Txt_No, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
@@ -133,9 +133,9 @@ Partial Public Class NSDSystemTable
                         Case Else
                             Exit Do
                     End Select
-                    ReDim Preserve Items(AmI)
-                    Items(AmI) = New NSDWrite_ItemName(SP)
-                    AmI += 1
+                    ReDim Preserve Items(ItemIndex)
+                    Items(ItemIndex) = New NSDWrite_ItemName(SP)
+                    ItemIndex += 1
                 Loop '項目数分ループ
 
                 OT = Nothing
@@ -153,20 +153,20 @@ Partial Public Class NSDSystemTable
         Public Item As NSDSearch_ItemName() = Nothing
         Public Sub New()
             Try
-                Dim AmI As Integer = 0
+                Dim ItemIndex As Integer = 0
                 Dim DispListStyle As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do While (True)
                     Dim Params As Object() = Nothing
-                    Select Case AmI
+                    Select Case ItemIndex
                         Case 0 : Params = {"種類№", StrPub_Field_Name_No, 100, "", "", DispListStyle}
                         Case 1 : Params = {"内容", "Str_Contents1+Str_Contents2", 100, "", "", DispListStyle}
                         Case 2 : Params = {"分類", "Str_Bunrui1", 100, "", "", DispListStyle}
                         Case 3 : Params = {"更新日", StrPub_Field_Name_DataInputLastDay, 100, "", "", DispListStyle}
                         Case Else : Exit Do
                     End Select
-                    ReDim Preserve Item(AmI)
-                    Item(AmI) = New NSDSearch_ItemName(Params)
-                    AmI += 1
+                    ReDim Preserve Item(ItemIndex)
+                    Item(ItemIndex) = New NSDSearch_ItemName(Params)
+                    ItemIndex += 1
                 Loop
 
             Catch ex As Exception : End Try
@@ -183,14 +183,14 @@ Partial Public Class NSDSystemTable
 
         Public Sub New()
             Try
-                Dim AmI As Integer = 0
+                Dim ItemIndex As Integer = 0
                 Dim ColNo As Integer = 0
                 Dim OT As New NSDOut_ItemNameInfo()
                 Dim ValueInfo As NSDOut_ItemName_ValueInfo = Nothing
                 Do While (True)
                     Dim SP As Object() = Nothing
                     ValueInfo = Nothing
-                    Select Case AmI
+                    Select Case ItemIndex
                         '個別(MDB)項目
                         Case 0 : SP = {"種類№", StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 1 : SP = {"内容", "Str_Contents1+Str_Contents2", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
@@ -207,14 +207,14 @@ Partial Public Class NSDSystemTable
                         Case Else
                             Exit Do
                     End Select
-                    ReDim Preserve Items(AmI)
-                    Items(AmI) = New NSDOut_ItemName(SP)
+                    ReDim Preserve Items(ItemIndex)
+                    Items(ItemIndex) = New NSDOut_ItemName(SP)
                     ' An empty display name falls back to OutName.
-                    If (String.IsNullOrEmpty(Items(AmI).DispName) = True) Then Items(AmI).DispName = Items(AmI).OutName
-                    Items(AmI).ColNo = ColNo
-                    If (ValueInfo IsNot Nothing) Then Items(AmI).ValueInfo = ValueInfo
+                    If (String.IsNullOrEmpty(Items(ItemIndex).DispName) = True) Then Items(ItemIndex).DispName = Items(ItemIndex).OutName
+                    Items(ItemIndex).ColNo = ColNo
+                    If (ValueInfo IsNot Nothing) Then Items(ItemIndex).ValueInfo = ValueInfo
                     ColNo += 1
-                    AmI += 1
+                    ItemIndex += 1
                 Loop
 
                 OT = Nothing
@@ -232,11 +232,11 @@ Partial Public Class NSDSystemTable
         Public Items As NSDWrite_ItemName() '項目の書き込みロケーションセットコレクション
         Public Sub New()
             Try
-                Dim AmI As Integer = 0 '項目ループ用
+                Dim ItemIndex As Integer = 0 '項目ループ用
                 Dim OT As New NSDOut_ItemNameInfo()
                 Do While (True)
                     Dim SP As Object() = Nothing
-                    Select Case AmI
+                    Select Case ItemIndex
                         Case 0 : SP = {100, NSDSystemTableWrite.NSD_Kind_TextIndex.Txt_No, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1 : SP = {100, NSDSystemTableWrite.NSD_Kind_TextIndex.Txt_Contents1, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2 : SP = {100, NSDSystemTableWrite.NSD_Kind_TextIndex.Txt_Contents2, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
@@ -247,9 +247,9 @@ Partial Public Class NSDSystemTable
                         Case Else
                             Exit Do
                     End Select
-                    ReDim Preserve Items(AmI)
-                    Items(AmI) = New NSDWrite_ItemName(SP)
-                    AmI += 1
+                    ReDim Preserve Items(ItemIndex)
+                    Items(ItemIndex) = New NSDWrite_ItemName(SP)
+                    ItemIndex += 1
                 Loop '項目数分ループ
 
                 OT = Nothing
@@ -267,11 +267,11 @@ Partial Public Class NSDSystemTable
         Public Item As NSDSearch_ItemName() = Nothing
         Public Sub New()
             Try
-                Dim AmI As Integer = 0
+                Dim ItemIndex As Integer = 0
                 Dim DispListStyle As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do While (True)
                     Dim Params As Object() = Nothing
-                    Select Case AmI
+                    Select Case ItemIndex
                         Case 0 : Params = {"単位№", StrPub_Field_Name_No, 100, "", "", DispListStyle}
                         Case 1 : Params = {"記号", "Str_UnitMark", 100, "", "", DispListStyle}
                         Case 2 : Params = {"単位名", "Str_UnitName", 100, "", "", DispListStyle}
@@ -279,9 +279,9 @@ Partial Public Class NSDSystemTable
                         Case 4 : Params = {"更新日", StrPub_Field_Name_DataInputLastDay, 100, "", "", DispListStyle}
                         Case Else : Exit Do
                     End Select
-                    ReDim Preserve Item(AmI)
-                    Item(AmI) = New NSDSearch_ItemName(Params)
-                    AmI += 1
+                    ReDim Preserve Item(ItemIndex)
+                    Item(ItemIndex) = New NSDSearch_ItemName(Params)
+                    ItemIndex += 1
                 Loop
 
             Catch ex As Exception : End Try
@@ -298,7 +298,7 @@ Partial Public Class NSDSystemTable
 
         Public Sub New()
             Try
-                Dim AmI As Integer = 0
+                Dim ItemIndex As Integer = 0
                 Dim ColNo As Integer = 0
                 Dim OT As New NSDOut_ItemNameInfo()
                 Dim ValueInfo As NSDOut_ItemName_ValueInfo = Nothing
@@ -307,7 +307,7 @@ Partial Public Class NSDSystemTable
                     ' ValueInfo is cleared on every pass, so case 5 is the only row that carries
                     ' it.
                     ValueInfo = Nothing
-                    Select Case AmI
+                    Select Case ItemIndex
                         '個別(MDB)項目
                         Case 0 : SP = {"単位№", StrPub_Field_Name_No, -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
                         Case 1 : SP = {"記号", "Str_UnitMark", -1, -1, "", NSD_OutItemRunStyle.Run_Normal, 0, "", "@", True}
@@ -322,14 +322,14 @@ Partial Public Class NSDSystemTable
                         Case Else
                             Exit Do
                     End Select
-                    ReDim Preserve Items(AmI)
-                    Items(AmI) = New NSDOut_ItemName(SP)
+                    ReDim Preserve Items(ItemIndex)
+                    Items(ItemIndex) = New NSDOut_ItemName(SP)
                     ' An empty display name falls back to OutName.
-                    If (String.IsNullOrEmpty(Items(AmI).DispName) = True) Then Items(AmI).DispName = Items(AmI).OutName
-                    Items(AmI).ColNo = ColNo
-                    If (ValueInfo IsNot Nothing) Then Items(AmI).ValueInfo = ValueInfo
+                    If (String.IsNullOrEmpty(Items(ItemIndex).DispName) = True) Then Items(ItemIndex).DispName = Items(ItemIndex).OutName
+                    Items(ItemIndex).ColNo = ColNo
+                    If (ValueInfo IsNot Nothing) Then Items(ItemIndex).ValueInfo = ValueInfo
                     ColNo += 1
-                    AmI += 1
+                    ItemIndex += 1
                 Loop
 
                 OT = Nothing
@@ -347,11 +347,11 @@ Partial Public Class NSDSystemTable
         Public Items As NSDWrite_ItemName() '項目の書き込みロケーションセットコレクション
         Public Sub New()
             Try
-                Dim AmI As Integer = 0 '項目ループ用
+                Dim ItemIndex As Integer = 0 '項目ループ用
                 Dim OT As New NSDOut_ItemNameInfo()
                 Do While (True)
                     Dim SP As Object() = Nothing
-                    Select Case AmI
+                    Select Case ItemIndex
                         Case 0 : SP = {100, NSDSystemTableWrite.NSD_Unit_TextIndex.Txt_No, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 1 : SP = {100, NSDSystemTableWrite.NSD_Unit_TextIndex.Txt_UnitMark, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
                         Case 2 : SP = {100, NSDSystemTableWrite.NSD_Unit_TextIndex.Txt_UnitName, 0, NSDTextBox.NSD_TEXT_CHANGE_OTHER_TEXT_STYLE.STYLE_NotChange, False, -1, -1}
@@ -362,9 +362,9 @@ Partial Public Class NSDSystemTable
                         Case Else
                             Exit Do
                     End Select
-                    ReDim Preserve Items(AmI)
-                    Items(AmI) = New NSDWrite_ItemName(SP)
-                    AmI += 1
+                    ReDim Preserve Items(ItemIndex)
+                    Items(ItemIndex) = New NSDWrite_ItemName(SP)
+                    ItemIndex += 1
                 Loop '項目数分ループ
 
                 OT = Nothing
@@ -382,11 +382,11 @@ Partial Public Class NSDSystemTable
         Public Item As NSDSearch_ItemName() = Nothing
         Public Sub New()
             Try
-                Dim AmI As Integer = 0
+                Dim ItemIndex As Integer = 0
                 Dim DispListStyle As NSDSearch_ItemName.NSDDispListStyle = NSDSearch_ItemName.NSDDispListStyle.Style_All
                 Do While (True)
                     Dim Params As Object() = Nothing
-                    Select Case AmI
+                    Select Case ItemIndex
                         Case 0 : Params = {"備考№", StrPub_Field_Name_No, 100, "", "", DispListStyle}
                         ' Any new contents column must be appended here as well, or its text will
                         ' not be reached by this search field.
@@ -397,9 +397,9 @@ Partial Public Class NSDSystemTable
                     End Select
                     ' As in the other tables, the array grows by one entry per case, so Item ends
                     ' with four entries.
-                    ReDim Preserve Item(AmI)
-                    Item(AmI) = New NSDSearch_ItemName(Params)
-                    AmI += 1
+                    ReDim Preserve Item(ItemIndex)
+                    Item(ItemIndex) = New NSDSearch_ItemName(Params)
+                    ItemIndex += 1
                 Loop
 
             Catch ex As Exception : End Try
