@@ -256,12 +256,12 @@ Public Class CYRIBEXBarcode : Implements System.IDisposable
                 Dim BCWidth As Integer = IntVal_Width
                 Dim BCHeight As Integer = IntVal_Height
                 'バーコードサイズに指定がない場合、バーコードサイズにPictureBoxのサイズを設定する
-                If (BCWidth <= 0) Then BCWidth = CInt(Me.Cls_PicBox.Width)
-                If (BCHeight <= 0) Then BCHeight = CInt(Me.Cls_PicBox.Height)
+                If (BCWidth <= 0) Then BCWidth = Me.Cls_PicBox.Width
+                If (BCHeight <= 0) Then BCHeight = Me.Cls_PicBox.Height
 
                 ' If this throws, the old image is already gone, so the PictureBox is left with no
                 ' image and the method returns False.
-                Me.Cls_PicBmp = New Bitmap(CInt(BCWidth), CInt(BCHeight))
+                Me.Cls_PicBmp = New Bitmap(BCWidth, BCHeight)
                 Me.Cls_PicBox.Image = Me.Cls_PicBmp
                 '写り込んだBitmapはこのクラス内で生成されたものだと記憶しておく
                 Me.BlnCls_PicBmpInCls = True
