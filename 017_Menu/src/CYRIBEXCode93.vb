@@ -1290,7 +1290,7 @@ Public Class CYRIBEXCode93
                             gr.ResetTransform()
                             ' The frame spans the full width with both quiet zones, from the left
                             ' edge bcX, and is as tall as the bars.
-                            gr.DrawRectangle(pen, CType(intStartPointY, Integer), CType(intQuiteZoneDrawHight, Integer), CType(intWidth, Integer), CType(intBarhightValue, Integer))
+                            gr.DrawRectangle(pen, intStartPointY, intQuiteZoneDrawHight, intWidth, intBarhightValue)
                         End Using
 
                     End If
