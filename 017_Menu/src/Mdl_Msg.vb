@@ -96,11 +96,11 @@ Module Mdl_Msg
                 If W_onwer Is Nothing Then
                     CYRIBEXMsgBox =
                         MessageBox.Show(StrWk_Prompt, GetMyAppTitle,
-                                         Buttons, CType(IconNo, MessageBoxIcon), DefaultButton)
+                                         Buttons, IconNo, DefaultButton)
                 Else
                     CYRIBEXMsgBox =
                         MessageBox.Show(W_onwer, StrWk_Prompt, GetMyAppTitle,
-                                         Buttons, CType(IconNo, MessageBoxIcon), DefaultButton)
+                                         Buttons, IconNo, DefaultButton)
                 End If
             Else
 
@@ -133,11 +133,11 @@ Module Mdl_Msg
                 If W_onwer Is Nothing Then
                     CYRIBEXMsgBox =
                         MessageBox.Show(StrWk_Prompt, StrWk_Title,
-                                         Buttons, CType(IconNo, MessageBoxIcon), DefaultButton)
+                                         Buttons, IconNo, DefaultButton)
                 Else
                     CYRIBEXMsgBox =
                         MessageBox.Show(W_onwer, StrWk_Prompt, StrWk_Title,
-                                         Buttons, CType(IconNo, MessageBoxIcon), DefaultButton)
+                                         Buttons, IconNo, DefaultButton)
                 End If
             End If
 
