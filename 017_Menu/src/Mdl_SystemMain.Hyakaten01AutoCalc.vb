@@ -74,7 +74,7 @@ Partial Module Mdl_SystemMain
                 ' indexes.
                 If HeaderItemCount >= intLoopCount_01 Then
                     CalciItemKind = 0
-                    CalciItemIndex = CInt(intLoopCount_01)
+                    CalciItemIndex = intLoopCount_01
 
                 ElseIf FooterStartIndex >= intLoopCount_01 Then
                     ' Line fields run from HeaderEndIndex up to and including FooterStartIndex,
@@ -102,11 +102,11 @@ Partial Module Mdl_SystemMain
                         ' first line field sets both.
                         If Meisai_1StartNo > CalciItemIndex Then
                             Meisai_1StartNo = CalciItemIndex
-                            .IntCls_Meisai_1StartIndex = CInt(intLoopCount_01)
+                            .IntCls_Meisai_1StartIndex = intLoopCount_01
                         End If
                         If Meisai_1EndNo < CalciItemIndex Then
                             Meisai_1EndNo = CalciItemIndex
-                            .IntCls_Meisai_1EndIndex = CInt(intLoopCount_01)
+                            .IntCls_Meisai_1EndIndex = intLoopCount_01
                         End If
                     End With
 

@@ -30,20 +30,20 @@ Partial Module Mdl_SystemMain
 
             Dim HeaderItemMaxCount As Integer = _
                 ClsPub_SystemTableWrite.GetTableFieldMaxCount(TblNo_1, _
-                                                              CInt(Row_Max), _
+                                                              Row_Max, _
                                                               NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, _
                                                               NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
             Dim MeisaiItemCount As Integer = _
                 ClsPub_SystemTableWrite.GetTableFieldMaxCount(TblNo_2, _
-                                                              CInt(Row_Max), _
+                                                              Row_Max, _
                                                               NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, _
                                                               NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
 
             Dim FooterItemMaxCount As Integer = _
                 ClsPub_SystemTableWrite.GetTableFieldMaxCount(TblNo_3, _
-                                                              CInt(Row_Max), _
+                                                              Row_Max, _
                                                               NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, _
                                                               NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
