@@ -28,7 +28,7 @@ Partial Public Class NSD_SeikyuPrint
               .Bln_Print = False
               ' Column 0 is the caption and column 1 the data. Printed captions use Gothic 10
               ' and data uses Mincho 10, except the サイズ and ケース captions, which use Gothic 8.
-              Select Case CType(i_colums, NSD_Item_Index2Style)
+              Select Case i_colums
                 Case NSD_Item_Index2Style.Style_Title
                   .Int_ItemStyle = CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleName
                 Case NSD_Item_Index2Style.Style_Data
@@ -41,11 +41,11 @@ Partial Public Class NSD_SeikyuPrint
               ' Written once per column with the same value, so every row, printed or not, is
               ' marked as having both a caption and a data cell.
               ClsRef_Info.Int_MeisaiItemsStyle(CInt(i_row)) = CYRIBEXPrinterPrintInfo.NSD_Seikyu_LayoutInfo.NSD_ItemUsed_Style.Style_TitleAndData
-              Select Case CType(i_row, NSD_Meisai_Index)
+              Select Case i_row
                 Case NSD_Meisai_Index.Index_Day1
                   .Bln_Print = True
                   .Str_ItemName = "日付"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "日付"
                       .Sng_Print_X = 10.0!
@@ -70,7 +70,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_NDenpyouNo
                   .Bln_Print = True
                   .Str_ItemName = "入金伝票番号"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 14.0!
@@ -88,7 +88,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_NyuukinKbn
                   .Bln_Print = True
                   .Str_ItemName = "入金区分"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 62.0!
@@ -104,7 +104,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_NyuukinKin
                   .Bln_Print = True
                   .Str_ItemName = "入金金額"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 66.5!
@@ -129,7 +129,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_NyuukinBikou
                   .Bln_Print = True
                   .Str_ItemName = "入金備考"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 27.0!
@@ -144,7 +144,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_NyuukinTotal
                   .Bln_Print = True
                   .Str_ItemName = "ご入金額"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "ご入金額"
                       .Sng_Print_X = 62.0!
@@ -170,7 +170,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_DenpyouNo
                   .Bln_Print = True
                   .Str_ItemName = "伝票番号"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "伝票番号"
                       .Sng_Print_X = 14.0!
@@ -187,7 +187,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_HinName
                   .Bln_Print = True
                   .Str_ItemName = "品名"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "品名・規格"
                       .Sng_Print_X = 23.0!
@@ -203,7 +203,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_Kikaku
                   .Bln_Print = True
                   .Str_ItemName = "規格"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 23.0!
@@ -217,7 +217,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_Color
                   .Bln_Print = True
                   .Str_ItemName = "色"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "色/入数"
                       .Sng_Print_X = 41.5!
@@ -233,7 +233,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_Irisuu
                   .Bln_Print = True
                   .Str_ItemName = "入数"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 41.5!
@@ -254,7 +254,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_Size
                   .Bln_Print = True
                   .Str_ItemName = "サイズ"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       ' Half-width katakana in the 8-point font at Y 22.2. It pairs with the
                       ' /ｹｰｽ caption at Y 22.8, so the two small captions sit just above and
@@ -271,7 +271,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_Case
                   .Bln_Print = True
                   .Str_ItemName = "ケース"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "/ｹｰｽ"
                       .Sng_Print_X = 49.0!
@@ -292,7 +292,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_Unit
                   .Bln_Print = True
                   .Str_ItemName = "単位"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "単位"
                       ' Caption and data are both centered in width 3.5 at X 52.0, so they line
@@ -312,7 +312,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_Suu
                   .Bln_Print = True
                   .Str_ItemName = "数量"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "数量"
                       .Sng_Print_X = 54.5!
@@ -335,7 +335,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_Tanka
                   .Bln_Print = True
                   .Str_ItemName = "単価"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "単価"
                       .Sng_Print_X = 59.0!
@@ -359,7 +359,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_Kin
                   .Bln_Print = True
                   .Str_ItemName = "金額"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = "金額"
                       .Sng_Print_X = 66.5!
@@ -382,7 +382,7 @@ Partial Public Class NSD_SeikyuPrint
                   ' 備考 prints. The same holds for 商品コード below.
                   .Bln_Print = False
                   .Str_ItemName = "備考"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 25.0!
@@ -396,7 +396,7 @@ Partial Public Class NSD_SeikyuPrint
                 Case NSD_Meisai_Index.Index_GoodsCode
                   .Bln_Print = False
                   .Str_ItemName = "商品コード"
-                  Select Case CType(i_colums, NSD_Item_Index2Style)
+                  Select Case i_colums
                     Case NSD_Item_Index2Style.Style_Title
                       .Str_FixData = ""
                       .Sng_Print_X = 25.0!
@@ -412,7 +412,7 @@ Partial Public Class NSD_SeikyuPrint
               ' standard Gothic caption font or Mincho data font here, so no cell leaves this
               ' method with Cls_Font set to Nothing.
               If .Cls_Font Is Nothing Then
-                Select Case CType(i_colums, NSD_Item_Index2Style)
+                Select Case i_colums
                   Case NSD_Item_Index2Style.Style_Title
                     .Cls_Font = CType(Cls_SPrint.StdFont.MS_GOSIKKU_10.Clone, CYRIBEXClass.NSD_FontInfo.NSDFontInfo)
                   Case NSD_Item_Index2Style.Style_Data
