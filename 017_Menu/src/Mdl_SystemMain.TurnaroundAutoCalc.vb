@@ -19,7 +19,7 @@ Partial Module Mdl_SystemMain
             Dim HeaderKind As NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = _
                 NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround
 
-            Dim Row_Max As Integer = 9
+            Dim DataNo As Integer = 9
 
             Dim TblNo_1 As NSDSystemTable.TableNo
             Dim TblNo_2 As NSDSystemTable.TableNo
@@ -30,20 +30,20 @@ Partial Module Mdl_SystemMain
 
             Dim HeaderItemMaxCount As Integer = _
                 ClsPub_SystemTableWrite.GetTableFieldMaxCount(TblNo_1, _
-                                                              Row_Max, _
+                                                              DataNo, _
                                                               NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, _
                                                               NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
             Dim MeisaiItemCount As Integer = _
                 ClsPub_SystemTableWrite.GetTableFieldMaxCount(TblNo_2, _
-                                                              Row_Max, _
+                                                              DataNo, _
                                                               NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, _
                                                               NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
 
             Dim FooterItemMaxCount As Integer = _
                 ClsPub_SystemTableWrite.GetTableFieldMaxCount(TblNo_3, _
-                                                              Row_Max, _
+                                                              DataNo, _
                                                               NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, _
                                                               NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
