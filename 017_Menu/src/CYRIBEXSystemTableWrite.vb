@@ -55,7 +55,7 @@ Partial Public Class NSDSystemTableWrite
                     .Txt_InputString = INPUT_STRING.ZipCode
                     .Int_InputStyle = CYRIBEX_TEXT_INPUT_STYLE.INPUT_ZIPCODE
                     ' The zip code links to field 0 of link table 2.
-                    .Int_LinkTableNo = 2
+                    .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_ZipCode
                     .Str_LinkFieldNo = IntToString(0)
                     ' Int_SkipGroupNo splits the fields into blocks. Fields 3 to 11 (contact and
                     ' invoice-slip fields) use 1, billing settings 12 to 27 use 2, and the
@@ -68,7 +68,7 @@ Partial Public Class NSDSystemTableWrite
                     .Txt_IMEMode = System.Windows.Forms.ImeMode.On
                     .Txt_InputString = INPUT_STRING.ALL
                     .Int_InputStyle = CYRIBEX_TEXT_INPUT_STYLE.INPUT_ADDRESS
-                    .Int_LinkTableNo = 2
+                    .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_ZipCode
                     ' The address link joins several parts of link table 2 with "+": field 2,
                     ' field 3, the token "[NoNothing CrLf]", then field 4. The address box below
                     ' allows up to three lines.

@@ -828,7 +828,7 @@ Partial Public Class NSDSystemTableWrite
                         .Txt_InputString = NSDTextBox.INPUT_STRING.Number
                         ' With Style_SetIDValue, this is the only field in the file linked to
                         ' table 3, field 0.
-                        .Int_LinkTableNo = 3
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                         .Str_LinkFieldNo = IntToString(0)
                         .Int_Specially_InputStyle = NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue
                         '===================================■
@@ -878,7 +878,7 @@ Partial Public Class NSDSystemTableWrite
                             NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_ZIPCODE
                         ' The zip code and the address both link to table 2; the zip code uses
                         ' field 0 alone.
-                        .Int_LinkTableNo = 2
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_ZipCode
                         .Str_LinkFieldNo = IntToString(0)
 
                         '===================================■
@@ -894,7 +894,7 @@ Partial Public Class NSDSystemTableWrite
                         .Int_InputStyle = _
                                 NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_ADDRESS
 
-                        .Int_LinkTableNo = 2
+                        .Int_LinkTableNo = NSDSystemTable.TableNo.Tbl_ZipCode
                         ' The link spec joins, with "+", field 2 and field 3 of table 2, then the
                         ' literal "[NoNothing CrLf]" token, then field 4, in that order. The zip
                         ' code names only field 0 of the same table; this is the only spec in the
