@@ -117,7 +117,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim ItemIndex As Integer = 0 '項目ループ用
-                Dim OT As New NSDOut_ItemNameInfo()
                 Do While (True)
                     Dim SP As Object() = Nothing
                     Select Case ItemIndex
@@ -137,8 +136,6 @@ Partial Public Class NSDSystemTable
                     Items(ItemIndex) = New NSDWrite_ItemName(SP)
                     ItemIndex += 1
                 Loop '項目数分ループ
-
-                OT = Nothing
 
             Catch ex As Exception : End Try
         End Sub
@@ -233,7 +230,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim ItemIndex As Integer = 0 '項目ループ用
-                Dim OT As New NSDOut_ItemNameInfo()
                 Do While (True)
                     Dim SP As Object() = Nothing
                     Select Case ItemIndex
@@ -251,8 +247,6 @@ Partial Public Class NSDSystemTable
                     Items(ItemIndex) = New NSDWrite_ItemName(SP)
                     ItemIndex += 1
                 Loop '項目数分ループ
-
-                OT = Nothing
 
             Catch ex As Exception : End Try
         End Sub
@@ -348,7 +342,6 @@ Partial Public Class NSDSystemTable
         Public Sub New()
             Try
                 Dim ItemIndex As Integer = 0 '項目ループ用
-                Dim OT As New NSDOut_ItemNameInfo()
                 Do While (True)
                     Dim SP As Object() = Nothing
                     Select Case ItemIndex
@@ -366,8 +359,6 @@ Partial Public Class NSDSystemTable
                     Items(ItemIndex) = New NSDWrite_ItemName(SP)
                     ItemIndex += 1
                 Loop '項目数分ループ
-
-                OT = Nothing
 
             Catch ex As Exception : End Try
         End Sub
