@@ -46,7 +46,6 @@ Partial Module Mdl_SystemMain
 
             '帳票（売上伝票データ）テーブルの場所を指定
             If ClsPub_UriageDenpyou_Header_Hyakaten02_Data Is Nothing Then ClsPub_UriageDenpyou_Header_Hyakaten02_Data = New NSDSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info
-            Dim IntLc_MeisaiCount As Integer
             If ClsPub_UriageDenpyou_Meisai_Hyakaten02_Data Is Nothing Then
                 ' ReDim with upper bound 7 gives eight detail-row objects, indices 0 to 7.
                 ReDim ClsPub_UriageDenpyou_Meisai_Hyakaten02_Data(7)
@@ -262,8 +261,6 @@ Partial Module Mdl_SystemMain
             Dim IntLc_Max_M As Integer = 0 'CSVの範囲(明細)
             Dim IntLc_Max_Cell As Integer = 0 'CSVの範囲(セル)
             Dim IntLc_Max_MeisaiCount As Integer = 0 'CSVの範囲(明細)
-            Dim IntLc_MeisaiFirstNumber As Integer '初めの指定行
-            Dim IntLc_MeisaiMaxNumber As Integer '最終の指定行
 
 
             'CSV連携の範囲を特定する

@@ -238,7 +238,6 @@ Partial Module Mdl_SystemMain
                                         ByRef ClsRef_Info As Object) As Boolean
         Dim BlnRtn As Boolean
         Dim StrFileName As String
-        Dim StrWK As String
         BlnRtn = False
         Try
 
@@ -264,7 +263,6 @@ Partial Module Mdl_SystemMain
     Public Function Write_MyCompanyInfo(ByVal ClsVal_Info As Object) As Boolean
         Dim BlnRtn As Boolean
         Dim StrFileName As String
-        Dim StrWK As String
         BlnRtn = False
         Try
             StrFileName = ClsPub_PgInfo.Str_SystemDataFolder
@@ -345,7 +343,6 @@ Partial Module Mdl_SystemMain
                                         ByRef ClsRef_Info As Object) As Boolean
         Dim BlnRtn As Boolean
         Dim StrFileName As String
-        Dim StrWK As String
         BlnRtn = False
         Try
 
@@ -372,7 +369,6 @@ Partial Module Mdl_SystemMain
     Public Function Write_CustomerGroupInfo(ByVal ClsVal_Info As Object) As Boolean
         Dim BlnRtn As Boolean
         Dim StrFileName As String
-        Dim StrWK As String
         BlnRtn = False
         Try
             StrFileName = ClsPub_PgInfo.Str_SystemDataFolder

@@ -61,7 +61,6 @@ Partial Module Mdl_SystemMain
             '印刷情報保持クラス作成
             Dim ClsLocal_PrinterInfo As NSDPrinterInfo = Nothing
             Dim StrLocal_PrinterFolder As String = Nothing       '書き込むフォルダ
-            Dim IntLocal_StdPattenIndex As Integer
 
             '---------------------------------------------
             If (ClsRef_DKind.Cls_PrintInfo Is Nothing) Then

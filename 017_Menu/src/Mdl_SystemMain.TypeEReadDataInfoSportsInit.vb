@@ -423,7 +423,6 @@ Partial Module Mdl_SystemMain
         Try
             Dim Denpyou_Kind As Integer
             Dim CsvFileName As String
-            Dim FldMaxCount As Integer
             Dim PrinterFileName As String
 
             ClsDenpyouInfo = New NSD_DenpyoDataInfo
