@@ -31,8 +31,8 @@ Partial Public Class NSDDenpyouPrint
 
             Dim Sng_Print_X1 As Single, Sng_Print_Y1 As Single, Sng_Print_X1_Tmp As Single, Sng_Print_Y1_Tmp As Single
             Dim Sng_Print_X2 As Single, Sng_Print_Y2 As Single, Sng_Print_X2_Tmp As Single, Sng_Print_Y2_Tmp As Single
-            Dim Sng_Print_X3 As Single, Sng_Print_Y3 As Single, Sng_Print_X3_Tmp As Single, Sng_Print_Y3_Tmp As Single
-            Dim Sng_Print_X4 As Single, Sng_Print_Y4 As Single, Sng_Print_X4_Tmp As Single, Sng_Print_Y4_Tmp As Single
+            Dim Sng_Print_X3 As Single, Sng_Print_Y3 As Single
+            Dim Sng_Print_X4 As Single, Sng_Print_Y4 As Single
 
             IntLineCnt = 1
             cnt = 3  '【前回請求残高】
