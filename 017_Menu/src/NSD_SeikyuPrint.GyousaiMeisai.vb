@@ -27,7 +27,6 @@ Partial Public Class NSD_SeikyuPrint
     ''' </summary>
     Private Sub Init_Meisai(ByRef ClsRef_Info As NSD_Seikyu_LayoutInfo)
       Try
-        Dim Int_Hedder_Index As Integer
         Dim Int_Index1 As NSD_Meisai_Index
         Dim Int_Index2 As NSD_Item_Index2Style
 
