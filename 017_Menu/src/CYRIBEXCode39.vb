@@ -530,9 +530,9 @@ Public Class CYRIBEXCode39
                 If Cls_DATAINFO.Bln_FontSize_Auto Then
 
                   'フォントの大きさ
-                  Dim IntVal_FontSizeFont As Single = Cls_BarCode.GetFontSizeStdWidth(Cls_g, Cls_DATAINFO.Cls_Font.Name, IntVal_SourceOneCharacterWidth, False, 15.0!, 7.7!, Nothing)
+                  Dim Sng_FontSize As Single = Cls_BarCode.GetFontSizeStdWidth(Cls_g, Cls_DATAINFO.Cls_Font.Name, IntVal_SourceOneCharacterWidth, False, 15.0!, 7.7!, Nothing)
 
-                  FontAuto = New Font(Cls_DATAINFO.Cls_Font.Name, IntVal_FontSizeFont)
+                  FontAuto = New Font(Cls_DATAINFO.Cls_Font.Name, Sng_FontSize)
                   NameSize = Cls_g.MeasureString("0", FontAuto)
                 End If
 
@@ -741,9 +741,9 @@ Public Class CYRIBEXCode39
                     If Cls_DATAINFO.Bln_FontSize_Auto Then
 
                       'フォントの大きさ
-                      Dim IntVal_FontSizeFont As Single = Cls_BarCode.GetFontSizeStdWidth(Cls_g, Cls_DATAINFO.Cls_Font.Name, IntVal_SourceOneCharacterWidth, False, 15.0!, 7.7!, Nothing)
+                      Dim Sng_FontSize As Single = Cls_BarCode.GetFontSizeStdWidth(Cls_g, Cls_DATAINFO.Cls_Font.Name, IntVal_SourceOneCharacterWidth, False, 15.0!, 7.7!, Nothing)
 
-                      FontUse = New Font(Cls_DATAINFO.Cls_Font.Name, IntVal_FontSizeFont)
+                      FontUse = New Font(Cls_DATAINFO.Cls_Font.Name, Sng_FontSize)
                       NameSize = Cls_g.MeasureString("0", FontUse)
                     Else
                       ' A copy, so the Finally can dispose FontUse without disposing the
