@@ -583,7 +583,7 @@ Public Class CYRIBEXCodeITF
 						End If
 						Dim SizTmp_Print As SizeF
 						SizTmp_Print = Gra.MeasureString("0", Cls_DATAINFO.Cls_Font)
-						Dim StrTmp_Font As Font = Nothing
+						Dim ClsTmp_Font As Font = Nothing
 						Try
 							Select Case Cls_DATAINFO.Int_SourceCodePrint_WidthStyle
 								Case CYRIBEXCodeITF.CYRIBEX_CODE_ITF_PRINT_SOURCECODE_WIDTH_STYLE.Normal
@@ -597,17 +597,17 @@ Public Class CYRIBEXCodeITF
 									' characters gives 30.77, so 31 px per character.
 									Dim IntTmp_WStdc As Integer = (IntTmp_BarCodeW / StrTmp_Str.Length)
 									If Cls_DATAINFO.Int_SourceCodePrint_WidthStyle = CYRIBEXCodeITF.CYRIBEX_CODE_ITF_PRINT_SOURCECODE_WIDTH_STYLE.BarcodeWidth_FontSizeAuto Then
-										Dim StrTmp_NewFontSize As Single = Cls_BarCode.GetFontSizeStdWidth(Gra, Cls_DATAINFO.Cls_Font.Name, IntTmp_WStdc, False, 15.0F, 7.7F, Nothing)
-										StrTmp_Font = New Font(Cls_DATAINFO.Cls_Font.Name, StrTmp_NewFontSize)
-										SizTmp_Print = Gra.MeasureString("0", StrTmp_Font)
+										Dim SngTmp_NewFontSize As Single = Cls_BarCode.GetFontSizeStdWidth(Gra, Cls_DATAINFO.Cls_Font.Name, IntTmp_WStdc, False, 15.0F, 7.7F, Nothing)
+										ClsTmp_Font = New Font(Cls_DATAINFO.Cls_Font.Name, SngTmp_NewFontSize)
+										SizTmp_Print = Gra.MeasureString("0", ClsTmp_Font)
 									End If
 							End Select
 
 						Catch fe As Exception
 						Finally
-							If StrTmp_Font IsNot Nothing Then
-								StrTmp_Font.Dispose()
-								StrTmp_Font = Nothing
+							If ClsTmp_Font IsNot Nothing Then
+								ClsTmp_Font.Dispose()
+								ClsTmp_Font = Nothing
 							End If
 						End Try
 
@@ -876,7 +876,7 @@ Public Class CYRIBEXCodeITF
 									'バーコードの上に印字する
 								End If
 
-								Dim StrTmp_Font As Font = Nothing
+								Dim ClsTmp_Font As Font = Nothing
 								Try
 									Select Case Cls_DATAINFO.Int_SourceCodePrint_WidthStyle
 										Case CYRIBEXCodeITF.CYRIBEX_CODE_ITF_PRINT_SOURCECODE_WIDTH_STYLE.Normal
@@ -913,20 +913,20 @@ Public Class CYRIBEXCodeITF
 											' width and is centred in it.
 											Dim IntTmp_WStdc As Integer = (IntTmp_BarCodeW / StrTmp_Str.Length)
 											If Cls_DATAINFO.Int_SourceCodePrint_WidthStyle = CYRIBEXCodeITF.CYRIBEX_CODE_ITF_PRINT_SOURCECODE_WIDTH_STYLE.BarcodeWidth_FontSizeAuto Then
-												Dim StrTmp_NewFontSize As Single = Cls_BarCode.GetFontSizeStdWidth(Gra, Cls_DATAINFO.Cls_Font.Name, IntTmp_WStdc, False, 15.0F, 7.7F, Nothing)
-												StrTmp_Font = New Font(Cls_DATAINFO.Cls_Font.Name, StrTmp_NewFontSize)
-												SizTmp_Print = Gra.MeasureString("0", StrTmp_Font)
+												Dim SngTmp_NewFontSize As Single = Cls_BarCode.GetFontSizeStdWidth(Gra, Cls_DATAINFO.Cls_Font.Name, IntTmp_WStdc, False, 15.0F, 7.7F, Nothing)
+												ClsTmp_Font = New Font(Cls_DATAINFO.Cls_Font.Name, SngTmp_NewFontSize)
+												SizTmp_Print = Gra.MeasureString("0", ClsTmp_Font)
 											Else
 												' A clone is drawn with so that the Finally block
-												' can dispose StrTmp_Font without destroying the
+												' can dispose ClsTmp_Font without destroying the
 												' font held by DATAINFO.
-												StrTmp_Font = Cls_DATAINFO.Cls_Font.Clone
+												ClsTmp_Font = Cls_DATAINFO.Cls_Font.Clone
 											End If
 											Dim StrTmp_CharacterPrint As String = Nothing
 											For IntTmp_Cnt = 0 To StrTmp_Str.Length - 1
 												StrTmp_CharacterPrint = StrTmp_Str.Substring(IntTmp_Cnt, 1)
 												Gra.ResetTransform()
-												Dim Siz2 As SizeF = Gra.MeasureString(StrTmp_CharacterPrint, StrTmp_Font)
+												Dim Siz2 As SizeF = Gra.MeasureString(StrTmp_CharacterPrint, ClsTmp_Font)
 												'印字開始
 												Dim PrintStart As Integer = (CLng(IntTmp_WStdc - Siz2.Width) \ 2)
 												If PrintStart < 0 Then
@@ -939,7 +939,7 @@ Public Class CYRIBEXCodeITF
 													stf1.FormatFlags = StringFormatFlags.FitBlackBox Or StringFormatFlags.NoWrap
 													Using Brs1 As SolidBrush = New SolidBrush(Color.Black)
 														'対象文字
-														Gra.DrawString(StrTmp_CharacterPrint, StrTmp_Font, Brs1, 0, 0, stf1)
+														Gra.DrawString(StrTmp_CharacterPrint, ClsTmp_Font, Brs1, 0, 0, stf1)
 													End Using
 												End Using
 											Next
@@ -948,9 +948,9 @@ Public Class CYRIBEXCodeITF
 
 								Catch fe As Exception
 								Finally
-									If StrTmp_Font IsNot Nothing Then
-										StrTmp_Font.Dispose()
-										StrTmp_Font = Nothing
+									If ClsTmp_Font IsNot Nothing Then
+										ClsTmp_Font.Dispose()
+										ClsTmp_Font = Nothing
 									End If
 								End Try
 
