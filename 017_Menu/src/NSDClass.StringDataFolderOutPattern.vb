@@ -106,24 +106,24 @@ Partial Public Class NSDClass
                 StrRef_BeforeString = Nothing
                 StrRef_AfterString = Nothing
 
-                Dim StrW_Lop As Integer
-                Dim StrW_LastNumberIndex As Integer = -1
+                Dim IntW_Lop As Integer
+                Dim IntW_LastNumberIndex As Integer = -1
                 ' Only half-width 0 to 9 are looked for, and the highest index among them is the
                 ' last digit.
-                For StrW_Lop = 0 To 9
-                    Dim StrW_LastIndexThisCheck As Integer = StrVal_Source.LastIndexOf(StrW_Lop.ToString())
-                    If StrW_LastNumberIndex < StrW_LastIndexThisCheck Then
-                        StrW_LastNumberIndex = StrW_LastIndexThisCheck
+                For IntW_Lop = 0 To 9
+                    Dim IntW_LastIndexThisCheck As Integer = StrVal_Source.LastIndexOf(IntW_Lop.ToString())
+                    If IntW_LastNumberIndex < IntW_LastIndexThisCheck Then
+                        IntW_LastNumberIndex = IntW_LastIndexThisCheck
                     End If
                 Next
-                If StrW_LastNumberIndex = -1 Then
+                If IntW_LastNumberIndex = -1 Then
                     Exit Try
                 End If
 
                 ' E.g. "ab12cd": the last digit is at index 3, giving before "ab1" and after "cd".
                 ' The digit itself is dropped from both parts.
-                StrRef_BeforeString = StrVal_Source.Substring(0, StrW_LastNumberIndex)
-                StrRef_AfterString = StrVal_Source.Substring(StrW_LastNumberIndex + 1)
+                StrRef_BeforeString = StrVal_Source.Substring(0, IntW_LastNumberIndex)
+                StrRef_AfterString = StrVal_Source.Substring(IntW_LastNumberIndex + 1)
                 GetLastNumericBeforeAndAfter = True
             Catch ex As Exception
             End Try
