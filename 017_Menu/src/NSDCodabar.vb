@@ -239,17 +239,17 @@ Public Class NSDCodabar
             Dim i As Int32 = 0
             Select Case IntVal_Style
                 Case NSD_NW7_CHECKDEGIT_STYLE.STYLE_7DR, NSD_NW7_CHECKDEGIT_STYLE.STYLE_7DSR
-                    Dim Int_CodeTotal As String = Nothing
+                    Dim Str_CodeTotal As String = Nothing
                     Dim Str_OneStr As String = Nothing
                     For i = 0 To StrVal_Code.Length - 1
                         Str_OneStr = StrVal_Code.Substring(i, 1)
                         If IsNumeric(Str_OneStr) = True Then
-                            Int_CodeTotal &= Str_OneStr
+                            Str_CodeTotal &= Str_OneStr
                         End If
                     Next
                     ' Only the digits are kept and reduced one digit at a time, so "a123a" gives
                     ' 123 Mod 7 = 4 and the check character "4".
-                    Int_Result = GetDigitsMod(Int_CodeTotal, 7)
+                    Int_Result = GetDigitsMod(Str_CodeTotal, 7)
                     Select Case IntVal_Style
                         Case NSD_NW7_CHECKDEGIT_STYLE.STYLE_7DSR
                             If Int_Result Then
@@ -272,17 +272,17 @@ Public Class NSDCodabar
                         Int_Result = 16 - Int_Result
                     End If
                 Case NSD_NW7_CHECKDEGIT_STYLE.STYLE_9DR, NSD_NW7_CHECKDEGIT_STYLE.STYLE_9DSR
-                    Dim Int_CodeTotal As String = Nothing
+                    Dim Str_CodeTotal As String = Nothing
                     Dim Str_OneStr As String = Nothing
                     For i = 0 To StrVal_Code.Length - 1
                         Str_OneStr = StrVal_Code.Substring(i, 1)
                         If IsNumeric(Str_OneStr) = True Then
-                            Int_CodeTotal &= Str_OneStr
+                            Str_CodeTotal &= Str_OneStr
                         End If
                     Next
                     ' The digits are read the same way as for 7DR: 123 Mod 9 = 6, and 9DSR turns
                     ' it into 9 - 6 = 3.
-                    Int_Result = GetDigitsMod(Int_CodeTotal, 9)
+                    Int_Result = GetDigitsMod(Str_CodeTotal, 9)
                     Select Case IntVal_Style
                         Case NSD_NW7_CHECKDEGIT_STYLE.STYLE_9DSR
                             If Int_Result Then
