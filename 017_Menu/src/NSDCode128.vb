@@ -1189,7 +1189,7 @@ Public Class NSDCode128
                         cls_Gr.ResetTransform()
 
                         lay_X = Int_Left_X + Int_QTX
-                        Dim Int_Codeseq As String = Nothing
+                        Dim Str_Codeseq As String = Nothing
                         Dim Int_CodeNumber As Integer = 0
                         Dim Nsd_NowCodeType As NSD_CODE128_CODE_TYPE = NSD_CODE128_CODE_TYPE.CODE_UNKNOWN
                         Dim bln_AfterShift As Boolean = False
@@ -1201,15 +1201,15 @@ Public Class NSDCode128
                                 ' スタートコードを印字する
                                 Select Case Cls_Data.Int_CodeType
                                     Case NSD_CODE128_CODE_TYPE.CODE_A
-                                        Int_Codeseq = Me.StrCls_CODE128_BitCode(103)
+                                        Str_Codeseq = Me.StrCls_CODE128_BitCode(103)
                                     Case NSD_CODE128_CODE_TYPE.CODE_B
-                                        Int_Codeseq = Me.StrCls_CODE128_BitCode(104)
+                                        Str_Codeseq = Me.StrCls_CODE128_BitCode(104)
                                     Case NSD_CODE128_CODE_TYPE.CODE_C
-                                        Int_Codeseq = Me.StrCls_CODE128_BitCode(105)
+                                        Str_Codeseq = Me.StrCls_CODE128_BitCode(105)
                                 End Select
                                 ' The start symbol comes from the first segment's set: 103 for A,
                                 ' 104 for B, 105 for C.
-                                PrintBarCode(cls_Gr, br_Backcolor, Int_Codeseq, lay_X, lay_Y, Int_MinmumLineWidth, Int_Height)
+                                PrintBarCode(cls_Gr, br_Backcolor, Str_Codeseq, lay_X, lay_Y, Int_MinmumLineWidth, Int_Height)
                                 lay_X = lay_X + Me.DATAINFO.Int_BetweenCharctersWidth
                             End If
 
@@ -2017,7 +2017,7 @@ DataEnd:
     Public Function GetCodeType(ByRef ByteRef_Data() As Byte, _
                                 ByVal IntVal_CheckIndex As Integer, _
                                 ByVal IntVal_Priority As NSD_CODE128_CODE_TYPE) As NSD_CODE128_CODE_TYPE
-        Dim Bln_Result As NSD_CODE128_CODE_TYPE = NSD_CODE128_CODE_TYPE.CODE_UNKNOWN
+        Dim Nsd_Result As NSD_CODE128_CODE_TYPE = NSD_CODE128_CODE_TYPE.CODE_UNKNOWN
         Try
             ' Tries the preferred set first, then the other. Bytes 0 to 31 exist only in A, 96 to
             ' 127 only in B, and 32 to 95 in both. Priority A with "a" (97) gives B. Any other
@@ -2026,24 +2026,24 @@ DataEnd:
                 Case NSD_CODE128_CODE_TYPE.CODE_A
                     If Me.Cls_CODE_A.IndexOf(System.Convert.ToInt32(ByteRef_Data(IntVal_CheckIndex))) = -1 Then
                         If Me.Cls_CODE_B.IndexOf(System.Convert.ToInt32(ByteRef_Data(IntVal_CheckIndex))) <> -1 Then
-                            Bln_Result = NSD_CODE128_CODE_TYPE.CODE_B
+                            Nsd_Result = NSD_CODE128_CODE_TYPE.CODE_B
                         End If
                     Else
-                        Bln_Result = NSD_CODE128_CODE_TYPE.CODE_A
+                        Nsd_Result = NSD_CODE128_CODE_TYPE.CODE_A
                     End If
                 Case NSD_CODE128_CODE_TYPE.CODE_B
                     If Me.Cls_CODE_B.IndexOf(System.Convert.ToInt32(ByteRef_Data(IntVal_CheckIndex))) = -1 Then
                         If Me.Cls_CODE_A.IndexOf(System.Convert.ToInt32(ByteRef_Data(IntVal_CheckIndex))) <> -1 Then
-                            Bln_Result = NSD_CODE128_CODE_TYPE.CODE_A
+                            Nsd_Result = NSD_CODE128_CODE_TYPE.CODE_A
                         End If
                     Else
-                        Bln_Result = NSD_CODE128_CODE_TYPE.CODE_B
+                        Nsd_Result = NSD_CODE128_CODE_TYPE.CODE_B
                     End If
             End Select
 
         Catch ex As Exception
         End Try
-        Return Bln_Result
+        Return Nsd_Result
     End Function
 
 #End Region
