@@ -732,10 +732,10 @@ ChangeCheckEnd:
 
                     ' フォントHeightサイズ決定
                     SngCls_Standard_FontHeight = 2.75 * (GetAllSymbolCount(False, NSD_CODE_UPC_STYLE.AUTO, NSD_CODE_UPC_ADDSYMBOL_STYLE.ADDSYMBOL_UNKNOWN) * IntMinimumLineWidth / IntAllWidth_Pixel)
-                    Dim SngFontHeight As Integer = CInt(Fix(SngCls_Standard_FontHeight * SngRate_Y + 0.9))
+                    Dim IntFontHeight As Integer = CInt(Fix(SngCls_Standard_FontHeight * SngRate_Y + 0.9))
 
                     ' フォント取得
-                    SngCls_FontPoint = Cls_BarCode.GetFontSizeStdHeight(g, Cls_DATAINFO.Str_FontName, SngFontHeight, True, IntMinimumLineWidth * 7, 9, 7.7, Nothing)
+                    SngCls_FontPoint = Cls_BarCode.GetFontSizeStdHeight(g, Cls_DATAINFO.Str_FontName, IntFontHeight, True, IntMinimumLineWidth * 7, 9, 7.7, Nothing)
 
                     ' キャラクタフォント設定
                     Call Dispose_Font()
@@ -769,14 +769,14 @@ ChangeCheckEnd:
                     ' キャラクタ印字フォント確定処理
                     ' キャラクタ印字フォントの方が大きくなるのを防ぐため
                     ' 小の場合
-                    SngFontHeight = 0
+                    IntFontHeight = 0
                     Select Case Cls_DATAINFO.Int_QuietZoneCharcterSize
                         Case NSD_CODE_UPC_QUIETZONECHARCTER_SIZE.SIZE_SMALL
-                            SngFontHeight = CInt(Fix((Cls_SIZEINFO.Sng_SymbolChar_StartEnd_Bottom - Cls_SIZEINFO.Sng_SymbolChar_StartEnd_Top) * SngRate_Y + 0.9))
+                            IntFontHeight = CInt(Fix((Cls_SIZEINFO.Sng_SymbolChar_StartEnd_Bottom - Cls_SIZEINFO.Sng_SymbolChar_StartEnd_Top) * SngRate_Y + 0.9))
                             ' SngRate_Yを使うと+0.9が発生しやすい
-                            SngFontHeight = SngFontHeight + Cls_DATAINFO.Int_QuietZonePrintHoseiHeight
+                            IntFontHeight = IntFontHeight + Cls_DATAINFO.Int_QuietZonePrintHoseiHeight
 
-                            SngCls_FontPoint_QuiteZone = Cls_BarCode.GetFontSizeStdHeight(g, Cls_DATAINFO.Str_FontName, SngFontHeight, True, IntMinimumLineWidth * 4, 9, 7.7, Nothing)
+                            SngCls_FontPoint_QuiteZone = Cls_BarCode.GetFontSizeStdHeight(g, Cls_DATAINFO.Str_FontName, IntFontHeight, True, IntMinimumLineWidth * 4, 9, 7.7, Nothing)
 
                         Case NSD_CODE_UPC_QUIETZONECHARCTER_SIZE.SIZE_STANDARD
                             ' キャラクタと同じ場合
@@ -1290,10 +1290,10 @@ ChangeCheckEnd:
                         ' The digit font aims at 2.75 mm scaled by the same rate. Example at 600
                         ' dpi: 2.469 mm, so 59 px. Seven modules is the width of one symbol
                         ' character.
-                        Dim SngFontHeight As Integer = CInt(Fix(SngCls_Standard_FontHeight * SngRate_Y + 0.9))
+                        Dim IntFontHeight As Integer = CInt(Fix(SngCls_Standard_FontHeight * SngRate_Y + 0.9))
 
                         ' フォント取得
-                        SngCls_FontPoint = Cls_BarCode.GetFontSizeStdHeight(g, Cls_DATAINFO.Str_FontName, SngFontHeight, True, IntMinimumLineWidth * 7, 9, 7.7, Nothing)
+                        SngCls_FontPoint = Cls_BarCode.GetFontSizeStdHeight(g, Cls_DATAINFO.Str_FontName, IntFontHeight, True, IntMinimumLineWidth * 7, 9, 7.7, Nothing)
 
                         ' キャラクタフォント設定
                         Call Dispose_Font()
@@ -1317,17 +1317,17 @@ ChangeCheckEnd:
                         ' キャラクタ印字フォント確定処理
                         ' キャラクタ印字フォントの方が大きくなるのを防ぐため
                         ' 小の場合
-                        SngFontHeight = 0
+                        IntFontHeight = 0
                         Select Case Cls_DATAINFO.Int_QuietZoneCharcterSize
                             Case NSD_CODE_UPC_QUIETZONECHARCTER_SIZE.SIZE_SMALL
                                 ' The small quiet-zone font fits the band from StartEnd_Top to
                                 ' StartEnd_Bottom: 1.98 mm unscaled, 42 px at 600 dpi.
                                 ' Int_QuietZonePrintHoseiHeight adds pixels to that target.
-                                SngFontHeight = CInt(Fix((Cls_SIZEINFO.Sng_SymbolChar_StartEnd_Bottom - Cls_SIZEINFO.Sng_SymbolChar_StartEnd_Top) * SngRate_Y + 0.9))
+                                IntFontHeight = CInt(Fix((Cls_SIZEINFO.Sng_SymbolChar_StartEnd_Bottom - Cls_SIZEINFO.Sng_SymbolChar_StartEnd_Top) * SngRate_Y + 0.9))
                                 ' SngRate_Yを使うと+0.9が発生しやすい
-                                SngFontHeight = SngFontHeight + Cls_DATAINFO.Int_QuietZonePrintHoseiHeight
+                                IntFontHeight = IntFontHeight + Cls_DATAINFO.Int_QuietZonePrintHoseiHeight
 
-                                SngCls_FontPoint_QuiteZone = Cls_BarCode.GetFontSizeStdHeight(g, Cls_DATAINFO.Str_FontName, SngFontHeight, True, IntMinimumLineWidth * 4, 9, 7.7, Nothing)
+                                SngCls_FontPoint_QuiteZone = Cls_BarCode.GetFontSizeStdHeight(g, Cls_DATAINFO.Str_FontName, IntFontHeight, True, IntMinimumLineWidth * 4, 9, 7.7, Nothing)
 
                             ' SIZE_STANDARD gives the outer digits the same point size as the data
                             ' digits.
