@@ -606,7 +606,7 @@ Public Class NSDControlMove
                                             Dim HeaderMeisaiStyle As NSD_CM_HEADER_MEISAI_STYLE = Me.Cls_EntryItems(IntLoc_Index).HeaderMeiasiStyle
                                             Dim NowSIndexNo As Integer = Me.Cls_EntryItems(IntLoc_Index).SIndexNo
                                             Dim NowGyouNo As Integer = Me.Cls_EntryItems(IntLoc_Index).GyouNo
-                                            Dim IntCls_GyouMatchingFlg As Boolean = False
+                                            Dim BlnLoc_GyouMatchingFlg As Boolean = False
 
                                             Select Case (HeaderMeisaiStyle)
                                                 Case NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai
@@ -619,7 +619,7 @@ Public Class NSDControlMove
                                                     ' limited to the current row (GyouNo). Groups 0 and
                                                     ' 1 span all rows.
                                                     If IntLoc_SkipGroupNo > 1 Then
-                                                        IntCls_GyouMatchingFlg = True
+                                                        BlnLoc_GyouMatchingFlg = True
                                                     End If
                                                 Case NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                                                     NowSIndexNo = Me.Cls_EntryItems(IntLoc_Index).IndexNo
@@ -656,7 +656,7 @@ Public Class NSDControlMove
                                                 Dim SSkipCItemInfo As NSD_CM_ItemInfo = CType(Me.Cls_CtrlSkipList(i), NSD_CM_ItemInfo)
                                                 If SSkipCItemInfo.SkipGroupNo = IntLoc_SkipGroupNo Then
 
-                                                    If IntCls_GyouMatchingFlg = True Then
+                                                    If BlnLoc_GyouMatchingFlg = True Then
                                                         If NowGyouNo <> SSkipCItemInfo.GyouNo Then
                                                             Continue For
 
