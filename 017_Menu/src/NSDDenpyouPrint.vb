@@ -48,7 +48,7 @@ Partial Public Class NSDDenpyouPrint
             ' Despite its name, this holds a numeric link code. The same variable is reused for
             ' goods lookups and for customer lookups. Each use assigns it before reading it, so a
             ' value never carries over between items.
-            Dim BlnGoodsData As Long = 0
+            Dim Int64GoodsLinkNo As Long = 0
 
             ' UBound with no dimension argument gives the upper bound of the first dimension, so
             ' this visits every item row.
@@ -147,9 +147,9 @@ Partial Public Class NSDDenpyouPrint
                                 Case NSD_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_GoodsNo
                                     ' A link code of 0 means no goods record is linked. The field
                                     ' is then left blank, and GetGoodsData is not called.
-                                    BlnGoodsData = ConvertInt64(.Str_Goods_LinkNo)
-                                    If (BlnGoodsData <> 0) Then
-                                        StrPrintData = GetGoodsData(BlnGoodsData).Str_No
+                                    Int64GoodsLinkNo = ConvertInt64(.Str_Goods_LinkNo)
+                                    If (Int64GoodsLinkNo <> 0) Then
+                                        StrPrintData = GetGoodsData(Int64GoodsLinkNo).Str_No
                                     End If
 
                                 Case NSD_SeikyuPrint.NSDSeikyu_Hyakaten01.NSD_Meisai_Index.Index_D
@@ -226,9 +226,9 @@ Partial Public Class NSDDenpyouPrint
                                     ' item adds to the running total.
                                     IntRef_TotalKin += ConvertInt64(StrPrintData)
                                 Case NSD_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_GoodsNo
-                                    BlnGoodsData = ConvertInt64(.Str_Goods_LinkNo)
-                                    If (BlnGoodsData <> 0) Then
-                                        StrPrintData = GetGoodsData(BlnGoodsData).Str_No
+                                    Int64GoodsLinkNo = ConvertInt64(.Str_Goods_LinkNo)
+                                    If (Int64GoodsLinkNo <> 0) Then
+                                        StrPrintData = GetGoodsData(Int64GoodsLinkNo).Str_No
                                     End If
                                 Case NSD_SeikyuPrint.NSDSeikyu_Hyakaten02.NSD_Meisai_Index.Index_Bikou
                                     StrPrintData = .Str_Bikou
@@ -264,9 +264,9 @@ Partial Public Class NSDDenpyouPrint
                                     ' In this style the goods code position shows the linked goods
                                     ' record's number, not a code stored on the detail row. A link
                                     ' of 0 leaves it blank.
-                                    BlnGoodsData = ConvertInt64(.Str_Goods_LinkNo)
-                                    If (BlnGoodsData <> 0) Then
-                                        StrPrintData = GetGoodsData(BlnGoodsData).Str_No
+                                    Int64GoodsLinkNo = ConvertInt64(.Str_Goods_LinkNo)
+                                    If (Int64GoodsLinkNo <> 0) Then
+                                        StrPrintData = GetGoodsData(Int64GoodsLinkNo).Str_No
                                     End If
                                 Case NSD_SeikyuPrint.NSDSeikyu_Kagu.NSD_Meisai_Index.Index_HinName
                                     StrPrintData = .Str_HinName
@@ -434,24 +434,24 @@ Partial Public Class NSDDenpyouPrint
                                         ' up from customer data by the codes stored on the header.
                                         ' A code of 0 means none is set, and GetCustomerData is
                                         ' skipped.
-                                        BlnGoodsData = ConvertInt64(CType(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Kashi_Info).Str_3Code)
-                                        If (BlnGoodsData <> 0) Then
-                                            StrPrintData = GetCustomerData(BlnGoodsData).Str_Name
+                                        Int64GoodsLinkNo = ConvertInt64(CType(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Kashi_Info).Str_3Code)
+                                        If (Int64GoodsLinkNo <> 0) Then
+                                            StrPrintData = GetCustomerData(Int64GoodsLinkNo).Str_Name
                                         End If
 
                                     End If
                                 Case NSD_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_OtodokesakiName
                                     If (BlnVal_SetHeaderInfo = True) Then
-                                        BlnGoodsData = ConvertInt64(CType(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Kashi_Info).Str_OtodokeCode)
-                                        If (BlnGoodsData <> 0) Then
-                                            StrPrintData = GetCustomerData(BlnGoodsData).Str_Name
+                                        Int64GoodsLinkNo = ConvertInt64(CType(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Kashi_Info).Str_OtodokeCode)
+                                        If (Int64GoodsLinkNo <> 0) Then
+                                            StrPrintData = GetCustomerData(Int64GoodsLinkNo).Str_Name
                                         End If
                                     End If
                                 Case NSD_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_ChainName
                                     If (BlnVal_SetHeaderInfo = True) Then
-                                        BlnGoodsData = ConvertInt64(CType(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Kashi_Info).Str_ChainCode)
-                                        If (BlnGoodsData <> 0) Then
-                                            StrPrintData = GetCustomerData(BlnGoodsData).Str_Name
+                                        Int64GoodsLinkNo = ConvertInt64(CType(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Kashi_Info).Str_ChainCode)
+                                        If (Int64GoodsLinkNo <> 0) Then
+                                            StrPrintData = GetCustomerData(Int64GoodsLinkNo).Str_Name
                                         End If
                                     End If
                                 Case Else
@@ -476,9 +476,9 @@ Partial Public Class NSDDenpyouPrint
                                         StrPrintData = ClsVal_Info.Str_DenpyouNo
                                     End If
                                 Case NSD_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_GoodsNo
-                                    BlnGoodsData = ConvertInt64(.Str_Goods_LinkNo)
-                                    If (BlnGoodsData <> 0) Then
-                                        StrPrintData = GetGoodsData(BlnGoodsData).Str_No
+                                    Int64GoodsLinkNo = ConvertInt64(.Str_Goods_LinkNo)
+                                    If (Int64GoodsLinkNo <> 0) Then
+                                        StrPrintData = GetGoodsData(Int64GoodsLinkNo).Str_No
                                     End If
                                 Case NSD_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_HinName
                                     StrPrintData = .Str_HinName
@@ -543,9 +543,9 @@ Partial Public Class NSDDenpyouPrint
                                         StrPrintData = ClsVal_Info.Str_DenpyouNo
                                     End If
                                 Case NSD_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_GoodsNo
-                                    BlnGoodsData = ConvertInt64(.Str_Goods_LinkNo)
-                                    If (BlnGoodsData <> 0) Then
-                                        StrPrintData = GetGoodsData(BlnGoodsData).Str_No
+                                    Int64GoodsLinkNo = ConvertInt64(.Str_Goods_LinkNo)
+                                    If (Int64GoodsLinkNo <> 0) Then
+                                        StrPrintData = GetGoodsData(Int64GoodsLinkNo).Str_No
                                     End If
                                 Case NSD_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_HinName
                                     StrPrintData = .Str_HinName
