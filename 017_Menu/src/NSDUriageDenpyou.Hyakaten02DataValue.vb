@@ -45,7 +45,7 @@ Partial Public Class NSDUriageDenpyou
                     ' footer ones. Every detail loop runs 0 To this value inclusive, so
                     ' StrCls_Data and BlnCls_StrikethroughLine need at least that many entries
                     ' plus one, and so does Str_TeiseiSuu. When it is -1 the loops do not run.
-                    Dim DblMeisaiGyouMaxIndex As Integer = Cls_UriageDenpyou.GetMeisaiGyouMaxIndex(.Cls_MeisaiData, .Cls_PrintInfo)
+                    Dim IntMeisaiGyouMaxIndex As Integer = Cls_UriageDenpyou.GetMeisaiGyouMaxIndex(.Cls_MeisaiData, .Cls_PrintInfo)
 
                     Select Case .Int_ItemIndex
 
@@ -234,7 +234,7 @@ Partial Public Class NSDUriageDenpyou
                             .Bln_NotDataSet = True
 
                             ' *****商品番号(リンクNo)を取得
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
                                 ' With no link number, the goods number is printed as read from
                                 ' the slip. With a link number, it is looked up in the goods
@@ -251,7 +251,7 @@ Partial Public Class NSDUriageDenpyou
                         Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_GoodsCode
                             .Bln_NotDataSet = True
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_GoodsCode
 
@@ -274,7 +274,7 @@ Partial Public Class NSDUriageDenpyou
                         Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_HinName
                             .Bln_NotDataSet = True
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_HinName
@@ -291,7 +291,7 @@ Partial Public Class NSDUriageDenpyou
                             .Cls_PrintInfo.BlnCls_CutKanma = True                   ' *****カンマカットを指定
                             .Cls_PrintInfo.BlnCls_CutDesimalMark = True             ' *****小数点の表示を指定
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_OderSuu
 
@@ -336,7 +336,7 @@ Partial Public Class NSDUriageDenpyou
                         Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_Unit
                             .Bln_NotDataSet = True
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_Unit
 
@@ -352,7 +352,7 @@ Partial Public Class NSDUriageDenpyou
                             .Bln_NotDataSet = True
                             .Cls_PrintInfo.BlnCls_CutKanma = True                   ' *****カンマカットを指定
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_TeiseiSuu
 
@@ -374,7 +374,7 @@ Partial Public Class NSDUriageDenpyou
 
                             .Bln_NotDataSet = True
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_Syougou
@@ -392,7 +392,7 @@ Partial Public Class NSDUriageDenpyou
                             .Cls_PrintInfo.BlnCls_CutKanma = True                   ' *****カンマカットを指定
                             .Cls_PrintInfo.BlnCls_CutDesimalMark = True             ' *****小数点の表示を指定
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_GenkaTanka
 
@@ -409,7 +409,7 @@ Partial Public Class NSDUriageDenpyou
                             .Bln_NotDataSet = True
                             .Cls_PrintInfo.BlnCls_CutKanma = True                   ' *****カンマカットを指定
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_TeiseiGenkaKin
 
@@ -424,7 +424,7 @@ Partial Public Class NSDUriageDenpyou
                             .Bln_NotDataSet = True
                             .Cls_PrintInfo.BlnCls_CutKanma = True                   ' *****カンマカットを指定
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_GenkaKin
 
@@ -455,7 +455,7 @@ Partial Public Class NSDUriageDenpyou
                             .Bln_NotDataSet = True
                             .Cls_PrintInfo.BlnCls_CutKanma = True                   ' *****カンマカットを指定
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_BaikaTanka
 
@@ -470,7 +470,7 @@ Partial Public Class NSDUriageDenpyou
                             .Bln_NotDataSet = True
                             .Cls_PrintInfo.BlnCls_CutKanma = True                   ' *****カンマカットを指定
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_TeiseiBaikaKin
 
@@ -485,7 +485,7 @@ Partial Public Class NSDUriageDenpyou
                             .Bln_NotDataSet = True
                             .Cls_PrintInfo.BlnCls_CutKanma = True                   ' *****カンマカットを指定
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_BaikaKin
 
@@ -519,7 +519,7 @@ Partial Public Class NSDUriageDenpyou
                         Case CYRIBEX_UriageDenpyou_Data_PrintState_Index.Meisai_MeisaiBikou
                             .Bln_NotDataSet = True
 
-                            For ii As Integer = 0 To DblMeisaiGyouMaxIndex
+                            For ii As Integer = 0 To IntMeisaiGyouMaxIndex
 
                                 .Cls_PrintInfo.StrCls_Data(ii) = .Cls_MeisaiData(ii).Str_Bikou
 
