@@ -720,8 +720,6 @@ Public Class CYRIBEXCode39
                 If Cls_DATAINFO.Cls_Font IsNot Nothing Then
                   Dim NameSize As SizeF = Cls_g.MeasureString("0", Cls_DATAINFO.Cls_Font)
 
-                  '1文字の中央
-                  Dim IntVal_OneNameX As Integer = CInt((IntVal_SourceOneCharacterWidth - NameSize.Width) \ 2)
 
                   Dim IntVal_StartYName As Integer = IntVal_StartY
                   ' Below the bars, the text top sits bar height plus Int_SourceCodePrint_HoseiY
