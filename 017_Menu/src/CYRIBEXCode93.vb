@@ -985,7 +985,6 @@ Public Class CYRIBEXCode93
             Dim strCHKDegit As String = Me.GetCheckDegit(strCoded)
 
             Dim gr As Drawing.Graphics = Nothing
-            Dim gr_state As Drawing.Drawing2D.GraphicsState = Nothing
 
             Try
 
