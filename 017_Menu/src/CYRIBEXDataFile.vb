@@ -76,7 +76,6 @@ Partial Public Class NSDDataFile
 
     Public Sub New()
         Dim ClsLoc_OneDataFieldInfo As System.Reflection.FieldInfo = Nothing
-        Dim IntLoc_OneDataFieldSize As Integer = 0
         Dim ClsLoc_EnumDataType As CYRIBEXData.NSD_DATA_STYLE = Nothing
         Dim ClsLoc_StrcInfo As CYRIBEXStrcInfo
 
