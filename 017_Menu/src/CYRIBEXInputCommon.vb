@@ -410,7 +410,6 @@ EndProc:
     Public Sub SetData_AnyCtrl(ByVal IntVal_Int64_DataRecodeNo As Long, ByVal IntVal_TableNo As Integer, ByVal IntVal_StyleNo As Integer, ByVal IntVal_IndexNo As Integer, Optional ByVal IntVal_MainTableNo As Integer = -1)
         Try
             Dim Obj_ReadData As Object = Nothing
-            Dim Bln_Result As Boolean = False
             Dim FileInfo As CYRIBEXDataFile.NSD_DataFileInfo = Mdl_Common.ClsPub_DataFile.GetFileInfo(Mdl_Common.ClsPub_DataFile.UseTableName(IntVal_TableNo).Name)
             'リードを行う
             Int32Cls_ChangeCount = 0
