@@ -340,8 +340,6 @@ Public Class Frm_Main
                     Dim intRIntv As Integer = 0
                     Dim intClientW As Integer = Me.ClientSize.Width     'フォームの大きさでボタンの幅が変わる
                     Dim intClientH As Integer = Me.ClientSize.Height    'フォームの大きさ・ラベルの大きさでボタンが変わる
-                    Dim intBtnW As Integer = 0  'ボタンの幅
-                    Dim intBtnH As Integer = 0  'ボタンの高さ
                     Const CintSprit As Integer = 4
 
                     '空白の分のマイナス = (空白の数 - 1) 
