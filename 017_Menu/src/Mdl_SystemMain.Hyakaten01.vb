@@ -224,8 +224,6 @@ Partial Module Mdl_SystemMain
 
             Dim IntLoc_Denpyou_Meisai_Max_Count As Integer = ClsPub_SystemTableWrite.GetMaxMeisaiCount(IntLoc_DKind, 0)
             Dim IntLoc_Denpyou_Count As Integer = IntLoc_Denpyou_Header_Count + IntLoc_Denpyou_Meisai_Count * IntLoc_Denpyou_Meisai_Max_Count + IntLoc_Denpyou_Footer_Count
-            Dim IntLoc_Meisai_StartLineCount As Integer = IntLoc_Denpyou_Header_Count + 1
-            Dim IntLoc_Meisai_EndtLineCount As Integer = IntLoc_Denpyou_Header_Count + IntLoc_Denpyou_Meisai_Count * IntLoc_Denpyou_Meisai_Max_Count
 
 
             ' Pass 0 fills the initial (default) read info. Pass 1 fills the read info that is

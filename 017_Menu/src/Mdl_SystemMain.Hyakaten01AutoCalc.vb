@@ -29,7 +29,6 @@ Partial Module Mdl_SystemMain
             Dim MaxMeisaiCount As Integer '明細最大行数
             Dim HeaderEndIndex As Integer 'Header終了インデックス
             Dim FooterStartIndex As Integer 'Footer開始インデックス
-            Dim FooterEndIndex As Integer 'Footer終了インデックス
             Dim intMeisaiIndex As Integer 'Meisai項目ループ数
             Dim intSetKbn As Integer
             Dim Meisai_1StartNo As Integer = 999999
@@ -48,7 +47,6 @@ Partial Module Mdl_SystemMain
             ' below), so the first line field sits at HeaderItemCount + 1.
             HeaderEndIndex = HeaderItemCount + 1
             FooterStartIndex = 0 + HeaderItemCount + (MeisaiItemCount * MaxMeisaiCount)
-            FooterEndIndex = 0 + HeaderItemCount + (MeisaiItemCount * MaxMeisaiCount) + FooterItemCount
 
 
             With ClsRef_CSV_FileInfo

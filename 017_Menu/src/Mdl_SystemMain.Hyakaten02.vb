@@ -157,9 +157,6 @@ Partial Module Mdl_SystemMain
             Dim IntLc_Max_M As Integer = 0 'CSVの範囲(明細)
             Dim IntLc_Max_Cell As Integer = 0 'CSVの範囲(セル)
             Dim IntLc_Max_MeisaiCount As Integer = 0 'CSVの範囲(明細)
-            Dim IntLc_MeisaiFirstNumber As Integer = 0 'ヘッダー後の一番初めの指定行
-            Dim IntLc_MeisaiMaxNumber As Integer = 0 '明細の最終行
-            Dim IntLc_HeaderMaxNumber As Integer = 0 'ヘッダーの最終行
 
 
             'CSV連携の範囲を特定する
@@ -170,12 +167,6 @@ Partial Module Mdl_SystemMain
             ' Total CSV fields are header fields, plus detail fields times detail rows, plus cell
             ' fields, e.g. 20 + 10 * 8 + 0 = 100.
             IntLc_CSVFieldCount = IntLc_Max_H + (IntLc_Max_M * IntLc_Max_MeisaiCount) + IntLc_Max_Cell
-            ' The detail block starts right after the header; with 20 header fields it starts at
-            ' 21.
-            IntLc_MeisaiFirstNumber = IntLc_Max_H + 1
-            ' Last field of the detail block; with the numbers above, 20 + 80 = 100.
-            IntLc_MeisaiMaxNumber = IntLc_Max_H + (IntLc_Max_M * IntLc_Max_MeisaiCount)
-            IntLc_HeaderMaxNumber = 0
 
             Dim ClsLC_CSVInfo As NSD_Denpyo_ReadData_Info = Nothing
 

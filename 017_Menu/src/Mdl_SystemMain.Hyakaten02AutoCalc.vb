@@ -26,8 +26,6 @@ Partial Module Mdl_SystemMain
             Dim SubMeisaiTableIndexMaxCount As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(UriageSubMeisaiTable, NowMakerType, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             '最大明細数
             Dim MaxMeisaiCount As Integer = ClsPub_SystemTableWrite.GetMaxMeisaiCount(NowDKindNo, 0)
-            '全データ数
-            Dim AllDataCount As Integer = DenpyouTableIndexMaxCount + (MeisaiTableIndexMaxCount * MaxMeisaiCount) + SubMeisaiTableIndexMaxCount
             '1明細目の開始インデックス
             Dim Meisai1StartIndex As Integer = DenpyouTableIndexMaxCount + 1
             '明細の最終インデックス

@@ -35,7 +35,6 @@ Partial Module Mdl_SystemMain
             Dim SubTable_1FieldCount As Integer
             Dim FooterTableFieldCount As Integer
             Dim MeisaiMaxGyouCount As Integer
-            Dim MeisaiCount As Integer
 
             MainTableFieldCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(NSDSystemTable.TableNo.Tbl_UriageDenpyou, FromIndex, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
@@ -44,8 +43,6 @@ Partial Module Mdl_SystemMain
             FooterTableFieldCount = ClsPub_SystemTableWrite.GetTableFieldMaxCount(NSDSystemTable.TableNo.Tbl_Unknown, FromIndex, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
             MeisaiMaxGyouCount = ClsPub_SystemTableWrite.GetMaxMeisaiCount(KindMode, 0)
-
-            MeisaiCount = MainTableFieldCount + (SubTable_1FieldCount * MeisaiMaxGyouCount) + FooterTableFieldCount
 
 
             Dim StartSubIndex As Integer

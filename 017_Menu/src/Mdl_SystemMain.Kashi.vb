@@ -186,9 +186,6 @@ Partial Module Mdl_SystemMain
             Dim Tbl_MaxFieldCount As Integer = Tbl_Header_MaxFieldCount _
                                             + (Tbl_Meisai_MaxFieldCount * Tbl_Meisai_Kensuu_MaxFieldCount) _
                                             + Tbl_Footer_MaxFieldCount
-            Dim Index_StartHeader As Integer = 0                                        'ヘッダー開始インデックス番号
-            Dim Index_StartMeisai As Integer = Tbl_Header_MaxFieldCount + 1                                                           '明細開始インデックス番号 
-            Dim Index_StartFooter As Integer = Tbl_Header_MaxFieldCount + (Tbl_Meisai_MaxFieldCount * Tbl_Meisai_Kensuu_MaxFieldCount) 'フッター開始インデックス番号
 
 
             ' Pass 0 builds the initial-file data, pass 1 the file data.

@@ -235,9 +235,6 @@ Partial Module Mdl_SystemMain
                                                    (IntLoc_MeisaiFieldMaxCount * IntLoc_MeisaiDataMaxCount) +
                                                    IntLoc_FlagFieldMaxCount
             '--------------------------------------------------------
-            Dim IntLoc_MeisaiStartIndex As Integer = IntLoc_HeaderFieldMaxCount + 1
-            ' With the same numbers, the flag fields start at 30 + 200 = 230.
-            Dim IntLoc_FlagStartIndex As Integer = IntLoc_HeaderFieldMaxCount + (IntLoc_MeisaiFieldMaxCount * IntLoc_MeisaiDataMaxCount)
 
             ' Pass 0 prepares the initial-value read info. Pass 1 prepares the file read info,
             ' which is then loaded from the printer folder.

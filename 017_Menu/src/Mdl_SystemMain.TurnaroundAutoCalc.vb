@@ -52,11 +52,6 @@ Partial Module Mdl_SystemMain
             Dim MeisaiMaxCount As Integer = _
                 ClsPub_SystemTableWrite.GetMaxMeisaiCount(HeaderKind, 0)
 
-            Dim MaxIndex As Integer = _
-                (HeaderItemMaxCount) + _
-                (MeisaiItemCount * MeisaiMaxCount) + _
-                FooterItemMaxCount
-
             '明細情報開始位置
             Dim HeaderIndexStart As Integer = _
                 HeaderItemMaxCount + 1

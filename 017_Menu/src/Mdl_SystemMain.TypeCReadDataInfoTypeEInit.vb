@@ -488,8 +488,6 @@ Partial Module Mdl_SystemMain
             ' every detail line, then the extra table. With HC = 20, MC = 15, MMC = 6 and SC = 0
             ' it is 20 + 90 + 0 = 110.
             Dim ALLC As Integer = HC + (MC * MMC) + SC
-            Dim Fr As Integer = HC + 1
-            Dim Fm As Integer = (HC + (MC * MMC))
 
 
             ' Pass 0 prepares the initial definition and pass 1 the one loaded by import. Both are

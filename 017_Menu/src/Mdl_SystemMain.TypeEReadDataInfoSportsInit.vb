@@ -608,16 +608,6 @@ Partial Module Mdl_SystemMain
             FieldCount = FldMaxCunt_Uriage + FldMaxCunt_Meisai * MaxMeisaiCount + FldMaxCunt_Tekiyou
 
 
-            Dim StartFldCount_Uriage As Integer
-            Dim EndFldCount_Uriage As Integer
-            Dim StartFldCount_Meisai As Integer
-            Dim EndFldCount_Meisai As Integer
-
-            StartFldCount_Uriage = 0
-            EndFldCount_Uriage = FldMaxCunt_Uriage
-            StartFldCount_Meisai = FldMaxCunt_Uriage + 1
-            EndFldCount_Meisai = FldMaxCunt_Uriage + FldMaxCunt_Meisai * MaxMeisaiCount
-
             '読込みスタイルで、フォーム項目作成方法が異なります
             '初期値ファイルフォーマット用意
             For Index As Integer = 0 To 1
