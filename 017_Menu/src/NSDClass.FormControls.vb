@@ -743,7 +743,6 @@ Partial Public Class NSDClass
                 End Using
 
                 Dim BlnLoc_Retry As Boolean = False
-                Dim BlnLoc_Ret As Boolean = False
                 Dim IntLoc_ReadWriteErrCnt As Integer = 0
                 ' Tries at most IntCls_FileReadWriteRetryCount times in total, with a 10 ms sleep
                 ' between attempts. With the defaults, five failures wait 40 ms in all and return
@@ -752,7 +751,6 @@ Partial Public Class NSDClass
                     BlnLoc_Retry = False
                     Try
                         GetIcon = New System.Drawing.Icon(StrVal_FileName)
-                        BlnLoc_Ret = True
                     Catch ex As Exception
                         IntLoc_ReadWriteErrCnt += 1
                         If IntLoc_ReadWriteErrCnt < IntCls_FileReadWriteRetryCount Then

@@ -529,7 +529,6 @@ Calc_Exit:
                 Dim IntLoc_ContentsIndex As Integer
                 Dim StrLoc_Contents_Base As String
                 Dim StrLoc_String As String
-                Dim StrLoc_NextStart As String = Nothing
                 Dim StrLoc_Charactor As String
                 Dim BlnLoc_VarFlg As Boolean
                 Dim Int_ValueStlye As NSDValueStyle
@@ -626,7 +625,6 @@ Calc_Exit:
                                     ' parse returns False.
                                     IntLoc_LastValue = .Count - 1
                                     CalcValueInfo = CType(.Item(IntLoc_LastValue), NSDKakkoInfo)
-                                    StrLoc_NextStart = Nothing
 
                                     With CalcValueInfo
                                         .Int_EndPoint = IntLoc_ContentsIndex

@@ -145,7 +145,6 @@ Partial Public Class NSDClass
                     Dim StrArr_TmpMacros() As String = Nothing
                     Dim StrTmp_SubMacros As String = Nothing
                     Dim IntTmp_StrArrCount As Integer = 0
-                    Dim BlnTmp_CalcOK As Boolean = False
                     Dim IntVal_SelectCount As Integer = 0
                     Dim IntTmp_I As Integer = 0
                     Dim MacroSplitChar() As Char = {CChar(Space(1)), Chr(9)}
@@ -431,7 +430,6 @@ Partial Public Class NSDClass
                                 )
                         Else
                             'ここにSelect Caseが含まれない演算が通る
-                            Dim Tmp_ValueStyle As NSDValueStyle = NSDValueStyle.Style_UnKnown
                             ' Only a False result from Calc makes this return False. A Select
                             ' block returns True whatever GetSelectContents did, and Nothing or
                             ' empty input returns True with no work.

@@ -187,10 +187,8 @@ Partial Public Class NSDClass
                                                                                             ' tables.
                                                                                             If CInt(Work_TypeInfo.LinkTableNo) = FieldAttributeInfo.Int_LinkTableNo Then
 
-                                                                                                Dim Str_Name As String
                                                                                                 Dim Str_LabelValue As String
 
-                                                                                                Str_Name = Nothing
                                                                                                 Str_LabelValue = Nothing
                                                                                                 ' A missing or unreadable field on the linked record
                                                                                                 ' leaves the label empty rather than stopping the
