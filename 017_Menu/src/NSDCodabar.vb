@@ -824,7 +824,6 @@ Public Class NSDCodabar
                                 '印字あり
                                 If Cls_DATAINFO.Cls_Font IsNot Nothing Then
                                     Dim Cls_size As SizeF = Cls_Graphics.MeasureString("0", Cls_DATAINFO.Cls_Font)
-                                    Dim Int_Space As Int32 = CInt((Int_OneCharacter_Width - Cls_size.Width) \ 2)
                                     Dim Int_TextY As Int32 = Int_Y
                                     ' Barcode_Top is 0, so this test is false for it. The text
                                     ' keeps the top Y, and the bars move down after the text is
