@@ -671,8 +671,6 @@ Partial Public Class NSDDenpyouPrint
                                 End If
                             End If
 
-                            Dim PrintParagraphX As Single = .Sng_Print_Paragraph_X
-
                             PrintData(e, strLoc_PrintData, .Sng_Print_X + SngPrintX, .Sng_Print_Y + SngPrintY, SngLoc_PrintWidth, SngLoc_PrintHeight, .Sng_Print_Hosei_X + SngLoc_PrintMargin_Left, .Sng_Print_Hosei_Y + SngLoc_PrintMargin_Top, .Sng_Print_Width_Space, True, ClsLoc_Font.FontColor, ClsRef_RunInfo, NSDDenpyouPrint.NSD_Strikethrough_LineStyle.Style_Nothing, SngLoc_Space, .Sng_Print_Paragraph_X)
 
                             'データセンター設定の場合、一緒に表示されている線情報を出力する

@@ -71,7 +71,6 @@ Partial Public Class NSDDenpyouPrint
             End Select
 
             Dim IntSub_loop As Integer = 0
-            Dim BlnSub_BreakFLG As Boolean = False
             Select Case ClsSub_Denpyou_PRunInfo.Int_Mode
                 '***********************************************************************
                 Case NSDPrinterInfo.RunInfoEntry.NSD_PrintRun_Mode.Run_SettingCheck
@@ -237,7 +236,6 @@ Partial Public Class NSDDenpyouPrint
                         .Str_HeaderMeisaiId_Field = StrPub_Field_Name_DenpyouMeisaiID
 
                     End With
-                    Dim IntSub_TenpoSearch_No As Integer = 0
                     ' Writes "1" to the print field of the header record found above, which flags
                     ' the slip as printed.
                     ClsPub_DataFile.Write_DenpyouHeaderOneFiledData(ClsSub_FileLInkInfo, _
