@@ -585,7 +585,6 @@ Partial Public Class NSDUriageDenpyou
         Public Sub SetReadDataToPrintData(ByVal ClsVal_HeaderData As CYRIBEXSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info, ByVal ClsVal_MeisaiData() As CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Hyakaten02_Info, ByRef ClsRef_PPI As CYRIBEXPrinterPrintInfo.NSD_P_LayoutInfo, Optional ByVal BlnVal_SampleDataSet As Boolean = False, Optional ByVal BlnVal_Preview As Boolean = False, Optional ByVal IntVal_CustomerNameStyle As CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
             Dim ClsVal_DataValue As CYRIBEX_DATA_VALUE_INFO = Nothing
             Try
-                Dim IntVal_TeiseiSuu As Integer = 0
                 'execに付随してデータのプロパチェック
                 ClsVal_DataValue = New CYRIBEX_DATA_VALUE_INFO
                 With ClsVal_DataValue
