@@ -324,9 +324,9 @@ Partial Public Class NSDDenpyouPrint
                         ClsKaguInfo = Nothing
 
                     Case 4
-                        Dim ClsKagakuInfo As NSDSystemTable.NSDTbl_Uriage_Meisai_Kashi_Info
-                        ClsKagakuInfo = ClsVal_DenpyouDataInfo.Cls_MeisaiData(IntVal_SetMeisaiGyouNo)
-                        With ClsKagakuInfo
+                        Dim ClsKashiInfo As NSDSystemTable.NSDTbl_Uriage_Meisai_Kashi_Info
+                        ClsKashiInfo = ClsVal_DenpyouDataInfo.Cls_MeisaiData(IntVal_SetMeisaiGyouNo)
+                        With ClsKashiInfo
                             Select Case i
                                 Case NSD_SeikyuPrint.NSDSeikyu_Kashi.NSD_Meisai_Index.Index_Day1
                                     If (BlnVal_SetHeaderInfo = True) AndAlso (DateMng.IsDateNothing(ClsVal_Info.Date_Day) = False) Then
@@ -458,14 +458,14 @@ Partial Public Class NSDDenpyouPrint
                                     BlnSetOK = False
                             End Select
                         End With
-                        ClsKagakuInfo = Nothing
+                        ClsKashiInfo = Nothing
 
                     Case 5
                         ' The variable name is shared with other branches, but its type here is
                         ' this style's own detail type.
-                        Dim ClsKaguInfo As NSDSystemTable.NSDTbl_Uriage_Meisai_Gyousai_Info
-                        ClsKaguInfo = ClsVal_DenpyouDataInfo.Cls_MeisaiData(IntVal_SetMeisaiGyouNo)
-                        With ClsKaguInfo
+                        Dim ClsGyousaiInfo As NSDSystemTable.NSDTbl_Uriage_Meisai_Gyousai_Info
+                        ClsGyousaiInfo = ClsVal_DenpyouDataInfo.Cls_MeisaiData(IntVal_SetMeisaiGyouNo)
+                        With ClsGyousaiInfo
                             Select Case i
                                 Case NSD_SeikyuPrint.NSDSeikyu_Gyousai.NSD_Meisai_Index.Index_Day1
                                     If (BlnVal_SetHeaderInfo = True) AndAlso (DateMng.IsDateNothing(ClsVal_Info.Date_Day) = False) Then
@@ -527,12 +527,12 @@ Partial Public Class NSDDenpyouPrint
                                     BlnSetOK = False
                             End Select
                         End With
-                        ClsKaguInfo = Nothing
+                        ClsGyousaiInfo = Nothing
 
                     Case 6
-                        Dim ClsKaguInfo As NSDSystemTable.NSDTbl_Uriage_Meisai_TypeC_Info
-                        ClsKaguInfo = ClsVal_DenpyouDataInfo.Cls_MeisaiData(IntVal_SetMeisaiGyouNo)
-                        With ClsKaguInfo
+                        Dim ClsTypeCInfo As NSDSystemTable.NSDTbl_Uriage_Meisai_TypeC_Info
+                        ClsTypeCInfo = ClsVal_DenpyouDataInfo.Cls_MeisaiData(IntVal_SetMeisaiGyouNo)
+                        With ClsTypeCInfo
                             Select Case i
                                 Case NSD_SeikyuPrint.NSDSeikyu_TypeC.NSD_Meisai_Index.Index_Day1
                                     If (BlnVal_SetHeaderInfo = True) AndAlso (DateMng.IsDateNothing(ClsVal_Info.Date_Day) = False) Then
@@ -593,7 +593,7 @@ Partial Public Class NSDDenpyouPrint
                                     BlnSetOK = False
                             End Select
                         End With
-                        ClsKaguInfo = Nothing
+                        ClsTypeCInfo = Nothing
 
                     Case 7
                         Dim ClsTypeEInfo As NSDSystemTable.NSDTbl_Uriage_Meisai_TypeE_Info
