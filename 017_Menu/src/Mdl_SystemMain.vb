@@ -350,22 +350,22 @@ Partial Module Mdl_SystemMain
 
             For IntLoop_TableNo As Integer = 0 To ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo.Length - 1
                 ' Indices 0 and 1 are skipped and keep the cleared values 0 and False.
-                If IntLoop_TableNo = 0 Or _
-                    IntLoop_TableNo = 1 Then
+                If IntLoop_TableNo = NSDSystemTable.TableNo.Tbl_ServerKanri Or _
+                    IntLoop_TableNo = NSDSystemTable.TableNo.Tbl_ClientKanri Then
                     'Do Nothing
                 Else
                     ' Per-table defaults: 31 is True/3, 32 is False/10, 34 is False/0, and every
                     ' other index from 2 to 38 is True/5.
                     Select Case IntLoop_TableNo
-                        Case 31
+                        Case NSDSystemTable.TableNo.Tbl_NyuukinStyle
                             ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(IntLoop_TableNo) = True
                             ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntLoop_TableNo) = 3
 
-                        Case 32
+                        Case NSDSystemTable.TableNo.Tbl_NyukinDenpyou
                             ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(IntLoop_TableNo) = False
                             ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntLoop_TableNo) = 10
 
-                        Case 34
+                        Case NSDSystemTable.TableNo.Tbl_Saiken
                             ClsRef_PgInfo.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(IntLoop_TableNo) = False
                             ClsRef_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntLoop_TableNo) = 0
 
