@@ -291,8 +291,7 @@ Partial Public Class NSD_DenpyoDataInfo
                 ' neither place is returned unchanged.
                 For intWCnt As Integer = 0 To strFileNameList.Length - 1
                     Dim dinfoWork As New FileInfo(strFileNameList(intWCnt))
-                    Dim blnExists As Boolean = dinfoWork.Exists
-                    If blnExists = False Then
+                    If dinfoWork.Exists = False Then
                         Dim strDPath As String = dinfo.Directory.FullName + System.IO.Path.DirectorySeparatorChar + strFileNameList(intWCnt)
                         Dim dinfoWork2 As New FileInfo(strDPath)
                         If dinfoWork2.Exists = True Then
