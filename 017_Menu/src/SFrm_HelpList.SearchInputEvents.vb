@@ -498,10 +498,9 @@ Partial Public Class SFrm_HelpList
         Try
             'ボタン設定ファイル情報
             Dim Cls_FileInfo As NSD_DataFileInfo = Nothing
-            Dim Cls_PG_FileNo As Integer = ClsRef_OneInfo.Int_TableNo
             ' The button info decides both the file read and the text box and label that receive
             ' the values.
-            Cls_FileInfo = ClsPub_DataFile.GetFileInfo(Cls_PG_FileNo)
+            Cls_FileInfo = ClsPub_DataFile.GetFileInfo(ClsRef_OneInfo.Int_TableNo)
 
             Dim obj_Dypen As Object = Nothing       'データ格納
             Dim IntTmp_HenkanNo As Integer = 0      '変換Index
