@@ -476,7 +476,7 @@ Partial Public Class SFrm_UriageMain
                         Dim intIdx As Integer = 0
 
                         '-- ケース数
-                        '2019/03/01 軽減税率ステップ3
+                        '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_CaseSuu = intStratKey + 7
                         intIdx = IntCls_CIndex_Kashi_Txt_CaseSuu
                         ' The index and the text are stored as a pair, so each one records which
@@ -485,44 +485,44 @@ Partial Public Class SFrm_UriageMain
                         StrCls_CIndex_Kashi_Txt_CaseSuu = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
 
                         '-- ボール数
-                        '2019/03/01 軽減税率ステップ3
+                        '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_BallSuu = intStratKey + 9
                         intIdx = IntCls_CIndex_Kashi_Txt_BallSuu
                         StrCls_CIndex_Kashi_Txt_BallSuu = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
 
                         '-- バラ数
-                        '2019/03/01 軽減税率ステップ3
+                        '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_BaraSuu = intStratKey + 10
                         intIdx = IntCls_CIndex_Kashi_Txt_BaraSuu
                         StrCls_CIndex_Kashi_Txt_BaraSuu = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
 
                         '-- コース数-個数2から金額を検索してコード名を表示
-                        '2019/03/01 軽減税率ステップ3
+                        '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_Contents2 = intStratKey + 12
                         intIdx = IntCls_CIndex_Kashi_Txt_Contents2
                         StrCls_CIndex_Kashi_Txt_Contents2 = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
 
                         '-- 単価():税抜
-                        '2019/03/01 軽減税率ステップ3
+                        '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_NoTaxTanka = intStratKey + 15
                         intIdx = IntCls_CIndex_Kashi_Txt_NoTaxTanka
                         StrCls_CIndex_Kashi_Txt_NoTaxTanka = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
 
                         '-- 金額():税抜
-                        '2019/03/01 軽減税率ステップ3
+                        '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_NoTaxKin = intStratKey + 16
                         intIdx = IntCls_CIndex_Kashi_Txt_NoTaxKin
                         StrCls_CIndex_Kashi_Txt_NoTaxKin = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
 
                         '-- 単価():内税
-                        '2019/03/01 軽減税率ステップ3
+                        '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_BaikaTanka = intStratKey + 17
                         intIdx = IntCls_CIndex_Kashi_Txt_BaikaTanka
                         StrCls_CIndex_Kashi_Txt_BaikaTanka = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
 
 
                         '-- 金額():内税
-                        '2019/03/01 軽減税率ステップ3
+                        '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_BaikaKin = intStratKey + 18
                         intIdx = IntCls_CIndex_Kashi_Txt_BaikaKin
                         StrCls_CIndex_Kashi_Txt_BaikaKin = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text

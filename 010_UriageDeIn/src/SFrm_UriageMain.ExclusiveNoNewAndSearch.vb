@@ -155,7 +155,6 @@ Partial Public Class SFrm_UriageMain
             End If
 
         Catch ex As Exception
-            ' ----- ADD 2011/01/19 障害対応(No.191)
         End Try
     End Sub
 #End Region
@@ -171,7 +170,6 @@ Partial Public Class SFrm_UriageMain
             ToolStripStatusLabel1.Text = "新規入力状態にします。"
             ToolStripStatusLabel2.Text = Nothing
         Catch ex As Exception
-            ' ----- ADD 2011/01/19 障害対応(No.191)
         End Try
     End Sub
 
@@ -185,7 +183,6 @@ Partial Public Class SFrm_UriageMain
             Btn_New_Click_Sub(True, True)
 
         Catch ex As Exception
-            ' ----- ADD 2011/01/19 障害対応(No.191)
         End Try
     End Sub
 
@@ -386,7 +383,6 @@ Partial Public Class SFrm_UriageMain
                                 End If
 
                             Catch ex As Exception
-                                ' ----- ADD 2011/01/19 障害対応(No.191)
                             Finally
                                 ' BlnCls_NewClick is restored here even when the reset threw part
                                 ' way, so a later New click can still run.
@@ -396,7 +392,6 @@ Partial Public Class SFrm_UriageMain
                         End If
                     End If
                 Catch ex As Exception
-                    ' ----- ADD 2011/01/19 障害対応(No.191)
                 Finally
                     ' Both flags are reset even when the reset was cancelled or threw.
                     ' BlnCls_SearchKeyListClear is therefore one-shot: a caller must set it before
@@ -414,7 +409,6 @@ Partial Public Class SFrm_UriageMain
             End If
 
         Catch ex As Exception
-            ' ----- ADD 2011/01/19 障害対応(No.191)
         End Try
     End Sub
 
@@ -430,7 +424,6 @@ Partial Public Class SFrm_UriageMain
             ' is on the combo.
             GB_Search.Refresh()
         Catch ex As Exception
-            ' ----- ADD 2011/01/19 障害対応(No.191)
         End Try
     End Sub
 
@@ -444,7 +437,6 @@ Partial Public Class SFrm_UriageMain
             GB_Search.BorderColor = Color.White
             GB_Search.Refresh()
         Catch ex As Exception
-            ' ----- ADD 2011/01/19 障害対応(No.191)
         End Try
     End Sub
 
@@ -478,7 +470,6 @@ Partial Public Class SFrm_UriageMain
             SetBeforeSearchText()
 
         Catch ex As Exception
-            ' ----- ADD 2011/01/19 障害対応(No.191)
         End Try
     End Sub
 
@@ -486,7 +477,6 @@ Partial Public Class SFrm_UriageMain
         Try
 
         Catch ex As Exception
-            ' ----- ADD 2011/01/19 障害対応(No.191)
         End Try
     End Sub
 
@@ -571,7 +561,6 @@ Partial Public Class SFrm_UriageMain
 
             End With
         Catch ex As Exception
-            ' ----- ADD 2011/01/19 障害対応(No.191)
         End Try
 
 
