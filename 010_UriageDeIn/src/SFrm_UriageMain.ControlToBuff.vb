@@ -36,7 +36,7 @@ Partial Public Class SFrm_UriageMain
                 ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_Gyousai_Info
             End If
             '具材リスト初期化
-            ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(5) - 1)
+            ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai) - 1)
             ' ReDim Preserve above keeps the existing rows up to the new length and drops any
             ' beyond it. Slots it adds are Nothing and are filled here, so every row exists before
             ' the copy. With 3 stored rows and a count of 10, rows 0 to 2 are kept and rows 3 to 9
@@ -50,7 +50,7 @@ Partial Public Class SFrm_UriageMain
             ' BufferToCtrl copies the header and rows onto the controls. The data number 5 must
             ' match the IntCls_MaxMeisaiGyouCount element used above, so change both together.
             SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer,
-                                                ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 5)
+                                                ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, NSD_PG_DenpyouKind_Cmb_Style.D_Gyousai)
 
         Catch ex As Exception
         Finally
@@ -79,7 +79,7 @@ Partial Public Class SFrm_UriageMain
                 ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info
             End If
             'TypeC部リスト初期化
-            ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(6) - 1)
+            ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C) - 1)
             ' Same preparation as for Gyousai: keep the existing rows and create the missing ones
             ' before the copy.
             For intLoop1 = 0 To ClsRef_Meisai.Length - 1
@@ -90,7 +90,7 @@ Partial Public Class SFrm_UriageMain
 
             ' Data number 6 must match the row-count element 6 used above.
             SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer,
-                                               ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 6)
+                                               ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, NSD_PG_DenpyouKind_Cmb_Style.D_TypeC)
 
         Catch ex As Exception
         Finally
@@ -118,7 +118,7 @@ Partial Public Class SFrm_UriageMain
                 ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeE_Info
             End If
             '具材リスト初期化
-            ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(7) - 1)
+            ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E) - 1)
             For intLoop1 = 0 To ClsRef_Meisai.Length - 1
                 If ClsRef_Meisai(intLoop1) Is Nothing Then
                     ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_TypeE_Info
@@ -127,7 +127,7 @@ Partial Public Class SFrm_UriageMain
 
             ' Data number 7 must match the row-count element 7 used above.
             SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer,
-                                           ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 7)
+                                           ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, NSD_PG_DenpyouKind_Cmb_Style.D_TypeE)
 
         Catch ex As Exception
         Finally
@@ -155,7 +155,7 @@ Partial Public Class SFrm_UriageMain
                 ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_Sports_Info
             End If
             '具材リスト初期化
-            ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(8) - 1)
+            ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports) - 1)
             For intLoop1 = 0 To ClsRef_Meisai.Length - 1
                 If ClsRef_Meisai(intLoop1) Is Nothing Then
                     ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Sports_Info
@@ -164,7 +164,7 @@ Partial Public Class SFrm_UriageMain
 
             ' Data number 8 must match the row-count element 8 used above.
             SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer,
-                                                ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 8)
+                                                ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, NSD_PG_DenpyouKind_Cmb_Style.D_Sports)
 
         Catch ex As Exception
         Finally
@@ -192,7 +192,7 @@ Partial Public Class SFrm_UriageMain
                 ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info
             End If
             'ターンアラウンド部リスト初期化
-            ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(9) - 1)
+            ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround) - 1)
             For intLoop1 = 0 To ClsRef_Meisai.Length - 1
                 If ClsRef_Meisai(intLoop1) Is Nothing Then
                     ClsRef_Meisai(intLoop1) = New CYRIBEXSystemTable.NSDTbl_Uriage_Meisai_Turnaround_Info
@@ -201,7 +201,7 @@ Partial Public Class SFrm_UriageMain
 
             ' Data number 9 must match the row-count element 9 used above.
             SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer,
-                                                ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, 9)
+                                                ClsRef_Header, ClsRef_Meisai, I売上伝票種類コンボInfo, NSD_PG_DenpyouKind_Cmb_Style.D_Turnaround)
 
         Catch ex As Exception
         Finally

@@ -499,7 +499,7 @@ Partial Public Class SFrm_UriageMain
             ' The last argument is 1 here and 2 in PrintPage_Hyakaten02, each paired with its own
             ' header and detail buffers. The two handlers differ only in these values and must be
             ' kept in step.
-            Call SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsPub_UriageDenpyou_Header_Hyakaten01_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten01_Data, ClsTmp_DKind, 1)
+            Call SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsPub_UriageDenpyou_Header_Hyakaten01_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten01_Data, ClsTmp_DKind, NSD_PG_DenpyouKind_Cmb_Style.D_Hyakaten01)
             Call ClsPub_UriageDenpyou_Hyakaten01.GetGroupNo(ClsPub_UriageDenpyou_Header_Hyakaten01_Data.Str_CustomerLinkNo)
             BlnTmp_IsPreviewNow = ClsPub_DenpyouPrint.IsPrintPreview(IntCls_DenpyouExclusiveNo)
             ' If PrintPage_Start left ClsTmp_DKind as Nothing, this line throws. The exception is
@@ -524,7 +524,7 @@ Partial Public Class SFrm_UriageMain
             BlnTmp_IsPrintPreview = False
             Call SetDenpyouExclusiveNo(False)
             Call Mdl_SystemMain.ClsPub_DenpyouPrint.PrintPage_Start(sender, e, ClsTmp_DKind, BlnTmp_UpDateStyle, BlnTmp_IsPrintPreview, IntCls_DenpyouExclusiveNo)
-            Call SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsPub_UriageDenpyou_Header_Hyakaten02_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten02_Data, ClsTmp_DKind, 2)
+            Call SetControlToBuff_DenpyouHeaderMesai(CYRIBEXClass.NSD_PG_SetCtrlBuffStyle.CtrlToBuffer, ClsPub_UriageDenpyou_Header_Hyakaten02_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten02_Data, ClsTmp_DKind, NSD_PG_DenpyouKind_Cmb_Style.D_Hyakaten02)
             Call ClsPub_UriageDenpyou_Hyakaten02.GetGroupNo(ClsPub_UriageDenpyou_Header_Hyakaten02_Data.Str_CustomerLinkNo)
             BlnTmp_IsPreviewNow = ClsPub_DenpyouPrint.IsPrintPreview(IntCls_DenpyouExclusiveNo)
             Call ClsPub_UriageDenpyou_Hyakaten02.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Hyakaten02_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten02_Data, ClsTmp_DKind.Cls_PrintInfo(ClsTmp_DKind.Int_DenpyouExclusiveNo).Cls_PPI, BlnTmp_IsPrintPreview, BlnTmp_IsPreviewNow, CYRIBEX_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)

@@ -418,7 +418,7 @@ Partial Public Class SFrm_UriageMain
 
 
                 '明細の数だけ、インスタンス生成を行う
-                ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(1) - 1)            '最大数を設定
+                ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01) - 1)            '最大数を設定
                 ' The ReDim Preserve above makes the array length equal slot 1 of
                 ' IntCls_MaxMeisaiGyouCount. For example, a count of 5 gives rows 0 to 4. Existing
                 ' rows are kept, and rows past a smaller count are dropped. A count of 0 gives an
@@ -488,7 +488,7 @@ Partial Public Class SFrm_UriageMain
 
 
                 '明細の数だけ、インスタンス生成を行う
-                ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(2) - 1)            '最大数を設定
+                ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02) - 1)            '最大数を設定
                 ' The array was resized to slot 2 of IntCls_MaxMeisaiGyouCount. For example, a
                 ' count of 5 gives rows 0 to 4, and a count of 0 leaves the array empty.
                 For IntLib_LoopCounter = 0 To ClsRef_Meisai.Length - 1
@@ -555,7 +555,7 @@ Partial Public Class SFrm_UriageMain
 
 
                 '明細の数だけ、インスタンス生成を行う
-                ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(3) - 1)            '最大数を設定
+                ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu) - 1)            '最大数を設定
                 ' The array was resized to slot 3 of IntCls_MaxMeisaiGyouCount. For example, a
                 ' count of 5 gives rows 0 to 4, and a count of 0 leaves the array empty.
                 For IntLib_LoopCounter = 0 To ClsRef_Meisai.Length - 1
@@ -622,7 +622,7 @@ Partial Public Class SFrm_UriageMain
 
 
                 '明細の数だけ、インスタンス生成を行う
-                ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(4) - 1)            '最大数を設定
+                ReDim Preserve ClsRef_Meisai(IntCls_MaxMeisaiGyouCount(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi) - 1)            '最大数を設定
                 ' The array was resized to slot 4 of IntCls_MaxMeisaiGyouCount. For example, a
                 ' count of 5 gives rows 0 to 4, and a count of 0 leaves the array empty.
                 For IntLib_LoopCounter = 0 To ClsRef_Meisai.Length - 1
