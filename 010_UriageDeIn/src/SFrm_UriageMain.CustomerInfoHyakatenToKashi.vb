@@ -193,7 +193,7 @@ Partial Public Class SFrm_UriageMain
                     ' The common record is read again from the data file instead of using the
                     ' passed object, so the print pattern comes from stored data. If this read
                     ' fails, pattern 0 is used.
-                    w_CommonFileInfo = ClsPub_DataFile.GetFileInfo(3)
+                    w_CommonFileInfo = ClsPub_DataFile.GetFileInfo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
                     w_LinkDataID = ClsVal_CustomerCommonInfo.Int64_LinkDataID(0)
                     If ClsPub_DataFile.Read_DataFile(w_CommonData, w_ReadIndex, w_CommonFileInfo.FileNo, w_LinkDataID, Nothing) Then
                         w_PrintPatternNo = CType(w_CommonData, NSDSystemTable.NSDTbl_CustomerCommonInfo).Int_PrintPatternNo

@@ -395,22 +395,22 @@ Partial Public Class SFrm_UriageMain
                         Select Case .Int_SaikenStyle
                             Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
 
-                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(37)
-                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(38)
+                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_UriageDenpyou)
+                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_UriageMeisai)
                             Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
 
                                 '入金伝票
-                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(32)
-                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(33)
+                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_NyukinDenpyou)
+                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_NyukinMeisai)
 
                             Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siire
                                 '仕入伝票
-                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(39)
-                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(40)
+                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_SiireDenpyou)
+                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_SiireMeisai)
                             Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
                                 '支払伝票
-                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(41)
-                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(42)
+                                .Int_HeaderFileNo = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_SiharaiDenpyou)
+                                .Int_MeisaiFileNo = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_SiharaiMeisai)
 
 
                         End Select

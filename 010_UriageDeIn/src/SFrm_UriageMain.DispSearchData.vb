@@ -167,20 +167,20 @@ Partial Public Class SFrm_UriageMain
                         '伝票種類に応じて、読込元ファイルを設定
                         Select Case IntCls_DenpyouSaikenStyle
                             Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
-                                .Int_HeaderFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(37) '売上入力ヘッダーファイル番号
-                                .Int_MeisaiFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(38) '売上入力明細ファイル番号
+                                .Int_HeaderFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_UriageDenpyou) '売上入力ヘッダーファイル番号
+                                .Int_MeisaiFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_UriageMeisai) '売上入力明細ファイル番号
 
                             Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
-                                .Int_HeaderFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(32) '入金入力ヘッダーファイル番号
-                                .Int_MeisaiFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(33) '入金入力明細ファイル番号
+                                .Int_HeaderFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_NyukinDenpyou) '入金入力ヘッダーファイル番号
+                                .Int_MeisaiFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_NyukinMeisai) '入金入力明細ファイル番号
 
                             Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siire
-                                .Int_HeaderFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(39) '仕入入力ヘッダーファイル番号
-                                .Int_MeisaiFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(40) '仕入入力明細ファイル番号
+                                .Int_HeaderFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_SiireDenpyou) '仕入入力ヘッダーファイル番号
+                                .Int_MeisaiFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_SiireMeisai) '仕入入力明細ファイル番号
 
                             Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
-                                .Int_HeaderFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(41) '支払入力ヘッダーファイル番号
-                                .Int_MeisaiFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(42) '支払入力明細ファイル番号
+                                .Int_HeaderFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_SiharaiDenpyou) '支払入力ヘッダーファイル番号
+                                .Int_MeisaiFileNo(0) = Mdl_Common.ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_SiharaiMeisai) '支払入力明細ファイル番号
 
                         End Select
 
@@ -451,7 +451,7 @@ Partial Public Class SFrm_UriageMain
                                             ' and record number 0 is stored.
                                             If LongLoc_TargetCustomerID <> 0 Then
 
-                                                LocFileInfo_Customer = Mdl_Common.ClsPub_DataFile.GetFileInfo(3)
+                                                LocFileInfo_Customer = Mdl_Common.ClsPub_DataFile.GetFileInfo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
                                                 i = 0
                                                 If Mdl_Common.ClsPub_DataFile.Read_DataFile(LocCustomerData, _
                                                                                             i, _
@@ -702,7 +702,7 @@ Partial Public Class SFrm_UriageMain
                                             LocGoodsData = Nothing
                                             ' The goods file info is fetched again for every row
                                             ' that has a link.
-                                            LocFileInfo_Goods = Mdl_Common.ClsPub_DataFile.GetFileInfo(14)
+                                            LocFileInfo_Goods = Mdl_Common.ClsPub_DataFile.GetFileInfo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo)
                                             i = 0
                                             If Mdl_Common.ClsPub_DataFile.Read_DataFile(LocGoodsData, _
                                                                                         i, _
@@ -747,7 +747,7 @@ Partial Public Class SFrm_UriageMain
                                 Dim IntLoc_ReadPrintPatternNo As Integer = 0
                                 Dim LocDataInfo As Object = Nothing
 
-                                LocFileInfo_Customer = Mdl_Common.ClsPub_DataFile.GetFileInfo(3)
+                                LocFileInfo_Customer = Mdl_Common.ClsPub_DataFile.GetFileInfo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
                                 ' Int64Loc_DispDataID is reused here as the customer record
                                 ' number, taken from the header's customer link string. A
                                 ' value of 0 means no customer, and editing is set to EDIT_OK.
@@ -887,7 +887,7 @@ Partial Public Class SFrm_UriageMain
                                         Dim Str_TaxCalc2 As String = "0"
                                         If BlnLoc_CustomerRead Then
                                             ' Int64Loc_DispDataID is reused again, now for the
-                                            ' linked record read from file info 5.
+                                            ' linked Hyakaten02 customer record read below.
                                             Int64Loc_DispDataID = DirectCast(LocDataInfo, NSDSystemTable.NSDTbl_CustomerCommonInfo).Int64_LinkDataID(2)
                                             If Int64Loc_DispDataID <> 0 Then
                                                 Dim LocFileInfo As NSDDataFile.NSD_DataFileInfo
@@ -896,7 +896,7 @@ Partial Public Class SFrm_UriageMain
                                                 'データの読み込み
                                                 i = 0                            '読込み開始
                                                 LocData = Nothing
-                                                LocFileInfo = Mdl_Common.ClsPub_DataFile.GetFileInfo(5)
+                                                LocFileInfo = Mdl_Common.ClsPub_DataFile.GetFileInfo(NSDSystemTable.TableNo.Tbl_CustomerHyakaten02Info)
 
                                                 If Mdl_Common.ClsPub_DataFile.Read_DataFile(LocData, _
                                                                                             i, _

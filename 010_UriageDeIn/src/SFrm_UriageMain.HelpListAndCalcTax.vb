@@ -232,7 +232,7 @@ Partial Public Class SFrm_UriageMain
 
                         ' Index 28 is the business delivery destination list. Only the first
                         ' selected record is used, and an empty selection throws and is swallowed.
-                        If Object.Equals(sender, Cls_HelpList(28)) Then
+                        If Object.Equals(sender, Cls_HelpList(NSDSystemTable.TableNo.Tbl_OtodokeInfo)) Then
 
                             '得意先業務用送り先一覧の場合
 

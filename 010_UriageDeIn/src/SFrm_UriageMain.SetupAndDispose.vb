@@ -259,10 +259,10 @@ Partial Public Class SFrm_UriageMain
 
                                 Select Case IntLe_Sts
                                     Case NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
-                                        .CallSourceMainTableNo = 37
+                                        .CallSourceMainTableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou
 
                                     Case NSDSystemTable.TableNo.Tbl_GoodsCommonInfo
-                                        .CallSourceMainTableNo = 38
+                                        .CallSourceMainTableNo = NSDSystemTable.TableNo.Tbl_UriageMeisai
                                 End Select
                                 AddHandler .Event_HelpListResult, AddressOf HelpListResultEvent
                             End With
