@@ -277,7 +277,7 @@ Partial Public Class SFrm_UriageMain
 
                             End If
 
-                            MainTableNo = CType(.CallSourceMainTableNo, Integer)
+                            MainTableNo = .CallSourceMainTableNo
                             If .CallSourceMainTableNo <> -1 Then
                                 Cls_InpuCommon.MainTableNo = CType(MainTableNo, CYRIBEXSystemTable.TableNo)
                             End If

@@ -121,7 +121,7 @@ Partial Public Class SFrm_UriageMain
             End With
 
             'SearchTextBoxのフォントを標準にする
-            For DI As Integer = 0 To CInt(Cls_SearchTextBox.Length - 1)
+            For DI As Integer = 0 To Cls_SearchTextBox.Length - 1
                 ' RestTextStdFont has already reset these once for each slip type. This pass also
                 ' covers the case of an empty slip-type list.
                 Cls_SearchTextBox(DI).ResetStdFont()
@@ -147,7 +147,7 @@ Partial Public Class SFrm_UriageMain
                 Dim MI As Integer
 
                 'TextBoxのフォントを標準にする
-                For MI = 0 To CInt(.Cls_TextBox.Length - 1)
+                For MI = 0 To .Cls_TextBox.Length - 1
                     ' Slots in Cls_TextBox may be Nothing, and these are skipped.
                     If .Cls_TextBox(MI) Is Nothing = True Then
                         Continue For
@@ -158,7 +158,7 @@ Partial Public Class SFrm_UriageMain
             End With
 
             'SearchTextBoxのフォントを標準にする
-            For MI As Integer = 0 To CInt(Cls_SearchTextBox.Length - 1)
+            For MI As Integer = 0 To Cls_SearchTextBox.Length - 1
                 Cls_SearchTextBox(MI).ResetStdFont()
             Next
         Catch ex As Exception
@@ -189,7 +189,7 @@ Partial Public Class SFrm_UriageMain
                     Dim c As Integer
                     ' Pattern numbers 0 to 10 give eleven entries, and the first one is selected.
                     For c = 0 To 10
-                        .Items.Add(ClsP_Info.GetStdPattenName(CInt(c)))
+                        .Items.Add(ClsP_Info.GetStdPattenName(c))
                     Next
 
                     .SelectedIndex = 0
