@@ -21,14 +21,11 @@ Partial Public Class SFrm_UriageMain
             Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
 
             Dim intセットtextbox As Integer
-            Dim intMaxMeisaiGyouCount As Integer
 
             '伝票種類ハンドル取得
             intセットtextbox = GetDenpyouItemNo(NSD_PG_DenpyouKind_Cmb_Style.D_Gyousai)
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
-
-            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai, 0)
 
             ' ByRef lets a header created here reach the caller. An existing header is kept as it
             ' is.
@@ -66,14 +63,11 @@ Partial Public Class SFrm_UriageMain
             Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
 
             Dim intセットtextbox As Integer
-            Dim intMaxMeisaiGyouCount As Integer
 
             '伝票種類ハンドル取得
             intセットtextbox = GetDenpyouItemNo(NSD_PG_DenpyouKind_Cmb_Style.D_TypeC)
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
-
-            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C, 0)
 
             If ClsRef_Header Is Nothing Then
                 ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeC_Info
@@ -105,14 +99,11 @@ Partial Public Class SFrm_UriageMain
             Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
 
             Dim intセットtextbox As Integer
-            Dim intMaxMeisaiGyouCount As Integer
 
             '伝票種類ハンドル取得
             intセットtextbox = GetDenpyouItemNo(NSD_PG_DenpyouKind_Cmb_Style.D_TypeE)
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
-
-            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E, 0)
 
             If ClsRef_Header Is Nothing Then
                 ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_TypeE_Info
@@ -142,14 +133,11 @@ Partial Public Class SFrm_UriageMain
             Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
 
             Dim intセットtextbox As Integer
-            Dim intMaxMeisaiGyouCount As Integer
 
             '伝票種類ハンドル取得
             intセットtextbox = GetDenpyouItemNo(NSD_PG_DenpyouKind_Cmb_Style.D_Sports)
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
-
-            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports, 0)
 
             If ClsRef_Header Is Nothing Then
                 ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_Sports_Info
@@ -179,14 +167,11 @@ Partial Public Class SFrm_UriageMain
             Dim I売上伝票種類コンボInfo As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
 
             Dim intセットtextbox As Integer
-            Dim intMaxMeisaiGyouCount As Integer
 
             '伝票種類ハンドル取得
             intセットtextbox = GetDenpyouItemNo(NSD_PG_DenpyouKind_Cmb_Style.D_Turnaround)
             '売上伝票種類ハンドル取得()
             I売上伝票種類コンボInfo = Cmb_DenpyouKind.Items(intセットtextbox)
-
-            intMaxMeisaiGyouCount = Mdl_Common.ClsPub_SystemTableWrite.GetMaxMeisaiCount(CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround, 0)
 
             If ClsRef_Header Is Nothing Then
                 ClsRef_Header = New CYRIBEXSystemTable.NSDTbl_Uriage_Header_Turnaround_Info

@@ -276,7 +276,6 @@ Partial Class SFrm_UriageMain
                         ' of controls at the offset computed below.
                         For IntVal_Idx = 0 To ClsRef_Meisai.Length - 1
 
-                            Dim IntVal_MType As Integer = 0
                             For IntVal_IdxM = 0 To IntVal_MaxKoM
                                 Dim UtFl As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
                                 Dim StrVal_MName As String = ClsPub_SystemTableWrite.GetTableFieldName(Tbl_NoM, IntVal_IdxM, UtFl, IntVal_MeisaiIndex)

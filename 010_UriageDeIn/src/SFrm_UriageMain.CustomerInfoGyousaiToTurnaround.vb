@@ -685,7 +685,6 @@ Partial Public Class SFrm_UriageMain
             Dim Cyribex_PG_LinkInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo
 
             Dim Str_Pickup_Sql As String
-            Dim Str_Pickup_Val As String
 
             Dim N_Count As Integer
 
@@ -800,7 +799,6 @@ Partial Public Class SFrm_UriageMain
                             Continue For
                         End If
 
-                        Str_Pickup_Val = Nothing
                         Str_Pickup_Sql = Nothing
 
                         ' A missing field is caught per label. Str_Pickup_Sql then stays Nothing

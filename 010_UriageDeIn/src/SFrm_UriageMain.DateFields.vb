@@ -201,12 +201,6 @@ Partial Public Class SFrm_UriageMain
                 '1件目から3件目までの締日で請求月、請求日が入力されている情報でリスト作成
                 Dim StrLoc_SimeInfo As String()
                 StrLoc_SimeInfo = New String(2) {"", "", ""}
-                Dim StrLoc_KeyValue As String
-                StrLoc_KeyValue = Nothing
-                Dim StrLoc_SimeDay As String
-                StrLoc_SimeDay = Nothing
-                Dim StrLoc_SeikyuMonth As String
-                StrLoc_SeikyuMonth = Nothing
                 Select Case IntLoc_LoopCnt
                     Case 0
                         StrLoc_SimeInfo(0) = Mdl_LowLevelFunction.CloneStringValue(ClsPrv_CustomerCommonInfo.Str_SimeDay1)
@@ -334,21 +328,6 @@ Partial Public Class SFrm_UriageMain
         ' A Nothing argument returns before any of these values is used.
         Try
             Dim ClsLow_Date As NSDDate = New NSDDate
-            Dim Int64Loc_FurikomiSaiken As Long
-            Dim StrLoc_DispSaiken As String
-            StrLoc_DispSaiken = Nothing
-            Dim Int64Loc_TanntoSaiken As Long
-            Int64Loc_TanntoSaiken = 0
-            Dim Int64Loc_PreviousPayoff As Long
-            Int64Loc_PreviousPayoff = 0
-            Dim Int64Loc_Zandaka As Long
-            Int64Loc_Zandaka = 0
-            Dim Int64Loc_ArariSaiken As Long
-            Int64Loc_ArariSaiken = 0
-            Dim Int64Loc_PurCtrl_Zaiko As Long
-            Int64Loc_PurCtrl_Zaiko = 0
-            Dim Int64Loc_PurCtrl_Uri As Long
-            Int64Loc_PurCtrl_Uri = 0
 
             '指定がNothingだったらなにもしない
             If (ClsVal_Saiken Is Nothing) Then Exit Sub

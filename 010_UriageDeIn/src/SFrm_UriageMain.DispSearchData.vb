@@ -38,9 +38,6 @@ Partial Public Class SFrm_UriageMain
                 Dim Int64Loc_DispDataID As Long = 0
                 Dim Det_SearchInfo As NSDDataFile.NSD_SEARCH_DATA_NAME_INFO
 
-                Dim Rc As NSDDataFile.NSD_SEARCH_GET_DATA_RESULT
-                Dim BlnLoc_GetSearchDataOK As Boolean
-                Dim BlnLoc_GetDataOK As Boolean
                 Dim Typ_TableData As NSDDataFile.NSD_DENPYOU_DATA_STYLE_INFO
                 '伝票種類数
                 Dim Loc_CboItemIndex As Integer
@@ -75,10 +72,6 @@ Partial Public Class SFrm_UriageMain
 
                     '読込元検索情報を取得
                     Det_SearchInfo = Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo)
-
-                    Rc = NSDDataFile.NSD_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
-                    BlnLoc_GetSearchDataOK = False
-                    BlnLoc_GetDataOK = False
 
                     '検索データのセットからデータNo.を取得
                     If Cls_SearchKeyList Is Nothing OrElse Cls_SearchKeyList.Length = 0 Then

@@ -73,7 +73,6 @@ Partial Public Class SFrm_UriageMain
         Dim BlnRsult As Boolean = False
         Try
             'Xmlファイルの再生処理
-            Dim blnWk_ResetSize As Boolean = False
             Dim strPath As String = Mdl_FileFolder.GetMyClassInfoFileName(Me.Name, "")
             ' With no file, or on a reset start, the current bounds become the values to save, and
             ' the result is still True.

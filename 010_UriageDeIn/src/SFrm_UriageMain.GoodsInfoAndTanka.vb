@@ -595,8 +595,6 @@ Partial Public Class SFrm_UriageMain
 
             Dim TankaFileNo As NSDDataFile.NSD_FILE_NO
 
-            Dim ObjTanka As Object
-
             Dim IndexDataCount As Integer
             Dim blnShortageData As Boolean
 
@@ -614,7 +612,6 @@ Partial Public Class SFrm_UriageMain
 
                 TankaKey = SearchKeyData(0).Int64_RecodeNo
 
-                ObjTanka = Nothing
                 TankaFileNo = Mdl_Common.ClsPub_DataFile.GetFileInfo(Mdl_Common.ClsPub_Table.TableName.Tbl_Tanka).FileNo
                 ' The record is read straight into the caller's ObjRef_Tanka.
                 If Mdl_Common.ClsPub_DataFile.Read_DataFile(ObjRef_Tanka, IndexDataCount, TankaFileNo, TankaKey) = True Then

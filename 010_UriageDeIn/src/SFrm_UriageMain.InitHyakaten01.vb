@@ -31,7 +31,6 @@ Partial Public Class SFrm_UriageMain
             Dim IntCommonMeisaiTableNo As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageMeisai '共通情報のテーブル
 
             Dim IntCommonFooterTableNo As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_Unknown
-            Dim IntCombineTableNo As NSDSystemTable.TableNo = IntCls_MainHeaderTableNo '合計が入るヘッダーテーブル
             Dim ClsCHeader As RalmeLia.NSDD_Head_Hyakaten01 = NsdD_Head_Hyakaten01
             Dim ClsCMeisai As RalmeLia.NSDD_Meisai_Hyakaten01() = Cls_InputMeisai_Hyakaten01
             ' Every row has its own control set, so the number of sets is the maximum row count.
@@ -90,8 +89,6 @@ Partial Public Class SFrm_UriageMain
             Dim ClsHeader(41) As ArrayList
 
             Dim ClsMeisai(24) As ArrayList
-
-            Dim ClsFooter(0) As ArrayList
 
             ' The counts come in two kinds. The "TextBoxCount" values size the slot array. The
             ' "All" values are used as inclusive upper field indices for the loops.
@@ -171,7 +168,6 @@ Partial Public Class SFrm_UriageMain
                     Dim Blntmp As Integer = ClsCIndex.Items(i)
 
                     Dim Blntmp2 As Integer = 0 'テキストボックスに登録する値
-                    Dim EC_T_Style As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL 'テキストの入力形式
                     Dim BlnSetHelpList As Boolean = False
                     '自社伝票番号付与
                     ClsRef_DKind.Cls_TextBox(Blntmp) = New NSDTextBox
@@ -643,8 +639,6 @@ Partial Public Class SFrm_UriageMain
                     ' with 30 header boxes, 20 boxes per row, row 2 and item index 5, the slot is
                     ' 5 + 30 + 20 * 2 = 75.
                     Blntmp2 += BlnSetTextBoxCount + (BlnSetTextBoxCount2 * Blntme)
-                    Dim Blntmp2_2 As Integer = 0 'テキストボックスに登録する値
-                    Dim EC_T_Style2 As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL 'テキストの入力形式
                     Dim BlnSetHelpList As Boolean = False
                     '自社伝票番号付与
                     ClsRef_DKind.Cls_TextBox(Blntmp2) = New NSDTextBox

@@ -48,8 +48,6 @@ Partial Public Class SFrm_UriageMain
             Dim IntFooterAllCount As Integer
             'テキストボックス総数
             Dim IntTextBoxCount As Integer
-            '伝票大分類
-            Dim IntDenpyouLargeKindNo As NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
             '美箱ヘッダー、美箱フッター、伝票ヘッダーフッターシェアード定数
             Dim Const_TblFKind As Integer = 2
             '明細部分シェアード定数
@@ -58,8 +56,6 @@ Partial Public Class SFrm_UriageMain
             Dim IntTable As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou
             Dim MtblNo_UriageMeisai As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageMeisai
             Dim MtblNo_Siire As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_Unknown
-            '複数情報取得時に標準コントロールを取得する必要がある場合のテーブル番号判断用変数
-            Dim SysTableNo_GetStdIndex As NSDSystemTable.TableNo = IntCls_MainHeaderTableNo
             Dim ClsLocal_NsdD_Head_Hyakaten02 As RalmeLia.NSDD_Head_Hyakaten02
             Dim ClsLocal_NsdD_Meisai_Hyakaten02() As RalmeLia.NSDD_Meisai_Hyakaten02
             Dim ClsLocal_NsdD_Footer_Hyakaten02 As RalmeLia.NSDD_Footer_Hyakaten02
@@ -149,8 +145,6 @@ Partial Public Class SFrm_UriageMain
                 'テキストボックス配列へのインスタンス化
                 Dim CtrlIndex As Integer = ITableItem_Header.Items(IntCountY)
 
-                Dim IntCtrlJouhou As Integer = 0
-                Dim InsTextBoxInputStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 '日付コントロールかどうか、の判定フラグ
                 Dim IntDateCheck As Boolean = False
 
@@ -565,8 +559,6 @@ Partial Public Class SFrm_UriageMain
                 ' IntMeisaiTextCount 20, row 2 gives 5 + 30 + 20 * 2 = 75.
                 CtrlIndex += (IntHeaderTextCount + IntMeisaiTextCount * IntMeisaiRow)
 
-                Dim IntCtrlJouhou As Integer = 0
-                Dim InsTextBoxInputStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 '日付コントロールかどうか、の判定フラグ
                 Dim IntDateCheck As Boolean = False
 

@@ -11,8 +11,6 @@ Partial Public Class SFrm_UriageMain
         ' Any exception ends the setup here and is not reported. Boxes and indices built before
         ' the failure stay in ClsRef_DKind, and the focus order may be left half set.
         Try
-            '伝票区分
-            Dim IntLocal_LargeKind As NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu
             '店舗番号
             Dim Local_TenpoNo As Integer = 3
             '枝番号
@@ -24,7 +22,6 @@ Partial Public Class SFrm_UriageMain
             ' footer boxes themselves are built in the header loop, from fields 15 to 34 of
             ' Tbl_UriageDenpyou.
             Dim IntLocal_N_DSearchKind As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_Unknown
-            Dim IntLocal_MainHeaderTableNo As NSDSystemTable.TableNo = IntCls_MainHeaderTableNo
 
             'コントロール情報を取得
             Dim ClsLocal_HCExclusive As RalmeLia.NSDD_Head_Kagu = NsdD_Head_Kagu1
@@ -58,7 +55,6 @@ Partial Public Class SFrm_UriageMain
             ' below.
             Dim ClsLocal_HList(34) As ArrayList
             Dim ClsLocal_MList(22) As ArrayList
-            Dim ClsLocal_Dammy(0) As ArrayList
 
             '----------------------------------------
             '伝票部のテキストボックスを作成する
@@ -129,8 +125,6 @@ Partial Public Class SFrm_UriageMain
 
                     'インデックスを取得
                     Dim IntLocal_HeaderIndex As Integer = IntLocal_HTableCtrlIndex.Items(IntLocal_Count)
-                    Dim IntLocal_HeaderGIndex As Integer = 0
-                    Dim IntLocal_InputStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                     ' Stays False for header boxes and is passed to InitControl_OneTextBoxItem.
                     Dim BlnLocal_ReadOnlyFlg As Boolean = False
 
@@ -567,8 +561,6 @@ Partial Public Class SFrm_UriageMain
                 ' slot 4 + 30 + 20 * 2 = 74. The result must stay below IntLocal_AllMaxCount.
                 IntLocal_MeisaiIndex += IntLocal_HFieldMaxStdCount + (IntLocal_MFieldMaxStdCount * IntLocal_AllMeisaiGyouCount)
 
-                Dim IntLocal_MeisaiGIndex As Integer = 0
-                Dim IntLocal_MInputStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 Dim BlnLocal_MReadOnlyFlg As Boolean = False
 
                 ClsRef_DKind.Cls_TextBox(IntLocal_MeisaiIndex) = New NSDTextBox()

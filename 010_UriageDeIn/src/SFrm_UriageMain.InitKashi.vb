@@ -13,8 +13,6 @@ Partial Public Class SFrm_UriageMain
 	Private Sub InitControl_Kashi(ByRef ClsRef_DKind As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
 		Try
 
-			Dim ExclusiveKind As NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi
-
 			' ColNo picks which configured column set every lookup below reads: the field counts,
 			' the item lists, the control index maps and the row count from
 			' IntCls_MaxMeisaiGyouCount all use it, so they must stay on the same value.
@@ -26,7 +24,6 @@ Partial Public Class SFrm_UriageMain
 			' the footer counts below are queried with Tbl_Unknown and are added to the total
 			' array size as they come back.
 			Dim FooterTableNo As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_Unknown
-			Dim MainTableNo As NSDSystemTable.TableNo = IntCls_MainHeaderTableNo
 			Dim Cls_HeadCtrl_Kashi As RalmeLia.NSDD_Head_Kashi = NsdD_Head_Kashi1
 			Dim Cls_MeisaiCtrl_Kashi As RalmeLia.NSDD_Meisai_Kashi() = Cls_InputMeisai_Kashi
 			' The row limit recorded here is the number of line-item control sets on the form, not
@@ -75,7 +72,6 @@ Partial Public Class SFrm_UriageMain
 
 			Dim HeadersetList(64) As ArrayList
 			Dim MeisaiSetList(40) As ArrayList
-			Dim FootersetList(0) As ArrayList
 
 			'入力欄の数　取得
 			HeaderItemMaxCount = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(HeaderTableNo, ColNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
@@ -149,8 +145,6 @@ Partial Public Class SFrm_UriageMain
 				' HeaderTbInd maps the tab order position to the slot in the flat text box array,
 				' so tab order and storage order can differ.
 				Dim IntLetIndex As Integer = HeaderTbInd.Items(IntTabIndex)
-				Dim IntSetTextLen As Integer = 0
-				Dim EdStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL '入力属性
 				Dim BlnLabelInData As Boolean = False
 
 				ClsRef_DKind.Cls_TextBox(IntLetIndex) = New NSDTextBox
@@ -571,8 +565,6 @@ Partial Public Class SFrm_UriageMain
 				' gives 4 + 50 + 60 = 114.
 				IntLetIndex1 += HeaderItemMaxCount + (MeisaiItemMaxCount * GyouKind)
 
-				Dim IntSetTextLen As Integer = 0
-				Dim EdStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL '入力属性
 				Dim BlnLabelInData As Boolean = False
 
 				ClsRef_DKind.Cls_TextBox(IntLetIndex1) = New NSDTextBox()

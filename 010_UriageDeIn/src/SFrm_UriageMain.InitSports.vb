@@ -36,7 +36,6 @@ Partial Public Class SFrm_UriageMain
             Dim FieldTNo As TableNo = TableNo.Tbl_UriageDenpyou
             Dim FieldMeisaiTNo As TableNo = TableNo.Tbl_UriageMeisai
             Dim FieldHeadFootTNo As TableNo = TableNo.Tbl_Unknown
-            Dim FieldPrevNo As TableNo = IntCls_MainHeaderTableNo
 
             Dim CtrlD_Head As NsdD_Head_Sport = NsdD_Head_Sport1
             Dim CtrlD_Meisai() As NsdD_Meisai_Sport = Cls_InputMeisai_Sports
@@ -85,7 +84,6 @@ Partial Public Class SFrm_UriageMain
 
             Dim CtrlDList_Head(31) As ArrayList
             Dim CtrlDList_Meisai(27) As ArrayList
-            Dim CtrlDList_Foot(0) As ArrayList
 
             Dim HeaderDataMaxIndex As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(FieldTNo, Int_KindIndex, NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal) '明細行１個目までのヘッダコントロール数
             Dim MeisaiDataMaxIndex As Integer = ClsPub_SystemTableWrite.GetTableFieldMaxCount(FieldMeisaiTNo, Int_KindIndex, NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal) '明細コントロール１段毎のフィールド数
@@ -148,8 +146,6 @@ Partial Public Class SFrm_UriageMain
                 ' smaller than HeadIndex whenever a non-text-box field comes earlier.
                 Dim Indx As Integer = CompHeaderFootInd.Items(HeadIndex)
 
-                Dim Wari1 As Integer = 0
-                Dim Ctrl_Style As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 Dim CurrencyFlg As Boolean = False
                 ClsRef_DKind.Cls_TextBox(Indx) = New NSDTextBox
                 Call InitControl_OneTextBox(ClsRef_DKind, Indx, HeadIndex, Int_KindIndex, NSDSystemTable.TableNo.Tbl_UriageDenpyou)
@@ -423,8 +419,6 @@ Partial Public Class SFrm_UriageMain
                 ' row, row 2 and field position 3, the slot is 3 + 20 + 30 = 53.
                 Indx += HeaderDataMaxIndex + (MeisaiDataMaxIndex * MeisaiGyouCnt)
 
-                Dim Wari1 As Integer = 0
-                Dim Ctrl_Style As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 Dim CurrencyFlg As Boolean = False
                 ClsRef_DKind.Cls_TextBox(Indx) = New NSDTextBox
                 Call InitControl_OneTextBox(ClsRef_DKind, Indx, SyouhinGyouCnt, Int_KindIndex, NSDSystemTable.TableNo.Tbl_UriageMeisai)

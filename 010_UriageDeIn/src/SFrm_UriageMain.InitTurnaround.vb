@@ -69,7 +69,6 @@ Partial Public Class SFrm_UriageMain
         Dim TableNo_Meisai As NSDSystemTable.TableNo
         Dim StdIndex As Integer
         Dim HacyuuStartCntIndex As Integer
-        Dim TableNo_MainHeader As NSDSystemTable.TableNo
         Dim TorihikisakiStartCntIndex As Integer
         Dim TextBoxMaxIndexNo As Integer
         Dim Msg As Object
@@ -79,16 +78,12 @@ Partial Public Class SFrm_UriageMain
         Dim IsCommonCtrl As Boolean
         Dim IsMoney As Boolean
         Dim SelectKeys() As Keys
-        Dim InputFormat As NSDTextBox.NSD_TEXT_INPUT_STYLE
-        Dim InputCommaStyle As Integer
         Dim CmbCtrlIndex As Integer
         Dim TextBoxTagValue As Integer
         Dim Cls_TableInfo As NSD_PG_CtrlInfo.NSD_PG_TableInfo
         Dim MoneyFormat As String
         Dim MeisaiIsExecLostFocus As Boolean
         Dim BlnIsPgEj As Boolean
-        Dim MeisaiInputFormat As NSDTextBox.NSD_TEXT_INPUT_STYLE
-        Dim MeisaiCommaStyle As Integer
         Dim MoveIndex As Integer
         Dim CtrlItemIndexNo As Integer
         Dim Cls_MeisaiTableInfo As NSD_PG_CtrlInfo.NSD_PG_TableInfo
@@ -118,7 +113,6 @@ Partial Public Class SFrm_UriageMain
             ' no footer table is used. The footer counts are still read and added to the
             ' textbox total.
             TableNo_Footer = NSDSystemTable.TableNo.Tbl_Unknown
-            TableNo_MainHeader = IntCls_MainHeaderTableNo
             Cls_Turnaround_HeadCtrl = NsdD_Head_Turnaround1
             Cls_Turnaround_MeisaiCtrl = Cls_InputMeisai_Turnaround
             ' Taken from the number of row controls on the form. The detail loop picks those
@@ -252,8 +246,6 @@ Partial Public Class SFrm_UriageMain
                 End If
                 'コントロールインデックス番号
                 TextBoxTagValue = Cls_TableIndex_Denpyou.Items(index)
-                InputCommaStyle = 0
-                InputFormat = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 IsExecLostFocus = False
                 ' The textbox is stored at its control index from the table, not at the item
                 ' number.
@@ -615,8 +607,6 @@ Partial Public Class SFrm_UriageMain
                 ' TextBoxMaxCnt for each row. Example: with 40 header textboxes and 30 per
                 ' row, column control index 5 in row 2 lands at 5 + 40 + 30 * 2 = 105.
                 CtrlItemIndexNo += TextBoxMaxCount + TextBoxMaxCnt * GyouNumber
-                MeisaiCommaStyle = 0
-                MeisaiInputFormat = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 MeisaiIsExecLostFocus = False
                 ClsRef_DKind.Cls_TextBox(CtrlItemIndexNo) = New NSDTextBox()
                 InitControl_OneTextBox(ClsRef_DKind, CtrlItemIndexNo, DenpyouMeisaiColumn, DenpyouKind_Turnaround, NSDSystemTable.TableNo.Tbl_UriageMeisai)

@@ -22,10 +22,7 @@ Partial Public Class SFrm_UriageMain
     Private Sub InitControl_TypeC(ByRef ClsRef_DKind As CYRIBEX_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
         Try
             Dim I As Integer
-            Dim SIndex As Integer
-            Dim InputCStyle As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE
             '伝票区分依存 伝票関連
-            Dim DenpyouKind_1 As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
             ' Passed to every table lookup in this method; changing it here alone would make the
             ' counts and the index tables disagree.
             Dim HMStyle As Integer = 6
@@ -33,7 +30,6 @@ Partial Public Class SFrm_UriageMain
             Dim DTableNo_1 As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
             Dim MTableNo_1 As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_UriageMeisai
             Dim TTableNo_1 As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_Unknown
-            Dim HTNo_1 As CYRIBEXSystemTable.TableNo = Me.IntCls_MainHeaderTableNo
             Dim Ctrl_Head_TypeC1 As RalmeLia.NSDD_Head_TypeC = Me.NsdD_Head_TypeC1
             Dim Ctrl_Meisai_TypeC() As RalmeLia.NSDD_Meisai_TypeC = Me.Cls_InputMeisai_TypeC
             ' The number of detail-line control sets on the form caps how many lines the slip can
@@ -61,7 +57,6 @@ Partial Public Class SFrm_UriageMain
             ' likewise matches positions 0 to 18.
             Dim TBArrayList_Head(24) As ArrayList
             Dim TBArrayList_Meisai(18) As ArrayList
-            Dim TBArrayList_Footer(0) As ArrayList
 
             '1-A tableのフィールドCount取得
 
@@ -126,8 +121,6 @@ Partial Public Class SFrm_UriageMain
                     Else
                         If TBArrayList_Head(VCnt) Is Nothing Then TBArrayList_Head(VCnt) = New ArrayList
                         I = HeadIndex.Items(VCnt)
-                        SIndex = 0
-                        InputCStyle = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_NORMAL
                         CtrlReturn = False
 
                         ' The box must exist before InitControl_OneTextBox and the property
@@ -374,8 +367,6 @@ Partial Public Class SFrm_UriageMain
                         If TBArrayList_Meisai(MCnt) Is Nothing Then TBArrayList_Meisai(MCnt) = New ArrayList
                         I = MeisaiIndex.Items(MCnt)
                         I = I + (HFMaxCount + (MFMaxCount * MCnt2))
-                        SIndex = 0
-                        InputCStyle = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_NORMAL
                         CtrlReturn = False
 
                         'コントロール作成

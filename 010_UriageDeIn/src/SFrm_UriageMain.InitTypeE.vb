@@ -24,10 +24,6 @@ Partial Public Class SFrm_UriageMain
         ' passes must stay in this order.
         Try
 
-            '伝票種別
-            Dim DCL As NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO
-            DCL = NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E
-
             'ヘッダー情報入力コントロール１行最大数
             Dim _HeadColumCount As Integer = 7
             ' _HeadColumCount goes to every table lookup here and to IntCls_MaxMeisaiGyouCount, so
@@ -42,8 +38,6 @@ Partial Public Class SFrm_UriageMain
             ' it. The footer entry fields themselves are read from the header table as positions
             ' 17–32.
             Dim FooterTNo As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_Unknown
-            Dim MainHeaderTNo As NSDSystemTable.TableNo = _
-            IntCls_MainHeaderTableNo
 
             'ヘッダー、明細、フッターのコントロール
             Dim HeadCtrl As RalmeLia.NSDD_Head_TypeE = NsdD_Head_TypeE1
@@ -75,7 +69,6 @@ Partial Public Class SFrm_UriageMain
             ' HCtrlList has 33 entries and MCtrlList has 20, one per field position handled by the
             ' Select Case blocks (0–32 and 0–19).
             Dim MCtrlList(19) As ArrayList
-            Dim FCtrlList(0) As ArrayList
 
             'ヘッダー、明細、フッターのコントロール数を求める
             'TextBox数
@@ -177,9 +170,6 @@ Partial Public Class SFrm_UriageMain
                     ' The table position and the text box slot differ once a non-text-box field
                     ' has been skipped. Cls_TextBox is always indexed by the slot.
                     Dim IndexWork As Integer = HIndexTbl.Items(TextIndex)
-                    Dim TextBoxIndex As Integer = 0
-
-                    Dim InputKindStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                     Dim LostFocusValueCheck As Boolean = False
 
                     'TextBoxのIndexに対応した情報を格納するクラスをset
@@ -601,9 +591,6 @@ Partial Public Class SFrm_UriageMain
                     ' rows + FTextBoxCount, so with 10 rows the last detail slot here is 25 + 18 ×
                     ' 10 - 1 = 204.
                     IndexWork += HTextBoxCount + MTextBoxCount * MA_Count
-                    Dim TextBoxIndex As Integer = 0
-
-                    Dim InputKindStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                     Dim LostFocusValueCheck As Boolean = False
 
                     'TextBoxのIndexに対応した情報を格納するクラスをset

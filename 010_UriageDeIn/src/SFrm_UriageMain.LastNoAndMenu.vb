@@ -12,7 +12,6 @@ Partial Public Class SFrm_UriageMain
         GetLastNo = 0
 
         Try
-            Dim Int_Cnt As Integer
             Dim Int_ListTargetNo As Integer
             Dim Sarch_Info As NSDDataFile.NSD_SEARCH_DATA_NAME_INFO
             Dim nFieldCount As Integer
@@ -23,7 +22,6 @@ Partial Public Class SFrm_UriageMain
             Dim use_kind As NSDDataFile.NSD_DATA_USE_KIND
 
             Int_ListTargetNo = 0    '参照先データファイルのインデックス
-            Int_Cnt = 0             '参照先データファイルのレコード位置
             ' Any exception inside this Try ends the whole loop. A failure while reading one use
             ' kind is passed on to the caller, so no partial maximum is returned.
             Try

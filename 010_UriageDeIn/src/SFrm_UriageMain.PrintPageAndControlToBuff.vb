@@ -393,7 +393,6 @@ Partial Public Class SFrm_UriageMain
             '宣言とか 
             Dim ClsLib_KindCtlInfo As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
             Dim IntLib_PosPt As Integer
-            Dim IntLib_MaxMeisaiCount As Integer
             Dim IntLib_LoopCounter As Integer
 
             ' An out-of-range combo index, a failed cast or a missing count slot is caught here.
@@ -405,9 +404,6 @@ Partial Public Class SFrm_UriageMain
                 ' GetDenpyouItemNo gives the combo position of this slip kind. The item at that
                 ' position carries the kind's control information used by the copy.
                 ClsLib_KindCtlInfo = CType(Cmb_DenpyouKind.Items.Item(IntLib_PosPt), NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
-
-                '明細の最大数を設定されている数に設定
-                IntLib_MaxMeisaiCount = ClsPub_SystemTableWrite.GetMaxMeisaiCount(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01, 0)
 
 
                 'ヘッダーインスタンスがNothingの時は、インスタンス生成
@@ -463,7 +459,6 @@ Partial Public Class SFrm_UriageMain
             '宣言とか 
             Dim ClsLib_KindCtlInfo As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
             Dim IntLib_PosPt As Integer
-            Dim IntLib_MaxMeisaiCount As Integer
             Dim IntLib_LoopCounter As Integer
 
             ' An out-of-range combo index, a failed cast or a missing count slot is caught here,
@@ -475,9 +470,6 @@ Partial Public Class SFrm_UriageMain
                 ' The combo item for this kind must be an NSD_DenpyouKindCtrlInfo, or the cast
                 ' throws.
                 ClsLib_KindCtlInfo = CType(Cmb_DenpyouKind.Items.Item(IntLib_PosPt), NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
-
-                '明細の最大数を設定されている数に設定
-                IntLib_MaxMeisaiCount = ClsPub_SystemTableWrite.GetMaxMeisaiCount(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02, 0)
 
 
                 'ヘッダーインスタンスがNothingの時は、インスタンス生成
@@ -530,7 +522,6 @@ Partial Public Class SFrm_UriageMain
             '宣言とか 
             Dim ClsLib_KindCtlInfo As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
             Dim IntLib_PosPt As Integer
-            Dim IntLib_MaxMeisaiCount As Integer
             Dim IntLib_LoopCounter As Integer
 
             ' An out-of-range combo index, a failed cast or a missing count slot is caught here,
@@ -542,9 +533,6 @@ Partial Public Class SFrm_UriageMain
                 ' The combo item for this kind must be an NSD_DenpyouKindCtrlInfo, or the cast
                 ' throws.
                 ClsLib_KindCtlInfo = CType(Cmb_DenpyouKind.Items.Item(IntLib_PosPt), NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
-
-                '明細の最大数を設定されている数に設定
-                IntLib_MaxMeisaiCount = ClsPub_SystemTableWrite.GetMaxMeisaiCount(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu, 0)
 
 
                 'ヘッダーインスタンスがNothingの時は、インスタンス生成
@@ -597,7 +585,6 @@ Partial Public Class SFrm_UriageMain
             '宣言とか 
             Dim ClsLib_KindCtlInfo As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
             Dim IntLib_PosPt As Integer
-            Dim IntLib_MaxMeisaiCount As Integer
             Dim IntLib_LoopCounter As Integer
 
             ' An out-of-range combo index, a failed cast or a missing count slot is caught here,
@@ -609,9 +596,6 @@ Partial Public Class SFrm_UriageMain
                 ' The combo item for this kind must be an NSD_DenpyouKindCtrlInfo, or the cast
                 ' throws.
                 ClsLib_KindCtlInfo = CType(Cmb_DenpyouKind.Items.Item(IntLib_PosPt), NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
-
-                '明細の最大数を設定されている数に設定
-                IntLib_MaxMeisaiCount = ClsPub_SystemTableWrite.GetMaxMeisaiCount(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi, 0)
 
 
                 'ヘッダーインスタンスがNothingの時は、インスタンス生成

@@ -24,7 +24,6 @@ Partial Public Class SFrm_UriageMain
 
         '制御変数定義
         Dim IntLoopCounter_01 As Integer        'ループカウンタ1
-        Dim IntLoopCounter_02 As Integer        'ループカウンタ2
         Dim LngColorCounter As Integer          '備考奇数行色付け用カウンタ
         Dim LngCtrlTop As Integer
 
@@ -162,7 +161,6 @@ Partial Public Class SFrm_UriageMain
 
         '制御変数定義
         Dim IntLoopCounter_01 As Integer        'ループカウンタ1
-        Dim IntLoopCounter_02 As Integer        'ループカウンタ2
         Dim LngColorCounter As Integer          '備考奇数行色付け用カウンタ
         Dim LngCtrlTop As Integer
 
@@ -280,7 +278,6 @@ Partial Public Class SFrm_UriageMain
 
         '制御変数定義
         Dim IntLoopCounter_01 As Integer        'ループカウンタ1
-        Dim IntLoopCounter_02 As Integer        'ループカウンタ2
         Dim LngColorCounter As Integer          '備考奇数行色付け用カウンタ
         Dim LngCtrlTop As Integer
 
@@ -398,7 +395,6 @@ Partial Public Class SFrm_UriageMain
 
         '制御変数定義
         Dim IntLoopCounter_01 As Integer        'ループカウンタ1
-        Dim IntLoopCounter_02 As Integer        'ループカウンタ2
         Dim LngColorCounter As Integer          '備考奇数行色付け用カウンタ
         Dim LngCtrlTop As Integer
 

@@ -338,7 +338,6 @@ Partial Public Class SFrm_UriageMain
         Dim IntLe_No As Integer
         Dim IntLe_Bbox As Integer
         Dim IntLe_Max As Integer
-        Dim IntLe_Curi As Integer
         Dim FlsT As NSDDataFile.NSD_DataFileInfo
         Dim ClsT_Mnf As NSDClass.NSD_ControlFKeyInfo.NSD_ControlFKeyInfo_EnabledInfo
         Dim ExDt As Exception
@@ -356,7 +355,6 @@ Partial Public Class SFrm_UriageMain
                 Exit Sub
             End If
 
-            IntLe_Curi = 0
             '   検索レベルを取得する
 
             For IntLe_No = 0 To FlsT.SearchInfo.Length - 1

@@ -511,11 +511,8 @@ Partial Public Class SFrm_UriageMain
 										Dim WW_SI As Integer = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(DenpyoInfo.Int_GyouNo - 1)
 										Dim WW_Index As Integer = 0
 
-										Dim ChekcKey As Single = 0
 										Dim StrValue As String = Nothing
-										Dim ConvesionKey As Single = 0
 										Dim ConvesionCase As String = Nothing
-										Dim ConvesionBall As Single = 0
 										Dim StrValue1 As String = Nothing
 
 										WW_Index = WW_SI + 7

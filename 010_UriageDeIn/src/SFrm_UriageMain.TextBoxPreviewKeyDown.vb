@@ -63,7 +63,6 @@ Partial Public Class SFrm_UriageMain
                         If CType(CtrlInfo.ParentInfo, NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo).Int_Kind = Cls_NowDenpyouKind.Int_Kind Then
                             '編集不可なら抜ける
                             If Me.BlnCls_EditLock = True Then Exit Sub
-                            Dim strDispDenpyouNo As String = Txt_JisyaDenpyouNo.Text
                             ' The confirmation shows the company slip number so the user can check
                             ' which slip will be removed.
                             Dim MsgText As String = "伝票を削除します。" & ControlChars.CrLf

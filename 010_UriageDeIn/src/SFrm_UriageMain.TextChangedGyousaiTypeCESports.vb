@@ -38,7 +38,6 @@ Partial Public Class SFrm_UriageMain
                         ' starts at 20, the field read at +2 is index 22 and the field cleared at
                         ' +10 is index 30.
                         Dim Int_StartIndex As Integer = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(ClsVal_TextChangedArgInfo.Cls_DInfo.Int_GyouNo - 1)
-                        Dim Str_InputData As String = Nothing   '入力データ
                         Dim Int_Index As Integer = Nothing
                         Dim DispData_Kubun As CYRIBEXTextBox        '商品区分名称
                         Dim Rec_GoodsInfo As CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo = Nothing      '単価を元に設定する
@@ -118,7 +117,6 @@ Partial Public Class SFrm_UriageMain
                     If BlnCls_ReadDispData = False Then     'データ表示中ではない 2014 9/4 追加
                         Dim Int_MaxDigit As Integer = UBound(Cls_NowDenpyouKind.Int_MeisaiTextIndexList, 2)
                         Dim Int_StartIndex As Integer = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(ClsVal_TextChangedArgInfo.Cls_DInfo.Int_GyouNo - 1)
-                        Dim Str_InputData As String = Nothing   '入力データ
                         Dim Int_Index As Integer = Nothing
                         Dim DispData_Goods As CYRIBEXTextBox        '商品区分名称
                         Dim Rec_GoodsInfo As CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo = Nothing       '単価から取得
@@ -243,7 +241,6 @@ Partial Public Class SFrm_UriageMain
                     If BlnCls_ReadDispData = False Then     'データ表示中の場合は行わない 2014 9/4 
                         Dim Int_MaxDigit As Integer = UBound(Cls_NowDenpyouKind.Int_MeisaiTextIndexList, 2)
                         Dim Int_StartIndex As Integer = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(ClsVal_TextChangedArgInfo.Cls_DInfo.Int_GyouNo - 1)
-                        Dim Str_InputData As String = Nothing   '入力データ
                         Dim Int_Index As Integer = Nothing
                         Dim DispData_Kubun As CYRIBEXTextBox        '商品区分名称
                         Dim Rec_GoodsInfo As CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo = Nothing      '単価を元に設定する
@@ -326,7 +323,6 @@ Partial Public Class SFrm_UriageMain
                     If BlnCls_ReadDispData = False Then     'データ表示中の場合は行わない 2014 9/4 
                         Dim Int_MaxDigit As Integer = UBound(Cls_NowDenpyouKind.Int_MeisaiTextIndexList, 2)
                         Dim Int_StartIndex As Integer = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(ClsVal_TextChangedArgInfo.Cls_DInfo.Int_GyouNo - 1)
-                        Dim Str_InputData As String = Nothing   '入力データ
                         Dim Int_Index As Integer = Nothing
                         Dim DispData_Kubun As CYRIBEXTextBox        '商品区分名称
                         Dim Rec_GoodsInfo As CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo = Nothing      '単価を元に設定する

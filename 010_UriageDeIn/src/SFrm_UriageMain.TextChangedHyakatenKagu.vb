@@ -32,7 +32,6 @@ Partial Public Class SFrm_UriageMain
             Dim NstB_TargetText As SyneLin.NSDTextBox
             Dim Int_StartTextIndex As Integer
             Dim Int_MeisaiTextIndexEnd As Integer
-            Dim Str_HinName As String
 
             NstB_ChangedText = CType(sender, SyneLin.NSDTextBox)
             'テクストLastイベントとテキストChangedイベントの共通処理()
@@ -164,8 +163,6 @@ Partial Public Class SFrm_UriageMain
                         ' reads StartTextIndex(1). If that is 20, the goods code box is 22, the
                         ' cost unit price box is 29 and the consignment unit price box is 33.
                         Int_StartTextIndex = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(ClsVal_TextChangedArgInfo.Cls_DInfo.Int_GyouNo - 1)
-
-                        Str_HinName = Nothing
 
                         '品名コード
                         Int_Col = Int_StartTextIndex + 2
@@ -323,7 +320,6 @@ Partial Public Class SFrm_UriageMain
             Dim NstB_TargetText As SyneLin.NSDTextBox
             Dim Int_StartTextIndex As Integer
             Dim Int_MeisaiTextIndexEnd As Integer
-            Dim Str_HinName As String
 
             NstB_ChangedText = CType(sender, SyneLin.NSDTextBox)
             'テクストLastイベントとテキストChangedイベントの共通処理()
@@ -340,7 +336,6 @@ Partial Public Class SFrm_UriageMain
                         Int_MeisaiTextIndexEnd = UBound(Cls_NowDenpyouKind.Int_MeisaiTextIndexList, 2)
                         Int_StartTextIndex = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(ClsVal_TextChangedArgInfo.Cls_DInfo.Int_GyouNo - 1)
 
-                        Str_HinName = Nothing
                         'カラムインデックス
                         Int_Col = 0
 
@@ -528,7 +523,6 @@ Partial Public Class SFrm_UriageMain
             Dim NstB_TargetText As SyneLin.NSDTextBox
             Dim Int_StartTextIndex As Integer
             Dim Int_MeisaiTextIndexEnd As Integer
-            Dim Str_HinName As String
 
             NstB_ChangedText = CType(sender, SyneLin.NSDTextBox)
             'テクストLastイベントとテキストChangedイベントの共通処理()
@@ -542,7 +536,6 @@ Partial Public Class SFrm_UriageMain
                         Int_MeisaiTextIndexEnd = UBound(Cls_NowDenpyouKind.Int_MeisaiTextIndexList, 2)
                         Int_StartTextIndex = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(ClsVal_TextChangedArgInfo.Cls_DInfo.Int_GyouNo - 1)
 
-                        Str_HinName = Nothing
                         'カラムインデックス
                         Int_Col = 0
 

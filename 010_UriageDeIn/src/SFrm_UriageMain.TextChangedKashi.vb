@@ -26,7 +26,6 @@ Partial Public Class SFrm_UriageMain
         Try
             Dim Bln_Customer As Boolean
             Dim TmpCtrl_Sender As NSDTextBox
-            Dim Bln_SalesFlg As Boolean
 
             'Linkを置いている電話項目を仮登録にした場合、テキストボックス情報が返らず、デバッグが面倒だったのでTry内に書き出し
             TmpCtrl_Sender = DirectCast(sender, NSDTextBox)
@@ -39,7 +38,6 @@ Partial Public Class SFrm_UriageMain
             '計算ができなくなるのでテキストボックス引き戻し
 
             Dim Ctrl_SenderCtrl As NSDTextBox = TmpCtrl_Sender
-            Bln_SalesFlg = False
 
             '明細項目のみ計算を行う
             If ClsVal_TextChangedArgInfo.Cls_DInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = NSDControlMove. _
@@ -51,7 +49,6 @@ Partial Public Class SFrm_UriageMain
                 ' of the Try.
                 Dim Int_UBound As Integer
                 Dim Int_StartControlIndex As Integer
-                Dim Str_TextValue As String
                 Dim Int_CntrolIndex As Integer
                 Dim Bln_SenderFlg As Boolean
                 Dim Bln_NoTaxTankaFlg As Boolean
@@ -66,7 +63,6 @@ Partial Public Class SFrm_UriageMain
                 Int_StartControlIndex = Cls_NowDenpyouKind.Cls_MeisaiInfo. _
                                         StartTextIndex(ClsVal_TextChangedArgInfo.Cls_DInfo.Int_GyouNo - 1)
 
-                Str_TextValue = Nothing
                 Int_CntrolIndex = 0
                 Bln_SenderFlg = False
                 Bln_NoTaxTankaFlg = False
@@ -575,12 +571,10 @@ Partial Public Class SFrm_UriageMain
                             Case NSDSystemTable.NSDTbl_CustomerKashiInfo.NSD_CALC_STYLE.STYLE_BARA
 
                                 Dim Sng_UnitNum As Single
-                                Dim Dbl_BallSuu As Decimal
                                 Dim Sng_TaxeGai As Single
                                 Dim Sng_Tax As Single
 
                                 Sng_UnitNum = ConvertSing(Ctrl_SenderCtrl.SetTextBox.Text)
-                                Dbl_BallSuu = 0
 
                                 Int_CntrolIndex = Int_StartControlIndex + 32
                                 If Not String.IsNullOrEmpty(DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(Int_CntrolIndex), NSDTextBox).SetTextBox.Text) Then

@@ -23,7 +23,6 @@ Partial Public Class SFrm_UriageMain
                 ' Header and footer read-only settings are read from the slip table, under data
                 ' style 9 below.
                 Dim EnmSnd_Tbl As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou
-                Dim EnmSnd_MKindWk As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_UriageMeisai
 
                 Dim IntSnd_DataStyle As Integer = 9
                 Dim IntSnd_ControlIndex_Tbl As Integer = 0
@@ -312,7 +311,6 @@ Partial Public Class SFrm_UriageMain
                 ' below (+2, +11, +12, +15 to +20) is relative to that row's first text box in
                 ' Cls_TextBoxList.
                 Dim IntSnd_Gyou As Integer = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(ClsVal_TextChangedArgInfo.Cls_DInfo.Int_GyouNo - 1)
-                Dim StrSnd_ErrMSG As String = Nothing
                 Dim IntSnd_ControlIndex As Integer
                 Dim ClsSnd_TextBox As NSDTextBox
 
@@ -466,14 +464,12 @@ Partial Public Class SFrm_UriageMain
             Dim IntSnd_ControlIndex_Meisai As Integer = 0
             Dim IntSnd_Loop_M__S As Integer
             Dim IntSnd_Loop_M As Integer
-            Dim ClsSnd_NSDD_Head_Sport As RalmeLia.NSDD_Head_Sport
             Dim EnmSnd_PG_D As SFrm_UriageMain.NSD_PG_D_Sports_DKind
 
             IntSnd_ControlIndex_Tbl = 3
             ' The slip type is read from text box 3 of the current slip kind. A value that matches
             ' no case leaves every detail field as it is.
             EnmSnd_PG_D = Mdl_LowLevelFunction.ConvertInt32(CType(Cls_NowDenpyouKind.Cls_TextBoxList(IntSnd_ControlIndex_Tbl), NSDTextBox).SetTextBox.Text)
-            ClsSnd_NSDD_Head_Sport = NsdD_Head_Sport1
 
             Select Case EnmSnd_PG_D
 #Region "スポーツ1"

@@ -410,7 +410,6 @@ Partial Public Class SFrm_UriageMain
                 End If
 
 
-                Dim ClsHeaderData As Object = Nothing
                 Dim ClsHeaderDataNoID As Object = Nothing
                 Dim ClsMeisaiData_NoID() As Object = Nothing
 
