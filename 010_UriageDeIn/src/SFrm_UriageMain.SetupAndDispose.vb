@@ -31,7 +31,6 @@ Partial Public Class SFrm_UriageMain
         Dim ClsList_Dpk As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
         Dim Ts As NSD_DenpyoDataInfo.NSD_DENPYOU_KIND
         Dim IntLe_No As Integer
-        Dim ExDt As Exception
         ' Stays -1 when the style lies outside D_Hyakaten01 to D_Turnaround, when no item matches,
         ' or when an error occurs.
         GetDenpyouItemNo = -1
@@ -79,9 +78,7 @@ Partial Public Class SFrm_UriageMain
                     End With 'IntLe_With
             End Select
         Catch ex As Exception
-            ' The error is only held in ExDt, not rethrown, so callers see just the -1 result.
-            ExDt = ex
-
+            ' The error is not rethrown, so callers see just the -1 result.
         End Try
     End Function
 
@@ -93,7 +90,6 @@ Partial Public Class SFrm_UriageMain
     Private Sub SetOtherFormInfo(ByVal BlnVal_Set As Boolean)
         Dim IntLe_Sts As NSDSystemTable.TableNo
         Dim IntCn_No As Integer
-        Dim ExDt As Exception
         Try
             If BlnVal_Set = False Then
                 If Cls_OtherForm Is Nothing = False Then
@@ -166,8 +162,6 @@ Partial Public Class SFrm_UriageMain
                 Cls_KaguEigyousyoList.KaguInfo = Cls_Now_ReadKaguTableInfo
             End If
         Catch ex As Exception
-            ExDt = ex
-
         End Try
     End Sub
 
@@ -179,7 +173,6 @@ Partial Public Class SFrm_UriageMain
     ''' <remarks></remarks>
     Private Sub Event_KaguEigyousyoListResult(ByVal sender As Object, ByVal e As Integer)
         Dim ClsT_KaguEigyousyo As Dialog_KaguEigyousyoList
-        Dim ExDt As Exception
         Try
 
             ClsT_KaguEigyousyo = sender
@@ -205,8 +198,6 @@ Partial Public Class SFrm_UriageMain
             End If
             ClsT_KaguEigyousyo = Nothing
         Catch ex As Exception
-            ExDt = ex
-
         End Try
 
     End Sub
@@ -218,7 +209,6 @@ Partial Public Class SFrm_UriageMain
     Private Sub SetHelpList(ByVal BlnVal_Set As Boolean)
         Dim IntLe_Sts As NSDSystemTable.TableNo
         Dim IntLe_Cur As Integer
-        Dim ExDt As Exception
         Try
 
             If BlnVal_Set = False Then
@@ -270,7 +260,6 @@ Partial Public Class SFrm_UriageMain
                 Next
             End If
         Catch ex As Exception
-            ExDt = ex
         End Try
 
     End Sub
@@ -282,7 +271,6 @@ Partial Public Class SFrm_UriageMain
         Dim IntLe_No As Integer
         Dim GrsClsT As Graphics
         Dim SizeT As SizeF
-        Dim ExDt As Exception
         Try
             ReDim SngCls_FontRate(5)
             ' The bitmap only supplies a Graphics to measure with.
@@ -299,8 +287,6 @@ Partial Public Class SFrm_UriageMain
                         SngCls_FontRate(IntLe_No) = SizeT.Width
                     Next
                 Catch ex As Exception
-                    ExDt = ex
-
                 Finally
                     If GrsClsT Is Nothing = False Then
                         GrsClsT.Dispose()
@@ -320,7 +306,6 @@ Partial Public Class SFrm_UriageMain
             Exit Sub
 
         Catch ex As Exception
-            ExDt = ex
         End Try
     End Sub
     '---------------------------------------------------------------------------
@@ -340,7 +325,6 @@ Partial Public Class SFrm_UriageMain
         Dim IntLe_Max As Integer
         Dim FlsT As NSDDataFile.NSD_DataFileInfo
         Dim ClsT_Mnf As NSDClass.NSD_ControlFKeyInfo.NSD_ControlFKeyInfo_EnabledInfo
-        Dim ExDt As Exception
         Try
             'コンボボックスのアイテムを削除
             Cmb_SearchKeyName.Items.Clear()
@@ -469,7 +453,6 @@ Partial Public Class SFrm_UriageMain
                 Call InitControl_TextBox_SetStdInfo(Cls_SearchTextBox(IntLe_No))
             Next IntLe_No
         Catch ex As Exception
-            ExDt = ex
         End Try
     End Sub
     '---------------------------------------------------------------------------
@@ -484,7 +467,6 @@ Partial Public Class SFrm_UriageMain
     '補足          :   なし
     '---------------------------------------------------------------------------
     Private Sub SFrm_UriageMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim ExDt As Exception
         Try
             'Me.Close()が呼ばれた際に解放処理を行わないようにする
             BlnCls_Form1_FormClosing = True
@@ -506,7 +488,6 @@ Partial Public Class SFrm_UriageMain
             End If
 
         Catch ex As Exception
-            ExDt = ex
         Finally
             'Closing()は一度だけしか発生しないため
             BlnCls_Form1_FormClosing = False
@@ -530,7 +511,6 @@ Partial Public Class SFrm_UriageMain
         Dim ClsList_Dpk As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo 'コントロール解放用
         Dim ClsT_Cmb As NSDClass.NSD_Combobox_Info
         Dim ClsT_Lbl As NSDLabel
-        Dim ExDt As Exception
         '解放処理
 
 
@@ -628,8 +608,6 @@ Partial Public Class SFrm_UriageMain
             Call SetControl(False)
             Call Pg_End_Dispose()
         Catch ex As Exception
-            ExDt = ex
-
         End Try
     End Sub
 
@@ -652,7 +630,6 @@ Partial Public Class SFrm_UriageMain
     ''' <remarks></remarks>
     Private Sub Dispose_Control_DenpyouInfo(ByRef ClsRef_DKind As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
         Dim IntLe_No As Integer
-        Dim ExDt As Exception
         Try
             ' A Nothing kind, or one without text boxes, has nothing to release.
             If ClsRef_DKind Is Nothing = True Then
@@ -671,8 +648,6 @@ Partial Public Class SFrm_UriageMain
                 End If
             Next
         Catch ex As Exception
-            ExDt = ex
-
         End Try
     End Sub
     ''' <summary>
@@ -683,7 +658,6 @@ Partial Public Class SFrm_UriageMain
     Private Sub Dispose_Control_TextBox_SetStdInfo(ByRef ClsRef_TextBox As NSDTextBox)
         Dim ClsT_Pgc As NSD_PG_CtrlInfo.NSD_PG_OtherFormRunInfo
         Dim ClsT_Btn As NSD_PG_CtrlInfo.NSD_PG_WriteButtonInfo
-        Dim ExDt As Exception
         Try
 
             With ClsRef_TextBox
@@ -708,7 +682,6 @@ Partial Public Class SFrm_UriageMain
 
             End With
         Catch ex As Exception
-            ExDt = ex
         End Try
     End Sub
     ''' <summary>
@@ -717,7 +690,6 @@ Partial Public Class SFrm_UriageMain
     ''' <param name="ClsRef_TextBox">対象のテキストボックス</param>
     ''' <remarks></remarks>
     Private Sub Dispose_Control_TextBox_Event(ByRef ClsRef_TextBox As NSDTextBox)
-        Dim ExDt As Exception
         Try
 
             ' Removing a handler that was never added does nothing, so this can run on any box
@@ -735,7 +707,6 @@ Partial Public Class SFrm_UriageMain
                 RemoveHandler .Event_SubFormClose, AddressOf SubFormClose
             End With
         Catch ex As Exception
-            ExDt = ex
         End Try
 
     End Sub
