@@ -167,7 +167,6 @@ Partial Public Class SFrm_UriageMain
                     ' per-field data below is stored under the slot, not under i.
                     Dim Blntmp As Integer = ClsCIndex.Items(i)
 
-                    Dim Blntmp2 As Integer = 0 'テキストボックスに登録する値
                     Dim BlnSetHelpList As Boolean = False
                     '自社伝票番号付与
                     ClsRef_DKind.Cls_TextBox(Blntmp) = New NSDTextBox
