@@ -92,15 +92,15 @@ Partial Public Class SFrm_UriageMain
 
             ' The counts come in two kinds. The "TextBoxCount" values size the slot array. The
             ' "All" values are used as inclusive upper field indices for the loops.
-            Dim BlnSetTextBoxCount As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntCommonHeaderTableNo, IntDTableNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Dim BlnSetTextBoxCount2 As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntCommonMeisaiTableNo, IntDTableNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim IntHeaderTextBoxCount As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntCommonHeaderTableNo, IntDTableNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim IntMeisaiTextBoxCount As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntCommonMeisaiTableNo, IntDTableNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
-            Dim BlnSetTextBoxCount3 As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntCommonFooterTableNo, IntDTableNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim IntFooterTextBoxCount As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntCommonFooterTableNo, IntDTableNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_TextBoxCount, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
 
-            Dim BlnMaxTextBoxCount As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntCommonHeaderTableNo, IntDTableNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim IntHeaderMaxIndex As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntCommonHeaderTableNo, IntDTableNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             '総項目数を取得
-            Dim BlnMaxTextBoxCount2 As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntCommonMeisaiTableNo, IntDTableNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
-            Dim BlnMaxTextBoxCount3 As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntCommonFooterTableNo, IntDTableNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim IntMeisaiMaxIndex As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntCommonMeisaiTableNo, IntDTableNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
+            Dim IntFooterMaxIndex As Integer = Mdl_Common.ClsPub_SystemTableWrite.GetTableFieldMaxCount(IntCommonFooterTableNo, IntDTableNo, NSDSystemTableWrite.NSD_MAX_INDEX_STYLE.Style_All, NSDSystemTableWrite.NSD_HEADER_FOOTER_MAX_INDEX_STYLE.Style_Normal)
             '_______________
 
             Dim ClsItems As NSDSystemTableWrite.NSDTableItemInputInfo = Mdl_Common.ClsPub_SystemTableWrite(IntCommonHeaderTableNo, IntDTableNo)
@@ -113,15 +113,15 @@ Partial Public Class SFrm_UriageMain
             Dim ClsItems3 As NSDSystemTableWrite.NSDTableItemInputInfo = Mdl_Common.ClsPub_SystemTableWrite(IntCommonFooterTableNo, IntDTableNo)
             Dim ClsCIndex3 As NSDSystemTableWrite.NSDTableItemIndexInfo = Mdl_Common.ClsPub_SystemTableWrite.TableCtrlIndex(IntCommonFooterTableNo, IntDTableNo)
 
-            Dim BlnTextBoxGyou As Integer
+            Dim IntAllTextBoxCount As Integer
             'テキストボックス数を取得
 
-            BlnTextBoxGyou = BlnSetTextBoxCount + (BlnSetTextBoxCount2 * IntCls_MaxMeisaiGyouCount(IntDTableNo)) + BlnSetTextBoxCount3
+            IntAllTextBoxCount = IntHeaderTextBoxCount + (IntMeisaiTextBoxCount * IntCls_MaxMeisaiGyouCount(IntDTableNo)) + IntFooterTextBoxCount
 
             ' One slot for every header box, every box of every row, and every footer box.
             ' Example: 30 header boxes, 20 per row, 10 rows and 0 footer boxes give 30 + 200 + 0 =
             ' 230 slots, indexed 0 to 229.
-            ReDim ClsRef_DKind.Cls_TextBox(0 To (BlnTextBoxGyou) - 1)
+            ReDim ClsRef_DKind.Cls_TextBox(0 To (IntAllTextBoxCount) - 1)
 
 
             ' The list is created only if it is missing, so entries from an earlier call remain.
@@ -135,23 +135,23 @@ Partial Public Class SFrm_UriageMain
 
             Dim i As Integer
             Dim j As Integer
-            Dim Blntme As Integer
+            Dim IntMeisaiRow As Integer
 
 
             Dim IntMeisaiStartStdIndex2 As Integer
 
             Dim IntSeikyuDay As Integer
-            ' Sized so that every field index from 0 to BlnMaxTextBoxCount fits. Each entry maps
+            ' Sized so that every field index from 0 to IntHeaderMaxIndex fits. Each entry maps
             ' field i to its slot.
-            ReDim ClsRef_DKind.Int_HeaderTextIndexList(BlnMaxTextBoxCount)
+            ReDim ClsRef_DKind.Int_HeaderTextIndexList(IntHeaderMaxIndex)
             ReDim ClsRef_DKind.IntCls_SetDay2_TextBoxIndex(2)
             Init_Calc_HeaderInfo(ClsRef_DKind, 0)
 
             Do While True
 
-                ' The bound is inclusive: items 0 to BlnMaxTextBoxCount are visited. A text box
+                ' The bound is inclusive: items 0 to IntHeaderMaxIndex are visited. A text box
                 ' item above 41 reaches Case Else, and that ends the whole header loop.
-                If i > BlnMaxTextBoxCount Then Exit Do
+                If i > IntHeaderMaxIndex Then Exit Do
                 'コントロールが存在しない=図に見えるデータではない
                 If ClsItems.Items(i).Int_ControlKind <> NSDSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox Then
                     i += 1
@@ -165,22 +165,22 @@ Partial Public Class SFrm_UriageMain
 
                     ' The table gives the slot for field i, and the slot need not equal i. All
                     ' per-field data below is stored under the slot, not under i.
-                    Dim Blntmp As Integer = ClsCIndex.Items(i)
+                    Dim IntHeaderSlot As Integer = ClsCIndex.Items(i)
 
                     Dim BlnSetHelpList As Boolean = False
                     '自社伝票番号付与
-                    ClsRef_DKind.Cls_TextBox(Blntmp) = New NSDTextBox
-                    InitControl_OneTextBox(ClsRef_DKind, Blntmp, i, IntDTableNo, NSDSystemTable.TableNo.Tbl_UriageDenpyou)
+                    ClsRef_DKind.Cls_TextBox(IntHeaderSlot) = New NSDTextBox
+                    InitControl_OneTextBox(ClsRef_DKind, IntHeaderSlot, i, IntDTableNo, NSDSystemTable.TableNo.Tbl_UriageDenpyou)
 
                     Dim ClsTInfo As New NSD_PG_CtrlInfo.NSD_PG_TableInfo
                     ClsTInfo.TableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou
-                    ClsTInfo.TIndex = Blntmp
+                    ClsTInfo.TIndex = IntHeaderSlot
                     ' During the header loop this is still 0. IntMeisaiStartStdIndex is only set
                     ' inside the row loop.
                     ClsTInfo.StdIndex = IntMeisaiStartStdIndex
-                    ClsRef_DKind.Cls_TextBox(Blntmp).TableInfo = ClsTInfo
+                    ClsRef_DKind.Cls_TextBox(IntHeaderSlot).TableInfo = ClsTInfo
                     ' Records which slot holds header field i. Only text box fields get an entry.
-                    ClsRef_DKind.Int_HeaderTextIndexList(i) = Blntmp
+                    ClsRef_DKind.Int_HeaderTextIndexList(i) = IntHeaderSlot
 
                     Dim EHeaderIndex As RalmeLia.NSDD_Head_Hyakaten01.SyneLinIndex = -1
                     Dim EFooterIndex As RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex = -1
@@ -204,7 +204,7 @@ Partial Public Class SFrm_UriageMain
 
                         Case 0 '自社伝票番号
                             '自社伝票番号
-                            With ClsRef_DKind.Cls_TextBox(Blntmp)
+                            With ClsRef_DKind.Cls_TextBox(IntHeaderSlot)
                                 '自社伝票番号
                                 .SetTextBox = Txt_JisyaDenpyouNo
                                 'ラベル追加
@@ -215,14 +215,14 @@ Partial Public Class SFrm_UriageMain
                                 .LostFocusDataChange = True
                             End With
                             '自社伝票番号の項目を記録
-                            ClsRef_DKind.IntCls_JisyaDenpyouNo_TextBoxIndex = Blntmp
+                            ClsRef_DKind.IntCls_JisyaDenpyouNo_TextBoxIndex = IntHeaderSlot
                             'データ入力時にフォーカスを移動させる
                             BlnInputFocusIndex = True
 
 
                         Case 1 '顧客コード
                             ''顧客コード
-                            With ClsRef_DKind.Cls_TextBox(Blntmp)
+                            With ClsRef_DKind.Cls_TextBox(IntHeaderSlot)
                                 '顧客コード
                                 .SetTextBox = Txt_Customer
                                 'ラベル追加
@@ -235,20 +235,20 @@ Partial Public Class SFrm_UriageMain
                             ' the customer field only on the first setup. Later setups pass True
                             ' as the last argument and skip the keys.
                             If BlnCls_SetCustomerHelpList = False Then
-                                Set_HelpList(ClsRef_DKind, Blntmp, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo, NSDSystemTable.TableNo.Tbl_Unknown, Btn_Help_Customer, Btn_Write_Customer, True, True, NSDSystemTable.TableNo.Tbl_Unknown, False)
-                                SetFKey(ClsRef_DKind.Cls_TextBox(Blntmp), Cls_FKey.Int_Key_HELPList)
-                                SetFKey(ClsRef_DKind.Cls_TextBox(Blntmp), Cls_FKey.Int_Key_ShowWritePg)
-                                SetFKey(ClsRef_DKind.Cls_TextBox(Blntmp), Cls_FKey.Int_Key_Delete)
+                                Set_HelpList(ClsRef_DKind, IntHeaderSlot, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo, NSDSystemTable.TableNo.Tbl_Unknown, Btn_Help_Customer, Btn_Write_Customer, True, True, NSDSystemTable.TableNo.Tbl_Unknown, False)
+                                SetFKey(ClsRef_DKind.Cls_TextBox(IntHeaderSlot), Cls_FKey.Int_Key_HELPList)
+                                SetFKey(ClsRef_DKind.Cls_TextBox(IntHeaderSlot), Cls_FKey.Int_Key_ShowWritePg)
+                                SetFKey(ClsRef_DKind.Cls_TextBox(IntHeaderSlot), Cls_FKey.Int_Key_Delete)
                                 BlnCls_SetCustomerHelpList = True
                             Else
-                                Set_HelpList(ClsRef_DKind, Blntmp, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo, NSDSystemTable.TableNo.Tbl_Unknown, Btn_Help_Customer, Btn_Write_Customer, True, True, NSDSystemTable.TableNo.Tbl_Unknown, True)
+                                Set_HelpList(ClsRef_DKind, IntHeaderSlot, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo, NSDSystemTable.TableNo.Tbl_Unknown, Btn_Help_Customer, Btn_Write_Customer, True, True, NSDSystemTable.TableNo.Tbl_Unknown, True)
                             End If
 
                             'データ入力時にフォーカスを移動させる
                             BlnInputFocusIndex = True
 
                         Case 2 '顧客名
-                            With ClsRef_DKind.Cls_TextBox(Blntmp)
+                            With ClsRef_DKind.Cls_TextBox(IntHeaderSlot)
                                 '顧客名
                                 .SetTextBox = Txt_CustomerName
                                 'ラベル追加
@@ -266,7 +266,7 @@ Partial Public Class SFrm_UriageMain
                             ' Nine keys, digits 0 to 8, pick items in the base-amount combo box
                             ' bound to this field.
                             EKeycode = New Keys(8) {Keys.D0, Keys.D1, Keys.D2, Keys.D3, Keys.D4, Keys.D5, Keys.D6, Keys.D7, Keys.D8}
-                            SetFKey(ClsRef_DKind.Cls_TextBox(Blntmp), Cls_FKey.Int_Key_HELPList)
+                            SetFKey(ClsRef_DKind.Cls_TextBox(IntHeaderSlot), Cls_FKey.Int_Key_HELPList)
 
                         Case 4 '担当者を表書き
 
@@ -277,10 +277,10 @@ Partial Public Class SFrm_UriageMain
                             EHeaderIndex = RalmeLia.NSDD_Head_Hyakaten01.SyneLinIndex.Txt_StartDate
 
                             '日付クリックイベントの追加
-                            Set_DateButton(ClsRef_DKind, Blntmp, ClsCHeader.Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.Start, RalmeLia.NSDD_Head_Hyakaten01.SyneLinIndex.Txt_StartDate))
-                            ClsDayInfo.IntCls_SetDay_TextBoxIndex = Blntmp
+                            Set_DateButton(ClsRef_DKind, IntHeaderSlot, ClsCHeader.Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.Start, RalmeLia.NSDD_Head_Hyakaten01.SyneLinIndex.Txt_StartDate))
+                            ClsDayInfo.IntCls_SetDay_TextBoxIndex = IntHeaderSlot
                             'ファンクションキーからの日付変更を行う場合はFkey追加
-                            ClsDayInfo.IntCls_SetDay2_TextBoxIndex(0) = Blntmp
+                            ClsDayInfo.IntCls_SetDay2_TextBoxIndex(0) = IntHeaderSlot
 
                             ' A billing target day of 0 makes the start date the field checked for
                             ' the billing day. A value of 1 makes it the end date (case 6).
@@ -288,7 +288,7 @@ Partial Public Class SFrm_UriageMain
 
 
                             If IntSeikyuDay = 0 Then
-                                ClsDayInfo.Int_SeikyuCheckDayIndex = Blntmp
+                                ClsDayInfo.Int_SeikyuCheckDayIndex = IntHeaderSlot
 
                             End If
                             ' A tax target day of 0 ties the tax check to the start date. 1 ties
@@ -297,18 +297,18 @@ Partial Public Class SFrm_UriageMain
 
                             If ITaxTaisyouDay = 0 Then
                                 '請求対象日で呼び出し
-                                ClsDayInfo.Int_TaxCheckDayIndex = Blntmp
+                                ClsDayInfo.Int_TaxCheckDayIndex = IntHeaderSlot
                             End If
-                            SetFKey(ClsRef_DKind.Cls_TextBox(Blntmp), Cls_FKey.Int_Key_HELPList)
+                            SetFKey(ClsRef_DKind.Cls_TextBox(IntHeaderSlot), Cls_FKey.Int_Key_HELPList)
 
 
                         Case 6 '請求対象終了日 終了日が変更になった時に請求日と消費税計算日を再計算する
                             EHeaderIndex = RalmeLia.NSDD_Head_Hyakaten01.SyneLinIndex.Txt_EndDate
                             '日付クリックイベントの追加
-                            Set_DateButton(ClsRef_DKind, Blntmp, NsdD_Head_Hyakaten01.Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.Start, RalmeLia.NSDD_Head_Hyakaten01.SyneLinIndex.Txt_EndDate))
+                            Set_DateButton(ClsRef_DKind, IntHeaderSlot, NsdD_Head_Hyakaten01.Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.Start, RalmeLia.NSDD_Head_Hyakaten01.SyneLinIndex.Txt_EndDate))
 
 
-                            ClsDayInfo.IntCls_SetDay2_TextBoxIndex(1) = Blntmp
+                            ClsDayInfo.IntCls_SetDay2_TextBoxIndex(1) = IntHeaderSlot
                             '請求日算出
                             IntSeikyuDay = ClsDayInfo.Int_SeikyuTaisyouDay
 
@@ -316,16 +316,16 @@ Partial Public Class SFrm_UriageMain
                             ' Same rule as the start date: the value 1 chooses this end-date
                             ' field.
                             If IntSeikyuDay = 1 Then
-                                ClsDayInfo.Int_SeikyuCheckDayIndex = Blntmp
+                                ClsDayInfo.Int_SeikyuCheckDayIndex = IntHeaderSlot
                             End If
                             Dim ITaxTaisyouDay As Integer = ClsDayInfo.Int_TaxTaisyouDay
 
                             If ITaxTaisyouDay = 1 Then
                                 '請求対象日で呼び出し
-                                ClsDayInfo.Int_TaxCheckDayIndex = Blntmp
+                                ClsDayInfo.Int_TaxCheckDayIndex = IntHeaderSlot
                             End If
 
-                            SetFKey(ClsRef_DKind.Cls_TextBox(Blntmp), Cls_FKey.Int_Key_HELPList)
+                            SetFKey(ClsRef_DKind.Cls_TextBox(IntHeaderSlot), Cls_FKey.Int_Key_HELPList)
 
 
                         Case 7 '外税区分
@@ -421,7 +421,7 @@ Partial Public Class SFrm_UriageMain
                             ' The four tax amount indices pair up this way: 1_1 cost, 1_2
                             ' corrected cost, 2_1 selling, 2_2 corrected selling. The per-row
                             ' indices at 736 to 809 use the same pairing.
-                            ClsRef_DKind.IntCls_HeaderTaxMoneyIndex1_1 = Blntmp
+                            ClsRef_DKind.IntCls_HeaderTaxMoneyIndex1_1 = IntHeaderSlot
 
                             '_______________見出し
                             SetObjCtrol(GrpOb2, Lbl_Hyakaten01_GenkaKin)
@@ -430,7 +430,7 @@ Partial Public Class SFrm_UriageMain
                             EFooterIndex = RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_TeiseiGenkaKin
                             BlnKanmaSet = True
                             StrSetKanmaChangeFormat = "#,0"
-                            ClsRef_DKind.IntCls_HeaderTaxMoneyIndex1_2 = Blntmp
+                            ClsRef_DKind.IntCls_HeaderTaxMoneyIndex1_2 = IntHeaderSlot
                             '_______________見出し
                             SetObjCtrol(GrpOb2, Lbl_Hyakaten01_TeiseiGenkaKin)
 
@@ -438,7 +438,7 @@ Partial Public Class SFrm_UriageMain
                             EFooterIndex = RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_BaikaKin
                             BlnKanmaSet = True
                             StrSetKanmaChangeFormat = "#,0"
-                            ClsRef_DKind.IntCls_HeaderTaxMoneyIndex2_1 = Blntmp
+                            ClsRef_DKind.IntCls_HeaderTaxMoneyIndex2_1 = IntHeaderSlot
                             '_______________見出し
                             SetObjCtrol(GrpOb2, Lbl_Hyakaten01_BaikaKin)
 
@@ -446,7 +446,7 @@ Partial Public Class SFrm_UriageMain
                             EFooterIndex = RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_TeiseiBaikaKin
                             BlnKanmaSet = True
                             StrSetKanmaChangeFormat = "#,0"
-                            ClsRef_DKind.IntCls_HeaderTaxMoneyIndex2_2 = Blntmp
+                            ClsRef_DKind.IntCls_HeaderTaxMoneyIndex2_2 = IntHeaderSlot
                             '_______________見出し
                             SetObjCtrol(GrpOb2, Lbl_Hyakaten01_TeiseiBaikaKin)
 
@@ -454,45 +454,45 @@ Partial Public Class SFrm_UriageMain
                             EFooterIndex = RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_UriageDate
 
                             '日付クリックイベントの追加
-                            Set_DateButton(ClsRef_DKind, Blntmp, ClsCFooter.Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.Start, RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_UriageDate))
+                            Set_DateButton(ClsRef_DKind, IntHeaderSlot, ClsCFooter.Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.Start, RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_UriageDate))
                             ' The sales posting date is always the billing day field, whatever the
                             ' target-day settings are.
-                            ClsDayInfo.Int_SeikyuDayIndex = Blntmp
+                            ClsDayInfo.Int_SeikyuDayIndex = IntHeaderSlot
                             Dim ITaxTaisyouDay As Integer = ClsDayInfo.Int_TaxTaisyouDay
 
                             ' 2 is the only tax target value that points at this footer date.
                             If ITaxTaisyouDay = 2 Then
                                 '請求対象日で呼び出し ※請求書発行日対象のコントロールのインデックスを指定
-                                ClsDayInfo.Int_TaxCheckDayIndex = Blntmp
+                                ClsDayInfo.Int_TaxCheckDayIndex = IntHeaderSlot
                             End If
-                            SetFKey(ClsRef_DKind.Cls_TextBox(Blntmp), Cls_FKey.Int_Key_HELPList)
+                            SetFKey(ClsRef_DKind.Cls_TextBox(IntHeaderSlot), Cls_FKey.Int_Key_HELPList)
 
 
                         Case 32 '消費税計算用　外税額
                             EFooterIndex = RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_GenkaKin2
                             ' These six slots hold the amounts used for the consumption tax
                             ' calculation. They are recorded by slot, not by field index.
-                            ClsRef_DKind.IntCls_Header_TaxGenkaKin1_Index = Blntmp
+                            ClsRef_DKind.IntCls_Header_TaxGenkaKin1_Index = IntHeaderSlot
 
                         Case 33 '消費税計算用　外税額
                             EFooterIndex = RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_TeiseiGenkaKin2
-                            ClsRef_DKind.IntCls_Header_TaxGenkaKin2_Index = Blntmp
+                            ClsRef_DKind.IntCls_Header_TaxGenkaKin2_Index = IntHeaderSlot
 
                         Case 34 '消費税計算用　外税額
                             EFooterIndex = RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_GenkaKin3
-                            ClsRef_DKind.IntCls_Header_TaxGenkaKin3_Index = Blntmp
+                            ClsRef_DKind.IntCls_Header_TaxGenkaKin3_Index = IntHeaderSlot
 
                         Case 35 '消費税計算用　外税額
                             EFooterIndex = RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_BaikaKin2
-                            ClsRef_DKind.IntCls_Header_TaxBaikaKin1_Index = Blntmp
+                            ClsRef_DKind.IntCls_Header_TaxBaikaKin1_Index = IntHeaderSlot
 
                         Case 36 '消費税計算用　外税額
                             EFooterIndex = RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_TeiseiBaikaKin2
-                            ClsRef_DKind.IntCls_Header_TaxBaikaKin2_Index = Blntmp
+                            ClsRef_DKind.IntCls_Header_TaxBaikaKin2_Index = IntHeaderSlot
 
                         Case 37 '消費税計算用　外税額
                             EFooterIndex = RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_BaikaKin3
-                            ClsRef_DKind.IntCls_Header_TaxBaikaKin3_Index = Blntmp
+                            ClsRef_DKind.IntCls_Header_TaxBaikaKin3_Index = IntHeaderSlot
 
                         Case 38 '数量1
                             EFooterIndex = RalmeLia.NSDD_Footer_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_NouhinSuu2
@@ -513,7 +513,7 @@ Partial Public Class SFrm_UriageMain
                     ' Each field goes either to the header or to the footer. -1 means not set, and
                     ' the header check comes first.
                     If EHeaderIndex <> -1 Then
-                        With ClsRef_DKind.Cls_TextBox(Blntmp)
+                        With ClsRef_DKind.Cls_TextBox(IntHeaderSlot)
                             .SetTextBox = ClsCHeader.Ctrl_Txt(EHeaderIndex)
                             ' Only case 3 sets IntKeyIndex, so only that field is bound to a combo
                             ' box. It uses the header combo index.
@@ -537,7 +537,7 @@ Partial Public Class SFrm_UriageMain
                         End With
 
                     ElseIf EFooterIndex <> -1 Then
-                        With ClsRef_DKind.Cls_TextBox(Blntmp)
+                        With ClsRef_DKind.Cls_TextBox(IntHeaderSlot)
                             .SetTextBox = ClsCFooter.Ctrl_Txt(EFooterIndex)
                             If IntKeyIndex <> -1 Then
                                 .SetComboBox = ClsCFooter.Ctrl_Cmb(IntKeyIndex)
@@ -558,21 +558,21 @@ Partial Public Class SFrm_UriageMain
                     End If
 
                     If GrpOb Is Nothing = False Then
-                        ClsRef_DKind.Cls_TextBox(Blntmp).AddLabelCtrl(GrpOb, False)
+                        ClsRef_DKind.Cls_TextBox(IntHeaderSlot).AddLabelCtrl(GrpOb, False)
 
                     End If
                     If GrpOb2 Is Nothing = False Then
-                        ClsRef_DKind.Cls_TextBox(Blntmp).AddLabelCtrl(GrpOb2, False)
+                        ClsRef_DKind.Cls_TextBox(IntHeaderSlot).AddLabelCtrl(GrpOb2, False)
                     End If
                     '____________________
-                    InitControl_OneTextBoxItem(ClsRef_DKind, Blntmp, i, ClsItems, BlnSetHelpList)
-                    ClsRef_DKind.Cls_TextBoxList.Add(ClsRef_DKind.Cls_TextBox(Blntmp))
+                    InitControl_OneTextBoxItem(ClsRef_DKind, IntHeaderSlot, i, ClsItems, BlnSetHelpList)
+                    ClsRef_DKind.Cls_TextBoxList.Add(ClsRef_DKind.Cls_TextBox(IntHeaderSlot))
 
                     '標準書式情報を統一(各テキストボックスの標準フォントサイズ、場所などを記録)
-                    InitControl_TextBox_SetStdInfo(ClsRef_DKind.Cls_TextBox(Blntmp))
+                    InitControl_TextBox_SetStdInfo(ClsRef_DKind.Cls_TextBox(IntHeaderSlot))
 
                     '自社伝票番号とセキュリティは含まない。（常に固定位置だから）
-                    InitControl_SetCommonTextBoxInfo(ClsRef_DKind, BlnInputFocusIndex, Blntmp)
+                    InitControl_SetCommonTextBoxInfo(ClsRef_DKind, BlnInputFocusIndex, IntHeaderSlot)
 
                     i += 1
                 End If
@@ -588,10 +588,10 @@ Partial Public Class SFrm_UriageMain
             Dim TxtMeisaisuu_Teisei As Integer = -1
 
             ' Row field numbering continues after the last header index.
-            i = BlnMaxTextBoxCount + 1
+            i = IntHeaderMaxIndex + 1
             '共通ススメのコントロールの各細目情報
             j = 0
-            Blntme = 0
+            IntMeisaiRow = 0
             SetObjCtrol(GrpOb, GB_Meisai_Hyakaten01)
             ' This is the number of boxes already in the list before any row box is added. It
             ' counts the header boxes plus anything the list held before this call. Row positions
@@ -600,22 +600,22 @@ Partial Public Class SFrm_UriageMain
 
 
             '★細目のコントロールイベント設定
-            InitControl_MeisaiReDim(ClsRef_DKind, IntCls_MaxMeisaiGyouCount(IntDTableNo), BlnMaxTextBoxCount2)
+            InitControl_MeisaiReDim(ClsRef_DKind, IntCls_MaxMeisaiGyouCount(IntDTableNo), IntMeisaiMaxIndex)
             ' Created fresh with the row count on every call. Earlier row markers are dropped.
             ClsRef_DKind.Cls_MeisaiInfo = New NSD_DenpyoDataInfo.NSD_DenpyouMeisaiCtrlInfo(IntCls_MaxMeisaiGyouCount(IntDTableNo))
             Do While True
 
-                ' i keeps counting on from the header, and each row holds BlnMaxTextBoxCount2 + 1
-                ' items (0 to BlnMaxTextBoxCount2). Example: with 41 and 24 and 5 rows, i runs
+                ' i keeps counting on from the header, and each row holds IntMeisaiMaxIndex + 1
+                ' items (0 to IntMeisaiMaxIndex). Example: with 41 and 24 and 5 rows, i runs
                 ' from 42 to 41 + 25 * 5 = 166, which is 125 items, or 5 rows of 25.
-                If i > BlnMaxTextBoxCount + ((BlnMaxTextBoxCount2 + 1) * IntCls_MaxMeisaiGyouCount(IntDTableNo)) Then
+                If i > IntHeaderMaxIndex + ((IntMeisaiMaxIndex + 1) * IntCls_MaxMeisaiGyouCount(IntDTableNo)) Then
                     Exit Do
                 End If
-                ' This check sits at the top of the loop, so j covers 0 to BlnMaxTextBoxCount2
-                ' inclusive before it wraps and Blntme moves on to the next row.
-                If j > BlnMaxTextBoxCount2 Then
+                ' This check sits at the top of the loop, so j covers 0 to IntMeisaiMaxIndex
+                ' inclusive before it wraps and IntMeisaiRow moves on to the next row.
+                If j > IntMeisaiMaxIndex Then
                     j = 0
-                    Blntme += 1
+                    IntMeisaiRow += 1
                 End If
 
 
@@ -632,16 +632,16 @@ Partial Public Class SFrm_UriageMain
                     End If
 
                     '項目が見つかった場合(バラバラな可能性もあり)
-                    Dim Blntmp2 As Integer = ClsCIndex2.Items(j)
+                    Dim IntMeisaiSlot As Integer = ClsCIndex2.Items(j)
                     ' Turns the row-relative item index into a slot in Cls_TextBox. Header boxes
-                    ' come first, then one block of BlnSetTextBoxCount2 boxes per row. Example:
+                    ' come first, then one block of IntMeisaiTextBoxCount boxes per row. Example:
                     ' with 30 header boxes, 20 boxes per row, row 2 and item index 5, the slot is
                     ' 5 + 30 + 20 * 2 = 75.
-                    Blntmp2 += BlnSetTextBoxCount + (BlnSetTextBoxCount2 * Blntme)
+                    IntMeisaiSlot += IntHeaderTextBoxCount + (IntMeisaiTextBoxCount * IntMeisaiRow)
                     Dim BlnSetHelpList As Boolean = False
                     '自社伝票番号付与
-                    ClsRef_DKind.Cls_TextBox(Blntmp2) = New NSDTextBox
-                    InitControl_OneTextBox(ClsRef_DKind, Blntmp2, j, IntDTableNo, NSDSystemTable.TableNo.Tbl_UriageMeisai)
+                    ClsRef_DKind.Cls_TextBox(IntMeisaiSlot) = New NSDTextBox
+                    InitControl_OneTextBox(ClsRef_DKind, IntMeisaiSlot, j, IntDTableNo, NSDSystemTable.TableNo.Tbl_UriageMeisai)
 
 
                     Select Case j
@@ -649,16 +649,16 @@ Partial Public Class SFrm_UriageMain
                             ' Each row's start slot is taken from item 0 of that row. Every field
                             ' of the row then gets this value as StdIndex. If item 0 is not a text
                             ' box, the previous row's value stays.
-                            IntMeisaiStartStdIndex = Blntmp2
+                            IntMeisaiStartStdIndex = IntMeisaiSlot
                     End Select
 
 
                     Dim ClsTInfo2 As New NSD_PG_CtrlInfo.NSD_PG_TableInfo
                     ClsTInfo2.TableNo = NSDSystemTable.TableNo.Tbl_UriageMeisai
-                    ClsTInfo2.TIndex = Blntmp2
+                    ClsTInfo2.TIndex = IntMeisaiSlot
                     ClsTInfo2.StdIndex = IntMeisaiStartStdIndex
-                    ClsRef_DKind.Cls_TextBox(Blntmp2).TableInfo = ClsTInfo2
-                    ClsRef_DKind.Int_MeisaiTextIndexList(Blntme, j) = Blntmp2
+                    ClsRef_DKind.Cls_TextBox(IntMeisaiSlot).TableInfo = ClsTInfo2
+                    ClsRef_DKind.Int_MeisaiTextIndexList(IntMeisaiRow, j) = IntMeisaiSlot
                     Dim EMeisaiIndex As Integer = -1
 
 
@@ -674,46 +674,46 @@ Partial Public Class SFrm_UriageMain
                             TxtMeisaisuu_Teisei = -1
 
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_GoodsNo
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                             End With
 
                             ' Items 0, 1, 2 and 24 mark the start, the row number, the first input
                             ' field and the end of each row. The row logic depends on these exact
                             ' items.
-                            ClsRef_DKind.Cls_MeisaiInfo.SetStartText(Blntme, Blntmp2, ClsRef_DKind.Cls_TextBox(Blntmp2))
+                            ClsRef_DKind.Cls_MeisaiInfo.SetStartText(IntMeisaiRow, IntMeisaiSlot, ClsRef_DKind.Cls_TextBox(IntMeisaiSlot))
 
                         Case 1 '内訳No
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_UchiWakeNo
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
 
                             End With
-                            ClsRef_DKind.Cls_MeisaiInfo.SetGyouNoText(Blntme, ClsRef_DKind.Cls_TextBox(Blntmp2))
+                            ClsRef_DKind.Cls_MeisaiInfo.SetGyouNoText(IntMeisaiRow, ClsRef_DKind.Cls_TextBox(IntMeisaiSlot))
 
                         Case 2 '商品コード
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Goodsomote
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                                 .SetLabel = Lbl_Hyakaten01_GoodsNo
                                 .LostFocusDataChange = True
                             End With
                             SetObjCtrol(GrpOb, GB_Meisai_Hyakaten01)
-                            ClsRef_DKind.Cls_MeisaiInfo.SetInputStartText(Blntme, ClsRef_DKind.Cls_TextBox(Blntmp2))
+                            ClsRef_DKind.Cls_MeisaiInfo.SetInputStartText(IntMeisaiRow, ClsRef_DKind.Cls_TextBox(IntMeisaiSlot))
 
-                            Set_HelpList(ClsRef_DKind, Blntmp2, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo, NSDSystemTable.TableNo.Tbl_Tanka, ClsCMeisai(Blntme).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.Help, RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Goodsomote), ClsCMeisai(Blntme).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.Write, RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Goodsomote), True, True, NSDSystemTable.TableNo.Tbl_Unknown, False)
-                            SetFKey(ClsRef_DKind.Cls_TextBox(Blntmp2), Cls_FKey.Int_Key_HELPList)
+                            Set_HelpList(ClsRef_DKind, IntMeisaiSlot, NSDSystemTable.TableNo.Tbl_GoodsCommonInfo, NSDSystemTable.TableNo.Tbl_Tanka, ClsCMeisai(IntMeisaiRow).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.Help, RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Goodsomote), ClsCMeisai(IntMeisaiRow).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.Write, RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Goodsomote), True, True, NSDSystemTable.TableNo.Tbl_Unknown, False)
+                            SetFKey(ClsRef_DKind.Cls_TextBox(IntMeisaiSlot), Cls_FKey.Int_Key_HELPList)
 
-                            SetFKey(ClsRef_DKind.Cls_TextBox(Blntmp2), Cls_FKey.Int_Key_ShowWritePg)
-                            SetFKey(ClsRef_DKind.Cls_TextBox(Blntmp2), Cls_FKey.Int_Key_ShowWritePg2)
-                            SetFKey(ClsRef_DKind.Cls_TextBox(Blntmp2), Cls_FKey.Int_Key_Delete)
+                            SetFKey(ClsRef_DKind.Cls_TextBox(IntMeisaiSlot), Cls_FKey.Int_Key_ShowWritePg)
+                            SetFKey(ClsRef_DKind.Cls_TextBox(IntMeisaiSlot), Cls_FKey.Int_Key_ShowWritePg2)
+                            SetFKey(ClsRef_DKind.Cls_TextBox(IntMeisaiSlot), Cls_FKey.Int_Key_Delete)
 
-                            SetFKey(ClsRef_DKind.Cls_TextBox(Blntmp2), Cls_FKey.Int_Key_INSERT)
+                            SetFKey(ClsRef_DKind.Cls_TextBox(IntMeisaiSlot), Cls_FKey.Int_Key_INSERT)
 
                         Case 3 'A 細目No
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_A
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                                 .SetLabel = Lbl_Hyakaten01_A
                             End With
                             SetObjCtrol(GrpOb, GB_Meisai_Hyakaten01)
@@ -722,8 +722,8 @@ Partial Public Class SFrm_UriageMain
                         Case 4 '品名
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_HinName
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                                 .SetLabel = Lbl_Hyakaten01_HinName
                             End With
                             SetObjCtrol(GrpOb, GB_Meisai_Hyakaten01)
@@ -731,8 +731,8 @@ Partial Public Class SFrm_UriageMain
                         Case 5 '発注数
 
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_HatyuSu
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                                 .MoneySetKanma = True
                                 .LostFocusDataChange = True
                                 .MoneyChangeFormat = "#,0.##"
@@ -744,35 +744,35 @@ Partial Public Class SFrm_UriageMain
 
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_TeiseiNouhinSuu
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                                 .MoneySetKanma = True
                                 .LostFocusDataChange = True
                                 .MoneyChangeFormat = "#,0.##"
                                 .SetLabel = Lbl_Hyakaten01_TeiseiNouhinSuu
                             End With
                             SetObjCtrol(GrpOb, GB_Meisai_Hyakaten01)
-                            TxtMeisaiseki_Teisei = Blntmp2
+                            TxtMeisaiseki_Teisei = IntMeisaiSlot
 
                         Case 7 '納品数
 
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_NouhinSuu
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                                 .MoneySetKanma = True
                                 .LostFocusDataChange = True
                                 .MoneyChangeFormat = "#,0.##"
                                 .SetLabel = Lbl_Hyakaten01_NouhinSuu
                             End With
                             SetObjCtrol(GrpOb, GB_Meisai_Hyakaten01)
-                            TxtMeisaisuu_Teisei = Blntmp2
+                            TxtMeisaisuu_Teisei = IntMeisaiSlot
 
                         Case 8 '単位
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_Unit
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                                 .SetLabel = Lbl_Hyakaten01_Unit
                             End With
                             SetObjCtrol(GrpOb, GB_Meisai_Hyakaten01)
@@ -781,8 +781,8 @@ Partial Public Class SFrm_UriageMain
 
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_GenkaTanka
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
 
                                 .MoneySetKanma = True
                                 .LostFocusDataChange = True
@@ -797,8 +797,8 @@ Partial Public Class SFrm_UriageMain
 
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_TeiseiGenkaKin
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                                 .MoneySetKanma = True
                                 .LostFocusDataChange = True
                                 .MoneyChangeFormat = "#,0"
@@ -807,14 +807,14 @@ Partial Public Class SFrm_UriageMain
                                 .SetLabel = Lbl_Hyakaten01_TeiseiGenkaKin
                             End With
                             SetObjCtrol(GrpOb, GB_Meisai_Hyakaten01)
-                            ClsRef_DKind.IntCls_MeisaiTaxMoneyIndex1_2(Blntme) = Blntmp2
+                            ClsRef_DKind.IntCls_MeisaiTaxMoneyIndex1_2(IntMeisaiRow) = IntMeisaiSlot
 
 
                         Case 11
 
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_GenkaKin
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                                 .MoneySetKanma = True
                                 .LostFocusDataChange = True
                                 .MoneyChangeFormat = "#,0"
@@ -822,12 +822,12 @@ Partial Public Class SFrm_UriageMain
                                 .SetLabel = Lbl_Hyakaten01_GenkaKin
                             End With
                             SetObjCtrol(GrpOb, GB_Meisai_Hyakaten01)
-                            ClsRef_DKind.IntCls_MeisaiTaxMoneyIndex1_1(Blntme) = Blntmp2
+                            ClsRef_DKind.IntCls_MeisaiTaxMoneyIndex1_1(IntMeisaiRow) = IntMeisaiSlot
                         Case 12 '控除
 
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_Hikiai
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
 
                                 .SetLabel = Lbl_Hyakaten01_Hikiai
                             End With
@@ -836,8 +836,8 @@ Partial Public Class SFrm_UriageMain
                         Case 13 '売価単価
 
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_BaikaTanka
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
 
                                 .MoneySetKanma = True
                                 .LostFocusDataChange = True
@@ -851,8 +851,8 @@ Partial Public Class SFrm_UriageMain
 
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_TeiseiBaikaKin
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                                 .MoneySetKanma = True
                                 .LostFocusDataChange = True
                                 .MoneyChangeFormat = "#,0"
@@ -861,15 +861,15 @@ Partial Public Class SFrm_UriageMain
                                 .SetLabel = Lbl_Hyakaten01_TeiseiBaikaKin
                             End With
                             SetObjCtrol(GrpOb, GB_Meisai_Hyakaten01)
-                            ClsRef_DKind.IntCls_MeisaiTaxMoneyIndex2_2(Blntme) = Blntmp2
+                            ClsRef_DKind.IntCls_MeisaiTaxMoneyIndex2_2(IntMeisaiRow) = IntMeisaiSlot
 
                         Case 15
 
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_BaikaKin
 
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                                 .MoneySetKanma = True
                                 .LostFocusDataChange = True
                                 .MoneyChangeFormat = "#,0"
@@ -880,14 +880,14 @@ Partial Public Class SFrm_UriageMain
                             End With
                             SetObjCtrol(GrpOb, GB_Meisai_Hyakaten01)
 
-                            ClsRef_DKind.IntCls_MeisaiTaxMoneyIndex2_1(Blntme) = Blntmp2
+                            ClsRef_DKind.IntCls_MeisaiTaxMoneyIndex2_1(IntMeisaiRow) = IntMeisaiSlot
 
                         Case 16 ''入数ラベル
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_D
 
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
 
 
                                 .SetLabel = Lbl_Hyakaten01_D
@@ -896,62 +896,62 @@ Partial Public Class SFrm_UriageMain
 
                         Case 17
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_ShouhinNo
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                             End With
 
 
                         Case 18 '単位2
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_Unit2
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                             End With
 
                         Case 19
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_Jyan1
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                             End With
 
                         Case 20
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_Jyan2
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                             End With
 
                         Case 21
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_Jyan3
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                             End With
 
                         Case 22
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_Jyan4
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                             End With
 
                         Case 23
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_Jyan5
 
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                             End With
 
                         Case 24
 
                             EMeisaiIndex = RalmeLia.NSDD_Meisai_Hyakaten01.SyneLinIndex.Txt_Hyakaten01_Jyan6
-                            With ClsRef_DKind.Cls_TextBox(Blntmp2)
-                                .SetTextBox = ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                            With ClsRef_DKind.Cls_TextBox(IntMeisaiSlot)
+                                .SetTextBox = ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
                             End With
                             ' Item 24 is the last item of a row, so the row ends here. A different
-                            ' BlnMaxTextBoxCount2 would need this marker moved.
-                            ClsRef_DKind.Cls_MeisaiInfo.SetEndText(Blntme, Blntmp2, ClsRef_DKind.Cls_TextBox(Blntmp2))
+                            ' IntMeisaiMaxIndex would need this marker moved.
+                            ClsRef_DKind.Cls_MeisaiInfo.SetEndText(IntMeisaiRow, IntMeisaiSlot, ClsRef_DKind.Cls_TextBox(IntMeisaiSlot))
 
                         Case Else
                             ' An item past 24 ends the whole row loop, not just the current row.
@@ -962,7 +962,7 @@ Partial Public Class SFrm_UriageMain
                     Dim BlnEnableStyle As Boolean = True
 
 
-                    With ClsCMeisai(Blntme).Ctrl_Txt(EMeisaiIndex)
+                    With ClsCMeisai(IntMeisaiRow).Ctrl_Txt(EMeisaiIndex)
 
                         ' Visible is read after the call, so any change the call makes to
                         ' BlnEnableStyle applies. A hidden field still gets its own Enabled value.
@@ -975,19 +975,19 @@ Partial Public Class SFrm_UriageMain
                     ' Cases 0, 1 and 17 to 24 of the row loop set no group. Those fields get
                     ' whatever group GrpOb last held, which is the row group before the first row.
                     If GrpOb Is Nothing = False Then
-                        ClsRef_DKind.Cls_TextBox(Blntmp2).AddLabelCtrl(GrpOb, False)
+                        ClsRef_DKind.Cls_TextBox(IntMeisaiSlot).AddLabelCtrl(GrpOb, False)
 
                     End If
                     If GrpOb2 Is Nothing = False Then
-                        ClsRef_DKind.Cls_TextBox(Blntmp2).AddLabelCtrl(GrpOb2, False)
+                        ClsRef_DKind.Cls_TextBox(IntMeisaiSlot).AddLabelCtrl(GrpOb2, False)
                     End If
 
                     '____________________
-                    InitControl_OneTextBoxItem(ClsRef_DKind, Blntmp2, j, ClsItems2, BlnSetHelpList)
-                    ClsRef_DKind.Cls_TextBoxList.Add(ClsRef_DKind.Cls_TextBox(Blntmp2))
+                    InitControl_OneTextBoxItem(ClsRef_DKind, IntMeisaiSlot, j, ClsItems2, BlnSetHelpList)
+                    ClsRef_DKind.Cls_TextBoxList.Add(ClsRef_DKind.Cls_TextBox(IntMeisaiSlot))
 
                     '標準書式情報を統一(各テキストボックスの標準フォントサイズ、場所などを記録)
-                    InitControl_TextBox_SetStdInfo(ClsRef_DKind.Cls_TextBox(Blntmp2))
+                    InitControl_TextBox_SetStdInfo(ClsRef_DKind.Cls_TextBox(IntMeisaiSlot))
 
                     ' Called after every row field with the values known so far. Until item 7 of a
                     ' row is reached, the quantity index is still -1.
@@ -1020,9 +1020,9 @@ Partial Public Class SFrm_UriageMain
             Dim ClsCurrentMeisaiTableFieldInfo As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
             Dim IntMaxColIndex As Integer
 
-            ' There is one counter per row field index, 0 to BlnMaxTextBoxCount2. It must be
+            ' There is one counter per row field index, 0 to IntMeisaiMaxIndex. It must be
             ' declared outside the loop so counts build up across the whole move list.
-            Dim BlnMeisaiCount(BlnMaxTextBoxCount2) As Integer '細目何行目に存在するか
+            Dim IntMeisaiRowNo(IntMeisaiMaxIndex) As Integer '細目何行目に存在するか
             For IKoumokuIndex As Integer = 0 To ClsCtrlMInfo.List.Length - 1
                 ClsCurrentMeisaiTableFieldInfo = Nothing
                 Dim ClsCMListInfo As NSDControlMove.NSD_CM_MoveInfo = ClsCtrlMInfo.List(IKoumokuIndex)
@@ -1030,7 +1030,7 @@ Partial Public Class SFrm_UriageMain
                 Dim ETableNo As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_Unknown
 
                 'テーブルの設定を取得
-                Dim BlnTableIndex As Integer = ClsCMListInfo.IntCls_IndexNo
+                Dim IntTableIndex As Integer = ClsCMListInfo.IntCls_IndexNo
 
                 ' Footer fields are kept in Tbl_UriageDenpyou, the same table as the header. That
                 ' is why both look up their slot through ClsCIndex.
@@ -1045,7 +1045,7 @@ Partial Public Class SFrm_UriageMain
                         ETableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou
                 End Select
                 'テーブルのインデックスからコントロールの情報を取得
-                ClsPub_SystemTableWrite.GetTableFieldName(ETableNo, BlnTableIndex, ClsCurrentMeisaiTableFieldInfo, IntDTableNo)
+                ClsPub_SystemTableWrite.GetTableFieldName(ETableNo, IntTableIndex, ClsCurrentMeisaiTableFieldInfo, IntDTableNo)
                 ' Stays 0 for header and footer. For row fields it becomes the 1-based row number.
                 IntMaxColIndex = 0
 
@@ -1055,17 +1055,17 @@ Partial Public Class SFrm_UriageMain
                 Select Case ClsCMListInfo.IntCls_HeaderMeisaiStyle
                     Case NSDControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Header, NSDControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
 
-                        IndexNo = ClsCIndex.Items(BlnTableIndex)
+                        IndexNo = ClsCIndex.Items(IntTableIndex)
                     Case NSDControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai
 
-                        IndexNo = ClsCIndex2.Items(BlnTableIndex)
+                        IndexNo = ClsCIndex2.Items(IntTableIndex)
                         ' The count is raised before it is used, so the first occurrence gives 1
                         ' and lands on row 0. The count is kept separately for each field's
                         ' IndexNo.
-                        BlnMeisaiCount(IndexNo) += 1
-                        IntMaxColIndex = BlnMeisaiCount(IndexNo)
+                        IntMeisaiRowNo(IndexNo) += 1
+                        IntMaxColIndex = IntMeisaiRowNo(IndexNo)
                         '細目の位置を割り出す
-                        IndexNo += BlnSetTextBoxCount + ((BlnMeisaiCount(IndexNo) - 1) * BlnSetTextBoxCount2)
+                        IndexNo += IntHeaderTextBoxCount + ((IntMeisaiRowNo(IndexNo) - 1) * IntMeisaiTextBoxCount)
 
 
                 End Select
