@@ -146,7 +146,7 @@ Partial Public Class SFrm_UriageMain
                 Dim CtrlIndex As Integer = ITableItem_Header.Items(IntCountY)
 
                 '日付コントロールかどうか、の判定フラグ
-                Dim IntDateCheck As Boolean = False
+                Dim BlnDateCheck As Boolean = False
 
                 'テキストボックスインスタンス化（テーブル順）
                 ClsRef_DKind.Cls_TextBox(CtrlIndex) = New NSDTextBox
@@ -171,9 +171,9 @@ Partial Public Class SFrm_UriageMain
 
                 Dim KeyCodeList() As System.Windows.Forms.Keys = Nothing
                 '初期値設定対象フラグ
-                Dim IntStart As Boolean = False
+                Dim BlnCommonTextBox As Boolean = False
                 'お金計算が必要なテキストボックス（外消費税計算が必要なテキストボックスはこのフラグをTrueにする。）
-                Dim IntMoneySetKanma_Flag As Boolean = False
+                Dim BlnMoneySetKanma_Flag As Boolean = False
                 Dim MoneyChangeFormatStr As String = Nothing
                 ' This is cleared on every field so that the extra label attached for fields 28
                 ' and 29 does not carry over to later fields.
@@ -191,7 +191,7 @@ Partial Public Class SFrm_UriageMain
                         End With
                         ClsRef_DKind.IntCls_JisyaDenpyouNo_TextBoxIndex = CtrlIndex
                         '初期値設定対象フラグをONにする。
-                        IntStart = True
+                        BlnCommonTextBox = True
 
                     Case 1
                         'コントロールとの紐づけ
@@ -213,7 +213,7 @@ Partial Public Class SFrm_UriageMain
                             Set_HelpList(ClsRef_DKind, CtrlIndex, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo, NSDSystemTable.TableNo.Tbl_Unknown, Btn_Help_Customer, Btn_Write_Customer, True, True, NSDSystemTable.TableNo.Tbl_Unknown, True)
                         End If
                         '初期値設定対象フラグをONにする。
-                        IntStart = True
+                        BlnCommonTextBox = True
 
                     Case 2
                         'コントロールとの紐づけ
@@ -223,7 +223,7 @@ Partial Public Class SFrm_UriageMain
                             SetObjCtrol(InsCtrl, GB_Customer)
                         End With
                         '初期値設定対象フラグをONにする。
-                        IntStart = True
+                        BlnCommonTextBox = True
 
                     Case 3
                         'コントロールとの紐づけ
@@ -343,7 +343,7 @@ Partial Public Class SFrm_UriageMain
                     Case 28
                         'コントロールとの紐づけ
                         IntControlIndex_FCtrlText = RalmeLia.NSDD_Footer_Hyakaten02.SyneLinIndex.Index_HatyuuSuu
-                        IntMoneySetKanma_Flag = True
+                        BlnMoneySetKanma_Flag = True
                         MoneyChangeFormatStr = "#,0.0"
 
                         SetObjCtrol(InsCtrlList, Lbl_Hyakaten02_HatyuuSuu)
@@ -355,7 +355,7 @@ Partial Public Class SFrm_UriageMain
                         'コントロールとの紐づけ
                         IntControlIndex_FCtrlText = RalmeLia.NSDD_Footer_Hyakaten02.SyneLinIndex.Index_GenkaKin
                         ' Money totals have no decimals, so 1234567 shows as "1,234,567".
-                        IntMoneySetKanma_Flag = True
+                        BlnMoneySetKanma_Flag = True
                         MoneyChangeFormatStr = "#,0"
 
                         ' The footer amounts are recorded for tax totals as follows: GenkaKin to
@@ -366,35 +366,35 @@ Partial Public Class SFrm_UriageMain
                     Case 31
                         'コントロールとの紐づけ
                         IntControlIndex_FCtrlText = RalmeLia.NSDD_Footer_Hyakaten02.SyneLinIndex.Index_BaikaKin
-                        IntMoneySetKanma_Flag = True
+                        BlnMoneySetKanma_Flag = True
                         MoneyChangeFormatStr = "#,0"
 
                         ClsRef_DKind.IntCls_TaxDispIndex = CtrlIndex
                     Case 32
                         'コントロールとの紐づけ（軽減税率軽減対応 軽減）
                         IntControlIndex_FCtrlText = RalmeLia.NSDD_Footer_Hyakaten02.SyneLinIndex.Index_GenkaKin_Keigen
-                        IntMoneySetKanma_Flag = True
+                        BlnMoneySetKanma_Flag = True
                         MoneyChangeFormatStr = "#,0"
 
                         ClsRef_DKind.IntCls_HeaderTaxMoneyIndex1_2 = CtrlIndex
                     Case 33
                         'コントロールとの紐づけ
                         IntControlIndex_FCtrlText = RalmeLia.NSDD_Footer_Hyakaten02.SyneLinIndex.Index_BaikaKin_Keigen
-                        IntMoneySetKanma_Flag = True
+                        BlnMoneySetKanma_Flag = True
                         MoneyChangeFormatStr = "#,0"
 
                         ClsRef_DKind.IntCls_HeaderTaxMoneyIndex2_1 = CtrlIndex
                     Case 34
                         'コントロールとの紐づけ（軽減税率軽減対応 軽減）
                         IntControlIndex_FCtrlText = RalmeLia.NSDD_Footer_Hyakaten02.SyneLinIndex.Index_GenkaKin_TaxCut
-                        IntMoneySetKanma_Flag = True
+                        BlnMoneySetKanma_Flag = True
                         MoneyChangeFormatStr = "#,0"
 
                         ClsRef_DKind.IntCls_TaxCutDispIndex = CtrlIndex
                     Case 35
                         'コントロールとの紐づけ
                         IntControlIndex_FCtrlText = RalmeLia.NSDD_Footer_Hyakaten02.SyneLinIndex.Index_BaikaKin_TaxCut
-                        IntMoneySetKanma_Flag = True
+                        BlnMoneySetKanma_Flag = True
                         MoneyChangeFormatStr = "#,0"
 
                         ClsRef_DKind.IntCls_HeaderTaxMoneyIndex2_2 = CtrlIndex
@@ -456,12 +456,12 @@ Partial Public Class SFrm_UriageMain
                         .SetLabel = ClsLocal_NsdD_Head_Hyakaten02.Ctrl_Label(IntControlIndex_HCtrlText)
 
                         'お金計算が必要なテキストボックスにフラグを設定。
-                        .MoneySetKanma = IntMoneySetKanma_Flag
+                        .MoneySetKanma = BlnMoneySetKanma_Flag
                         'お金計算書式を設定
                         .MoneyChangeFormat = MoneyChangeFormatStr
                         ' Money boxes always get LostFocusDataChange. Other boxes are left as they
                         ' are.
-                        If IntMoneySetKanma_Flag = True Then .LostFocusDataChange = True
+                        If BlnMoneySetKanma_Flag = True Then .LostFocusDataChange = True
 
                         SetObjCtrol(InsCtrl, GB_Head_Hyakaten02)
 
@@ -477,10 +477,10 @@ Partial Public Class SFrm_UriageMain
                         .SetLabel = ClsLocal_NsdD_Footer_Hyakaten02.Ctrl_Label(IntControlIndex_FCtrlText)
 
                         'お金計算が必要なテキストボックスにフラグを設定。
-                        .MoneySetKanma = IntMoneySetKanma_Flag
+                        .MoneySetKanma = BlnMoneySetKanma_Flag
                         'お金計算書式を設定
                         .MoneyChangeFormat = MoneyChangeFormatStr
-                        If IntMoneySetKanma_Flag = True Then .LostFocusDataChange = True
+                        If BlnMoneySetKanma_Flag = True Then .LostFocusDataChange = True
 
                         SetObjCtrol(InsCtrl, GB_Footer_Hyakaten02)
                     End With
@@ -492,7 +492,7 @@ Partial Public Class SFrm_UriageMain
                 If InsCtrlList IsNot Nothing Then ClsRef_DKind.Cls_TextBox(CtrlIndex).AddLabelCtrl(InsCtrlList, False)
 
                 '入力制御用設定を行う
-                InitControl_OneTextBoxItem(ClsRef_DKind, CtrlIndex, IntCountY, IInputItem_Header, IntDateCheck)
+                InitControl_OneTextBoxItem(ClsRef_DKind, CtrlIndex, IntCountY, IInputItem_Header, BlnDateCheck)
 
                 ' Boxes are appended in field order, so the header and footer boxes come before
                 ' all detail boxes in the list.
@@ -502,7 +502,7 @@ Partial Public Class SFrm_UriageMain
                 InitControl_TextBox_SetStdInfo(ClsRef_DKind.Cls_TextBox(CtrlIndex))
 
                 '初期値設定欄なら初期値設定コントロールへ追加する。
-                InitControl_SetCommonTextBoxInfo(ClsRef_DKind, IntStart, CtrlIndex)
+                InitControl_SetCommonTextBoxInfo(ClsRef_DKind, BlnCommonTextBox, CtrlIndex)
 
                 IntCountY += 1
             Loop
@@ -560,7 +560,7 @@ Partial Public Class SFrm_UriageMain
                 CtrlIndex += (IntHeaderTextCount + IntMeisaiTextCount * IntMeisaiRow)
 
                 '日付コントロールかどうか、の判定フラグ
-                Dim IntDateCheck As Boolean = False
+                Dim BlnDateCheck As Boolean = False
 
                 'テキストボックスインスタンス化（テーブル順）
                 ClsRef_DKind.Cls_TextBox(CtrlIndex) = New NSDTextBox
@@ -813,7 +813,7 @@ Partial Public Class SFrm_UriageMain
 
 
                 '入力制御用設定を行う
-                InitControl_OneTextBoxItem(ClsRef_DKind, CtrlIndex, IntCountX, IInputItem_Siire, IntDateCheck)
+                InitControl_OneTextBoxItem(ClsRef_DKind, CtrlIndex, IntCountX, IInputItem_Siire, BlnDateCheck)
 
                 ClsRef_DKind.Cls_TextBoxList.Add(ClsRef_DKind.Cls_TextBox(CtrlIndex))
 

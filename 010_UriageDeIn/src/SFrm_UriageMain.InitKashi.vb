@@ -164,10 +164,10 @@ Partial Public Class SFrm_UriageMain
 				Dim IndexFooter As RalmeLia.NSDD_Footer_Kashi.SyneLinIndex = CType(-1, RalmeLia.NSDD_Footer_Kashi.SyneLinIndex)
 				Dim ComboBoxIndexNo As Integer = -1
 				Dim DekissND As System.Windows.Forms.Keys() = Nothing
-				Dim ConstPrgHelp As Boolean = False
-				Dim IntMoneySetKanma As Boolean = False		'金額カンマ区切り
+				Dim BlnCommonTextBox As Boolean = False
+				Dim BlnMoneySetKanma As Boolean = False		'金額カンマ区切り
 				Dim MoneyFormat As String = Nothing			'金額表示フォーマット
-				Dim IntSetHeaderHelp As Boolean = False		'ヘルプ
+				Dim BlnSetHeaderHelp As Boolean = False		'ヘルプ
 				'----//助言ラベル
 				Dim EditMessageLabel As System.Windows.Forms.Label = Nothing
 				' CtrlObjGB is cleared for every item, but ConObjGB is not, so it keeps its value
@@ -183,7 +183,7 @@ Partial Public Class SFrm_UriageMain
 						End With
 
 						ClsRef_DKind.IntCls_JisyaDenpyouNo_TextBoxIndex = IntLetIndex
-						ConstPrgHelp = True
+						BlnCommonTextBox = True
 					Case 1		'-客先コード
 						With ClsRef_DKind.Cls_TextBox(IntLetIndex)
 							.SetTextBox = Txt_Customer
@@ -205,7 +205,7 @@ Partial Public Class SFrm_UriageMain
 							End If
 						End With
 
-						ConstPrgHelp = True
+						BlnCommonTextBox = True
 					Case 2		'客先名
 						With ClsRef_DKind.Cls_TextBox(IntLetIndex)
 							.SetTextBox = Txt_CustomerName
@@ -213,7 +213,7 @@ Partial Public Class SFrm_UriageMain
 							Call SetObjCtrol(ConObjGB, Me.GB_Customer)
 						End With
 
-						ConstPrgHelp = True
+						BlnCommonTextBox = True
 					Case 3		'- 月
 						IndexKind = RalmeLia.NSDD_Head_Kashi.SyneLinIndex.Txt_Month
 
@@ -253,19 +253,19 @@ Partial Public Class SFrm_UriageMain
 						Call SetFKey(ClsRef_DKind.Cls_TextBox(IntLetIndex), Cls_FKey.Int_Key_HELPList)
 					Case 11		'担当者コード
 						IndexKind = RalmeLia.NSDD_Head_Kashi.SyneLinIndex.Txt_Tantousya
-						IntSetHeaderHelp = True		'### ヘルプ
+						BlnSetHeaderHelp = True		'### ヘルプ
 						Call SetFKey(ClsRef_DKind.Cls_TextBox(IntLetIndex), Cls_FKey.Int_Key_HELPList)
 					Case 12			'担当者名
 						IndexKind = RalmeLia.NSDD_Head_Kashi.SyneLinIndex.Txt_TantousyaName
-						IntSetHeaderHelp = True		'### ヘルプ
+						BlnSetHeaderHelp = True		'### ヘルプ
 						Call SetFKey(ClsRef_DKind.Cls_TextBox(IntLetIndex), Cls_FKey.Int_Key_HELPList)
 					Case 13		'商品区分
 						IndexKind = RalmeLia.NSDD_Head_Kashi.SyneLinIndex.Txt_ShouhinKubun
-						IntSetHeaderHelp = True		'### ヘルプ
+						BlnSetHeaderHelp = True		'### ヘルプ
 						Call SetFKey(ClsRef_DKind.Cls_TextBox(IntLetIndex), Cls_FKey.Int_Key_HELPList)
 					Case 14		'部課
 						IndexKind = RalmeLia.NSDD_Head_Kashi.SyneLinIndex.Txt_Bukacode
-						IntSetHeaderHelp = True		'### ヘルプ
+						BlnSetHeaderHelp = True		'### ヘルプ
 						Call SetFKey(ClsRef_DKind.Cls_TextBox(IntLetIndex), Cls_FKey.Int_Key_HELPList)
 
 					Case 15		'品名
@@ -335,29 +335,29 @@ Partial Public Class SFrm_UriageMain
 
 					Case 33		'- 税込金額１
 						IndexFooter = RalmeLia.NSDD_Footer_Kashi.SyneLinIndex.Txt_ZeiKomi_Kin1
-						IntMoneySetKanma = True	'金額カンマ区切り
+						BlnMoneySetKanma = True	'金額カンマ区切り
 						MoneyFormat = "#,0"				'金額表示フォーマット
 						ClsRef_DKind.IntCls_HeaderTaxMoneyIndex1_1 = IntLetIndex
 					Case 34		'- 税込金額２
 						IndexFooter = RalmeLia.NSDD_Footer_Kashi.SyneLinIndex.Txt_ZeiKomi_Kin2
-						IntMoneySetKanma = True	'金額カンマ区切り
+						BlnMoneySetKanma = True	'金額カンマ区切り
 						MoneyFormat = "#,0"				'金額表示フォーマット
 						ClsRef_DKind.IntCls_HeaderTaxMoneyIndex1_2 = IntLetIndex
 					Case 35		'- 非課税売上金額
 						IndexFooter = RalmeLia.NSDD_Footer_Kashi.SyneLinIndex.Txt_Hikazei
-						IntMoneySetKanma = True	'金額カンマ区切り
+						BlnMoneySetKanma = True	'金額カンマ区切り
 						MoneyFormat = "#,0"				'金額表示フォーマット
 					Case 36		'- 売上金額
 						IndexFooter = RalmeLia.NSDD_Footer_Kashi.SyneLinIndex.Txt_Burikage
-						IntMoneySetKanma = True	'金額カンマ区切り
+						BlnMoneySetKanma = True	'金額カンマ区切り
 						MoneyFormat = "#,0"				'金額表示フォーマット
 					Case 37		'- 税抜金額１
 						IndexFooter = RalmeLia.NSDD_Footer_Kashi.SyneLinIndex.Txt_Burikage_Zeinuki_1
-						IntMoneySetKanma = True	'金額カンマ区切り
+						BlnMoneySetKanma = True	'金額カンマ区切り
 						MoneyFormat = "#,0"				'金額表示フォーマット
 					Case 38		'- 税抜金額２
 						IndexFooter = RalmeLia.NSDD_Footer_Kashi.SyneLinIndex.Txt_Burikage_Zeinuki_2
-						IntMoneySetKanma = True	'金額カンマ区切り
+						BlnMoneySetKanma = True	'金額カンマ区切り
 						MoneyFormat = "#,0"				'金額表示フォーマット
 					Case 39		'- 集計日
 						IndexFooter = RalmeLia.NSDD_Footer_Kashi.SyneLinIndex.Txt_ZeiSeikyuDay
@@ -443,7 +443,7 @@ Partial Public Class SFrm_UriageMain
 							.SelectKeyCodes = DekissND
 						End If
 
-						If IntSetHeaderHelp = True Then
+						If BlnSetHeaderHelp = True Then
 							' Help here is wired to the head panel's own help button, with no
 							' write button.
 							Call Set_HelpList(ClsRef_DKind, IntLetIndex, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo, NSDSystemTable.TableNo.Tbl_Unknown, NsdD_Head_Kashi1.Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.Ctrl_Button_Help, IndexKind), Nothing, True, True, NSDSystemTable.TableNo.Tbl_Unknown, False)
@@ -451,12 +451,12 @@ Partial Public Class SFrm_UriageMain
 						End If
 
 						.SetLabel = Cls_HeadCtrl_Kashi.Ctrl_Label(IndexKind)	' ⇒ラベル設定
-						.MoneySetKanma = IntMoneySetKanma					' ⇒桁区切り
+						.MoneySetKanma = BlnMoneySetKanma					' ⇒桁区切り
 						.MoneyChangeFormat = MoneyFormat					' ⇒金額表示フォーマット
 
 						' Money fields are reformatted when focus leaves, so the "#,0" format is
 						' applied to what the user typed.
-						If IntMoneySetKanma = True Then	'金額カンマ区切り
+						If BlnMoneySetKanma = True Then	'金額カンマ区切り
 							.LostFocusDataChange = True
 						End If
 
@@ -473,10 +473,10 @@ Partial Public Class SFrm_UriageMain
 						End If
 
 						.SetLabel = Cls_FootCtrl_Kashi.Ctrl_Label(IndexFooter)	' ⇒ラベル設定
-						.MoneySetKanma = IntMoneySetKanma						' ⇒桁区切り
+						.MoneySetKanma = BlnMoneySetKanma						' ⇒桁区切り
 						.MoneyChangeFormat = MoneyFormat
 
-						If IntMoneySetKanma = True Then	'金額カンマ区切り
+						If BlnMoneySetKanma = True Then	'金額カンマ区切り
 							.LostFocusDataChange = True
 						End If
 
@@ -508,7 +508,7 @@ Partial Public Class SFrm_UriageMain
 				' count read after this loop equals the number of header boxes.
 				ClsRef_DKind.Cls_TextBoxList.Add(ClsRef_DKind.Cls_TextBox(IntLetIndex))
 				InitControl_TextBox_SetStdInfo(ClsRef_DKind.Cls_TextBox(IntLetIndex))
-				Call InitControl_SetCommonTextBoxInfo(ClsRef_DKind, ConstPrgHelp, IntLetIndex)
+				Call InitControl_SetCommonTextBoxInfo(ClsRef_DKind, BlnCommonTextBox, IntLetIndex)
 				IntTabIndex += 1
 
 			Loop

@@ -163,7 +163,7 @@ Partial Public Class SFrm_UriageMain
                 Dim F_CtrlIndex As NsdD_Footer_Sport.SyneLinIndex = -1
                 Dim ComboIndex As Integer = -1
                 Dim KeyCodes() As System.Windows.Forms.Keys = Nothing
-                Dim AddControlSize As Boolean = False
+                Dim BlnCommonTextBox As Boolean = False
                 Dim MoneyFlg As Boolean = False
                 Dim MoneyFormat As String = Nothing
                 Ctrl_SubLabel = Nothing            'テキストボックスの左右でペアを組むコントロールの場合
@@ -181,7 +181,7 @@ Partial Public Class SFrm_UriageMain
                             .LostFocusDataChange = True
                             ClsRef_DKind.IntCls_JisyaDenpyouNo_TextBoxIndex = Indx
                         End With
-                        AddControlSize = True
+                        BlnCommonTextBox = True
                     Case 1      '得意先コード
                         With ClsRef_DKind.Cls_TextBox(Indx)
                             .SetTextBox = Txt_Customer
@@ -203,14 +203,14 @@ Partial Public Class SFrm_UriageMain
                                                  Btn_Help_Customer, Btn_Write_Customer, True, True, TableNo.Tbl_Unknown, True)
                             End If
                         End With
-                        AddControlSize = True
+                        BlnCommonTextBox = True
                     Case 2      '得意先名 
                         With ClsRef_DKind.Cls_TextBox(Indx)
                             .SetTextBox = Txt_CustomerName
                             .SetLabel = Lbl_Customer
                             SetObjCtrol(Ctrl_Label, GB_Customer)
                         End With
-                        AddControlSize = True
+                        BlnCommonTextBox = True
                     Case 3      '競技
                         H_CtrlIndex = 3
                         ComboIndex = 3      '単Valueのコンボ
@@ -369,7 +369,7 @@ Partial Public Class SFrm_UriageMain
                 Call InitControl_OneTextBoxItem(ClsRef_DKind, Indx, HeadIndex, CompHeaderFoot, CurrencyFlg)
                 ClsRef_DKind.Cls_TextBoxList.Add(ClsRef_DKind.Cls_TextBox(Indx))
                 Call InitControl_TextBox_SetStdInfo(ClsRef_DKind.Cls_TextBox(Indx))
-                Call InitControl_SetCommonTextBoxInfo(ClsRef_DKind, AddControlSize, Indx)
+                Call InitControl_SetCommonTextBoxInfo(ClsRef_DKind, BlnCommonTextBox, Indx)
                 HeadIndex += 1
             Loop
 

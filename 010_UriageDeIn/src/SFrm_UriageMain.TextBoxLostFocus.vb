@@ -112,13 +112,13 @@ Partial Public Class SFrm_UriageMain
 
 								Dim KeyInfo() As CYRIBEXDataFile.NSD_DATA_SearchKeyInfo = Nothing
 
-								Dim strr As Boolean = False
+								Dim BlnSearchOK As Boolean = False
 								' A failed search is treated the same as no match.
 								Try
-									strr = ClsPub_DataFile.GetInputSearchKeyData(ArgumentInfo, Keys, SearchInfo, SearchInfoIndex, KeyInfo, SeardhDataCount, CYRIBEXDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False)
+									BlnSearchOK = ClsPub_DataFile.GetInputSearchKeyData(ArgumentInfo, Keys, SearchInfo, SearchInfoIndex, KeyInfo, SeardhDataCount, CYRIBEXDataFile.NSD_SEARCH_GET_STYLE_LARGE_SAMLL.STYLE_SMALL, False)
 								Catch ex As Exception
 								End Try
-								If strr AndAlso KeyInfo IsNot Nothing Then
+								If BlnSearchOK AndAlso KeyInfo IsNot Nothing Then
 									'届先を設定
 									SetControl_CustomerInfo_Gyousai_Otodokesaki(KeyInfo(0).Int64_RecodeNo)
 								Else
