@@ -158,19 +158,19 @@ Partial Class SFrm_UriageMain
                     For IntVal_IdxM = 0 To IntVal_MaxKoH
                         ' The field descriptor read below comes from GetTableFieldName. Columns
                         ' whose Bln_CtrlDataInput is False have no input control and are skipped.
-                        Dim UtFl As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
-                        Dim StrVal_HName As String = ClsPub_SystemTableWrite.GetTableFieldName(Tbl_NoH, IntVal_IdxM, UtFl, IntVal_HeaderIndex)
-                        If UtFl.Bln_CtrlDataInput = False Then Continue For
+                        Dim Cls_TableFieldInfo As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
+                        Dim StrVal_HName As String = ClsPub_SystemTableWrite.GetTableFieldName(Tbl_NoH, IntVal_IdxM, Cls_TableFieldInfo, IntVal_HeaderIndex)
+                        If Cls_TableFieldInfo.Bln_CtrlDataInput = False Then Continue For
 
                         ' Maps the table column position to the slot in Cls_TextBox or
                         ' Cls_CheckBox that shows it.
                         IntVal_Fld = Tbl_IndexInfoH.Items(IntVal_IdxM)
                         If String.IsNullOrEmpty(StrVal_HName) = False Then
                             Dim Fld As Reflection.FieldInfo = ClsRef_Header.GetType.GetField(StrVal_HName)
-                            Select Case UtFl.Int_ControlKind
+                            Select Case Cls_TableFieldInfo.Int_ControlKind
                                 Case NSDSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
                                     '表示文字列属性が１ならコンボボックス
-                                    If (UtFl.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
+                                    If (Cls_TableFieldInfo.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
                                         If Fld Is Nothing = False Then
                                             With ClsVal_DKind.Cls_TextBox(IntVal_Fld).SetComboBox
                                                 ' Selects the first item whose Int_UseKind equals
@@ -189,11 +189,11 @@ Partial Class SFrm_UriageMain
                                         ' Skips the plain text assignment further down, which
                                         ' would otherwise overwrite the combo's text box.
                                         Continue For
-                                    ElseIf (UtFl.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue) <> 0 Then
+                                    ElseIf (Cls_TableFieldInfo.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue) <> 0 Then
                                         ' The record holds a numeric code into a linked table. The
                                         ' screen shows a name from that table and keeps the code
                                         ' in Tag.
-                                        Dim au_Rec As Object = Nothing
+                                        Dim objLinkRecord As Object = Nothing
                                         Dim IntVal_NameNo As Long = 0
                                         Dim objVal As Object = Fld.GetValue(ClsRef_Header)
                                         ' Nothing and non-numeric values count as code 0.
@@ -209,20 +209,20 @@ Partial Class SFrm_UriageMain
                                             Dim IntVal_ErrorIndex As Integer = 0
                                             ' Turns the linked table number into the data file
                                             ' number that Read_DataFile needs.
-                                            Dim Int_FID As NSDDataFile.NSD_FILE_NO = CType(ClsPub_DataFile.UseTableName(UtFl.Int_LinkTableNo), NSDDataFile.NSD_DataFileInfoName).FileNo
+                                            Dim Int_FID As NSDDataFile.NSD_FILE_NO = CType(ClsPub_DataFile.UseTableName(Cls_TableFieldInfo.Int_LinkTableNo), NSDDataFile.NSD_DataFileInfoName).FileNo
                                             ' Tag and Text change only when the read succeeds. On
                                             ' a failed read the control keeps whatever it showed
                                             ' before.
-                                            If ClsPub_DataFile.Read_DataFile(au_Rec, IntVal_ErrorIndex, Int_FID, IntVal_NameNo, Nothing) = True Then
+                                            If ClsPub_DataFile.Read_DataFile(objLinkRecord, IntVal_ErrorIndex, Int_FID, IntVal_NameNo, Nothing) = True Then
                                                 ' CtrlToBuffer reads the code back from this Tag,
                                                 ' not from the displayed text.
                                                 ClsVal_DKind.Cls_TextBox(IntVal_Fld).SetTextBox.Tag = IntVal_NameNo
                                                 ' Name of the linked record's field to display,
                                                 ' taken from the link table definition with index
                                                 ' -1.
-                                                Dim Str_Val As String = ClsPub_SystemTableWrite.GetTableFieldName(UtFl.Int_LinkTableNo, UtFl.Str_LinkFieldNo, -1)
-                                                If au_Rec IsNot Nothing Then
-                                                    ClsVal_DKind.Cls_TextBox(IntVal_Fld).SetTextBox.Text = au_Rec.GetType.GetField(Str_Val).GetValue(au_Rec)
+                                                Dim Str_Val As String = ClsPub_SystemTableWrite.GetTableFieldName(Cls_TableFieldInfo.Int_LinkTableNo, Cls_TableFieldInfo.Str_LinkFieldNo, -1)
+                                                If objLinkRecord IsNot Nothing Then
+                                                    ClsVal_DKind.Cls_TextBox(IntVal_Fld).SetTextBox.Text = objLinkRecord.GetType.GetField(Str_Val).GetValue(objLinkRecord)
                                                 End If
                                             End If
                                         End If
@@ -230,7 +230,7 @@ Partial Class SFrm_UriageMain
                                     End If
                                     ' Date fields are shown as yyyy/MM/dd. A missing value clears
                                     ' the box so no stale date stays on screen.
-                                    If UtFl.Txt_InputString = NSDTextBox.INPUT_STRING.DateNo Then
+                                    If Cls_TableFieldInfo.Txt_InputString = NSDTextBox.INPUT_STRING.DateNo Then
                                         If Fld.GetValue(ClsRef_Header) Is Nothing Then
                                             InitCtrol_TextBoxValue(ClsVal_DKind.Cls_TextBox(IntVal_Fld))
                                         Else
@@ -277,9 +277,9 @@ Partial Class SFrm_UriageMain
                         For IntVal_Idx = 0 To ClsRef_Meisai.Length - 1
 
                             For IntVal_IdxM = 0 To IntVal_MaxKoM
-                                Dim UtFl As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
-                                Dim StrVal_MName As String = ClsPub_SystemTableWrite.GetTableFieldName(Tbl_NoM, IntVal_IdxM, UtFl, IntVal_MeisaiIndex)
-                                If UtFl.Bln_CtrlDataInput = False Then Continue For
+                                Dim Cls_TableFieldInfo As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
+                                Dim StrVal_MName As String = ClsPub_SystemTableWrite.GetTableFieldName(Tbl_NoM, IntVal_IdxM, Cls_TableFieldInfo, IntVal_MeisaiIndex)
+                                If Cls_TableFieldInfo.Bln_CtrlDataInput = False Then Continue For
 
                                 IntVal_Fld = Tbl_IndexInfoM.Items(IntVal_IdxM)
                                 ' 各行数分インデックスをずらす
@@ -287,10 +287,10 @@ Partial Class SFrm_UriageMain
 
                                 If String.IsNullOrEmpty(StrVal_MName) = False Then
                                     Dim Fld As Reflection.FieldInfo = ClsRef_Meisai(IntVal_Idx).GetType.GetField(StrVal_MName)
-                                    Select Case UtFl.Int_ControlKind
+                                    Select Case Cls_TableFieldInfo.Int_ControlKind
                                         Case NSDSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
                                             '表示文字列属性が１ならコンボボックス
-                                            If (UtFl.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
+                                            If (Cls_TableFieldInfo.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
                                                 ' Same first-match selection as the header combo. No
                                                 ' match leaves the current selection.
                                                 With ClsVal_DKind.Cls_TextBox(IntVal_Fld).SetComboBox
@@ -303,8 +303,8 @@ Partial Class SFrm_UriageMain
                                                     Next
                                                 End With
                                                 Continue For
-                                            ElseIf (UtFl.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue) <> 0 Then
-                                                Dim au_Rec As Object = Nothing
+                                            ElseIf (Cls_TableFieldInfo.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue) <> 0 Then
+                                                Dim objLinkRecord As Object = Nothing
                                                 Dim IntVal_NameNo As Long = 0
                                                 Dim objVal As Object = Fld.GetValue(ClsRef_Meisai(IntVal_Idx))
                                                 If objVal IsNot Nothing AndAlso IsNumeric(objVal) Then
@@ -315,19 +315,19 @@ Partial Class SFrm_UriageMain
                                                     InitCtrol_TextBoxValue(ClsVal_DKind.Cls_TextBox(IntVal_Fld))
                                                 Else
                                                     Dim IntVal_ErrorIndex As Integer = 0
-                                                    Dim Int_FID As NSDDataFile.NSD_FILE_NO = CType(ClsPub_DataFile.UseTableName(UtFl.Int_LinkTableNo), NSDDataFile.NSD_DataFileInfoName).FileNo
+                                                    Dim Int_FID As NSDDataFile.NSD_FILE_NO = CType(ClsPub_DataFile.UseTableName(Cls_TableFieldInfo.Int_LinkTableNo), NSDDataFile.NSD_DataFileInfoName).FileNo
                                                     ' As in the header, Tag and Text change only when
                                                     ' the linked record is found.
-                                                    If ClsPub_DataFile.Read_DataFile(au_Rec, IntVal_ErrorIndex, Int_FID, IntVal_NameNo, Nothing) = True Then
+                                                    If ClsPub_DataFile.Read_DataFile(objLinkRecord, IntVal_ErrorIndex, Int_FID, IntVal_NameNo, Nothing) = True Then
                                                         ClsVal_DKind.Cls_TextBox(IntVal_Fld).SetTextBox.Tag = IntVal_NameNo
-                                                        Dim Str_Val As String = ClsPub_SystemTableWrite.GetTableFieldName(UtFl.Int_LinkTableNo, UtFl.Str_LinkFieldNo, -1)
-                                                        ClsVal_DKind.Cls_TextBox(IntVal_Fld).SetTextBox.Text = au_Rec.GetType.GetField(Str_Val).GetValue(au_Rec)
+                                                        Dim Str_Val As String = ClsPub_SystemTableWrite.GetTableFieldName(Cls_TableFieldInfo.Int_LinkTableNo, Cls_TableFieldInfo.Str_LinkFieldNo, -1)
+                                                        ClsVal_DKind.Cls_TextBox(IntVal_Fld).SetTextBox.Text = objLinkRecord.GetType.GetField(Str_Val).GetValue(objLinkRecord)
 
                                                     End If
                                                 End If
                                                 Continue For
                                             End If
-                                            If UtFl.Txt_InputString = NSDTextBox.INPUT_STRING.DateNo Then
+                                            If Cls_TableFieldInfo.Txt_InputString = NSDTextBox.INPUT_STRING.DateNo Then
                                                 Dim StrValue As Object = Fld.GetValue(ClsRef_Meisai(IntVal_Idx))
                                                 If TypeOf StrValue Is String Then
                                                     If String.IsNullOrEmpty(StrValue) = True Then
@@ -366,17 +366,17 @@ Partial Class SFrm_UriageMain
 
                     '' ヘッダー１の項目を取得してセット
                     For IntVal_IdxM = 0 To IntVal_MaxKoH
-                        Dim UtFl As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
-                        Dim StrVal_HName As String = ClsPub_SystemTableWrite.GetTableFieldName(Tbl_NoH, IntVal_IdxM, UtFl, IntVal_DataNo)
-                        If UtFl.Bln_CtrlDataInput = False Then Continue For
+                        Dim Cls_TableFieldInfo As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
+                        Dim StrVal_HName As String = ClsPub_SystemTableWrite.GetTableFieldName(Tbl_NoH, IntVal_IdxM, Cls_TableFieldInfo, IntVal_DataNo)
+                        If Cls_TableFieldInfo.Bln_CtrlDataInput = False Then Continue For
 
                         Dim IntVal_Fld1 As Integer = Tbl_IndexInfoH.Items(IntVal_IdxM)
                         If String.IsNullOrEmpty(StrVal_HName) = False Then
                             Dim Fld1 As Reflection.FieldInfo = ClsRef_Header.GetType.GetField(StrVal_HName)
-                            Select Case UtFl.Int_ControlKind
+                            Select Case Cls_TableFieldInfo.Int_ControlKind
                                 Case NSDSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
                                     '表示文字列属性が１ならコンボボックス
-                                    If (UtFl.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
+                                    If (Cls_TableFieldInfo.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
                                         ' The combo must have a selection. With none, SelectedItem
                                         ' is Nothing, reading Int_UseKind throws, and the Catch
                                         ' ends the rest of the copy.
@@ -385,7 +385,7 @@ Partial Class SFrm_UriageMain
                                         ' A TextBox's Text is never Nothing, so blank input
                                         ' reaches IsDate, fails it, and is stored as Nothing.
                                         Dim objValue As Object = ClsVal_DKind.Cls_TextBox(IntVal_Fld1).SetTextBox.Text
-                                        Select Case UtFl.Txt_InputString
+                                        Select Case Cls_TableFieldInfo.Txt_InputString
                                             Case NSDTextBox.INPUT_STRING.DateNo
                                                 If objValue IsNot Nothing Then
                                                     If IsDate(objValue) Then
@@ -400,9 +400,9 @@ Partial Class SFrm_UriageMain
                                         ' This Select masks the flag value to the combo and ID
                                         ' bits, so the ID case runs whenever the ID bit is set,
                                         ' even when other style bits are set too.
-                                        Select Case UtFl.Int_Specially_InputStyle And (NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue Or NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue)
+                                        Select Case Cls_TableFieldInfo.Int_Specially_InputStyle And (NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue Or NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue)
                                             Case NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
-                                                Dim IntVal_ComboBoxIndex As Integer = UtFl.Str_ComboBoxContents
+                                                Dim IntVal_ComboBoxIndex As Integer = Cls_TableFieldInfo.Str_ComboBoxContents
                                                 If objValue Is Nothing Then
                                                     objValue = 0
                                                 Else
@@ -438,9 +438,9 @@ Partial Class SFrm_UriageMain
                     For IntVal_Idx = 0 To IntVal_GetMeisaiCount - 1
 
                         For IntVal_IdxM = 0 To IntVal_MaxKoM
-                            Dim UtFl As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
-                            Dim StrVal_MName As String = ClsPub_SystemTableWrite.GetTableFieldName(Tbl_NoM, IntVal_IdxM, UtFl, IntVal_DataNo)
-                            If UtFl.Bln_CtrlDataInput = False Then Continue For
+                            Dim Cls_TableFieldInfo As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
+                            Dim StrVal_MName As String = ClsPub_SystemTableWrite.GetTableFieldName(Tbl_NoM, IntVal_IdxM, Cls_TableFieldInfo, IntVal_DataNo)
+                            If Cls_TableFieldInfo.Bln_CtrlDataInput = False Then Continue For
 
                             Dim IntVal_Fld1 As Integer = Tbl_IndexInfoM.Items(IntVal_IdxM)
                             ' 各行数分インデックスをずらす
@@ -448,16 +448,16 @@ Partial Class SFrm_UriageMain
 
                             If String.IsNullOrEmpty(StrVal_MName) = False Then
                                 Dim Fld1 As Reflection.FieldInfo = ClsRef_Meisai(IntVal_Idx).GetType.GetField(StrVal_MName)
-                                Select Case UtFl.Int_ControlKind
+                                Select Case Cls_TableFieldInfo.Int_ControlKind
                                     Case NSDSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
                                         '表示文字列属性が１ならコンボボックス
-                                        If (UtFl.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
+                                        If (Cls_TableFieldInfo.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
                                             ' Like the header combo, an empty selection throws
                                             ' here and ends the copy.
                                             Fld1.SetValue(ClsRef_Meisai(IntVal_Idx), CType(ClsVal_DKind.Cls_TextBox(IntVal_Fld1).SetComboBox.SelectedItem, NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind)
                                         Else
                                             Dim objValue As Object = ClsVal_DKind.Cls_TextBox(IntVal_Fld1).SetTextBox.Text
-                                            Select Case UtFl.Txt_InputString
+                                            Select Case Cls_TableFieldInfo.Txt_InputString
                                                 Case NSDTextBox.INPUT_STRING.DateNo
                                                     If objValue IsNot Nothing Then
                                                         ' An invalid or blank date is stored as Nothing, not
@@ -469,9 +469,9 @@ Partial Class SFrm_UriageMain
                                                         End If
                                                     End If
                                             End Select
-                                            Select Case UtFl.Int_Specially_InputStyle And (NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue Or NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue)
+                                            Select Case Cls_TableFieldInfo.Int_Specially_InputStyle And (NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue Or NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetIDValue)
                                                 Case NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue
-                                                    Dim IntVal_ComboBoxIndex As Integer = UtFl.Str_ComboBoxContents
+                                                    Dim IntVal_ComboBoxIndex As Integer = Cls_TableFieldInfo.Str_ComboBoxContents
                                                     If objValue Is Nothing Then
                                                         objValue = 0
                                                     Else

@@ -163,7 +163,7 @@ Partial Public Class SFrm_UriageMain
 				Dim IndexKind As RalmeLia.NSDD_Head_Kashi.SyneLinIndex = CType(-1, RalmeLia.NSDD_Head_Kashi.SyneLinIndex)
 				Dim IndexFooter As RalmeLia.NSDD_Footer_Kashi.SyneLinIndex = CType(-1, RalmeLia.NSDD_Footer_Kashi.SyneLinIndex)
 				Dim ComboBoxIndexNo As Integer = -1
-				Dim DekissND As System.Windows.Forms.Keys() = Nothing
+				Dim KeyCodeList As System.Windows.Forms.Keys() = Nothing
 				Dim BlnCommonTextBox As Boolean = False
 				Dim BlnMoneySetKanma As Boolean = False		'金額カンマ区切り
 				Dim MoneyFormat As String = Nothing			'金額表示フォーマット
@@ -281,7 +281,7 @@ Partial Public Class SFrm_UriageMain
 						ComboBoxIndexNo = IndexKind
 						' Only the keys 0 and 1 select a combo item, one for each item added at
 						' the top.
-						DekissND = New System.Windows.Forms.Keys() {System.Windows.Forms.Keys.D0, System.Windows.Forms.Keys.D1}
+						KeyCodeList = New System.Windows.Forms.Keys() {System.Windows.Forms.Keys.D0, System.Windows.Forms.Keys.D1}
 						Call SetFKey(ClsRef_DKind.Cls_TextBox(IntLetIndex), Cls_FKey.Int_Key_HELPList)
 					Case 6		'原票番号
 						IndexKind = RalmeLia.NSDD_Head_Kashi.SyneLinIndex.Txt_GenPyouNo
@@ -440,7 +440,7 @@ Partial Public Class SFrm_UriageMain
 
 						If ComboBoxIndexNo <> -1 Then
 							.SetComboBox = Cls_HeadCtrl_Kashi.Ctrl_Cmb(CType(ComboBoxIndexNo, RalmeLia.NSDD_Head_Kashi.SyneLinIndex))
-							.SelectKeyCodes = DekissND
+							.SelectKeyCodes = KeyCodeList
 						End If
 
 						If BlnSetHeaderHelp = True Then
@@ -469,7 +469,7 @@ Partial Public Class SFrm_UriageMain
 
 						If ComboBoxIndexNo <> -1 Then
 							.SetComboBox = Cls_FootCtrl_Kashi.Ctrl_Cmb(CType(ComboBoxIndexNo, RalmeLia.NSDD_Footer_Kashi.SyneLinIndex))
-							.SelectKeyCodes = DekissND
+							.SelectKeyCodes = KeyCodeList
 						End If
 
 						.SetLabel = Cls_FootCtrl_Kashi.Ctrl_Label(IndexFooter)	' ⇒ラベル設定

@@ -30,7 +30,7 @@ Partial Public Class SFrm_UriageMain
 
                     If .SetObject IsNot Nothing Then
                         '表示データの単項目番号を取得
-                        Dim StrArg As New TextChangedArgInfo
+                        Dim Cls_ArgInfo As New TextChangedArgInfo
                         Dim Cls_DInfo As NSD_PG_Text_DenpyoInfo = DirectCast(.SetObject, NSD_PG_Text_DenpyoInfo)
                         Dim Cls_DDI_DCI As NSD_DenpyoDataInfo.NSD_DDI_DCI_Item = Cls_DInfo.Cls_Item
                         Dim BlnEqualFocus As Boolean = False
@@ -41,8 +41,8 @@ Partial Public Class SFrm_UriageMain
                             'フォーカスを持ってる状態での値変更
                             BlnEqualFocus = True
                         End If
-                        StrArg.Bln_EqualFocus = BlnEqualFocus          'フォーカスありなし判断の為
-                        StrArg.Cls_DInfo = Cls_DInfo
+                        Cls_ArgInfo.Bln_EqualFocus = BlnEqualFocus          'フォーカスありなし判断の為
+                        Cls_ArgInfo.Cls_DInfo = Cls_DInfo
 
                         If Cls_DDI_DCI IsNot Nothing Then
                             Dim BlnSetTextChanged As Boolean = False
@@ -75,23 +75,23 @@ JUMP_NEXT:
                                     '事前処理 各伝票種類毎の処理
                                     Select Case Cls_NowDenpyouKind.Int_Kind
                                         Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Hyakaten_01
-                                            TextBox_TextChanged_Hyakaten_01(sender, StrArg)
+                                            TextBox_TextChanged_Hyakaten_01(sender, Cls_ArgInfo)
                                         Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Hyakaten_02
-                                            TextBox_TextChanged_Hyakaten_02(sender, StrArg)
+                                            TextBox_TextChanged_Hyakaten_02(sender, Cls_ArgInfo)
                                         Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Kagu
-                                            TextBox_TextChanged_Kagu(sender, StrArg)
+                                            TextBox_TextChanged_Kagu(sender, Cls_ArgInfo)
                                         Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Kashi
-                                            TextBox_TextChanged_Kashi(sender, StrArg)
+                                            TextBox_TextChanged_Kashi(sender, Cls_ArgInfo)
                                         Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Gyousai
-                                            TextBox_TextChanged_Gyousai(sender, StrArg)
+                                            TextBox_TextChanged_Gyousai(sender, Cls_ArgInfo)
                                         Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Type_C
-                                            TextBox_TextChanged_Type_C(sender, StrArg)
+                                            TextBox_TextChanged_Type_C(sender, Cls_ArgInfo)
                                         Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Type_E
-                                            TextBox_TextChanged_Type_E(sender, StrArg)
+                                            TextBox_TextChanged_Type_E(sender, Cls_ArgInfo)
                                         Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Sports
-                                            TextBox_TextChanged_Sports(sender, StrArg)
+                                            TextBox_TextChanged_Sports(sender, Cls_ArgInfo)
                                         Case NSD_DenpyoDataInfo.NSD_DENPYOU_KIND.D_Turnaround
-                                            TextBox_TextChanged_Turnaround(sender, StrArg)
+                                            TextBox_TextChanged_Turnaround(sender, Cls_ArgInfo)
                                     End Select
                                 End If
                                 Dim IntI As Integer
