@@ -212,18 +212,10 @@ Public Class NSDD_Meisai_Gyousai
     ''' </summary>
     Default Public Shadows Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
         Get
-            Dim x As SyneLinIndex
-
-            x = IntVal_Index
-
             Return Nothing
 
         End Get
         Set(ByVal value As Label)
-
-            Dim x As SyneLinIndex
-
-            x = IntVal_Index
 
         End Set
     End Property
@@ -238,18 +230,10 @@ Public Class NSDD_Meisai_Gyousai
 
     Public Shadows Property Ctrl_Cmb(ByVal IntVal_Index As SyneLinIndex) As ComboBox
         Get
-            Dim x As SyneLinIndex
-
-            x = IntVal_Index
-
             Return Nothing
 
         End Get
         Set(ByVal value As ComboBox)
-
-            Dim x As SyneLinIndex
-
-            x = IntVal_Index
 
         End Set
     End Property
