@@ -252,18 +252,10 @@ Public Class NSDD_Head_TypeC
 
     Public Shadows Property Ctrl_Cmb(ByVal IntVal_Index As SyneLinIndex) As ComboBox
         Get
-            Dim x As SyneLinIndex
-
-            x = IntVal_Index
-
             Return Nothing
 
         End Get
         Set(ByVal value As ComboBox)
-
-            Dim x As SyneLinIndex
-
-            x = IntVal_Index
 
         End Set
     End Property
