@@ -182,8 +182,6 @@ Public Class NSDD_Meisai_TypeE
             Return Nothing
         End Get
         Set(ByVal Value As System.Windows.Forms.Label)
-            Dim i As SyneLinIndex
-            i = IntVal_Index
         End Set
     End Property
 
@@ -202,8 +200,6 @@ Public Class NSDD_Meisai_TypeE
             Return Nothing
         End Get
         Set(ByVal Value As System.Windows.Forms.ComboBox)
-            Dim i As SyneLinIndex
-            i = IntVal_Index
         End Set
     End Property
 
