@@ -192,8 +192,6 @@ Public Class NSDD_Meisai_TypeC
             Return Nothing
         End Get
         Set(ByVal Value As System.Windows.Forms.Label)
-            Dim i As SyneLinIndex
-            i = IntVal_Index
         End Set
     End Property
 
@@ -291,8 +289,6 @@ Public Class NSDD_Meisai_TypeC
             Return Nothing
         End Get
         Set(ByVal Value As System.Windows.Forms.ComboBox)
-            Dim i As SyneLinIndex
-            i = IntVal_Index
         End Set
     End Property
 
