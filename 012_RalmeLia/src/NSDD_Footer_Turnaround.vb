@@ -373,14 +373,14 @@ Public Class NSDD_Footer_Turnaround
 
             ' The scan follows enum value order, not screen position, so Txt_Field_K (33) is tried
             ' before Txt_Field_H (34), and only boxes this footer maps can be found.
-            For Inxi As Integer = IntLoopStart To IntLoopEnd Step IntLoopStep
-                Dim txt As System.Windows.Forms.TextBox = Me.Ctrl_Txt(CType(Inxi, SyneLinIndex))
+            For IntLoopIndex As Integer = IntLoopStart To IntLoopEnd Step IntLoopStep
+                Dim txt As System.Windows.Forms.TextBox = Me.Ctrl_Txt(CType(IntLoopIndex, SyneLinIndex))
                 ' Only Enabled is checked, so a box that is enabled but not visible still counts.
                 ' With the designer's settings the tax, print, write-style, detail ID and
                 ' last-input-day boxes are disabled, so the scan skips them unless a screen
                 ' enables them.
                 If txt IsNot Nothing AndAlso txt.Enabled = True Then
-                    CtlIndex = CType(Inxi, SyneLinIndex)
+                    CtlIndex = CType(IntLoopIndex, SyneLinIndex)
                     Exit For
                 End If
                 txt = Nothing
