@@ -101,33 +101,33 @@ Partial Public Class NSDD_Footer_Sport
         Dim ItemIndex As SyneLinIndex = SyneLinIndex.Txt_JisyaDenpyouNo
 
         Try
-            Dim LngVal_Start As Integer = 0
+            Dim IntLoopStart As Integer = 0
             ' The bounds are inclusive, so the forward scan checks all 32 fields, 0 through 31.
-            Dim LngVal_End As Integer = SyneLinIndex.MaxIndex
-            Dim LngVal_Step As Integer = 1
+            Dim IntLoopEnd As Integer = SyneLinIndex.MaxIndex
+            Dim IntLoopStep As Integer = 1
             ' Any direction value other than Last_First keeps the forward scan.
             Select Case IntVal_Direction
                 Case NSDDirectionIndex.First_Last
 
                 Case NSDDirectionIndex.Last_First
                     ' The backward scan runs 31, 30, ..., 0 and returns the last enabled field.
-                    LngVal_Start = SyneLinIndex.MaxIndex
-                    LngVal_End = 0
-                    LngVal_Step = -1
+                    IntLoopStart = SyneLinIndex.MaxIndex
+                    IntLoopEnd = 0
+                    IntLoopStep = -1
             End Select
-            For Lng_Idx As Integer = LngVal_Start To LngVal_End Step LngVal_Step
+            For IntLoopIndex As Integer = IntLoopStart To IntLoopEnd Step IntLoopStep
                 Dim ObjCtrl_Txt As TextBox
-                Select Case Lng_Idx
+                Select Case IntLoopIndex
                     ' Both branches apply the same Enabled test and stop at the first match.
                     Case SyneLinIndex.Txt_TokuisakiName
-                        ObjCtrl_Txt = Ctrl_Txt(Lng_Idx)
+                        ObjCtrl_Txt = Ctrl_Txt(IntLoopIndex)
                         If ObjCtrl_Txt.Enabled = True Then
-                            ItemIndex = CType(Lng_Idx, SyneLinIndex)
+                            ItemIndex = CType(IntLoopIndex, SyneLinIndex)
                             Exit For
                         End If
                     Case Else
-                        If Ctrl_Txt(Lng_Idx).Enabled = True Then
-                            ItemIndex = CType(Lng_Idx, SyneLinIndex)
+                        If Ctrl_Txt(IntLoopIndex).Enabled = True Then
+                            ItemIndex = CType(IntLoopIndex, SyneLinIndex)
                             Exit For
                         End If
                 End Select
