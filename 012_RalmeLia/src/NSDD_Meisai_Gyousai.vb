@@ -263,15 +263,10 @@ Public Class NSDD_Meisai_Gyousai
 
             If BlnCls_BorderLine = True Then
 
-                Dim Rectangle_All As Rectangle
                 ' The border follows the full client area, not the clip rectangle. The Move, Enter
                 ' and Leave handlers call Refresh to repaint the whole control.
-                Rectangle_All = Me.ClientRectangle
-
-                Dim oStyle As ButtonBorderStyle = ButtonBorderStyle.Solid
-
                 ' This draws a one-pixel solid line along the edges of the rectangle.
-                ControlPaint.DrawBorder(e.Graphics, Rectangle_All, Cls_BorderColor, oStyle)
+                ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Cls_BorderColor, ButtonBorderStyle.Solid)
 
             End If
 
