@@ -271,11 +271,7 @@ Public Class NSDD_Meisai_Hyakaten02
     Private Sub CYRIBEXInputLine_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Try
             If Me.BlnCls_BorderLine = True Then
-                Dim border As New Rectangle
-                Dim bdsty As Windows.Forms.ButtonBorderStyle
-                border = Me.ClientRectangle
-                bdsty = ButtonBorderStyle.Solid
-                ControlPaint.DrawBorder(e.Graphics, border, Cls_BorderColor, bdsty)
+                ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Cls_BorderColor, ButtonBorderStyle.Solid)
             End If
         Catch ex As Exception
 
