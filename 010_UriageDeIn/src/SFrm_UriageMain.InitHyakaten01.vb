@@ -458,10 +458,9 @@ Partial Public Class SFrm_UriageMain
                             ' The sales posting date is always the billing day field, whatever the
                             ' target-day settings are.
                             ClsDayInfo.Int_SeikyuDayIndex = IntHeaderSlot
-                            Dim ITaxTaisyouDay As Integer = ClsDayInfo.Int_TaxTaisyouDay
 
                             ' 2 is the only tax target value that points at this footer date.
-                            If ITaxTaisyouDay = 2 Then
+                            If ClsDayInfo.Int_TaxTaisyouDay = 2 Then
                                 '請求対象日で呼び出し ※請求書発行日対象のコントロールのインデックスを指定
                                 ClsDayInfo.Int_TaxCheckDayIndex = IntHeaderSlot
                             End If

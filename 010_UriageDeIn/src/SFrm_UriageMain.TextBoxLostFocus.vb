@@ -32,7 +32,6 @@ Partial Public Class SFrm_UriageMain
 						WW_SetCheckOwner = True
 
 						Dim WW_CheckSetTextBox As Boolean
-						Dim Tbl As System.Windows.Forms.TextBox = .SetTextBox
 
 						Dim WW_Str As String = Nothing
 						If .SetInputCheckObject IsNot Nothing Then
@@ -40,7 +39,7 @@ Partial Public Class SFrm_UriageMain
 						End If
 						' In VB string comparison Nothing equals "", so an empty box with no
 						' stored value does not enable the write button.
-						If WW_Str <> Tbl.Text Then
+						If WW_Str <> .SetTextBox.Text Then
 							SetEnabled_WriteButton(True)
 							WW_CheckSetTextBox = True
 						Else
