@@ -473,59 +473,50 @@ Partial Public Class SFrm_UriageMain
                     If NowFocusInfo.Cls_FieldInfo.Int_HeaderMeisaiStyle = NSDControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Meisai Then
                         Dim intMaxIndex As Integer = UBound(Cls_NowDenpyouKind.Int_MeisaiTextIndexList, 2)
                         Dim intStratKey As Integer = Cls_NowDenpyouKind.Cls_MeisaiInfo.StartTextIndex(NowFocusInfo.Int_GyouNo - 1)
-                        Dim intIdx As Integer = 0
 
                         '-- ケース数
                         '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_CaseSuu = intStratKey + 7
-                        intIdx = IntCls_CIndex_Kashi_Txt_CaseSuu
                         ' The index and the text are stored as a pair, so each one records which
                         ' box on the focused line holds the value and what that value was on
                         ' entering the line.
-                        StrCls_CIndex_Kashi_Txt_CaseSuu = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
+                        StrCls_CIndex_Kashi_Txt_CaseSuu = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(IntCls_CIndex_Kashi_Txt_CaseSuu), NSDTextBox).SetTextBox.Text
 
                         '-- ボール数
                         '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_BallSuu = intStratKey + 9
-                        intIdx = IntCls_CIndex_Kashi_Txt_BallSuu
-                        StrCls_CIndex_Kashi_Txt_BallSuu = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
+                        StrCls_CIndex_Kashi_Txt_BallSuu = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(IntCls_CIndex_Kashi_Txt_BallSuu), NSDTextBox).SetTextBox.Text
 
                         '-- バラ数
                         '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_BaraSuu = intStratKey + 10
-                        intIdx = IntCls_CIndex_Kashi_Txt_BaraSuu
-                        StrCls_CIndex_Kashi_Txt_BaraSuu = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
+                        StrCls_CIndex_Kashi_Txt_BaraSuu = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(IntCls_CIndex_Kashi_Txt_BaraSuu), NSDTextBox).SetTextBox.Text
 
                         '-- コース数-個数2から金額を検索してコード名を表示
                         '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_Contents2 = intStratKey + 12
-                        intIdx = IntCls_CIndex_Kashi_Txt_Contents2
-                        StrCls_CIndex_Kashi_Txt_Contents2 = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
+                        StrCls_CIndex_Kashi_Txt_Contents2 = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(IntCls_CIndex_Kashi_Txt_Contents2), NSDTextBox).SetTextBox.Text
 
                         '-- 単価():税抜
                         '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_NoTaxTanka = intStratKey + 15
-                        intIdx = IntCls_CIndex_Kashi_Txt_NoTaxTanka
-                        StrCls_CIndex_Kashi_Txt_NoTaxTanka = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
+                        StrCls_CIndex_Kashi_Txt_NoTaxTanka = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(IntCls_CIndex_Kashi_Txt_NoTaxTanka), NSDTextBox).SetTextBox.Text
 
                         '-- 金額():税抜
                         '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_NoTaxKin = intStratKey + 16
-                        intIdx = IntCls_CIndex_Kashi_Txt_NoTaxKin
-                        StrCls_CIndex_Kashi_Txt_NoTaxKin = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
+                        StrCls_CIndex_Kashi_Txt_NoTaxKin = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(IntCls_CIndex_Kashi_Txt_NoTaxKin), NSDTextBox).SetTextBox.Text
 
                         '-- 単価():内税
                         '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_BaikaTanka = intStratKey + 17
-                        intIdx = IntCls_CIndex_Kashi_Txt_BaikaTanka
-                        StrCls_CIndex_Kashi_Txt_BaikaTanka = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
+                        StrCls_CIndex_Kashi_Txt_BaikaTanka = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(IntCls_CIndex_Kashi_Txt_BaikaTanka), NSDTextBox).SetTextBox.Text
 
 
                         '-- 金額():内税
                         '2019/03/01 軽減税率
                         IntCls_CIndex_Kashi_Txt_BaikaKin = intStratKey + 18
-                        intIdx = IntCls_CIndex_Kashi_Txt_BaikaKin
-                        StrCls_CIndex_Kashi_Txt_BaikaKin = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(intIdx), NSDTextBox).SetTextBox.Text
+                        StrCls_CIndex_Kashi_Txt_BaikaKin = DirectCast(Cls_NowDenpyouKind.Cls_TextBoxList(IntCls_CIndex_Kashi_Txt_BaikaKin), NSDTextBox).SetTextBox.Text
 
                     Else
                         ' Header boxes clear every pair to index -1 and an empty string. A -1
