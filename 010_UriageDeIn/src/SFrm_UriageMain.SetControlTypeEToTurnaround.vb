@@ -10,9 +10,9 @@ Partial Public Class SFrm_UriageMain
     ''' <remarks>TypeE</remarks>
     Private Sub SetControl_TypeE(ByVal BlnVal_Set As Boolean, ByVal IntVal_Index As Integer)
 
-        Dim IntCls_ii As Integer
-        Dim IntCls_MaxIndex As Integer
-        Dim IntCls_BackColorCount As Integer
+        Dim IntLoopCounter_01 As Integer
+        Dim IntCtrlTop As Integer
+        Dim IntColorCounter As Integer
 
         ' Any exception is caught and dropped here. If a failure happens part way through
         ' building, the array keeps the rows made so far and Nothing in the remaining slots.
@@ -24,18 +24,18 @@ Partial Public Class SFrm_UriageMain
 
                     If Me.Cls_InputMeisai_TypeE Is Nothing = False Then
 
-                        For IntCls_ii = 0 To Me.Cls_InputMeisai_TypeE.Length - 1
+                        For IntLoopCounter_01 = 0 To Me.Cls_InputMeisai_TypeE.Length - 1
 
-                            If Me.Cls_InputMeisai_TypeE(IntCls_ii) Is Nothing = False Then
+                            If Me.Cls_InputMeisai_TypeE(IntLoopCounter_01) Is Nothing = False Then
                                 ' Both buttons go through the helper. It acts only on a button
                                 ' whose BackgroundImage is set, so the lookup button, which gets
                                 ' an ImageList here, passes through unchanged.
-                                Call Dispose_ButtonBackgroundImage(Me.Cls_InputMeisai_TypeE(IntCls_ii).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.ComboButton, RalmeLia.NSDD_Meisai_TypeE.SyneLinIndex.Ctrl_SyouhinCode))
-                                Call Dispose_ButtonBackgroundImage(Me.Cls_InputMeisai_TypeE(IntCls_ii).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.PointButton, RalmeLia.NSDD_Meisai_TypeE.SyneLinIndex.Ctrl_SyouhinCode))
-                                Me.Controls.Remove(Me.Cls_InputMeisai_TypeE(IntCls_ii))
+                                Call Dispose_ButtonBackgroundImage(Me.Cls_InputMeisai_TypeE(IntLoopCounter_01).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.ComboButton, RalmeLia.NSDD_Meisai_TypeE.SyneLinIndex.Ctrl_SyouhinCode))
+                                Call Dispose_ButtonBackgroundImage(Me.Cls_InputMeisai_TypeE(IntLoopCounter_01).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.PointButton, RalmeLia.NSDD_Meisai_TypeE.SyneLinIndex.Ctrl_SyouhinCode))
+                                Me.Controls.Remove(Me.Cls_InputMeisai_TypeE(IntLoopCounter_01))
                                 'MEMO:Cls_InputMeisai_TypeEの破棄
-                                Me.Cls_InputMeisai_TypeE(IntCls_ii).Dispose()
-                                Me.Cls_InputMeisai_TypeE(IntCls_ii) = Nothing
+                                Me.Cls_InputMeisai_TypeE(IntLoopCounter_01).Dispose()
+                                Me.Cls_InputMeisai_TypeE(IntLoopCounter_01) = Nothing
                             End If
 
 
@@ -55,7 +55,7 @@ Partial Public Class SFrm_UriageMain
                     ' call first.
                     If Me.Cls_InputMeisai_TypeE Is Nothing = True Then
 
-                        IntCls_MaxIndex = 0
+                        IntCtrlTop = 0
 
                         ' The count for IntVal_Index becomes the upper bound minus one. A count of
                         ' 10 gives indices 0 to 9. A count of 0 gives an empty array and no rows.
@@ -63,22 +63,22 @@ Partial Public Class SFrm_UriageMain
                         ' array is assigned, so it stays Nothing.
                         ReDim Me.Cls_InputMeisai_TypeE(Me.IntCls_MaxMeisaiGyouCount(IntVal_Index) - 1)
 
-                        IntCls_BackColorCount = 0
+                        IntColorCounter = 0
 
-                        For IntCls_ii = 0 To Me.Cls_InputMeisai_TypeE.Length - 1
-
-
-                            Me.Cls_InputMeisai_TypeE(IntCls_ii) = New RalmeLia.NSDD_Meisai_TypeE
+                        For IntLoopCounter_01 = 0 To Me.Cls_InputMeisai_TypeE.Length - 1
 
 
-                            With Me.Cls_InputMeisai_TypeE(IntCls_ii)
+                            Me.Cls_InputMeisai_TypeE(IntLoopCounter_01) = New RalmeLia.NSDD_Meisai_TypeE
+
+
+                            With Me.Cls_InputMeisai_TypeE(IntLoopCounter_01)
 
                                 .FocusChangeBorderLine = True
                                 .FocusChaneGyoNoColor = True
                                 .GyoNoForColor = System.Drawing.Color.Black
                                 ' Row numbers shown to the user are one-based, while array indices
                                 ' are zero-based.
-                                .GyoNo = IntCls_ii + 1
+                                .GyoNo = IntLoopCounter_01 + 1
                                 .BorderColor = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_TitleForColor
 
                                 ' Each row gets its own Clone of the template image because
@@ -107,16 +107,16 @@ Partial Public Class SFrm_UriageMain
                             End With
 
 
-                            Me.Controls.Add(Me.Cls_InputMeisai_TypeE(IntCls_ii))
+                            Me.Controls.Add(Me.Cls_InputMeisai_TypeE(IntLoopCounter_01))
 
 
-                            With Me.Cls_InputMeisai_TypeE(IntCls_ii)
+                            With Me.Cls_InputMeisai_TypeE(IntLoopCounter_01)
 
                                 ' Setting Parent moves the row into the panel, so Left and Top are
                                 ' relative to P_Meisai_TypeE and not the form.
                                 .Parent = P_Meisai_TypeE
                                 .Left = 0
-                                .Top = IntCls_MaxIndex
+                                .Top = IntCtrlTop
 
                                 ' Rows are only widened, never narrowed, to the panel width less
                                 ' the vertical scroll bar width plus one pixel. With a panel of
@@ -128,17 +128,17 @@ Partial Public Class SFrm_UriageMain
                                 ' The counter only takes 0 and 1, so Cls_CtrlBackColor needs at
                                 ' least two entries. Rows 1, 3, 5 get entry 0 and rows 2, 4, 6 get
                                 ' entry 1.
-                                .BackColor = Me.Cls_CtrlBackColor(IntCls_BackColorCount)
+                                .BackColor = Me.Cls_CtrlBackColor(IntColorCounter)
 
-                                Select Case IntCls_BackColorCount
+                                Select Case IntColorCounter
 
                                     Case 0
 
-                                        IntCls_BackColorCount = 1
+                                        IntColorCounter = 1
 
                                     Case 1
 
-                                        IntCls_BackColorCount = 0
+                                        IntColorCounter = 0
 
                                 End Select
 
@@ -146,7 +146,7 @@ Partial Public Class SFrm_UriageMain
                                 ' Top. With a height of 24, rows sit at 0, 25, 50.
                                 .Height = .Height + 1
 
-                                IntCls_MaxIndex = IntCls_MaxIndex + .Height
+                                IntCtrlTop = IntCtrlTop + .Height
 
 
                             End With
@@ -178,9 +178,9 @@ Partial Public Class SFrm_UriageMain
     ''' <remarks>Sports</remarks>
     Private Sub SetControl_Sports(ByVal BlnVal_Set As Boolean, ByVal IntVal_Index As Integer)
 
-        Dim IntCls_ii As Integer
-        Dim IntCls_MaxIndex As Integer
-        Dim IntCls_BackColorCount As Integer
+        Dim IntLoopCounter_01 As Integer
+        Dim IntCtrlTop As Integer
+        Dim IntColorCounter As Integer
 
         ' Same steps as SetControl_TypeE, building NSDD_Meisai_Sport rows inside P_Meisai_Sport.
         Try
@@ -191,16 +191,16 @@ Partial Public Class SFrm_UriageMain
 
                     If Me.Cls_InputMeisai_Sports Is Nothing = False Then
 
-                        For IntCls_ii = 0 To Me.Cls_InputMeisai_Sports.Length - 1
+                        For IntLoopCounter_01 = 0 To Me.Cls_InputMeisai_Sports.Length - 1
 
-                            If Me.Cls_InputMeisai_Sports(IntCls_ii) Is Nothing = False Then
-                                Call Dispose_ButtonBackgroundImage(Me.Cls_InputMeisai_Sports(IntCls_ii).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.ComboButton, RalmeLia.NSDD_Meisai_Sport.SyneLinIndex.Ctrl_SyouhinCode))
-                                Call Dispose_ButtonBackgroundImage(Me.Cls_InputMeisai_Sports(IntCls_ii).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.PointButton, RalmeLia.NSDD_Meisai_Sport.SyneLinIndex.Ctrl_SyouhinCode))
+                            If Me.Cls_InputMeisai_Sports(IntLoopCounter_01) Is Nothing = False Then
+                                Call Dispose_ButtonBackgroundImage(Me.Cls_InputMeisai_Sports(IntLoopCounter_01).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.ComboButton, RalmeLia.NSDD_Meisai_Sport.SyneLinIndex.Ctrl_SyouhinCode))
+                                Call Dispose_ButtonBackgroundImage(Me.Cls_InputMeisai_Sports(IntLoopCounter_01).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.PointButton, RalmeLia.NSDD_Meisai_Sport.SyneLinIndex.Ctrl_SyouhinCode))
 
-                                Me.Controls.Remove(Me.Cls_InputMeisai_Sports(IntCls_ii))
+                                Me.Controls.Remove(Me.Cls_InputMeisai_Sports(IntLoopCounter_01))
                                 'MEMO:Cls_InputMeisai_Sportsの破棄
-                                Me.Cls_InputMeisai_Sports(IntCls_ii).Dispose()
-                                Me.Cls_InputMeisai_Sports(IntCls_ii) = Nothing
+                                Me.Cls_InputMeisai_Sports(IntLoopCounter_01).Dispose()
+                                Me.Cls_InputMeisai_Sports(IntLoopCounter_01) = Nothing
                             End If
 
                         Next
@@ -214,23 +214,23 @@ Partial Public Class SFrm_UriageMain
                 Case True
 
                     If Me.Cls_InputMeisai_Sports Is Nothing = True Then
-                        IntCls_MaxIndex = 0
+                        IntCtrlTop = 0
 
                         ReDim Me.Cls_InputMeisai_Sports(Me.IntCls_MaxMeisaiGyouCount(IntVal_Index) - 1)
 
-                        IntCls_BackColorCount = 0
+                        IntColorCounter = 0
 
-                        For IntCls_ii = 0 To Me.Cls_InputMeisai_Sports.Length - 1
+                        For IntLoopCounter_01 = 0 To Me.Cls_InputMeisai_Sports.Length - 1
 
-                            Me.Cls_InputMeisai_Sports(IntCls_ii) = New RalmeLia.NSDD_Meisai_Sport
+                            Me.Cls_InputMeisai_Sports(IntLoopCounter_01) = New RalmeLia.NSDD_Meisai_Sport
 
 
-                            With Me.Cls_InputMeisai_Sports(IntCls_ii)
+                            With Me.Cls_InputMeisai_Sports(IntLoopCounter_01)
 
                                 .FocusChangeBorderLine = True
                                 .FocusChaneGyoNoColor = True
                                 .GyoNoForColor = System.Drawing.Color.Black
-                                .GyoNo = IntCls_ii + 1
+                                .GyoNo = IntLoopCounter_01 + 1
                                 .BorderColor = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_TitleForColor
 
                                 If Me.Cls_DropDownComboButtonImage Is Nothing = False Then
@@ -251,30 +251,30 @@ Partial Public Class SFrm_UriageMain
                                 End If
                             End With
 
-                            Me.Controls.Add(Me.Cls_InputMeisai_Sports(IntCls_ii))
+                            Me.Controls.Add(Me.Cls_InputMeisai_Sports(IntLoopCounter_01))
 
 
-                            With Me.Cls_InputMeisai_Sports(IntCls_ii)
+                            With Me.Cls_InputMeisai_Sports(IntLoopCounter_01)
 
                                 .Parent = P_Meisai_Sport
                                 .Left = 0
-                                .Top = IntCls_MaxIndex
+                                .Top = IntCtrlTop
 
                                 If .Parent.Width - (System.Windows.Forms.SystemInformation.VerticalScrollBarWidth + 1) > .Width Then
                                     .Width = .Parent.Width - (System.Windows.Forms.SystemInformation.VerticalScrollBarWidth + 1)
                                 End If
 
-                                .BackColor = Me.Cls_CtrlBackColor(IntCls_BackColorCount)
+                                .BackColor = Me.Cls_CtrlBackColor(IntColorCounter)
 
-                                Select Case IntCls_BackColorCount
+                                Select Case IntColorCounter
 
                                     Case 0
 
-                                        IntCls_BackColorCount = 1
+                                        IntColorCounter = 1
 
                                     Case 1
 
-                                        IntCls_BackColorCount = 0
+                                        IntColorCounter = 0
 
 
                                 End Select
@@ -282,7 +282,7 @@ Partial Public Class SFrm_UriageMain
 
                                 .Height = .Height + 1
 
-                                IntCls_MaxIndex = IntCls_MaxIndex + .Height
+                                IntCtrlTop = IntCtrlTop + .Height
 
 
                             End With
@@ -312,9 +312,9 @@ Partial Public Class SFrm_UriageMain
     ''' <remarks>Turnaround</remarks>
     Private Sub SetControl_Turnaround(ByVal BlnVal_Set As Boolean, ByVal IntVal_Index As Integer)
 
-        Dim IntCls_ii As Integer
-        Dim IntCls_MaxIndex As Integer
-        Dim IntCls_BackColorCount As Integer
+        Dim IntLoopCounter_01 As Integer
+        Dim IntCtrlTop As Integer
+        Dim IntColorCounter As Integer
 
         ' Same steps as SetControl_TypeE, building NSDD_Meisai_Turnaround rows inside
         ' P_Meisai_Turnaround.
@@ -326,16 +326,16 @@ Partial Public Class SFrm_UriageMain
 
                     If Cls_InputMeisai_Turnaround Is Nothing = False Then
 
-                        For IntCls_ii = 0 To Cls_InputMeisai_Turnaround.Length - 1
+                        For IntLoopCounter_01 = 0 To Cls_InputMeisai_Turnaround.Length - 1
 
-                            If Cls_InputMeisai_Turnaround(IntCls_ii) Is Nothing = False Then
-                                Call Dispose_ButtonBackgroundImage(Cls_InputMeisai_Turnaround(IntCls_ii).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.ComboButton, RalmeLia.NSDD_Meisai_Turnaround.SyneLinIndex.Ctrl_SyouhinCode))
-                                Call Dispose_ButtonBackgroundImage(Cls_InputMeisai_Turnaround(IntCls_ii).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.PointButton, RalmeLia.NSDD_Meisai_Turnaround.SyneLinIndex.Ctrl_SyouhinCode))
+                            If Cls_InputMeisai_Turnaround(IntLoopCounter_01) Is Nothing = False Then
+                                Call Dispose_ButtonBackgroundImage(Cls_InputMeisai_Turnaround(IntLoopCounter_01).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.ComboButton, RalmeLia.NSDD_Meisai_Turnaround.SyneLinIndex.Ctrl_SyouhinCode))
+                                Call Dispose_ButtonBackgroundImage(Cls_InputMeisai_Turnaround(IntLoopCounter_01).Ctrl_Button(RalmeLia.RalmeLia.NSDButtonKind.PointButton, RalmeLia.NSDD_Meisai_Turnaround.SyneLinIndex.Ctrl_SyouhinCode))
 
-                                Me.Controls.Remove(Cls_InputMeisai_Turnaround(IntCls_ii))
+                                Me.Controls.Remove(Cls_InputMeisai_Turnaround(IntLoopCounter_01))
                                 'MEMO:Cls_InputMeisai_Turnaroundの破棄
-                                Cls_InputMeisai_Turnaround(IntCls_ii).Dispose()
-                                Cls_InputMeisai_Turnaround(IntCls_ii) = Nothing
+                                Cls_InputMeisai_Turnaround(IntLoopCounter_01).Dispose()
+                                Cls_InputMeisai_Turnaround(IntLoopCounter_01) = Nothing
                             End If
 
                         Next
@@ -349,23 +349,23 @@ Partial Public Class SFrm_UriageMain
                 Case True
 
                     If Cls_InputMeisai_Turnaround Is Nothing = True Then
-                        IntCls_MaxIndex = 0
+                        IntCtrlTop = 0
 
                         ReDim Cls_InputMeisai_Turnaround(IntCls_MaxMeisaiGyouCount(IntVal_Index) - 1)
 
-                        IntCls_BackColorCount = 0
+                        IntColorCounter = 0
 
-                        For IntCls_ii = 0 To Cls_InputMeisai_Turnaround.Length - 1
+                        For IntLoopCounter_01 = 0 To Cls_InputMeisai_Turnaround.Length - 1
 
-                            Cls_InputMeisai_Turnaround(IntCls_ii) = New RalmeLia.NSDD_Meisai_Turnaround
+                            Cls_InputMeisai_Turnaround(IntLoopCounter_01) = New RalmeLia.NSDD_Meisai_Turnaround
 
 
-                            With Cls_InputMeisai_Turnaround(IntCls_ii)
+                            With Cls_InputMeisai_Turnaround(IntLoopCounter_01)
 
                                 .FocusChangeBorderLine = True
                                 .FocusChaneGyoNoColor = True
                                 .GyoNoForColor = System.Drawing.Color.Black
-                                .GyoNo = IntCls_ii + 1
+                                .GyoNo = IntLoopCounter_01 + 1
                                 .BorderColor = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_TitleForColor
 
                                 If Me.Cls_DropDownComboButtonImage Is Nothing = False Then
@@ -386,36 +386,36 @@ Partial Public Class SFrm_UriageMain
                                 End If
                             End With
 
-                            Me.Controls.Add(Cls_InputMeisai_Turnaround(IntCls_ii))
+                            Me.Controls.Add(Cls_InputMeisai_Turnaround(IntLoopCounter_01))
 
 
-                            With Cls_InputMeisai_Turnaround(IntCls_ii)
+                            With Cls_InputMeisai_Turnaround(IntLoopCounter_01)
 
                                 .Parent = P_Meisai_Turnaround
                                 .Left = 0
-                                .Top = IntCls_MaxIndex
+                                .Top = IntCtrlTop
 
                                 If .Parent.Width - (System.Windows.Forms.SystemInformation.VerticalScrollBarWidth + 1) > .Width Then
                                     .Width = .Parent.Width - (System.Windows.Forms.SystemInformation.VerticalScrollBarWidth + 1)
                                 End If
 
-                                .BackColor = Me.Cls_CtrlBackColor(IntCls_BackColorCount)
+                                .BackColor = Me.Cls_CtrlBackColor(IntColorCounter)
 
-                                Select Case IntCls_BackColorCount
+                                Select Case IntColorCounter
 
                                     Case 0
 
-                                        IntCls_BackColorCount = 1
+                                        IntColorCounter = 1
 
                                     Case 1
 
-                                        IntCls_BackColorCount = 0
+                                        IntColorCounter = 0
 
                                 End Select
 
                                 .Height = .Height + 1
 
-                                IntCls_MaxIndex = IntCls_MaxIndex + .Height
+                                IntCtrlTop = IntCtrlTop + .Height
 
 
                             End With
@@ -470,24 +470,24 @@ Partial Public Class SFrm_UriageMain
     ''' SearchTextBoxを破棄する
     ''' </summary>
     Private Sub Dispose_SearchTextBox()
-        Dim IntCls_i As Integer
+        Dim IntLoopCounter_01 As Integer
         Try
 
             If Me.Cls_SearchTextBox Is Nothing = False Then
 
-                For IntCls_i = 0 To Me.Cls_SearchTextBox.Length - 1
+                For IntLoopCounter_01 = 0 To Me.Cls_SearchTextBox.Length - 1
 
                     ' The form's handlers are detached before each text box is disposed, using the
                     ' same AddressOf targets they were attached with. Removing a handler that was
                     ' never attached does nothing. Every element must be non-Nothing, or the loop
                     ' stops at that element.
-                    RemoveHandler Me.Cls_SearchTextBox(IntCls_i).SetTextBox.KeyDown, AddressOf Txt_SearchTextBox_KeyDown
-                    RemoveHandler Me.Cls_SearchTextBox(IntCls_i).SetTextBox.PreviewKeyDown, AddressOf Txt_SearchTextBox_PreviewKeyDown
-                    RemoveHandler Me.Cls_SearchTextBox(IntCls_i).Event_TextGotFocus, AddressOf TextBox_GotFocus
-                    RemoveHandler Me.Cls_SearchTextBox(IntCls_i).Event_TextLostFocus, AddressOf TextBox_LostFocus
+                    RemoveHandler Me.Cls_SearchTextBox(IntLoopCounter_01).SetTextBox.KeyDown, AddressOf Txt_SearchTextBox_KeyDown
+                    RemoveHandler Me.Cls_SearchTextBox(IntLoopCounter_01).SetTextBox.PreviewKeyDown, AddressOf Txt_SearchTextBox_PreviewKeyDown
+                    RemoveHandler Me.Cls_SearchTextBox(IntLoopCounter_01).Event_TextGotFocus, AddressOf TextBox_GotFocus
+                    RemoveHandler Me.Cls_SearchTextBox(IntLoopCounter_01).Event_TextLostFocus, AddressOf TextBox_LostFocus
 
-                    Me.Cls_SearchTextBox(IntCls_i).Dispose()
-                    Me.Cls_SearchTextBox(IntCls_i) = Nothing
+                    Me.Cls_SearchTextBox(IntLoopCounter_01).Dispose()
+                    Me.Cls_SearchTextBox(IntLoopCounter_01) = Nothing
 
                 Next
 
