@@ -710,17 +710,17 @@ Partial Public Class Dialog_TankaWrite
             Dim CtrlBuf As CYRIBEXCheckBox = DirectCast(sender, CYRIBEXCheckBox)
 
             Dim TextCls As CYRIBEX_PG_Text_MaintenanceInfo
-            Dim DILCls As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
+            Dim Cls_Item As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
 
             If Not CtrlBuf.SetObject Is Nothing Then
                 TextCls = DirectCast(CtrlBuf.SetObject, CYRIBEX_PG_Text_MaintenanceInfo)
-                DILCls = TextCls.Cls_Item
+                Cls_Item = TextCls.Cls_Item
 
                 Try
                     Dim Conditions As Integer = 0
 
-                    If Not DILCls Is Nothing Then
-                        If Not DILCls.Cls_Conditions Is Nothing Then
+                    If Not Cls_Item Is Nothing Then
+                        If Not Cls_Item.Cls_Conditions Is Nothing Then
                             'テキストボックスの変更違反の場合の処理で
                             'ログの書込処理をしない為に使用する
                             If CtrlBuf.SetCheckObject Is Nothing Then
@@ -736,16 +736,16 @@ Partial Public Class Dialog_TankaWrite
                                     Dim DestText() As String
 
                                     '条件の数だけ比較を行う
-                                    For Conditions = 0 To DILCls.Cls_Conditions.Length - 1
+                                    For Conditions = 0 To Cls_Item.Cls_Conditions.Length - 1
                                         BlnHit = False
-                                        Dim DILCC As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item_Conditions = DILCls.Cls_Conditions(Conditions)
+                                        Dim Cls_Condition As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item_Conditions = Cls_Item.Cls_Conditions(Conditions)
 
-                                        If String.IsNullOrEmpty(DILCC.Str_Value) = True Then
+                                        If String.IsNullOrEmpty(Cls_Condition.Str_Value) = True Then
                                             ' An empty value list still yields one element,
                                             ' Nothing, so the comparison loop runs once with it.
                                             ReDim DestText(0)
                                         Else
-                                            DestText = DILCC.Str_Value.Split(CChar(","))
+                                            DestText = Cls_Condition.Str_Value.Split(CChar(","))
                                         End If
 
                                         Dim IntLoop As Integer
@@ -754,7 +754,7 @@ Partial Public Class Dialog_TankaWrite
 
                                         IntLoop = 0
 
-                                        Select Case DILCC.Int_FormulaNo
+                                        Select Case Cls_Condition.Int_FormulaNo
                                             '条件の符号が等しい
                                             Case CYRIBEX_DenpyoDataInfo.NSD_D_DDI_FORMULA_NO.NO_Equal
                                                 For IntLoop = 0 To DestText.Length - 1
@@ -783,7 +783,7 @@ Partial Public Class Dialog_TankaWrite
                                         If BlnHit Then
                                             ' Conditions apply in list order. A later hit on the
                                             ' same target overwrites an earlier change.
-                                            Me.ChangeCtrlConditions(TextCls, DILCC.Int_Change_No, DILCC.Str_ChangeValue)
+                                            Me.ChangeCtrlConditions(TextCls, Cls_Condition.Int_Change_No, Cls_Condition.Str_ChangeValue)
                                         End If
                                     Next
 

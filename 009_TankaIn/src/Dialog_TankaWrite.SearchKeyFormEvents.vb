@@ -356,9 +356,9 @@ Partial Public Class Dialog_TankaWrite
             End If
 
             '-------------------------------------------------------------
-            Using LLk As New NSDClass.NSD_ControlToBuffer_Info
+            Using ClsControlToBufferInfo As New NSDClass.NSD_ControlToBuffer_Info
 
-                With LLk
+                With ClsControlToBufferInfo
                     ' The table number is fixed to Tbl_Tanka, not taken from IntCls_MainTableNo.
                     .SetTableNo = NSDSystemTable.TableNo.Tbl_Tanka
                     .DataStyleNo = IntCls_DataStyleNo
