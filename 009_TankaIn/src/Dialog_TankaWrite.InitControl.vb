@@ -25,14 +25,13 @@ Partial Public Class Dialog_TankaWrite
             ' picked from that slot. It is switched to the customer-group table below, before the
             ' index lookup and the link info use it.
             Dim TableNo As TableNo = NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
-            Dim CtrlInfo As NSD_DenpyoDataInfo.NSD_OneTableCtrlInfo = Cls_MainTableCtrlInfo
 
             '//バッファーコントロールセット
             ClsControlToBufferInfo = New NSDClass.NSD_ControlToBuffer_Info()
             With ClsControlToBufferInfo
                 .SetTableNo = NSDSystemTable.TableNo.Tbl_CustomerGroup
                 .DataStyleNo = 0
-                .CtrlInfo = CtrlInfo
+                .CtrlInfo = Cls_MainTableCtrlInfo
                 .SystemTableWrite = Cls_SystemTableWrite
                 .DataFile = ClsPub_DataFile
                 .DropDownComboButtonImage = Cls_DropDownComboButtonImage

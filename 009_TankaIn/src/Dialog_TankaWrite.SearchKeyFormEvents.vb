@@ -77,7 +77,6 @@ Partial Public Class Dialog_TankaWrite
 
                 Cls_InpuCommon.Dispose_HelpComboBoxList(Cls_HelpComboBoxList)
 
-                Dim IntLocal_MaxFieldCount As Integer = 0
                 For I = 0 To .SearchInfo.Length - 1
                     If (.SearchInfo(I).SearchHelpDispInfo.DispListStyle(0) And 1) <> 0 Then '通常検索
                         ' The list is indexed by SearchInfo position, so entries skipped by the

@@ -295,17 +295,14 @@ Partial Public Class Dialog_TankaWrite
     Private Sub SetTextBoxChangeBeforeValue()
 
         Try
-            Dim ClsWk_OneTableCtrl As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
-            ClsWk_OneTableCtrl = Cls_MainTableCtrlInfo
-
-            If ClsWk_OneTableCtrl Is Nothing = False Then
-                If ClsWk_OneTableCtrl.Cls_TextBox Is Nothing = False Then
+            If Cls_MainTableCtrlInfo Is Nothing = False Then
+                If Cls_MainTableCtrlInfo.Cls_TextBox Is Nothing = False Then
                     Dim Int_Cnt As Integer
-                    For Int_Cnt = 0 To ClsWk_OneTableCtrl.Cls_TextBox.Length - 1
+                    For Int_Cnt = 0 To Cls_MainTableCtrlInfo.Cls_TextBox.Length - 1
                         ' The baseline is the current text of each box. Call this after a record
                         ' has been put on screen, so that WriteData sees no change until the user
                         ' edits.
-                        With ClsWk_OneTableCtrl.Cls_TextBox(Int_Cnt)
+                        With Cls_MainTableCtrlInfo.Cls_TextBox(Int_Cnt)
                             .SetInputCheckObject = Nothing
                             .SetInputCheckObject = .SetTextBox.Text.Clone
                         End With
@@ -343,9 +340,7 @@ Partial Public Class Dialog_TankaWrite
             Dim Bln_DataChange As Boolean
             Bln_DataChange = False
 
-            Dim ClsWk_OneTableCtrl As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
-            ClsWk_OneTableCtrl = Cls_MainTableCtrlInfo
-            With ClsWk_OneTableCtrl
+            With Cls_MainTableCtrlInfo
                 'テキストボックス
                 Dim Int_Cnt As Integer
                 ' A baseline of Nothing means the form was never filled from a record, so any
@@ -355,8 +350,8 @@ Partial Public Class Dialog_TankaWrite
                     With .Cls_TextBox(Int_Cnt)
                         If .SetInputCheckObject Is Nothing Then
                             'NULL(データのセットが行われていない)
-                            If ClsWk_OneTableCtrl.Cls_TextBox(Int_Cnt).SetTextBox.Text Is Nothing = True OrElse _
-                               String.IsNullOrEmpty(ClsWk_OneTableCtrl.Cls_TextBox(Int_Cnt).SetTextBox.Text) = True Then
+                            If Cls_MainTableCtrlInfo.Cls_TextBox(Int_Cnt).SetTextBox.Text Is Nothing = True OrElse _
+                               String.IsNullOrEmpty(Cls_MainTableCtrlInfo.Cls_TextBox(Int_Cnt).SetTextBox.Text) = True Then
                                 'データのセット無し
                             Else
                                 '何かデータをセットしている
@@ -364,7 +359,7 @@ Partial Public Class Dialog_TankaWrite
                                 Exit For
                             End If
                         Else
-                            If .SetInputCheckObject.ToString <> ClsWk_OneTableCtrl.Cls_TextBox(Int_Cnt).SetTextBox.Text Then
+                            If .SetInputCheckObject.ToString <> Cls_MainTableCtrlInfo.Cls_TextBox(Int_Cnt).SetTextBox.Text Then
                                 'データのセットが比較前と異なっている
                                 Bln_DataChange = True
                                 Exit For
