@@ -174,7 +174,7 @@ Partial Public Class Dialog_TankaWrite
                 ' Saves the No text at focus time so SetNewNoInputText can tell whether it
                 ' changed. The special index must lie inside Cls_TextBox, or the exception is
                 ' swallowed.
-                If Me.Cls_MainTableCtrlInfo.Cls_TextBox(Me.Cls_SpeciallyIndexInfo.IntCls_TextIndex_NoInput).SetTextBox.Equals(DirectCast(sender, System.Object)) Then
+                If Me.Cls_MainTableCtrlInfo.Cls_TextBox(Me.Cls_SpeciallyIndexInfo.IntCls_TextIndex_NoInput).SetTextBox.Equals(sender) Then
                     'フォーカスを取得した時のNo(伝票№)のテキストを変数に保持する
                     Me.StrCls_NoInputTextBoxGotFocusText = Me.Cls_MainTableCtrlInfo.Cls_TextBox(Me.Cls_SpeciallyIndexInfo.IntCls_TextIndex_NoInput).SetTextBox.Text
                 End If
@@ -207,7 +207,7 @@ Partial Public Class Dialog_TankaWrite
                 ' For the last input box, key handling ends here, so the Txt_GroupNo handling
                 ' below never runs for it. Enter saves only without Shift, only when the system
                 ' setting allows it, and only while OK is enabled.
-                If Me.Cls_LastInputTextBox.Equals(DirectCast(sender, System.Object)) Then
+                If Me.Cls_LastInputTextBox.Equals(sender) Then
                     Select Case e.KeyCode
                         Case Keys.Enter
                             'Enter時書き込み処理
@@ -639,7 +639,7 @@ Partial Public Class Dialog_TankaWrite
                                     ByVal BlnVal_GotFocus As Boolean, _
                                     Optional ByVal ByVal_MeRefresh As Boolean = False)
         Try
-            With CType(ClsRef_TextBox, CYRIBEXTextBox)
+            With ClsRef_TextBox
 
                 '関連ラベルコントロール追加
                 If Not .LabelCtrlList Is Nothing Then
@@ -824,7 +824,7 @@ Partial Public Class Dialog_TankaWrite
 #Region "CheckBoxChange_BorderColor - 枠取り表示変更 - Gotfocus、Validatedイベント (2006.08.29)"
     Private Sub CheckBoxChange_BorderColor(ByRef ClsRef_CheckBox As CYRIBEXCheckBox, ByVal BlnVal_GotFocus As Boolean)
         Try
-            With CType(ClsRef_CheckBox, CYRIBEXCheckBox)
+            With ClsRef_CheckBox
 
                 '関連ラベルコントロール追加
                 If Not .LabelCtrlList Is Nothing Then
