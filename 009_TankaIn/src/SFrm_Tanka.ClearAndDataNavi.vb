@@ -429,7 +429,6 @@ Partial Public Class SFrm_Tanka
             ' used for both key lookup and filling the search boxes.
             Cls_SearchInfo = Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo)
 
-            Dim IntWk_GetResult As CYRIBEXDataFile.NSD_SEARCH_GET_DATA_RESULT = CYRIBEXDataFile.NSD_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
             Dim Int64Wk_RecodeNo As Int64 = 0
             Dim BlnWk_DataExistence As Boolean = False
             Dim BlnWk_ReadIDSet As Boolean = False          'データリードカレントIDセットフラグ

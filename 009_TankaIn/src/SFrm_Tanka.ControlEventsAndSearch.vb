@@ -765,8 +765,6 @@ Partial Public Class SFrm_Tanka
         Dim ReturnvalInt64 As Long = 0
         Try
 
-            Dim BlnLoc_Print As Boolean = True
-
             Dim IntLoc_SearchCount As Integer = 0
 
             Try

@@ -536,7 +536,6 @@ Partial Public Class SFrm_Tanka
             ' Button2 makes No the default, so pressing Enter does not delete.
             If CYRIBEXMsgBox(StrMsg, MessageBoxButtons.YesNo, Nothing, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, Me) = Windows.Forms.DialogResult.Yes Then
 
-                Dim IntWK_TableNo As TableNo = TableNo.Tbl_Tanka
                 Dim Int64WK_ID As Long = 0
 
                 If IsNumeric(LviNow.Tag) Then
@@ -545,7 +544,7 @@ Partial Public Class SFrm_Tanka
 
                 ' The row is removed from the list only after the file delete succeeds. On failure
                 ' both the list and the data are unchanged.
-                If ClsPub_DataFile.Delete_DataFile(ClsPub_Table.IntPub_TableFileNo(IntWK_TableNo), Int64WK_ID) Then
+                If ClsPub_DataFile.Delete_DataFile(ClsPub_Table.IntPub_TableFileNo(TableNo.Tbl_Tanka), Int64WK_ID) Then
                     'エラーがない場合は削除
 
                     LviNow.Remove()

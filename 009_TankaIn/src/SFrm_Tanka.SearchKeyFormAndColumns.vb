@@ -540,15 +540,13 @@ Partial Public Class SFrm_Tanka
 
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
-        Dim Key As Keys = keyData
-
 
         ' keyData carries the modifier flags, so each configured key must match the whole
         ' combination. Returning True stops the focused control and the form's KeyDown from also
         ' getting these keys, so SFrm_Main_KeyDown_Sub runs once per press. Delete, HELPList,
         ' LookFolder and INSERT are taken here even though SFrm_Main_KeyDown_Sub has no case for
         ' them.
-        Select Case Key
+        Select Case keyData
             Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Delete, _
             ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_HELPList, _
             ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Print, _

@@ -263,22 +263,11 @@ Partial Public Class SFrm_Tanka
                 Cls_SystemTableWrite.Init_InputInfo(Nothing, -1, -1)
             End If
 
-            Dim Ctrl As Control = Nothing
-
-            Dim TabPage As TabPage = Nothing
-
-            Dim Internal As NSD_PG_CtrlTableInfo = NSD_PG_CtrlTableInfo.Table_CustomerCommonInfo
-            Dim ExternalList As NSD_PG_CtrlTableInfo = NSD_PG_CtrlTableInfo.Table_CustomerCommonInfo
-            Dim NewExternal As NSD_PG_CtrlTableInfo = NSD_PG_CtrlTableInfo.Table_Unknown
-
             ' Init_TankaControl needs the help label list and combo button image made by
             ' Init_StdControl above, and Init_End_StdControl then disposes that image. These three
             ' calls must stay in this order.
-            NewExternal = NSD_PG_CtrlTableInfo.Table_CustomerCommonInfo
             'テーブルモードの切り替え
             Init_TankaControl()
-            '追加テーブルの設定 終了→メインテーブル
-            Internal = NewExternal
             '変動コントロールの設定
             Init_End_StdControl()
 

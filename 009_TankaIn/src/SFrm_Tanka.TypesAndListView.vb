@@ -185,9 +185,6 @@ Partial Public Class SFrm_Tanka
             With ObjVal_Data
                 Dim ClsTanka As NSDTbl_Tanka = .Cls_Tanka
 
-                Dim Int_TableNo As TableNo = TableNo.Tbl_Unknown
-                Dim TKoumokuTitle As String = Nothing
-                Dim KoumokuTitle As String = Nothing
                 Dim CodeName As String = Nothing
 
                 Dim info As ListViewItem = Nothing
