@@ -240,15 +240,15 @@ Partial Public Class SFrm_Tanka
 
         Try
 
-            Dim Tna_NOW As NSD_PG_TagItemSize
+            Dim Cls_TagInfo As NSD_PG_TagItemSize
 
             If CtrlRef_Tab.Tag Is Nothing Then
                 CtrlRef_Tab.Tag = New NSD_PG_TagItemSize
             End If
 
-            Tna_NOW = CType(CtrlRef_Tab.Tag, NSD_PG_TagItemSize)
+            Cls_TagInfo = CType(CtrlRef_Tab.Tag, NSD_PG_TagItemSize)
 
-            With Tna_NOW
+            With Cls_TagInfo
 
                 ' Preserve keeps bounds already stored for existing pages. With no pages the size
                 ' becomes -1, which gives an empty array.
@@ -303,13 +303,13 @@ Partial Public Class SFrm_Tanka
                 Exit Sub
             End If
 
-            Dim Tna_NOW As NSD_PG_SELECT_STD_INFO = CType(Cmb_SelectStd.SelectedItem, NSD_PG_SELECT_STD_INFO)
+            Dim ClsSelectStd As NSD_PG_SELECT_STD_INFO = CType(Cmb_SelectStd.SelectedItem, NSD_PG_SELECT_STD_INFO)
             Dim BlnWK_CustomerSearchVisible As Boolean = False
             Dim BlnWK_CustomerGpVisible As Boolean = False
 
-            IntCls_SearchDataStyle = Tna_NOW.Int_Style
+            IntCls_SearchDataStyle = ClsSelectStd.Int_Style
 
-            With Tna_NOW
+            With ClsSelectStd
 
                 Select Case IntCls_SearchDataStyle
                     Case NSD_TANKA_DATA_STYLE.Style_Customer
@@ -454,7 +454,7 @@ Partial Public Class SFrm_Tanka
         Btn_Edit.PreviewKeyDown, Btn_Delete.PreviewKeyDown, Btn_OutPut.PreviewKeyDown
         Try
 
-            Dim Tna_NOW As NSD_PG_SELECT_STD_INFO
+            Dim ClsSelectStd As NSD_PG_SELECT_STD_INFO
 
             Select Case e.KeyCode
 
@@ -463,9 +463,9 @@ Partial Public Class SFrm_Tanka
                 ' not move.
                 Case Keys.Up
 
-                    Tna_NOW = CType(Cmb_SelectStd.SelectedItem, NSD_PG_SELECT_STD_INFO)
+                    ClsSelectStd = CType(Cmb_SelectStd.SelectedItem, NSD_PG_SELECT_STD_INFO)
 
-                    Select Case Tna_NOW.Int_Style
+                    Select Case ClsSelectStd.Int_Style
 
                         Case NSD_TANKA_DATA_STYLE.Style_Customer, _
                             NSD_TANKA_DATA_STYLE.Style_Goods
