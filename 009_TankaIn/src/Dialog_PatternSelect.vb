@@ -1120,12 +1120,12 @@ Public Class Dialog_PatternSelect
                     Call CLS_Pattern.Read_PatternList(StrLc_PatternFile)
 
                     For IntLc = 0 To CLS_Pattern.List.Length - 1
-                        Dim WBODic_PatternTemp As New NSDClass.NSD_OutPatternInfo.NSD_OutPattern_ListItem
-                        WBODic_PatternTemp.PattenName = CLS_Pattern.List(IntLc).PattenName.Clone
-                        WBODic_PatternTemp.PattenFileName = CLS_Pattern.List(IntLc).PattenFileName.Clone
-                        WBODic_PatternTemp.ItemCount = CLS_Pattern.List(IntLc).ItemCount
+                        Dim ClsLc_PatternItem As New NSDClass.NSD_OutPatternInfo.NSD_OutPattern_ListItem
+                        ClsLc_PatternItem.PattenName = CLS_Pattern.List(IntLc).PattenName.Clone
+                        ClsLc_PatternItem.PattenFileName = CLS_Pattern.List(IntLc).PattenFileName.Clone
+                        ClsLc_PatternItem.ItemCount = CLS_Pattern.List(IntLc).ItemCount
 
-                        Call .Items.Add(WBODic_PatternTemp)
+                        Call .Items.Add(ClsLc_PatternItem)
                     Next
 
                     Dim IntLc_No As Integer = IntVal_SelectNo
