@@ -538,7 +538,7 @@ Public Class Dialog_PatternSelect
                     Exit Sub
                 End If
 
-                Dim IntLc_MaxRow As Integer = CType(NSD_Search.SearchKeyList.Length, Integer)
+                Dim IntLc_MaxRow As Integer = NSD_Search.SearchKeyList.Length
                 Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Int_OutExcelStyle
                     Case ClsSystemMain.XlFileFormat.xlWorkbookNormal
                         ' An xlsx sheet holds 1,048,576 rows. Taking off the 4 rows used by the
