@@ -391,7 +391,7 @@ Partial Public Class SFrm_GoodsMain
 									 ByRef ClsRef_TableInfo As Object)
         Try
             Dim IntLoopCnt As Integer
-            Dim PinPinNo As CYRIBEX_PG_CtrlTableInfo
+            Dim CtrlTableIndex As CYRIBEX_PG_CtrlTableInfo
 
 
             'テーブルNo(区分)から種類を調べる
@@ -399,23 +399,23 @@ Partial Public Class SFrm_GoodsMain
 
             ' The table number is mapped to its slot index in Int_TableNo. If no slot matches, the
             ' value stays Table_Unknown and the method exits.
-            PinPinNo = CYRIBEX_PG_CtrlTableInfo.Table_Unknown
+            CtrlTableIndex = CYRIBEX_PG_CtrlTableInfo.Table_Unknown
             For IntLoopCnt = 0 To Cls_MainCtrlInfo.Int_TableNo.Length - 1
                 If Cls_MainCtrlInfo.Int_TableNo(IntLoopCnt) = IntVal_TableNo Then
-                    PinPinNo = CType(IntLoopCnt, CYRIBEX_PG_CtrlTableInfo)
+                    CtrlTableIndex = CType(IntLoopCnt, CYRIBEX_PG_CtrlTableInfo)
                     Exit For
                 End If
             Next
-            If PinPinNo = CYRIBEX_PG_CtrlTableInfo.Table_Unknown Then Exit Sub
+            If CtrlTableIndex = CYRIBEX_PG_CtrlTableInfo.Table_Unknown Then Exit Sub
 
             'ジェネリック型テーブルに書込む
             Using Cls_CtrlBuff As CYRIBEXClass.NSD_ControlToBuffer_Info = New CYRIBEXClass.NSD_ControlToBuffer_Info
                 With Cls_CtrlBuff
                     ' Table number and control info both come from the slot found above, so they
                     ' always refer to the same table.
-                    .SetTableNo = Cls_MainCtrlInfo.Int_TableNo(PinPinNo)
+                    .SetTableNo = Cls_MainCtrlInfo.Int_TableNo(CtrlTableIndex)
                     .DataStyleNo = IntCls_DataStyleNo
-                    .CtrlInfo = Cls_MainCtrlInfo.Cls_OneTableInfo(PinPinNo)
+                    .CtrlInfo = Cls_MainCtrlInfo.Cls_OneTableInfo(CtrlTableIndex)
                     .SystemTableWrite = ClsPub_SystemTableWrite
                     .DataFile = ClsPub_DataFile
 
@@ -468,12 +468,12 @@ Partial Public Class SFrm_GoodsMain
     Private Sub SetLbl_EditKind()
 
 		Try
-            Dim PinPin As CYRIBEXTextBox = Nothing
+            Dim Cls_NoTextBox As CYRIBEXTextBox = Nothing
 
             If Not (Cls_MainCtrlInfo Is Nothing) Then
                 If Not (Cls_MainCtrlInfo.Cls_OneTableInfo(0) Is Nothing) Then
                     If Not (Cls_MainCtrlInfo.Cls_OneTableInfo(0).Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_TextIndex_NoInput) Is Nothing) Then
-                        PinPin = Cls_MainCtrlInfo.Cls_OneTableInfo(0).Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_TextIndex_NoInput)
+                        Cls_NoTextBox = Cls_MainCtrlInfo.Cls_OneTableInfo(0).Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_TextIndex_NoInput)
                     End If
                 End If
             End If
@@ -487,8 +487,8 @@ Partial Public Class SFrm_GoodsMain
                 ' The change-number menu is enabled only while a loaded record is being edited.
                 TSMI_ChangeNo.Enabled = False
 
-                If Not (PinPin Is Nothing) Then
-                    PinPin.SetTextBox.ReadOnly = False
+                If Not (Cls_NoTextBox Is Nothing) Then
+                    Cls_NoTextBox.SetTextBox.ReadOnly = False
                 End If
             Else
                 ' 番号が検索モード(編集)の場合
@@ -496,20 +496,20 @@ Partial Public Class SFrm_GoodsMain
                 Lbl_EditKind.Text = "編集"
                 TSMI_ChangeNo.Enabled = True
 
-                If Not (PinPin Is Nothing) Then
+                If Not (Cls_NoTextBox Is Nothing) Then
                     ' In edit mode the number box is read-only, so the number can be changed only
                     ' through the menu enabled above.
-                    PinPin.SetTextBox.ReadOnly = True
+                    Cls_NoTextBox.SetTextBox.ReadOnly = True
                 End If
             End If
 
-            If Not (PinPin Is Nothing) Then
+            If Not (Cls_NoTextBox Is Nothing) Then
                 ' With no active control the number box is drawn unfocused. Otherwise it is
                 ' highlighted only when it holds the focus.
                 If Me.ActiveControl Is Nothing Then
-                    PinPin.ChangeColor(False)
+                    Cls_NoTextBox.ChangeColor(False)
                 Else
-                    PinPin.ChangeColor(Me.ActiveControl.Equals(PinPin.SetTextBox))
+                    Cls_NoTextBox.ChangeColor(Me.ActiveControl.Equals(Cls_NoTextBox.SetTextBox))
                 End If
             End If
         Catch ex As Exception
@@ -553,7 +553,7 @@ Partial Public Class SFrm_GoodsMain
             Dim IntNowIndex As Integer
             Dim IntViewIndex As Integer
             Dim IntLoopCt2 As Integer
-            Dim IntPinPinViewIndex As Integer
+            Dim IntNextViewIndex As Integer
 
             Select Case e.KeyCode
                 Case Keys.PageUp    'PgUPが押された場合
@@ -604,13 +604,13 @@ Partial Public Class SFrm_GoodsMain
                         End If
                     Next
                     '現在より下で表示されている場所
-                    IntPinPinViewIndex = -1
+                    IntNextViewIndex = -1
                     ' If the sender is not a search box, IntNowIndex stays -1 and the scan starts
                     ' at box 0.
                     For IntLoopCt2 = IntNowIndex + 1 To Cls_SearchTextBox.Length - 1
                         '現在より下で表示されている場所があれば
                         If Cls_SearchTextBox(IntLoopCt2).SetTextBox.Visible = True Then
-                            IntPinPinViewIndex = IntLoopCt2
+                            IntNextViewIndex = IntLoopCt2
                             Exit For
                         End If
                     Next
@@ -618,17 +618,17 @@ Partial Public Class SFrm_GoodsMain
                     ' No visible search box follows the current one, so the search runs now. An ID
                     ' of 0 means nothing was found and the screen is cleared. Any other ID is
                     ' loaded.
-                    If IntPinPinViewIndex = -1 Then
+                    If IntNextViewIndex = -1 Then
                         'それ以上検索用テキストボックスがない
 
                         Dim BlnPinPinDispOK As Boolean = False
-                        Dim Int64PinPinID As Int64 = GetSearchDataList()
-                        If Int64PinPinID <> 0 Then BlnPinPinDispOK = True
+                        Dim Int64_DataID As Int64 = GetSearchDataList()
+                        If Int64_DataID <> 0 Then BlnPinPinDispOK = True
 
                         If BlnPinPinDispOK = True Then
                             ' Focus still moves to the first entry field below whether or not the
                             ' load succeeds.
-                            If DataReadAndDisp(Int64PinPinID) = False Then
+                            If DataReadAndDisp(Int64_DataID) = False Then
 
                             End If
                         Else
@@ -638,7 +638,7 @@ Partial Public Class SFrm_GoodsMain
                         '自動的に項目にフォーカスをセット
                         Cls_MainCtrlInfo.Cls_OneTableInfo(0).Cls_TextBox(0).SetTextBox.Focus()
                     Else
-                        Cls_SearchTextBox(IntPinPinViewIndex).SetTextBox.Focus()
+                        Cls_SearchTextBox(IntNextViewIndex).SetTextBox.Focus()
                     End If
 
                 Case Else
