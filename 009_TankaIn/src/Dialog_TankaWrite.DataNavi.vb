@@ -267,24 +267,16 @@ Partial Public Class Dialog_TankaWrite
     '----------------------------------------------------------------------------------------
     Private Sub Disp_SearchData(ByVal IntVal_SearchStyle As CYRIBEXClass.NSD_PG_SearchDataNoStyle, ByVal IntVal_DataNo As Integer)
         Try
-            Dim BlnWrkLocal_DispDataFlag As Boolean 'データセットフラグ
-            Dim BlnWrkLocal_SearchFlag As Boolean   '検索フラグ
             Dim BlnWrkLocal_RetResult As Boolean
-            Dim BlnWrkLocal_DataExistFlag As Boolean
             Dim ClsWrkLocal_SerchNameData As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO
             Dim Int64Wrk_RecodeNo As Long
-            Dim Enmlocal_Result As CYRIBEXDataFile.NSD_SEARCH_GET_DATA_RESULT
 
             ' Without file info there is nothing to search, so the call returns without a message.
             If Cls_FileInfo Is Nothing Then
                 Exit Sub
             End If
             ClsWrkLocal_SerchNameData = Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo)
-            Enmlocal_Result = CYRIBEXDataFile.NSD_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
             Int64Wrk_RecodeNo = 0
-            BlnWrkLocal_DispDataFlag = False
-            BlnWrkLocal_SearchFlag = False
-            BlnWrkLocal_DataExistFlag = False
 
             '検索条件が入力されていない場合
             If Cls_SearchKeyList Is Nothing OrElse Cls_SearchKeyList.Length = 0 Then

@@ -25,8 +25,6 @@ Partial Public Class Dialog_TankaWrite
         Dim Int_LoopCount As Integer
         Dim Int_DataStyleNo As Integer
 
-        Dim Int_GridDKind As Integer
-
         Dim Int_GIndex As Integer
         Dim Int_TIndex As Integer
 
@@ -200,8 +198,6 @@ Partial Public Class Dialog_TankaWrite
 
                 Int_DControlStyle = NSDSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_No
 
-                Int_GridDKind = 0
-
                 ' LastGB carries over from one item to the next. Once a cost price case sets it to
                 ' GB_Tanka, every following text box up to Txt_Bunrui2ID also gets GB_Tanka as a
                 ' label control, until Txt_Bunrui3ID clears it. This depends on the enum order of
@@ -217,14 +213,10 @@ Partial Public Class Dialog_TankaWrite
                     If ClsStc_TableInput.Items(Int_DControlStyle).Int_ControlKind = NSDSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox Then
 
                         Dim Int_LastTextAlignmentSet As Integer
-                        Dim Int_InputTextMaxLength As Integer
-                        Dim Int_TextBoxInputStyle As Integer
                         Dim BlnLabel_SizeChange As Boolean
                         Dim ClsLabel As Label
 
                         Int_LastTextAlignmentSet = 0
-                        Int_InputTextMaxLength = 0
-                        Int_TextBoxInputStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                         BlnLabel_SizeChange = False
                         ClsLabel = Nothing
 
