@@ -431,8 +431,6 @@ Partial Public Class SFrm_Tanka
 
             Dim Int64Wk_RecodeNo As Int64 = 0
             Dim BlnWk_DataExistence As Boolean = False
-            Dim BlnWk_ReadIDSet As Boolean = False          'データリードカレントIDセットフラグ
-            Dim BlnWk_SearchSet As Boolean = False          '検索キーセットフラグ
 
             ' Without a search list, record keys come from the data file in USE_OK order. With
             ' one, the record number is taken from the stored list.

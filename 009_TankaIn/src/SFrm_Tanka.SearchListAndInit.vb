@@ -284,7 +284,6 @@ Partial Public Class SFrm_Tanka
 
             Dim Cls_ControlInfo As NSDClass.NSD_ControlToBuffer_Info = Nothing
             Dim Cls_TableList As NSD_DenpyoDataInfo.NSD_OneTableCtrlInfo
-            Dim CntPtr As Integer
             Dim IntLoopCtr As Integer
             Dim YBasePoint As Integer
             Dim InitFocus As Boolean
@@ -296,7 +295,6 @@ Partial Public Class SFrm_Tanka
             'コントロールの初期化
             Dim IntCls_ShowDateTableNo As Integer
 
-            Dim IntCls_Wk1 As Integer
             Dim IntCls_TextBoxCnt As Integer
 
             Dim IntCls_STD_Top As Integer
@@ -361,9 +359,7 @@ Partial Public Class SFrm_Tanka
                 Next
             End With
 
-            CntPtr = 0
             IntCls_TextBoxCnt = 2
-            IntCls_Wk1 = 0
             Cls_TableList = Me.Cls_MainCtrlInfo
             ' There are two slots: 0 wraps Txt_No and 1 holds the group code box.
             ' IntCls_TextBoxCnt must match the number of slots filled below.
