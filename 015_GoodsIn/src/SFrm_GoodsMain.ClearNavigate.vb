@@ -22,7 +22,6 @@ Partial Public Class SFrm_GoodsMain
             Dim StrLp_Base4Str As String
 
             Dim intLp_Count As Integer
-            Dim intLp_Count2 As Integer
 
             ' One instance is reused for every record. Each pass assigns every field the loop
             ' uses, so no value carries over from the previous pass.
@@ -371,7 +370,6 @@ Partial Public Class SFrm_GoodsMain
                     ' is set here and nowhere else in this loop.
                     If intLp_Count = 697 Then
                         '運用中の変更用のデータ
-                        intLp_Count2 = 0
                         BlnPub_DebugOn = True
                         BlnPub_DebugOn2 = False
 
@@ -382,8 +380,6 @@ Partial Public Class SFrm_GoodsMain
 
                     ' Runs on each pass, dropping both ID arrays and allocating fresh zeroed ones.
                     ClearReadID()
-
-                    intLp_Count2 = 0
 
                 Next
 

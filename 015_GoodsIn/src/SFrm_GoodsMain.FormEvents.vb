@@ -57,7 +57,6 @@ Partial Public Class SFrm_GoodsMain
         Dim And_I As Integer
         Dim And_J As Integer
         Dim Int_MaxField As Integer
-        Dim Int_K As Integer
 
         ' Any exception ends the setup quietly. Controls built up to that point are left as they
         ' are.
@@ -71,7 +70,6 @@ Partial Public Class SFrm_GoodsMain
                 If .SearchInfo Is Nothing Then
                     Exit Sub
                 End If
-                Int_K = 0
 
                 '---------------------------------------------------
                 'ヘルプコンボボックスを作成
@@ -309,7 +307,6 @@ Partial Public Class SFrm_GoodsMain
         Dim And_Cnt As Integer
         Dim Cls_DispLabel As CYRIBEXLabel
         Dim And_Ctrlcnt As Integer
-        Dim And_Txtcnt As Integer
 
         Dim Cls_Run As CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormRunInfo
         Dim Cls_LinkInfo As CYRIBEX_PG_CtrlInfo.NSD_PG_Text_LinkInfo

@@ -47,12 +47,10 @@ Partial Public Class SFrm_GoodsMain
             Dim Lbl_Work As Label
 
             Dim Int_TextBoxIndex As Integer '//テキストボックスのインデックス
-            Dim Int_Label_TextBoxIndex As Integer
 
             Dim Cls_NlabelCtrl As CYRIBEXLabel
 
             Dim Int_TextItemIndex As Integer    '//テキストの数値
-            Dim Cls_NTB_InputStyle As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE   'テキストボックス入力モード
             Dim BlnLocal_DataMultilineSetting As Boolean
 
             Dim Int_CheckBoxIndex As Integer
@@ -164,9 +162,7 @@ Partial Public Class SFrm_GoodsMain
 
                     ' These are reset for every field so that settings made for one field (input
                     ' style, multiline, help label) do not carry over to the next.
-                    Int_Label_TextBoxIndex = 0
                     Int_TextItemIndex = 0
-                    Cls_NTB_InputStyle = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_NORMAL
                     BlnLocal_DataMultilineSetting = False
                     Lbl_Work = Nothing
 

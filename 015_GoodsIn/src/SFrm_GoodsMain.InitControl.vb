@@ -562,10 +562,8 @@ Partial Public Class SFrm_GoodsMain
                 Next
             End With
 
-            Dim Int_HTax As Integer = 0
             Dim Int_HTanka As Integer = 0
 
-            Int_HTax = 294
             ' Base height of the price box. The branches below give 146 - 100 = 46 for two rows,
             ' 146 - 75 = 71 for three rows and 146 - 50 = 96 otherwise, so each extra row adds 25.
             Int_HTanka = 146

@@ -227,7 +227,6 @@ Partial Public Class SFrm_GoodsMain
                 Exit Sub
             End If
 
-            Dim IntLen As Integer = 0
             Dim StrNewNo As String = Cls_MainCtrlInfo.Cls_OneTableInfo(0).Cls_TextBox(Cls_SpeciallyIndexInfo.IntCls_TextIndex_NoInput) _
                 .SetTextBox.Text
 

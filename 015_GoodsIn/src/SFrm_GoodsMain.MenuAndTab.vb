@@ -416,7 +416,6 @@ Partial Public Class SFrm_GoodsMain
                 End With
             End If
 
-            Dim Size_Tab As Drawing.Size = CtrlWk_Tab.ItemSize
             Using BrushWk_Text As New Drawing.SolidBrush(Drawing.Color.Black)
                 Using BrushWk_TabBack As New System.Drawing.SolidBrush(CtrlWk_Tab.TabPages.Item(e.Index).BackColor)
                     Using StrFmt_Title As New Drawing.StringFormat
@@ -434,7 +433,6 @@ Partial Public Class SFrm_GoodsMain
                             ' like the others.
                             If IsActiveOk(Me.ActiveControl, CType(sender, Windows.Forms.Control)) = True Then
                                 Dim IntWk_Size_Line As Integer = 3
-                                Dim RectWk_TabTop As New Rectangle(e.Bounds.X, e.Bounds.Y + IntWk_Size_Line, e.Bounds.Size.Width, e.Bounds.Size.Height - IntWk_Size_Line)
                                 Dim BrushWk_TitleForColor As Drawing.SolidBrush = Nothing
                                 Try
                                     Dim RectWk_TabTopColor As New Rectangle(e.Bounds.Location.X, e.Bounds.Location.Y, e.Bounds.Size.Width, IntWk_Size_Line)

@@ -99,9 +99,7 @@ Partial Public Class SFrm_GoodsMain
 
             Dim ClsInfo_SearchInfo As CYRIBEXDataFile.NSD_SEARCH_DATA_NAME_INFO
             Dim Int64Val_RecodeNo As Long
-            Dim IntVal_GetResult As CYRIBEXDataFile.NSD_SEARCH_GET_DATA_RESULT
             Dim BlnVal_ReadResult As Boolean
-            Dim BlnVal_DispOK As Boolean
             Dim BlnVal_UpdateOK As Boolean
 
             'インスタンスが不正な場合
@@ -119,9 +117,7 @@ Partial Public Class SFrm_GoodsMain
                 Int64Val_RecodeNo = 0
                 ' These values start as a failure, so a style that finds nothing shows the no-data
                 ' message.
-                IntVal_GetResult = CYRIBEXDataFile.NSD_SEARCH_GET_DATA_RESULT.RESULT_UNKNOWN
                 BlnVal_UpdateOK = False
-                BlnVal_DispOK = False
 
                 '検索キーデータリストがない場合
                 If (Cls_SearchKeyList Is Nothing) OrElse (Cls_SearchKeyList.Length = 0) = True Then

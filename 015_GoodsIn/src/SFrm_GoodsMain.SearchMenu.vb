@@ -99,9 +99,6 @@ Partial Public Class SFrm_GoodsMain
             '検索項目の配列定義
             Dim Int32_FieldsCount As Integer = 0
             Try
-                '読込用マスク情報初期化
-                Dim Bln_Chk As Boolean = True
-
                 '検索項目数読込
                 Int32_FieldsCount = Cls_FileInfo.SearchInfo(IntCls_SearchInfoNo).FieldNames.Length
 

@@ -323,7 +323,6 @@ Partial Public Class SFrm_GoodsMain
                     .Int_CStyle = CType(IntVal_MoveStyleType, NSDControlMove.NSD_CM_Ctrl_Style)
                     .Int_SkipGroupNo = Dt_Field.Int_SkipGroupNo
                     .Int_SIndex = CLs_MCtrlInfo.Int_MIndex
-                    Dim Int_NowMIndex As Integer = .Int_MIndex
                     ' rwt is always Nothing here, so every field is registered with no tab page.
                     .Ctrl_TabPage = CType(rwt, TabPage)
                 End With
@@ -644,7 +643,6 @@ Partial Public Class SFrm_GoodsMain
                     .Int_CStyle = CType(IntVal_MoveStyleType, NSDControlMove.NSD_CM_Ctrl_Style)
                     .Int_SkipGroupNo = Dt_Field.Int_SkipGroupNo
                     .Int_SIndex = CLs_MCtrlInfo.Int_MIndex
-                    Dim Int_NowMIndex As Integer = .Int_MIndex
                     .Ctrl_TabPage = CType(rwt, TabPage)
                 End With
                 'メンテナンスコントロール情報を記録する

@@ -621,11 +621,9 @@ Partial Public Class SFrm_GoodsMain
                     If IntNextViewIndex = -1 Then
                         'それ以上検索用テキストボックスがない
 
-                        Dim BlnPinPinDispOK As Boolean = False
                         Dim Int64_DataID As Int64 = GetSearchDataList()
-                        If Int64_DataID <> 0 Then BlnPinPinDispOK = True
 
-                        If BlnPinPinDispOK = True Then
+                        If Int64_DataID <> 0 Then
                             ' Focus still moves to the first entry field below whether or not the
                             ' load succeeds.
                             If DataReadAndDisp(Int64_DataID) = False Then

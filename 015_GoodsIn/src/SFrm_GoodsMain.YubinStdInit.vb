@@ -43,9 +43,7 @@ Partial Public Class SFrm_GoodsMain
             Dim BlnLocal_Enabled As Boolean
             Dim BlnLocal_SetFocus As Boolean
             Dim BlnLocal_IsTextSize As Boolean
-            Dim TextInputStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE
             Dim Int_TextBoxWidth As Integer
-            Dim Int_Width As Integer
             Dim Int_Input_SetIndex As Integer
             Dim ClsLocal_MI_Text As NSDSystemTableWrite.NSD_PG_TableFieldInfo
             Dim MCStyle As NSDControlMove.NSD_CM_Ctrl_Style
@@ -161,9 +159,7 @@ Partial Public Class SFrm_GoodsMain
                     Continue Do
                 End If
                 Int_TextBoxWidth = 0
-                Int_Width = 0
                 BlnLocal_Enabled = True
-                TextInputStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 BlnLocal_IsTextSize = False
                 If ClsLocal_AddChangeGetTextBox(GoodsYubinInfo_TextIndex) Is Nothing Then
                     ClsLocal_AddChangeGetTextBox(GoodsYubinInfo_TextIndex) = New ArrayList
