@@ -320,7 +320,7 @@ Partial Public Class SFrm_GoodsMain
 
                 rwt = Nothing
                 With CLs_MCtrlInfo
-                    .Int_CStyle = CType(IntVal_MoveStyleType, NSDControlMove.NSD_CM_Ctrl_Style)
+                    .Int_CStyle = IntVal_MoveStyleType
                     .Int_SkipGroupNo = Dt_Field.Int_SkipGroupNo
                     .Int_SIndex = CLs_MCtrlInfo.Int_MIndex
                     ' rwt is always Nothing here, so every field is registered with no tab page.
@@ -640,7 +640,7 @@ Partial Public Class SFrm_GoodsMain
 
                 rwt = Nothing
                 With CLs_MCtrlInfo
-                    .Int_CStyle = CType(IntVal_MoveStyleType, NSDControlMove.NSD_CM_Ctrl_Style)
+                    .Int_CStyle = IntVal_MoveStyleType
                     .Int_SkipGroupNo = Dt_Field.Int_SkipGroupNo
                     .Int_SIndex = CLs_MCtrlInfo.Int_MIndex
                     .Ctrl_TabPage = CType(rwt, TabPage)
