@@ -22,7 +22,7 @@ Partial Public Class SFrm_GoodsMain
             Dim BlnLocal_CheckVal As Boolean
 
             '//マスタつながっている場合の呼び出し元情報を記憶するクラスのインスタンス
-            Dim Cls_BerDenpyoInfo() As ArrayList
+            Dim Cls_AddChangeGetTextBox() As ArrayList
 
             Dim Cls_OneTableInfo As CYRIBEX_DenpyoDataInfo.NSD_OneTableCtrlInfo
             Dim Cls_PG_MCsInfo As CYRIBEX_PG_MaintenanceCtrlSettingInfo
@@ -104,7 +104,7 @@ Partial Public Class SFrm_GoodsMain
 
                 '//マスタつながっている場合の呼び出し元を渡すため
                 '//配列の準備
-                ReDim Cls_BerDenpyoInfo(IntLocal_Max_Item)
+                ReDim Cls_AddChangeGetTextBox(IntLocal_Max_Item)
 
                 ' Both table reads use the table number and data-style index as left by
                 ' InitControl_GetMaxCount.
@@ -168,8 +168,8 @@ Partial Public Class SFrm_GoodsMain
 
                     '//入力ボックスに紐づくコントロールをメンテナンスするクラスデータの数
                     '//一覧がない場合に生成
-                    If Cls_BerDenpyoInfo(IntLocal_FieldIndex) Is Nothing Then
-                        Cls_BerDenpyoInfo(IntLocal_FieldIndex) = New ArrayList
+                    If Cls_AddChangeGetTextBox(IntLocal_FieldIndex) Is Nothing Then
+                        Cls_AddChangeGetTextBox(IntLocal_FieldIndex) = New ArrayList
                     End If
 
                     With Cls_TableItemIndexInfo
@@ -717,7 +717,7 @@ Partial Public Class SFrm_GoodsMain
                 End If
                 ' This runs after both passes so that the text-box and check-box arrays and the
                 ' per-field lists are filled.
-                Set_AddChangeGetTextBox(Cls_OneTableInfo, Cls_BerDenpyoInfo, Cls_TableItemIndexInfo)
+                Set_AddChangeGetTextBox(Cls_OneTableInfo, Cls_AddChangeGetTextBox, Cls_TableItemIndexInfo)
 
                 ' The move information is created only once. MultilineMoveUpDown is therefore set
                 ' only when it is first created; an existing object keeps its own setting.

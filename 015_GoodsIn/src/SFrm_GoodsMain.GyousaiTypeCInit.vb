@@ -19,7 +19,7 @@ Partial Class SFrm_GoodsMain
 
         Try
             Dim Int_TableStyle As Integer = 0
-            Dim ClsMultiRows() As System.Collections.ArrayList
+            Dim Cls_AddChangeGetTextBox() As System.Collections.ArrayList
             Dim DKind As NSD_DenpyoDataInfo.NSD_OneTableCtrlInfo
             Dim MCSInfo As NSD_PG_MaintenanceCtrlSettingInfo
             Dim ParentTableCtrlInfo As NSDSystemTableWrite.NSDTableItemIndexInfo
@@ -51,7 +51,7 @@ Partial Class SFrm_GoodsMain
             TableKindNo = Cls_MainCtrlInfo.Int_TableNo(IntVal_Index)
 
             ' Zeroed first, so a table left unset by InitControl_GetMaxCount gets an empty
-            ' text box array and a single ClsMultiRows slot.
+            ' text box array and a single Cls_AddChangeGetTextBox slot.
             MaxFieldCount = 0       '初期化
             MaxTextBoxCount = 0     '初期化
             MaxCheckBoxCount = 0    '初期化
@@ -60,7 +60,7 @@ Partial Class SFrm_GoodsMain
             InitControl_GetMaxCount(TableKindNo, Int_TableStyle, MaxFieldCount, MaxTextBoxCount, MaxCheckBoxCount)
 
             '-- Allocate memory
-            ReDim ClsMultiRows(MaxFieldCount)
+            ReDim Cls_AddChangeGetTextBox(MaxFieldCount)
 
             '-- ClsPub_SystemTableWrite.TableCtrlIndex を取得する
             TableItemInfo = ClsPub_SystemTableWrite(TableKindNo, Int_TableStyle)
@@ -109,8 +109,8 @@ Partial Class SFrm_GoodsMain
                 TextBoxStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
 
                 LockSpecial = False
-                If ClsMultiRows(BufferField) Is Nothing Then
-                    ClsMultiRows(BufferField) = New System.Collections.ArrayList
+                If Cls_AddChangeGetTextBox(BufferField) Is Nothing Then
+                    Cls_AddChangeGetTextBox(BufferField) = New System.Collections.ArrayList
                 End If
                 ' ParentTableCtrlInfo maps a field number to its slot in Cls_TextBox. Every
                 ' slot must be below MaxTextBoxCount. Otherwise the access below throws, and
@@ -275,7 +275,7 @@ Partial Class SFrm_GoodsMain
             End If
 
             '-- 変更可能な項目 イベント割り当て
-            Set_AddChangeGetTextBox(DKind, ClsMultiRows, ParentTableCtrlInfo)
+            Set_AddChangeGetTextBox(DKind, Cls_AddChangeGetTextBox, ParentTableCtrlInfo)
 
             '-- コントロール移動クラスの設定
             If DKind.Cls_CtrlMoveInfo Is Nothing Then
@@ -353,7 +353,7 @@ Partial Class SFrm_GoodsMain
 
         Try
             Dim Int_TableStyle As Integer = 0
-            Dim ClsMultiRows() As System.Collections.ArrayList
+            Dim Cls_AddChangeGetTextBox() As System.Collections.ArrayList
             Dim DKind As NSD_DenpyoDataInfo.NSD_OneTableCtrlInfo
             Dim MCSInfo As NSD_PG_MaintenanceCtrlSettingInfo
             Dim ParentTableCtrlInfo As NSDSystemTableWrite.NSDTableItemIndexInfo
@@ -392,7 +392,7 @@ Partial Class SFrm_GoodsMain
             InitControl_GetMaxCount(TableKindNo, Int_TableStyle, MaxFieldCount, MaxTextBoxCount, MaxCheckBoxCount)
 
             '-- Allocate memory
-            ReDim ClsMultiRows(MaxFieldCount)
+            ReDim Cls_AddChangeGetTextBox(MaxFieldCount)
 
             '-- ClsPub_SystemTableWrite.TableCtrlIndex を取得する
             TableItemInfo = ClsPub_SystemTableWrite(TableKindNo, Int_TableStyle)
@@ -438,8 +438,8 @@ Partial Class SFrm_GoodsMain
                 TextBoxStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
 
                 LockSpecial = False
-                If ClsMultiRows(BufferField) Is Nothing Then
-                    ClsMultiRows(BufferField) = New System.Collections.ArrayList
+                If Cls_AddChangeGetTextBox(BufferField) Is Nothing Then
+                    Cls_AddChangeGetTextBox(BufferField) = New System.Collections.ArrayList
                 End If
                 ' Every slot from this map must be below MaxTextBoxCount, or the access below
                 ' throws and setup stops.
@@ -580,7 +580,7 @@ Partial Class SFrm_GoodsMain
             End If
 
             '-- 変更可能な項目 イベント割り当て
-            Set_AddChangeGetTextBox(DKind, ClsMultiRows, ParentTableCtrlInfo)
+            Set_AddChangeGetTextBox(DKind, Cls_AddChangeGetTextBox, ParentTableCtrlInfo)
 
             '-- コントロール移動クラスの設定
             If DKind.Cls_CtrlMoveInfo Is Nothing Then

@@ -42,7 +42,7 @@ Partial Public Class SFrm_GoodsMain
                 Dim Int_TextBoxNo As Integer        '該当フィールドのテキストボックスNo
                 Dim Int_CheckBoxNo As Integer       '該当サブコントロールのチェックボックスNo
 
-                Dim ClsG_PartnerTories() As ArrayList   '同じ内容のテキストボックスを格納する配列
+                Dim Cls_AddChangeGetTextBox() As ArrayList   '同じ内容のテキストボックスを格納する配列
                 Dim ClsSystemTableWrite As NSDSystemTableWrite.NSDTableItemInputInfo
                 Dim ClsCtrlTableWrite As NSDSystemTableWrite.NSDTableItemIndexInfo
 
@@ -78,7 +78,7 @@ Partial Public Class SFrm_GoodsMain
                 ' 12 gives indexes 0 to 12, which matches the "<=" field loops below. Only
                 ' text-box fields reached before Exit Do get an ArrayList. Every other slot stays
                 ' Nothing when it is passed to Set_AddChangeGetTextBox.
-                ReDim ClsG_PartnerTories(Int_FieldMaxCount)
+                ReDim Cls_AddChangeGetTextBox(Int_FieldMaxCount)
                 'テーブルのフィールドの数だけ領域確定
                 ClsSystemTableWrite = ClsPub_SystemTableWrite(Int_TableNo, Int_DataStyleNo)
                 'フィールドのインデックスのテーブルはテーブルNoにつき一つ
@@ -129,9 +129,9 @@ Partial Public Class SFrm_GoodsMain
                     ' This stays False for every field, so no field here is registered for the
                     ' same-item search.
                     IsSimilarity = False        '同じもの検索に登録するかの判定用(同一仕入先コードの登録であることから、必ずFalse)
-                    If ClsG_PartnerTories(Int_GHyakaten1Info_ItemIndex) Is Nothing Then
+                    If Cls_AddChangeGetTextBox(Int_GHyakaten1Info_ItemIndex) Is Nothing Then
                         '２件目以降の領域を設定
-                        ClsG_PartnerTories(Int_GHyakaten1Info_ItemIndex) = New ArrayList
+                        Cls_AddChangeGetTextBox(Int_GHyakaten1Info_ItemIndex) = New ArrayList
                     End If
                     ' The field index and the text-box slot can differ, because the control table
                     ' numbers only the controls of one kind.
@@ -284,7 +284,7 @@ Partial Public Class SFrm_GoodsMain
 #End Region
                 ' This runs after both passes, so every text box and check box slot for this table
                 ' is filled when it is called.
-                Set_AddChangeGetTextBox(ClsCtrlInfo, ClsG_PartnerTories, ClsCtrlTableWrite)
+                Set_AddChangeGetTextBox(ClsCtrlInfo, Cls_AddChangeGetTextBox, ClsCtrlTableWrite)
 
                 '移動情報
                 If ClsCtrlInfo.Cls_CtrlMoveInfo Is Nothing Then
@@ -381,7 +381,7 @@ Partial Public Class SFrm_GoodsMain
                 Dim Int_TextBoxNo As Integer        '該当フィールドのテキストボックスNo
                 Dim Int_CheckBoxNo As Integer       '該当サブコントロールのチェックボックスNo
 
-                Dim ClsG_PartnerTories() As ArrayList   '同じ内容のテキストボックスを格納する配列
+                Dim Cls_AddChangeGetTextBox() As ArrayList   '同じ内容のテキストボックスを格納する配列
                 Dim ClsSystemTableWrite As NSDSystemTableWrite.NSDTableItemInputInfo
                 Dim ClsCtrlTableWrite As NSDSystemTableWrite.NSDTableItemIndexInfo
 
@@ -413,7 +413,7 @@ Partial Public Class SFrm_GoodsMain
 
                 ' This is an upper bound, giving Int_FieldMaxCount + 1 slots to match the "<="
                 ' loops. For example, 12 gives indexes 0 to 12.
-                ReDim ClsG_PartnerTories(Int_FieldMaxCount)
+                ReDim Cls_AddChangeGetTextBox(Int_FieldMaxCount)
                 'テーブルのフィールドの数だけ領域確定
                 ClsSystemTableWrite = ClsPub_SystemTableWrite(Int_TableNo, Int_DataStyleNo)
                 'フィールドのインデックスのテーブルはテーブルNoにつき一つ
@@ -457,9 +457,9 @@ Partial Public Class SFrm_GoodsMain
                     IsEnabledBoolean = True     'コントロールを有効にするか
                     IntStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                     IsSimilarity = False        '同じもの検索に登録するかの判定用(同一仕入先コードの登録であることから、必ずFalse)
-                    If ClsG_PartnerTories(Int_GHyakaten02Info_ItemIndex) Is Nothing Then
+                    If Cls_AddChangeGetTextBox(Int_GHyakaten02Info_ItemIndex) Is Nothing Then
                         '２件目以降の領域を設定
-                        ClsG_PartnerTories(Int_GHyakaten02Info_ItemIndex) = New ArrayList
+                        Cls_AddChangeGetTextBox(Int_GHyakaten02Info_ItemIndex) = New ArrayList
                     End If
                     Int_TextBoxCtrlTableIndexNum = ClsCtrlTableWrite.Items(Int_GHyakaten02Info_ItemIndex)    'テキストボックスのコントロールテーブルのインデックス
                     If ClsCtrlInfo.Cls_TextBox(Int_TextBoxCtrlTableIndexNum) Is Nothing Then
@@ -591,7 +591,7 @@ Partial Public Class SFrm_GoodsMain
                     Loop
                 End If
 #End Region
-                Set_AddChangeGetTextBox(ClsCtrlInfo, ClsG_PartnerTories, ClsCtrlTableWrite)
+                Set_AddChangeGetTextBox(ClsCtrlInfo, Cls_AddChangeGetTextBox, ClsCtrlTableWrite)
 
                 '移動情報
                 If ClsCtrlInfo.Cls_CtrlMoveInfo Is Nothing Then

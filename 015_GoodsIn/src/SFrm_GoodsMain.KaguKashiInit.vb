@@ -33,7 +33,7 @@ Partial Public Class SFrm_GoodsMain
                                          Int_MaxTextCount, Int_MaxComboCount, Int_MaxCheckCount)
 
             'スキップJumpNOを保存する
-            Dim Cls_AryArray(Int_MaxTextCount) As System.Collections.ArrayList
+            Dim Cls_AddChangeGetTextBox(Int_MaxTextCount) As System.Collections.ArrayList
 
             Dim Cls_DataInfo As NSDTableItemInputInfo = _
                         ClsPub_SystemTableWrite(Int_TableNo, Int_SetDataStyleNo)
@@ -106,8 +106,8 @@ Partial Public Class SFrm_GoodsMain
                 Int_ControlSpeciallyInputType = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 Bln_AllReadOnly = False
 
-                If Cls_AryArray(Int_NIndex) Is Nothing = True Then
-                    Cls_AryArray(Int_NIndex) = New System.Collections.ArrayList
+                If Cls_AddChangeGetTextBox(Int_NIndex) Is Nothing = True Then
+                    Cls_AddChangeGetTextBox(Int_NIndex) = New System.Collections.ArrayList
                 End If
 
                 Int_TextBoxLabelIndex = Cls_ItemIndex.Items(Int_NIndex)
@@ -301,9 +301,9 @@ Partial Public Class SFrm_GoodsMain
             '*置き換えTextBoxを追加する(必須)
             '*テキストボックス、チェックボックスを追加します。
             '*追加の仕方は、DG_CtrlInfo内にテキストボックスを追加します。
-            '*変数　Cls_AryArray　これ内のパラメータにより、問い合わせのテキストボックス表示を行います。
+            '*変数　Cls_AddChangeGetTextBox　これ内のパラメータにより、問い合わせのテキストボックス表示を行います。
             '********************************************************************
-            Call Set_AddChangeGetTextBox(Cls_OneInfo, Cls_AryArray, Cls_ItemIndex)
+            Call Set_AddChangeGetTextBox(Cls_OneInfo, Cls_AddChangeGetTextBox, Cls_ItemIndex)
 
             ' Move info is created only when missing. MultilineMoveUpDown = True is therefore set
             ' only on a new instance, and an existing one keeps its settings.
@@ -399,7 +399,7 @@ Partial Public Class SFrm_GoodsMain
                                          Int_MaxTextCount, Int_MaxComboCount, Int_MaxCheckCount)
 
             'スキップJumpNOを保存する
-            Dim Cls_AryArray(Int_MaxTextCount) As System.Collections.ArrayList
+            Dim Cls_AddChangeGetTextBox(Int_MaxTextCount) As System.Collections.ArrayList
 
             Dim Cls_DataInfo As NSDTableItemInputInfo = _
                         ClsPub_SystemTableWrite(Int_TableNo, Int_SetDataStyleNo)
@@ -464,8 +464,8 @@ Partial Public Class SFrm_GoodsMain
                 Int_ControlSpeciallyInputType = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 Bln_AllReadOnly = False
 
-                If Cls_AryArray(Int_NIndex) Is Nothing = True Then
-                    Cls_AryArray(Int_NIndex) = New System.Collections.ArrayList
+                If Cls_AddChangeGetTextBox(Int_NIndex) Is Nothing = True Then
+                    Cls_AddChangeGetTextBox(Int_NIndex) = New System.Collections.ArrayList
                 End If
 
                 Int_TextBoxLabelIndex = Cls_ItemIndex.Items(Int_NIndex)
@@ -647,9 +647,9 @@ Partial Public Class SFrm_GoodsMain
             '*置き換えTextBoxを追加する(必須)
             '*テキストボックス、チェックボックスを追加します。
             '*追加の仕方は、DG_CtrlInfo内にテキストボックスを追加します。
-            '*変数　Cls_AryArray　これ内のパラメータにより、問い合わせのテキストボックス表示を行います。
+            '*変数　Cls_AddChangeGetTextBox　これ内のパラメータにより、問い合わせのテキストボックス表示を行います。
             '********************************************************************
-            Call Set_AddChangeGetTextBox(Cls_OneInfo, Cls_AryArray, Cls_ItemIndex)
+            Call Set_AddChangeGetTextBox(Cls_OneInfo, Cls_AddChangeGetTextBox, Cls_ItemIndex)
 
             If Cls_OneInfo.Cls_CtrlMoveInfo Is Nothing = True Then
                 Cls_OneInfo.Cls_CtrlMoveInfo = New NSDControlMove.NSD_C_MoveInfo

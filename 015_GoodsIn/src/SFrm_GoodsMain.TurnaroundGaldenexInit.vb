@@ -30,7 +30,7 @@ Partial Public Class SFrm_GoodsMain
 
             ' VB sizes arrays by upper bound, so IntMaxCount 12 gives 13 slots (0 to 12), one per
             ' item number Cmd_Index can take.
-            Dim Cls_ModoriChangeTextBox_Index(IntMaxCount) As ArrayList
+            Dim Cls_AddChangeGetTextBox(IntMaxCount) As ArrayList
 
             Dim Cls_TableWrite As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
             Cls_TableWrite = Mdl_Common.ClsPub_SystemTableWrite(_TableNo, IntDataStyleNo)
@@ -101,8 +101,8 @@ Partial Public Class SFrm_GoodsMain
 
                 ' Every processed text box item gets an empty list here; items that are check
                 ' boxes or are never reached leave Nothing in their slot.
-                If Cls_ModoriChangeTextBox_Index(Cmd_Index) Is Nothing Then
-                    Cls_ModoriChangeTextBox_Index(Cmd_Index) = New ArrayList
+                If Cls_AddChangeGetTextBox(Cmd_Index) Is Nothing Then
+                    Cls_AddChangeGetTextBox(Cmd_Index) = New ArrayList
                 End If
 
                 ' IntIndex is the control slot (0 to IntMaxControlCount - 1), not the item number;
@@ -273,7 +273,7 @@ Partial Public Class SFrm_GoodsMain
             End If
             '-----------------------------------------------------------------------------------------------
 
-            Call Me.Set_AddChangeGetTextBox(Cls_OneTableInfo, Cls_ModoriChangeTextBox_Index, Cls_TableCtrlIndex)
+            Call Me.Set_AddChangeGetTextBox(Cls_OneTableInfo, Cls_AddChangeGetTextBox, Cls_TableCtrlIndex)
 
             '---------------------------------------------------------------------------------------------------------------------
 
@@ -384,7 +384,7 @@ Partial Public Class SFrm_GoodsMain
             Dim IntMaxCheckBoxCount As Integer
             InitControl_GetMaxCount(_TableNo, IntDataStyleNo, IntMaxCount, IntMaxControlCount, IntMaxCheckBoxCount)
 
-            Dim Cls_ModoriChangeTextBox_Index(IntMaxCount) As ArrayList
+            Dim Cls_AddChangeGetTextBox(IntMaxCount) As ArrayList
 
             '項目設定情報の取得
             Dim Cls_TableWrite As CYRIBEXSystemTableWrite.NSDTableItemInputInfo
@@ -450,8 +450,8 @@ Partial Public Class SFrm_GoodsMain
                 Int_InputStyle = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_NORMAL
                 IsWavePercent = False
 
-                If Cls_ModoriChangeTextBox_Index(Cmd_Index) Is Nothing Then
-                    Cls_ModoriChangeTextBox_Index(Cmd_Index) = New ArrayList
+                If Cls_AddChangeGetTextBox(Cmd_Index) Is Nothing Then
+                    Cls_AddChangeGetTextBox(Cmd_Index) = New ArrayList
                 End If
 
                 IntIndex = Cls_TableCtrlIndex.Items(Cmd_Index)
@@ -580,7 +580,7 @@ Partial Public Class SFrm_GoodsMain
             End If
 
             '各種処理用のコントロールインデックスを作成
-            Call Me.Set_AddChangeGetTextBox(Cls_OneTableInfo, Cls_ModoriChangeTextBox_Index, Cls_TableCtrlIndex)
+            Call Me.Set_AddChangeGetTextBox(Cls_OneTableInfo, Cls_AddChangeGetTextBox, Cls_TableCtrlIndex)
 
             '-----------------------------------------------------------------------------------------------
             '該当するスレッドにジャンプできるコントロールを作成
