@@ -54,7 +54,7 @@ Partial Public Class SFrm_GoodsMain
         Dim CtlTablType As NSD_PG_CtrlTableInfo
         Dim IntTypeNo As Integer
         Dim ListType() As NSD_PG_CtrlTableInfo
-        Dim ListD10() As NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID
+        Dim ListLinkDataID() As NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID
         Dim I As Integer
         Dim J As Integer
         Dim K As Integer
@@ -76,7 +76,7 @@ Partial Public Class SFrm_GoodsMain
 
                 ' Two slots are enough because no voucher type below needs more than two detail
                 ' tables.
-                ReDim ListD10(1)
+                ReDim ListLinkDataID(1)
                 ReDim ListType(1)
 
                 With ClsPub_Table.MyCompanyInfo
@@ -88,7 +88,7 @@ Partial Public Class SFrm_GoodsMain
                             ' leaves slot 1 unknown, and unknown slots are skipped.
                             For J = 0 To ListType.Length - 1
                                 ListType(J) = NSD_PG_CtrlTableInfo.Table_Unknown
-                                ListD10(J) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_UNKNOWN
+                                ListLinkDataID(J) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_UNKNOWN
                             Next J
 
                             '/明細チェック
@@ -96,55 +96,55 @@ Partial Public Class SFrm_GoodsMain
 
                                 Case 1
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsHyakaten1Info
-                                    ListD10(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsHyakaten1Info
+                                    ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsHyakaten1Info
                                     ListType(1) = NSD_PG_CtrlTableInfo.Table_GoodsHyakaten02Info
-                                    ListD10(1) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsHyakaten02Info
+                                    ListLinkDataID(1) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsHyakaten02Info
 
                                 Case 2
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsKaguInfo
-                                    ListD10(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsKaguInfo
+                                    ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsKaguInfo
 
                                 Case 3
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsKashiInfo
-                                    ListD10(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsKashiInfo
+                                    ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsKashiInfo
 
                                 Case 4
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsGyousaiInfo
-                                    ListD10(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsGyousaiInfo
+                                    ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsGyousaiInfo
 
                                 Case 5
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsTypeCInfo
-                                    ListD10(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTypeCInfo
+                                    ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTypeCInfo
 
                                 Case 6
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsTypeEInfo
-                                    ListD10(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTypeEInfo
+                                    ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTypeEInfo
 
                                 Case 7
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsSportsInfo
-                                    ListD10(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsSportsInfo
+                                    ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsSportsInfo
 
                                 Case 8
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsTurnaroundInfo
-                                    ListD10(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTurnaroundInfo
+                                    ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTurnaroundInfo
 
                                 Case 9
 
                                 Case 10
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsGaldenexInfo
-                                    ListD10(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsGaldenexInfo
+                                    ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsGaldenexInfo
 
                                 Case 11
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsSagawaInfo
-                                    ListD10(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsSagawaInfo
+                                    ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsSagawaInfo
 
                                 Case 12
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsSeinouInfo
-                                    ListD10(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsSeinouInfo
+                                    ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsSeinouInfo
 
                                 Case 13
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsYubinInfo
-                                    ListD10(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsYubinInfo
+                                    ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsYubinInfo
                             End Select
 
                             For K = 0 To ListType.Length - 1

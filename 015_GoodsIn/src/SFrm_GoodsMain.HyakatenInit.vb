@@ -44,7 +44,7 @@ Partial Public Class SFrm_GoodsMain
 
                 Dim Cls_AddChangeGetTextBox() As ArrayList   '同じ内容のテキストボックスを格納する配列
                 Dim ClsSystemTableWrite As NSDSystemTableWrite.NSDTableItemInputInfo
-                Dim ClsCtrlTableWrite As NSDSystemTableWrite.NSDTableItemIndexInfo
+                Dim Cls_TableItemIndexInfo As NSDSystemTableWrite.NSDTableItemIndexInfo
 
                 Dim ClsCtrlInfo As NSD_DenpyoDataInfo.NSD_OneTableCtrlInfo  'コントロール名とコントロールを格納した配列群
                 Dim SpecifiedCtrlList As NSD_PG_MaintenanceCtrlSettingInfo
@@ -82,7 +82,7 @@ Partial Public Class SFrm_GoodsMain
                 'テーブルのフィールドの数だけ領域確定
                 ClsSystemTableWrite = ClsPub_SystemTableWrite(Int_TableNo, Int_DataStyleNo)
                 'フィールドのインデックスのテーブルはテーブルNoにつき一つ
-                ClsCtrlTableWrite = ClsPub_SystemTableWrite.TableCtrlIndex(Int_TableNo, Int_DataStyleNo)
+                Cls_TableItemIndexInfo = ClsPub_SystemTableWrite.TableCtrlIndex(Int_TableNo, Int_DataStyleNo)
 
                 'テーブルフィールドの数だけもつ
                 ClsCtrlInfo = Cls_MainCtrlInfo.Cls_OneTableInfo(IntVal_Index)
@@ -92,7 +92,7 @@ Partial Public Class SFrm_GoodsMain
                 ReDim ClsCtrlInfo.Cls_TextBox(Int_TextBoxMaxCount - 1)
                 ' Cls_TextBox was just re-dimensioned without Preserve, so every call starts from
                 ' empty slots. For example, 12 text boxes give slots 0 to 11. Every slot taken
-                ' from ClsCtrlTableWrite must be below Int_TextBoxMaxCount.
+                ' from Cls_TableItemIndexInfo must be below Int_TextBoxMaxCount.
                 ClsControlToBuf = New NSDClass.NSD_ControlToBuffer_Info
                 With ClsControlToBuf
                     .SetTableNo = Int_TableNo
@@ -135,7 +135,7 @@ Partial Public Class SFrm_GoodsMain
                     End If
                     ' The field index and the text-box slot can differ, because the control table
                     ' numbers only the controls of one kind.
-                    Int_TextBoxCtrlTableIndexNum = ClsCtrlTableWrite.Items(Int_GHyakaten1Info_ItemIndex)    'テキストボックスのコントロールテーブルのインデックス
+                    Int_TextBoxCtrlTableIndexNum = Cls_TableItemIndexInfo.Items(Int_GHyakaten1Info_ItemIndex)    'テキストボックスのコントロールテーブルのインデックス
                     If ClsCtrlInfo.Cls_TextBox(Int_TextBoxCtrlTableIndexNum) Is Nothing Then
                         ClsCtrlInfo.Cls_TextBox(Int_TextBoxCtrlTableIndexNum) = New NSDTextBox
                     End If
@@ -244,7 +244,7 @@ Partial Public Class SFrm_GoodsMain
                         End If
                         ' A new NSDCheckBox is created for the slot unconditionally. If two fields
                         ' map to the same slot, the later one replaces the earlier.
-                        Int_CheckBoxNo = ClsCtrlTableWrite.Items(Int_GHyakaten1Info_ItemIndex)    'コントロールを紐づけるためのインデックス
+                        Int_CheckBoxNo = Cls_TableItemIndexInfo.Items(Int_GHyakaten1Info_ItemIndex)    'コントロールを紐づけるためのインデックス
                         ClsCtrlInfo.Cls_CheckBox(Int_CheckBoxNo) = New NSDCheckBox
                         InitControl_OneCheckBox(ClsCtrlInfo, Int_CheckBoxNo, Int_GHyakaten1Info_ItemIndex)
 
@@ -284,7 +284,7 @@ Partial Public Class SFrm_GoodsMain
 #End Region
                 ' This runs after both passes, so every text box and check box slot for this table
                 ' is filled when it is called.
-                Set_AddChangeGetTextBox(ClsCtrlInfo, Cls_AddChangeGetTextBox, ClsCtrlTableWrite)
+                Set_AddChangeGetTextBox(ClsCtrlInfo, Cls_AddChangeGetTextBox, Cls_TableItemIndexInfo)
 
                 '移動情報
                 If ClsCtrlInfo.Cls_CtrlMoveInfo Is Nothing Then
@@ -306,7 +306,7 @@ Partial Public Class SFrm_GoodsMain
                 ' Int_MIndex is not changed in this loop body, so the loop ends only if
                 ' InitControl_SetMaintenanceCtrlInfo moves it past Int_FieldMaxCount.
                 Do While SpecifiedCtrlList.Int_MIndex <= Int_FieldMaxCount
-                    'ClsCtrlTableWrite.Items(.Int_MIndex)が２回目以降の「Tag」キー番号
+                    'Cls_TableItemIndexInfo.Items(.Int_MIndex)が２回目以降の「Tag」キー番号
                     Dim Cls_GetFieldNameInfo As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
 
                     'フィールド名取得
@@ -383,7 +383,7 @@ Partial Public Class SFrm_GoodsMain
 
                 Dim Cls_AddChangeGetTextBox() As ArrayList   '同じ内容のテキストボックスを格納する配列
                 Dim ClsSystemTableWrite As NSDSystemTableWrite.NSDTableItemInputInfo
-                Dim ClsCtrlTableWrite As NSDSystemTableWrite.NSDTableItemIndexInfo
+                Dim Cls_TableItemIndexInfo As NSDSystemTableWrite.NSDTableItemIndexInfo
 
                 Dim ClsCtrlInfo As NSD_DenpyoDataInfo.NSD_OneTableCtrlInfo  'コントロール名とコントロールを格納した配列群
                 Dim SpecifiedCtrlList As NSD_PG_MaintenanceCtrlSettingInfo
@@ -417,7 +417,7 @@ Partial Public Class SFrm_GoodsMain
                 'テーブルのフィールドの数だけ領域確定
                 ClsSystemTableWrite = ClsPub_SystemTableWrite(Int_TableNo, Int_DataStyleNo)
                 'フィールドのインデックスのテーブルはテーブルNoにつき一つ
-                ClsCtrlTableWrite = ClsPub_SystemTableWrite.TableCtrlIndex(Int_TableNo, Int_DataStyleNo)
+                Cls_TableItemIndexInfo = ClsPub_SystemTableWrite.TableCtrlIndex(Int_TableNo, Int_DataStyleNo)
 
                 'テーブルフィールドの数だけもつ
                 ClsCtrlInfo = Cls_MainCtrlInfo.Cls_OneTableInfo(IntVal_Index)
@@ -426,7 +426,7 @@ Partial Public Class SFrm_GoodsMain
                 '以降初回時取得者を作るたびテキストボックスに領域設定
                 ReDim ClsCtrlInfo.Cls_TextBox(Int_TextBoxMaxCount - 1)
                 ' Cls_TextBox was re-dimensioned without Preserve, so every slot from
-                ' ClsCtrlTableWrite must be below Int_TextBoxMaxCount.
+                ' Cls_TableItemIndexInfo must be below Int_TextBoxMaxCount.
                 ClsControlToBuf = New NSDClass.NSD_ControlToBuffer_Info
                 With ClsControlToBuf
                     .SetTableNo = Int_TableNo
@@ -461,7 +461,7 @@ Partial Public Class SFrm_GoodsMain
                         '２件目以降の領域を設定
                         Cls_AddChangeGetTextBox(Int_GHyakaten02Info_ItemIndex) = New ArrayList
                     End If
-                    Int_TextBoxCtrlTableIndexNum = ClsCtrlTableWrite.Items(Int_GHyakaten02Info_ItemIndex)    'テキストボックスのコントロールテーブルのインデックス
+                    Int_TextBoxCtrlTableIndexNum = Cls_TableItemIndexInfo.Items(Int_GHyakaten02Info_ItemIndex)    'テキストボックスのコントロールテーブルのインデックス
                     If ClsCtrlInfo.Cls_TextBox(Int_TextBoxCtrlTableIndexNum) Is Nothing Then
                         ClsCtrlInfo.Cls_TextBox(Int_TextBoxCtrlTableIndexNum) = New NSDTextBox
                     End If
@@ -553,7 +553,7 @@ Partial Public Class SFrm_GoodsMain
                             Int_GHyakaten02Info_ItemIndex += 1
                             Continue Do
                         End If
-                        Int_CheckBoxNo = ClsCtrlTableWrite.Items(Int_GHyakaten02Info_ItemIndex)    'コントロールを紐づけるためのインデックス
+                        Int_CheckBoxNo = Cls_TableItemIndexInfo.Items(Int_GHyakaten02Info_ItemIndex)    'コントロールを紐づけるためのインデックス
                         ClsCtrlInfo.Cls_CheckBox(Int_CheckBoxNo) = New NSDCheckBox
                         InitControl_OneCheckBox(ClsCtrlInfo, Int_CheckBoxNo, Int_GHyakaten02Info_ItemIndex)
 
@@ -591,7 +591,7 @@ Partial Public Class SFrm_GoodsMain
                     Loop
                 End If
 #End Region
-                Set_AddChangeGetTextBox(ClsCtrlInfo, Cls_AddChangeGetTextBox, ClsCtrlTableWrite)
+                Set_AddChangeGetTextBox(ClsCtrlInfo, Cls_AddChangeGetTextBox, Cls_TableItemIndexInfo)
 
                 '移動情報
                 If ClsCtrlInfo.Cls_CtrlMoveInfo Is Nothing Then
@@ -612,7 +612,7 @@ Partial Public Class SFrm_GoodsMain
                 ' Int_MIndex is not changed in this loop body, so the loop ends only if
                 ' InitControl_SetMaintenanceCtrlInfo moves it past Int_FieldMaxCount.
                 Do While SpecifiedCtrlList.Int_MIndex <= Int_FieldMaxCount
-                    'ClsCtrlTableWrite.Items(.Int_MIndex)が２回目以降の「Tag」キー番号
+                    'Cls_TableItemIndexInfo.Items(.Int_MIndex)が２回目以降の「Tag」キー番号
                     Dim Cls_GetFieldNameInfo As NSDSystemTableWrite.NSD_PG_TableFieldInfo = Nothing
 
                     'フィールド名取得

@@ -15,7 +15,7 @@ Partial Public Class SFrm_GoodsMain
     ''' <param name="IntVal_Index">読込を行うコントロールハンドルとデータ格納テーブルの保存番号</param>
     ''' <remarks>コントロール関連はクラスに読み込みます。</remarks>
     Private Sub Init_GoodsTypeEInfoControl(ByVal IntVal_Index As NSD_PG_CtrlTableInfo)
-        Dim Cls_CTTellist As NSDClass.NSD_ControlToBuffer_Info = Nothing
+        Dim Cls_CtrlToBuffer As NSDClass.NSD_ControlToBuffer_Info = Nothing
         Try
 
             Dim Bln_ErrFlg As Boolean
@@ -64,8 +64,8 @@ Partial Public Class SFrm_GoodsMain
             ReDim Cls_DKind.Cls_TextBox(Int_TotalCntIndex - 1)
 
             '変換クラス宣言
-            Cls_CTTellist = New NSDClass.NSD_ControlToBuffer_Info
-            With Cls_CTTellist
+            Cls_CtrlToBuffer = New NSDClass.NSD_ControlToBuffer_Info
+            With Cls_CtrlToBuffer
                 .SetTableNo = Int_TNo
                 .DataStyleNo = Int_TSCnt
                 .CtrlInfo = Cls_DKind
@@ -221,7 +221,7 @@ Partial Public Class SFrm_GoodsMain
                 Call InitControl_TextBox_SetStdInfo(Cls_DKind.Cls_TextBox(IntVal_Dtab_Index))
 
                 '入力設定等のチェック項目初期設定
-                Cls_CTTellist.InitControl_OneTextBoxItem(IntVal_Dtab_Index, CType(Int_TextIndex, Integer), Bln_ErrFlg, BoolVal_SpeciallyIndex, IntVal_CTRcheck)
+                Cls_CtrlToBuffer.InitControl_OneTextBoxItem(IntVal_Dtab_Index, CType(Int_TextIndex, Integer), Bln_ErrFlg, BoolVal_SpeciallyIndex, IntVal_CTRcheck)
                 Call InitControl_Button_SetStdInfo(Cls_DKind.Cls_TextBox(IntVal_Dtab_Index))
                 Int_TextIndex = CType(Int_TextIndex + 1, NSDSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex)
 
@@ -300,7 +300,7 @@ Partial Public Class SFrm_GoodsMain
             CLs_MCtrlInfo.Cls_DKind = Cls_DKind
 
 
-            Dim rwt As Object = Nothing
+            Dim Obj_TabPage As Object = Nothing
             ' Nothing else in this loop changes Int_MIndex, so InitControl_SetMaintenanceCtrlInfo
             ' must advance it past Int_TotalCnt for the loop to end. It starts from whatever value
             ' a new NSD_PG_MaintenanceCtrlSettingInfo gives it.
@@ -318,13 +318,14 @@ Partial Public Class SFrm_GoodsMain
                 End Select
 
 
-                rwt = Nothing
+                Obj_TabPage = Nothing
                 With CLs_MCtrlInfo
                     .Int_CStyle = IntVal_MoveStyleType
                     .Int_SkipGroupNo = Dt_Field.Int_SkipGroupNo
                     .Int_SIndex = CLs_MCtrlInfo.Int_MIndex
-                    ' rwt is always Nothing here, so every field is registered with no tab page.
-                    .Ctrl_TabPage = CType(rwt, TabPage)
+                    ' Obj_TabPage is always Nothing here, so every field is registered with no tab
+                    ' page.
+                    .Ctrl_TabPage = CType(Obj_TabPage, TabPage)
                 End With
                 'メンテナンスコントロール情報を記録する
                 Call InitControl_SetMaintenanceCtrlInfo(CLs_MCtrlInfo)
@@ -340,9 +341,9 @@ Partial Public Class SFrm_GoodsMain
             Exit Sub
         Finally
             ' Runs on success and on failure, so the converter is always disposed.
-            If Cls_CTTellist Is Nothing = False Then
-                Cls_CTTellist.Dispose()
-                Cls_CTTellist = Nothing
+            If Cls_CtrlToBuffer Is Nothing = False Then
+                Cls_CtrlToBuffer.Dispose()
+                Cls_CtrlToBuffer = Nothing
             End If
         End Try
 
@@ -354,7 +355,7 @@ Partial Public Class SFrm_GoodsMain
     ''' <param name="IntVal_Index">読込を行うコントロールハンドルとデータ格納テーブルの保存番号</param>
     ''' <remarks>コントロール関連はクラスに読み込みます。</remarks>
     Private Sub Init_GoodsSportsInfoControl(ByVal IntVal_Index As NSD_PG_CtrlTableInfo)
-        Dim Cls_CTTellist As NSDClass.NSD_ControlToBuffer_Info = Nothing
+        Dim Cls_CtrlToBuffer As NSDClass.NSD_ControlToBuffer_Info = Nothing
         Try
 
             Dim Bln_ErrFlg As Boolean
@@ -397,8 +398,8 @@ Partial Public Class SFrm_GoodsMain
             ReDim Cls_DKind.Cls_TextBox(Int_TotalCntIndex - 1)
 
             '変換クラス宣言
-            Cls_CTTellist = New NSDClass.NSD_ControlToBuffer_Info
-            With Cls_CTTellist
+            Cls_CtrlToBuffer = New NSDClass.NSD_ControlToBuffer_Info
+            With Cls_CtrlToBuffer
                 .SetTableNo = Int_TNo
                 .DataStyleNo = Int_TSCnt
                 .CtrlInfo = Cls_DKind
@@ -549,7 +550,7 @@ Partial Public Class SFrm_GoodsMain
                 Call InitControl_TextBox_SetStdInfo(Cls_DKind.Cls_TextBox(IntVal_Dtab_Index))
 
                 '入力設定等のチェック項目初期設定
-                Cls_CTTellist.InitControl_OneTextBoxItem(IntVal_Dtab_Index, CType(Int_TextIndex, Integer), Bln_ErrFlg, BoolVal_SpeciallyIndex, IntVal_CTRcheck)
+                Cls_CtrlToBuffer.InitControl_OneTextBoxItem(IntVal_Dtab_Index, CType(Int_TextIndex, Integer), Bln_ErrFlg, BoolVal_SpeciallyIndex, IntVal_CTRcheck)
                 Call InitControl_Button_SetStdInfo(Cls_DKind.Cls_TextBox(IntVal_Dtab_Index))
                 Int_TextIndex = CType(Int_TextIndex + 1, NSDSystemTableWrite.NSD_GoodsSportsInfo_TextIndex)
 
@@ -622,7 +623,7 @@ Partial Public Class SFrm_GoodsMain
             CLs_MCtrlInfo.Cls_DKind = Cls_DKind
 
 
-            Dim rwt As Object = Nothing
+            Dim Obj_TabPage As Object = Nothing
             ' Int_MIndex only changes inside InitControl_SetMaintenanceCtrlInfo, so that call must
             ' move it past Int_TotalCnt for the loop to end.
             While CLs_MCtrlInfo.Int_MIndex <= Int_TotalCnt
@@ -638,12 +639,12 @@ Partial Public Class SFrm_GoodsMain
                 End Select
 
 
-                rwt = Nothing
+                Obj_TabPage = Nothing
                 With CLs_MCtrlInfo
                     .Int_CStyle = IntVal_MoveStyleType
                     .Int_SkipGroupNo = Dt_Field.Int_SkipGroupNo
                     .Int_SIndex = CLs_MCtrlInfo.Int_MIndex
-                    .Ctrl_TabPage = CType(rwt, TabPage)
+                    .Ctrl_TabPage = CType(Obj_TabPage, TabPage)
                 End With
                 'メンテナンスコントロール情報を記録する
                 Call InitControl_SetMaintenanceCtrlInfo(CLs_MCtrlInfo)
@@ -656,9 +657,9 @@ Partial Public Class SFrm_GoodsMain
 #End If
             Exit Sub
         Finally
-            If Cls_CTTellist Is Nothing = False Then
-                Cls_CTTellist.Dispose()
-                Cls_CTTellist = Nothing
+            If Cls_CtrlToBuffer Is Nothing = False Then
+                Cls_CtrlToBuffer.Dispose()
+                Cls_CtrlToBuffer = Nothing
             End If
         End Try
 
