@@ -103,7 +103,7 @@ Public Class NSDG_Kashi
             '  The method was specified
             Dim IntVal_Start As Integer = 0
             Dim IntVal_End As Integer = SyneLinIndex.MaxIndex
-            Dim IntVal_Ineli As Integer = 1
+            Dim IntVal_Step As Integer = 1
             ' A direction value outside the two members keeps the forward range 0 to 12.
             Select Case IntVal_Direction
                 Case CYRIBEXDirectionIndex.First_Last
@@ -113,10 +113,10 @@ Public Class NSDG_Kashi
                     IntVal_End = 0
                     ' Counting down from 12 to 0 needs Step -1; with Step 1 the loop would not
                     ' run.
-                    IntVal_Ineli = -1
+                    IntVal_Step = -1
             End Select
 
-            For Inti1 As Integer = IntVal_Start To IntVal_End Step IntVal_Ineli
+            For Inti1 As Integer = IntVal_Start To IntVal_End Step IntVal_Step
                 Dim Txt1 As TextBox = Ctrl_Txt(Inti1)
 
                 If Txt1.Enabled Then

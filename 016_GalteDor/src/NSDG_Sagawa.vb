@@ -100,7 +100,7 @@ Public Class NSDG_Sagawa
             '  The method was specified
             Dim IntVal_Start As Integer = 0
             Dim IntVal_End As Integer = SyneLinIndex.MaxIndex
-            Dim IntVal_Ineli As Integer = 1
+            Dim IntVal_Step As Integer = 1
             ' Any direction other than Last_First keeps the forward range 0 to 12.
             Select Case IntVal_Direction
                 Case CYRIBEXDirectionIndex.First_Last
@@ -108,12 +108,12 @@ Public Class NSDG_Sagawa
                 Case CYRIBEXDirectionIndex.Last_First
                     IntVal_Start = SyneLinIndex.MaxIndex
                     IntVal_End = 0
-                    IntVal_Ineli = -1
+                    IntVal_Step = -1
             End Select
 
             ' Last_First visits 12,11,...,0, so the negative Step is what lets the loop run from a
             ' high start to a low end.
-            For Inti1 As Integer = IntVal_Start To IntVal_End Step IntVal_Ineli
+            For Inti1 As Integer = IntVal_Start To IntVal_End Step IntVal_Step
                 Dim Txt1 As TextBox = Ctrl_Txt(Inti1)
 
                 If Txt1.Enabled Then

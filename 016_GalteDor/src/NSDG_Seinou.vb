@@ -95,7 +95,7 @@ Public Class NSDG_Seinou
             '  The method was specified
             Dim IntVal_Start As Integer = 0
             Dim IntVal_End As Integer = SyneLinIndex.MaxIndex
-            Dim IntVal_Ineli As Integer = 1
+            Dim IntVal_Step As Integer = 1
             ' A direction value outside the two members keeps the forward settings.
             Select Case IntVal_Direction
                 Case CYRIBEXDirectionIndex.First_Last
@@ -105,10 +105,10 @@ Public Class NSDG_Seinou
                     IntVal_End = 0
                     ' Step -1 makes the loop count down from 5 to 0; with Step 1 a start above the
                     ' end would run zero times.
-                    IntVal_Ineli = -1
+                    IntVal_Step = -1
             End Select
 
-            For Inti1 As Integer = IntVal_Start To IntVal_End Step IntVal_Ineli
+            For Inti1 As Integer = IntVal_Start To IntVal_End Step IntVal_Step
                 Dim Txt1 As TextBox = Ctrl_Txt(Inti1)
 
                 If Txt1.Enabled Then

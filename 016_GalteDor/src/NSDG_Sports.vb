@@ -104,7 +104,7 @@ Public Class NSDG_Sports
             '  The method was specified
             Dim IntVal_Start As Integer = 0
             Dim IntVal_End As Integer = SyneLinIndex.MaxIndex
-            Dim IntVal_Ineli As Integer = 1
+            Dim IntVal_Step As Integer = 1
             ' Any direction other than Last_First keeps the forward range 0 to 16.
             Select Case IntVal_Direction
                 Case CYRIBEXDirectionIndex.First_Last
@@ -112,12 +112,12 @@ Public Class NSDG_Sports
                 Case CYRIBEXDirectionIndex.Last_First
                     IntVal_Start = SyneLinIndex.MaxIndex
                     IntVal_End = 0
-                    IntVal_Ineli = -1
+                    IntVal_Step = -1
             End Select
 
             ' Last_First visits 16,15,...,0, so Step must stay negative for a loop whose start is
             ' above its end.
-            For Inti1 As Integer = IntVal_Start To IntVal_End Step IntVal_Ineli
+            For Inti1 As Integer = IntVal_Start To IntVal_End Step IntVal_Step
                 Dim Txt1 As TextBox = Ctrl_Txt(Inti1)
 
                 If Txt1.Enabled Then
