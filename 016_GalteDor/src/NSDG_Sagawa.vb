@@ -47,9 +47,7 @@ Public Class NSDG_Sagawa
     '  The array was prepared. 
     Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
         Get
-            Dim RtL1 As Label = Nothing
-
-            Return RtL1
+            Return Nothing
         End Get
         Set(ByVal value As Label)
         End Set
@@ -57,9 +55,7 @@ Public Class NSDG_Sagawa
 
     Public Property Ctrl_Txt(ByVal IntVal_Index As SyneLinIndex) As TextBox
         Get
-            Dim RtTxt1 As TextBox = Nothing
-
-            Return RtTxt1
+            Return Nothing
         End Get
         Set(ByVal value As TextBox)
         End Set
@@ -67,9 +63,7 @@ Public Class NSDG_Sagawa
 
     Public Property Ctrl_Cmb(ByVal IntVal_Index As SyneLinIndex) As ComboBox
         Get
-            Dim RtCmb As ComboBox = Nothing
-
-            Return RtCmb
+            Return Nothing
         End Get
         Set(ByVal value As ComboBox)
 
@@ -78,9 +72,7 @@ Public Class NSDG_Sagawa
 
     Public Property Ctrl_Button(ByVal IntVal_ButtonKind As CYRIBEXButtonKind, ByVal IntVal_Index As SyneLinIndex) As Button
         Get
-            Dim RtCmb As Button = Nothing
-
-            Return RtCmb
+            Return Nothing
         End Get
         Set(ByVal value As Button)
 

@@ -42,9 +42,7 @@ Public Class NSDG_Seinou
     '  The array was prepared. 
     Default Public Property Ctrl_Label(ByVal IntVal_Index As SyneLinIndex) As Label
         Get
-            Dim RtL1 As Label = Nothing
-
-            Return RtL1
+            Return Nothing
         End Get
         Set(ByVal value As Label)
         End Set
@@ -52,9 +50,7 @@ Public Class NSDG_Seinou
 
     Public Property Ctrl_Txt(ByVal IntVal_Index As SyneLinIndex) As TextBox
         Get
-            Dim RtTxt1 As TextBox = Nothing
-
-            Return RtTxt1
+            Return Nothing
         End Get
         Set(ByVal value As TextBox)
         End Set
@@ -62,21 +58,15 @@ Public Class NSDG_Seinou
 
     Public Property Ctrl_Cmb(ByVal IntVal_Index As SyneLinIndex) As ComboBox
         Get
-            Dim RtCmb As ComboBox = Nothing
-
-            Dim IntVal_CheckIndex As SyneLinIndex = IntVal_Index
-            Return RtCmb
+            Return Nothing
         End Get
         Set(ByVal value As ComboBox)
-            Dim IntVal_CheckIndex As SyneLinIndex = IntVal_Index
         End Set
     End Property
 
     Public Property Ctrl_Button(ByVal IntVal_ButtonKind As CYRIBEXButtonKind, ByVal IntVal_Index As SyneLinIndex) As Button
         Get
-            Dim RtCmb As Button = Nothing
-
-            Return RtCmb
+            Return Nothing
         End Get
         Set(ByVal value As Button)
         End Set
