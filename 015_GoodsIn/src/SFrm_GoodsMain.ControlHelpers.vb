@@ -94,55 +94,55 @@ Partial Public Class SFrm_GoodsMain
                             '/明細チェック
                             Select Case I
 
-                                Case 1
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsHyakaten1Info
                                     ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsHyakaten1Info
                                     ListType(1) = NSD_PG_CtrlTableInfo.Table_GoodsHyakaten02Info
                                     ListLinkDataID(1) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsHyakaten02Info
 
-                                Case 2
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsKaguInfo
                                     ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsKaguInfo
 
-                                Case 3
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsKashiInfo
                                     ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsKashiInfo
 
-                                Case 4
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsGyousaiInfo
                                     ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsGyousaiInfo
 
-                                Case 5
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsTypeCInfo
                                     ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTypeCInfo
 
-                                Case 6
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsTypeEInfo
                                     ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTypeEInfo
 
-                                Case 7
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsSportsInfo
                                     ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsSportsInfo
 
-                                Case 8
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsTurnaroundInfo
                                     ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsTurnaroundInfo
 
-                                Case 9
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Manifest
 
-                                Case 10
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Galdenex
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsGaldenexInfo
                                     ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsGaldenexInfo
 
-                                Case 11
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sagawa
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsSagawaInfo
                                     ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsSagawaInfo
 
-                                Case 12
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Seinou
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsSeinouInfo
                                     ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsSeinouInfo
 
-                                Case 13
+                                Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Yupack
                                     ListType(0) = NSD_PG_CtrlTableInfo.Table_GoodsYubinInfo
                                     ListLinkDataID(0) = NSDSystemTableWrite.NSD_GoodsCommonInfo_LinkDataID.ID_GoodsYubinInfo
                             End Select

@@ -53,18 +53,18 @@ Partial Public Class SFrm_GoodsMain
                     If .LargeDenpyouUsed(I) = True Then
                         Select Case I
 
-                            Case 12 'D_Seinou
-                            Case 13 'D_Yupack
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Seinou
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Yupack
 
-                            Case 1  'D_Hyakaten
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
                                 BlnCls_Found_GenTanka(0) = True
                                 BlnCls_Found_Tanka(0) = True
 
-                            Case 2  'D_Kagu
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu
                                 BlnCls_Found_GenTanka(0) = True
                                 BlnCls_Found_Tanka(0) = True
 
-                            Case 3  'D_Kashi
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi
                                 BlnCls_Found_GenTanka(0) = True
                                 BlnCls_Found_GenTanka(1) = True
                                 BlnCls_Found_GenTanka(2) = True
@@ -72,26 +72,26 @@ Partial Public Class SFrm_GoodsMain
                                 BlnCls_Found_Tanka(1) = True
                                 BlnCls_Found_Tanka(2) = True
 
-                            Case 4  'D_Gyousai
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai
                                 BlnCls_Found_Tanka(0) = True
 
-                            Case 5  'D_Type_C
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
                                 BlnCls_Found_GenTanka(0) = True
                                 BlnCls_Found_Tanka(0) = True
 
-                            Case 6  'D_Type_E
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E
                                 BlnCls_Found_Tanka(0) = True
 
-                            Case 7  'D_Sports
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports
                                 BlnCls_Found_Tanka(0) = True
 
-                            Case 8  'D_Turnaround
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
                                 BlnCls_Found_GenTanka(0) = True
                                 BlnCls_Found_Tanka(0) = True
 
-                            Case 9
-                            Case 10 'D_Galdenex
-                            Case 11 'D_Sagawa
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Manifest
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Galdenex
+                            Case CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sagawa
 
                         End Select
                     End If
