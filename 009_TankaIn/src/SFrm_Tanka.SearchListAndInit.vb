@@ -173,29 +173,29 @@ Partial Public Class SFrm_Tanka
                     ' Document type 0 and types above 8 turn on no slot. No case sets slot 3 or 4,
                     ' so the columns tied to those slots always end up locked.
                     Select Case LngLoopCnt
-                        Case 1 '請求書
+                        Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
                             BlnCls_Found_GenTanka(0) = True
                             BlnCls_Found_Tanka(0) = True
-                        Case 2 '領収書
+                        Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu
                             BlnCls_Found_GenTanka(0) = True
                             BlnCls_Found_Tanka(0) = True
-                        Case 3 '納品書
+                        Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi
                             BlnCls_Found_GenTanka(0) = True
                             BlnCls_Found_GenTanka(1) = True
                             BlnCls_Found_GenTanka(2) = True
                             BlnCls_Found_Tanka(0) = True
                             BlnCls_Found_Tanka(1) = True
                             BlnCls_Found_Tanka(2) = True
-                        Case 4 '売上伝票
+                        Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai
                             BlnCls_Found_Tanka(0) = True
-                        Case 5 '注文書
+                        Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
                             BlnCls_Found_GenTanka(0) = True
                             BlnCls_Found_Tanka(0) = True
-                        Case 6 '仮設請求書
+                        Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E
                             BlnCls_Found_Tanka(0) = True
-                        Case 7 '納品請求書 
+                        Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports
                             BlnCls_Found_Tanka(0) = True
-                        Case 8 '見積書
+                        Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
                             BlnCls_Found_GenTanka(0) = True
                             BlnCls_Found_Tanka(0) = True
                     End Select
