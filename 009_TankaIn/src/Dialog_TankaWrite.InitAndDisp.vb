@@ -23,17 +23,22 @@ Partial Public Class Dialog_TankaWrite
                         Continue For
                     End If
                     Select Case IntLoopCnt
-                        Case 1, 2, 5, 8 '請求書・領収書・注文書・見積書
+                        Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten, _
+                             NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu, _
+                             NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C, _
+                             NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
                             BlnCls_Found_GenTanka(0) = True
                             BlnCls_Found_Tanka(0) = True
-                        Case 3 '納品書
+                        Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi
                             BlnCls_Found_GenTanka(0) = True
                             BlnCls_Found_GenTanka(1) = True
                             BlnCls_Found_GenTanka(2) = True
                             BlnCls_Found_Tanka(0) = True
                             BlnCls_Found_Tanka(1) = True
                             BlnCls_Found_Tanka(2) = True
-                        Case 4, 6, 7 '売上伝票・仮設請求書・納品請求書
+                        Case NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai, _
+                             NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E, _
+                             NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports
                             BlnCls_Found_Tanka(0) = True
                     End Select
                 Next
