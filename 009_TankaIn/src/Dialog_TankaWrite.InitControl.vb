@@ -64,7 +64,7 @@ Partial Public Class Dialog_TankaWrite
                 ' rest of this setup is skipped by the Catch.
                 If Cls_HelpList.Length - 1 >= TableNo Then
                     .SetDialogForm = Cls_HelpList(TableNo)
-                    DirectCast(.SetDialogForm, SFrm_HelpList).LinkSourceTableNo = 1001
+                    DirectCast(.SetDialogForm, SFrm_HelpList).LinkSourceTableNo = NSDSystemTable.TableNo.Tbl_CustomerGroup
                 End If
                 ' From here on TableNo is the customer-group table. GetTableNoIndex and the link
                 ' info below must see this value, not the common-info one used for the help-list
