@@ -757,8 +757,8 @@ Partial Public Class Dialog_TankaWrite
             ElseIf BlnVal_Set = C_BlnSet Then '情報を作る
 
                 ' ReDim to 38 gives 39 slots, indexes 0 to 38, and replaces any earlier array.
-                ReDim Cls_OtherForm(38)
-                For intCnt As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_ServerKanri To CType(38, NSDSystemTable.TableNo)
+                ReDim Cls_OtherForm(NSDSystemTable.TableNo.MaxIndex)
+                For intCnt As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_ServerKanri To NSDSystemTable.TableNo.MaxIndex
 
                     Select Case intCnt
 

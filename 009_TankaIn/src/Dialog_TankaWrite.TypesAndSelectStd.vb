@@ -158,8 +158,8 @@ Partial Public Class Dialog_TankaWrite
                 Case True
                     ' Index 38 gives 39 slots, 0 to 38. Each slot is indexed directly by table
                     ' number, so the array bound and the loop's upper limit must stay equal.
-                    ReDim Cls_HelpList(38)
-                    For IntLoc_TableNo = CYRIBEXSystemTable.TableNo.Tbl_ServerKanri To 38
+                    ReDim Cls_HelpList(CYRIBEXSystemTable.TableNo.MaxIndex)
+                    For IntLoc_TableNo = CYRIBEXSystemTable.TableNo.Tbl_ServerKanri To CYRIBEXSystemTable.TableNo.MaxIndex
                         Select Case IntLoc_TableNo
                             ' Server and client management tables get no help list, so their slots
                             ' stay Nothing. The disposal branch checks each slot for Nothing for
