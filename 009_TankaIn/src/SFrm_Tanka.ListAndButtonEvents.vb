@@ -68,7 +68,7 @@ Partial Public Class SFrm_Tanka
                 ' The array is indexed directly by TableNo values, so every value from
                 ' Tbl_ServerKanri to Tbl_ConsumerSalesConditions must be below 39, or an
                 ' IndexOutOfRange is raised and swallowed, leaving later tables without a list.
-                ReDim Cls_HelpList(39 - 1)
+                ReDim Cls_HelpList(TableNo.MaxIndex)
                 For IntNowCnt As TableNo = TableNo.Tbl_ServerKanri To TableNo.Tbl_UriageMeisai Step 1
 
 

@@ -789,7 +789,7 @@ Partial Public Class SFrm_Tanka
             ElseIf BlnVal_Set = True Then
 
                 ' This creates 39 empty slots, numbered 0 to 38.
-                ReDim Cls_OtherForm(38)
+                ReDim Cls_OtherForm(NSDSystemTable.TableNo.MaxIndex)
 
                 For EnmLoc_TableNo = NSDSystemTable.TableNo.Tbl_ServerKanri To NSDSystemTable.TableNo.Tbl_Tanka
                     Select Case EnmLoc_TableNo
