@@ -231,8 +231,8 @@ Partial Public Class SFrm_GoodsMain
                 ' 0..38. Skipped tables leave Nothing entries. Call with False before calling with
                 ' True again, because True builds a new array without releasing the forms already
                 ' in it.
-                Cls_OtherForm = New CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormInfo(38) {}
-                For IntTableNoLoopCnt As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_ServerKanri To CType(38, CYRIBEXSystemTable.TableNo)
+                Cls_OtherForm = New CYRIBEX_PG_CtrlInfo.NSD_PG_OtherFormInfo(CYRIBEXSystemTable.TableNo.MaxIndex) {}
+                For IntTableNoLoopCnt As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_ServerKanri To CYRIBEXSystemTable.TableNo.MaxIndex
                     Select Case IntTableNoLoopCnt
                         Case CYRIBEXSystemTable.TableNo.Tbl_ServerKanri, CYRIBEXSystemTable.TableNo.Tbl_ClientKanri, CYRIBEXSystemTable.TableNo.Tbl_UriageDenpyou
                         Case Else
@@ -272,8 +272,8 @@ Partial Public Class SFrm_GoodsMain
             ElseIf BlnVal_Set = BlnTrue Then
                 ' Same table-number indexing as the form array. No list is built for the server
                 ' and client management tables.
-                Cls_HelpList = New SFrm_HelpList(38) {}
-                For IntTableNoLoopCnt As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_ServerKanri To CType(38, CYRIBEXSystemTable.TableNo)
+                Cls_HelpList = New SFrm_HelpList(CYRIBEXSystemTable.TableNo.MaxIndex) {}
+                For IntTableNoLoopCnt As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_ServerKanri To CYRIBEXSystemTable.TableNo.MaxIndex
                     Select Case IntTableNoLoopCnt
                         Case CYRIBEXSystemTable.TableNo.Tbl_ServerKanri, CYRIBEXSystemTable.TableNo.Tbl_ClientKanri
                         Case Else
