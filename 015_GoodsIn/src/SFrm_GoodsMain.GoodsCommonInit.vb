@@ -595,7 +595,7 @@ Partial Public Class SFrm_GoodsMain
                             End With
 
                             '//文字制限の指定がある場合の再チェック
-                            Cls_LastInputTextBoxCheck(0) = Cls_OneTableInfo.Cls_TextBox(Int_TextBoxIndex).SetTextBox
+                            Cls_LastInputTextBoxCheck(CYRIBEX_PG_CtrlTableInfo.Table_GoodsCommonInfo) = Cls_OneTableInfo.Cls_TextBox(Int_TextBoxIndex).SetTextBox
 
                         Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsCommonInfo_TextIndex.Txt_LinkDataID
 

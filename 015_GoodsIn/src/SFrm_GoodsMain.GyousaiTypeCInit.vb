@@ -199,7 +199,7 @@ Partial Class SFrm_GoodsMain
                     .SetTextBox.Enabled = DefaultTabStop
                 End With
                 If IsSetLastInputTextBoxCheck = True Then
-                    Cls_LastInputTextBoxCheck(5) = DKind.Cls_TextBox(FieldCtrlArrayIndex).SetTextBox
+                    Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsGyousaiInfo) = DKind.Cls_TextBox(FieldCtrlArrayIndex).SetTextBox
                 End If
 
                 If Not BefLabel Is Nothing Then DKind.Cls_TextBox(FieldCtrlArrayIndex).AddLabelCtrl(BefLabel, False)
@@ -519,7 +519,7 @@ Partial Class SFrm_GoodsMain
                 End With
                 If IsSetLastInputTextBoxCheck = True Then
                     ' Slot 6 belongs to this table, and slot 5 to the Gyousai table.
-                    Cls_LastInputTextBoxCheck(6) = DKind.Cls_TextBox(FieldCtrlArrayIndex).SetTextBox
+                    Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsTypeCInfo) = DKind.Cls_TextBox(FieldCtrlArrayIndex).SetTextBox
                 End If
 
                 If Not BefLabel Is Nothing Then DKind.Cls_TextBox(FieldCtrlArrayIndex).AddLabelCtrl(BefLabel, False)

@@ -212,7 +212,7 @@ Partial Public Class SFrm_GoodsMain
                     If IsLastDataCheckButtonUse = True Then
                         '最終日付チェックボタンを使用する場合
                         'データ連続チェック、ならではの処理。
-                        Cls_LastInputTextBoxCheck(1) = ClsCtrlInfo.Cls_TextBox(Int_TextBoxCtrlTableIndexNum).SetTextBox
+                        Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsHyakaten1Info) = ClsCtrlInfo.Cls_TextBox(Int_TextBoxCtrlTableIndexNum).SetTextBox
                     End If
                     If ListLastControl IsNot Nothing Then
                         ClsCtrlInfo.Cls_TextBox(Int_TextBoxCtrlTableIndexNum).AddLabelCtrl(ListLastControl, False)
@@ -527,7 +527,7 @@ Partial Public Class SFrm_GoodsMain
                     If IsLastDataCheckButtonUse = True Then
                         '最終日付チェックボタンを使用する場合
                         'データ連続チェック、ならではの処理。
-                        Cls_LastInputTextBoxCheck(2) = ClsCtrlInfo.Cls_TextBox(Int_TextBoxCtrlTableIndexNum).SetTextBox
+                        Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsHyakaten02Info) = ClsCtrlInfo.Cls_TextBox(Int_TextBoxCtrlTableIndexNum).SetTextBox
                     End If
                     If ListLastControl IsNot Nothing Then
                         ClsCtrlInfo.Cls_TextBox(Int_TextBoxCtrlTableIndexNum).AddLabelCtrl(ListLastControl, False)

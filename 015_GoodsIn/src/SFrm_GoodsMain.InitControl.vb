@@ -111,17 +111,17 @@ Partial Public Class SFrm_GoodsMain
                     ' Fourteen entries, 0 to 13, one for each CYRIBEX_PG_CtrlTableInfo table,
                     ' indexed by CInt of that value. The sizes are set only when the object is
                     ' first created.
-                    ReDim .Cls_OneTableInfo(13)
-                    ReDim .Int_TableNo(13)
-                    ReDim .Bln_Used(13)
-                    ReDim .Int64_DataRecodeNo(13)
-                    ReDim .Cls_LinkItemTextIndexNo(13)
+                    ReDim .Cls_OneTableInfo(CYRIBEX_PG_CtrlTableInfo.MaxIndex)
+                    ReDim .Int_TableNo(CYRIBEX_PG_CtrlTableInfo.MaxIndex)
+                    ReDim .Bln_Used(CYRIBEX_PG_CtrlTableInfo.MaxIndex)
+                    ReDim .Int64_DataRecodeNo(CYRIBEX_PG_CtrlTableInfo.MaxIndex)
+                    ReDim .Cls_LinkItemTextIndexNo(CYRIBEX_PG_CtrlTableInfo.MaxIndex)
                 End With
             End If
 
             ' Cleared on each call so that the scan at the end only sees text boxes registered
             ' during this call.
-            ReDim Cls_LastInputTextBoxCheck(13)
+            ReDim Cls_LastInputTextBoxCheck(CYRIBEX_PG_CtrlTableInfo.MaxIndex)
             Int64_NowDataRecodeNo = 0
             ' Walks all fourteen tables whether or not they are used. Every table ends up with an
             ' info object, a table number and a link list, even when its tab is never built.

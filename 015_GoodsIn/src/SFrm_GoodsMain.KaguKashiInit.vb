@@ -211,7 +211,7 @@ Partial Public Class SFrm_GoodsMain
                     ' Kashi routine. Cls_LastInputTextBoxCheck must already have at least four
                     ' elements. Otherwise the exception lands in the Catch below and the rest of
                     ' the setup for this table is skipped.
-                    Cls_LastInputTextBoxCheck(3) = Cls_OneInfo.Cls_TextBox(Int_TextBoxLabelIndex).SetTextBox
+                    Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsKaguInfo) = Cls_OneInfo.Cls_TextBox(Int_TextBoxLabelIndex).SetTextBox
                 End If
 
                 If Obj_PrevQuestion Is Nothing = False Then
@@ -565,7 +565,7 @@ Partial Public Class SFrm_GoodsMain
                 If Bln_DInput = True Then
                     ' Cls_LastInputTextBoxCheck must have at least five elements for slot 4 to
                     ' exist.
-                    Cls_LastInputTextBoxCheck(4) = Cls_OneInfo.Cls_TextBox(Int_TextBoxLabelIndex).SetTextBox
+                    Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsKashiInfo) = Cls_OneInfo.Cls_TextBox(Int_TextBoxLabelIndex).SetTextBox
                 End If
 
                 If Obj_PrevQuestion Is Nothing = False Then

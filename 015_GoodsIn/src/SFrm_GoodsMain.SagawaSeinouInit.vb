@@ -184,7 +184,7 @@ Partial Public Class SFrm_GoodsMain
                 If Bln_LastInput Then
                     ' The Sagawa table uses slot 11 of the last-input array and the Seinou table
                     ' uses slot 12, so the two tables never share an entry.
-                    Cls_LastInputTextBoxCheck(11) = Cls_OneTable.Cls_TextBox(Int_TxtIndex).SetTextBox
+                    Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsSagawaInfo) = Cls_OneTable.Cls_TextBox(Int_TxtIndex).SetTextBox
                 End If
                 If Obj_Label1 IsNot Nothing Then
                     Cls_OneTable.Cls_TextBox(Int_TxtIndex).AddLabelCtrl(Obj_Label1, False)
@@ -400,7 +400,7 @@ Partial Public Class SFrm_GoodsMain
                     .SetTextBox.Enabled = Bln_Enabled
                 End With
                 If Bln_LastInput Then
-                    Cls_LastInputTextBoxCheck(12) = Cls_OneTable.Cls_TextBox(Int_TxtIndex).SetTextBox
+                    Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsSeinouInfo) = Cls_OneTable.Cls_TextBox(Int_TxtIndex).SetTextBox
                 End If
                 If Obj_Label1 IsNot Nothing Then
                     Cls_OneTable.Cls_TextBox(Int_TxtIndex).AddLabelCtrl(Obj_Label1, False)

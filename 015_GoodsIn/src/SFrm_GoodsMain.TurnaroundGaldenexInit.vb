@@ -205,7 +205,7 @@ Partial Public Class SFrm_GoodsMain
                 If IsMainTable = True Then
                     ' Only DGetCode sets IsMainTable, and it fills slot 9 of
                     ' Cls_LastInputTextBoxCheck, so that array needs an upper bound of at least 9.
-                    Cls_LastInputTextBoxCheck(9) = Cls_OneTableInfo.Cls_TextBox(IntIndex).SetTextBox
+                    Cls_LastInputTextBoxCheck(CYRIBEX_PG_CtrlTableInfo.Table_GoodsTurnaroundInfo) = Cls_OneTableInfo.Cls_TextBox(IntIndex).SetTextBox
                 End If
 
                 If Not (Ctrl_NewTabOrder Is Nothing) Then
@@ -522,7 +522,7 @@ Partial Public Class SFrm_GoodsMain
                 End With
 
                 If IsMainTable = True Then
-                    Cls_LastInputTextBoxCheck(10) = Cls_OneTableInfo.Cls_TextBox(IntIndex).SetTextBox
+                    Cls_LastInputTextBoxCheck(CYRIBEX_PG_CtrlTableInfo.Table_GoodsGaldenexInfo) = Cls_OneTableInfo.Cls_TextBox(IntIndex).SetTextBox
                 End If
 
                 If Not (Ctrl_NewTabOrder Is Nothing) Then

@@ -207,7 +207,7 @@ Partial Public Class SFrm_GoodsMain
                 If BoolVal_Load_TextBox = True Then
 
                     '前回入力記録に追加する
-                    Cls_LastInputTextBoxCheck(7) = Cls_DKind.Cls_TextBox(IntVal_Dtab_Index).SetTextBox
+                    Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsTypeEInfo) = Cls_DKind.Cls_TextBox(IntVal_Dtab_Index).SetTextBox
 
                 End If
 
@@ -536,7 +536,7 @@ Partial Public Class SFrm_GoodsMain
                 If BoolVal_Load_TextBox = True Then
 
                     '前回入力記録に追加する
-                    Cls_LastInputTextBoxCheck(8) = Cls_DKind.Cls_TextBox(IntVal_Dtab_Index).SetTextBox
+                    Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsSportsInfo) = Cls_DKind.Cls_TextBox(IntVal_Dtab_Index).SetTextBox
 
                 End If
 

@@ -231,7 +231,7 @@ Partial Public Class SFrm_GoodsMain
                     .SetTextBox.Enabled = BlnLocal_Enabled
                 End With
                 If BlnLocal_Change = True Then                              ' ここでパスを与えたらいい
-                    Cls_LastInputTextBoxCheck(13) = ClsLocal_OneTableInfo.Cls_TextBox(Int_Input_SetIndex).SetTextBox
+                    Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsYubinInfo) = ClsLocal_OneTableInfo.Cls_TextBox(Int_Input_SetIndex).SetTextBox
                 End If
                 If ObjLocal_ParentControl IsNot Nothing Then            'ラベルがあるやつ(ParentLabelの場合は－１)
                     ClsLocal_OneTableInfo.Cls_TextBox(Int_Input_SetIndex).AddLabelCtrl(ObjLocal_ParentControl, False)
