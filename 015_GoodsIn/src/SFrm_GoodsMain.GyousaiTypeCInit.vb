@@ -34,10 +34,7 @@ Partial Class SFrm_GoodsMain
             Dim DefaultTabStop As Boolean
 
             Dim FieldInputMaxByteCount As Integer
-            Dim FieldTextBoxArrayCount As Integer
             Dim FieldCtrlArrayIndex As Integer
-
-            Dim TextBoxStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE
 
             Dim UseDefaultValue As Boolean
 
@@ -101,12 +98,9 @@ Partial Class SFrm_GoodsMain
                     Continue Do
                 End If
 
-                FieldTextBoxArrayCount = 0
                 FieldInputMaxByteCount = 0  '初期化
 
                 DefaultTabStop = True
-
-                TextBoxStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
 
                 LockSpecial = False
                 If Cls_AddChangeGetTextBox(BufferField) Is Nothing Then
@@ -367,10 +361,7 @@ Partial Class SFrm_GoodsMain
             Dim BefLabel As Object
 
             Dim FieldInputMaxByteCount As Integer
-            Dim FieldTextBoxArrayCount As Integer
             Dim FieldCtrlArrayIndex As Integer
-
-            Dim TextBoxStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE
 
             Dim DefaultTabStop As Boolean
             Dim UseDefaultValue As Boolean
@@ -430,12 +421,9 @@ Partial Class SFrm_GoodsMain
                     Continue Do
                 End If
 
-                FieldTextBoxArrayCount = 0
                 FieldInputMaxByteCount = 0  '初期化
 
                 DefaultTabStop = True
-
-                TextBoxStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
 
                 LockSpecial = False
                 If Cls_AddChangeGetTextBox(BufferField) Is Nothing Then

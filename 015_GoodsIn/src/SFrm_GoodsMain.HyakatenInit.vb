@@ -57,9 +57,7 @@ Partial Public Class SFrm_GoodsMain
 
                 Dim IsFirstBoolean As Boolean       '初回時に取る項目かを判定（初回時に常にtrue、初回時でないときにfalse）
                 Dim IsEnabledBoolean As Boolean     'コントロールを有効にするか
-                Dim IntStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE
                 Dim IsSimilarity As Boolean         '同じもの検索に登録するかの判定用
-                Dim IntSelectNo As Integer          '最終選択ＲＮＯ_情報取得時に同じもの検索にも反映する場合
                 Dim IsLenByte As Integer              'テキストボックスの入力制限文字数(バイト単位)
                 Dim IsLastDataCheckButtonUse As Boolean '最終データチェックボタンを使用するかの判定（通常はFalse）
                 Dim Int_TextBoxCtrlTableIndexNum As Integer 'テキストボックスのコントロールテーブルのインデックス
@@ -123,9 +121,7 @@ Partial Public Class SFrm_GoodsMain
                     End If
 #Region "変数初期化"
                     IsLenByte = 0               'テキストボックスの入力制限文字数(バイト単位)
-                    IntSelectNo = 0             '最終選択ＲＮＯ
                     IsEnabledBoolean = True     'コントロールを有効にするか
-                    IntStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                     ' This stays False for every field, so no field here is registered for the
                     ' same-item search.
                     IsSimilarity = False        '同じもの検索に登録するかの判定用(同一仕入先コードの登録であることから、必ずFalse)
@@ -396,9 +392,7 @@ Partial Public Class SFrm_GoodsMain
 
                 Dim IsFirstBoolean As Boolean       '初回時に取る項目かを判定（初回時に常にtrue、初回時でないときにfalse）
                 Dim IsEnabledBoolean As Boolean     'コントロールを有効にするか
-                Dim IntStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE
                 Dim IsSimilarity As Boolean         '同じもの検索に登録するかの判定用
-                Dim IntSelectNo As Integer          '最終選択ＲＮＯ_情報取得時に同じもの検索にも反映する場合
                 Dim IsLenByte As Integer              'テキストボックスの入力制限文字数(バイト単位)
                 Dim IsLastDataCheckButtonUse As Boolean '最終データチェックボタンを使用するかの判定（通常はFalse）
                 Dim Int_TextBoxCtrlTableIndexNum As Integer 'テキストボックスのコントロールテーブルのインデックス
@@ -453,9 +447,7 @@ Partial Public Class SFrm_GoodsMain
                     End If
 #Region "変数初期化"
                     IsLenByte = 0               'テキストボックスの入力制限文字数(バイト単位)
-                    IntSelectNo = 0             '最終選択ＲＮＯ
                     IsEnabledBoolean = True     'コントロールを有効にするか
-                    IntStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                     IsSimilarity = False        '同じもの検索に登録するかの判定用(同一仕入先コードの登録であることから、必ずFalse)
                     If Cls_AddChangeGetTextBox(Int_GHyakaten02Info_ItemIndex) Is Nothing Then
                         '２件目以降の領域を設定

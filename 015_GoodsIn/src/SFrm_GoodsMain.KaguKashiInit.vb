@@ -75,14 +75,11 @@ Partial Public Class SFrm_GoodsMain
             Dim Bln_InputEnabled As Boolean
             Dim Bln_AllReadOnly As Boolean
             Dim Bln_DInput As Boolean
-            Dim Int_ControlSpeciallyInputType As NSDTextBox.NSD_TEXT_INPUT_STYLE
             Dim Int_ColCnt As Integer
-            Dim Int_RowCnt As Integer
 
             Dim Int_TextBoxLabelIndex As Integer
 
             Dim Cls_SystemFieldInfo As NSD_PG_TableFieldInfo
-            Dim Int_CtrlSkip As Integer
             Dim Enm_CSyle As NSDControlMove.NSD_CM_Ctrl_Style
 
             ' The enum value is used directly as the item index into Cls_DataInfo and
@@ -101,9 +98,7 @@ Partial Public Class SFrm_GoodsMain
                 ' Int_SkipGrpNo is not reset, because every listed Case sets it and unlisted items
                 ' leave the loop.
                 Int_ColCnt = 0
-                Int_RowCnt = 0
                 Bln_InputEnabled = True
-                Int_ControlSpeciallyInputType = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 Bln_AllReadOnly = False
 
                 If Cls_AddChangeGetTextBox(Int_NIndex) Is Nothing = True Then
@@ -345,7 +340,6 @@ Partial Public Class SFrm_GoodsMain
                     .Int_CStyle = Enm_CSyle
                     .Int_SkipGroupNo = Cls_SystemFieldInfo.Int_SkipGroupNo
                     .Int_SIndex = Cls_MaintInfo.Int_MIndex
-                    Int_CtrlSkip = .Int_MIndex
                     ' Ctrl_TabControl1 is always Nothing here, so the cast yields Nothing and no
                     ' tab page is attached.
                     .Ctrl_TabPage = CType(Ctrl_TabControl1, TabPage)
@@ -437,14 +431,11 @@ Partial Public Class SFrm_GoodsMain
             Dim Bln_InputEnabled As Boolean
             Dim Bln_AllReadOnly As Boolean
             Dim Bln_DInput As Boolean
-            Dim Int_ControlSpeciallyInputType As NSDTextBox.NSD_TEXT_INPUT_STYLE
             Dim Int_ColCnt As Integer
-            Dim Int_RowCnt As Integer
 
             Dim Int_TextBoxLabelIndex As Integer
 
             Dim Cls_SystemFieldInfo As NSD_PG_TableFieldInfo
-            Dim Int_CtrlSkip As Integer
             Dim Enm_CSyle As NSDControlMove.NSD_CM_Ctrl_Style
 
             ' The enum value is used directly as the item index, so NSD_GoodsKashiInfo_TextIndex
@@ -459,9 +450,7 @@ Partial Public Class SFrm_GoodsMain
                 End If
 
                 Int_ColCnt = 0
-                Int_RowCnt = 0
                 Bln_InputEnabled = True
-                Int_ControlSpeciallyInputType = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 Bln_AllReadOnly = False
 
                 If Cls_AddChangeGetTextBox(Int_NIndex) Is Nothing = True Then
@@ -684,7 +673,6 @@ Partial Public Class SFrm_GoodsMain
                     .Int_CStyle = Enm_CSyle
                     .Int_SkipGroupNo = Cls_SystemFieldInfo.Int_SkipGroupNo
                     .Int_SIndex = Cls_MaintInfo.Int_MIndex
-                    Int_CtrlSkip = .Int_MIndex
                     .Ctrl_TabPage = CType(Ctrl_TabControl1, TabPage)
                 End With
 

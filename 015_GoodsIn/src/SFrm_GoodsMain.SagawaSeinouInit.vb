@@ -27,8 +27,7 @@ Partial Public Class SFrm_GoodsMain
             Dim Int_TextBoxCount As Integer
             Dim Obj_Label1, Obj_Label2, Obj_TabPage As Object
             Dim Bln_Option, Bln_Enabled, Bln_LastInput As Boolean
-            Dim Int_InputStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE
-            Dim Int_Work, Int_Option, Int_TxtIndex, Int_ChkIndex As Integer
+            Dim Int_Option, Int_TxtIndex, Int_ChkIndex As Integer
             Dim Cls_FieldInfo As NSDSystemTableWrite.NSD_PG_TableFieldInfo
             Dim Int_CtrlStyle As NSDControlMove.NSD_CM_Ctrl_Style
 
@@ -113,9 +112,7 @@ Partial Public Class SFrm_GoodsMain
                 End If
 
                 Int_Option = 0
-                Int_Work = 0
                 Bln_Enabled = True
-                Int_InputStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 Bln_Option = False
                 ' Each text-box field index gets its own list before being passed to
                 ' Set_AddChangeGetTextBox.
@@ -311,8 +308,7 @@ Partial Public Class SFrm_GoodsMain
             Dim Int_TextBoxCount As Integer
             Dim Obj_Label1, Obj_Label2, Obj_TabPage As Object
             Dim Bln_Option, Bln_Enabled, Bln_LastInput As Boolean
-            Dim Int_InputStyle As NSDTextBox.NSD_TEXT_INPUT_STYLE
-            Dim Int_Work, Int_Option, Int_TxtIndex, Int_ChkIndex As Integer
+            Dim Int_Option, Int_TxtIndex, Int_ChkIndex As Integer
             Dim Cls_FieldInfo As NSDSystemTableWrite.NSD_PG_TableFieldInfo
             Dim Int_CtrlStyle As NSDControlMove.NSD_CM_Ctrl_Style
 
@@ -354,9 +350,7 @@ Partial Public Class SFrm_GoodsMain
                 End If
 
                 Int_Option = 0
-                Int_Work = 0
                 Bln_Enabled = True
-                Int_InputStyle = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 Bln_Option = False
                 If Arr_ChangeGetTextBox(Int_Index) Is Nothing Then
                     Arr_ChangeGetTextBox(Int_Index) = New ArrayList()

@@ -86,17 +86,13 @@ Partial Public Class SFrm_GoodsMain
                 End If
 
                 Dim IntTextBoxIndex As Integer
-                Dim IntAddLabelCtrlIndex As Integer
 
                 IntTextBoxIndex = 0
-                IntAddLabelCtrlIndex = 0
 
                 ModoriTextBox = True
 
-                Dim Int_InputStyle As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE
                 Dim IsWavePercent As Boolean
 
-                Int_InputStyle = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_NORMAL
                 IsWavePercent = False
 
                 ' Every processed text box item gets an empty list here; items that are check
@@ -324,11 +320,6 @@ Partial Public Class SFrm_GoodsMain
                     ' registration.
                     .Int_SIndex = .Int_MIndex
 
-                    Dim IntWork As Integer
-
-                    IntWork = .Int_MIndex
-
-
                     ' No tab page is passed; every control is registered as being on the form
                     ' itself.
                     .Ctrl_TabPage = Ctrl_Tab
@@ -437,17 +428,13 @@ Partial Public Class SFrm_GoodsMain
                 End If
 
                 Dim IntTextBoxIndex As Integer
-                Dim IntAddLabelCtrlIndex As Integer
 
                 IntTextBoxIndex = 0
-                IntAddLabelCtrlIndex = 0
 
                 ModoriTextBox = True
 
-                Dim Int_InputStyle As CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE
                 Dim IsWavePercent As Boolean
 
-                Int_InputStyle = CYRIBEXTextBox.CYRIBEX_TEXT_INPUT_STYLE.INPUT_NORMAL
                 IsWavePercent = False
 
                 If Cls_AddChangeGetTextBox(Cmd_Index) Is Nothing Then
@@ -622,10 +609,6 @@ Partial Public Class SFrm_GoodsMain
                     .Int_SkipGroupNo = Cls_CtrlFieldInfo.Int_SkipGroupNo
 
                     .Int_SIndex = .Int_MIndex
-
-                    Dim IntWork As Integer
-
-                    IntWork = .Int_MIndex
 
                     .Ctrl_TabPage = Ctrl_Tab
                 End With

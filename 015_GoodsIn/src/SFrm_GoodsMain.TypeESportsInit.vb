@@ -35,9 +35,7 @@ Partial Public Class SFrm_GoodsMain
             Dim Obj_FGotFocus As Object
 
             Dim BoolVal_UseEnabled As Boolean
-            Dim IntVal_CMaxLen As Integer
             Dim IntVal_CTRcheck As Integer
-            Dim IntVal_NWAutoMove As NSDTextBox.NSD_TEXT_INPUT_STYLE 'オートSコード量に応じて自動移動
             Dim BoolVal_SpeciallyIndex As Boolean 'ＤＢ保存時に特別なINDEXを使用する
             Dim IntVal_Dtab_Index As Integer
             Dim Dt_Field As NSDSystemTableWrite.NSD_PG_TableFieldInfo
@@ -99,9 +97,7 @@ Partial Public Class SFrm_GoodsMain
                 End If
 
                 IntVal_CTRcheck = 0
-                IntVal_CMaxLen = 0
                 BoolVal_UseEnabled = True
-                IntVal_NWAutoMove = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 BoolVal_SpeciallyIndex = False
 
 
@@ -375,9 +371,7 @@ Partial Public Class SFrm_GoodsMain
             Dim Obj_FGotFocus As Object
 
             Dim BoolVal_UseEnabled As Boolean
-            Dim IntVal_CMaxLen As Integer
             Dim IntVal_CTRcheck As Integer
-            Dim IntVal_NWAutoMove As NSDTextBox.NSD_TEXT_INPUT_STYLE 'オートSコード量に応じて自動移動
             Dim BoolVal_SpeciallyIndex As Boolean 'ＤＢ保存時に特別なINDEXを使用する
             Dim IntVal_Dtab_Index As Integer
             Dim Dt_Field As NSDSystemTableWrite.NSD_PG_TableFieldInfo
@@ -431,9 +425,7 @@ Partial Public Class SFrm_GoodsMain
                 End If
 
                 IntVal_CTRcheck = 0
-                IntVal_CMaxLen = 0
                 BoolVal_UseEnabled = True
-                IntVal_NWAutoMove = NSDTextBox.NSD_TEXT_INPUT_STYLE.INPUT_NORMAL
                 BoolVal_SpeciallyIndex = False
 
 
