@@ -35,7 +35,7 @@ Partial Public Class SFrm_GoodsMain
             Dim Obj_FGotFocus As Object
 
             Dim BoolVal_UseEnabled As Boolean
-            Dim IntVal_CTRcheck As Integer
+            Dim IntVal_MaxLineCount As Integer
             Dim BoolVal_SpeciallyIndex As Boolean 'ＤＢ保存時に特別なINDEXを使用する
             Dim IntVal_Dtab_Index As Integer
             Dim Dt_Field As NSDSystemTableWrite.NSD_PG_TableFieldInfo
@@ -96,7 +96,7 @@ Partial Public Class SFrm_GoodsMain
                     Continue Do
                 End If
 
-                IntVal_CTRcheck = 0
+                IntVal_MaxLineCount = 0
                 BoolVal_UseEnabled = True
                 BoolVal_SpeciallyIndex = False
 
@@ -122,8 +122,8 @@ Partial Public Class SFrm_GoodsMain
                 BoolVal_Load_TextBox = False
                 ' Int_CNo picks the control slot on NsdG_TypeE1 and must follow the SyneLinIndex
                 ' order, 0 to 12. Txt_No, Txt_Memo, Txt_UseKind, Txt_LinkDataParentID and
-                ' Txt_DataInputLastDay are shown but not editable. IntVal_CTRcheck is passed as is
-                ' to InitControl_OneTextBoxItem: 0 by default, 1 or 2 where set.
+                ' Txt_DataInputLastDay are shown but not editable. IntVal_MaxLineCount is passed as
+                ' is to InitControl_OneTextBoxItem: 0 by default, 1 or 2 where set.
                 Select Case Int_TextIndex
 
                     Case NSDSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_No
@@ -138,29 +138,29 @@ Partial Public Class SFrm_GoodsMain
 
                     Case NSDSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_Code
                         Int_CNo = 3
-                        IntVal_CTRcheck = 2
+                        IntVal_MaxLineCount = 2
 
                     Case NSDSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_HatyuNo
                         Int_CNo = 4
-                        IntVal_CTRcheck = 2
+                        IntVal_MaxLineCount = 2
 
 
                     Case NSDSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_MeisaiCheck
                         Int_CNo = 5
-                        IntVal_CTRcheck = 2
+                        IntVal_MaxLineCount = 2
 
 
                     Case NSDSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_MeisaiTekiyou
                         Int_CNo = 6
-                        IntVal_CTRcheck = 2
+                        IntVal_MaxLineCount = 2
 
                     Case NSDSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_Bikou
                         Int_CNo = 7
-                        IntVal_CTRcheck = 2
+                        IntVal_MaxLineCount = 2
 
                     Case NSDSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex.Txt_DGetCode
                         Int_CNo = 8
-                        IntVal_CTRcheck = 1
+                        IntVal_MaxLineCount = 1
                         BoolVal_Load_TextBox = True
 
 
@@ -217,7 +217,7 @@ Partial Public Class SFrm_GoodsMain
                 Call InitControl_TextBox_SetStdInfo(Cls_DKind.Cls_TextBox(IntVal_Dtab_Index))
 
                 '入力設定等のチェック項目初期設定
-                Cls_CtrlToBuffer.InitControl_OneTextBoxItem(IntVal_Dtab_Index, CType(Int_TextIndex, Integer), Bln_ErrFlg, BoolVal_SpeciallyIndex, IntVal_CTRcheck)
+                Cls_CtrlToBuffer.InitControl_OneTextBoxItem(IntVal_Dtab_Index, CType(Int_TextIndex, Integer), Bln_ErrFlg, BoolVal_SpeciallyIndex, IntVal_MaxLineCount)
                 Call InitControl_Button_SetStdInfo(Cls_DKind.Cls_TextBox(IntVal_Dtab_Index))
                 Int_TextIndex = CType(Int_TextIndex + 1, NSDSystemTableWrite.NSD_GoodsTypeEInfo_TextIndex)
 
@@ -371,7 +371,7 @@ Partial Public Class SFrm_GoodsMain
             Dim Obj_FGotFocus As Object
 
             Dim BoolVal_UseEnabled As Boolean
-            Dim IntVal_CTRcheck As Integer
+            Dim IntVal_MaxLineCount As Integer
             Dim BoolVal_SpeciallyIndex As Boolean 'ＤＢ保存時に特別なINDEXを使用する
             Dim IntVal_Dtab_Index As Integer
             Dim Dt_Field As NSDSystemTableWrite.NSD_PG_TableFieldInfo
@@ -424,7 +424,7 @@ Partial Public Class SFrm_GoodsMain
                     Continue Do
                 End If
 
-                IntVal_CTRcheck = 0
+                IntVal_MaxLineCount = 0
                 BoolVal_UseEnabled = True
                 BoolVal_SpeciallyIndex = False
 
@@ -477,19 +477,19 @@ Partial Public Class SFrm_GoodsMain
 
                     Case NSDSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Kuran
                         Int_CNo = 9
-                        IntVal_CTRcheck = 2
+                        IntVal_MaxLineCount = 2
 
                     Case NSDSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_MeisaiBikou
                         Int_CNo = 10
-                        IntVal_CTRcheck = 2
+                        IntVal_MaxLineCount = 2
 
                     Case NSDSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_Bikou
                         Int_CNo = 11
-                        IntVal_CTRcheck = 2
+                        IntVal_MaxLineCount = 2
 
                     Case NSDSystemTableWrite.NSD_GoodsSportsInfo_TextIndex.Txt_DGetCode
                         Int_CNo = 12
-                        IntVal_CTRcheck = 1
+                        IntVal_MaxLineCount = 1
                         BoolVal_Load_TextBox = True
 
 
@@ -542,7 +542,7 @@ Partial Public Class SFrm_GoodsMain
                 Call InitControl_TextBox_SetStdInfo(Cls_DKind.Cls_TextBox(IntVal_Dtab_Index))
 
                 '入力設定等のチェック項目初期設定
-                Cls_CtrlToBuffer.InitControl_OneTextBoxItem(IntVal_Dtab_Index, CType(Int_TextIndex, Integer), Bln_ErrFlg, BoolVal_SpeciallyIndex, IntVal_CTRcheck)
+                Cls_CtrlToBuffer.InitControl_OneTextBoxItem(IntVal_Dtab_Index, CType(Int_TextIndex, Integer), Bln_ErrFlg, BoolVal_SpeciallyIndex, IntVal_MaxLineCount)
                 Call InitControl_Button_SetStdInfo(Cls_DKind.Cls_TextBox(IntVal_Dtab_Index))
                 Int_TextIndex = CType(Int_TextIndex + 1, NSDSystemTableWrite.NSD_GoodsSportsInfo_TextIndex)
 
