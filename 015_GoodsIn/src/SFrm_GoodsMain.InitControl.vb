@@ -137,8 +137,8 @@ Partial Public Class SFrm_GoodsMain
                     Cls_MainCtrlInfo.Cls_LinkItemTextIndexNo(Int_Pg_TableCount).Clear()
                 End If
 
-                Dim Int_Djyouno As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
-                ' The common table has no slip kind, so Int_Djyouno stays D_Unknown and its
+                Dim Int_LargeDenpyouKind As CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
+                ' The common table has no slip kind, so Int_LargeDenpyouKind stays D_Unknown and its
                 ' Bln_Used is not taken from the company info; it is forced on later. Both
                 ' department store tables map to D_Hyakaten.
                 Select Case Int_Pg_TableCount
@@ -146,51 +146,51 @@ Partial Public Class SFrm_GoodsMain
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsCommonInfo
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsHyakaten1Info
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsHyakaten1Info
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsHyakaten02Info
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsHyakaten02Info
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Hyakaten
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsKaguInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsKaguInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kagu
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsKashiInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsKashiInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Kashi
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsGyousaiInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsGyousaiInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Gyousai
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsTypeCInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsTypeCInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_C
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsTypeEInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsTypeEInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Type_E
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsSportsInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsSportsInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sports
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsTurnaroundInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsTurnaroundInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsGaldenexInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsGALDENEXInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Galdenex
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Galdenex
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsSagawaInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsSagawaInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sagawa
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Sagawa
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsSeinouInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsSeinouInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Seinou
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Seinou
                     Case CYRIBEX_PG_CtrlTableInfo.Table_GoodsYubinInfo
                         Cls_MainCtrlInfo.Int_TableNo(CInt(Int_Pg_TableCount)) = TableNo.Tbl_GoodsYubinInfo
-                        Int_Djyouno = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Yupack
+                        Int_LargeDenpyouKind = CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Yupack
                 End Select
 
-                Select Case Int_Djyouno
+                Select Case Int_LargeDenpyouKind
                     Case Is <> CYRIBEX_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Unknown
                         ' Here Bln_Used follows BlnCls_LargeDenpyouUsed. The chain built below
                         ' reads LargeDenpyouUsed and sets Bln_Used to True for each table it
                         ' initialises.
-                        Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_TableCount)) = Mdl_Common.ClsPub_Table.MyCompanyInfo.BlnCls_LargeDenpyouUsed(CInt(Int_Djyouno))
+                        Cls_MainCtrlInfo.Bln_Used(CInt(Int_Pg_TableCount)) = Mdl_Common.ClsPub_Table.MyCompanyInfo.BlnCls_LargeDenpyouUsed(CInt(Int_LargeDenpyouKind))
                 End Select
                 ' Record number 0 is always passed, so the control index always comes from the
                 ' first record of each table.

@@ -40,14 +40,14 @@ Partial Public Class SFrm_GoodsMain
                         '値をクリア
                         .SetTextBox.Text = Nothing
 
-                        Dim Cls_GISciMaintenance As CYRIBEX_PG_Text_MaintenanceInfo = _
+                        Dim Cls_TextMaintenanceInfo As CYRIBEX_PG_Text_MaintenanceInfo = _
                             CType(ClsRef_TextBox.SetObject, CYRIBEX_PG_Text_MaintenanceInfo)
 
                         ' Finds, by reference, the entry whose inner text box is the sender's, and
                         ' clears only the fields linked to it. The first match ends the search.
-                        For IntCnt As Integer = 0 To Cls_GISciMaintenance.Cls_CtrlList.Count - 1
-                            If TypeOf Cls_GISciMaintenance.Cls_CtrlList(IntCnt) Is CYRIBEXTextBox Then
-                                Dim ClsWk_TextBox As CYRIBEXTextBox = CType(Cls_GISciMaintenance.Cls_CtrlList(IntCnt), CYRIBEXTextBox)
+                        For IntCnt As Integer = 0 To Cls_TextMaintenanceInfo.Cls_CtrlList.Count - 1
+                            If TypeOf Cls_TextMaintenanceInfo.Cls_CtrlList(IntCnt) Is CYRIBEXTextBox Then
+                                Dim ClsWk_TextBox As CYRIBEXTextBox = CType(Cls_TextMaintenanceInfo.Cls_CtrlList(IntCnt), CYRIBEXTextBox)
 
                                 If Object.Equals(ClsWk_TextBox.SetTextBox, ClsRef_TextBox.SetTextBox) Then
 
