@@ -535,17 +535,17 @@ Partial Public Class SFrm_GoodsMain
 
             If Not Cls_CmbBoxList Is Nothing Then
                 For IntCnt As Integer = 0 To Cls_CmbBoxList.Count - 1
-                    Dim ClsWk_Pc As CYRIBEX_Combobox_Info = _
+                    Dim ClsWk_ComboInfo As CYRIBEX_Combobox_Info = _
                         CType(Cls_CmbBoxList.Item(IntCnt), CYRIBEX_Combobox_Info)
 
                     ' Combo boxes are matched by reference to find their frame, and only the first
                     ' matching entry is used.
-                    If sender.Equals(ClsWk_Pc.Cls_Cmb) Then
+                    If sender.Equals(ClsWk_ComboInfo.Cls_Cmb) Then
 
                         Try
-                            If Not ClsWk_Pc.Cls_BColorChangeCtrl Is Nothing Then
-                                ClsWk_Pc.Cls_BColorChangeCtrl.BorderColor = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_TitleForColor
-                                ClsWk_Pc.Cls_BColorChangeCtrl.Refresh()
+                            If Not ClsWk_ComboInfo.Cls_BColorChangeCtrl Is Nothing Then
+                                ClsWk_ComboInfo.Cls_BColorChangeCtrl.BorderColor = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Cls_SystemColorInfo.Color_TitleForColor
+                                ClsWk_ComboInfo.Cls_BColorChangeCtrl.Refresh()
                             End If
 
 
@@ -571,15 +571,15 @@ Partial Public Class SFrm_GoodsMain
 
             If Not Cls_CmbBoxList Is Nothing Then
                 For IntCnt As Integer = 0 To Cls_CmbBoxList.Count - 1
-                    Dim ClsWk_Pc As CYRIBEX_Combobox_Info = _
+                    Dim ClsWk_ComboInfo As CYRIBEX_Combobox_Info = _
                         CType(Cls_CmbBoxList.Item(IntCnt), CYRIBEX_Combobox_Info)
 
-                    If sender.Equals(ClsWk_Pc.Cls_Cmb) Then
+                    If sender.Equals(ClsWk_ComboInfo.Cls_Cmb) Then
 
                         Try
-                            If Not ClsWk_Pc.Cls_BColorChangeCtrl Is Nothing Then
-                                ClsWk_Pc.Cls_BColorChangeCtrl.BorderColor = Color.White
-                                ClsWk_Pc.Cls_BColorChangeCtrl.Refresh()
+                            If Not ClsWk_ComboInfo.Cls_BColorChangeCtrl Is Nothing Then
+                                ClsWk_ComboInfo.Cls_BColorChangeCtrl.BorderColor = Color.White
+                                ClsWk_ComboInfo.Cls_BColorChangeCtrl.Refresh()
                             End If
 
                         Catch ex As Exception
@@ -605,25 +605,25 @@ Partial Public Class SFrm_GoodsMain
 
             If Not Cls_CmbBoxList Is Nothing Then
                 For IntCnt As Integer = 0 To Cls_CmbBoxList.Count - 1
-                    Dim ClsWk_Pc As CYRIBEX_Combobox_Info = _
+                    Dim ClsWk_ComboInfo As CYRIBEX_Combobox_Info = _
                         CType(Cls_CmbBoxList.Item(IntCnt), CYRIBEX_Combobox_Info)
 
-                    If sender.Equals(ClsWk_Pc.Cls_Cmb) Then
+                    If sender.Equals(ClsWk_ComboInfo.Cls_Cmb) Then
 
                         Try
                             Dim intWk_NewSelectedIndex As Integer = CType(sender, ComboBox).SelectedIndex
                             ' Saving is enabled only on a real change of index. The stored index
                             ' is updated afterwards, so a repeat event with the same index does
                             ' nothing.
-                            If Not ClsWk_Pc.Int_BeforeSelectedIndex = intWk_NewSelectedIndex Then
+                            If Not ClsWk_ComboInfo.Int_BeforeSelectedIndex = intWk_NewSelectedIndex Then
                                 Call SetEnabled_WriteButton(True)
                             End If
-                            ClsWk_Pc.Int_BeforeSelectedIndex = intWk_NewSelectedIndex
-                            ClsWk_Pc.Int_SelectedIndex = intWk_NewSelectedIndex
+                            ClsWk_ComboInfo.Int_BeforeSelectedIndex = intWk_NewSelectedIndex
+                            ClsWk_ComboInfo.Int_SelectedIndex = intWk_NewSelectedIndex
 
 
                             'Ｈ２２－０－００＿デバック１２月中  消費税適用対応
-                            If Cmb_TaxKbn.Equals(ClsWk_Pc.Cls_Cmb) Then
+                            If Cmb_TaxKbn.Equals(ClsWk_ComboInfo.Cls_Cmb) Then
 
                                 '現行消費税率を参照し、表示
                                 Dim Wk_Uriage As CYRIBEXUriageDenpyou = New CYRIBEXUriageDenpyou()

@@ -314,7 +314,7 @@ Partial Public Class SFrm_GoodsMain
             Dim Cls_MaintInfo As New NSD_PG_MaintenanceCtrlSettingInfo
             Cls_MaintInfo.Cls_DKind = Cls_OneInfo
 
-            Dim Ctrl_TabControl1 As Object = Nothing 'TABコントロール
+            Dim Obj_TabPage As Object = Nothing 'TABコントロール
 
             ' Int_MIndex is only read here. The loop ends only when
             ' InitControl_SetMaintenanceCtrlInfo moves it past Int_MaxTextCount.
@@ -335,14 +335,14 @@ Partial Public Class SFrm_GoodsMain
                         Enm_CSyle = NSDControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
                 End Select
 
-                Ctrl_TabControl1 = Nothing
+                Obj_TabPage = Nothing
                 With Cls_MaintInfo
                     .Int_CStyle = Enm_CSyle
                     .Int_SkipGroupNo = Cls_SystemFieldInfo.Int_SkipGroupNo
                     .Int_SIndex = Cls_MaintInfo.Int_MIndex
-                    ' Ctrl_TabControl1 is always Nothing here, so the cast yields Nothing and no
+                    ' Obj_TabPage is always Nothing here, so the cast yields Nothing and no
                     ' tab page is attached.
-                    .Ctrl_TabPage = CType(Ctrl_TabControl1, TabPage)
+                    .Ctrl_TabPage = CType(Obj_TabPage, TabPage)
                 End With
 
                 '////////////////////////////////////////////////////////////////
@@ -651,7 +651,7 @@ Partial Public Class SFrm_GoodsMain
             Dim Cls_MaintInfo As New NSD_PG_MaintenanceCtrlSettingInfo
             Cls_MaintInfo.Cls_DKind = Cls_OneInfo
 
-            Dim Ctrl_TabControl1 As Object = Nothing 'TABコントロール
+            Dim Obj_TabPage As Object = Nothing 'TABコントロール
 
             ' The loop ends only when InitControl_SetMaintenanceCtrlInfo advances Int_MIndex past
             ' Int_MaxTextCount.
@@ -668,12 +668,12 @@ Partial Public Class SFrm_GoodsMain
                         Enm_CSyle = NSDControlMove.NSD_CM_Ctrl_Style.Style_CheckBox
                 End Select
 
-                Ctrl_TabControl1 = Nothing
+                Obj_TabPage = Nothing
                 With Cls_MaintInfo
                     .Int_CStyle = Enm_CSyle
                     .Int_SkipGroupNo = Cls_SystemFieldInfo.Int_SkipGroupNo
                     .Int_SIndex = Cls_MaintInfo.Int_MIndex
-                    .Ctrl_TabPage = CType(Ctrl_TabControl1, TabPage)
+                    .Ctrl_TabPage = CType(Obj_TabPage, TabPage)
                 End With
 
                 '////////////////////////////////////////////////////////////////
