@@ -68,8 +68,8 @@ Partial Public Class SFrm_GoodsMain
             '置換JumpNo設定
             Int_NIndex = NSD_GoodsKaguInfo_TextIndex.Txt_No
             Int_SkipGrpNo = 0
-            Dim Obj_PrevQuestion As Object = Nothing 'ﾗﾍﾞﾙ設定用
-            Dim Obj_PrevSum As Object = Nothing '集計用ラベル設定用
+            Dim Obj_Label1 As Object = Nothing 'ﾗﾍﾞﾙ設定用
+            Dim Obj_Label2 As Object = Nothing '集計用ラベル設定用
 
             Dim Bln_InputControl As Boolean = True
             Dim Bln_InputEnabled As Boolean
@@ -209,8 +209,8 @@ Partial Public Class SFrm_GoodsMain
                     Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsKaguInfo) = Cls_OneInfo.Cls_TextBox(Int_TextBoxLabelIndex).SetTextBox
                 End If
 
-                If Obj_PrevQuestion Is Nothing = False Then
-                    Cls_OneInfo.Cls_TextBox(Int_TextBoxLabelIndex).AddLabelCtrl(Obj_PrevQuestion, False)
+                If Obj_Label1 Is Nothing = False Then
+                    Cls_OneInfo.Cls_TextBox(Int_TextBoxLabelIndex).AddLabelCtrl(Obj_Label1, False)
                 End If
 
                 'InputControlセット
@@ -263,12 +263,12 @@ Partial Public Class SFrm_GoodsMain
                         Cls_OneInfo.Cls_CheckBox(Int_CheckBoxIndex).BorderWidth = 2
                     End If
 
-                    If Obj_PrevQuestion Is Nothing = False Then
-                        Cls_OneInfo.Cls_CheckBox(Int_CheckBoxIndex).AddLabelCtrl(Obj_PrevQuestion)
+                    If Obj_Label1 Is Nothing = False Then
+                        Cls_OneInfo.Cls_CheckBox(Int_CheckBoxIndex).AddLabelCtrl(Obj_Label1)
                     End If
 
-                    If Obj_PrevSum Is Nothing = False Then
-                        Cls_OneInfo.Cls_CheckBox(Int_CheckBoxIndex).AddLabelCtrl(Obj_PrevSum)
+                    If Obj_Label2 Is Nothing = False Then
+                        Cls_OneInfo.Cls_CheckBox(Int_CheckBoxIndex).AddLabelCtrl(Obj_Label2)
                     End If
 
                     'チェックボックス説明追加?
@@ -424,8 +424,8 @@ Partial Public Class SFrm_GoodsMain
             '置換JumpNo設定
             Int_NIndex = NSD_GoodsKashiInfo_TextIndex.Txt_No
             Int_SkipGrpNo = 0
-            Dim Obj_PrevQuestion As Object = Nothing 'ﾗﾍﾞﾙ設定用
-            Dim Obj_PrevSum As Object = Nothing '集計用ラベル設定用
+            Dim Obj_Label1 As Object = Nothing 'ﾗﾍﾞﾙ設定用
+            Dim Obj_Label2 As Object = Nothing '集計用ラベル設定用
 
             Dim Bln_InputControl As Boolean = True
             Dim Bln_InputEnabled As Boolean
@@ -557,8 +557,8 @@ Partial Public Class SFrm_GoodsMain
                     Cls_LastInputTextBoxCheck(NSD_PG_CtrlTableInfo.Table_GoodsKashiInfo) = Cls_OneInfo.Cls_TextBox(Int_TextBoxLabelIndex).SetTextBox
                 End If
 
-                If Obj_PrevQuestion Is Nothing = False Then
-                    Cls_OneInfo.Cls_TextBox(Int_TextBoxLabelIndex).AddLabelCtrl(Obj_PrevQuestion, False)
+                If Obj_Label1 Is Nothing = False Then
+                    Cls_OneInfo.Cls_TextBox(Int_TextBoxLabelIndex).AddLabelCtrl(Obj_Label1, False)
                 End If
 
                 'InputControlセット
@@ -605,12 +605,12 @@ Partial Public Class SFrm_GoodsMain
                         Cls_OneInfo.Cls_CheckBox(Int_CheckBoxIndex).BorderWidth = 2
                     End If
 
-                    If Obj_PrevQuestion Is Nothing = False Then
-                        Cls_OneInfo.Cls_CheckBox(Int_CheckBoxIndex).AddLabelCtrl(Obj_PrevQuestion)
+                    If Obj_Label1 Is Nothing = False Then
+                        Cls_OneInfo.Cls_CheckBox(Int_CheckBoxIndex).AddLabelCtrl(Obj_Label1)
                     End If
 
-                    If Obj_PrevSum Is Nothing = False Then
-                        Cls_OneInfo.Cls_CheckBox(Int_CheckBoxIndex).AddLabelCtrl(Obj_PrevSum)
+                    If Obj_Label2 Is Nothing = False Then
+                        Cls_OneInfo.Cls_CheckBox(Int_CheckBoxIndex).AddLabelCtrl(Obj_Label2)
                     End If
 
                     'チェックボックス説明追加?

@@ -68,7 +68,7 @@ Partial Public Class SFrm_GoodsMain
             Dim Ctrl_NewTabOrder As Object
             Dim Ctrl_OldTabOrder As Object
 
-            Dim ModoriTextBox As Boolean
+            Dim Bln_TextBoxEnabled As Boolean
 
             Dim IsTopCtrl As Boolean
 
@@ -89,7 +89,7 @@ Partial Public Class SFrm_GoodsMain
 
                 IntTextBoxIndex = 0
 
-                ModoriTextBox = True
+                Bln_TextBoxEnabled = True
 
                 Dim IsWavePercent As Boolean
 
@@ -122,7 +122,7 @@ Partial Public Class SFrm_GoodsMain
                     '返品No
                     Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_No
                         IntOnePositionIndex = 0
-                        ModoriTextBox = False
+                        Bln_TextBoxEnabled = False
 
                         '品名
                     Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_HinName
@@ -162,22 +162,22 @@ Partial Public Class SFrm_GoodsMain
                         'メモ
                     Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_Memo
                         IntOnePositionIndex = 9
-                        ModoriTextBox = False
+                        Bln_TextBoxEnabled = False
 
                         '使用区分
                     Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_UseKind
                         IntOnePositionIndex = 10
-                        ModoriTextBox = False
+                        Bln_TextBoxEnabled = False
 
                         '紐付連番
                     Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_LinkDataParentID
                         IntOnePositionIndex = 11
-                        ModoriTextBox = False
+                        Bln_TextBoxEnabled = False
 
                         '最終入荷日
                     Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsTurnaroundInfo_TextIndex.Txt_DataInputLastDay
                         IntOnePositionIndex = 12
-                        ModoriTextBox = False
+                        Bln_TextBoxEnabled = False
 
                     Case Else
                         ' Exit For ends the whole loop, not just this item, so no text box item
@@ -192,10 +192,10 @@ Partial Public Class SFrm_GoodsMain
                     .SetLabel = Me.NsdG_Turnaround1.Ctrl_Label(IntOnePositionIndex)
                     .SetComboBox = Me.NsdG_Turnaround1.Ctrl_Cmb(IntOnePositionIndex)
 
-                    ' Only items left with ModoriTextBox True stay editable: HinName through
+                    ' Only items left with Bln_TextBoxEnabled True stay editable: HinName through
                     ' DGetCode. No, Memo, UseKind, LinkDataParentID and DataInputLastDay are
                     ' display-only.
-                    .SetTextBox.Enabled = ModoriTextBox
+                    .SetTextBox.Enabled = Bln_TextBoxEnabled
                 End With
 
                 If IsMainTable = True Then
@@ -411,7 +411,7 @@ Partial Public Class SFrm_GoodsMain
             Dim Ctrl_NewTabOrder As Object
             Dim Ctrl_OldTabOrder As Object
 
-            Dim ModoriTextBox As Boolean
+            Dim Bln_TextBoxEnabled As Boolean
 
             Dim IsTopCtrl As Boolean
 
@@ -431,7 +431,7 @@ Partial Public Class SFrm_GoodsMain
 
                 IntTextBoxIndex = 0
 
-                ModoriTextBox = True
+                Bln_TextBoxEnabled = True
 
                 Dim IsWavePercent As Boolean
 
@@ -458,7 +458,7 @@ Partial Public Class SFrm_GoodsMain
                     'No
                     Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_No
                         IntOnePositionIndex = 0
-                        ModoriTextBox = False
+                        Bln_TextBoxEnabled = False
 
                         '品名
                     Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_HinName
@@ -473,22 +473,22 @@ Partial Public Class SFrm_GoodsMain
                         'メモ
                     Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_Memo
                         IntOnePositionIndex = 3
-                        ModoriTextBox = False
+                        Bln_TextBoxEnabled = False
 
                         '使用区分
                     Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_UseKind
                         IntOnePositionIndex = 4
-                        ModoriTextBox = False
+                        Bln_TextBoxEnabled = False
 
                         '紐付連番
                     Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_LinkDataParentID
                         IntOnePositionIndex = 5
-                        ModoriTextBox = False
+                        Bln_TextBoxEnabled = False
 
                         '最終入荷日
                     Case CYRIBEXSystemTableWrite.CYRIBEX_GoodsGaldenexInfo_TextIndex.Txt_DataInputLastDay
                         IntOnePositionIndex = 6
-                        ModoriTextBox = False
+                        Bln_TextBoxEnabled = False
 
                     Case Else
                         ' As in the turnaround table, an unlisted item ends the loop for all later
@@ -505,7 +505,7 @@ Partial Public Class SFrm_GoodsMain
 
                     ' Only HinName and Cool stay editable; the other listed items are
                     ' display-only.
-                    .SetTextBox.Enabled = ModoriTextBox
+                    .SetTextBox.Enabled = Bln_TextBoxEnabled
                 End With
 
                 If IsMainTable = True Then
