@@ -92,9 +92,7 @@ Partial Public Class SFrm_Tanka
                                             ' and as the search code. The second code is always 0
                                             ' for this lookup.
                                             Int64Cls_NowReadDataID = IntLoc_Ret
-                                            Dim WrkInt64_Code As Int64 = IntLoc_Ret
-                                            Dim WrkInt64_HCode As Int64 = 0
-                                            Disp_SearchAndDisp(True, IntCls_SearchDataStyle, WrkInt64_Code, WrkInt64_HCode)
+                                            Disp_SearchAndDisp(True, IntCls_SearchDataStyle, IntLoc_Ret, 0)
                                             ' A group has just been chosen, so editing is unlocked
                                             ' and focus jumps to the edit button instead of the
                                             ' next field.
