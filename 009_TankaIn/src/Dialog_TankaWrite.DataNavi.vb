@@ -443,10 +443,9 @@ Partial Public Class Dialog_TankaWrite
                                         .Str_GenkaTanka5 = CloneStringValue(Me.Cls_StdTanka.Str_GenkaTanka5)
                                     Else    '標準単価がない場合
                                         Dim ClsWrk_Goods As CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo = Nothing
-                                        Dim ClsWrk_TableNo As CYRIBEXSystemTable.TableNo = CYRIBEXSystemTable.TableNo.Tbl_GoodsCommonInfo
                                         Dim Int64Wrk_GoodsID As Long = ConvertInt64(CType(ClsWrk_ReadTanka, CYRIBEXSystemTable.NSDTbl_Tanka).Str_GoodsID)
                                         If Int64Wrk_GoodsID <> 0 Then
-                                            If ClsLocal_CyribexTableSearch.ReadOneData(ClsWrk_Goods, ClsWrk_TableNo, Int64Wrk_GoodsID) = True Then
+                                            If ClsLocal_CyribexTableSearch.ReadOneData(ClsWrk_Goods, CYRIBEXSystemTable.TableNo.Tbl_GoodsCommonInfo, Int64Wrk_GoodsID) = True Then
                                                 .Str_GenkaTanka1 = CloneStringValue(ClsWrk_Goods.Str_GenkaTanka1)
                                                 .Str_GenkaTanka2 = CloneStringValue(ClsWrk_Goods.Str_GenkaTanka2)
                                                 .Str_GenkaTanka3 = CloneStringValue(ClsWrk_Goods.Str_GenkaTanka3)
