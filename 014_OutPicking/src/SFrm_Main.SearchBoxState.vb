@@ -17,7 +17,7 @@ Partial Public Class SFrm_Main
             ' Cls_Button_Help both hold start entries 0–4 followed by end entries 5–9, and the
             ' Step 5 loops visit only j = 0 and j = 5. The pairing holds only when each array has
             ' ten entries; with ten, Length / 2 - 1 gives rows 0 to 4.
-            Const CONGET_TXT_LEν_Max As Integer = 5
+            Const CONGET_TXT_END_OFFSET As Integer = 5
 
             '一旦すべてのテキストボックスを無効化かつ入力値クリア
             For i = Me.Cls_CtrlInfo.Cls_TextBox.Length - 1 To 0 Step -1
@@ -34,7 +34,7 @@ Partial Public Class SFrm_Main
             For i = Me.Cls_CtrlInfo.Cls_TextBox.Length / 2 - 1 To 0 Step -1
                 ' j takes only 0 and 5, so each pass hides a start button and its end partner.
                 ' Buttons are shown again only where a row needs one.
-                For j As Integer = 0 To CONGET_TXT_LEν_Max Step 5
+                For j As Integer = 0 To CONGET_TXT_END_OFFSET Step 5
                     SetCtrlEnabledVisible(Me.Cls_CtrlInfo.Cls_Button_Help(i + j), False)
                 Next
             Next
@@ -64,7 +64,7 @@ Partial Public Class SFrm_Main
                         Else
                             strTitle = Me.Cls_SearchInfo.SearchHelpDispInfo.MainDispNames(i)
                         End If
-                        For intJCnt As Integer = 0 To CONGET_TXT_LEν_Max Step 5
+                        For intJCnt As Integer = 0 To CONGET_TXT_END_OFFSET Step 5
                             Me.Cls_CtrlInfo.Cls_TextBox(i + intJCnt).SetTextBox.Enabled = True
                             Select Case intJCnt
                                 Case 0
@@ -249,7 +249,7 @@ Partial Public Class SFrm_Main
                 '計算用はすべて空白
                 Me.Lbl_Dummy.Text = vbNullString
                 For i = Me.Cls_CtrlInfo.Cls_TextBox.Length / 2 - 1 To 0 Step -1
-                    For j As Integer = 0 To CONGET_TXT_LEν_Max Step 5
+                    For j As Integer = 0 To CONGET_TXT_END_OFFSET Step 5
                         With Me.Cls_CtrlInfo.Cls_TextBox(i + j)
                             '配置位置を決定
                             .SetLabel.Left = Me.IntCls_OneTexthorizontalSpace
