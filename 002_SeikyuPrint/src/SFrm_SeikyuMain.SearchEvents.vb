@@ -463,17 +463,17 @@ SearchGetCustomerOneDataEventHandler_Next:
                     ' other style leaves both file numbers at 0.
                     Select Case IntCls_DenpyouSaikenStyle
                         Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
-                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(37)
-                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(38)
+                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_UriageDenpyou)
+                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_UriageMeisai)
                         Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
-                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(32)
-                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(33)
+                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_NyukinDenpyou)
+                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_NyukinMeisai)
                         Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siire
-                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(39)
-                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(40)
+                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_SiireDenpyou)
+                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_SiireMeisai)
                         Case NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Siharai
-                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(41)
-                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(42)
+                            .Int_HeaderFileNo(0) = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_SiharaiDenpyou)
+                            .Int_MeisaiFileNo(0) = ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_SiharaiMeisai)
                     End Select
 
                     ReDim .Int64_HeaderRecodeNo(0)
