@@ -472,7 +472,7 @@ Partial Public Class SFrm_SeikyuMain
 
                 ' The array is replaced without releasing earlier entries; only the False branch
                 ' disposes them. Its 39 slots, 0 to 38, are indexed by table number.
-                ReDim Cls_HelpList(38)
+                ReDim Cls_HelpList(NSDSystemTable.TableNo.MaxIndex)
 
                 'マスターテーブル№の記憶用ワークを初期化
                 enmWork_TableNo = NSDSystemTable.TableNo.Tbl_ServerKanri
@@ -505,7 +505,7 @@ Partial Public Class SFrm_SeikyuMain
 
                                 Select Case enmWork_TableNo
                                     Case NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
-                                        .CallSourceMainTableNo = 37
+                                        .CallSourceMainTableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou
                                 End Select
 
                                 AddHandler .Event_HelpListResult, AddressOf HelpListResultEvent
@@ -513,7 +513,7 @@ Partial Public Class SFrm_SeikyuMain
                     End Select
                     ' Enum values are stepped through their integer form.
                     enmWork_TableNo = CType(CInt(enmWork_TableNo) + 1, NSDSystemTable.TableNo)
-                Loop Until (CInt(enmWork_TableNo) > 38)
+                Loop Until (CInt(enmWork_TableNo) > NSDSystemTable.TableNo.MaxIndex)
 
             End If
 
