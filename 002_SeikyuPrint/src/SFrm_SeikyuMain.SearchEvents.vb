@@ -447,8 +447,6 @@ SearchGetCustomerOneDataEventHandler_Next:
 
                 Cls_Sender.ReadOk = True
 
-                Dim L_Obj_Data As Object = Nothing
-                Dim L_Int_DenpyouDataCnt As Integer = 0
                 Dim L_Int_CNum As Integer = 0
                 ' KeysList holds the header record numbers of the slips to print.
                 Dim L_Int64_HRNo As Int64 = CType(Cls_Sender.KeysList(L_Int_Num), Int64)
