@@ -506,20 +506,20 @@ Partial Public Class SFrm_SeikyuMain
                                                 Case CYRIBEXSystemTable.NSDCustomerGroup_Info.NSD_CalcPrint_HasuuStyle.Style_Up
                                                     ' Rounds up only when a fraction remains. A whole
                                                     ' value such as 120 stays 120.
-                                                    If CDec(Fix(Work_Tax)) <> Work_Tax Then
+                                                    If Fix(Work_Tax) <> Work_Tax Then
                                                         Work_Tax = Fix(Work_Tax) + 1
                                                     End If
                                                     .Int_UriageTax += Fix(Work_Tax)
 
-                                                    If CDec(Fix(Work_Tax1)) <> Work_Tax1 Then
+                                                    If Fix(Work_Tax1) <> Work_Tax1 Then
                                                         Work_Tax1 = Fix(Work_Tax1) + 1
                                                     End If
                                                     .Int_UriageTax1 += Fix(Work_Tax1)
-                                                    If CDec(Fix(Work_Tax2)) <> Work_Tax2 Then
+                                                    If Fix(Work_Tax2) <> Work_Tax2 Then
                                                         Work_Tax2 = Fix(Work_Tax2) + 1
                                                     End If
                                                     .Int_UriageTax2 += Fix(Work_Tax2)
-                                                    If CDec(Fix(Work_Tax3)) <> Work_Tax3 Then
+                                                    If Fix(Work_Tax3) <> Work_Tax3 Then
                                                         Work_Tax3 = Fix(Work_Tax3) + 1
                                                     End If
                                                     .Int_UriageTax3 += Fix(Work_Tax3)
