@@ -48,12 +48,12 @@ Partial Public Class SFrm_SeikyuMain
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub RestTextStdFont()
-        Dim LngDummy As Integer
+        Dim IntTextBoxIndex As Integer
         Try
             ' If Cls_TextBox is Nothing the loop throws, the Catch swallows it, and no font is
             ' reset.
-            For LngDummy = 0 To Cls_TextBox.Length - 1
-                Cls_TextBox(LngDummy).ResetStdFont()
+            For IntTextBoxIndex = 0 To Cls_TextBox.Length - 1
+                Cls_TextBox(IntTextBoxIndex).ResetStdFont()
             Next
         Catch ex As Exception
         End Try
@@ -74,14 +74,14 @@ Partial Public Class SFrm_SeikyuMain
             Dim Bln_IsSample As Boolean
             Dim Style As NSDDenpyouPrint.NSD_Seikyu_PrintItem_Style
             Dim MeisaiMaxCount As Integer
-            Dim IntLngDummy As Integer
+            Dim IntNyukinMeisaiIndex As Integer
             Dim LngKey As Long '現在の処理キー
             Dim SaikenStyle As NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE
 
             Dim Nyuukin_Data As NSDDataFile.NSD_DENPYOU_DATA_STYLE_INFO
             Dim NyuukinModoshi As Integer
-            Dim IntLngDummy1 As Integer
-            Dim IntLngDummy2 As Integer
+            Dim IntDenpyouIndex As Integer
+            Dim IntMeisaiStart As Integer
 
             Dim NyukinInfo As NSDDenpyouPrint.NSD_NYUKIN_DENPYOU_INFO
             Dim NyukinTotalInfo As NSDDenpyouPrint.NSD_NYUKIN_DENPYOU_INFO
@@ -89,7 +89,7 @@ Partial Public Class SFrm_SeikyuMain
 
             Dim Uriage_Data As NSDDataFile.NSD_DENPYOU_DATA_STYLE_INFO
             Dim UriageModoshi As Boolean
-            Dim IntLngDummy3 As Integer
+            Dim IntUriageMeisaiIndex As Integer
             Dim Bln_PrintLineUriage_PageTotal As Boolean '売上 ページ計行印字フラグ
             Dim Int_Uriage_PageTotal_Money As Int64 '売上　ページ計金額格納
 
@@ -193,8 +193,8 @@ Partial Public Class SFrm_SeikyuMain
                                     ' point across pages: the next payment slip, and the next
                                     ' detail row inside it. A slip that fills the page part way
                                     ' through is picked up at that row on the next page.
-                                    For IntLngDummy1 = .NyuukinDenpyouCount To .Nyuukin_SearchKeyList.Length - 1
-                                        LngKey = .Nyuukin_SearchKeyList(IntLngDummy1).Int64_RecodeNo
+                                    For IntDenpyouIndex = .NyuukinDenpyouCount To .Nyuukin_SearchKeyList.Length - 1
+                                        LngKey = .Nyuukin_SearchKeyList(IntDenpyouIndex).Int64_RecodeNo
 
                                         Nyuukin_Data = Nothing
                                         SaikenStyle = NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Nyukin
@@ -215,14 +215,14 @@ Partial Public Class SFrm_SeikyuMain
                                             NyukinInfo.Str_DenpyouNo = .Str_JisyaDenpyouNo
                                         End With
 
-                                        IntLngDummy2 = .NyuukinMeisaiCount
-                                        For IntLngDummy = IntLngDummy2 To Nyuukin_Data.Cls_MeisaiData.Length - 1
+                                        IntMeisaiStart = .NyuukinMeisaiCount
+                                        For IntNyukinMeisaiIndex = IntMeisaiStart To Nyuukin_Data.Cls_MeisaiData.Length - 1
                                             ' The count moves on before the row is placed. After a
                                             ' page-full jump it therefore points at the first row
                                             ' not yet printed.
                                             .NyuukinMeisaiCount += 1
 
-                                            With DirectCast(Nyuukin_Data.Cls_MeisaiData(IntLngDummy), NSDSystemTable.NSDTbl_NyuukinMeisai)
+                                            With DirectCast(Nyuukin_Data.Cls_MeisaiData(IntNyukinMeisaiIndex), NSDSystemTable.NSDTbl_NyuukinMeisai)
                                                 '入金伝票の１行に表示する内容情報をセットする
                                                 NyukinInfo.Int_SettingIndex = NyuukinModoshi
                                                 ' NyuukinModoshi is the next free row on this page.
@@ -303,8 +303,8 @@ Label_NyuukinEnd:
                                         ' previous slip's values.
                                         UriageInfo = New NSDDenpyouPrint.NSD_URIAGE_DENPYOU_INFO
 
-                                        For IntLngDummy1 = .UriageDenpyouCount To .Uriage_SearchKeyList.Length - 1
-                                            LngKey = .Uriage_SearchKeyList(IntLngDummy1).Int64_RecodeNo
+                                        For IntDenpyouIndex = .UriageDenpyouCount To .Uriage_SearchKeyList.Length - 1
+                                            LngKey = .Uriage_SearchKeyList(IntDenpyouIndex).Int64_RecodeNo
                                             Uriage_Data = Nothing
                                             SaikenStyle = NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_Uriage
                                             If NSDPrn.ReadDenpyouData(LngKey, SaikenStyle, Uriage_Data) = False Then
@@ -320,8 +320,8 @@ Label_NyuukinEnd:
                                             ' slip on this page. This includes the first resumed
                                             ' row of a slip carried over from the last page.
                                             UriageModoshi = True
-                                            IntLngDummy2 = .UriageMeisaiCount
-                                            For IntLngDummy3 = IntLngDummy2 To Uriage_Data.Cls_MeisaiData.Length - 1
+                                            IntMeisaiStart = .UriageMeisaiCount
+                                            For IntUriageMeisaiIndex = IntMeisaiStart To Uriage_Data.Cls_MeisaiData.Length - 1
                                                 .UriageMeisaiCount = .UriageMeisaiCount + 1
 
                                                 UriageInfo.Int_SettingIndex = NyuukinModoshi
@@ -332,7 +332,7 @@ Label_NyuukinEnd:
                                                 ' runs first, so a full page always stops before
                                                 ' this check.
                                                 Bln_PrintLineUriage_PageTotal = False
-                                                .Set_Print_Seikyuusyo_Uriage(Cls_SeikyuLayoutInfo(IntCls_SeikyuCustomerHeaderKind), UriageInfo, Uriage_Data, IntLngDummy3, Int_Uriage_PageTotal_Money, UriageModoshi, Bln_PrintLineUriage_PageTotal)
+                                                .Set_Print_Seikyuusyo_Uriage(Cls_SeikyuLayoutInfo(IntCls_SeikyuCustomerHeaderKind), UriageInfo, Uriage_Data, IntUriageMeisaiIndex, Int_Uriage_PageTotal_Money, UriageModoshi, Bln_PrintLineUriage_PageTotal)
                                                 NyuukinModoshi += 1
 
                                                 'ページに印字できないため、一旦抜ける。

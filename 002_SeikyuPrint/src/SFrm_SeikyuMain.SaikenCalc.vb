@@ -31,7 +31,7 @@ Partial Public Class SFrm_SeikyuMain
 
         Dim InCls_NowDenpyouInfo As CYRIBEX_DenpyoDataInfo
         Dim InCls_NowDataUriage As CYRIBEXUriageDenpyou
-        Dim Str_GoodsLinkNO As Long
+        Dim Int64_GoodsLinkNO As Long
 
 
         InCls_NowDenpyouInfo = Nothing
@@ -310,10 +310,10 @@ Partial Public Class SFrm_SeikyuMain
                                                     IntSub_DenpyouTaxKind = CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo.CYRIBEX_GoodsTaxKbn.Tax_Excluded_1
 
                                                     GoodOBJ = Nothing
-                                                    Str_GoodsLinkNO = ConvertInt64(InCls_NowUriageMeisaiArray(IntSub_DenpyouTaxCnt).Str_Goods_LinkNo)
+                                                    Int64_GoodsLinkNO = ConvertInt64(InCls_NowUriageMeisaiArray(IntSub_DenpyouTaxCnt).Str_Goods_LinkNo)
                                                     IntSub_DBNoWork = CYRIBEXSystemTable.TableNo.Tbl_GoodsCommonInfo
 
-                                                    If ClsPub_DataFile.Read_TableDataFile(GoodOBJ, IntSub_DBNoWork, Str_GoodsLinkNO) = True Then
+                                                    If ClsPub_DataFile.Read_TableDataFile(GoodOBJ, IntSub_DBNoWork, Int64_GoodsLinkNO) = True Then
                                                         With CType(GoodOBJ, CYRIBEXSystemTable.NSDTbl_GoodsCommonInfo)
                                                             ' The stored tax kind is mapped onto the three
                                                             ' excluded-tax buckets. Tax_Included_1 is folded
