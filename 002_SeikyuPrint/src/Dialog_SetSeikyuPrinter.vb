@@ -138,7 +138,6 @@ Public Class Dialog_SetSeikyuPrinter
             Dim intSetSelectedIndex As Integer = 0
             With Me.Cmb_PrinterName
                 .Items.Clear()
-                Dim intCnt As Integer = 0
                 Dim intIndex As Integer = -1
                 'プリンター未指定用の空項目を追加
                 .Items.Add("")
@@ -478,7 +477,6 @@ Public Class Dialog_SetSeikyuPrinter
             End With
 
             With Me.Cmb_PaperKind
-                Dim intSetSelectedIndex As Integer = -1
                 Dim intRawKind As Integer = -1
                 If Cls_SPSInfo IsNot Nothing Then
                     intRawKind = Cls_SPSInfo.Int_PaperKind
