@@ -1558,7 +1558,7 @@ Public Class Dialog_SeikyuPrnLayout
                     Exit Sub
                 End If
                 Dim MsgStr As String = Nothing
-                MsgStr = "「" & CType(.TabPages(.SelectedIndex), TabPage).Text & "」の印刷情報を標準に戻します。" & vbCrLf
+                MsgStr = "「" & .TabPages(.SelectedIndex).Text & "」の印刷情報を標準に戻します。" & vbCrLf
                 MsgStr = MsgStr & "よろしいですか？"
                 If Mdl_Msg.CYRIBEXMsgBox(MsgStr, _
                         MessageBoxButtons.YesNo, Nothing, MessageBoxIcon.Question, _
