@@ -765,8 +765,7 @@ Public Class Dialog_SeikyuPrnLayout
                                     ' Only Style_TitleNameAndData shows as linked to data; every
                                     ' other style shows as fixed. The cell text is only a label,
                                     ' and the raw style is kept in Tag.
-                                    Dim NIS As CYRIBEXClass.NSD_PrintOutItem_Style = EntryItem(Int_Index, 0).Int_ItemStyle
-                                    Select Case NIS
+                                    Select Case EntryItem(Int_Index, 0).Int_ItemStyle
                                         Case CYRIBEXClass.NSD_PrintOutItem_Style.Style_TitleNameAndData
                                             .Value = "データ連動"
                                         Case Else
