@@ -406,20 +406,20 @@ Public Class Dialog_SeikyuPrnLayout_Detail
 
     Private Sub Chk_DayChange_CheckedChanged_Sub()
         Try
-            Dim int As Boolean
+            Dim BlnTmp_DayChange As Boolean
 
-            int = Chk_DayChange.Checked
+            BlnTmp_DayChange = Chk_DayChange.Checked
 
-            Txt_DayChangeFormat.Enabled = int
-            Lbl_DayChangeFormat.Enabled = int
+            Txt_DayChangeFormat.Enabled = BlnTmp_DayChange
+            Lbl_DayChangeFormat.Enabled = BlnTmp_DayChange
             ' Date conversion and the general format are exclusive in the dialog. Both values are
             ' still saved on OK whatever is checked.
-            Txt_ChangeFormat.Enabled = Not int
-            Txt_Sample1.Enabled = Not int
-            Txt_Sample2.Enabled = Not int
-            Lbl_ChangeFormat.Enabled = Not int
-            Lbl_ChangeFormatValue.Enabled = Not int
-            Lbl_ChangeFormatValue2.Enabled = Not int
+            Txt_ChangeFormat.Enabled = Not BlnTmp_DayChange
+            Txt_Sample1.Enabled = Not BlnTmp_DayChange
+            Txt_Sample2.Enabled = Not BlnTmp_DayChange
+            Lbl_ChangeFormat.Enabled = Not BlnTmp_DayChange
+            Lbl_ChangeFormatValue.Enabled = Not BlnTmp_DayChange
+            Lbl_ChangeFormatValue2.Enabled = Not BlnTmp_DayChange
 
         Catch ex As Exception
 
