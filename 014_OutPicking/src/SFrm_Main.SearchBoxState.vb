@@ -118,7 +118,6 @@ Partial Public Class SFrm_Main
                                     End With
 
                                     With Me.Cls_CtrlInfo.Cls_Button_Help(i + intJCnt)
-                                        Dim w As Integer = .Width
                                         .Top = Me.Cls_CtrlInfo.Cls_TextBox(i + intJCnt).SetTextBox.Top
                                         .Left = intLeft
                                     End With
@@ -178,7 +177,6 @@ Partial Public Class SFrm_Main
                                                 Dim intLeft As Integer = .SetTextBox.Left + .SetTextBox.Width
                                                 .SetButton = Me.Cls_CtrlInfo.Cls_Button_Help(i + intJCnt)
                                                 With Me.Cls_CtrlInfo.Cls_Button_Help(i + intJCnt)
-                                                    Dim w As Integer = .Width
                                                     .Top = Me.Cls_CtrlInfo.Cls_TextBox(i + intJCnt).SetTextBox.Top
                                                     .Left = intLeft
                                                 End With
@@ -335,7 +333,6 @@ Partial Public Class SFrm_Main
                                     End With
 
                                     With Me.Cls_CtrlInfo.Cls_Button_Help(i + j)
-                                        Dim w As Integer = .Width
                                         .Top = Me.Cls_CtrlInfo.Cls_TextBox(i + j).SetTextBox.Top
                                         .Left = intLeft
                                     End With
@@ -388,7 +385,6 @@ Partial Public Class SFrm_Main
                                                 Dim intLeft As Integer = .SetTextBox.Left + .SetTextBox.Width
                                                 .SetButton = Me.Cls_CtrlInfo.Cls_Button_Help(i + j)
                                                 With Me.Cls_CtrlInfo.Cls_Button_Help(i + j)
-                                                    Dim w As Integer = .Width
                                                     .Top = Me.Cls_CtrlInfo.Cls_TextBox(i + j).SetTextBox.Top
                                                     .Left = intLeft
                                                 End With

@@ -16,7 +16,6 @@ Partial Public Class SFrm_Main
             Dim IntStartPos As Integer = 0
 
             With Mdl_Common.ClsPub_Table.MyCompanyInfo
-                Dim EnumDenyoStyle As NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND = NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Unknown
                 ' Fifteen slots indexed by DenpyouLargeStyle, so each large style is counted once
                 ' even when several exclusive styles share it. A style value above 14 throws, and
                 ' the Catch leaves Cmb_Suu unchanged.
@@ -89,7 +88,6 @@ Partial Public Class SFrm_Main
                     End If
                 Next
 
-                Dim StrArySuuStyle() As String = Nothing
                 ' StrOutSuu and IntStartPos hold only the last recognised style, so they are used
                 ' only when exactly one style is enabled.
                 If IntRowCnt = 1 Then
