@@ -409,7 +409,6 @@ Public Class Dialog_PickingOutData
             '----------変数----------
             Dim IntLocal_Col As Integer = 0                         '列カウンタ
             Dim IntLocal_Row As Integer = 0                         '行カウンタ
-            Dim IntLocal_ID As Integer = 0                          'ID確保
 
             '行列の設定
             With DGV_Data
