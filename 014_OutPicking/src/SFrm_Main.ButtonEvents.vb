@@ -118,7 +118,7 @@ Partial Public Class SFrm_Main
                         Dim ByteArr_Data As Object = Nothing
                         Dim Int_DataSize As Integer = 0
                         If ClsPub_DataFile.Read_DataFile(ByteArr_Data, Int_DataSize, Cls_FileInfo.FileNo,
-                                CType(.SearchKeyList(0).Int64_RecodeNo, Long), Nothing) = True Then
+                                .SearchKeyList(0).Int64_RecodeNo, Nothing) = True Then
                             Dim Arr_FromReturnFields() As String = Nothing
                             ' ReturnFieldNo wins over FieldNo when set. "+" splits the parts that
                             ' are joined in order. Within a part, "O" splits alternatives, and the
