@@ -314,32 +314,32 @@ Partial Public Class SFrm_Main
     ''' <remarks></remarks>
     Private Sub TextBox_LostFocus_Sub(ByVal sender As Object)
 
-        Dim StrVal_Code As Integer
+        Dim IntGroupNo As Integer
 
         Try
 
             TextBox_BorderColor(CType(sender, NSDTextBox), False)
 
             If sender.Equals(Cls_CustomerGroupText) Then
-                StrVal_Code = 0
+                IntGroupNo = 0
                 If IsNumeric(Txt_CustomerGroup.Text) Then
                     ' Text such as "1e10" passes IsNumeric but overflows Integer, and the Catch
                     ' below then leaves both group fields unchanged. Fractional text is rounded by
                     ' the implicit conversion.
-                    StrVal_Code = Txt_CustomerGroup.Text
+                    IntGroupNo = Txt_CustomerGroup.Text
                 End If
-                Select Case StrVal_Code
+                Select Case IntGroupNo
                     ' Valid codes run from 0 to Length - 1, so with five groups "7" or "-1"
                     ' becomes 0. If the group table is empty the range is 0 to -1, every code
                     ' falls back to 0, and the lookup of Cls_Item(0) throws into the Catch.
                     Case Is < 0, Is > ClsPub_Table.MyCustomerGroupInfo.Cls_Item.Length - 1
-                        StrVal_Code = 0
+                        IntGroupNo = 0
                 End Select
 
                 ' The normalised code is written back, so text that is not numeric or is out of
                 ' range shows as 0.
-                Cls_CustomerGroupList.GroupNoCodeTextBox.SetTextBox.Text = StrVal_Code
-                Cls_CustomerGroupList.GroupNameLabel.Text = ClsPub_Table.MyCustomerGroupInfo.Cls_Item(StrVal_Code).Str_Name
+                Cls_CustomerGroupList.GroupNoCodeTextBox.SetTextBox.Text = IntGroupNo
+                Cls_CustomerGroupList.GroupNameLabel.Text = ClsPub_Table.MyCustomerGroupInfo.Cls_Item(IntGroupNo).Str_Name
             End If
         Catch ex As Exception
         End Try

@@ -78,14 +78,14 @@ Partial Public Class SFrm_Main
                 Dim StrLocal_OneKey As String = Nothing
 
                 'ヘルプ検索のためのデータをあらかじめ取得
-                Dim IntLocal_HelpKeyCheck As Boolean = False
+                Dim BlnLocal_HelpKeyCheck As Boolean = False
                 ' A table number of -1 or 0 means no linked table. Any other value first looks up
                 ' one record in that table to supply the first search key.
                 Select Case ClsPrv_FileInfo.SearchInfo(IntCls_SearchInfoNo).SearchHelpDispInfo.HelpListTableNo(0)
                     Case -1, 0
                         'デフォルト以外（伝票データ以外）を対象とする
                     Case Else
-                        IntLocal_HelpKeyCheck = True
+                        BlnLocal_HelpKeyCheck = True
                         Dim IntLocal_CheckField As Integer = 0
                         Dim ClsLocal_TableNo As NSDSystemTable.TableNo = ClsPrv_FileInfo.SearchInfo(IntCls_SearchInfoNo).SearchHelpDispInfo.HelpListTableNo(0)
                         Dim ClsLocal_AfterFileInfo As NSDDataFile.NSD_DataFileInfo = ClsPub_DataFile.GetFileInfo(ClsLocal_TableNo)
@@ -181,7 +181,7 @@ Partial Public Class SFrm_Main
                     GetStyleEnd(i) = NSDDataFile.NSD_SEARCH_GET_STYLE.GET_LT_EQUAL
                 Next
 
-                If IntLocal_HelpKeyCheck Then
+                If BlnLocal_HelpKeyCheck Then
                     '検索キー１つ目の検索条件 （比較を行う項目）
                     GetStyleStart(0) = NSDDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
                     GetStyleEnd(0) = NSDDataFile.NSD_SEARCH_GET_STYLE.GET_EQUAL
@@ -271,7 +271,7 @@ Partial Public Class SFrm_Main
                                             ' When the linked lookup ran, the first key is exact
                                             ' (GET_EQUAL at 240) and is filled from the found
                                             ' record number instead of the first text box.
-                                            If k = 0 AndAlso IntLocal_HelpKeyCheck <> False Then
+                                            If k = 0 AndAlso BlnLocal_HelpKeyCheck <> False Then
                                                 '伝票集計ヘルプリスト２つ目も見る
 
                                                 ClsLocal_SearchKeyFieldsInfo(j).Item(k).SearchData(0) &= StrLocal_OneKey
