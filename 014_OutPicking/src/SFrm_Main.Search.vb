@@ -545,8 +545,7 @@ Partial Public Class SFrm_Main
                                         ' throw, the exception is swallowed and the remaining
                                         ' entries are left unset. Flag "0" takes the box's Tag;
                                         ' any other flag takes its text.
-                                        Dim StrLocal_CheckFlg As String = StrLocal_CheckStyle(j)
-                                        Select Case StrLocal_CheckFlg
+                                        Select Case StrLocal_CheckStyle(j)
                                             Case "0"
                                                 If Cls_CtrlInfo.Cls_TextBox(j).SetTextBox.Tag IsNot Nothing Then .SearchData(0) &= Cls_CtrlInfo.Cls_TextBox(j).SetTextBox.Tag
                                             Case "1"
