@@ -577,8 +577,8 @@ Partial Public Class SFrm_UriagesyuukeiMain
                     ' Indices run from 0 to 38, so a table number up to 38 can index the array
                     ' directly. Only Tbl_CustomerCommonInfo gets a list; every other slot stays
                     ' Nothing.
-                    ReDim Cls_HelpList(38)
-                    For NSDTable = NSDSystemTable.TableNo.Tbl_ServerKanri To 38
+                    ReDim Cls_HelpList(NSDSystemTable.TableNo.MaxIndex)
+                    For NSDTable = NSDSystemTable.TableNo.Tbl_ServerKanri To NSDSystemTable.TableNo.MaxIndex
                         Select Case NSDTable
                             ' The server and client management tables are skipped on purpose and
                             ' get no help list.
@@ -601,7 +601,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
                                         Case NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
 
                                             ' 呼び出し元：取引先選択
-                                            .CallSourceMainTableNo = 37
+                                            .CallSourceMainTableNo = NSDSystemTable.TableNo.Tbl_UriageDenpyou
                                     End Select
 
 
