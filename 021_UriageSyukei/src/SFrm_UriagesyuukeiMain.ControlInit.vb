@@ -27,10 +27,10 @@ Partial Public Class SFrm_UriagesyuukeiMain
             '2019/11/19　得意先単位の集計追加
             Dim styleCustomerTotal As NSD_PG_CustomerTotalStyle
             Dim styleCustomerTotal_IDX As NSD_PG_CustomerTotalStyle
-            Dim site As NSD_PG_CustomerTotalStyleInfo
+            Dim styleCustomerTotal_Info As NSD_PG_CustomerTotalStyleInfo
 
             Dim PatterStyle_IDX As NSD_PG_OutColNo
-            Dim site_pat As NSD_PG_OutColNoInfo
+            Dim PatternStyle_Info As NSD_PG_OutColNoInfo
 
             Dim DataInfoObj As NSDClass.NSD_ControlInfo
 
@@ -84,25 +84,25 @@ Partial Public Class SFrm_UriagesyuukeiMain
                     ' Style_Chain.
                     For styleCustomerTotal_IDX = 0 To styleCustomerTotal
                         'サイトルクラスのnew
-                        site = New NSD_PG_CustomerTotalStyleInfo
+                        styleCustomerTotal_Info = New NSD_PG_CustomerTotalStyleInfo
                         ' The loop starts at 0 and adds one item per style value, so a combo
                         ' item's index equals its IntCls_StyleNo.
-                        site.IntCls_StyleNo = styleCustomerTotal_IDX
+                        styleCustomerTotal_Info.IntCls_StyleNo = styleCustomerTotal_IDX
 
                         Select Case styleCustomerTotal_IDX
                             Case NSD_PG_CustomerTotalStyle.Style_Tokuisaki
-                                site.StrCls_Name = "得意先"
+                                styleCustomerTotal_Info.StrCls_Name = "得意先"
                             Case NSD_PG_CustomerTotalStyle.Style_Seikyusaki
-                                site.StrCls_Name = "一次店"
+                                styleCustomerTotal_Info.StrCls_Name = "一次店"
                             Case NSD_PG_CustomerTotalStyle.Style_3Jiten
-                                site.StrCls_Name = "三次店"
+                                styleCustomerTotal_Info.StrCls_Name = "三次店"
                             Case NSD_PG_CustomerTotalStyle.Style_Otodoke
-                                site.StrCls_Name = "お届先"
+                                styleCustomerTotal_Info.StrCls_Name = "お届先"
                             Case NSD_PG_CustomerTotalStyle.Style_Chain
-                                site.StrCls_Name = "チェーン店"
+                                styleCustomerTotal_Info.StrCls_Name = "チェーン店"
                         End Select
 
-                        .Items.Add(site)
+                        .Items.Add(styleCustomerTotal_Info)
                     Next
 
                     '選択コンボボックスの最上位を設定
@@ -135,19 +135,19 @@ Partial Public Class SFrm_UriagesyuukeiMain
                     ' pattern value minus ColNo_Group_SeikyuDay_Customer.
                     For PatterStyle_IDX = NSD_PG_OutColNo.ColNo_Group_SeikyuDay_Customer To NSD_PG_OutColNo.ColNo_Group_Customer_SeikyuDay
                         'サイトルクラスのnew
-                        site_pat = New NSD_PG_OutColNoInfo
-                        site_pat.IntCls_OutColNo = PatterStyle_IDX
+                        PatternStyle_Info = New NSD_PG_OutColNoInfo
+                        PatternStyle_Info.IntCls_OutColNo = PatterStyle_IDX
 
                         Select Case PatterStyle_IDX
                             Case NSD_PG_OutColNo.ColNo_Group_SeikyuDay_Customer
-                                site_pat.StrCls_Name = "グループ - 請求日 - 取引先"
+                                PatternStyle_Info.StrCls_Name = "グループ - 請求日 - 取引先"
 
                             Case NSD_PG_OutColNo.ColNo_Group_Customer_SeikyuDay
-                                site_pat.StrCls_Name = "グループ - 取引先 - 請求日"
+                                PatternStyle_Info.StrCls_Name = "グループ - 取引先 - 請求日"
 
                         End Select
 
-                        .Items.Add(site_pat)
+                        .Items.Add(PatternStyle_Info)
                     Next
 
                     '選択コンボボックスの最上位を設定
