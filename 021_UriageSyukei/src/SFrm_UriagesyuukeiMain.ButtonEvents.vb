@@ -30,7 +30,6 @@ Partial Public Class SFrm_UriagesyuukeiMain
                 Dim IntLoop_Cnt As Integer
                 Dim IntVal_Index As CYRIBEX_SE_Index
                 Dim IntVal_TargetIndex As Integer
-                Dim IntLoop_ListCnt As Integer
 
                 Dim Cls_SetSarchArgInfo As NSD_PG_SetSearchArgumentInfo
 
