@@ -951,8 +951,6 @@ Public Class WaitAnime
             Dim IntVal_FillAngle As Integer      '塗りつぶしをする領域の角度。
             Dim IntVal_X As Single
             Dim IntVal_Y As Single
-            Dim SngVal_FillWidth As Single
-            Dim SngVal_FillHeight As Single
             Dim Br_Buf As SolidBrush = Nothing
             Dim Pn_buf As Pen = Nothing
 
