@@ -361,8 +361,7 @@ Partial Public Class CYRIBEXListView
                     ' &H600 is HDF_SORTUP (&H400) Or HDF_SORTDOWN (&H200). Clearing both first
                     ' means only one arrow is ever set, and SORT_NOTHING leaves none.
                     ClsLoc_HD_ITEM.fmt = ClsLoc_HD_ITEM.fmt And (Not &H600) 'HDF_SORTDOWN と HDF_SORTUP を解除
-                    Dim ClsLoc_ItemSort As CYRIBEX_LV_ITEM_SORT = IntVal_SortNo
-                    Select Case ClsLoc_ItemSort
+                    Select Case IntVal_SortNo
                         Case CYRIBEX_LV_ITEM_SORT.SORT_UP
                             ClsLoc_HD_ITEM.fmt = ClsLoc_HD_ITEM.fmt Or CYRIBEX_HDF.HDF_SORTUP
                             Exit Select
