@@ -569,8 +569,6 @@ Public Class SFrm_Main
 
             Dim strMngFileName As String = ClsDtFile.GetManagementFileName
 
-            Dim StrOldFolderName As String = ClsFile.DeleteLastDirectorySeparatorChar(ClsPub_PgInfo.Str_SystemDataFolder)
-
             Dim Str_MngRecFullFilePath_Ver001 As String = ClsFile.AddLastDirectorySeparatorChar(ClsPub_PgInfo.Str_SystemDataFolder) & strMngFileName
 
             Dim BlnExit As Boolean = False
