@@ -275,7 +275,7 @@ Public Class SFrm_Main
                 End If
             Else
 
-                ' StyleInfo counts up from STYLE_UNKNOWN to the value 3, but only the Uriage and
+                ' StyleInfo counts up from STYLE_UNKNOWN to MaxIndex, but only the Uriage and
                 ' Nyukin steps open a dialog. This depends on the numeric order of the enum, so
                 ' reordering its members changes which dialogs appear.
                 Dim StyleInfo As NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE = NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_UNKNOWN
@@ -312,7 +312,7 @@ Public Class SFrm_Main
 
                     End Select
                     StyleInfo = StyleInfo + 1
-                Loop While StyleInfo <= 3
+                Loop While StyleInfo <= NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.MaxIndex
 
                 DenpyouNoAdd = True
 
