@@ -452,7 +452,7 @@ Public Class Dialog_InputWrite
             Dim Str_WriteDay1 As String = Nothing
             Dim Str_WriteDay2 As String = Nothing
             Dim Str_WriteDay3 As String = Nothing
-            Dim Bln_Name001 As Boolean = False
+            Dim Bln_HasuuVisible As Boolean = False
             Dim Strs_Day2() As String = {"", "", ""}
             Dim Strs_Day3() As String = {"", "", "", ""}
 
@@ -466,7 +466,7 @@ Public Class Dialog_InputWrite
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01
                     Str_WriteDay1 = "日付"
                     Str_WriteDay2 = "納期"
-                    Bln_Name001 = True
+                    Bln_HasuuVisible = True
                     Strs_Day2(0) = "日付"
                     Strs_Day2(1) = "納期"
                     Strs_Day3(0) = "日付"
@@ -476,7 +476,7 @@ Public Class Dialog_InputWrite
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02
                     Str_WriteDay1 = "発注日"
                     Str_WriteDay2 = "納品予定日"
-                    Bln_Name001 = True
+                    Bln_HasuuVisible = True
                     Strs_Day2(0) = "発注日"
                     Strs_Day2(1) = "納品予定日"
                     Strs_Day3(0) = "発注日"
@@ -485,7 +485,7 @@ Public Class Dialog_InputWrite
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu
                     Str_WriteDay1 = "発行年月日"
                     Str_WriteDay2 = "受領年月日"
-                    Bln_Name001 = True
+                    Bln_HasuuVisible = True
                     Strs_Day2(0) = "発行年月日"
                     Strs_Day2(1) = "受領年月日"
                     Strs_Day3(0) = "発行年月日"
@@ -493,7 +493,7 @@ Public Class Dialog_InputWrite
                     Strs_Day3(2) = "請求日"
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi
                     Str_WriteDay1 = "年月日"
-                    Bln_Name001 = True
+                    Bln_HasuuVisible = True
                     Strs_Day2(0) = "仕入年月日"
                     Strs_Day2(1) = "卸年月日"
                     Strs_Day3(0) = "仕入年月日"
@@ -515,7 +515,7 @@ Public Class Dialog_InputWrite
                         .Items.Add(Str_WriteDay2)
                     End With
 
-                    Bln_Name001 = True
+                    Bln_HasuuVisible = True
                     Strs_Day2(0) = "発注日"
                     Strs_Day2(1) = "年月日"
                     Strs_Day2(2) = "実納品日"
@@ -525,26 +525,26 @@ Public Class Dialog_InputWrite
                     Strs_Day3(3) = "請求日"
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C
                     Str_WriteDay1 = "年月日"
-                    Bln_Name001 = True
+                    Bln_HasuuVisible = True
                     Strs_Day2(0) = "年月日"
                     Strs_Day3(0) = "年月日"
                     Strs_Day3(1) = "請求日"
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E
                     Str_WriteDay1 = "出荷日"
-                    Bln_Name001 = True
+                    Bln_HasuuVisible = True
                     Strs_Day2(0) = "出荷日"
                     Strs_Day3(0) = "出荷日"
                     Strs_Day3(1) = "請求日"
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports
                     Str_WriteDay1 = "年月日"
-                    Bln_Name001 = False
+                    Bln_HasuuVisible = False
                     Strs_Day2(0) = "年月日"
                     Strs_Day3(0) = "年月日"
                     Strs_Day3(1) = "請求日"
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround
                     Str_WriteDay1 = "発注日"
                     Str_WriteDay2 = "納品日"
-                    Bln_Name001 = True
+                    Bln_HasuuVisible = True
                     Strs_Day2(0) = "発注日"
                     Strs_Day2(1) = "納品日"
                     Strs_Day2(2) = "実納品日"
@@ -686,15 +686,15 @@ Public Class Dialog_InputWrite
                 IntLct_Bottom = IntLct_Bottom + .Height + 4
             End With
             With Lbl_Denpyou_08
-                ' Only Sports sets Bln_Name001 to False, which hides the cost rounding choice. For
+                ' Only Sports sets Bln_HasuuVisible to False, which hides the cost rounding choice. For
                 ' Sports, Int_HasuuStyle is still saved from the hidden combo.
-                .Enabled = Bln_Name001
-                .Visible = Bln_Name001
+                .Enabled = Bln_HasuuVisible
+                .Visible = Bln_HasuuVisible
                 .Top = IntLct_Bottom + 10
             End With
             With Cmb_Denpyou_08
-                .Enabled = Bln_Name001
-                .Visible = Bln_Name001
+                .Enabled = Bln_HasuuVisible
+                .Visible = Bln_HasuuVisible
                 .Top = IntLct_Bottom + 6
             End With
             ' The unit-price correction option exists only for Kashi. It is placed 10 pixels below
