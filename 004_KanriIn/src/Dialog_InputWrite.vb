@@ -285,7 +285,7 @@ Public Class Dialog_InputWrite
                     Dim Int_TgtTable As NSDSystemTable.TableNo
 
                     For i As Integer = 0 To ClsPub_DataFile.UseTableName.Count - 1
-                        IntTmp_FileNo = CType(CType(ClsPub_DataFile.UseTableName(i), NSDDataFile.NSD_DataFileInfoName).FileNo, NSDDataFile.NSD_FILE_NO)
+                        IntTmp_FileNo = CType(ClsPub_DataFile.UseTableName(i), NSDDataFile.NSD_DataFileInfoName).FileNo
                         Cls_TmpDataFile = ClsPub_DataFile(IntTmp_FileNo)
                         Int_TgtTable = CType(ClsPub_DataFile.GetTableNo(Cls_TmpDataFile.FileNo), NSDSystemTable.TableNo)
                         '対象のファイル情報を取得
