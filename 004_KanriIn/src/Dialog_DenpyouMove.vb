@@ -124,7 +124,6 @@ Public Class Dialog_DenpyouMove
         Dim IntCnt As Integer
         Dim IntCntAnyStyle As Integer
         Dim IntOKBuffIndexCount As Integer = -1
-        Dim IntOKBuffIndexNo As Integer = -1
         Dim IntOKHeaderMeisaiStyle As Integer = -1
         Dim IntOKBuffIndexStyleNo As Integer = 0
         With LV_List1
@@ -382,7 +381,6 @@ Public Class Dialog_DenpyouMove
                             For IntStyleCnt = IntDataStyleStartNo To IntDataStyleEndNo
                                 If BlnUseStyle(IntStyleCnt) Then
                                     Dim Str As String = ClsPub_DataFile.UseTableName(IntCnt).Name.Clone
-                                    Dim Str2 As String = "登録"
                                     ' With several styles, style 0 is not listed and each listed
                                     ' style gets its sub name in brackets. A single style is
                                     ' listed under the plain name.
