@@ -763,7 +763,7 @@ Public Class Dialog_DenpyouMove
                 Next
 
                 For Each ClsColumnHeader As Object In .Columns
-                    With CType(ClsColumnHeader, Object)
+                    With ClsColumnHeader
                         ' A width of -2 sizes each column to its header text, and makes the last
                         ' column fill the remaining width.
                         .Width = -2
