@@ -296,7 +296,7 @@ Public Class Dialog_ReadOtherSystemData
                                         ' otherwise.
                                         If ObjDataArray(i).Int64_LinkDataID Is Nothing Then
                                             Dim ArrLngTrash(LngWorkID.Length - 1) As Long
-                                            ObjDataArray(i).Int64_LinkDataID = CType(ArrLngTrash, Long())
+                                            ObjDataArray(i).Int64_LinkDataID = ArrLngTrash
                                         Else
                                             Dim ArrLngTrash(LngWorkID.Length - 1) As Object
                                             ObjDataArray(i).Int64_LinkDataID = ArrLngTrash
@@ -324,7 +324,7 @@ Public Class Dialog_ReadOtherSystemData
                                         IntListNo(i) = -1
                                         If ObjDataArray(i).Int64_LinkDataID Is Nothing Then
                                             Dim ArrLngTrash(LngWorkID.Length - 1) As Long
-                                            ObjDataArray(i).Int64_LinkDataID = CType(ArrLngTrash, Long())
+                                            ObjDataArray(i).Int64_LinkDataID = ArrLngTrash
                                         Else
                                             Dim ArrLngTrash(LngWorkID.Length - 1) As Object
                                             ObjDataArray(i).Int64_LinkDataID = ArrLngTrash
@@ -434,11 +434,11 @@ Public Class Dialog_ReadOtherSystemData
                                                         Case "Int_TaxKbn"
                                                             Select Case StrBufData(IntCls_SelectedIndex(j))
                                                                 Case vbNullString, "", "無し"
-                                                                    ObjSetData = CInt(0)
+                                                                    ObjSetData = 0
                                                                 Case "○", "請求単位", "請求"
-                                                                    ObjSetData = CInt(1)
+                                                                    ObjSetData = 1
                                                                 Case "伝票単位", "伝票"
-                                                                    ObjSetData = CInt(2)
+                                                                    ObjSetData = 2
                                                                 Case Else
                                                             End Select
 
@@ -447,9 +447,9 @@ Public Class Dialog_ReadOtherSystemData
                                                         Case "Int_SeikyuMoneyKbn"   '請求金額（原単価金額　　[0]　売価金額　　[1]　)
                                                             Select Case StrBufData(IntCls_SelectedIndex(j))
                                                                 Case vbNullString, "", "原単価金額", "原価金額", "原価", "原単価"
-                                                                    ObjSetData = CInt(0)
+                                                                    ObjSetData = 0
                                                                 Case "売価金額", "売価", "売単価"
-                                                                    ObjSetData = CInt(1)
+                                                                    ObjSetData = 1
                                                                 Case Else
                                                             End Select
 
@@ -459,9 +459,9 @@ Public Class Dialog_ReadOtherSystemData
                                                         Case "Int_SeikyuPrintHikae"
                                                             Select Case StrBufData(IntCls_SelectedIndex(j))
                                                                 Case vbNullString, "", "無し", "無", "なし", "X", "Ｘ"
-                                                                    ObjSetData = CInt(0)
+                                                                    ObjSetData = 0
                                                                 Case "○", "あり", "有り", "有"
-                                                                    ObjSetData = CInt(1)
+                                                                    ObjSetData = 1
                                                                 Case Else
                                                             End Select
 
@@ -470,27 +470,27 @@ Public Class Dialog_ReadOtherSystemData
                                                         Case "Int_PrintPatternNo"
                                                             Select Case StrBufData(IntCls_SelectedIndex(j))
                                                                 Case vbNullString, "", "標準"
-                                                                    ObjSetData = CInt(0)
+                                                                    ObjSetData = 0
                                                                 Case "パターン1"
-                                                                    ObjSetData = CInt(1)
+                                                                    ObjSetData = 1
                                                                 Case "パターン2"
-                                                                    ObjSetData = CInt(2)
+                                                                    ObjSetData = 2
                                                                 Case "パターン3"
-                                                                    ObjSetData = CInt(3)
+                                                                    ObjSetData = 3
                                                                 Case "パターン4"
-                                                                    ObjSetData = CInt(4)
+                                                                    ObjSetData = 4
                                                                 Case "パターン5"
-                                                                    ObjSetData = CInt(5)
+                                                                    ObjSetData = 5
                                                                 Case "パターン6"
-                                                                    ObjSetData = CInt(6)
+                                                                    ObjSetData = 6
                                                                 Case "パターン7"
-                                                                    ObjSetData = CInt(7)
+                                                                    ObjSetData = 7
                                                                 Case "パターン8"
-                                                                    ObjSetData = CInt(8)
+                                                                    ObjSetData = 8
                                                                 Case "パターン9"
-                                                                    ObjSetData = CInt(9)
+                                                                    ObjSetData = 9
                                                                 Case "パターン10"
-                                                                    ObjSetData = CInt(10)
+                                                                    ObjSetData = 10
                                                             End Select
                                                     End Select
 
@@ -511,15 +511,15 @@ Public Class Dialog_ReadOtherSystemData
                                                         Case "Int_Denpyou_Style"
                                                             Select Case StrBufData(IntCls_SelectedIndex(j))
                                                                 Case "ターンアラウンド用 1型", "ターンアラウンド用1型"
-                                                                    ObjSetData = CInt(0)
+                                                                    ObjSetData = 0
                                                                 Case "ターンアラウンド用 2型", "ターンアラウンド用2型"
-                                                                    ObjSetData = CInt(1)
+                                                                    ObjSetData = 1
                                                                 Case "タイプ用"
-                                                                    ObjSetData = CInt(2)
+                                                                    ObjSetData = 2
                                                                 Case "タイプ用 1型", "タイプ用1型"
-                                                                    ObjSetData = CInt(3)
+                                                                    ObjSetData = 3
                                                                 Case "手書用"
-                                                                    ObjSetData = CInt(4)
+                                                                    ObjSetData = 4
                                                             End Select
                                                     End Select
                                                 Case Else
@@ -750,7 +750,7 @@ Public Class Dialog_ReadOtherSystemData
                                 ' With two tables, the common record is completed from the sub
                                 ' record before writing. This runs only on the paired path, so
                                 ' single-table imports get none of these derived values.
-                                Select Case CType(IntCls_SetTableNo(0), NSDSystemTable.TableNo)
+                                Select Case IntCls_SetTableNo(0)
                                     Case NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
                                         Dim ClsCustomerCommonInfo As NSDSystemTable.NSDTbl_CustomerCommonInfo = _
                                              CType(ObjDataArray(0), NSDSystemTable.NSDTbl_CustomerCommonInfo)
@@ -758,7 +758,7 @@ Public Class Dialog_ReadOtherSystemData
                                         ' (10, 11, 100 to 700). A new customer sub table needs its
                                         ' own value here, its ListNo above and its entry in the
                                         ' LngWorkID switch.
-                                        Select Case CType(IntCls_SetTableNo(1), NSDSystemTable.TableNo)
+                                        Select Case IntCls_SetTableNo(1)
                                             Case NSDSystemTable.TableNo.Tbl_CustomerHyakaten1Info
                                                 ClsCustomerCommonInfo.Int_StdCustomerStyle = 10
 
@@ -794,7 +794,7 @@ Public Class Dialog_ReadOtherSystemData
                                         ' before the halves are.
                                         If String.IsNullOrEmpty(ClsCustomerCommonInfo.Str_RName) = True Then
                                             Dim StrWork2Data As String = Nothing
-                                            Select Case CType(IntCls_SetTableNo(1), NSDSystemTable.TableNo)
+                                            Select Case IntCls_SetTableNo(1)
                                                 Case NSDSystemTable.TableNo.Tbl_CustomerHyakaten1Info
                                                     StrWork2Data = CType(ObjDataArray(1), NSDSystemTable.NSDTbl_CustomerHyakaten1Info).Str_Name
                                                 Case NSDSystemTable.TableNo.Tbl_CustomerHyakaten02Info
@@ -849,7 +849,7 @@ Public Class Dialog_ReadOtherSystemData
                                         If String.IsNullOrEmpty(claGoodsCommonInfo.Str_RName) = True Then
                                             Dim Str_WorkID As String = Nothing
                                             Using ClsString As New NSDClass.NSD_StringInfo
-                                                Select Case CType(IntCls_SetTableNo(1), NSDSystemTable.TableNo)
+                                                Select Case IntCls_SetTableNo(1)
                                                     Case NSDSystemTable.TableNo.Tbl_GoodsHyakaten1Info
                                                         Str_WorkID = CType(ObjDataArray(1), NSDSystemTable.NSDTbl_GoodsHyakaten1Info).Str_HinName
                                                     Case NSDSystemTable.TableNo.Tbl_GoodsHyakaten02Info
@@ -1562,7 +1562,7 @@ Public Class Dialog_ReadOtherSystemData
 
                                                 Case Else
                                                     '--------------- テーブル比較による項目の削除 ----------------
-                                                    Select Case CType(IntCls_SetTableNo(i), NSDSystemTable.TableNo)
+                                                    Select Case IntCls_SetTableNo(i)
                                                         ' The delivery-slip fields of the common customer
                                                         ' table are never offered for mapping.
                                                         Case NSDSystemTable.TableNo.Tbl_CustomerCommonInfo
@@ -1796,7 +1796,7 @@ Public Class Dialog_ReadOtherSystemData
                 Case NSD_Denpyou_CSV_Info.NSD_D_CSV_DELIMITERS_STYLE.STYLE_VERTICALLINE
                     StrRtn = "|"
                 Case NSD_Denpyou_CSV_Info.NSD_D_CSV_DELIMITERS_STYLE.STYLE_OTHER
-                    StrRtn = CType(Cls_Denpyo_ReadData_Info.Cls_Csv_Info.Str_Delimiters, String)
+                    StrRtn = Cls_Denpyo_ReadData_Info.Cls_Csv_Info.Str_Delimiters
             End Select
         Catch ex As Exception
         End Try
@@ -1943,14 +1943,14 @@ Public Class Dialog_ReadOtherSystemData
 
             Else
                 Dim ForeBackColor As Color
-                Select Case CType(IntCls_SelectedTableNo(e.Index), NSDSystemTable.TableNo)
+                Select Case IntCls_SelectedTableNo(e.Index)
                     ' Tbl_Unknown is tested before slot 1, so with no sub table the blank entry
                     ' does not take the slot-1 colour.
                     Case NSDSystemTable.TableNo.Tbl_Unknown
                         ForeBackColor = Color.White
-                    Case CType(IntCls_SetTableNo(0), NSDSystemTable.TableNo)
+                    Case IntCls_SetTableNo(0)
                         ForeBackColor = ClsPub_BackColor_Header
-                    Case CType(IntCls_SetTableNo(1), NSDSystemTable.TableNo)
+                    Case IntCls_SetTableNo(1)
                         ForeBackColor = ClsPub_BackColor_Meisai
                     Case Else
                         ForeBackColor = Color.White
