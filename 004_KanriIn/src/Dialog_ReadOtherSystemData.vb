@@ -1448,7 +1448,6 @@ Public Class Dialog_ReadOtherSystemData
                             Dim i As Integer
                             Dim IntColCount As Integer = 0
                             Dim StrTitleData As String = Nothing
-                            Dim StrSelectTable As String = Nothing
 
                             ' グリッドクリア
                             With Me.DGV_Data
@@ -1467,9 +1466,6 @@ Public Class Dialog_ReadOtherSystemData
                             ' 項目名＝テーブル＋台帳名+項目名
                             Dim StrWork As String
                             Dim intLoopNo As Integer
-
-                            ' 保存テーブル
-                            Dim Table As NSDSystemTable.TableNo = NSDSystemTable.TableNo.Tbl_Unknown
 
                             ' 保存テーブル
                             If Cls_SystemTable.ClsPub_WriteTableItemListInfo(CType(Cls_SelectTableInfo.TableNo, Integer)) Is Nothing = False Then
@@ -1892,7 +1888,6 @@ Public Class Dialog_ReadOtherSystemData
             ComboBox = DirectCast(sender, DataGridViewComboBoxEditingControl)
 
             If ComboBox.SelectedIndex <> -1 Then
-                Dim IntWorkPrevColumn As Integer = IntCls_SelectedIndex(ComboBox.SelectedIndex)
                 If IntCls_SelectedIndex(ComboBox.SelectedIndex) <> -1 Then
                     ' 一旦、前の置き換え内容をクリアして、再度セットする
                     Me.DGV_Data.Rows(0).Cells(IntCls_SelectedIndex(ComboBox.SelectedIndex)).Value = Nothing
