@@ -366,14 +366,12 @@ Public Class Dialog_ReadOtherSystemData
                                         ' Explicit On and relies on Option Strict being off.
                                         Dim ClsFields As System.Reflection.FieldInfo = ObjDataArray(i).GetType().GetField(.Items(j).Str_InsideName)
                                         If ClsFields Is Nothing = False Then
-                                            Dim StrInsideName As String = .Items(j).Str_InsideName
-                                            Select Case StrInsideName
+                                            Select Case .Items(j).Str_InsideName
                                                 Case StrPub_Field_Name_No
                                                     ObjLinkDataParentID = ChangeValueType(ClsFields, .Items(j).Str_InitValue)
                                                     ClsFields.SetValue(ObjDataArray(i), ObjLinkDataParentID)
                                                 Case StrPub_Field_Name_UseKind   '---利用区分
-                                                    Dim StrWorkUsed As NSDDataFile.NSD_DATA_USE_KIND = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
-                                                    ClsFields.SetValue(ObjDataArray(i), StrWorkUsed)
+                                                    ClsFields.SetValue(ObjDataArray(i), NSDDataFile.NSD_DATA_USE_KIND.USE_OK)
                                                 Case StrPub_Field_Name_LinkDataID
                                                 Case StrPub_Field_Name_LinkDataParentID
                                                 Case Else
@@ -1333,8 +1331,7 @@ Public Class Dialog_ReadOtherSystemData
     ''' </summary>
     Private Sub Dialog_ReadOtherSystemData_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Try
-            Dim KeyCD As Keys = e.KeyCode
-            Select Case KeyCD
+            Select Case e.KeyCode
                 Case ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write
                     If OK_Button.Enabled = True Then
                         If BlnCls_ReadData = False Then
@@ -1471,9 +1468,8 @@ Public Class Dialog_ReadOtherSystemData
                             If Cls_SystemTable.ClsPub_WriteTableItemListInfo(CType(Cls_SelectTableInfo.TableNo, Integer)) Is Nothing = False Then
                                 Dim Cls_FileInfo As NSDDataFile.NSD_DataFileInfo
                                 Cls_FileInfo = ClsPub_DataFile.GetFileInfo(Cls_SelectTableInfo.TableNo)
-                                Dim DataStyle As NSDDataFile.NSD_DATA_TABLE_STYLE = Cls_FileInfo.DataTableStyle
 
-                                Select Case DataStyle
+                                Select Case Cls_FileInfo.DataTableStyle
                                     ' For a sub ledger with a source, the source's common table
                                     ' goes in slot 0 and the selected table in slot 1. Slot 0's
                                     ' fields are listed first in the combos.
