@@ -23,7 +23,6 @@ Partial Public Class NSD_OLD_FILE_CONVERT
         Dim NowIndexList As ArrayList = Nothing
         Dim j As Integer
         Dim K As Integer
-        Dim L As Integer
         Dim DataIndex_2() As Integer
         Dim State() As Integer
         Dim StateList() As Integer

@@ -130,7 +130,6 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                     Dim Int_DataSetIndex() As Integer = CType(List_OldIndex_To_NewIndex(declVar_Ct), Integer())
                     If Int_DataSetIndex(0) <> -1 Then
                         '追加された時は、登録済みならそのデーター使用
-                        Dim Bln_AddData As Boolean = False
                         If bln_DUMMYOBJ = True Then
                             Dim ClsLoc_DummyItm As New NSD_DenpyoDataInfo.NSD_DDI_DCI_Item
                             With ClsLoc_DummyItm

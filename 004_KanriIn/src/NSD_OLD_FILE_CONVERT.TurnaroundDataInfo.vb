@@ -153,7 +153,6 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                             Dim AryIndex() As Integer = DirectCast(OldAndNewData_DataIndex(OldNo), Integer())
                             If AryIndex(0) <> -1 Then
                                 '項目データを設定する
-                                Dim blnErrCheck As Boolean = False
                                 Dim NewData As CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
                                 If blnAddSet = True Then
                                     NewData = New CYRIBEX_DenpyoDataInfo.NSD_DDI_DCI_Item
