@@ -435,9 +435,7 @@ Partial Public Class NSD_OLD_FILE_CONVERT
                 ' 81, 82 entries in all. For example, with 78 items, positions 78 to 81 are added.
                 If ClsRef_OldStateToNewIndex.Count - 1 < 81 Then
                     For ii As Integer = ClsRef_OldStateToNewIndex.Count To 81 Step 1
-                        Dim aa() As Integer = Nothing
-                        aa = New Integer() {-1}
-                        ClsRef_OldStateToNewIndex.Add(aa)
+                        ClsRef_OldStateToNewIndex.Add(New Integer() {-1})
                     Next
                 End If
 

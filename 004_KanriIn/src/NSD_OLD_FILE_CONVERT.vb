@@ -114,10 +114,9 @@ Partial Public Class NSD_OLD_FILE_CONVERT
             If Cls_File.IsFile(StrVal_FilePath) = False Then
                 Exit Try
             End If
-            Dim longTemp As Long = Cls_File.GetFileSize(StrVal_FilePath)
             ' A size above Integer.MaxValue makes CInt throw, and the outer Catch then returns
             ' False.
-            Dim FileSize As Integer = CInt(longTemp)
+            Dim FileSize As Integer = CInt(Cls_File.GetFileSize(StrVal_FilePath))
 
             '-------------------------------------------------------------------------------
             '   必要最低限のサイズは在るはずなのか？
