@@ -670,23 +670,23 @@ SKIP004:
                             ' Conditions are rebuilt for each row instead of being shared,
                             ' because each row's Int_Change_No is shifted on its own below.
                             ReDim ClsLoc_saki.Cls_Conditions(ClsLoc_moto.Cls_Conditions.Length - 1)
-                            For testCt1 As Integer = 0 To ClsLoc_moto.Cls_Conditions.Length - 1
-                                ClsLoc_saki.Cls_Conditions(testCt1) = New NSD_DenpyoDataInfo.NSD_DDI_DCI_Item_Conditions
-                                With ClsLoc_saki.Cls_Conditions(testCt1)
+                            For declVar_CondCt As Integer = 0 To ClsLoc_moto.Cls_Conditions.Length - 1
+                                ClsLoc_saki.Cls_Conditions(declVar_CondCt) = New NSD_DenpyoDataInfo.NSD_DDI_DCI_Item_Conditions
+                                With ClsLoc_saki.Cls_Conditions(declVar_CondCt)
 
-                                    .Str_Value = CloneStringValue(ClsLoc_moto.Cls_Conditions(testCt1).Str_Value)
-                                    .Int_FormulaNo = ClsLoc_moto.Cls_Conditions(testCt1).Int_FormulaNo
-                                    .Int_Change_No = ClsLoc_moto.Cls_Conditions(testCt1).Int_Change_No
-                                    .Str_ChangeValue = CloneStringValue(ClsLoc_moto.Cls_Conditions(testCt1).Str_ChangeValue)
+                                    .Str_Value = CloneStringValue(ClsLoc_moto.Cls_Conditions(declVar_CondCt).Str_Value)
+                                    .Int_FormulaNo = ClsLoc_moto.Cls_Conditions(declVar_CondCt).Int_FormulaNo
+                                    .Int_Change_No = ClsLoc_moto.Cls_Conditions(declVar_CondCt).Int_Change_No
+                                    .Str_ChangeValue = CloneStringValue(ClsLoc_moto.Cls_Conditions(declVar_CondCt).Str_ChangeValue)
 
                                     ' The target is looked up by the unshifted number, so only
                                     ' conditions that point at detail items move with the row.
                                     ' Header and footer targets stay fixed. Example: with 5
                                     ' items per row, a detail target 13 becomes 23 in row 2.
-                                    Dim ClsLoc_HeaderMoto As NSD_DenpyoDataInfo.NSD_DDI_DCI_Item = ClsRef_Info.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ClsLoc_saki.Cls_Conditions(testCt1).Int_Change_No)
+                                    Dim ClsLoc_HeaderMoto As NSD_DenpyoDataInfo.NSD_DDI_DCI_Item = ClsRef_Info.Cls_Csv_Info.Cls_DataChangeInfo.Cls_ItemList(ClsLoc_saki.Cls_Conditions(declVar_CondCt).Int_Change_No)
                                     Select Case ClsLoc_HeaderMoto.HeaderStyle
                                         Case NSD_DenpyoDataInfo.NSD_D_DDI_ITEM_HEADER_STYLE.Style_Meisai
-                                            ClsLoc_saki.Cls_Conditions(testCt1).Int_Change_No += Int32Loc_Meisai1Max * declVar_Ct2
+                                            ClsLoc_saki.Cls_Conditions(declVar_CondCt).Int_Change_No += Int32Loc_Meisai1Max * declVar_Ct2
                                         Case Else
                                     End Select
 
