@@ -463,7 +463,7 @@ Label_UriageEnd:
                         ' Cls_DayPcDateInfo is indexed 1 to 9 by header kind, in the order of
                         ' these cases. A setting value that no case covers leaves Date_Day as it
                         ' was.
-                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(1).Int_SeikyuTaisyouDay
+                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01).Int_SeikyuTaisyouDay
                             Case 0
                                 ClsRef_Info.Date_Day = .Date_Day01
                             Case 1
@@ -474,7 +474,7 @@ Label_UriageEnd:
                     End With
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02
                     With DirectCast(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Hyakaten02_Info)
-                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(2).Int_SeikyuTaisyouDay
+                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02).Int_SeikyuTaisyouDay
                             Case 0
                                 ClsRef_Info.Date_Day = .Date_Day01
                             Case 1
@@ -485,7 +485,7 @@ Label_UriageEnd:
                     End With
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu
                     With DirectCast(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Kagu_Info)
-                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(3).Int_SeikyuTaisyouDay
+                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu).Int_SeikyuTaisyouDay
                             Case 0
                                 ClsRef_Info.Date_Day = .Date_Day01
                             Case 1
@@ -496,7 +496,7 @@ Label_UriageEnd:
                     End With
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi
                     With DirectCast(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Kashi_Info)
-                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(4).Int_SeikyuTaisyouDay
+                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi).Int_SeikyuTaisyouDay
                             Case 0
                                 ClsRef_Info.Date_Day = .Date_Day01
                             Case 1
@@ -507,7 +507,7 @@ Label_UriageEnd:
                     End With
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai
                     With DirectCast(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Gyousai_Info)
-                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(5).Int_SeikyuTaisyouDay
+                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai).Int_SeikyuTaisyouDay
                             Case 0
                                 ClsRef_Info.Date_Day = .Date_Day01
                             Case 1
@@ -520,7 +520,7 @@ Label_UriageEnd:
                     End With
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C
                     With DirectCast(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_TypeC_Info)
-                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(6).Int_SeikyuTaisyouDay
+                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C).Int_SeikyuTaisyouDay
                             Case 0
                                 ClsRef_Info.Date_Day = .Date_Day01
                         End Select
@@ -529,7 +529,7 @@ Label_UriageEnd:
                     End With
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E
                     With DirectCast(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_TypeE_Info)
-                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(7).Int_SeikyuTaisyouDay
+                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E).Int_SeikyuTaisyouDay
                             Case 0
                                 ClsRef_Info.Date_Day = .Date_Day01
                         End Select
@@ -538,7 +538,7 @@ Label_UriageEnd:
                     End With
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports
                     With DirectCast(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Sports_Info)
-                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(8).Int_SeikyuTaisyouDay
+                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports).Int_SeikyuTaisyouDay
                             Case 0
                                 ClsRef_Info.Date_Day = .Date_Day01
                         End Select
@@ -547,7 +547,7 @@ Label_UriageEnd:
                     End With
                 Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround
                     With DirectCast(ClsVal_DenpyouDataInfo.Cls_HeaerData(0), NSDSystemTable.NSDTbl_Uriage_Header_Turnaround_Info)
-                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(9).Int_SeikyuTaisyouDay
+                        Select Case ClsPub_PgInfo.Cls_SystemInfo.Cls_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround).Int_SeikyuTaisyouDay
                             Case 0
                                 ClsRef_Info.Date_Day = .Date_Day01
                             Case 1
