@@ -743,7 +743,7 @@ Public Class Dialog_InputWrite
                         ' Hyakaten02 2, Kagu 3, Kashi 4, Gyousai 5, Type_C 6, Type_E 7, Sports 8,
                         ' Turnaround 9. Slot 0 is never read or written in this dialog. The saving
                         ' branch below must use the same mapping.
-                        With Cls_Tmp_DayPcDateInfo(1)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01)
                             Chk_Denpyou_03.Checked = .Bln_DayPcDateTime
                             Chk_Denpyou_04.Checked = .Bln_Day2InitTime
                             ' Element 2 of IntCls_SetDay2_TextBoxIndex holds the day count.
@@ -754,7 +754,7 @@ Public Class Dialog_InputWrite
                             Cmb_Denpyou_08.SelectedIndex = .Int_HasuuStyle
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02
-                        With Cls_Tmp_DayPcDateInfo(2)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02)
                             Chk_Denpyou_03.Checked = .Bln_DayPcDateTime
                             Chk_Denpyou_04.Checked = .Bln_Day2InitTime
                             NUD_Denpyou_04.Value = .IntCls_SetDay2_TextBoxIndex(2)
@@ -763,7 +763,7 @@ Public Class Dialog_InputWrite
                             Cmb_Denpyou_08.SelectedIndex = .Int_HasuuStyle
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu
-                        With Cls_Tmp_DayPcDateInfo(3)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu)
                             Chk_Denpyou_03.Checked = .Bln_DayPcDateTime
                             Chk_Denpyou_04.Checked = .Bln_Day2InitTime
                             NUD_Denpyou_04.Value = .IntCls_SetDay2_TextBoxIndex(2)
@@ -775,7 +775,7 @@ Public Class Dialog_InputWrite
                         ' This form has no second date, so the Day2 fields are neither loaded nor
                         ' saved for it. It is the only form that carries the unit-price correction
                         ' flag.
-                        With Cls_Tmp_DayPcDateInfo(4)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi)
                             Chk_Denpyou_03.Checked = .Bln_DayPcDateTime
                             Cmb_Denpyou_06.SelectedIndex = .Int_SeikyuTaisyouDay
                             Cmb_Denpyou_07.SelectedIndex = .Int_TaxTaisyouDay
@@ -783,7 +783,7 @@ Public Class Dialog_InputWrite
                             Chk_Denpyou_11.Checked = .Bln_KashiDenpyouTankaChange
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai
-                        With Cls_Tmp_DayPcDateInfo(5)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai)
                             Chk_Denpyou_03.Checked = .Bln_DayPcDateTime
                             Chk_Denpyou_04.Checked = .Bln_Day2InitTime
                             Chk_Denpyou_04_1.Checked = .Bln_Day2PcDateTime
@@ -799,28 +799,28 @@ Public Class Dialog_InputWrite
                             Cmb_Denpyou_08.SelectedIndex = .Int_HasuuStyle
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C
-                        With Cls_Tmp_DayPcDateInfo(6)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C)
                             Chk_Denpyou_03.Checked = .Bln_DayPcDateTime
                             Cmb_Denpyou_06.SelectedIndex = .Int_SeikyuTaisyouDay
                             Cmb_Denpyou_07.SelectedIndex = .Int_TaxTaisyouDay
                             Cmb_Denpyou_08.SelectedIndex = .Int_HasuuStyle
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E
-                        With Cls_Tmp_DayPcDateInfo(7)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E)
                             Chk_Denpyou_03.Checked = .Bln_DayPcDateTime
                             Cmb_Denpyou_06.SelectedIndex = .Int_SeikyuTaisyouDay
                             Cmb_Denpyou_07.SelectedIndex = .Int_TaxTaisyouDay
                             Cmb_Denpyou_08.SelectedIndex = .Int_HasuuStyle
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports
-                        With Cls_Tmp_DayPcDateInfo(8)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports)
                             Chk_Denpyou_03.Checked = .Bln_DayPcDateTime
                             Cmb_Denpyou_06.SelectedIndex = .Int_SeikyuTaisyouDay
                             Cmb_Denpyou_07.SelectedIndex = .Int_TaxTaisyouDay
                             Cmb_Denpyou_08.SelectedIndex = .Int_HasuuStyle
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround
-                        With Cls_Tmp_DayPcDateInfo(9)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround)
                             Chk_Denpyou_03.Checked = .Bln_DayPcDateTime
                             Chk_Denpyou_04.Checked = .Bln_Day2InitTime
                             NUD_Denpyou_04.Value = .IntCls_SetDay2_TextBoxIndex(2)
@@ -832,7 +832,7 @@ Public Class Dialog_InputWrite
             Else                                                    'データ読込
                 Select Case Obj_Kind.Kind
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01
-                        With Cls_Tmp_DayPcDateInfo(1)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten01)
                             .Bln_DayPcDateTime = Chk_Denpyou_03.Checked
                             .Bln_Day2InitTime = Chk_Denpyou_04.Checked
                             .IntCls_SetDay2_TextBoxIndex(2) = NUD_Denpyou_04.Value
@@ -841,7 +841,7 @@ Public Class Dialog_InputWrite
                             .Int_HasuuStyle = Cmb_Denpyou_08.SelectedIndex
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02
-                        With Cls_Tmp_DayPcDateInfo(2)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02)
                             .Bln_DayPcDateTime = Chk_Denpyou_03.Checked
                             .Bln_Day2InitTime = Chk_Denpyou_04.Checked
                             .IntCls_SetDay2_TextBoxIndex(2) = NUD_Denpyou_04.Value
@@ -850,7 +850,7 @@ Public Class Dialog_InputWrite
                             .Int_HasuuStyle = Cmb_Denpyou_08.SelectedIndex
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu
-                        With Cls_Tmp_DayPcDateInfo(3)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kagu)
                             .Bln_DayPcDateTime = Chk_Denpyou_03.Checked
                             .Bln_Day2InitTime = Chk_Denpyou_04.Checked
                             .IntCls_SetDay2_TextBoxIndex(2) = NUD_Denpyou_04.Value
@@ -859,7 +859,7 @@ Public Class Dialog_InputWrite
                             .Int_HasuuStyle = Cmb_Denpyou_08.SelectedIndex
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi
-                        With Cls_Tmp_DayPcDateInfo(4)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Kashi)
                             .Bln_DayPcDateTime = Chk_Denpyou_03.Checked
                             .Int_SeikyuTaisyouDay = Cmb_Denpyou_06.SelectedIndex
                             .Int_TaxTaisyouDay = Cmb_Denpyou_07.SelectedIndex
@@ -867,7 +867,7 @@ Public Class Dialog_InputWrite
                             .Bln_KashiDenpyouTankaChange = Chk_Denpyou_11.Checked
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai
-                        With Cls_Tmp_DayPcDateInfo(5)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Gyousai)
                             .Bln_DayPcDateTime = Chk_Denpyou_03.Checked
                             .Bln_Day2InitTime = Chk_Denpyou_04.Checked
                             .Bln_Day2PcDateTime = Chk_Denpyou_04_1.Checked
@@ -880,28 +880,28 @@ Public Class Dialog_InputWrite
                             .Int_HasuuStyle = Cmb_Denpyou_08.SelectedIndex
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C
-                        With Cls_Tmp_DayPcDateInfo(6)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_C)
                             .Bln_DayPcDateTime = Chk_Denpyou_03.Checked
                             .Int_SeikyuTaisyouDay = Cmb_Denpyou_06.SelectedIndex
                             .Int_TaxTaisyouDay = Cmb_Denpyou_07.SelectedIndex
                             .Int_HasuuStyle = Cmb_Denpyou_08.SelectedIndex
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E
-                        With Cls_Tmp_DayPcDateInfo(7)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Type_E)
                             .Bln_DayPcDateTime = Chk_Denpyou_03.Checked
                             .Int_SeikyuTaisyouDay = Cmb_Denpyou_06.SelectedIndex
                             .Int_TaxTaisyouDay = Cmb_Denpyou_07.SelectedIndex
                             .Int_HasuuStyle = Cmb_Denpyou_08.SelectedIndex
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports
-                        With Cls_Tmp_DayPcDateInfo(8)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Sports)
                             .Bln_DayPcDateTime = Chk_Denpyou_03.Checked
                             .Int_SeikyuTaisyouDay = Cmb_Denpyou_06.SelectedIndex
                             .Int_TaxTaisyouDay = Cmb_Denpyou_07.SelectedIndex
                             .Int_HasuuStyle = Cmb_Denpyou_08.SelectedIndex
                         End With
                     Case NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround
-                        With Cls_Tmp_DayPcDateInfo(9)
+                        With Cls_Tmp_DayPcDateInfo(NSD_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Turnaround)
                             .Bln_DayPcDateTime = Chk_Denpyou_03.Checked
                             .Bln_Day2InitTime = Chk_Denpyou_04.Checked
                             .IntCls_SetDay2_TextBoxIndex(2) = NUD_Denpyou_04.Value
