@@ -949,8 +949,8 @@ Public Class WaitAnime
 
             Gh_Buffer = Graphics.FromImage(PicBitmap)
             Dim IntVal_FillAngle As Integer      '塗りつぶしをする領域の角度。
-            Dim IntVal_X As Single
-            Dim IntVal_Y As Single
+            Dim SngVal_X As Single
+            Dim SngVal_Y As Single
             Dim Br_Buf As SolidBrush = Nothing
             Dim Pn_buf As Pen = Nothing
 
@@ -1007,8 +1007,8 @@ Public Class WaitAnime
             End Select
 
             ' Centres the ellipse. Example: (34 - 24) / 2 = 5.
-            IntVal_X = (PicBitmap.Width - IntVal_Width) / 2
-            IntVal_Y = (PicBitmap.Height - IntVal_Height) / 2
+            SngVal_X = (PicBitmap.Width - IntVal_Width) / 2
+            SngVal_Y = (PicBitmap.Height - IntVal_Height) / 2
 
 
             '説明：切り取る象限の左上の座標
@@ -1016,15 +1016,15 @@ Public Class WaitAnime
             Select Case IntVal_Stype
 
                 Case PAINT_ELLIPSE_STYLE.OutInFill, PAINT_ELLIPSE_STYLE.InOutFill
-                    Gh_Buffer.FillEllipse(Cls_PaintBrush(IntCls_BrushesCount), IntVal_X, IntVal_Y, IntVal_Width, IntVal_Height)
+                    Gh_Buffer.FillEllipse(Cls_PaintBrush(IntCls_BrushesCount), SngVal_X, SngVal_Y, IntVal_Width, IntVal_Height)
                 Case PAINT_ELLIPSE_STYLE.OutInDraw, PAINT_ELLIPSE_STYLE.InOutDraw
                     ' The pen is indexed with the brush counter, wrapped to the pen count.
-                    Gh_Buffer.DrawEllipse(Cls_PaintPen(IntCls_BrushesCount Mod Cls_PaintPen.Length), IntVal_X, IntVal_Y, IntVal_Width, IntVal_Height)
+                    Gh_Buffer.DrawEllipse(Cls_PaintPen(IntCls_BrushesCount Mod Cls_PaintPen.Length), SngVal_X, SngVal_Y, IntVal_Width, IntVal_Height)
             End Select
 
             ' Stored so the next tick can erase exactly this ellipse.
-            SngCls_Before_X = IntVal_X
-            SngCls_Before_Y = IntVal_Y
+            SngCls_Before_X = SngVal_X
+            SngCls_Before_Y = SngVal_Y
             SngCls_Before_Width = IntVal_Width
             SngCls_Before_Height = IntVal_Height
 
