@@ -989,26 +989,26 @@ Public Class WaitAnime
                 End Select
             End If
 
-            Dim IntVal_Width As Single
-            Dim IntVal_Height As Single
+            Dim SngVal_Width As Single
+            Dim SngVal_Height As Single
 
-            IntVal_Width = 0
-            IntVal_Height = 0
+            SngVal_Width = 0
+            SngVal_Height = 0
             Select Case IntVal_Stype
                 Case PAINT_ELLIPSE_STYLE.OutInFill, PAINT_ELLIPSE_STYLE.OutInDraw
                     ' Shrinks by 2 px per tick. For 34 px, DrawCount 5 gives 34 - 10 = 24 and
                     ' DrawCount 17 gives 0.
-                    IntVal_Width = PicBitmap.Width - (IntCls_DrawCount * 2)
-                    IntVal_Height = PicBitmap.Height - (IntCls_DrawCount * 2)
+                    SngVal_Width = PicBitmap.Width - (IntCls_DrawCount * 2)
+                    SngVal_Height = PicBitmap.Height - (IntCls_DrawCount * 2)
                 Case PAINT_ELLIPSE_STYLE.InOutFill, PAINT_ELLIPSE_STYLE.InOutDraw
                     ' Grows by 2 px per tick from 0 up to the smaller side.
-                    IntVal_Width = (IntCls_DrawCount * 2)
-                    IntVal_Height = (IntCls_DrawCount * 2)
+                    SngVal_Width = (IntCls_DrawCount * 2)
+                    SngVal_Height = (IntCls_DrawCount * 2)
             End Select
 
             ' Centres the ellipse. Example: (34 - 24) / 2 = 5.
-            SngVal_X = (PicBitmap.Width - IntVal_Width) / 2
-            SngVal_Y = (PicBitmap.Height - IntVal_Height) / 2
+            SngVal_X = (PicBitmap.Width - SngVal_Width) / 2
+            SngVal_Y = (PicBitmap.Height - SngVal_Height) / 2
 
 
             '説明：切り取る象限の左上の座標
@@ -1016,17 +1016,17 @@ Public Class WaitAnime
             Select Case IntVal_Stype
 
                 Case PAINT_ELLIPSE_STYLE.OutInFill, PAINT_ELLIPSE_STYLE.InOutFill
-                    Gh_Buffer.FillEllipse(Cls_PaintBrush(IntCls_BrushesCount), SngVal_X, SngVal_Y, IntVal_Width, IntVal_Height)
+                    Gh_Buffer.FillEllipse(Cls_PaintBrush(IntCls_BrushesCount), SngVal_X, SngVal_Y, SngVal_Width, SngVal_Height)
                 Case PAINT_ELLIPSE_STYLE.OutInDraw, PAINT_ELLIPSE_STYLE.InOutDraw
                     ' The pen is indexed with the brush counter, wrapped to the pen count.
-                    Gh_Buffer.DrawEllipse(Cls_PaintPen(IntCls_BrushesCount Mod Cls_PaintPen.Length), SngVal_X, SngVal_Y, IntVal_Width, IntVal_Height)
+                    Gh_Buffer.DrawEllipse(Cls_PaintPen(IntCls_BrushesCount Mod Cls_PaintPen.Length), SngVal_X, SngVal_Y, SngVal_Width, SngVal_Height)
             End Select
 
             ' Stored so the next tick can erase exactly this ellipse.
             SngCls_Before_X = SngVal_X
             SngCls_Before_Y = SngVal_Y
-            SngCls_Before_Width = IntVal_Width
-            SngCls_Before_Height = IntVal_Height
+            SngCls_Before_Width = SngVal_Width
+            SngCls_Before_Height = SngVal_Height
 
             BlnCls_BeforePaint = True
             Gh_Buffer.Dispose()
