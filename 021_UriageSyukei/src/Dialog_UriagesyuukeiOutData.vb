@@ -747,8 +747,8 @@ Public Class Dialog_UriagesyuukeiOutData
                 ' Only cells filled from the output data carry a Tag, and only those can have
                 ' borders removed.
                 If CType(sender, DataGridView).Item(e.ColumnIndex, e.RowIndex).Tag Is Nothing = False Then
-                    Dim WkStrItem As SFrm_UriagesyuukeiMain.NSD_PG_UriageSyuukeiDataInfo = CType(CType(sender, DataGridView).Item(e.ColumnIndex, e.RowIndex).Tag, SFrm_UriagesyuukeiMain.NSD_PG_UriageSyuukeiDataInfo)
-                    With WkStrItem
+                    Dim WkCls_DataInfo As SFrm_UriagesyuukeiMain.NSD_PG_UriageSyuukeiDataInfo = CType(CType(sender, DataGridView).Item(e.ColumnIndex, e.RowIndex).Tag, SFrm_UriagesyuukeiMain.NSD_PG_UriageSyuukeiDataInfo)
+                    With WkCls_DataInfo
                         ' Each edge marked Style_None loses its border, so neighbouring cells can
                         ' look joined.
                         If .Int_Boder_Top = CYRIBEX_Out_BorderStyle.Style_None Then
