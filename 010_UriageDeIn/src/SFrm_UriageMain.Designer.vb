@@ -896,10 +896,10 @@ Partial Class SFrm_UriageMain
         Me.TSMI_InputTxtSize_03.Name = "TSMI_InputTxtSize_03"
         Me.TSMI_InputTxtSize_03.Size = New System.Drawing.Size(114, 22)
         Me.TSMI_InputTxtSize_03.Text = "02Point"
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
-        InitializeComponentPart5()
+        InitializeComponentMenuCustomerHyakaten()
+        InitializeComponentKaguToTypeC()
+        InitializeComponentTypeEToTurnaround()
+        InitializeComponentFormAndResumeLayout()
     End Sub
 
 End Class

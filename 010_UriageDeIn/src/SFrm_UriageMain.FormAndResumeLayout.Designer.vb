@@ -2,7 +2,7 @@ Partial Class SFrm_UriageMain
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponentPart5()
+    Private Sub InitializeComponentFormAndResumeLayout()
         '
         'GB_Gyousai
         '

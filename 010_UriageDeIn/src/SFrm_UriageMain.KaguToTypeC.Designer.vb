@@ -5,7 +5,7 @@ Partial Class SFrm_UriageMain
     'Windows フォーム デザイナを使用して変更できます。  
     'コード エディタを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponentPart3()
+    Private Sub InitializeComponentKaguToTypeC()
         Me.P_End_Kagu.Size = New System.Drawing.Size(22, 14)
         Me.P_End_Kagu.TabIndex = 7
         Me.P_End_Kagu.Visible = False

@@ -5,7 +5,7 @@ Partial Class SFrm_UriageMain
     'Windows フォーム デザイナーを使用して変更できます。  
     'コード エディターを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart2()
+    Private Sub InitializeComponentMenuCustomerHyakaten()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SFrm_UriageMain))
         '
         'TSMI_InputTxtSize_04

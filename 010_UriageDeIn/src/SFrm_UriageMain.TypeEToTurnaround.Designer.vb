@@ -5,7 +5,7 @@ Partial Class SFrm_UriageMain
     'Windows フォーム デザイナーを使用して変更できます。  
     'コード エディターを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart4()
+    Private Sub InitializeComponentTypeEToTurnaround()
 
         '
         'P_End_TypeE
