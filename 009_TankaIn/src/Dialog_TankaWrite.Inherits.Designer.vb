@@ -1,4 +1,0 @@
-Partial Class Dialog_TankaWrite
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class SFrm_Main
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Public Class SFrm_UriagesyuukeiMain
-    Inherits System.Windows.Forms.Form
-
-End Class
