@@ -135,6 +135,16 @@ Public Class CoreDataTests
         Assert.True(ClsRead.Cls_SystemInfo.Bln_MasterTable_MasterCountNo(35))
     End Sub
 
+    ' 字句解析の分割(スキップ範囲つき): 本当の区切りの前にスキップ範囲がいくつあっても、その中では切らない
+    <Fact>
+    Public Sub SplitSkipsEveryBlockBeforeTheDivider()
+        Using ClsString As New NSDClass.NSD_StringInfo
+            Assert.Equal(New String() {"a(b,c)(d,e)f", "g"}, ClsString.NSDSplit("a(b,c)(d,e)f,g", ",", {"(,)"}))
+            Assert.Equal(New String() {"(a)(b,c)d", "e"}, ClsString.NSDSplit("(a)(b,c)d,e", ",", {"(,)"}))
+            Assert.Equal(New String() {"""a,b""c", """d,e"""}, ClsString.NSDSplit("""a,b""c,""d,e""", ",", {""","""}))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CompanyAndCustomerGroupFilesAreCreatedWhenAbsent()
         Dim StrFolder As String = NewDataFolder()

@@ -1055,19 +1055,18 @@ Partial Public Class NSDClass
                         Exit Do
                     Else
 
-                        ' Blocks are only looked for while Hit_End is 0, that is on the first
-                        ' divider search for each piece. Once a block has been skipped, the next
-                        ' divider found after it ends the piece without checking for another
-                        ' block. Example with skip "(,)" and divider ",": "a(b,c)d,e" gives
-                        ' "a(b,c)d" and "e".
-                        If BlockStart Is Nothing = False AndAlso Hit_End = 0 Then
+                        ' Blocks are looked for on every divider search, so each block before
+                        ' the real divider is skipped in turn. Example with skip "(,)" and
+                        ' divider ",": "a(b,c)(d,e)f,g" gives "a(b,c)(d,e)f" and "g".
+                        If BlockStart Is Nothing = False Then
 
                             'あらかじめスキップ先は調査
                             Dim N_SearchInt As Integer = SearchInt
+                            Dim Last_End As Integer = Hit_End
 
                             ' Each pair is tried in turn against the current cut point. A block
-                            ' that starts before the cut and ends after it moves both N_SearchInt
-                            ' and Hit_End to its end marker, so later pairs compare against the
+                            ' that starts before the cut and ends after it moves N_SearchInt to its
+                            ' end marker and Hit_End past it, so later pairs compare against the
                             ' extended point and search from it.
                             For C_Skip As Integer = 0 To BlockStart.Length - 1
 
@@ -1081,24 +1080,25 @@ Partial Public Class NSDClass
                                     'スキップするブロックにヒットした
                                     Dim E_Hit_Block As Integer = Rest.IndexOf(BlockEnd(C_Skip), Start_Hit_Block + 1)
 
-                                    ' Only a block that runs past the divider counts. A block that
-                                    ' closes before the divider leaves the cut where it was.
+                                    ' Only a block that runs past the divider moves the cut. A block
+                                    ' that closes before the divider leaves the cut where it was, and
+                                    ' the next search starts after it.
                                     If E_Hit_Block > N_SearchInt Then
                                         '一旦それっぽいところでは切れ目を入れる
                                         N_SearchInt = E_Hit_Block
                                         'スキップブロックの途中での切断を無効とするためEndの位置を記し、切断点をスキップする
-                                        Hit_End = E_Hit_Block
-
+                                        Hit_End = E_Hit_Block + BlockEnd(C_Skip).Length
+                                    ElseIf E_Hit_Block <> -1 Then
+                                        Hit_End = E_Hit_Block + BlockEnd(C_Skip).Length
                                     End If
 
                                 End If
 
                             Next
 
-                            ' Hit_End still 0 means no block covered the divider, so the piece is
-                            ' cut here. Otherwise the loop searches again from the end marker, and
-                            ' the Else branch makes the cut.
-                            If Hit_End = 0 Then
+                            ' Hit_End unchanged means no block stands before the divider, so the
+                            ' piece is cut here. Otherwise the loop searches again after the block.
+                            If Hit_End = Last_End Then
                                 '違う場合とりあえず切断
                                 ReDim Preserve NSDSplit(FoundCount)
                                 NSDSplit.SetValue(Rest.Substring(0, SearchInt), FoundCount)
@@ -1113,8 +1113,7 @@ Partial Public Class NSDClass
                             ReDim Preserve NSDSplit(FoundCount)
                             NSDSplit.SetValue(Rest.Substring(0, SearchInt), FoundCount)
                             Rest = Rest.Substring(SearchInt + StrVal_Division.Length)
-                            ' Reset because Rest has just been shortened. A non-zero value here
-                            ' would also turn off block checks for the next piece.
+                            ' Reset because Rest has just been shortened.
                             Hit_End = 0
                             FoundCount += 1
 
