@@ -361,6 +361,19 @@ Public Class CorePrintTests
         Assert.Equal(Drawn(1), Drawn(0))
     End Sub
 
+    ' ITF をベアラーバー付きで寸法だけ測る: 測るだけの呼出しは呼出し元の画像に何も描かない
+    <Fact>
+    Public Sub ItfMeasureWithBearerBarsDrawsNothing()
+        Using Barcode As New CYRIBEXCodeITF, Bmp As New Bitmap(600, 200)
+            Using G As Graphics = Graphics.FromImage(Bmp)
+                G.Clear(Color.White)
+            End Using
+            Barcode.DATAINFO.Bln_BearerbarPrint = True
+            Assert.False(Barcode.GetBarcodeRectF("12345678901231", Bmp, Nothing).IsEmpty)
+            Assert.Equal(0, BarEdges(Bmp, 2))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub FontDialogReturnsTheChosenFont()
         Dim Chosen As New NSDClass.NSD_FontInfo.NSDFontInfo

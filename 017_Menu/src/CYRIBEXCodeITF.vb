@@ -634,23 +634,6 @@ Public Class CYRIBEXCodeITF
 
 					If Cls_DATAINFO.Bln_BearerbarPrint = True Then
 
-						Using Brs As SolidBrush = New SolidBrush(Color.Black)
-							Gra.ResetTransform()
-
-							'Y軸反転対応
-							IntTmp_Xs = IntTmp_QuietZoneX
-
-							Gra.FillRectangle(Brs, IntTmp_Xs, IntTmp_Ye, IntTmp_FullSizeWidth + (IntTmp_TopBandWidth * 2), IntTmp_BarWidth1)
-
-							Gra.FillRectangle(Brs, IntTmp_Xs, IntTmp_Ye, IntTmp_TopBandWidth, IntTmp_BarCodeH + (IntTmp_BarWidth1 * 2))
-
-							Gra.FillRectangle(Brs, IntTmp_Xs + IntTmp_TopBandWidth + IntTmp_FullSizeWidth, _
-											  IntTmp_Ye, IntTmp_TopBandWidth, _
-											  IntTmp_BarCodeH + (IntTmp_BarWidth1 * 2))
-
-							Gra.FillRectangle(Brs, IntTmp_Xs, IntTmp_Ye + IntTmp_BarWidth1 + IntTmp_BarCodeH, _
-											  IntTmp_FullSizeWidth + (IntTmp_TopBandWidth * 2), IntTmp_BarWidth1)
-						End Using
 						'----- 印字Sizeの取得（クワイエットゾーンを含んだ場合）-----
 						IntTmp_FullSizeWidth = IntTmp_FullSizeWidth + (IntTmp_TopBandWidth * 2)
 						' The reported height covers both bearer thicknesses plus the bar and
