@@ -374,6 +374,26 @@ Public Class CorePrintTests
         End Using
     End Sub
 
+    ' UPC を DPI 指定(254 dpi = 10 ドット/mm)で測る: 寸法は同じ 10 ドット/mm の mm 指定で測ったものと同じ
+    <Fact>
+    Public Sub UpcMeasureInDpiModeMatchesTheSameRateInMmMode()
+        Dim Sizes As New List(Of RectangleF)
+        For Each Mode In {CYRIBEXBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT, CYRIBEXBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT}
+            Using Barcode As New NSDCodeUPC, Bmp As New Bitmap(100, 100)
+                Barcode.BarcodeStdInfo.Select_mmPixel = Mode
+                If Mode = CYRIBEXBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT Then
+                    Barcode.BarcodeStdInfo.mmPixel = 10
+                Else
+                    Barcode.BarcodeStdInfo.DPIx = 254
+                    Barcode.BarcodeStdInfo.DPIy = 254
+                End If
+                Sizes.Add(Barcode.GetBarcodeRectF("012345678905", Bmp, Nothing))
+            End Using
+        Next
+        Assert.False(Sizes(1).IsEmpty)
+        Assert.Equal(Sizes(1), Sizes(0))
+    End Sub
+
     <Fact>
     Public Sub FontDialogReturnsTheChosenFont()
         Dim Chosen As New NSDClass.NSD_FontInfo.NSDFontInfo

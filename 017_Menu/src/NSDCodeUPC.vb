@@ -715,8 +715,8 @@ ChangeCheckEnd:
                         Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_AUTO
                             ' なにもしない
                         Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
-                            SngRate_Y = Cls_BarCode.mmPixel
-                            SngRate = Cls_BarCode.mmPixel
+                            SngRate_Y = Cls_BarCode.DPIy / 25.4
+                            SngRate = Cls_BarCode.DPIx / 25.4
                         Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_SELECT
                             SngRate_Y = Cls_BarCode.mmPixel
                             SngRate = Cls_BarCode.mmPixel
@@ -750,7 +750,7 @@ ChangeCheckEnd:
                             ' なにもしない
                         Case NSDBarcode.CYRIBEX_DRAW_mmPixel.DRAW_DPI_SELECT
                             ' The measured text is converted from device pixels to the selected
-                            ' resolution. Example: 96 dpi with mmPixel 11.81 gives a factor of
+                            ' resolution. Example: 96 dpi with DPIy 300 gives a factor of
                             ' 3.125.
                             RctStringSize.Height = RctStringSize.Height * (SngRate_Y / (g.DpiY / 25.4))
                             RctStringSize.Width = RctStringSize.Width * (SngRate / (g.DpiX / 25.4))
