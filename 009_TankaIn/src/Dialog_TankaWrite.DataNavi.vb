@@ -107,7 +107,7 @@ Partial Public Class Dialog_TankaWrite
             If Me.NUD_DispData.Value <> 1 Then
                 Me.NUD_DispData.Value = 1
             Else
-                Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First, 1)
+                Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First, 0)
             End If
 
         Catch ex As Exception
