@@ -184,7 +184,7 @@ Partial Public Class Dialog_TankaWrite
                 If .Value <> .Maximum Then
                     .Value = .Maximum
                 Else
-                    Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum))
+                    Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum) - 1)
                 End If
             End With
         Catch ex As Exception
