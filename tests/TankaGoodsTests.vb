@@ -410,6 +410,20 @@ Public Class TankaGoodsTests
         End Using
     End Sub
 
+    ''' <summary>Picks every record the help list finds (searching first when it shows none) and answers OK.</summary>
+    Private Shared Sub PickAll(ByVal F As Form)
+        Dim Lst As SFrm_HelpList = TryCast(F, SFrm_HelpList)
+        If Lst Is Nothing OrElse Not Lst.Modal OrElse Lst.DialogResult = DialogResult.OK Then Exit Sub
+        If Lst.LV_Data.Items.Count < 2 Then
+            Lst.Btn_SearchData.PerformClick()
+            Exit Sub
+        End If
+        For Each Item As ListViewItem In Lst.LV_Data.Items
+            Item.Selected = True
+        Next
+        Lst.OK_Button.PerformClick()
+    End Sub
+
     ' 商品台帳: 税区分(外税②)とメモを付けて登録し、呼び出すと税区分・メモ・使用種類・更新日が出る。
     ' 使用種類を「削除」にして登録すると削除され、送りで飛ばされる。
     <Fact>
@@ -582,6 +596,54 @@ Public Class TankaGoodsTests
             Assert.Equal("1", CType(ObjTanka, NSDSystemTable.NSDTbl_Tanka).Str_CustomerID)
             Assert.Equal("700.00", CType(ObjTanka, NSDSystemTable.NSDTbl_Tanka).Str_Tanka1)
         End Using
+    End Sub
+
+    ' 単価: 一覧で選んだ2件は、先頭・最終ボタンを押し直しても先頭・最終の商品・取引先を出す(単価画面と単価登録画面)。
+    <Fact>
+    Public Sub APickedListShowsItsFirstAndLastRecordInThePriceForms()
+        NewDataFolder()
+        Dim LngCustomer As Long = 0, LngGoods As Long = 0, IntChange As Integer = 0
+        AddCustomerAndGoods(LngCustomer, LngGoods)
+        Dim ObjCustomer As Object = New NSDSystemTable.NSDTbl_CustomerCommonInfo With {.Str_No = "000002", .Str_RName = "田中商店", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
+        Assert.True(ClsPub_DataFile.Write_DataFile(ObjCustomer, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo), 0))
+        Dim ObjGoods As Object = New NSDSystemTable.NSDTbl_GoodsCommonInfo With {.Str_No = "000200", .Str_RName = "みかん", .Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK}
+        Assert.True(ClsPub_DataFile.Write_DataFile(ObjGoods, IntChange, ClsPub_Table.IntPub_TableFileNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo), 0))
+        Dim Shown As New List(Of String)
+        Dim BlnDone As Boolean = False
+        Using Frm = OpenTanka()
+            Using Driver As New AnswerBy With {
+                .Answer = Function(StrMsg) DialogResult.Yes,
+                .OnForm = Sub(F)
+                              PickAll(F)
+                              Dim Dlg As TankaIn.Dialog_TankaWrite = TryCast(F, TankaIn.Dialog_TankaWrite)
+                              If Dlg Is Nothing OrElse BlnDone Then Exit Sub
+                              BlnDone = True
+                              Dlg.BeginInvoke(New Action(Sub()
+                                                             Dlg.Cmb_SelectStd.SelectedIndex = 1   '取引先
+                                                             Application.DoEvents()
+                                                             Dlg.Btn_HelpList.PerformClick()
+                                                             For Each Btn As Button In {Dlg.Btn_FirstData, Dlg.Btn_LastData, Dlg.Btn_LastData}
+                                                                 Btn.PerformClick()
+                                                                 Shown.Add(Dlg.Lbl_SelectNameValue.Text)
+                                                             Next
+                                                             Dlg.Close()
+                                                         End Sub))
+                          End Sub}
+                Frm.Cmb_SelectStd.SelectedIndex = 2   '商品
+                Application.DoEvents()
+                Frm.Btn_HelpList.PerformClick()
+                Application.DoEvents()
+                For Each Btn As Button In {Frm.Btn_FirstData, Frm.Btn_LastData, Frm.Btn_LastData}
+                    Btn.PerformClick()
+                    Shown.Add(Frm.Lbl_SelectNameValue.Text)
+                Next
+                Frm.Btn_FirstData.PerformClick()
+                Frm.Btn_Edit.PerformClick()
+                Application.DoEvents()
+                Assert.DoesNotContain("データがありません。", Driver.Messages)
+            End Using
+        End Using
+        Assert.Equal({"りんご", "みかん", "みかん", "山田商店", "田中商店", "田中商店"}, Shown.ToArray)
     End Sub
 
     <Fact>

@@ -268,7 +268,7 @@ Partial Public Class SFrm_Tanka
                 NUD_DispData.Value = 1
             Else
                 'データ表示
-                Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First, 1)
+                Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First, 0)
             End If
         Catch ex As Exception
         End Try
@@ -334,7 +334,7 @@ Partial Public Class SFrm_Tanka
                     .Value = .Maximum
                 Else
                     'データ表示
-                    Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_Last, .Maximum)
+                    Call Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_Last, .Maximum - 1)
                 End If
             End With
         Catch ex As Exception
