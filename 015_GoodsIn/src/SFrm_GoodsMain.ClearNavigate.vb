@@ -864,7 +864,7 @@ Partial Public Class SFrm_GoodsMain
 
 
             Else
-                Disp_SearchData(NSDClass.NSD_PG_SearchDataNoStyle.Data_First, 1)
+                Disp_SearchData(NSDClass.NSD_PG_SearchDataNoStyle.Data_First, 0)
             End If
 
         Catch ex As System.Exception
@@ -956,7 +956,7 @@ Partial Public Class SFrm_GoodsMain
                 ' Same rule as the first-record button: at Maximum no ValueChanged would fire, so
                 ' the record is loaded directly.
                 If .Value = .Maximum Then
-                    Disp_SearchData(NSDClass.NSD_PG_SearchDataNoStyle.Data_Last, .Maximum)
+                    Disp_SearchData(NSDClass.NSD_PG_SearchDataNoStyle.Data_Last, .Maximum - 1)
 
                 Else
                     .Value = .Maximum
