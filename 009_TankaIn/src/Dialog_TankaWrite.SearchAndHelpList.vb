@@ -379,7 +379,7 @@ Partial Public Class Dialog_TankaWrite
     ''' Returns the largest master number found across the three use kinds, or 0 when none has an
     ''' entry. If an exception is raised, it is passed to the caller.
     ''' </summary>
-    Private Function GetLastNo() As Single
+    Private Function GetLastNo() As Decimal
 
         GetLastNo = 0
 
@@ -486,11 +486,11 @@ Partial Public Class Dialog_TankaWrite
                                 TmpKey = TmpKey.Insert(Mdl_Common.ClsPub_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(IntCls_MainTableNo), ".")
                             End If
 
-                            ' The value is compared as a Single, which keeps about 7 significant
-                            ' digits, so "123456789" is held as 123456792. Because the running
-                            ' value starts at 0, a negative number never replaces it.
-                            If GetLastNo < Convert.ToSingle(TmpKey) Then
-                                GetLastNo = Convert.ToSingle(TmpKey)
+                            ' The value is compared as a Decimal, so a long number such as
+                            ' "123456789" is kept exactly. Because the running value starts at 0,
+                            ' a negative number never replaces it.
+                            If GetLastNo < Convert.ToDecimal(TmpKey) Then
+                                GetLastNo = Convert.ToDecimal(TmpKey)
                             End If
 
                         End If
