@@ -106,12 +106,12 @@ Partial Public Class SFrm_Tanka
     ''' </summary>
     ''' <returns>最終№</returns>
     ''' <remarks></remarks>
-    Private Function GetLastNo() As Single
+    Private Function GetLastNo() As Decimal
         Dim EnmLoc_UseKind As NSDDataFile.NSD_DATA_USE_KIND
 
         ' Returns 0 when no record is found. If an exception occurs, it is passed to the
         ' caller.
-        GetLastNo = 0.0F
+        GetLastNo = 0D
         Dim Int_SerarchFieldCount As Integer
         Dim Int_Loop1, Int_Loop2 As Integer
         Dim InfoSearchData As NSDDataFile.NSD_SEARCH_DATA_NAME_INFO
@@ -224,10 +224,10 @@ Partial Public Class SFrm_Tanka
                                     End If
                                 End If
 
-                                ' A Single holds whole numbers exactly only up to 16,777,216.
-                                ' Larger numbers may compare as equal.
-                                If GetLastNo < Convert.ToSingle(Int64Loc_Cnt) Then
-                                    GetLastNo = Convert.ToSingle(Int64Loc_Cnt)
+                                ' A Decimal holds the number exactly, so long numbers compare
+                                ' as they are.
+                                If GetLastNo < Convert.ToDecimal(Int64Loc_Cnt) Then
+                                    GetLastNo = Convert.ToDecimal(Int64Loc_Cnt)
                                 End If
 
                             End If
