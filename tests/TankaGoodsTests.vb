@@ -424,6 +424,36 @@ Public Class TankaGoodsTests
         Lst.OK_Button.PerformClick()
     End Sub
 
+    ' 商品台帳: 一覧で選んだ2件は、先頭・最終ボタンを押し直しても先頭・最終の商品を出す。
+    ' 自動採番は9桁の番号にも1を足した番号を付ける。
+    <Fact>
+    Public Sub APickedListShowsItsFirstAndLastRecordAndALongNumberIsCountedOn()
+        NewDataFolder()
+        With ClsPub_PgInfo.Cls_SystemInfo
+            .Bln_SetAutoNo = True
+            .Int_MasterTable_MasterCountNo(NSDSystemTable.TableNo.Tbl_GoodsCommonInfo) = 10
+        End With
+        Using Frm = OpenGoods()
+            AddGoods(Frm, "100", "りんご", "120")
+            AddGoods(Frm, "100000001", "みかん", "90")
+            Using Driver As New AnswerBy With {.Answer = Function(StrMsg) DialogResult.OK, .OnForm = AddressOf PickAll}
+                Frm.Btn_HelpList.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("りんご", Frm.Txt_RName.Text)
+                Frm.Btn_FirstData.PerformClick()
+                Assert.Equal("りんご", Frm.Txt_RName.Text)
+                Frm.Btn_LastData.PerformClick()
+                Frm.Btn_LastData.PerformClick()
+                Application.DoEvents()
+                Assert.Equal("みかん", Frm.Txt_RName.Text)
+                Assert.Empty(Driver.Messages)
+            End Using
+            Frm.TSMI_New.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("0100000002", Frm.Txt_No.Text)
+        End Using
+    End Sub
+
     ' 商品台帳: 税区分(外税②)とメモを付けて登録し、呼び出すと税区分・メモ・使用種類・更新日が出る。
     ' 使用種類を「削除」にして登録すると削除され、送りで飛ばされる。
     <Fact>

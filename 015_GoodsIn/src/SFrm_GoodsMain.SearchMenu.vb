@@ -303,8 +303,8 @@ Partial Public Class SFrm_GoodsMain
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function GetLastNo() As Single
-        Dim Flt_SiteDenNo As Single = 0
+    Private Function GetLastNo() As Decimal
+        Dim Flt_SiteDenNo As Decimal = 0
 
         Try
             Dim Int32_FieldsCount As Integer = 0
@@ -406,8 +406,8 @@ Partial Public Class SFrm_GoodsMain
                                 ' is the highest of the three use kinds, or 0 if none returned a
                                 ' record. A value that fails to convert throws, which ends the
                                 ' loop and passes the exception to the caller.
-                                If Flt_SiteDenNo < Convert.ToSingle(strVal) Then
-                                    Flt_SiteDenNo = Convert.ToSingle(strVal)
+                                If Flt_SiteDenNo < Convert.ToDecimal(strVal) Then
+                                    Flt_SiteDenNo = Convert.ToDecimal(strVal)
                                 End If
                             End If
                         End If
