@@ -390,7 +390,7 @@ Partial Public Class SFrm_GoodsMain
 
 
             ' The saved search key number for the main table must be a valid item index of
-            ' Cmb_SearchKeyName. Otherwise the exception silently ends Load here.
+            ' Cmb_SearchKeyName. Otherwise the exception ends Load here with a message.
             Cmb_SearchKeyName.SelectedIndex = ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemCliantInfo.Int_Help_SearchKeyNo(Me.IntCls_MainTableNo)
 
             'クリア
