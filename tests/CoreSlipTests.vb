@@ -124,4 +124,16 @@ Public Class CoreSlipTests
         Assert.Equal("2500", CType(Read.Cls_MeisaiData(1), NSDSystemTable.NSDTbl_Uriage_Meisai_Hyakaten01_Info).Str_BaikaKin)
     End Sub
 
+    ' 印刷データの作成(010 の印刷と同じく得意先グループの後): 伝票は作られ、明細のない伝票では作れないことが呼び出し元に届く
+    <Fact>
+    Public Sub SlipPrintDataThatCannotBeBuiltIsReported()
+        CorePrintTests.NewDataFolder()
+        Dim StrImages(40) As String
+        Dim H1 As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
+        Init_Hyakaten01(H1, StrImages)
+        ClsPub_UriageDenpyou_Hyakaten01.GetGroupNo(ClsPub_UriageDenpyou_Header_Hyakaten01_Data.Str_CustomerLinkNo)
+        ClsPub_UriageDenpyou_Hyakaten01.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Hyakaten01_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten01_Data, H1.Cls_PrintInfo(0).Cls_PPI_List(0))
+        Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_Hyakaten01.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Hyakaten01_Data, Nothing, H1.Cls_PrintInfo(0).Cls_PPI_List(0)))
+    End Sub
+
 End Class

@@ -140,7 +140,7 @@ Partial Public Class NSDUriageDenpyou
 
                 Loop
             Catch ex As Exception
-
+                Throw
             Finally
                 If (DataVal Is Nothing = False) AndAlso (DataVal.Cls_PrintInfo Is Nothing = False) Then
                     DataVal.Cls_PrintInfo.Dispose()
