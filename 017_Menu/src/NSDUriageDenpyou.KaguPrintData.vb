@@ -121,6 +121,7 @@ Partial Public Class NSDUriageDenpyou
                 Loop
 
             Catch Ex As Exception
+                Throw
             Finally
                 If ClsP_Data IsNot Nothing AndAlso ClsP_Data.Cls_PrintInfo IsNot Nothing Then
                     ClsP_Data.Cls_PrintInfo.Dispose()
