@@ -145,6 +145,7 @@ Partial Public Class NSDUriageDenpyou
 
                 End While
             Catch expReturn As System.Exception
+                Throw
             Finally
                 ClsLocal_DataValueInfo = Nothing
             End Try
