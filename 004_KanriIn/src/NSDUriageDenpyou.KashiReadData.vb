@@ -23,8 +23,8 @@ Partial Public Class NSDUriageDenpyou
                                          Optional ByVal BlnVal_Preview As Boolean = False, _
                                          Optional ByVal IntVal_CustomerNameStyle As NSD_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE = NSD_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
 
-            ' Declared outside the Try so the Finally can clear it; the empty Catch ends the
-            ' method silently on any exception, leaving the items already sent to SetPrintData in
+            ' Declared outside the Try so the Finally can clear it; any exception ends the method
+            ' and is passed on to the caller, leaving the items already sent to SetPrintData in
             ' place.
             Dim InfoCls As NSD_DATA_VALUE_INFO = Nothing
             Try
@@ -258,7 +258,7 @@ Partial Public Class NSDUriageDenpyou
                 Loop
 
             Catch ex As Exception
-
+                Throw
             Finally
                 ' Disposes the print info still held for the current item, then drops the reference.
                 If InfoCls IsNot Nothing AndAlso InfoCls.Cls_PrintInfo IsNot Nothing Then
