@@ -129,15 +129,19 @@ Public Class CoreSlipTests
     Public Sub SlipPrintDataThatCannotBeBuiltIsReported()
         CorePrintTests.NewDataFolder()
         Dim StrImages(40) As String
-        Dim H1 As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, Kagu As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
+        Dim H1 As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, Kagu As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, Kashi As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
         Init_Hyakaten01(H1, StrImages)
         Init_Kagu(Kagu, StrImages)
+        Init_Kashi(Kashi, StrImages)
         ClsPub_UriageDenpyou_Hyakaten01.GetGroupNo(ClsPub_UriageDenpyou_Header_Hyakaten01_Data.Str_CustomerLinkNo)
         ClsPub_UriageDenpyou_Kagu.GetGroupNo(ClsPub_UriageDenpyou_Header_Kagu_Data.Str_CustomerLinkNo)
+        ClsPub_UriageDenpyou_Kashi.GetGroupNo(ClsPub_UriageDenpyou_Header_Kashi_Data.Str_CustomerLinkNo)
         ClsPub_UriageDenpyou_Hyakaten01.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Hyakaten01_Data, ClsPub_UriageDenpyou_Meisai_Hyakaten01_Data, H1.Cls_PrintInfo(0).Cls_PPI_List(0))
         ClsPub_UriageDenpyou_Kagu.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Kagu_Data, ClsPub_UriageDenpyou_Meisai_Kagu_Data, Kagu.Cls_PrintInfo(0).Cls_PPI_List(0))
+        ClsPub_UriageDenpyou_Kashi.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Kashi_Data, ClsPub_UriageDenpyou_Meisai_Kashi_Data, Kashi.Cls_PrintInfo(0).Cls_PPI_List(0))
         Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_Hyakaten01.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Hyakaten01_Data, Nothing, H1.Cls_PrintInfo(0).Cls_PPI_List(0)))
         Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_Kagu.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Kagu_Data, Nothing, Kagu.Cls_PrintInfo(0).Cls_PPI_List(0)))
+        Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_Kashi.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Kashi_Data, Nothing, Kashi.Cls_PrintInfo(0).Cls_PPI_List(0)))
     End Sub
 
 End Class

@@ -29,8 +29,8 @@ Partial Public Class NSDUriageDenpyou
                                            NSD_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
             Dim ClsLoc_Data As CYRIBEX_DATA_VALUE_INFO = Nothing
 
-            ' Any exception ends the loop quietly, and items already passed to SetPrintData stay
-            ' as they are.
+            ' Any exception ends the loop and is passed on to the caller, and items already passed
+            ' to SetPrintData stay as they are.
             Try
                 ClsLoc_Data = New CYRIBEX_DATA_VALUE_INFO
 
@@ -199,7 +199,7 @@ Partial Public Class NSDUriageDenpyou
                 Loop
 
             Catch ex As Exception
-
+                Throw
             Finally
                 If ClsLoc_Data IsNot Nothing AndAlso ClsLoc_Data.Cls_PrintInfo IsNot Nothing Then
                     ClsLoc_Data.Cls_PrintInfo.Dispose()
