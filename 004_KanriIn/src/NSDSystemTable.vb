@@ -242,7 +242,7 @@ Partial Public Class NSDSystemTable
     Public OutGoodsYubinInfoInfoName As NSDOut_GoodsYubinInfoInfo
     Public WriteGoodsYubinInfoInfoName As NSDWrite_GoodsYubinInfoInfo
     Public SearchOtodokeInfoName As NSDSearch_OtodokeInfo
-    Public OutOtodokeInfoName As NSDOut_PBInfo
+    Public OutOtodokeInfoName As NSDOut_OtodokeInfo
     Public WriteOtodokeInfoName As NSDWrite_OtodokeInfo
     Public SearchPBInfoName As NSDSearch_PBInfo
     Public OutPBInfoName As NSDOut_PBInfo
