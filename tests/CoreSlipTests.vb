@@ -142,6 +142,17 @@ Public Class CoreSlipTests
         Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_Hyakaten01.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Hyakaten01_Data, Nothing, H1.Cls_PrintInfo(0).Cls_PPI_List(0)))
         Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_Kagu.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Kagu_Data, Nothing, Kagu.Cls_PrintInfo(0).Cls_PPI_List(0)))
         Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_Kashi.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Kashi_Data, Nothing, Kashi.Cls_PrintInfo(0).Cls_PPI_List(0)))
+        ' 他の伝票種類も同じ: 明細のない伝票の印刷データは作れないことが呼び出し元に届く
+        Dim H2 As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, Gyousai As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, TypeC As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
+        Dim TypeE As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, Sports As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo, Turnaround As New NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo
+        Init_Hyakaten02(H2, StrImages) : Init_Gyousai(Gyousai, StrImages) : Init_TypeC(TypeC, StrImages)
+        Init_TypeE(TypeE, StrImages) : Init_Sports(Sports, StrImages) : Init_Turnaround(Turnaround, StrImages)
+        Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_Hyakaten02.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Hyakaten02_Data, Nothing, H2.Cls_PrintInfo(0).Cls_PPI_List(0)))
+        Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_Gyousai.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Gyousai_Data, Nothing, Gyousai.Cls_PrintInfo(0).Cls_PPI_List(0)))
+        Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_TypeC.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_TypeC_Data, Nothing, TypeC.Cls_PrintInfo(0).Cls_PPI_List(0)))
+        Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_TypeE.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_TypeE_Data, Nothing, TypeE.Cls_PrintInfo(0).Cls_PPI_List(0)))
+        Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_Sports.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Sports_Data, Nothing, Sports.Cls_PrintInfo(0).Cls_PPI_List(0)))
+        Assert.ThrowsAny(Of Exception)(Sub() ClsPub_UriageDenpyou_Turnaround.SetReadDataToPrintData(ClsPub_UriageDenpyou_Header_Turnaround_Data, Nothing, Turnaround.Cls_PrintInfo(0).Cls_PPI_List(0)))
     End Sub
 
 End Class

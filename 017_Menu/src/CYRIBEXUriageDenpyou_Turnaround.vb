@@ -142,7 +142,7 @@ Partial Public Class NSDUriageDenpyou
                 End While
 
             Catch ex As Exception
-
+                Throw
             Finally
                 If ClsLocal_NowDataValueInfo IsNot Nothing AndAlso ClsLocal_NowDataValueInfo.Cls_PrintInfo IsNot Nothing Then
                     ClsLocal_NowDataValueInfo.Cls_PrintInfo.Dispose()

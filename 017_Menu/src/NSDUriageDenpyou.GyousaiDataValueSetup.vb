@@ -171,10 +171,11 @@ Partial Public Class NSDUriageDenpyou
                         ClsLoc_Info.Cls_PrintInfo = Nothing
                     End If
                 End While
-                ' Any exception ends the page quietly. Items already passed to SetPrintData keep
+                ' Any exception ends the page and is passed on. Items already passed to SetPrintData keep
                 ' their data.
                 Exit Sub
             Catch ex As Exception
+                Throw
             Finally
                 If ClsLoc_Info IsNot Nothing AndAlso ClsLoc_Info.Cls_PrintInfo IsNot Nothing Then
                     ClsLoc_Info.Cls_PrintInfo.Dispose()

@@ -600,7 +600,7 @@ Partial Public Class NSDUriageDenpyou
                     .Cls_CalcInfo = Cls_UriageDenpyou.GetCalcInfo(.Cls_HeaderData.Str_CustomerLinkNo, CYRIBEX_DenpyoDataInfo.NSD_DENPYOU_HEADER_KIND.D_Hyakaten02)
 
                     ' One correction-quantity slot per detail record. A Nothing detail array
-                    ' throws here, and the Catch then ends the fill before any field is printed.
+                    ' throws here, and the Catch passes it on before any field is printed.
                     ' An empty array gives no slots, and both loops are skipped.
                     ReDim .Str_TeiseiSuu(.Cls_MeisaiData.Length - 1)
                     If .Bln_SampleDataSet Then
@@ -686,7 +686,7 @@ Partial Public Class NSDUriageDenpyou
                     Loop
                 End With
             Catch ex As Exception
-
+                Throw
             Finally
                 If ClsVal_DataValue IsNot Nothing AndAlso ClsVal_DataValue.Cls_PrintInfo IsNot Nothing Then
                     ClsVal_DataValue.Cls_PrintInfo.Dispose()

@@ -822,6 +822,7 @@ Partial Public Class NSDUriageDenpyou
                 End While
 
             Catch ex As Exception
+                Throw
             Finally
                 If ClsLoc_Value IsNot Nothing AndAlso ClsLoc_Value.Cls_PrintInfo IsNot Nothing Then
                     ClsLoc_Value.Cls_PrintInfo.Dispose()

@@ -659,7 +659,7 @@ Partial Public Class NSDUriageDenpyou
 
                     ' Each strikethrough slot is cleared and given the group's line style. A null
                     ' Cls_GroupItem throws here, and the Catch below then ends the whole loop
-                    ' silently, leaving the remaining items unset.
+                    ' and passes the error on, leaving the remaining items unset.
                     If ClsLocalData.Cls_PrintInfo.IntCls_StrikethroughLineStyle Is Nothing = False Then                                 'Add 2011/07/30
                         For strikethroughCounter As Integer = 0 To ClsLocalData.Cls_PrintInfo.IntCls_StrikethroughLineStyle.Length - 1 'Add 2011/07/30
                             ClsLocalData.Cls_PrintInfo.BlnCls_StrikethroughLine(strikethroughCounter) = False                           'Add 2011/07/30
@@ -695,6 +695,7 @@ Partial Public Class NSDUriageDenpyou
 
                 End While           'Add 2011/05/25
             Catch ex As Exception
+                Throw
             Finally
                 If ClsLocalData IsNot Nothing AndAlso ClsLocalData.Cls_PrintInfo IsNot Nothing Then
                     ClsLocalData.Cls_PrintInfo.Dispose()

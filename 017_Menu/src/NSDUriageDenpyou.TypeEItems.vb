@@ -798,6 +798,7 @@ Partial Public Class NSDUriageDenpyou
                 Loop
 
             Catch ex As Exception
+                Throw
             Finally
                 If OneCls_Data IsNot Nothing AndAlso OneCls_Data.Cls_PrintInfo IsNot Nothing Then
                     OneCls_Data.Cls_PrintInfo.Dispose()
