@@ -35,7 +35,7 @@ Partial Public Class NSDUriageDenpyou
             Dim StrSet_Data As String
             Dim IntLoop_Meisai As Integer
 
-            ' Any exception is swallowed, so the layout can be left with only the items before the
+            ' Any exception is passed on, so the layout can be left with only the items before the
             ' failure filled.
             Try
 
@@ -61,7 +61,7 @@ Partial Public Class NSDUriageDenpyou
 
                 ' The upper bound 37 matches the 38 entries that Init_Item allocates in
                 ' EntryItems. Change both together, or EntryItems(.Int_ItemIndex) goes out of
-                ' range and the catch below silently ends the fill.
+                ' range and the catch below ends the fill and passes the error on.
                 Do While ClsSet_Data.Int_ItemIndex <= 37
                     With ClsSet_Data
                         If .Cls_PPI.EntryItems(.Int_ItemIndex).Bln_Print = False Then
@@ -125,7 +125,7 @@ Partial Public Class NSDUriageDenpyou
                 Loop
 
             Catch ex As Exception
-
+                Throw
             Finally
                 ClsSet_Data = Nothing
             End Try

@@ -730,7 +730,7 @@ NextTableIndex:
                 Loop
 
             Catch ex As Exception
-                Exit Sub
+                Throw
             Finally
                 ' This only drops the reference; the records and layout passed in are left as they
                 ' are.

@@ -850,9 +850,9 @@ Partial Public Class NSDUriageDenpyou
                     Loop
                 End With
             Catch ex As Exception
-                ' Any exception ends the method quietly. Items already passed to SetPrintData stay
-                ' set, and later ones are not set.
-                Exit Sub
+                ' Any exception ends the method and is passed on. Items already passed to SetPrintData
+                ' stay set, and later ones are not set.
+                Throw
             Finally
                 ' Disposes any current info and drops the holder on every path, including the early exit.
                 If Not IsNothing(ClsObj_METHOD_VALUE_INFO) AndAlso ClsObj_METHOD_VALUE_INFO.Cls_PrintInfo IsNot Nothing Then

@@ -21,7 +21,7 @@ Partial Public Class NSDUriageDenpyou
                                           Optional ByVal IntVal_CustomerNameStyle As NSD_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE _
                                             = NSD_Denpyou_CSV_Info.NSD_D_CSV_FILE_CUSTOMERNAME_STYLE.STYLE_Unknown)
             Dim ClsWork_Data As NSD_DATA_VALUE_INFO = Nothing
-            ' Any exception is swallowed here, so a failure ends the conversion quietly and keeps
+            ' Any exception is passed on from here, so a failure ends the conversion and keeps
             ' the items already sent to SetPrintData.
             Try
 
@@ -109,6 +109,7 @@ Partial Public Class NSDUriageDenpyou
                 Loop
             Catch ex As Exception
                 'エラーは出さない
+                Throw
             Finally
                 If Not ClsWork_Data Is Nothing AndAlso Not ClsWork_Data.Cls_PrintInfo Is Nothing Then
                     ClsWork_Data.Cls_PrintInfo.Dispose()

@@ -660,8 +660,8 @@ Partial Public Class NSDUriageDenpyou : Implements ICloneable
             Dim StrRetVal As String                                 '取得文字列格納領域
             Dim IntCounter As Integer
 
-            ' Any exception ends the conversion silently. Items converted before it keep their
-            ' print data, and the caller gets no signal.
+            ' Any exception ends the conversion and is passed on. Items converted before it keep
+            ' their print data.
             Try
                 IntCounter = 0
 
@@ -770,6 +770,7 @@ Partial Public Class NSDUriageDenpyou : Implements ICloneable
                 End While
 
             Catch ex As Exception
+                Throw
             Finally
                 ExData = Nothing
             End Try

@@ -521,8 +521,8 @@ Partial Public Class NSDUriageDenpyou
                 Loop
             Catch ex As Exception
                 ' An exception ends the conversion. Items converted before the failure keep their
-                ' new print data in ClsRef_PPI, and the rest stay unchanged.
-                Exit Sub
+                ' new print data in ClsRef_PPI, and the rest stay unchanged. It is passed on.
+                Throw
             Finally
                 If ClsDataValue IsNot Nothing AndAlso ClsDataValue.Cls_PrintInfo IsNot Nothing Then
                     ClsDataValue.Cls_PrintInfo.Dispose()
