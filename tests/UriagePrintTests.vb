@@ -153,15 +153,31 @@ Public Class UriagePrintTests
                                                                  End Sub))
                                     End If
                                 End Sub
-                Using Dlg As New DenpyouPrint.Dialog_SelectDenpyouKind
-                    Dlg.DKind = UriageTests.Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
-                    Dlg.FormStyle = DenpyouPrint.Dialog_SelectDenpyouKind.CYRIBEX_PG_SelectPrnFormStyle.Style_PrnCoord
-                    Dlg.PatternNo = Frm.Cmb_PrintPattern.SelectedIndex
-                    Dlg.ShowDialog(Frm)
-                End Using
+                Dim ShowKind = Sub()
+                                   Using Dlg As New DenpyouPrint.Dialog_SelectDenpyouKind
+                                       Dlg.DKind = UriageTests.Field(Of NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)(Frm, "Cls_NowDenpyouKind")
+                                       Dlg.FormStyle = DenpyouPrint.Dialog_SelectDenpyouKind.CYRIBEX_PG_SelectPrnFormStyle.Style_PrnCoord
+                                       Dlg.PatternNo = Frm.Cmb_PrintPattern.SelectedIndex
+                                       Dlg.ShowDialog(Frm)
+                                   End Using
+                               End Sub
+                ShowKind()
                 Assert.Equal({"Dialog_SelectDenpyouKind", "Dialog_PrnCoord"}, Shown.ToArray)
                 Assert.Equal(Margin, PI.Cls_PPI_List(0).Sng_Margin_LEFT)
-                Assert.Contains("<MLEFT>" & Margin & "</MLEFT>", File.ReadAllText(Path.Combine(PI.Str_PrinterInformationFolder, "P_Layout_0")))
+                Dim StrFile As String = Path.Combine(PI.Str_PrinterInformationFolder, "P_Layout_0")
+                Assert.Contains("<MLEFT>" & Margin & "</MLEFT>", File.ReadAllText(StrFile))
+
+                ' 書けないとき(ファイルの場所にフォルダがある): OK で書き込みに失敗したと知らされる
+                Driver.Messages.Clear()
+                File.Move(StrFile, StrFile & ".bak")
+                Directory.CreateDirectory(StrFile)
+                Try
+                    ShowKind()
+                Finally
+                    Directory.Delete(StrFile)
+                    File.Move(StrFile & ".bak", StrFile)
+                End Try
+                Assert.Contains("設定ファイルの書き込みに失敗しました。", Driver.Messages)
             End Using
         End Using
         UriageTests.ResetProcessState()

@@ -286,6 +286,9 @@ Public Class Dialog_SelectDenpyouKind
                     Me.Close()
 
             End Select
+        Catch ex As System.IO.IOException
+            ' The edited lists are kept in memory, but the settings file was not written.
+            Call NSDMsgBox("設定ファイルの書き込みに失敗しました。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         Catch ex As Exception
         End Try
     End Sub

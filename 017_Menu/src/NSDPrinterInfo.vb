@@ -130,21 +130,24 @@ Public Class NSDPrinterInfo
             Dim StrLoc_FileName As String = StrVal_PathName
             StrLoc_FileName = StrLoc_FileName & Path.DirectorySeparatorChar & CstClsStr_SettingFileName
             Dim IntLoc_StartPattenNo As Integer = 0
-            ' A null array throws here, the exception is swallowed, and nothing is written.
+            ' A null array throws here, the exception is passed on, and nothing is written.
             Dim IntLoc_EndPattenNo As Integer = ClsVal_PrinterSettingList.Length - 1
             If IntVal_PattenNo <> -1 Then
                 IntLoc_StartPattenNo = IntVal_PattenNo
                 IntLoc_EndPattenNo = IntVal_PattenNo
             End If
-            ' Write results are ignored. An exception stops the loop at that pattern, so files for
-            ' earlier patterns are already written and later ones are not.
+            ' A failed write or an exception stops the loop at that pattern and is passed on, so
+            ' files for earlier patterns are already written and later ones are not.
             For Index As Integer = IntLoc_StartPattenNo To IntLoc_EndPattenNo
                 Dim StrLoc_ItemFileName As String = StrLoc_FileName & Index.ToString
                 Using XmlFile As NSDFile.NSDXmlFile = New NSDFile.NSDXmlFile
-                    XmlFile.WriteXmlFile(StrLoc_ItemFileName, GetType(NSDPrinterInfo.SettingInfo), ClsVal_PrinterSettingList(Index))
+                    If XmlFile.WriteXmlFile(StrLoc_ItemFileName, GetType(NSDPrinterInfo.SettingInfo), ClsVal_PrinterSettingList(Index)) = False Then
+                        Throw New IOException("Printer setting file could not be written: " & StrLoc_ItemFileName)
+                    End If
                 End Using
             Next
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 #End Region
@@ -231,21 +234,24 @@ Public Class NSDPrinterInfo
             Dim StrLoc_FileName As String = StrVal_PathName
             StrLoc_FileName = StrLoc_FileName & Path.DirectorySeparatorChar & CstClsStr_LayoutFileName
             Dim IntLoc_StartPattenNo As Integer = 0
-            ' A null array throws here, the exception is swallowed, and nothing is written.
+            ' A null array throws here, the exception is passed on, and nothing is written.
             Dim IntLoc_EndPattenNo As Integer = ClsVal_PPrintInfoList.Length - 1
             If IntVal_PattenNo <> -1 Then
                 IntLoc_StartPattenNo = IntVal_PattenNo
                 IntLoc_EndPattenNo = IntVal_PattenNo
             End If
-            ' An exception stops the loop at the failing pattern, and files written before it
-            ' remain on disk.
+            ' A failed write or an exception stops the loop at the failing pattern and is passed
+            ' on, and files written before it remain on disk.
             For Index As Integer = IntLoc_StartPattenNo To IntLoc_EndPattenNo
                 Dim StrLoc_ItemFileName As String = StrLoc_FileName & Index.ToString
                 Using XmlFile As NSDFile.NSDXmlFile = New NSDFile.NSDXmlFile
-                    XmlFile.WriteXmlFile(StrLoc_ItemFileName, GetType(NSDPrinterPrintInfo.NSD_P_LayoutInfo), ClsVal_PPrintInfoList(Index))
+                    If XmlFile.WriteXmlFile(StrLoc_ItemFileName, GetType(NSDPrinterPrintInfo.NSD_P_LayoutInfo), ClsVal_PPrintInfoList(Index)) = False Then
+                        Throw New IOException("Printer layout file could not be written: " & StrLoc_ItemFileName)
+                    End If
                 End Using
             Next
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 #End Region
