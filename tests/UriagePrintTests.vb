@@ -122,6 +122,19 @@ Public Class UriagePrintTests
             Using Frm = UriageTests.OpenForm()
                 Assert.Equal(Margin, PrintInfo(Frm).Cls_PPI_List(0).Sng_Margin_Top)
                 Assert.Equal(X, PrintInfo(Frm).Cls_PPI_List(0).EntryItems(1).Sng_Print_X)
+
+                ' 書けないとき(ファイルの場所にフォルダがある): OK で書き込みに失敗したと知らされる
+                Driver.OnForm = Answer(Frm, "Dialog_PrnCoord", Sub(D) Ctl(Of Button)(D, "OK_Button").PerformClick(), Shown)
+                File.Move(StrFile, StrFile & ".bak")
+                Directory.CreateDirectory(StrFile)
+                Try
+                    Frm.TSMI_PrintLayout.PerformClick()
+                    Application.DoEvents()
+                Finally
+                    Directory.Delete(StrFile)
+                    File.Move(StrFile & ".bak", StrFile)
+                End Try
+                Assert.Contains("設定ファイルの書き込みに失敗しました。", Driver.Messages)
             End Using
         End Using
         UriageTests.ResetProcessState()

@@ -555,6 +555,8 @@ Partial Public Class SFrm_UriageMain
                     End If
                 End With
 
+            Catch ex As System.IO.IOException
+                NSDMsgBox("設定ファイルの書き込みに失敗しました。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
             Catch ex As Exception
 
             End Try
@@ -654,6 +656,8 @@ Partial Public Class SFrm_UriageMain
                         End Using
                     End If
                 End With
+            Catch ex As System.IO.IOException
+                NSDMsgBox("設定ファイルの書き込みに失敗しました。", MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
             Catch ex As Exception
 
             End Try
