@@ -699,6 +699,26 @@ Public Class KanriInTests
         UriageTests.ResetProcessState()
     End Sub
 
+    ' 保存キーで登録した伝票(ダイアログは開いたまま)を、別の伝票を選んでから選び直しても、フッターまで全行が並ぶ
+    <Fact>
+    Public Sub SlipSavedByTheWriteKeyListsItsFootersWhenChosenAgain()
+        EnsureRegistered()
+        Using Driver As New KanriDriver
+            FromMenu(Of Dialog_DenpyouMove)(Driver, MainForm.DDM_TSMI,
+                                            Sub(Dlg)
+                                                Dlg.Cmb_DenpyouName.SelectedIndex = 1
+                                                Dim IntRows As Integer = Dlg.LV_List1.Items.Count
+                                                Dlg.Chk_Change.Checked = True
+                                                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Dlg, New Object() {New KeyEventArgs(ClsPub_PgInfo.Cls_SystemInfo.Cls_SystemKeyInfo.Int_Key_Write)})
+                                                Assert.Contains("登録しました。", Driver.Messages)
+                                                Dlg.Cmb_DenpyouName.SelectedIndex = 0
+                                                Dlg.Cmb_DenpyouName.SelectedIndex = 1
+                                                Assert.Equal(IntRows, Dlg.LV_List1.Items.Count)
+                                                Assert.Equal("伝票フッター", Dlg.LV_List1.Items(IntRows - 1).SubItems(1).Text)
+                                            End Sub)
+        End Using
+    End Sub
+
     ''' <summary>Edits a cell of the item-settings grid as the user does: types into it, or picks the entry shown as StrVal_Text.</summary>
     Private Shared Sub EditCell(ByVal Grid As DataGridView, ByVal Cell As DataGridViewCell, ByVal StrVal_Text As String)
         Grid.CurrentCell = Cell

@@ -257,6 +257,9 @@ Public Class Dialog_DenpyouMove
             Next
 
         End With
+        ' The footers hold their numbers after all detail rows again, so the next listing of this
+        ' entry shifts them again.
+        Bln_FooterChange(Cmb_DenpyouName.SelectedIndex) = False
     End Sub
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
         Try
@@ -653,7 +656,8 @@ Public Class Dialog_DenpyouMove
                             Case NSDControlMove.NSD_CM_HEADER_MEISAI_STYLE.Style_Footer
                                 ' The subtraction changes IntCls_MoveStateNo on the objects taken
                                 ' from MoveInfo2. The flag for each combo entry limits it to once,
-                                ' so selecting an entry again does not shift its footers twice.
+                                ' so selecting an entry again does not shift its footers twice;
+                                ' GetListViewBuff clears it when it writes the full numbers back.
                                 If Bln_FooterChange(Cmb_DenpyouName.SelectedIndex) = False Then
                                     NsdMoveInfo.Cls_MoveInfo.IntCls_MoveStateNo -= iIntMeisaiCnt
                                 End If
