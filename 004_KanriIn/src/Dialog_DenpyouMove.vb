@@ -1000,6 +1000,9 @@ Public Class Dialog_DenpyouMove
                     If ClsFile.DeleteFile(Cls_SystemTableWrite.DenpyouMeisaiMoveInfo(IntCls_ExclusiveDenpyouLargeKindNo, IntCls_S_Style, IntCls_MoveDataStyleNo).FileName) = True Then
                         ' Same reset as at load, so the default order is read again.
                         Cls_SystemTableWrite.Init_DM_MoveInfo(Nothing, NSDSystemTableWrite.NSD_DENPYOU_SAIKEN_STYLE.STYLE_UNKNOWN, -1)
+                        ' Every entry is read again with its full numbers, so no entry's footers
+                        ' count as shifted.
+                        ReDim Bln_FooterChange(Bln_FooterChange.Length - 1)
                         ' Rebuild the list from the defaults, copy it into the buffer so the gap
                         ' counts are worked out, save, then rebuild from what was saved.
                         Cmb_DenpyouName_SelectedIndexChanged_Sub()
