@@ -118,7 +118,7 @@ Partial Public Class SFrm_CustomerMain
 
                 Int_TextBoxGetIndex = OneItemIndexInfo.Items(TableItemFieldIndex)
 
-                If CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) Is Nothing Then CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) = New CYRIBEXTextBox
+                If CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) Is Nothing Then CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) = New NSDTextBox
 
                 InitControl_OneTextBox(CtrlInfo, Int_TextBoxGetIndex, TableItemFieldIndex, TableNo)
                 IsMouseSetInfo = True  '追加時にコントロールインデックスがシステムテーブルの順序に依存しないため 追加時のコントロールの作成 20180301
@@ -427,7 +427,7 @@ Partial Public Class SFrm_CustomerMain
 
                 Int_TextBoxGetIndex = OneItemIndexInfo.Items(TableItemFieldIndex)
 
-                If CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) Is Nothing Then CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) = New CYRIBEXTextBox
+                If CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) Is Nothing Then CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex) = New NSDTextBox
 
                 InitControl_OneTextBox(CtrlInfo, Int_TextBoxGetIndex, TableItemFieldIndex, TableNo)
                 IsMouseSetInfo = True  '追加時にコントロールインデックスがシステムテーブルの順序に依存しないため 追加時のコントロールの作成 20180301
