@@ -872,6 +872,17 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 得意先台帳: お届け先リストの項目は、この版ではタブを出さないが、作るとお届け先パネルの入力欄につながる
+    <Fact>
+    Public Sub CustomerDeliveryListFieldsAreTheDeliveryPanelsBoxes()
+        Dim Data = NewData()
+        Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+            CallPrivate(Frm, "Init_CustomerOtodokeListControl", SFrm_CustomerMain.NSD_PG_CtrlTableInfo.Table_CustomerOtodokeListInfo)
+            Dim TableInfo As NSD_DenpyoDataInfo.NSD_OneTableCtrlInfo = Field(Of Object)(Frm, "Cls_MainCtrlInfo").Cls_OneTableInfo(CInt(SFrm_CustomerMain.NSD_PG_CtrlTableInfo.Table_CustomerOtodokeListInfo))
+            Assert.All(TableInfo.Cls_TextBox, Sub(T) Assert.Same(Frm.NsdC_Otodoke1, T.SetTextBox.Parent))
+        End Using
+    End Sub
+
     ' 届け先台帳: 次の空き番号が出る(取引先の内部番号ではない)。使用種類を「削除」にして登録すると削除される
     <Fact>
     Public Sub DeliveryAddressOffersTheNextNumberAndIsDeletedThroughTheUseKindList()

@@ -164,9 +164,9 @@ Partial Public Class SFrm_CustomerMain
                 With CtrlInfo.Cls_TextBox(Int_TextBoxGetIndex)
 
                     ' InpDataStyleNo is the slot in Ctrl_Txt and Ctrl_Label, so the numbers set in
-                    ' the Select must match the control order of CyribexC_Kagu1.
-                    .SetTextBox = NsdC_Kagu1.Ctrl_Txt(InpDataStyleNo)
-                    .SetLabel = NsdC_Kagu1.Ctrl_Label(InpDataStyleNo)
+                    ' the Select must match the control order of NsdC_Otodoke1.
+                    .SetTextBox = NsdC_Otodoke1.Ctrl_Txt(InpDataStyleNo)
+                    .SetLabel = NsdC_Otodoke1.Ctrl_Label(InpDataStyleNo)
                 End With
 
                 If DummyControl Is Nothing = False Then
