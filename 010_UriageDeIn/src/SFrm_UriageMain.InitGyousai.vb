@@ -805,6 +805,7 @@ Partial Public Class SFrm_UriageMain
             ClsPgSettingInfo.Cls_DKind.Cls_CtrlMoveInfo.SetSkipList()
 
         Catch EXC As Exception
+            Call NSDMsgBox(EXC.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
     End Sub
 
