@@ -785,7 +785,7 @@ Partial Public Class SFrm_UriageMain
             Call PgDInfo.Cls_DKind.Cls_CtrlMoveInfo.SetSkipList()
 
         Catch ex As Exception
-
+            Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
 
     End Sub
