@@ -14,8 +14,8 @@ Partial Public Class SFrm_UriageMain
     ''' slots, tax and date indices and function keys, then builds the focus move order.
     ''' </summary>
     Private Sub InitControl_Hyakaten01(ByRef ClsRef_DKind As NSD_DenpyoDataInfo.NSD_DenpyouKindCtrlInfo)
-        ' Any exception ends the setup without a message. Fields built before the error stay as
-        ' they are.
+        ' Any exception ends the setup with an error message. Fields built before the error stay
+        ' as they are.
         Try
             '処理年月日クラス　数値の0〜9は使用
 
@@ -1115,8 +1115,7 @@ Partial Public Class SFrm_UriageMain
             ClsPgDenpyouCtrlSetting.Cls_DKind.Cls_CtrlMoveInfo.SetSkipList()
 
         Catch ex As Exception
-
-
+            Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
     End Sub
 #End Region
