@@ -435,7 +435,7 @@ Partial Public Class SFrm_UriageMain
             ClsStrc = Nothing
 
         Catch ex As Exception
-
+            Throw
         Finally
             'スレッドのカルチャオリジナルに戻します
             System.Threading.Thread.CurrentThread.CurrentCulture = objIC
