@@ -963,7 +963,7 @@ Partial Public Class SFrm_UriageMain
             Call ClsLocal_DKSettingInfo.Cls_DKind.Cls_CtrlMoveInfo.SetSkipList()
 
         Catch ex As Exception
-
+            Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
     End Sub
 #End Region

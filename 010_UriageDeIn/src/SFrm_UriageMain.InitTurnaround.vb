@@ -97,10 +97,10 @@ Partial Public Class SFrm_UriageMain
         Dim Cls_TextBox_Info As NSDTextBox
         Dim Cls_DenpyouSettingInfo_Info As NSD_PG_DenpyouCtrlSettingInfo
 
-        ' Every step runs inside this Try, and the Catch below is empty. The first exception
-        ' therefore ends set-up where it occurred, the remaining controls stay unbound, and
-        ' the caller is not told. Examples are an empty choice list or an item number beyond
-        ' the lists sized below.
+        ' Every step runs inside this Try, and the Catch below shows the error. The first
+        ' exception therefore ends set-up where it occurred and the remaining controls stay
+        ' unbound. Examples are an empty choice list or an item number beyond the lists sized
+        ' below.
         Try
             LargeKindNo_Turnaround = NSD_DenpyoDataInfo.NSD_EXCLUSIVE_DENPYOU_LARGE_KIND_NO.D_Turnaround
             ' Slip kind used for every count, item table and row-count lookup below, so all of
@@ -991,6 +991,7 @@ Partial Public Class SFrm_UriageMain
             'SkipGroup
             Cls_DenpyouSettingInfo.Cls_DKind.Cls_CtrlMoveInfo.SetSkipList()
         Catch ex As System.Exception
+            Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
 
     End Sub

@@ -645,7 +645,7 @@ Partial Public Class SFrm_UriageMain
             ' Runs only after every move entry has been added.
             NewSettingCls.Cls_DKind.Cls_CtrlMoveInfo.SetSkipList()
         Catch ex As Exception
-
+            Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
     End Sub
 

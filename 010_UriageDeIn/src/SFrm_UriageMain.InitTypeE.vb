@@ -1018,6 +1018,7 @@ Partial Public Class SFrm_UriageMain
             Ctrl_Info.Cls_DKind.Cls_CtrlMoveInfo.SetSkipList()
 
         Catch ex As Exception
+            Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
 
     End Sub
