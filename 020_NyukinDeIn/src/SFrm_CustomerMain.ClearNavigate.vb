@@ -753,7 +753,7 @@ Partial Public Class SFrm_CustomerMain
                 NUD_DispData.Value = 1
             Else
                 '同じ場合変更しても変わらないので直接呼び出し
-                Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First, 1)
+                Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_First, 0)
 
             End If
 
@@ -819,7 +819,7 @@ Partial Public Class SFrm_CustomerMain
                     .Value = .Maximum
                 Else
                     '同じ場合変更しても変わらないので直接呼び出し
-                    Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum))
+                    Disp_SearchData(CYRIBEXClass.NSD_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum) - 1)
                 End If
             End With
         Catch ex As Exception
