@@ -546,6 +546,60 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ''' <summary>Picks every record the help list shows (searching all when it shows fewer than two) and answers OK.</summary>
+    Private Shared Sub PickAll(ByVal F As Form)
+        Dim Lst As SFrm_HelpList = TryCast(F, SFrm_HelpList)
+        If Lst Is Nothing OrElse Not Lst.Modal OrElse Lst.DialogResult = DialogResult.OK Then Exit Sub
+        If Lst.LV_Data.Items.Count < 2 Then
+            Lst.Btn_SearchData.PerformClick()
+            Exit Sub
+        End If
+        For Each Item As ListViewItem In Lst.LV_Data.Items
+            Item.Selected = True
+        Next
+        Lst.OK_Button.PerformClick()
+    End Sub
+
+    ' 得意先台帳: 一覧で選んだ得意先は、先頭・最終ボタンを押し直しても先頭・最終の得意先を出す。
+    ' 自動採番は9桁の番号にも1を足した番号を付ける。
+    <Fact>
+    Public Sub APickedCustomerListShowsItsFirstAndLastCustomerAndALongNumberIsCountedOn()
+        Dim Data = NewData()
+        Dim C3 As New NSDSystemTable.NSDTbl_CustomerCommonInfo
+        C3.Str_No = "100000001" : C3.Str_Name = "第三商事" : C3.Str_RName = "第三商事" : C3.Int_UseKind = NSDDataFile.NSD_DATA_USE_KIND.USE_OK
+        WriteRecord(C3, NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        ClsPub_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo) = 10
+        Try
+            Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
+                Dim StrNewNo As String = CustomerBox(Frm, "Txt_No").Text
+                Dim Shown As New List(Of String)
+                Using Driver As New DialogDriver With {.Answer = DialogResult.OK, .OnForm = AddressOf PickAll}
+                    Frm.Btn_HelpList.PerformClick()
+                    Application.DoEvents()
+                    For Each Btn As Button In {Frm.Btn_FirstData, Frm.Btn_LastData, Frm.Btn_LastData}
+                        Btn.PerformClick()
+                        Application.DoEvents()
+                        Shown.Add(CustomerBox(Frm, "Txt_RName").Text)
+                    Next
+                    Shown.AddRange(Driver.Messages)
+                End Using
+                Assert.Equal({"第一商店", "第三商事", "第三商事"}, Shown.ToArray)
+                Assert.Equal("0100000002", StrNewNo)
+            End Using
+        Finally
+            PutBackNumberLength(NSDSystemTable.TableNo.Tbl_CustomerCommonInfo)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Puts a table's number length back to its default (5). The setting is the whole system's, so
+    ''' the tests after one that changed it would read it too.
+    ''' </summary>
+    Private Shared Sub PutBackNumberLength(ByVal Table As NSDSystemTable.TableNo)
+        ClsPub_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(Table) = 5
+        Call WriteProgramIni(ClsPub_PgInfo, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+    End Sub
+
     ' 得意先台帳: 呼び出した得意先を編集して登録し、読み直す(空の欄は前の得意先の文字を残さない)
     <Fact>
     Public Sub CustomerIsCalledUpEditedAndSaved()

@@ -19,9 +19,9 @@ Partial Public Class SFrm_CustomerMain
     ''' </summary>
     ''' <returns>Last No</returns>
     ''' <remarks>初期表示時のLast Noを取得する</remarks>
-    Private Function GetLastNo() As Single
+    Private Function GetLastNo() As Decimal
         ' Returned unchanged when nothing is found. An exception is passed to the caller.
-        Dim Ret As Single = 0
+        Dim Ret As Decimal = 0
 
         Try
             Dim TempUseKind As NSDDataFile.NSD_DATA_USE_KIND = Nothing
@@ -126,8 +126,8 @@ Partial Public Class SFrm_CustomerMain
                                 End If
                                 ' Keeps the largest value found across the three use kinds. The
                                 ' result is 0 when no kind has a matching record.
-                                If Ret < Convert.ToSingle(strDate) Then
-                                    Ret = Convert.ToSingle(strDate)
+                                If Ret < Convert.ToDecimal(strDate) Then
+                                    Ret = Convert.ToDecimal(strDate)
                                 End If
                             End If
                         End If
