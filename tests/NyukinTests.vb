@@ -966,6 +966,24 @@ Public Class NyukinTests
         End Using
     End Sub
 
+    ' 届け先台帳: 9桁の番号を登録した後も、次の番号はその番号に1を足した番号になる
+    <Fact>
+    Public Sub DeliveryAddressOffersTheNumberAfterALongOne()
+        Dim Data = NewData()
+        ClsPub_PgInfo.Cls_SystemInfo.Int_MasterTable_MasterCountNo(NSDSystemTable.TableNo.Tbl_OtodokeInfo) = 10
+        Try
+            Using Frm = OpenForm(Of SFrm_ReceiveMain)(Data)
+                TypeInto(Frm.Txt_No, "100000001")
+                TypeInto(Frm.Txt_CName, "000002")
+                TypeInto(Frm.Txt_Name, "本社倉庫")
+                Assert.Equal("登録しました。", SaveForm(Frm).Last)
+                Assert.Equal("0100000002", Frm.Txt_No.Text)
+            End Using
+        Finally
+            PutBackNumberLength(NSDSystemTable.TableNo.Tbl_OtodokeInfo)
+        End Try
+    End Sub
+
     ' 届け先台帳: 登録の後は空いた番号の新しい届け先になり、登録した届け先を呼び出さない(上書きしない)
     <Fact>
     Public Sub DeliveryAddressSavedOffersAFreeNumberOnAnEmptyNewAddress()

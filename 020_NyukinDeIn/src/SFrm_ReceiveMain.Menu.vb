@@ -188,10 +188,10 @@ Partial Public Class SFrm_ReceiveMain
   '[関数]MaxDataNo取得
 
   ''' <summary>関数「MaxDataNo取得」</summary>
-  Private Function GetLastNo() As Single
+  Private Function GetLastNo() As Decimal
     ' The result starts at 0, so 0 is returned when no record is found or every read fails.
     ' An exception is passed to the caller.
-    Dim SngLocVal_No As Single = 0
+    Dim SngLocVal_No As Decimal = 0
 
     '検証条件：削除を除かない。
     Dim UseKind As CYRIBEXDataFile.NSD_DATA_USE_KIND
@@ -310,8 +310,8 @@ Partial Public Class SFrm_ReceiveMain
                 End If
                 ' The result is the largest number across all three use kinds. Deleted records are
                 ' counted too.
-                If SngLocVal_No < Convert.ToSingle(StrLocVal_Data) Then
-                  SngLocVal_No = Convert.ToSingle(StrLocVal_Data)
+                If SngLocVal_No < Convert.ToDecimal(StrLocVal_Data) Then
+                  SngLocVal_No = Convert.ToDecimal(StrLocVal_Data)
                 End If
               End If
             Next
