@@ -385,6 +385,43 @@ Public Class UriageTests
         Call ResetProcessState()
     End Sub
 
+    ' 2. 一覧で選んだ伝票は、先頭・最終ボタンを押し直しても先頭・最終の伝票を出す
+    <Fact>
+    Public Sub APickedSlipListShowsItsFirstAndLastSlip()
+        NewData()
+        Dim PickAll As Action(Of Form) = Sub(F As Form)
+                                             Dim Lst As SFrm_HelpList = TryCast(F, SFrm_HelpList)
+                                             If Lst Is Nothing OrElse Not Lst.Modal OrElse Lst.DialogResult = DialogResult.OK Then Return
+                                             If Lst.LV_Data.Items.Count < 2 Then Lst.Btn_SearchData.PerformClick()
+                                             If Lst.LV_Data.Items.Count < 2 Then Return
+                                             For Each Item As ListViewItem In Lst.LV_Data.Items
+                                                 Item.Selected = True
+                                             Next
+                                             Lst.OK_Button.PerformClick()
+                                         End Sub
+        Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
+            Using Frm = OpenForm()
+                EnterSlip(Frm)
+                Save(Frm, Driver)
+                EnterSlip(Frm)
+                Save(Frm, Driver)
+                Driver.OnForm = PickAll
+                Frm.Btn_HelpList.PerformClick()
+                Application.DoEvents()
+                Driver.Messages.Clear()
+                Dim Shown As New List(Of String)
+                For Each Btn As Button In {Frm.Btn_FirstData, Frm.Btn_LastData, Frm.Btn_LastData}
+                    Btn.PerformClick()
+                    Application.DoEvents()
+                    Shown.Add(Frm.Txt_JisyaDenpyouNo.Text)
+                Next
+                Shown.AddRange(Driver.Messages)
+                Assert.Equal({"00000001", "00000002", "00000002"}, Shown.ToArray)
+            End Using
+        End Using
+        Call ResetProcessState()
+    End Sub
+
     ''' <summary>Picks the first record the help list shows (searching all when it shows none) and answers OK.</summary>
     Private Shared Sub PickFirst(ByVal F As Form)
         Dim Lst As SFrm_HelpList = TryCast(F, SFrm_HelpList)

@@ -636,7 +636,7 @@ Partial Public Class SFrm_UriageMain
                     .Value = 1
 
                 Else
-                    Disp_SearchData(NSD_PG_SearchDataNoStyle.Data_First, 1, -1)
+                    Disp_SearchData(NSD_PG_SearchDataNoStyle.Data_First, 0, -1)
 
                 End If
 
@@ -727,7 +727,7 @@ Partial Public Class SFrm_UriageMain
                 If .Value <> .Maximum Then
                     .Value = .Maximum
                 Else
-                    Disp_SearchData(NSD_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum), -1)
+                    Disp_SearchData(NSD_PG_SearchDataNoStyle.Data_Last, CInt(.Maximum) - 1, -1)
 
                 End If
 
