@@ -7,7 +7,7 @@ Partial Public Class SFrm_UriageMain
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function GetLastNo() As Single
+    Private Function GetLastNo() As Decimal
         ' Stays 0 when no record is found for any use kind.
         GetLastNo = 0
 
@@ -112,11 +112,11 @@ Partial Public Class SFrm_UriageMain
                                     End If
                                 End If
 
-                                ' Convert.ToSingle throws on text that is not a number, and that
+                                ' Convert.ToDecimal throws on text that is not a number, and that
                                 ' lands in the inner Catch.
-                                If GetLastNo < Convert.ToSingle(strValue) Then
+                                If GetLastNo < Convert.ToDecimal(strValue) Then
 
-                                    GetLastNo = Convert.ToSingle(strValue)
+                                    GetLastNo = Convert.ToDecimal(strValue)
                                 Else
                                     '処理しないのと同じ
                                 End If
