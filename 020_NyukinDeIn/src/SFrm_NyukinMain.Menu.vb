@@ -103,8 +103,8 @@ Partial Public Class SFrm_NyukinMain
     '---------------------------------------------------------------------------------------------------
     '最終のコードを取得
     '---------------------------------------------------------------------------------------------------
-    Private Function GetLastNo() As Single
-        Dim Rtn As Single = 0
+    Private Function GetLastNo() As Decimal
+        Dim Rtn As Decimal = 0
         Try
             Dim A As Integer
             Dim B As Integer
@@ -224,8 +224,8 @@ Partial Public Class SFrm_NyukinMain
 
                                 ' Rtn starts at 0, so a code of zero or below is never returned. 0
                                 ' also means nothing was found or the search failed.
-                                If Rtn < Convert.ToSingle(strValue) Then
-                                    Rtn = Convert.ToSingle(strValue)
+                                If Rtn < Convert.ToDecimal(strValue) Then
+                                    Rtn = Convert.ToDecimal(strValue)
                                 End If
                             End If
                         End If
