@@ -546,20 +546,6 @@ Public Class NyukinTests
         End Using
     End Sub
 
-    ''' <summary>Picks every record the help list shows (searching all when it shows fewer than two) and answers OK.</summary>
-    Private Shared Sub PickAll(ByVal F As Form)
-        Dim Lst As SFrm_HelpList = TryCast(F, SFrm_HelpList)
-        If Lst Is Nothing OrElse Not Lst.Modal OrElse Lst.DialogResult = DialogResult.OK Then Exit Sub
-        If Lst.LV_Data.Items.Count < 2 Then
-            Lst.Btn_SearchData.PerformClick()
-            Exit Sub
-        End If
-        For Each Item As ListViewItem In Lst.LV_Data.Items
-            Item.Selected = True
-        Next
-        Lst.OK_Button.PerformClick()
-    End Sub
-
     ' 得意先台帳: 一覧で選んだ得意先は、先頭・最終ボタンを押し直しても先頭・最終の得意先を出す。
     ' 自動採番は9桁の番号にも1を足した番号を付ける。
     <Fact>
@@ -573,7 +559,7 @@ Public Class NyukinTests
             Using Frm = OpenForm(Of SFrm_CustomerMain)(Data)
                 Dim StrNewNo As String = CustomerBox(Frm, "Txt_No").Text
                 Dim Shown As New List(Of String)
-                Using Driver As New DialogDriver With {.Answer = DialogResult.OK, .OnForm = AddressOf PickAll}
+                Using Driver As New DialogDriver With {.Answer = DialogResult.OK, .OnForm = AddressOf TankaGoodsTests.PickAll}
                     Frm.Btn_HelpList.PerformClick()
                     Application.DoEvents()
                     For Each Btn As Button In {Frm.Btn_FirstData, Frm.Btn_LastData, Frm.Btn_LastData}

@@ -410,8 +410,8 @@ Public Class TankaGoodsTests
         End Using
     End Sub
 
-    ''' <summary>Picks every record the help list finds (searching first when it shows none) and answers OK.</summary>
-    Private Shared Sub PickAll(ByVal F As Form)
+    ''' <summary>Picks every record the help list finds (searching first when it shows fewer than two) and answers OK.</summary>
+    Friend Shared Sub PickAll(ByVal F As Form)
         Dim Lst As SFrm_HelpList = TryCast(F, SFrm_HelpList)
         If Lst Is Nothing OrElse Not Lst.Modal OrElse Lst.DialogResult = DialogResult.OK Then Exit Sub
         If Lst.LV_Data.Items.Count < 2 Then

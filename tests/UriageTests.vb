@@ -389,23 +389,13 @@ Public Class UriageTests
     <Fact>
     Public Sub APickedSlipListShowsItsFirstAndLastSlip()
         NewData()
-        Dim PickAll As Action(Of Form) = Sub(F As Form)
-                                             Dim Lst As SFrm_HelpList = TryCast(F, SFrm_HelpList)
-                                             If Lst Is Nothing OrElse Not Lst.Modal OrElse Lst.DialogResult = DialogResult.OK Then Return
-                                             If Lst.LV_Data.Items.Count < 2 Then Lst.Btn_SearchData.PerformClick()
-                                             If Lst.LV_Data.Items.Count < 2 Then Return
-                                             For Each Item As ListViewItem In Lst.LV_Data.Items
-                                                 Item.Selected = True
-                                             Next
-                                             Lst.OK_Button.PerformClick()
-                                         End Sub
         Using Driver As New DialogDriver With {.Answer = DialogResult.Yes, .OnForm = AddressOf CloseLists}
             Using Frm = OpenForm()
                 EnterSlip(Frm)
                 Save(Frm, Driver)
                 EnterSlip(Frm)
                 Save(Frm, Driver)
-                Driver.OnForm = PickAll
+                Driver.OnForm = AddressOf TankaGoodsTests.PickAll
                 Frm.Btn_HelpList.PerformClick()
                 Application.DoEvents()
                 Driver.Messages.Clear()
