@@ -19,6 +19,15 @@ Public Class CorePrintTests
         Return Edges
     End Function
 
+    ' One row of a bitmap as "1" for dark and "0" for light, to compare two drawn barcodes.
+    Private Shared Function BarRow(ByVal Bmp As Bitmap, ByVal Y As Integer) As String
+        Dim Row As New System.Text.StringBuilder
+        For X As Integer = 0 To Bmp.Width - 1
+            Row.Append(If(Bmp.GetPixel(X, Y).GetBrightness < 0.5, "1"c, "0"c))
+        Next
+        Return Row.ToString
+    End Function
+
     ' Runs a modal call and closes the PrintPreview it opens once the preview has drawn its pages.
     Private Shared Sub ClosePreviewWhenDrawn(ByVal Drawn As Func(Of Boolean), ByVal ShowModal As Action)
         Using Tmr As New Timer With {.Interval = 200}
@@ -359,6 +368,25 @@ Public Class CorePrintTests
         Next
         Assert.Contains("1", Drawn(0))
         Assert.Equal(Drawn(1), Drawn(0))
+    End Sub
+
+    ' Code25 のモジュラス11: "12348" の重み付き和 56 は 11 で割って 1 余り、11 - 1 = 10 は 1 桁に
+    ' ならないのでチェック値は 0。バーは "123480" をチェックなしで描いたものと同じ
+    <Fact>
+    Public Sub Code25Modulus11CheckValueTenIsDrawnAsZero()
+        Dim Rows As New List(Of String)
+        For Each Pair In {Tuple.Create("12348", CYRIBEXCode25.CYRIBEX_CODE25_CHECKDEGIT_STYLE.STYLE_MODULUS11),
+                          Tuple.Create("123480", CYRIBEXCode25.CYRIBEX_CODE25_CHECKDEGIT_STYLE.STYLE_NOTHING)}
+            Using Barcode As New CYRIBEXCode25, Bmp As New Bitmap(600, 100)
+                Using G As Graphics = Graphics.FromImage(Bmp)
+                    G.Clear(Color.White)
+                End Using
+                Barcode.DATAINFO.Int_CheckDegit = Pair.Item2
+                Assert.True(Barcode.Print(5, 5, Pair.Item1, Bmp), Pair.Item1)
+                Rows.Add(BarRow(Bmp, 30))
+            End Using
+        Next
+        Assert.Equal(Rows(1), Rows(0))
     End Sub
 
     ' ITF をベアラーバー付きで寸法だけ測る: 測るだけの呼出しは呼出し元の画像に何も描かない

@@ -28,7 +28,7 @@ Public Class CYRIBEXCode25
         ''' <summary>Modules10 - ウエイト 3 - 奇数桁(右から)は3倍 \n c:=10-c mod 10 (c=0 の時 0)</summary>
         STYLE_MODULUS10W3 = 6
         ''' <summary>
-        ''' Modules11 - ウエイト 32765432 \n c:=11-c mod 11 (c=0 の時 0)</summary>
+        ''' Modules11 - ウエイト 32765432 \n c:=11-c mod 11 (c mod 11 が 0・1 の時 0)</summary>
         STYLE_MODULUS11 = 7
 
     End Enum
@@ -442,10 +442,10 @@ Public Class CYRIBEXCode25
                     Next int_i
                     '「check 1」
                     int_cd = int_c Mod 11
-                    ' The result is 1 to 10 here; 10 becomes the two-character string "10", which
-                    ' changes the length parity the callers test.
+                    ' 11 minus the remainder is 1 to 10; 10 (remainder 1) has no digit and becomes 0,
+                    ' as remainder 0 does, so the check value stays one character.
                     If (int_cd <> 0) Then
-                        int_cd = 11 - int_cd
+                        int_cd = (11 - int_cd) Mod 10
                     End If
                 ' Nothing is returned, and concatenating it in SetCheckDegit leaves the code
                 ' unchanged.
