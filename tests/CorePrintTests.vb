@@ -389,6 +389,25 @@ Public Class CorePrintTests
         Assert.Equal(Rows(1), Rows(0))
     End Sub
 
+    ' UPC-E "0123450" にチェックデジットを付ける: 展開した UPC-A 01200000345 のチェックデジット 5 で、
+    ' バーは "01234505" をそのまま描いたものと同じ
+    <Fact>
+    Public Sub UpcECheckDigitIsThatOfTheExpandedUpcA()
+        Dim Rows As New List(Of String)
+        For Each Pair In {Tuple.Create("0123450", True), Tuple.Create("01234505", False)}
+            Using Barcode As New NSDCodeUPC, Bmp As New Bitmap(600, 200)
+                Using G As Graphics = Graphics.FromImage(Bmp)
+                    G.Clear(Color.White)
+                End Using
+                Barcode.DATAINFO.Int_CodeStyle = NSDCodeUPC.NSD_CODE_UPC_STYLE.UPC_E
+                Barcode.DATAINFO.Bln_CheckDegit = Pair.Item2
+                Assert.True(Barcode.Print(5, 5, Pair.Item1, Bmp), Pair.Item1)
+                Rows.Add(BarRow(Bmp, 30))
+            End Using
+        Next
+        Assert.Equal(Rows(1), Rows(0))
+    End Sub
+
     ' ITF をベアラーバー付きで寸法だけ測る: 測るだけの呼出しは呼出し元の画像に何も描かない
     <Fact>
     Public Sub ItfMeasureWithBearerBarsDrawsNothing()

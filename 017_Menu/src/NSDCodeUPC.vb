@@ -1093,7 +1093,7 @@ ExitPoint:
                 Dim Str_BitPatten As String = Nothing
 
                 ' The check digit covers the main code only, never the add-on. For an 8-digit
-                ' UPC-E it is computed over the 7 digits as given.
+                ' UPC-E it is computed over the UPC-A code the 7 digits stand for.
                 If Cls_DATAINFO.Bln_CheckDegit Then
                     StrSCode = SetCheckDegit(StrSCode)
                 End If
@@ -1944,7 +1944,22 @@ ExitPoint:
         Try
             ' Nothing or empty input gives Nothing, which then fails the length checks.
             If Not String.IsNullOrEmpty(StrVal_Code) Then
-                StrRet = StrVal_Code + Me.GetCheckDegit(StrVal_Code)
+                ' Seven digits make a UPC-E code, whose check digit is that of the UPC-A code it
+                ' expands to. Example: 0123450 stands for 01200000345, so the digit is 5.
+                Dim StrCheckCode As String = StrVal_Code
+                If StrVal_Code.Length = 7 Then
+                    Select Case StrVal_Code.Substring(6, 1)
+                        Case "0", "1", "2"
+                            StrCheckCode = StrVal_Code.Substring(0, 3) & StrVal_Code.Substring(6, 1) & "0000" & StrVal_Code.Substring(3, 3)
+                        Case "3"
+                            StrCheckCode = StrVal_Code.Substring(0, 4) & "00000" & StrVal_Code.Substring(4, 2)
+                        Case "4"
+                            StrCheckCode = StrVal_Code.Substring(0, 5) & "00000" & StrVal_Code.Substring(5, 1)
+                        Case Else
+                            StrCheckCode = StrVal_Code.Substring(0, 6) & "0000" & StrVal_Code.Substring(6, 1)
+                    End Select
+                End If
+                StrRet = StrVal_Code + Me.GetCheckDegit(StrCheckCode)
             End If
 
         Catch ex As Exception
