@@ -341,6 +341,17 @@ Public Class CorePrintTests
                 Dim Drawn As Boolean = Barcode.Print(5, 5, Values(Kind), Bmp)
                 Assert.True(Drawn, Kind.ToString)
                 Assert.True(BarEdges(Bmp, 30) >= 20, Kind.ToString)
+                ' On a print page the caller's own transform (150 px down) is still there after
+                ' measuring and drawing, so the page's next box lands where the caller put it.
+                Using Page As New Bitmap(600, 200), G As Graphics = Graphics.FromImage(Page)
+                    G.Clear(Color.White)
+                    G.TranslateTransform(0, 150)
+                    Dim e As New Printing.PrintPageEventArgs(G, New Rectangle(0, 0, 600, 200), New Rectangle(0, 0, 600, 200), New Printing.PageSettings)
+                    Barcode.GetBarcodeRectF(Values(Kind), Nothing, e)
+                    Assert.True(Barcode.Print(5, 5, Values(Kind), e), Kind.ToString)
+                    G.FillRectangle(Brushes.Black, 0, 0, 4, 4)
+                    Assert.True(Page.GetPixel(1, 151).GetBrightness < 0.5, Kind.ToString)
+                End Using
             End Using
         Next
     End Sub

@@ -753,9 +753,10 @@ Public Class CYRIBEXCode25
                 If (gr Is Nothing) Then
                     Exit Try 'グラフィックス取得失敗
                 End If
-                ' The caller's PageUnit is restored in the Finally, since the Graphics may belong
-                ' to a page or bitmap the caller keeps using.
+                ' The caller's PageUnit and transform are restored in the Finally, since the
+                ' Graphics may belong to a page or bitmap the caller keeps using.
                 Dim f_old As GraphicsUnit = gr.PageUnit
+                Dim mx_old As Drawing2D.Matrix = gr.Transform
                 Try
                     gr.PageUnit = GraphicsUnit.Pixel '描画単位をタイル変換単位に変換(この印字操作中のみ)
                     'スタートとなる座標を取得
@@ -1043,6 +1044,8 @@ Public Class CYRIBEXCode25
                     Return False
                 Finally
                     gr.PageUnit = f_old
+                    gr.Transform = mx_old
+                    mx_old.Dispose()
                 End Try
 
                 ' Reached only when the drawing block finished without an exception.

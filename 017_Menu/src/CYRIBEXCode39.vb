@@ -619,9 +619,10 @@ Public Class CYRIBEXCode39
           If Cls_g Is Nothing Then
             Exit Try
           End If
-          ' The unit is saved here and put back in the Finally, so the caller's page unit survives
-          ' the switch to pixels.
+          ' The unit and transform are saved here and put back in the Finally, so the caller's
+          ' page unit survives the switch to pixels and its transform the text placement.
           Dim Old_GraphicsUnit As GraphicsUnit = Cls_g.PageUnit
+          Dim Old_Transform As Matrix = Cls_g.Transform
           Try
             'ピクセル単位
             Cls_g.PageUnit = GraphicsUnit.Pixel
@@ -901,6 +902,8 @@ Public Class CYRIBEXCode39
             '
           Finally
             Cls_g.PageUnit = Old_GraphicsUnit
+            Cls_g.Transform = Old_Transform
+            Old_Transform.Dispose()
           End Try
 
         Catch ex As Exception

@@ -999,11 +999,12 @@ Public Class CYRIBEXCode93
 
                 'Get unit
                 Dim gu_Org_U As Drawing.GraphicsUnit = gr.PageUnit
+                Dim mx_Org_T As Drawing.Drawing2D.Matrix = gr.Transform
 
                 Try
 
                     ' All sizes below are in device pixels. The Finally block puts the caller's
-                    ' original unit back even if drawing throws.
+                    ' original unit and transform back even if drawing throws.
                     gr.PageUnit = Drawing.GraphicsUnit.Pixel
 
                     Dim Value As Integer = 0
@@ -1306,6 +1307,8 @@ Public Class CYRIBEXCode93
                     'Graphicsの数値を戻す
                     '------------------------------------------------------------------
                     gr.PageUnit = gu_Org_U
+                    gr.Transform = mx_Org_T
+                    mx_Org_T.Dispose()
                 End Try
 
             Catch ex As Exception

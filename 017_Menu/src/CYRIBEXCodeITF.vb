@@ -697,8 +697,10 @@ Public Class CYRIBEXCodeITF
 					End If
 
 					' PageUnit is switched to Pixel for drawing and restored in the Finally
-					' block. That block is entered only after Gra is known not to be Nothing.
+					' block with the transform. That block is entered only after Gra is known not
+					' to be Nothing.
 					GraUnit = Gra.PageUnit
+					Dim GraTransform As Matrix = Gra.Transform
 					Try
 						Gra.PageUnit = GraphicsUnit.Pixel
 
@@ -1072,6 +1074,8 @@ Public Class CYRIBEXCodeITF
 					Catch ex As Exception
 					Finally
 						Gra.PageUnit = GraUnit
+						Gra.Transform = GraTransform
+						GraTransform.Dispose()
 					End Try
 
 				Catch ex As Exception

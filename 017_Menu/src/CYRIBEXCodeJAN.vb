@@ -1126,6 +1126,7 @@ Public Class CYRIBEXCodeJAN
 
                 '元の単位を保存
                 Dim UnitL_Befor As GraphicsUnit = ClsL_RefGr.PageUnit
+                Dim TransformL_Befor As System.Drawing.Drawing2D.Matrix = ClsL_RefGr.Transform
 
                 Try
 
@@ -1595,9 +1596,11 @@ Public Class CYRIBEXCodeJAN
 
                 Finally
 
-                    ' Restores the caller's PageUnit even when drawing throws, so a print page or
-                    ' bitmap Graphics keeps its own unit after this call.
+                    ' Restores the caller's PageUnit and transform even when drawing throws, so a
+                    ' print page or bitmap Graphics keeps its own unit and position after this call.
                     ClsL_RefGr.PageUnit = UnitL_Befor
+                    ClsL_RefGr.Transform = TransformL_Befor
+                    TransformL_Befor.Dispose()
 
                 End Try
 

@@ -706,9 +706,10 @@ Public Class NSDCodabar
                 Cls_BarCode.SetGraphics(Cls_Graphics, Ref_Bmp, Ref_e)
                 If Cls_Graphics Is Nothing Then Exit Try
                 Dim OldUnit As GraphicsUnit = Cls_Graphics.PageUnit
+                Dim OldTransform As Matrix = Cls_Graphics.Transform
                 Try
-                    ' All sizes below are whole pixels. The previous unit is restored in the
-                    ' Finally.
+                    ' All sizes below are whole pixels. The previous unit and transform are
+                    ' restored in the Finally.
                     Cls_Graphics.PageUnit = GraphicsUnit.Pixel
 
 
@@ -954,6 +955,8 @@ Public Class NSDCodabar
 
                 Finally
                     Cls_Graphics.PageUnit = OldUnit
+                    Cls_Graphics.Transform = OldTransform
+                    OldTransform.Dispose()
                 End Try
 
             Catch ex As Exception

@@ -1002,6 +1002,7 @@ Public Class NSDCode128
 
                 ' 単位をピクセルにする
                 Dim Graphics_Unit As System.Drawing.GraphicsUnit = cls_Gr.PageUnit
+                Dim Graphics_Transform As System.Drawing.Drawing2D.Matrix = cls_Gr.Transform
                 Try
                     cls_Gr.PageUnit = System.Drawing.GraphicsUnit.Pixel
 
@@ -1305,6 +1306,8 @@ Public Class NSDCode128
                 Catch ex As Exception
                 Finally
                     cls_Gr.PageUnit = Graphics_Unit
+                    cls_Gr.Transform = Graphics_Transform
+                    Graphics_Transform.Dispose()
                 End Try
 
             Catch ex As Exception

@@ -693,6 +693,7 @@ ChangeCheckEnd:
 
                 Dim g As Graphics = Nothing
                 Dim PageUnit As System.Drawing.GraphicsUnit = System.Drawing.GraphicsUnit.Pixel
+                Dim Transform As System.Drawing.Drawing2D.Matrix = Nothing
                 Try
 
                     ' A Graphics is needed only for DPI and text measurement; nothing is drawn.
@@ -700,8 +701,10 @@ ChangeCheckEnd:
                     If g Is Nothing Then
                         GoTo ExitPoint
                     End If
-                    ' The page unit is set to Pixel here and put back in the Finally below.
+                    ' The page unit is set to Pixel here and put back in the Finally below, as is
+                    ' the transform that the text measuring moves.
                     PageUnit = g.PageUnit
+                    Transform = g.Transform
                     g.PageUnit = System.Drawing.GraphicsUnit.Pixel         ' 使用単位ピクセル
 
 
@@ -1036,6 +1039,10 @@ ChangeCheckEnd:
 
                 Finally
                     If g IsNot Nothing Then g.PageUnit = PageUnit
+                    If Transform IsNot Nothing Then
+                        g.Transform = Transform
+                        Transform.Dispose()
+                    End If
                 End Try
             End If
 
@@ -1237,6 +1244,7 @@ ChangeCheckEnd:
                         GoTo ExitPoint
                     End If
                     Dim PageUnit As System.Drawing.GraphicsUnit = g.PageUnit
+                    Dim Transform As System.Drawing.Drawing2D.Matrix = g.Transform
                     Try
                         ' All positions below are whole pixels computed from DPI, so the page unit
                         ' must be Pixel while drawing.
@@ -1631,8 +1639,11 @@ ChangeCheckEnd:
                     Catch ex As Exception
 
                     Finally
-                        ' The caller's page unit comes back even when drawing throws.
+                        ' The caller's page unit and transform come back even when drawing throws;
+                        ' the text drawing above leaves a translation to the last text position.
                         g.PageUnit = PageUnit
+                        g.Transform = Transform
+                        Transform.Dispose()
                     End Try
 
                 Catch ex As Exception
