@@ -429,7 +429,7 @@ Partial Public Class NSDDataFile
                     ' 8-byte entries reads slot 5, the count becomes 4, and the length becomes 32.
                     Int64FileSize = ClsManagementInfo.Int64_NativeDataCount * IntPrv_Int64Size
                     If ClsPrv_FileStream(CType(ClsVal_FileInfo.DeleteManagementFileNo, Integer)) Is Nothing Then
-                        If OpenFile_DataFile(ClsVal_FileInfo.FileNo) = False Then
+                        If OpenFile_DataFile(ClsVal_FileInfo.DeleteManagementFileNo) = False Then
                             Exit Try
                         End If
                     End If

@@ -353,7 +353,7 @@ Partial Public Class NSDDataFile
         With ClsPrv_FileInfo(IntVal_FileNo)
           '1.0.0.1.0 データファイル削除用のマネージメントファイルがあるかどうか判断 
           '          パスが空の場合ない
-          If ClsPrv_FileStream(.DeleteManagementFileNo) Is Nothing AndAlso Not String.IsNullOrEmpty(.DeleteManagementFileFullPath) Then
+          If Not String.IsNullOrEmpty(.DeleteManagementFileFullPath) AndAlso ClsPrv_FileStream(.DeleteManagementFileNo) Is Nothing Then
             '1.0.0.1.1 データファイル削除用のマネージメントファイルをオープン
             ClsPrv_FileStream(.DeleteManagementFileNo) = New FileStream(ClsPrv_FileInfo(IntVal_FileNo).DeleteManagementFileFullPath, FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite, 8, FileOptions.RandomAccess)
           End If
