@@ -269,6 +269,7 @@ Partial Public Class NSDDataFile
                                             End If
                                             Select Case CType(IntVal_GetStyle(i), UShort)
                                                 Case CYRIBEX_SEARCH_GET_STYLE.GET_MATCH _
+                                                , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_SAME_LENGTH _
                                                 , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_NULL_LENGTH_ONLY_CONSIDERED _
                                                 , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_NULL_LENGTH_NOT_CONSIDERED _
                                                 , CYRIBEX_SEARCH_GET_STYLE.GET_MATCH_NULL_LENGTH_ALWAYS_NO_CONSIDERED
