@@ -21,7 +21,7 @@ Partial Public Class SFrm_SeikyuMain
             Dim IntWork_Index_Table As Integer = 0  '初期テーブルインデックス
             Dim enmWork_TableStyle As NSDDataFile.NSD_DATA_TABLE_STYLE
 
-            ' An exception anywhere below skips the rest of the setup and layout without any
+            ' An exception anywhere below skips the rest of the setup and layout and is shown in a
             ' message. The Finally block still releases the dropdown button image.
             Try
 
@@ -415,6 +415,7 @@ Partial Public Class SFrm_SeikyuMain
                 TSMI_Size_Large.Tag = NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_LARGE
 
             Catch ex As Exception
+                Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
             End Try
         Finally
             ' Each button received its own clone at the image step, so disposing the shared

@@ -759,7 +759,7 @@ Partial Public Class SFrm_Main
             TSMI_Size_Large.Tag = NSDClass.NSD_ControlStateInfo.NSD_CONTROL_STATE_STYLE.STATE_LARGE
 
         Catch ex As Exception
-
+            NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
         End Try
 
     End Sub

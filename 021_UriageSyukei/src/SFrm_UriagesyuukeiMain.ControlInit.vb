@@ -11,7 +11,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
     Private Sub SetControl()
 
         ' The outer Try exists only for its Finally, which runs whether setup ends normally or
-        ' stops early. The inner Catch swallows any exception, so setup simply stops at the
+        ' stops early. The inner Catch shows any exception in a message, so setup stops at the
         ' failing step and the form keeps whatever state it had reached.
         Try
             Dim i As Integer
@@ -521,7 +521,7 @@ Partial Public Class SFrm_UriagesyuukeiMain
 
 
             Catch ex As Exception
-
+                NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
 
             End Try
 
