@@ -366,10 +366,12 @@ Partial Public Class SFrm_UriageMain
                                 Case CYRIBEXSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox    'ＴｅｘｔＢｏｘ
                                     If ClsStrc_TableField.Int_Specially_InputStyle And CYRIBEXSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue Then
                                         ' The selected item's Int_UseKind is stored, not its text
-                                        ' or list position.
+                                        ' or list position. With no item selected -1 is stored, as
+                                        ' the core's control-to-buffer copy does.
                                         ClsRef_Obj.GetType().GetField(strOutputFieldName).SetValue(ClsRef_Obj,
+                                                            If(ClsVal_DKind.Cls_TextBox(intStrcCtrlIndex).SetComboBox.SelectedItem Is Nothing, -1,
                                                             CType(ClsVal_DKind.Cls_TextBox(intStrcCtrlIndex).SetComboBox.SelectedItem,
-                                                               CYRIBEX_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind)
+                                                               CYRIBEX_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind))
                                     Else
                                         Dim objSetVal As Object = ClsVal_DKind.Cls_TextBox(intStrcCtrlIndex).SetTextBox.Text
                                         Select Case ClsStrc_TableField.Txt_InputString

@@ -377,10 +377,9 @@ Partial Class SFrm_UriageMain
                                 Case NSDSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
                                     '表示文字列属性が１ならコンボボックス
                                     If (Cls_TableFieldInfo.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
-                                        ' The combo must have a selection. With none, SelectedItem
-                                        ' is Nothing, reading Int_UseKind throws, and the Catch
-                                        ' ends the rest of the copy.
-                                        Fld1.SetValue(ClsRef_Header, CType(ClsVal_DKind.Cls_TextBox(IntVal_Fld1).SetComboBox.SelectedItem, NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind)
+                                        ' With no item selected, SelectedItem is Nothing and -1 is
+                                        ' stored, as the core's control-to-buffer copy does.
+                                        Fld1.SetValue(ClsRef_Header, If(ClsVal_DKind.Cls_TextBox(IntVal_Fld1).SetComboBox.SelectedItem Is Nothing, -1, CType(ClsVal_DKind.Cls_TextBox(IntVal_Fld1).SetComboBox.SelectedItem, NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind))
                                     Else
                                         ' A TextBox's Text is never Nothing, so blank input
                                         ' reaches IsDate, fails it, and is stored as Nothing.
@@ -452,9 +451,8 @@ Partial Class SFrm_UriageMain
                                     Case NSDSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
                                         '表示文字列属性が１ならコンボボックス
                                         If (Cls_TableFieldInfo.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
-                                            ' Like the header combo, an empty selection throws
-                                            ' here and ends the copy.
-                                            Fld1.SetValue(ClsRef_Meisai(IntVal_Idx), CType(ClsVal_DKind.Cls_TextBox(IntVal_Fld1).SetComboBox.SelectedItem, NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind)
+                                            ' Like the header combo, no selection stores -1.
+                                            Fld1.SetValue(ClsRef_Meisai(IntVal_Idx), If(ClsVal_DKind.Cls_TextBox(IntVal_Fld1).SetComboBox.SelectedItem Is Nothing, -1, CType(ClsVal_DKind.Cls_TextBox(IntVal_Fld1).SetComboBox.SelectedItem, NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind))
                                         Else
                                             Dim objValue As Object = ClsVal_DKind.Cls_TextBox(IntVal_Fld1).SetTextBox.Text
                                             Select Case Cls_TableFieldInfo.Txt_InputString

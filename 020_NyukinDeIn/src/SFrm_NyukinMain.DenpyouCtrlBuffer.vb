@@ -555,7 +555,7 @@ Partial Public Class SFrm_NyukinMain
                                     If (ClsLoc_TableInfo.Int_Specially_InputStyle And NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
                                         ' 項目コンボボックス指定値設定
                                         Dim x As NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo = ClsVal_DKind.Cls_TextBox(intLoc_CtrlArrayIndex).SetComboBox.SelectedItem
-                                        ClsRef_Obj.GetType.GetField(strLoc_FieldName).SetValue(ClsRef_Obj, x.Int_UseKind)
+                                        ClsRef_Obj.GetType.GetField(strLoc_FieldName).SetValue(ClsRef_Obj, If(x Is Nothing, -1, x.Int_UseKind))
                                     Else
                                         ' This starts as the box text; for ID-linked fields it is
                                         ' replaced by Tag below.

@@ -378,16 +378,15 @@ Partial Public Class SFrm_NyukinMain
                             Select Case FieldInfo_Work.Int_ControlKind
                                 Case NSDSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox    'テキストボックスタイプ
                                     ' On save, a drop-down writes the Int_UseKind of its selected
-                                    ' item. The combo box must have a selection; with none,
-                                    ' reading Int_UseKind throws and the rest of the fields are
-                                    ' not saved.
+                                    ' item, or -1 when it has none, as the core's
+                                    ' control-to-buffer copy does.
                                     If (FieldInfo_Work.Int_Specially_InputStyle And _
                                         NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
 
                                         'ドロップダウン形式----
                                         ClsRef_Header.GetType.GetField(strFieldName). _
                                                    SetValue(ClsRef_Header, _
-                                                            DirectCast(ClsVal_DKind.Cls_TextBox(intBufCtrlCnt).SetComboBox.SelectedItem, NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind)
+                                                            If(ClsVal_DKind.Cls_TextBox(intBufCtrlCnt).SetComboBox.SelectedItem Is Nothing, -1, DirectCast(ClsVal_DKind.Cls_TextBox(intBufCtrlCnt).SetComboBox.SelectedItem, NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind))
 
                                     Else
                                         'TextBox
@@ -477,15 +476,15 @@ Partial Public Class SFrm_NyukinMain
                             If Not String.IsNullOrEmpty(strFieldName) Then      'フィールド名がある場合
                                 Select Case FieldInfo_Work.Int_ControlKind
                                     Case NSDSystemTableWrite.NSD_INPUT_CONTROL_KIND.Kind_TextBox
-                                        ' Same rule as the header: the detail drop-down must have
-                                        ' a selected item before saving.
+                                        ' Same rule as the header: a detail drop-down with no
+                                        ' selected item stores -1.
                                         If (FieldInfo_Work.Int_Specially_InputStyle And _
                                             NSDSystemTableWrite.NSD_INPUT_SPECIALLY_STYLE.Style_SetComboBoxValue) <> 0 Then
 
                                             'ドロップダウン形式----
                                             ClsRef_Meisai(intCnt).GetType.GetField(strFieldName). _
                                                    SetValue(ClsRef_Meisai(intCnt), _
-                                                            DirectCast(ClsVal_DKind.Cls_TextBox(intBufCtrlCnt).SetComboBox.SelectedItem, NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind)
+                                                            If(ClsVal_DKind.Cls_TextBox(intBufCtrlCnt).SetComboBox.SelectedItem Is Nothing, -1, DirectCast(ClsVal_DKind.Cls_TextBox(intBufCtrlCnt).SetComboBox.SelectedItem, NSD_PG_CtrlInfo.NSD_PG_HelpList_UseKindInfo).Int_UseKind))
                                         Else
                                             'TextBox
                                             objWork_Tag = ClsVal_DKind.Cls_TextBox(intBufCtrlCnt).SetTextBox.Text
