@@ -358,7 +358,6 @@ Partial Public Class Dialog_TankaWrite
                         BlnLoc_CtrlEnabled = False
                         BlnLoc_GroupEnabled = True
                     Case NSDTbl_Tanka.NSD_TANKA_DATA_STYLE.Style_Goods
-                        Cmb_SelectStd.ResetText()
                         Lbl_SelectName.Text = "商品名："
                         SetSearchKeyName(CYRIBEXSystemTable.TableNo.Tbl_GoodsCommonInfo)
                         BlnLoc_CtrlEnabled = True
