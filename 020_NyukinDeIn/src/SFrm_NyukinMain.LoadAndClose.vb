@@ -20,9 +20,8 @@ Partial Public Class SFrm_NyukinMain
 #End Region
 
     Private Sub SFrm_NyukinMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Any exception here is swallowed without a message. For example, an out-of-range stored
-        ' combo index stops setup at that point, and the form opens with whatever was already
-        ' done.
+        ' Any exception here is shown in a message box and the form closes. For example, an
+        ' out-of-range stored combo index stops setup at that point.
         Try
             Me.SuspendLayout()
 
@@ -281,6 +280,11 @@ Partial Public Class SFrm_NyukinMain
             BlnCls_Start = True
 
         Catch ex As Exception
+            BlnCls_Restart = True
+            BlnCls_WriteProgramIni_NotSave = True
+            SplashScreen1.SetVisible(False)
+            Call NSDMsgBox(ex.Message, MessageBoxButtons.OK, Nothing, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Me)
+            Me.Close()
         Finally
             Me.ResumeLayout()
         End Try
