@@ -12,7 +12,7 @@ Partial Public Class SFrm_UriageMain
     '返り値        :   なし
     '---------------------------------------------------------------------------
     Private Sub SFrm_UriageMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Any exception ends the start-up silently; the form opens with what was done so far.
+        ' Any exception is shown in a message box and the form closes.
         Try
             Me.SuspendLayout()
 
