@@ -415,21 +415,24 @@ Public Class NyukinTests
     ' 保存された起動時の伝票種類が一覧に無いと、開始の失敗を知らせて閉じる(半端な画面で開かない)
     <Fact>
     Public Sub StartWithAStoredSlipKindNotInTheListSaysSoAndCloses()
-        Dim Data = NewData()
+        Call NewData()
         Dim Info = ClsPub_PgInfo
         Info.Cls_SystemInfo.Cls_SystemCliantInfo.Int_StartDenpyouKind = 99
         Call WriteProgramIni(Info, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
         BlnPub_SampleProgram = True
         ClsPub_PG_RUN_INFO.Int32_Priority01 = 2
-        Using Driver As New DialogDriver, Frm As New SFrm_NyukinMain
-            Frm.Show()
-            Application.DoEvents()
-            Assert.Single(Driver.Messages)
-            Assert.False(Frm.Visible, "the half set-up form stayed open")
-        End Using
-        ' The start slip kind is kept in the settings every later start reads.
-        Info.Cls_SystemInfo.Cls_SystemCliantInfo.Int_StartDenpyouKind = 0
-        Call WriteProgramIni(Info, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+        Try
+            Using Driver As New DialogDriver, Frm As New SFrm_NyukinMain
+                Frm.Show()
+                Application.DoEvents()
+                Assert.Single(Driver.Messages)
+                Assert.False(Frm.Visible, "the half set-up form stayed open")
+            End Using
+        Finally
+            ' The start slip kind is kept in the settings every later start reads.
+            Info.Cls_SystemInfo.Cls_SystemCliantInfo.Int_StartDenpyouKind = 0
+            Call WriteProgramIni(Info, StrPub_ProgramIniFileName, StrPub_SystemIniFileName, False)
+        End Try
     End Sub
 
     ' 得意先の債権(前回請求)を表示し、請求〆が2回以上済んだ日付の伝票は登録できない
