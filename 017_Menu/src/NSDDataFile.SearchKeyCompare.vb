@@ -101,8 +101,8 @@ Partial Public Class NSDDataFile
                                                                       ClsVal_SearchInfo.ComparisonType)
                                     Case Else
                                         '----桁数あり----'
-                                        Dim s1 As String = CStr(ClsVal_SearchKey1.Obj_Data(i)).Substring(0, IntVal_CheckKetaCount)
-                                        Dim s2 As String = CStr(ClsVal_SearchKey2.Obj_Data(i)).Substring(0, IntVal_CheckKetaCount)
+                                        Dim s1 As String = Left(CStr(ClsVal_SearchKey1.Obj_Data(i)), IntVal_CheckKetaCount)
+                                        Dim s2 As String = Left(CStr(ClsVal_SearchKey2.Obj_Data(i)), IntVal_CheckKetaCount)
 
                                         intRe = String.Compare(s1, _
                                                                s2, _
@@ -260,8 +260,8 @@ Partial Public Class NSDDataFile
                                                                                         ClsVal_SearchInfo.ComparisonType)
                                                     Case Else
                                                         '----桁数あり----'
-                                                        Dim s1 As String = CStr(ClsVal_SearchKey1.Obj_Data(i)).Substring(0, IntVal_CheckKetaCount)
-                                                        Dim s2 As String = CStr(ClsVal_SearchKey2.Obj_Data(i)).Substring(0, IntVal_CheckKetaCount)
+                                                        Dim s1 As String = Left(CStr(ClsVal_SearchKey1.Obj_Data(i)), IntVal_CheckKetaCount)
+                                                        Dim s2 As String = Left(CStr(ClsVal_SearchKey2.Obj_Data(i)), IntVal_CheckKetaCount)
                                                         intRe = String.Compare(s1, _
                                                                                         s2, _
                                                                                         ClsVal_SearchInfo.ComparisonType)
